@@ -1,0 +1,30 @@
+Imports Utilities
+Imports System.ComponentModel
+
+Public Class frmListUserConfiguration
+    Inherits GUI.cmpForm
+    Public Sub New()
+
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call.
+        InitializeCustomComponent()
+    End Sub
+
+    'Event initiated when closing
+    Public Event FormClosing1()
+
+    'Event initiated when closing
+    Public Event FormClosing2()
+
+    Private Sub frmListUserConfiguration_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Raised in this order, so every FormClosing1 handler finishes before any FormClosing2
+        ' handler runs.
+        RaiseEvent FormClosing1()
+        RaiseEvent FormClosing2()
+    End Sub
+
+End Class

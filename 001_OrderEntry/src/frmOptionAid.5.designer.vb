@@ -1,0 +1,71 @@
+Imports GUI
+
+Partial Class frmOptionAid
+    Inherits GUI.cmpForm
+
+    Friend WithEvents tbpMain As GUI.cmpTabControl
+    Friend WithEvents TabPage1 As GUI.cmpTabPage
+    Friend WithEvents gbInputValue As GUI.cmpGroupBox
+    Friend WithEvents lblExpDate As GUI.cmpLabel
+    Friend WithEvents lblIntRate As GUI.cmpLabel
+    Friend WithEvents lblAssetPrice As GUI.cmpLabel
+    Friend WithEvents lblStrikePrice As GUI.cmpLabel
+    Friend WithEvents lblVolatility As GUI.cmpLabel
+    Friend WithEvents tblpInputdata As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents txtExpDays As GUI.cmpTextbox
+    Friend WithEvents nudIntRate As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudDivRate As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudAssetPrice As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudVolatility As System.Windows.Forms.NumericUpDown
+    Friend WithEvents tkbDivRate As System.Windows.Forms.TrackBar
+    Friend WithEvents tkbIntRate As System.Windows.Forms.TrackBar
+    Friend WithEvents tkbAssetPrice As System.Windows.Forms.TrackBar
+    Friend WithEvents tkbVolatility As System.Windows.Forms.TrackBar
+    Friend WithEvents grpOutputValue As GUI.cmpGroupBox
+    Friend WithEvents tblpOutputValue As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblFairValue As GUI.cmpLabel
+    Friend WithEvents lblGreeks As GUI.cmpLabel
+    Friend WithEvents txtCallFairValue As System.Windows.Forms.Label
+    Friend WithEvents txtCallDelta As System.Windows.Forms.Label
+    Friend WithEvents txtCallGamma As System.Windows.Forms.Label
+    Friend WithEvents txtCallVega As System.Windows.Forms.Label
+    Friend WithEvents txtCallTheta As System.Windows.Forms.Label
+    Friend WithEvents txtCallRho As System.Windows.Forms.Label
+    Friend WithEvents lblCallValue As GUI.cmpLabel
+    Friend WithEvents tblpmain As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tblpChart As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblChartCallDelta As cmpLabel
+    Friend WithEvents lblChartCallFairValue As cmpLabel
+    Friend WithEvents lblPutValue As cmpLabel
+    Friend WithEvents txtPutDelta As System.Windows.Forms.Label
+    Friend WithEvents txtPutGamma As System.Windows.Forms.Label
+    Friend WithEvents txtPutVega As System.Windows.Forms.Label
+    Friend WithEvents txtPutTheta As System.Windows.Forms.Label
+    Friend WithEvents txtPutRho As System.Windows.Forms.Label
+    Friend WithEvents rdoDelta As GUI.cmpRadioButton
+    Friend WithEvents rdoGamma As GUI.cmpRadioButton
+    Friend WithEvents rdoVega As GUI.cmpRadioButton
+    Friend WithEvents rdoTheta As GUI.cmpRadioButton
+    Friend WithEvents rdoRho As GUI.cmpRadioButton
+    Friend WithEvents txtPutFairValue As System.Windows.Forms.Label
+    Friend WithEvents lblChartPutFairValue As cmpLabel
+    Friend WithEvents lblChartPutDelta As cmpLabel
+    Friend WithEvents tblpContractSelector As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblBidAsk As GUI.cmpLabel
+    Friend WithEvents lblDispCallBidAsk As GUI.cmpLabel
+    Friend WithEvents lblDispPutBidAsk As GUI.cmpLabel
+    Friend WithEvents btnCalulate As GUI.cmpButton
+    Friend WithEvents llblDivident As System.Windows.Forms.LinkLabel
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblMarket As GUI.cmpLabel
+    Friend WithEvents cboExchange As GUI.cmpCombobox
+    Friend WithEvents cboMarket As GUI.cmpCombobox
+    Friend WithEvents pnlContractSelector As GUI.cmpPanel
+    Friend WithEvents btnGo As GUI.cmpButton
+    Friend WithEvents txtStrikePrice As GUI.cmpTextbox
+    Friend WithEvents lblCostom As GUI.cmpLabel
+    Friend WithEvents grpAutoManual As GUI.cmpGroupBox
+    Friend WithEvents rdoManual As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoRealTime As System.Windows.Forms.RadioButton
+    Friend WithEvents lblDispFuturePrice As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmReportPortFolio
+   Inherits GUI.cmpForm
+
+   Public Sub New()
+      MyBase.New()
+
+      'This call is required by the Windows Form Designer.
+      InitializeComponent()
+   End Sub
+
+   'Form overrides dispose to clean up the component list.
+   Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+      If disposing Then
+         If components Is Nothing = False Then
+            components.Dispose()
+         End If
+      End If
+      MyBase.Dispose(disposing)
+   End Sub
+   Friend WithEvents ctlWebBrowser As AxSHDocVw.AxWebBrowser
+
+   'Required by the Windows Form Designer
+   Private components As System.ComponentModel.IContainer
+
+   'NOTE: The following procedure is required by the Windows Form Designer
+   'It can be modified using the Windows Form Designer.  
+   'Do not modify it using the code editor.
+   <System.Diagnostics.DebuggerStepThrough()> _
+   Private Sub InitializeComponent()
+      Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmReportPortFolio))
+      Me.ctlWebBrowser = New AxSHDocVw.AxWebBrowser()
+      Me.SuspendLayout()
+      '
+      'ctlWebBrowser
+      '
+      Me.ctlWebBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+      Me.ctlWebBrowser.Enabled = True
+      Me.ctlWebBrowser.Location = New System.Drawing.Point(0, 0)
+      Me.ctlWebBrowser.OcxState = CType(resources.GetObject("ctlWebBrowser.OcxState"), System.Windows.Forms.AxHost.State)
+      Me.ctlWebBrowser.Size = New System.Drawing.Size(672, 450)
+      Me.ctlWebBrowser.TabIndex = 3
+      '
+      'frmReportPortFolio
+      '
+      Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+      Me.ClientSize = New System.Drawing.Size(672, 450)
+      Me.Controls.Add(Me.ctlWebBrowser)
+      Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+      Me.KeyPreview = True
+      Me.Name = "frmReportPortFolio"
+      Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+      Me.Text = "PortFolio Report"
+      Me.ResumeLayout(False)
+
+   End Sub
+
+End Class

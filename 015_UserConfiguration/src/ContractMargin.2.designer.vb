@@ -1,0 +1,4 @@
+Partial Class ContractMargin
+    Inherits GUI.cmpUserControl
+
+End Class

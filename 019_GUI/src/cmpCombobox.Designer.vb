@@ -1,0 +1,33 @@
+Option Strict Off
+Option Explicit On
+
+Partial Class cmpCombobox
+    Inherits ComboBox
+
+    Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
+        If Disposing Then
+            If Not components Is Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(Disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    'Note: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        '
+        'cmpCombobox
+        '
+        Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
+        Me.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+
+        ForeColor = System.Drawing.Color.FromArgb(GUImodMDI.gintFontR, GUImodMDI.gintFontG, GUImodMDI.gintFontB)
+
+    End Sub
+
+End Class

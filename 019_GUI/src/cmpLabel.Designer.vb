@@ -1,0 +1,44 @@
+Partial Class cmpLabel
+    Inherits System.Windows.Forms.Label
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.AutoSize = True
+        Me.BackColor = Color.FromArgb(gintMinorR, gintMinorG, gintMinorB)
+        Me.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Size = New System.Drawing.Size(0, 20)
+        Me.ForeColor = Color.FromArgb(gintFontR, gintFontG, gintFontB)
+    End Sub
+
+    Public Sub New(Container As System.ComponentModel.IContainer)
+        Me.New()
+        Container.Add(Me)
+    End Sub
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call.
+
+    End Sub
+
+End Class

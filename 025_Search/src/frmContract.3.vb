@@ -1,0 +1,4 @@
+Partial Public Class frmContract
+    Inherits GUI.cmpForm
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmContractMCX
+    Inherits GUI.cmpForm
+
+End Class

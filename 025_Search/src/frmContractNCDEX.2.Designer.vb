@@ -1,0 +1,85 @@
+Partial Class frmContractNCDEX
+    Inherits GUI.cmpForm
+
+    Friend WithEvents NCDInterestPayment As GUI.cmpLabel
+    Friend WithEvents NCDIssueMaturityDate As GUI.cmpLabel
+    Friend WithEvents NCDBoardLotQuantity As GUI.cmpLabel
+    Friend WithEvents NCDTickSize As GUI.cmpLabel
+    Friend WithEvents NCDName As GUI.cmpLabel
+    Friend WithEvents NCDListingDate As GUI.cmpLabel
+    Friend WithEvents NCDExpulsionDate As GUI.cmpLabel
+    Friend WithEvents NCDReAdmissionDate As GUI.cmpLabel
+    Friend WithEvents NCDRecordDate As GUI.cmpLabel
+    Friend WithEvents NCDLowPriceRange As GUI.cmpLabel
+    Friend WithEvents NCDHighPriceRange As GUI.cmpLabel
+    Friend WithEvents NCDNoDeliveryStartDate As GUI.cmpLabel
+    Friend WithEvents NCDNoDeliveryEndDate As GUI.cmpLabel
+    Friend WithEvents NCDEligibilityIndicator As GUI.cmpLabel
+    Friend WithEvents NCDBookClosureStartDate As GUI.cmpLabel
+    Friend WithEvents NCDBookClosureEndDate As GUI.cmpLabel
+    Friend WithEvents NCDExerciseStartDate As GUI.cmpLabel
+    Friend WithEvents NCDExerciseEndDate As GUI.cmpLabel
+    Friend WithEvents NCDOldToken As GUI.cmpLabel
+    Friend WithEvents NCDAssetInstrument As GUI.cmpLabel
+    Friend WithEvents NCDAssetName As GUI.cmpLabel
+    Friend WithEvents NCDAssetToken As GUI.cmpLabel
+    Friend WithEvents NCDIntrinsicValue As GUI.cmpLabel
+    Friend WithEvents NCDExtrinsicValue As GUI.cmpLabel
+    Friend WithEvents NCDPurpose As GUI.cmpLabel
+
+    Friend WithEvents lstContract As System.Windows.Forms.ListView
+
+    Friend WithEvents lblSymbol As GUI.cmpLabel
+    Friend WithEvents lblInstrument As GUI.cmpLabel
+    Friend WithEvents lblMandatory As GUI.cmpLabel
+    Friend WithEvents txtOptionType As GUI.cmpTextbox
+    Friend WithEvents lblOptionType As GUI.cmpLabel
+    Friend WithEvents txtToken As GUI.cmpTextbox
+    Friend WithEvents txtNCDListingDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDExpulsionDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDReAdmissionDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDRecordDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDNoDeliveryStartDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDNoDeliveryEndDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDBookClosureStartDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDBookClosureEndDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDExerciseStartDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDExerciseEndDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDIssueStartDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDIssueMaturityDate As GUI.cmpTextbox
+    Friend WithEvents txtNCDExpiryDate As GUI.cmpTextbox
+    Friend WithEvents TextBox2 As GUI.cmpTextbox
+    Friend WithEvents TextBox3 As GUI.cmpTextbox
+    Friend WithEvents TextBox4 As GUI.cmpTextbox
+    Friend WithEvents TextBox5 As GUI.cmpTextbox
+    Friend WithEvents TextBox6 As GUI.cmpTextbox
+    Friend WithEvents TextBox7 As GUI.cmpTextbox
+    Friend WithEvents TextBox8 As GUI.cmpTextbox
+
+    Friend WithEvents pnlAllControls As GUI.cmpPanel
+    Friend WithEvents tapNCDEXContract As GUI.cmpTabPage
+    Friend WithEvents txtNCDMarginPercentage As GUI.cmpTextbox
+    Friend WithEvents NCDMarginPercentage As GUI.cmpLabel
+    Friend WithEvents NCDMinimumLotQty As GUI.cmpLabel
+    Friend WithEvents NCDTickerSelection As GUI.cmpLabel
+    Friend WithEvents NCDEGMAGM As GUI.cmpLabel
+    Friend WithEvents NCDInterestDivident As GUI.cmpLabel
+    Friend WithEvents NCDRightBonus As GUI.cmpLabel
+    Friend WithEvents NCDMFAON As GUI.cmpLabel
+    Friend WithEvents NCDBestPrice As GUI.cmpLabel
+    Friend WithEvents NCDEXStyle As GUI.cmpLabel
+    Friend WithEvents NCDCheckSum As GUI.cmpLabel
+    Friend WithEvents chkExAllowed As GUI.cmpCheckbox
+    Friend WithEvents chkExRejectionAllowed As GUI.cmpCheckbox
+    Friend WithEvents chkIsCorporateAdjusted As GUI.cmpCheckbox
+    Friend WithEvents CmpCheckbox1 As GUI.cmpCheckbox
+    Friend WithEvents chkP1Allowed As GUI.cmpCheckbox
+    Friend WithEvents txtNCDMinimumLotQty As GUI.cmpTextbox
+    Friend WithEvents txtNCDBasePrice As GUI.cmpTextbox
+    Friend WithEvents txtNCDCheckSum As GUI.cmpTextbox
+    Friend WithEvents txtNCDEXstyle As GUI.cmpTextbox
+    Friend WithEvents txtNCDMFAON As GUI.cmpTextbox
+    Friend WithEvents txtNCDRightBonus As GUI.cmpTextbox
+    Friend WithEvents txtNCDInterestDivident As GUI.cmpTextbox
+    Friend WithEvents txtNCDEGMAGM As GUI.cmpTextbox
+End Class

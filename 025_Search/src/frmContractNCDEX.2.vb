@@ -1,0 +1,7 @@
+Imports GUI.MyToolStripMenuItem
+Imports Constants
+
+Partial Public Class frmContractNCDEX
+    Inherits GUI.cmpForm
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmSecurity
+	Inherits Global.GUI.cmpForm
+
+End Class
