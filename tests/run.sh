@@ -1,0 +1,25 @@
+#!/usr/bin/env bash
+# Builds the whole solution and runs every test assembly under Mono (forms under Xvfb).
+# The last line reads "N passed, N failed"; the exit code is non-zero when a test fails.
+set -uo pipefail
+cd "$(dirname "$0")/.."
+dotnet build Trading.sln -nologo -v q -clp:NoSummary || exit 1
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+export MONO_IOMAP=all
+out=$(mktemp -d)
+status=0
+for dll in tests/CS/bin/Debug/Tests.CS.dll tests/VB/bin/Debug/Tests.dll; do
+  name=$(basename "$dll" .dll)
+  xvfb-run -a mono "$runner" "$dll" -noshadow -xml "$out/$name.xml" || status=1
+done
+python3 - "$out" <<'PY'
+import glob, sys, xml.etree.ElementTree as ET
+passed = failed = 0
+for f in glob.glob(sys.argv[1] + "/*.xml"):
+    for a in ET.parse(f).getroot().iter("assembly"):
+        passed += int(a.get("passed", 0)); failed += int(a.get("failed", 0)) + int(a.get("errors", 0))
+print(f"{passed} passed, {failed} failed")
+sys.exit(1 if failed else 0)
+PY
+[ $? -eq 0 ] && [ $status -eq 0 ]
