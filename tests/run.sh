@@ -9,7 +9,7 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 export MONO_IOMAP=all
 out=$(mktemp -d)
 status=0
-for dll in tests/CS/bin/Debug/Tests.CS.dll tests/VB/bin/Debug/Tests.dll; do
+for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
   name=$(basename "$dll" .dll)
   xvfb-run -a mono "$runner" "$dll" -noshadow -xml "$out/$name.xml" || status=1
 done

@@ -4,7 +4,7 @@ using System.Linq;
 using Infrastructure;
 using Xunit;
 
-namespace Tests.CS
+namespace Infrastructure.Tests
 {
 	// The logger is a process-wide singleton bound to Trace's listeners: its tests run in one class,
 	// one after another, in a folder of their own.
