@@ -385,6 +385,11 @@ Public Enum CustomDialogIcons
     ''' </summary>
     [Stop]
     Warning
+    ''' <summary>
+    ''' The names most callers use for Stop and Warning; they share those values and icons.
+    ''' </summary>
+    [Error] = [Stop]
+    Exclamation = Warning
 End Enum
 ''' <summary>
 ''' None is the zero value, which is the default for an uninitialised result. As a DefaultButton, it

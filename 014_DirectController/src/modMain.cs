@@ -11,6 +11,7 @@ using System.Threading;
 using DirectController;
 using System.Security.Cryptography;
 using System.Collections.Concurrent;
+using Global = DirectMessageController.Global;
 
 public static class modMain
 {

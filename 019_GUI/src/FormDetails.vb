@@ -41,6 +41,13 @@ Public Class WindowLocationAndSize
   ''' Starts False, and nothing in this class sets it.
   ''' </summary>
   Private mblnStateChanged As Boolean = False
+
+  Public Sub New(ByVal pstrName As String, ByVal pintX As Integer, ByVal pintY As Integer, ByVal pintWidth As Integer, ByVal pintHeight As Integer)
+    mstrName = pstrName
+    mobjLocation = New Drawing.Point(pintX, pintY)
+    mobjSize = New Drawing.Size(pintWidth, pintHeight)
+  End Sub
+
   Property Name() As String
     Get
       Return mstrName

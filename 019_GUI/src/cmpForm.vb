@@ -920,7 +920,7 @@ Partial Public Class cmpForm
 #Region "OurMethods"
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         MyBase.OnLoad(e)
-
+        gobjToolTipController.SetBalloonToolTip(Me)
     End Sub
     Private Sub cmpForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Call HideTab()

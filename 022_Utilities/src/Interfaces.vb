@@ -43,6 +43,11 @@ Public Interface IScript
     '           pstrName as String represents the script Name
     Property Name() As String
 
+    'Purpose : Get/Set Id 
+    'Parameters: 
+    '           plngId as Long represents the script id
+    Property Id() As Long
+
     'Purpose : Get/Set Token 
     'Parameters: 
     '           pstrToken as String represents the script token

@@ -1,6 +1,6 @@
 Imports System.Data.Sql
 Imports System.Data.SqlClient
-Imports ScreensConstants
+Imports Utilities.ScreensConstants
 Imports Finisar.SQLite
 Imports System.Text
 Imports System.Globalization

@@ -5,7 +5,7 @@ Public MustInherit Class SecurityBase
 
 #Region " Task Bar properties "
 
-    Public Property Id As Long
+    Public Property Id As Long Implements IScript.Id
     Public Property Token As Long Implements IScript.Token
     Public Property Symbol As String Implements IScript.Symbol
     Public Property Name As String Implements IScript.Name

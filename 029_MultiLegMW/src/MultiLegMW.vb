@@ -824,6 +824,26 @@ Public Class MultiLegMW
         'Raise an event for the parent - in case of any other processing
         RaiseEvent GridKeyDown(Me, e)
     End Sub
+
+    ''' <summary>
+    ''' Type-ahead search: keys pressed within ScripSearchDuration milliseconds of each other make
+    ''' one text, and the first row whose search column starts with it is selected.
+    ''' </summary>
+    Private Function Locatekeyword(ByVal pstrKey As String) As Boolean
+        If Now.Subtract(mdtmKeyDuration).TotalMilliseconds > mintScripSearchDuration Then mstrSearchKeyPressed = ""
+        mdtmKeyDuration = Now
+        mstrSearchKeyPressed &= pstrKey
+
+        Dim lintCol As Integer = GetColumnIndexFromName(mstrSearchColumnName)
+        If lintCol < 0 Then Return False
+        For lintRow As Integer = 0 To MaxRow - 1
+            If mobjCellData(lintRow)(lintCol) IsNot Nothing AndAlso CStr(mobjCellData(lintRow)(lintCol).Value).StartsWith(mstrSearchKeyPressed, StringComparison.OrdinalIgnoreCase) Then
+                OnItemClicked(lintRow, mintCurCol)
+                Return True
+            End If
+        Next
+        Return False
+    End Function
     ''' <summary>This event is fired when a mouse is clicked on the control</summary>
     Private Sub MarketWatchControl_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         Dim lintColNo As Integer

@@ -255,11 +255,11 @@ Public Class clsDownLoadVersion
 
     Private Shared Function GetExtractPath(ByVal pstrEntryName As String) As String
         Dim strBase As String = Path.GetFullPath(Application.StartupPath)
-        If Not strBase.EndsWith("\") Then
-            strBase = strBase & "\"
+        If Not strBase.EndsWith(Path.DirectorySeparatorChar) Then
+            strBase = strBase & Path.DirectorySeparatorChar
         End If
-        Dim strTarget As String = Path.GetFullPath(Path.Combine(strBase, pstrEntryName.Replace("/", "\")))
-        If Not (strTarget & "\").StartsWith(strBase, StringComparison.OrdinalIgnoreCase) Then
+        Dim strTarget As String = Path.GetFullPath(Path.Combine(strBase, pstrEntryName.Replace("/", Path.DirectorySeparatorChar)))
+        If Not (strTarget & Path.DirectorySeparatorChar).StartsWith(strBase, StringComparison.OrdinalIgnoreCase) Then
             Throw New IOException("Entry lies outside the application folder: " & pstrEntryName)
         End If
         Return strTarget

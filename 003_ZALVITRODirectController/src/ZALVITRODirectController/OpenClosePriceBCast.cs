@@ -1,7 +1,6 @@
 namespace ZALVITRODirectController
 {
     using System;
-    using ZALVITRODirectController;
     /// <summary>
     /// Parses an open/close price broadcast: a fixed header followed by NoOfRecs fixed-size
     /// records, each sent on as soon as it is read.

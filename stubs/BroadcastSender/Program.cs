@@ -1,0 +1,136 @@
+// Stand-in for the exchanges' binary broadcast feed (not part of the product): sends, once a second,
+// time, market picture, open interest and index packets in the layouts that the parsers of
+// 002/003/011/020 read (big-endian, prices in paise, market picture prices as deltas), with prices
+// that move, to each segment's interface address and port of DirectController.exe.config.
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Net.Sockets;
+using System.Xml;
+
+namespace BroadcastSender
+{
+    public static class Program
+    {
+        static readonly Random mobjRandom = new Random();
+
+        public static void Main(string[] args)
+        {
+            string lstrConfig = args.Length > 0 ? args[0] : "014_DirectController/src/bin/Debug/DirectController.exe.config";
+            XmlDocument lobjConfig = new XmlDocument();
+            lobjConfig.Load(lstrConfig);
+            Dictionary<string, string> lobjSettings = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+            foreach (XmlElement lobjAdd in lobjConfig.SelectNodes("configuration/appSettings/add"))
+                lobjSettings[lobjAdd.GetAttribute("key")] = lobjAdd.GetAttribute("value");
+
+            string[] larrSegments = { "BSEEQ", "ZALVITRODerivative", "ZALVITROCurrency", "ZALVITROCommodity" };
+            Dictionary<int, int> lobjPrices = new Dictionary<int, int> { { 500325, 245000 }, { 500112, 81050 }, { 532540, 398075 } };
+            int lintIndex = 7250000;
+            using (UdpClient lobjClient = new UdpClient())
+            {
+                while (true)
+                {
+                    foreach (int lintCode in new List<int>(lobjPrices.Keys))
+                        lobjPrices[lintCode] += mobjRandom.Next(-50, 51) * 5;
+                    lintIndex += mobjRandom.Next(-2000, 2001);
+                    foreach (string lstrSegment in larrSegments)
+                    {
+                        string lstrHost = lobjSettings[lstrSegment + "MultiCastInterfaceIP"];
+                        int lintPort = int.Parse(lobjSettings[lstrSegment + "MultiCastPort"]);
+                        List<byte[]> lobjPackets = new List<byte[]> { Time() };
+                        foreach (KeyValuePair<int, int> lobjPrice in lobjPrices)
+                        {
+                            lobjPackets.Add(OpenInterest(lobjPrice.Key, 1000 + lobjPrice.Value % 977));
+                            lobjPackets.Add(MarketPicture(lobjPrice.Key, lobjPrice.Value));
+                        }
+                        if (lstrSegment == "BSEEQ")
+                            lobjPackets.Add(Index(lintIndex));
+                        foreach (byte[] larrPacket in lobjPackets)
+                            lobjClient.Send(larrPacket, larrPacket.Length, lstrHost, lintPort);
+                    }
+                    Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") + " sent, 500325 at " + lobjPrices[500325]);
+                    System.Threading.Thread.Sleep(1000);
+                }
+            }
+        }
+
+        /// <summary>
+        /// Message type, two reserved longs, a reserved unsigned short and the time as four shorts.
+        /// </summary>
+        static BinaryWriter Header(MemoryStream pobjStream, int pintMessageType)
+        {
+            BinaryWriter lobjWriter = new BinaryWriter(pobjStream);
+            DateTime ldtNow = DateTime.Now;
+            Long(lobjWriter, pintMessageType); Long(lobjWriter, 0); Long(lobjWriter, 0); Short(lobjWriter, 0);
+            Short(lobjWriter, ldtNow.Hour); Short(lobjWriter, ldtNow.Minute); Short(lobjWriter, ldtNow.Second); Short(lobjWriter, ldtNow.Millisecond);
+            return lobjWriter;
+        }
+
+        static byte[] Time()
+        {
+            MemoryStream lobjStream = new MemoryStream();
+            BinaryWriter lobjWriter = Header(lobjStream, 2001);
+            Short(lobjWriter, 0); Short(lobjWriter, 0); Short(lobjWriter, 0);
+            lobjWriter.Write(new byte[4]);
+            return lobjStream.ToArray();
+        }
+
+        static byte[] MarketPicture(int pintCode, int pintLTP)
+        {
+            MemoryStream lobjStream = new MemoryStream();
+            BinaryWriter lobjWriter = Header(lobjStream, 2020);
+            Short(lobjWriter, 0); Short(lobjWriter, 0); Short(lobjWriter, 1);
+            DateTime ldtNow = DateTime.Now;
+            Long(lobjWriter, pintCode); Long(lobjWriter, 1500 + ldtNow.Second); Long(lobjWriter, 250000 + ldtNow.Minute * 100); Long(lobjWriter, pintLTP / 100 * 250);
+            lobjWriter.Write(new byte[] { (byte)'L', (byte)'+', (byte)' ', 0 });
+            Short(lobjWriter, 0); Short(lobjWriter, 3);
+            lobjWriter.Write(new byte[] { (byte)ldtNow.Hour, (byte)ldtNow.Minute, (byte)ldtNow.Second, 0, 0, 0, 0, 0 });
+            Short(lobjWriter, 0); Short(lobjWriter, 5);
+            byte[] larrTime = BitConverter.GetBytes((ldtNow.ToUniversalTime() - new DateTime(1970, 1, 1)).Ticks * 100);
+            Array.Reverse(larrTime); lobjWriter.Write(larrTime);
+            Long(lobjWriter, pintLTP - 1500); Long(lobjWriter, 100); Long(lobjWriter, pintLTP);
+            // Open, previous close, high, low, reserved, equilibrium price as deltas from LTP; then
+            // equilibrium, bid and offer quantities from the last quantity; circuits and average.
+            foreach (int lintDelta in new[] { -1000, -1500, 700, -1200, 0, 0, 0, 4900, 6900, -24000, 24000, -300 })
+                Short(lobjWriter, lintDelta);
+            for (int lintSide = 1; lintSide >= -1; lintSide -= 2)
+                for (int i = 0; i < 5; i++)
+                {
+                    Short(lobjWriter, -5 * lintSide); Short(lobjWriter, 100);
+                    Short(lobjWriter, i == 0 ? -97 : 1); Short(lobjWriter, 0);
+                }
+            return lobjStream.ToArray();
+        }
+
+        static byte[] OpenInterest(int pintCode, int pintQty)
+        {
+            MemoryStream lobjStream = new MemoryStream();
+            BinaryWriter lobjWriter = Header(lobjStream, 1949);
+            Short(lobjWriter, 0); Short(lobjWriter, 0); Short(lobjWriter, 1);
+            Long(lobjWriter, pintCode); Long(lobjWriter, pintQty); Long(lobjWriter, pintQty * 25); Long(lobjWriter, pintQty % 50 - 25);
+            lobjWriter.Write(new byte[4]); Long(lobjWriter, 0); Short(lobjWriter, 0); Short(lobjWriter, 0); lobjWriter.Write(new byte[4]);
+            return lobjStream.ToArray();
+        }
+
+        static byte[] Index(int pintValue)
+        {
+            MemoryStream lobjStream = new MemoryStream();
+            BinaryWriter lobjWriter = Header(lobjStream, 2011);
+            Short(lobjWriter, 0); Short(lobjWriter, 3); Short(lobjWriter, 1);
+            Long(lobjWriter, 1); Long(lobjWriter, pintValue + 40000); Long(lobjWriter, pintValue - 40000); Long(lobjWriter, 7240000); Long(lobjWriter, 7230000); Long(lobjWriter, pintValue);
+            lobjWriter.Write(System.Text.Encoding.ASCII.GetBytes("SENSEX "));
+            lobjWriter.Write(new byte[5]); Short(lobjWriter, 0); Short(lobjWriter, 0);
+            return lobjStream.ToArray();
+        }
+
+        static void Long(BinaryWriter pobjWriter, int pintValue)
+        {
+            byte[] larrBytes = BitConverter.GetBytes(pintValue); Array.Reverse(larrBytes); pobjWriter.Write(larrBytes);
+        }
+
+        static void Short(BinaryWriter pobjWriter, int pintValue)
+        {
+            byte[] larrBytes = BitConverter.GetBytes((short)pintValue); Array.Reverse(larrBytes); pobjWriter.Write(larrBytes);
+        }
+    }
+}

@@ -1,0 +1,107 @@
+Imports Xunit
+Imports MultiLegMW
+Imports MultiLegMW.Constant
+
+Public Class OptionCalculatorTests
+    ' S = K = 100, one year (365 days), volatility 20%: d1 = 0.1, d2 = -0.1,
+    ' N(0.1) = 0.539828, so with no rates call = put = 100 * (0.539828 - 0.460172) = 7.9656.
+    Private Function Calculator(ByVal pdblRate As Double) As OptionCalculator
+        Dim lobjCalc As New OptionCalculator
+        lobjCalc.SpotPrice = 100
+        lobjCalc.StrikePrice = 100
+        lobjCalc.IntrestRate = pdblRate
+        lobjCalc.DividentYield = 0
+        lobjCalc.TimeToExpiry = 365
+        lobjCalc.Volatility = 20
+        Return lobjCalc
+    End Function
+
+    <Fact>
+    Public Sub FairPricesAndDeltaAtTheMoney()
+        Dim lobjCalc As OptionCalculator = Calculator(0)
+        Assert.Equal(7.9656, CalculatorUtils.CallPrice(lobjCalc), 3)
+        Assert.Equal(7.9656, CalculatorUtils.PutPrice(lobjCalc), 3)
+        Assert.Equal(0.5398, CalculatorUtils.CallDelta(lobjCalc), 3)
+        Assert.Equal(-0.4602, CalculatorUtils.PutDelta(lobjCalc), 3)
+    End Sub
+
+    <Fact>
+    Public Sub PutCallParityWithInterest()
+        ' C - P = S - K * e^(-r t) = 100 - 100 * e^(-0.1) = 9.5163 at r = 10%.
+        Dim lobjCalc As OptionCalculator = Calculator(10)
+        Assert.Equal(9.5163, CalculatorUtils.CallPrice(lobjCalc) - CalculatorUtils.PutPrice(lobjCalc), 3)
+    End Sub
+
+    <Fact>
+    Public Sub ImpliedVolatilityGivesBackTheVolatilityInPercent()
+        Dim lobjCalc As OptionCalculator = Calculator(0)
+        lobjCalc.ActualValue = 7.9656
+        Assert.Equal(20.0, CalculatorUtils.CallVolatility(lobjCalc), 1)
+        Assert.Equal(20.0, CalculatorUtils.PutVolatility(lobjCalc), 1)
+    End Sub
+End Class
+
+Public Class MarketWatchRowTests
+    Private Function Row() As MWRef
+        Dim larrFields(77) As String
+        For i As Integer = 0 To 77
+            larrFields(i) = "1"
+        Next
+        larrFields(39) = "EQ"
+        Return New MWRef(larrFields)
+    End Function
+
+    Private Function Broadcast(ByVal pstrExchange As String) As String()
+        Dim larrFields(77) As String
+        For i As Integer = 0 To 77
+            larrFields(i) = ""
+        Next
+        larrFields(0) = Constants.MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT
+        larrFields(2) = pstrExchange
+        Return larrFields
+    End Function
+
+    <Fact>
+    Public Sub HigherPriceMarksTheCellUpAndBlankKeepsTheValue()
+        Dim lobjRow As MWRef = Row()
+        Dim larrMsg() As String = Broadcast("1")
+        larrMsg(8) = "105.5"
+        larrMsg(16) = "0.5"
+        Assert.True(lobjRow.setAttributes(larrMsg))
+        Assert.Equal("105.5", lobjRow.MWDataArray(8).Value)
+        Assert.Equal(GridConstants.CellState.Up, lobjRow.MWDataArray(8).State)
+        Assert.Equal(GridConstants.CellState.Down, lobjRow.MWDataArray(16).State)
+        Assert.Equal("1", lobjRow.MWDataArray(19).Value)
+        Assert.Equal(0.5, lobjRow.getPrice(True))
+        ' LTP above the close (cell 21) colours the symbol up.
+        Assert.Equal(GridConstants.CellState.Up, lobjRow.MWDataArray(37).State)
+    End Sub
+
+    <Fact>
+    Public Sub MCXNoValueMarkerShowsAsZero()
+        Dim lobjRow As MWRef = Row()
+        Dim larrMsg() As String = Broadcast(CStr(Constants.General.EX_MCX_VALUE))
+        larrMsg(11) = "-20000000"
+        lobjRow.setAttributes(larrMsg)
+        Assert.Equal("0", lobjRow.MWDataArray(11).Value)
+    End Sub
+
+    <Fact>
+    Public Sub FormulaVariablesNameTheLegAndColumn()
+        ' Two legs, six fields each: id, exchange, market, token, row state, precision.
+        Dim lobjMWRow As New MWRow(New String() {"7", "1", "2", "500", "1", "4", "8", "3", "4", "600", "1", ""})
+        Assert.Equal(1, lobjMWRow.GetExchangeId(0))
+        Assert.Equal(4, lobjMWRow.GetMarketId(1))
+        Assert.Equal(0, lobjMWRow.GetMarketId(2))
+        Assert.Equal(2, lobjMWRow.mintPrecision)
+
+        Dim lobjLeg0 As MWRef = Row()
+        Dim lobjLeg1 As MWRef = Row()
+        lobjLeg1.MWDataArray(8).Value = "99"
+        lobjMWRow.FillRowData(0, lobjLeg0)
+        lobjMWRow.FillRowData(1, lobjLeg1)
+        Assert.Same(lobjLeg1.MWDataArray(8), lobjMWRow.FormulaContext.GetVarValue("1.LastTradePrice"))
+        Assert.Same(lobjLeg0.MWDataArray(19), lobjMWRow.FormulaContext.GetVarValue("0.SellPrice"))
+        Assert.Null(lobjMWRow.FormulaContext.GetVarValue("2.LastTradePrice"))
+    End Sub
+End Class
