@@ -448,7 +448,7 @@ Public Class ConnectionSettings
         SaveToConnPorts()
         Dim pstrMessage As String = CheckIfAllConnectionValuesAvaiable()
         If pstrMessage.Trim.Length > 0 Then
-            MyMessage.Show(pstrMessage, gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            MyMessage.Show(pstrMessage, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         Else
             SaveToGlobalVars()
         End If
@@ -485,46 +485,46 @@ Public Class ConnectionSettings
     Private Function ValidateData() As Boolean
         Dim pstrMessage As String = ""
         If txtMainServerIP1.Text.Trim.Length = 0 Then
-            CommonDialog.MyMessage.Show("Please enter the Application Server IP.", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter the Application Server IP.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             txtMainServerIP1.Focus()
             Return False
         ElseIf txtInteractiveIP1.Text.Trim.Length = 0 Then
-            CommonDialog.MyMessage.Show("Please enter the Interactive Server IP.", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter the Interactive Server IP.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             txtInteractiveIP1.Focus()
             Return False
         ElseIf txtServerIP1.Text.Trim.Length = 0 Then
-            CommonDialog.MyMessage.Show("Please enter the BroadCast Server IP.", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter the BroadCast Server IP.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             txtServerIP1.Focus()
             Return False
         ElseIf (txtProxyServerIP1.Text.Trim.Length > 0 OrElse txtProxyServerPort.Text.Trim.Length > 0) AndAlso (txtProxyServerIP1.Text.Trim.Length = 0 OrElse txtProxyServerPort.Text.Trim.Length = 0) Then
-            CommonDialog.MyMessage.Show("Please enter a valid Proxy Server", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter a valid Proxy Server", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             txtProxyServerIP1.Focus()
             Return False
         ElseIf ValidateNumber(txtProxyServerPort.Text, -1, &HFFFFL, True, "Proxy Port", pstrMessage) = False Then
-            CommonDialog.MyMessage.Show("Please enter a valid Proxy Port to connect to", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter a valid Proxy Port to connect to", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             txtProxyServerPort.Focus()
             Return False
         ElseIf ValidateNumber(txtProxyServerSocksPort.Text, -1, &HFFFFL, True, "Proxy Socks Port", pstrMessage) = False Then
-            CommonDialog.MyMessage.Show("Please enter a valid Proxy Port to connect to", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter a valid Proxy Port to connect to", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             txtProxyServerSocksPort.Focus()
             Return False
         ElseIf txtLockDownTime.Text.Trim.Length = 0 Then
-            CommonDialog.MyMessage.Show("Please enter Lock Down Time", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter Lock Down Time", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return False
         ElseIf txtLogOutTime.Text.Trim.Length = 0 Then
-            CommonDialog.MyMessage.Show("Please enter LogOut Time", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter LogOut Time", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             txtLogOutTime.Focus()
             Return False
         ElseIf CInt(txtLogOutTime.Text.Trim) < CInt(txtLockDownTime.Text.Trim) Then
-            CommonDialog.MyMessage.Show("LogOut Time should be greater than Lock Interval ", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("LogOut Time should be greater than Lock Interval ", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             txtLogOutTime.Focus()
             Return False
         ElseIf txtHTTPTimeOut.Text.Trim.Length = 0 Then
-            CommonDialog.MyMessage.Show("Please enter HTTP Time-out", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please enter HTTP Time-out", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return False
 
         ElseIf String.IsNullOrWhiteSpace(cboConnType.Text) Then
-            CommonDialog.MyMessage.Show("Please Select a Propert Connection Type.", gstrMyTitle, Me.Text, CustomDialogIcons.myInformationIcon)
+            CommonDialog.MyMessage.Show("Please Select a Propert Connection Type.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return False
         Else
             Return True

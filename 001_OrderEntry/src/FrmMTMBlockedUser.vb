@@ -133,7 +133,7 @@ Public Class FrmMTMBlockedUser
             If Convert.ToInt16(lobjRecordHelper.getField(0, 0)) = 0 Then
                 ctlInheritedList.SetMessage(lobjRecordHelper)
             Else
-                MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiERROR)
+                MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             End If
         Catch ex As Exception
 
@@ -149,10 +149,10 @@ Public Class FrmMTMBlockedUser
         If Not ctlInheritedList.Items.Count > 0 Then Return
 
         If ctlInheritedList.CheckedItems.Count = 0 Then
-            MyMessage.Show("Select user(s) to unblock", gstrMyTitle, Me.Text, CustomDialogIcons.cdiEXCLAMATION)
+            MyMessage.Show("Select user(s) to unblock", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         Else
             Try
-                If (MyMessage.Show("Are you sure you want to Delete the selected Trading Right Record ?", gstrMyTitle, GUI.Constants.MY_TITLE, CustomDialogButtons.cdbYesNo, CustomDialogIcons.cdiQUESTION) = CustomDialogResults.cdrYes) Then
+                If (MyMessage.Show("Are you sure you want to Delete the selected Trading Right Record ?", gstrMyTitle, GUI.Constants.MY_TITLE, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes) Then
                     If ctlInheritedList.CheckedItems.Count > 0 Then
                         builder = New StringBuilder
                         For Each item As ListViewItem In ctlInheritedList.CheckedItems
@@ -175,7 +175,7 @@ Public Class FrmMTMBlockedUser
                     ' Otherwise the server's message in field (0,1) is shown.
                     If CInt(lobjRecordHelper.getField(0, 0)) = Constants.General.SUCCESS_FLAG Then
 
-                        MyMessage.Show("Checked Users are unblocked", gstrMyTitle, Me.Text, CustomDialogIcons.cdiEXCLAMATION)
+                        MyMessage.Show("Checked Users are unblocked", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
                         If ctlInheritedList.CheckedItems.Count > 0 Then
                             For Each unblock As ListViewItem In ctlInheritedList.CheckedItems
                                 ctlInheritedList.Items.Remove(unblock)
@@ -183,7 +183,7 @@ Public Class FrmMTMBlockedUser
                         End If
 
                     Else
-                        MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiERROR)
+                        MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                     End If
                 End If
             Catch ex As Exception
@@ -212,9 +212,9 @@ Public Class FrmMTMBlockedUser
         ' Exactly one checked user is needed, because the net-position screen is opened for a
         ' single back-office id, taken from column 2.
         If ctlInheritedList.CheckedItems.Count = 0 Then
-            MyMessage.Show("Select user to OpenPosition", gstrMyTitle, Me.Text, CustomDialogIcons.cdiEXCLAMATION)
+            MyMessage.Show("Select user to OpenPosition", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         ElseIf ctlInheritedList.CheckedItems.Count > 1 Then
-            MyMessage.Show("More then one user is not allowed.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiEXCLAMATION)
+            MyMessage.Show("More then one user is not allowed.", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         Else
             Dim lststrUserBO As String = String.Empty
 
@@ -273,7 +273,7 @@ Public Class FrmMTMBlockedUser
 
 
         If ctlInheritedList.CheckedItems.Count = 0 Then
-            MyMessage.Show("Select user to SquareOff", gstrMyTitle, Me.Text, CustomDialogIcons.cdiEXCLAMATION)
+            MyMessage.Show("Select user to SquareOff", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         Else
             If ctlInheritedList.CheckedItems.Count > 0 Then
                 For Each lobjItem As ListViewItem In ctlInheritedList.CheckedItems

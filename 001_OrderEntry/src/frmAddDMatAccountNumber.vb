@@ -59,7 +59,7 @@ Public Class frmAddDMatAccountNumber
         Try
             strReply = GetDataFromServer("GetDmatDetails", mobjPararmeterNames, strParams, False, Nothing, False, "")
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
         End Try
         ' The first character of the reply is the status flag. On failure, the first two
         ' characters are dropped and the rest is shown as the message.
@@ -67,7 +67,7 @@ Public Class frmAddDMatAccountNumber
             lstListView.SetMessage(strReply)
         Else
             strReply = strReply.Substring(2)
-            CommonDialog.MyMessage.Show(strReply, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(strReply, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
         End If
     End Sub
 
@@ -122,7 +122,7 @@ Public Class frmAddDMatAccountNumber
                 strData = GetDataFromServer("GetDmatDetails", mobjPararmeterNames, strParams, False, Nothing, False, "")
                 recObj = New RecordSplitter.RecordHelper(strData)
             Catch ex As Exception
-                CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Critical)
+                CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
             End Try
             ' Field (0,0) of the reply is the status flag and field (0,1) is the server's message.
             If recObj.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
@@ -130,7 +130,7 @@ Public Class frmAddDMatAccountNumber
                 ' Reloads the list so the deleted rows disappear.
                 btnRefresh_Click(Nothing, Nothing)
             Else
-                CommonDialog.MyMessage.Show(recObj.getField(0, 1), gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Critical)
+                CommonDialog.MyMessage.Show(recObj.getField(0, 1), gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
             End If
         Else
             CommonDialog.MyMessage.Show("Please select a record to delete", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
@@ -153,7 +153,7 @@ Public Class frmAddDMatAccountNumber
             strData = GetDataFromServer("GetDmatDetails", mobjPararmeterNames, strParams, False, Nothing, False, "")
             recObj = New RecordSplitter.RecordHelper(strData)
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
         End Try
         If recObj.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
             CommonDialog.MyMessage.Show("Successfully Added", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
@@ -180,7 +180,7 @@ Public Class frmAddDMatAccountNumber
             strData = GetDataFromServer("GetDmatDetails", mobjPararmeterNames, strParams, False, Nothing, False, "")
             recObj = New RecordSplitter.RecordHelper(strData)
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
         End Try
         If recObj.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
             CommonDialog.MyMessage.Show("Successfully Edited", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)

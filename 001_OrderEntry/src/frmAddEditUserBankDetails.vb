@@ -185,7 +185,7 @@ Public Class frmAddEditUserBankDetails
             If Not mobjRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
                 MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Else
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Success)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End If
         Catch ex As Exception
             ' A failed save is only logged. The user sees no message.

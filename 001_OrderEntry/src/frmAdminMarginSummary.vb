@@ -272,19 +272,19 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
         Dim strParameterValues(5) As String
         Me.Cursor = Cursors.WaitCursor
         If ctlInheritedList.CheckedObjects.Count = 0 Then
-            CommonDialog.MyMessage.Show("Select Order to Cancel", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+            CommonDialog.MyMessage.Show("Select Order to Cancel", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
         ' Only the first checked row is tested. An empty column 0 means there is no order behind
         ' it.
         If ctlInheritedList.GetItemAt(ctlInheritedList.CheckedIndices(0), 0) = "" Then
-            CommonDialog.MyMessage.Show("There is no Order to Cancel", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+            CommonDialog.MyMessage.Show("There is no Order to Cancel", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
-        If CommonDialog.MyMessage.Show("Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Info) <> CommonDialog.CustomDialogResults.Yes Then
+        If CommonDialog.MyMessage.Show("Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Information) <> CommonDialog.CustomDialogResults.Yes Then
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
@@ -317,11 +317,11 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
 
         ' An empty first cell means the list has no rows.
         If ctlInheritedList.GetItemAt(0, 0) = "" Then
-            CommonDialog.MyMessage.Show("There is no Order to Cancel", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+            CommonDialog.MyMessage.Show("There is no Order to Cancel", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
 
-        If CommonDialog.MyMessage.Show("Are you Sure you want to Cancel All Orders?", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Info) <> CommonDialog.CustomDialogResults.Yes Then
+        If CommonDialog.MyMessage.Show("Are you Sure you want to Cancel All Orders?", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Information) <> CommonDialog.CustomDialogResults.Yes Then
             Exit Sub
         End If
 
@@ -360,11 +360,11 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
         Dim arrTempName(ctlInheritedList.CheckedObjects.Count) As String
         If Not ctlInheritedList.GetItemAt(0, 0) = "" Then
             If ctlInheritedList.CheckedObjects.Count = 0 Then
-                CommonDialog.MyMessage.Show("Please select orders to Squareoff", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+                CommonDialog.MyMessage.Show("Please select orders to Squareoff", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
                 Exit Sub
             End If
         Else
-            CommonDialog.MyMessage.Show("There is no order to Squareoff", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+            CommonDialog.MyMessage.Show("There is no order to Squareoff", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -398,7 +398,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                 strMessageArr = strMessage.Split("|"c)
                 ' A server message is shown only when the first field is "1".
                 If strMessageArr(0) = "1" Then
-                    CommonDialog.MyMessage.Show(strMessageArr(1).ToString(), gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+                    CommonDialog.MyMessage.Show(strMessageArr(1).ToString(), gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
                 End If
             End If
         Catch ex As Exception
@@ -417,7 +417,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
         Dim arrTempName(ctlInheritedList.Items.Count) As String
         Dim strSelectedusers As String = ""
         If (ctlInheritedList.GetItemAt(0, 0) = "") Then
-            CommonDialog.MyMessage.Show("There is no order to SquareoffAll", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+            CommonDialog.MyMessage.Show("There is no order to SquareoffAll", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
         Try
@@ -594,7 +594,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                 objRecordHelper = New RecordSplitter.RecordHelper(strResponse)
                 If Convert.ToInt16(objRecordHelper.getField(0, 0)) <> 0 Then
                     Me.Cursor = Cursors.Default
-                    CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+                    CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 Else
                     ' Shrinks the summary list so the detail list has room when it becomes
@@ -900,7 +900,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                     ' The error is shown only for a nonzero status with fewer than 5 records. A
                     ' nonzero status with 5 or more records still loads the list.
                     If Convert.ToInt16(objRecordHelper.getField(0, 0)) <> 0 And objRecordHelper.records.Length < 5 Then
-                        CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Info)
+                        CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
                         Exit Sub
                     Else
                         ctlInheritedList.Clear()

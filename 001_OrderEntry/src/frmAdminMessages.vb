@@ -377,7 +377,7 @@ Public Class frmAdminMessages
         ' second field is the error text. A non-numeric status makes Convert.ToInt16 throw.
         If Convert.ToInt16(structreturnmessage.getField(0, 0)) > 0 Then
             Me.Cursor = System.Windows.Forms.Cursors.Default
-            CommonDialog.MyMessage.Show(structreturnmessage.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(structreturnmessage.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         Else
             ' The message is read from txtMessage when the reply arrives, not when it was sent.
             ' The second reply field goes in the parentheses.

@@ -208,13 +208,13 @@ Public Class frmAdminTurnoverSummary
                     If (Me.txtUSID.Text.Trim.Length = 0 And Me.txtUSLOGINID.Text.Trim.Length = 0 And _
                           Me.txtUSBackOfficeId.Text.Trim.Length = 0) Then
                         Me.Cursor = Cursors.Default
-                        CommonDialog.MyMessage.Show("Please select the user for whose group details should be shown", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                        CommonDialog.MyMessage.Show("Please select the user for whose group details should be shown", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                         Return
                     End If
                 Else
                     If Me.cboUSLOGINID.SelectedIndex < 0 And Me.cboUSBackOfficeId.SelectedIndex < 0 Then
                         Me.Cursor = Cursors.Default
-                        CommonDialog.MyMessage.Show("Please select the user for whose group details should be shown", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                        CommonDialog.MyMessage.Show("Please select the user for whose group details should be shown", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                         Return
                     End If
                 End If
@@ -267,7 +267,7 @@ Public Class frmAdminTurnoverSummary
             If Convert.ToInt16(objRecord.getField(0, 0)) <> 0 Then
                 Me.Cursor = Cursors.Default
 
-                CommonDialog.MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiError)
+                CommonDialog.MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Else
                 ' The detail list is cleared too, since its rows belonged to the previous summary.
                 ctlInheritedList.Items.Clear()
@@ -359,7 +359,7 @@ Public Class frmAdminTurnoverSummary
                 If Convert.ToInt16(objRecord.getField(0, 0)) <> 0 Then
                     Me.Cursor = Cursors.Default
 
-                    CommonDialog.MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiError)
+                    CommonDialog.MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                 Else
                     Me.ctlDetailInheritedList.SetMessage(objRecord)
                 End If
@@ -367,11 +367,11 @@ Public Class frmAdminTurnoverSummary
                 Me.Cursor = Cursors.Default
                 ' Errors here are shown to the user as a message box instead of going to
                 ' ExceptionHandler.
-                CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiError)
+                CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             End Try
         Else
             Me.Cursor = Cursors.Default
-            CommonDialog.MyMessage.Show("Please select the summary row for which details is required.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiError)
+            CommonDialog.MyMessage.Show("Please select the summary row for which details is required.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End If
         Me.Cursor = Cursors.Default
     End Sub

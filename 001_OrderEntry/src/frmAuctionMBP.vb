@@ -756,7 +756,7 @@ Partial Public Class frmAuctionMBP
                 End If
                 ' A token of 0 is treated as no security.
                 If lObjSecurity Is Nothing OrElse lObjSecurity.Token = 0 Then
-                    MyMessage.Show("Not a valid Security.", gstrMyTitle, Me.Text, CustomDialogIcons.cdi_Information)
+                    MyMessage.Show("Not a valid Security.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 Else
                     ' This "market||id||exchange text" layout is the token-row format that every
                     ' other method splits on | and reads at columns 0, 2 and 4. UpdateData

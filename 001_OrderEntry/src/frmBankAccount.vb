@@ -235,7 +235,7 @@ Public Class frmBankAccount
 
             If objHelper.getField(0, 0).Equals(General.SUCCESS_FLAG) Then
                 If objHelper.getField(0, 1).Trim.Length > 0 Then
-                    MyMessage.Show(objHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Success)
+                    MyMessage.Show(objHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 End If
                 ' After a successful save, the next press is an edit.
                 btnAction.Text = EDIT_TEXT

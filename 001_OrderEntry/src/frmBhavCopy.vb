@@ -52,14 +52,14 @@ Public Class frmBhavCopy
                     If Convert.ToInt16(objRecordHelper.getField(0, 0)) = 0 Then
                         ctlInheritedList.SetMessage(objRecordHelper)
                     Else
-                        CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Ok)
+                        CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
                     End If
 
                 Else
-                    CommonDialog.MyMessage.Show("Please enter correct  Exchange/Market Combination", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Ok)
+                    CommonDialog.MyMessage.Show("Please enter correct  Exchange/Market Combination", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
                 End If
             Else
-                CommonDialog.MyMessage.Show("Please enter correct  Exchange/Market Combination", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Ok)
+                CommonDialog.MyMessage.Show("Please enter correct  Exchange/Market Combination", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
             End If
 
         Catch ex As Exception

@@ -155,7 +155,7 @@ Partial Public Class frmBroker
             Try
                 strData = GetDataFromServer(SERVLET_NAME_PREEDIT_BROKERS, colParamNames, colParamValues, False, Nothing, False, "")
             Catch exp As Exception
-                MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Critical)
+                MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             End Try
             mobjRecordHelper = New RecordHelper(strData)
             FillControlsWithValues()
@@ -205,7 +205,7 @@ Partial Public Class frmBroker
             ' second field holds the message shown.
             strOutput = strReturnValue.Split(CType("|", Char))
             If strOutput(0) <> SUCCESS_FLAG Then
-                MyMessage.Show(strOutput(1).ToString(), gstrMyTitle, Me.Text, CustomDialogIcons.Critical)
+                MyMessage.Show(strOutput(1).ToString(), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 Exit Sub
             End If
             If mlngId = ADD_MODE Then

@@ -76,7 +76,7 @@ Public Class frmBullish
             GetDataFromServer("ListBarReversal", lstrParamNames, lstrParamValues, False, objResponseHandler, False, "")
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.DIALOG_ICON_ERROR)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -174,7 +174,7 @@ Public Class frmBullish
         ' Only the first entry of each array is checked. A Nothing there means that column is not
         ' shown in the list, so no row can be read.
         If lobjExchanges(0) Is Nothing OrElse lobjMarkets(0) Is Nothing OrElse lobjTokens(0) Is Nothing Then
-            MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CustomDialogIcons.DIALOG_ICON_INFO)
+            MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         Else
             For iCount As Integer = 0 To lobjExchanges.Length - 1
                 ' A selected row with a blank exchange, market or token is skipped.
@@ -226,7 +226,7 @@ Public Class frmBullish
         If i = 0 Then
             ctlInheritedList.SetMessage(pstrResult)
         Else
-            MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.DIALOG_ICON_INFO)
+            MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End If
 
     End Sub

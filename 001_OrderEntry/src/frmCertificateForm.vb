@@ -21,12 +21,12 @@ Public Class frmCertificateForm : Inherits GUI.cmpForm
         If (mobjCertificate Is Nothing = False) Then
 
             If Not SetValues() Then
-                CommonDialog.MyMessage.Show("Certificate information was not available", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                CommonDialog.MyMessage.Show("Certificate information was not available", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             Else
 
             End If
         Else
-            CommonDialog.MyMessage.Show("Certificate information was not available", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+            CommonDialog.MyMessage.Show("Certificate information was not available", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         End If
 
 

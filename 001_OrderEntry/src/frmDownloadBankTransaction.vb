@@ -107,7 +107,7 @@ Public Class frmDownloadBankTransaction
             If strXMLResponse.Substring(0, 1) = "1" Then
                 Cursor = Cursors.Default
                 strParameters = (strXMLResponse.Split("|"c))
-                CommonDialog.MyMessage.Show(strParameters(1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.ErrorIcon)
+                CommonDialog.MyMessage.Show(strParameters(1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
 
             Else
                 strParameters = (strXMLResponse.Split("~"c))
@@ -135,7 +135,7 @@ Public Class frmDownloadBankTransaction
             If objFile IsNot Nothing Then
                 objFile.Close()
             End If
-            CommonDialog.MyMessage.Show("Error in Download Bank Transaction : " & ex.Message, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.ErrorIcon)
+            CommonDialog.MyMessage.Show("Error in Download Bank Transaction : " & ex.Message, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         Cursor = Cursors.Default
 

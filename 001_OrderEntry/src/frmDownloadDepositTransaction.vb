@@ -26,18 +26,18 @@ Public Class frmDownloadDepositTransaction
         ' If neither picker is checked, no check applies and both values are sent empty.
         If (Not dtpStartDateTime.Checked And dtpEndDateTime.Checked) Then
 
-            MyMessage.Show("Please specify the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.ExclamationMark)
+            MyMessage.Show("Please specify the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         ElseIf (dtpStartDateTime.Checked And dtpEndDateTime.Checked) Then
             ' Equal start and end times are accepted.
             If dtpStartDateTime.Value.Ticks > dtpEndDateTime.Value.Ticks Then
-                MyMessage.Show("End Date should be greater than the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.ExclamationMark)
+                MyMessage.Show("End Date should be greater than the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
                 Exit Sub
             End If
         ElseIf (dtpStartDateTime.Checked And Not dtpEndDateTime.Checked) Then
             ' With only a start date, it is compared against the current time.
             If dtpStartDateTime.Value.Ticks > Now.Ticks Then
-                MyMessage.Show("End Date should be greater than the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.ExclamationMark)
+                MyMessage.Show("End Date should be greater than the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
                 Exit Sub
             End If
         End If
@@ -101,20 +101,20 @@ Public Class frmDownloadDepositTransaction
                     Next
                 Else
                     Me.Cursor = Cursors.Default
-                    MyMessage.Show(objRcHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.ErrorMark)
+                    MyMessage.Show(objRcHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                     Exit Sub
                 End If
             End If
             If (strDownloadedFiles <> "") Then
                 Me.Cursor = Cursors.Default
-                MyMessage.Show("Download Complete : " & ControlChars.CrLf & strDownloadedFiles, gstrMyTitle, Me.Text, CustomDialogIcons.ExclamationMark)
+                MyMessage.Show("Download Complete : " & ControlChars.CrLf & strDownloadedFiles, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             Else
                 Me.Cursor = Cursors.Default
-                MyMessage.Show("No file Downloaded", gstrMyTitle, Me.Text, CustomDialogIcons.ExclamationMark)
+                MyMessage.Show("No file Downloaded", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show("Error in Download Bank Transaction : " & ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.ErrorMark)
+            MyMessage.Show("Error in Download Bank Transaction : " & ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             Exit Sub
         End Try
 

@@ -64,14 +64,14 @@ Public Class frmDownloadPaymentRelease
         Dim intIndex As Integer
 
         If cboBank.Text.Trim.Length = 0 Then
-            CommonDialog.MyMessage.Show("Please Select a Bank", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Info)
+            CommonDialog.MyMessage.Show("Please Select a Bank", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
 
         ' Only Cancel aborts. Any other answer carries on with an empty DATE value.
         If Not dtpDateTime.Checked Then
             If CommonDialog.MyMessage.Show("Do you want to specify date?", gstrMyTitle, Text, _
-                    CommonDialog.CustomDialogButtons.SaveCancel, CommonDialog.CustomDialogIcons.Question) _
+                    CommonDialog.CustomDialogButtons.OKCancel, CommonDialog.CustomDialogIcons.Question) _
                     = CommonDialog.CustomDialogResults.Cancel Then Exit Sub
         End If
 
@@ -131,10 +131,10 @@ Public Class frmDownloadPaymentRelease
             End If
             If strDownloadedFiles <> "" Then
                 Me.Cursor = Cursors.Default
-                CommonDialog.MyMessage.Show("Download Complete : " & vbCrLf & strDownloadedFiles, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Info)
+                CommonDialog.MyMessage.Show("Download Complete : " & vbCrLf & strDownloadedFiles, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
             Else
                 Me.Cursor = Cursors.Default
-                CommonDialog.MyMessage.Show("No file Downloaded", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Info)
+                CommonDialog.MyMessage.Show("No file Downloaded", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -179,7 +179,7 @@ Public Class frmDownloadPaymentRelease
                     mobjBankDetails.Add(objBankDetails.getField(intCnt, 0), objBankDetails.getField(intCnt, 1))
                 Next
             Else
-                CommonDialog.MyMessage.Show(objBankDetails.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Info)
+                CommonDialog.MyMessage.Show(objBankDetails.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
             End If
         Catch exp As Exception
             Logger.WriteLog("Exception in DownloadPaymentRelease : GetBankDetails() > " & exp.Message)

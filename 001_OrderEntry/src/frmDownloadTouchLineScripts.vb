@@ -49,7 +49,7 @@ Public Class frmDownloadTouchLineScripts
                     ' IndexOf is -1 and the whole response is kept.
                     Dim strResponse As String = mstrResponse.Substring(mstrResponse.IndexOf("|") + 1)
                     mobjFile.WriteLine(strResponse)
-                    MyMessage.Show("Download Complete", gstrMyTitle, Me.Text, CustomDialogIcons.Success)
+                    MyMessage.Show("Download Complete", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 End If
             End With
 

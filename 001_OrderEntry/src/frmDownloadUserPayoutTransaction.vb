@@ -32,14 +32,14 @@ Public Class frmDownloadUserPayoutTransaction
         ' be after end (equal is allowed), then a start-only range must not be after now.
         If (dtpStartDateTime.Checked = False AndAlso dtpEndDateTime.Checked = True) Then
 
-            Call MyMessage.Show("Please specify the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Info)
+            Call MyMessage.Show("Please specify the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
             Exit Sub
         ElseIf (dtpStartDateTime.Checked AndAlso dtpEndDateTime.Checked) Then
 
             If (dtpStartDateTime.Value.Ticks > dtpEndDateTime.Value.Ticks) Then
 
-                Call MyMessage.Show("End Date should be greater than the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Info)
+                Call MyMessage.Show("End Date should be greater than the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
                 Exit Sub
             End If
@@ -47,7 +47,7 @@ Public Class frmDownloadUserPayoutTransaction
 
             If (dtpStartDateTime.Value.Ticks > Now.Ticks) Then
 
-                Call MyMessage.Show("End Date should be greater than the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Info)
+                Call MyMessage.Show("End Date should be greater than the Start Date", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
                 Exit Sub
             End If
@@ -144,7 +144,7 @@ Public Class frmDownloadUserPayoutTransaction
 
                 Me.Cursor = Cursors.Default
 
-                Call MyMessage.Show("Download Complete : " & strFilePath, gstrMyTitle, Me.Text, CustomDialogIcons.Info)
+                Call MyMessage.Show("Download Complete : " & strFilePath, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End If
 
         Catch ex As Exception

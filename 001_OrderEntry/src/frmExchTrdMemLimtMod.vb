@@ -152,7 +152,7 @@ Public Class frmExchTrdMemLimtMod
             lobjRecHelper = New RecordHelper(pstrResponse)
             ' A positive code in the first field marks an error, and field 1 holds its message.
             If CInt(lobjRecHelper.getField(0, 0)) > 0 Then
-                CommonDialog.MyMessage.Show(lobjRecHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.MyCustomIconError)
+                CommonDialog.MyMessage.Show(lobjRecHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                 Exit Sub
             End If
 
@@ -178,12 +178,12 @@ Public Class frmExchTrdMemLimtMod
             btnNewLimit.Enabled = False
 
             If cboClientCode.Text.Length = 0 Then
-                CommonDialog.MyMessage.Show("Select Client", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.MyCustomIconInfo)
+                CommonDialog.MyMessage.Show("Select Client", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 cboClientCode.Focus()
                 Exit Sub
             End If
             If txtNewLimit.Text.Length = 0 Then
-                CommonDialog.MyMessage.Show("Enter Limit value", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.MyCustomIconInfo)
+                CommonDialog.MyMessage.Show("Enter Limit value", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 txtNewLimit.Select()
                 Exit Sub
             End If
@@ -228,7 +228,7 @@ Public Class frmExchTrdMemLimtMod
 
             lobjRecHelper = New RecordHelper(lstrResponse)
             Me.Cursor = Cursors.Default
-            CommonDialog.MyMessage.Show(lobjRecHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.MyCustomIconError)
+            CommonDialog.MyMessage.Show(lobjRecHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         Catch ex As Exception
         Finally
             btnNewLimit.Enabled = True

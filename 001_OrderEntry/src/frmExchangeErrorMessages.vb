@@ -56,7 +56,7 @@ Public Class frmExchangeErrorMessages
         ' Any non-blank text from ValidEMSCombination is the message shown to the user. Blank
         ' means the combination is valid.
         If Trim(lstrValidEMS.Length) > 0 Or lstrValidEMS.Trim <> "" Then
-            MyMessage.Show(lstrValidEMS, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ExclamatoryIcon)
+            MyMessage.Show(lstrValidEMS, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             Exit Sub
         End If
@@ -84,7 +84,7 @@ Public Class frmExchangeErrorMessages
             Catch ex As Exception
                 ' After a server failure lstrResult stays empty, so the reformatting below throws
                 ' and the list keeps its earlier rows.
-                MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ApplicationFailureIcon)
+                MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             End Try
 
             ' Keeps the text between index 3 and the first "~", appends "|4" and a fixed

@@ -100,7 +100,7 @@ Public Class frmExchangeLimit
             ' second field. If parsing throws, the list keeps its old rows.
             If CInt(objRecordHelper.getField(0, 0)) > 0 Then
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Cross)
+                MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             Else
                 ctlInheritedList.SetMessage(objRecordHelper)
             End If
@@ -182,11 +182,11 @@ Public Class frmExchangeLimit
         btnSet.Enabled = False
         ' For a clearing member, the trading member code is checked before the limit value.
         If UCase(gstrExchLimitMemType) = "C" AndAlso txtTrdMemCd.Text.Length = 0 Then
-            MyMessage.Show("Enter Trading Member Code", gstrMyTitle, Me.Text, CustomDialogIcons.Cross)
+            MyMessage.Show("Enter Trading Member Code", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             txtTrdMemCd.Select()
             btnSet.Enabled = True
         ElseIf txtLimit.Text.Length = 0 Then
-            MyMessage.Show("Enter Limit value", gstrMyTitle, Me.Text, CustomDialogIcons.Cross)
+            MyMessage.Show("Enter Limit value", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             txtLimit.Select()
             btnSet.Enabled = True
         Else
@@ -199,7 +199,7 @@ Public Class frmExchangeLimit
     ''' </summary>
     Private Sub btnCMGroupLimit_Click(sender As Object, e As EventArgs) Handles btnCMGroupLimit.Click
         If txtClearingMemberELM.Text.Trim.Length = 0 Then
-            MyMessage.Show("Enter Limit value", gstrMyTitle, Me.Text, CustomDialogIcons.Cross)
+            MyMessage.Show("Enter Limit value", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             txtClearingMemberELM.Select()
         Else
             FetchDataFromServer(True)

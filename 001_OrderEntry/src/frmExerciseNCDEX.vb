@@ -343,7 +343,7 @@ Partial Public Class frmExerciseNCDEX
             If objContract.InstrumentName.StartsWith("OPT") OrElse objContract.InstrumentName.StartsWith("FUT") Then
                 strValidate = Utilities.UtilityValidateChar.ValidateVolume(Me.txtEXQuantity.Text, 999999999, 1, 0, False)
                 If strValidate <> "Success" Then
-                    CommonDialog.MyMessage.Show("Quantity " & strValidate, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.WarningIcon)
+                    CommonDialog.MyMessage.Show("Quantity " & strValidate, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
                     Me.txtEXQuantity.Focus()
                     Exit Sub
                 End If
@@ -352,7 +352,7 @@ Partial Public Class frmExerciseNCDEX
                 ' Mod 10 = 5 and is rejected, while 30 passes. A lot size of zero gives NaN here,
                 ' which also counts as rejected.
                 If CDbl(Me.txtEXQuantity.Text) Mod objContract.BoardLotQuantity <> 0 Then
-                    CommonDialog.MyMessage.Show("Please enter a volume which is multiple of " & objContract.BoardLotQuantity, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.WarningIcon)
+                    CommonDialog.MyMessage.Show("Please enter a volume which is multiple of " & objContract.BoardLotQuantity, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
                     Me.txtEXQuantity.Focus()
                     Exit Sub
                 End If
@@ -436,7 +436,7 @@ Partial Public Class frmExerciseNCDEX
                     If CInt(objRecordHelper.getField(0, 0)) <> 0 Then
                         Me.Cursor = Cursors.Default
 
-                        CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), modMDI.gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.WarningIcon)
+                        CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), modMDI.gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Exclamation)
 
                     Else
                         Me.Cursor = Cursors.Default
@@ -447,7 +447,7 @@ Partial Public Class frmExerciseNCDEX
                 Catch ex As Exception
 
                     Me.Cursor = Cursors.Default
-                    CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.CriticalIcon)
+                    CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
 
                 End Try
 
@@ -760,7 +760,7 @@ Partial Public Class frmExerciseNCDEX
 
         Catch ex As Exception
 
-            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.WarningIcon)
+            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Exclamation)
             Exit Sub
 
         End Try
@@ -768,7 +768,7 @@ Partial Public Class frmExerciseNCDEX
         objRecordHelper = New RecordSplitter.RecordHelper(strResponse)
 
         If CDbl(objRecordHelper.getField(0, 0)) <> 0 Then
-            CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.WarningIcon)
+            CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
 
         ElseIf objRecordHelper.getField(0, 2) = "" Then
             Exit Sub

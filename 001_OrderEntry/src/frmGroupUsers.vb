@@ -58,7 +58,7 @@ Public Class frmGroupUsers
         If mobjRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
             FillListBox(mobjRecordHelper, lstGroups, True)
         Else
-            MyMessage.Show("Record not found", gstrMyTitle, Text, CustomDialogIcons.Fail)
+            MyMessage.Show("Record not found", gstrMyTitle, Text, CustomDialogIcons.Error)
             ' Clearing the list also drops the selection, so member search and Save will ask for a
             ' group again.
             lstGroups.Items.Clear()
@@ -73,7 +73,7 @@ Public Class frmGroupUsers
 
         ' Rejects both an empty box and the placeholder text set by the focus handlers.
         If txtGroup.Text = "" OrElse txtGroup.Text = "Enter New Group" Then
-            MyMessage.Show("Please enter the data", gstrMyTitle, Me.Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please enter the data", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -86,12 +86,12 @@ Public Class frmGroupUsers
                                                       lstrValues, False, Nothing, False, "")
         mobjRecordHelper = New RecordHelper(strServData)
         If mobjRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
-            MyMessage.Show("Group Successfully Added.", gstrMyTitle, Me.Text, CustomDialogIcons.msg)
+            MyMessage.Show("Group Successfully Added.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             ' Puts the placeholder back for the next entry. The new group is not added to
             ' lstGroups here, so a search is needed before it can be selected.
             txtGroup.Text = "Enter New Group"
         Else
-            MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Fail)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End If
         Cursor = Cursors.Default
 
@@ -112,12 +112,12 @@ Public Class frmGroupUsers
 
         ' Save needs a selected group and at least one staged add or removal.
         If lstGroups.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select a Group from the List of Groups ", gstrMyTitle, Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please select a Group from the List of Groups ", gstrMyTitle, Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
         If lstrAddUser.Items.Count = 0 AndAlso lstRemoveSubUsers.Items.Count = 0 Then
-            MyMessage.Show("Please Add List of Users to be Added/Removed", gstrMyTitle, Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please Add List of Users to be Added/Removed", gstrMyTitle, Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -168,11 +168,11 @@ Public Class frmGroupUsers
             ' The staging lists are cleared only on success. On failure they are kept, so the same
             ' changes can be saved again.
             If mobjRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
-                MyMessage.Show("Successfully Saved", gstrMyTitle, Text, CustomDialogIcons.msg)
+                MyMessage.Show("Successfully Saved", gstrMyTitle, Text, CustomDialogIcons.Information)
                 lstRemoveSubUsers.Items.Clear()
                 lstrAddUser.Items.Clear()
             Else
-                MyMessage.Show("There was some error while Saving the Record .", gstrMyTitle, Text, CustomDialogIcons.Fail)
+                MyMessage.Show("There was some error while Saving the Record .", gstrMyTitle, Text, CustomDialogIcons.Error)
             End If
         Catch lobjEx
             Cursor = Cursors.Default
@@ -189,7 +189,7 @@ Public Class frmGroupUsers
         Dim lstrServData As String
 
         If lstGroups.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select a Group from the List of Groups", gstrMyTitle, Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please select a Group from the List of Groups", gstrMyTitle, Text, CustomDialogIcons.Information)
             Exit Sub
         End If
         lobjGroup = lstGroups.SelectedItems(0)
@@ -233,7 +233,7 @@ Public Class frmGroupUsers
         Dim lobjEmployeeItem As EmployeeItem
         Try
             If lstSubUsers.SelectedItems.Count = 0 Then
-                MyMessage.Show("Please select an Group from the List of Groups ", gstrMyTitle, Text, CustomDialogIcons.msg)
+                MyMessage.Show("Please select an Group from the List of Groups ", gstrMyTitle, Text, CustomDialogIcons.Information)
                 Exit Sub
             End If
 
@@ -252,7 +252,7 @@ Public Class frmGroupUsers
                     ' moved and the rest stay where they were.
                     CheckDuplicateSubUsers(mstrSubUserUSId, lstRemoveSubUsers)
                     If mblnRemoveDuplicate = True Then
-                        MyMessage.Show("Record already exists", gstrMyTitle, Text, CustomDialogIcons.msg)
+                        MyMessage.Show("Record already exists", gstrMyTitle, Text, CustomDialogIcons.Information)
                         Exit Sub
                     End If
                     'gets the user id.
@@ -284,7 +284,7 @@ Public Class frmGroupUsers
         Dim lobjEmployeeItem As EmployeeItem
 
         If lstRemoveSubUsers.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select an Groups from the List of Groups", gstrMyTitle, Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please select an Groups from the List of Groups", gstrMyTitle, Text, CustomDialogIcons.Information)
             Exit Sub
         End If
         lstSubUsers.DisplayMember = "Text"
@@ -298,7 +298,7 @@ Public Class frmGroupUsers
                 ' listed twice.
                 CheckDuplicateSubUsers(mstrSubUserUSId, lstSubUsers)
                 If mblnRemoveDuplicate = True Then
-                    MyMessage.Show("Record already exists", gstrMyTitle, Text, CustomDialogIcons.msg)
+                    MyMessage.Show("Record already exists", gstrMyTitle, Text, CustomDialogIcons.Information)
                     Exit Sub
                 End If
                 mstrSubUserFname = lobjEmployeeItem.FName 'gets the first name
@@ -328,11 +328,11 @@ Public Class frmGroupUsers
         ' Both radio groups start with BackOfficeId checked in the designer, so this only trips if
         ' every option has been cleared in code.
         If rbUserFirstName.Checked = False And rbUserLoginID.Checked = False And rbUserBackOfficeId.Checked = False And rbUserOwnerId.Checked = False Then
-            MyMessage.Show("Please Select an Option", gstrMyTitle, Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please Select an Option", gstrMyTitle, Text, CustomDialogIcons.Information)
             Exit Sub
         End If
         If lstGroups.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select an Group from the List of Groups", gstrMyTitle, Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please select an Group from the List of Groups", gstrMyTitle, Text, CustomDialogIcons.Information)
             Exit Sub
         End If
         'gets the selected groups
@@ -373,7 +373,7 @@ Public Class frmGroupUsers
 
             FillListBox(lobjRecordHelper, lstUsers, False)
         Else
-            MyMessage.Show("Record not found", gstrMyTitle, Text, CustomDialogIcons.Fail)
+            MyMessage.Show("Record not found", gstrMyTitle, Text, CustomDialogIcons.Error)
             lstUsers.Items.Clear()
         End If
         Cursor = Cursors.Default
@@ -404,7 +404,7 @@ Public Class frmGroupUsers
         Dim lstrUSId As String
         Dim lobjException As Exception
         If lstUsers.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select a User from the List of Users", gstrMyTitle, Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please select a User from the List of Users", gstrMyTitle, Text, CustomDialogIcons.Information)
             Exit Sub
         Else
             lstrAddUser.DisplayMember = "Text"
@@ -419,7 +419,7 @@ Public Class frmGroupUsers
                 ' Only the Users to be Added list is checked for this user id.
                 CheckDuplicateSubUsers(lstrUSId, lstrAddUser)
                 If mblnRemoveDuplicate = True Then
-                    MyMessage.Show("Record already exists", gstrMyTitle, Text, CustomDialogIcons.msg)
+                    MyMessage.Show("Record already exists", gstrMyTitle, Text, CustomDialogIcons.Information)
                     Exit Sub
                 End If
                 Try
@@ -447,7 +447,7 @@ Public Class frmGroupUsers
         Dim lobjEmployeeItem As EmployeeItem
         Dim lobjException As Exception
         If lstrAddUser.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select a User from the List of Users", gstrMyTitle, Text, CustomDialogIcons.msg)
+            MyMessage.Show("Please select a User from the List of Users", gstrMyTitle, Text, CustomDialogIcons.Information)
             Exit Sub
         Else
             lstUsers.DisplayMember = "Text"
@@ -462,7 +462,7 @@ Public Class frmGroupUsers
                 mstrSubUserUSId = lobjEmployeeItem.USId
                 CheckDuplicateSubUsers(mstrSubUserUSId, lstUsers)
                 If mblnRemoveDuplicate = True Then
-                    MyMessage.Show("Record already exists", gstrMyTitle, Text, CustomDialogIcons.msg)
+                    MyMessage.Show("Record already exists", gstrMyTitle, Text, CustomDialogIcons.Information)
                     Exit Sub
                 End If
                 Try

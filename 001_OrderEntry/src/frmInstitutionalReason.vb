@@ -22,7 +22,7 @@ Public Class frmInstitutionalReason
             RaiseEvent Reason(CType(cboReason.SelectedItem, ComboBoxValues).Id)
             Close()
         Else
-            CommonDialog.MyMessage.Show("Please Select a Reason.", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.cdiInformation)
+            CommonDialog.MyMessage.Show("Please Select a Reason.", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
 
         End If

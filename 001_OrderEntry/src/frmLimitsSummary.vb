@@ -86,7 +86,7 @@ Public Class frmLimitsSummary
 
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(ex.Message, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Errors)
+                MyMessage.Show(ex.Message, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
             End Try
             ' The helper is dropped after each request. ShowList parses the result again with its
             ' own helper.
@@ -208,7 +208,7 @@ Public Class frmLimitsSummary
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Errors)
+            MyMessage.Show(ex.Message, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         mobjRecordHelper = Nothing
         Me.Cursor = Cursors.Default

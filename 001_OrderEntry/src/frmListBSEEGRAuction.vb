@@ -102,7 +102,7 @@ Public Class frmListBSEEGRAuction
                 ' field 1 holds the message to show.
                 If CInt(grdobj.getField(0, 0)) > 0 Then
                     Me.Cursor = Cursors.Default
-                    CommonDialog.MyMessage.Show(grdobj.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICO_Stop)
+                    CommonDialog.MyMessage.Show(grdobj.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                 Else
 
                     ctlInheritedList.SetMessage(grdobj)
@@ -159,10 +159,10 @@ Public Class frmListBSEEGRAuction
 
     Private Sub btnModify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModify.Click
         If ctlInheritedList.CheckedItems.Count = 0 Then
-            CommonDialog.MyMessage.Show("Please Select an Auction", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICO_Warning)
+            CommonDialog.MyMessage.Show("Please Select an Auction", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
             Exit Sub
         ElseIf ctlInheritedList.CheckedItems.Count > 1 Then
-            CommonDialog.MyMessage.Show("Select only one auction", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICO_Warning)
+            CommonDialog.MyMessage.Show("Select only one auction", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
             Exit Sub
         End If
         ' Column 0 holds the auction number. It goes through CLng, so it must be numeric.
@@ -181,7 +181,7 @@ Public Class frmListBSEEGRAuction
                 objfrmBSEEGRModifyAuction.Show()
             End If
         Else
-            CommonDialog.MyMessage.Show("There is no order to modify", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICO_Warning)
+            CommonDialog.MyMessage.Show("There is no order to modify", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
         End If
     End Sub
 

@@ -40,7 +40,7 @@ Public Class frmListBrokers
             strResponse = modMDI.GetDataFromServer(Constants.Brokers.SERVLET_NAME_LIST_BROKERS, mstrFetchParameterNames, _
                                         mstrFetchParameterValues, False, Nothing, False, "")
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdi_Error)
+            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
 
         Dim objRecordHelper As New RecordSplitter.RecordHelper(strResponse)
@@ -51,12 +51,12 @@ Public Class frmListBrokers
             If objRecordHelper.getField(0, 0) <> "1" And objRecordHelper.getField(0, 1) <> "NULL" Then
                 ctlInheritedList.SetMessage(strResponse)
             Else
-                CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdi_Error)
+                CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             End If
 
             Cursor = System.Windows.Forms.Cursors.Default
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdi_Error)
+            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
 
     End Sub
@@ -80,7 +80,7 @@ Public Class frmListBrokers
             Me.Visible = False
             frmBroker.Show()
         Else
-            CommonDialog.MyMessage.Show("There is no Broker Selected", modMDI.gstrMyTitle, Text, CommonDialog.CustomDialogIcons.cdi_Error)
+            CommonDialog.MyMessage.Show("There is no Broker Selected", modMDI.gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
         End If
 
     End Sub
@@ -138,12 +138,12 @@ Public Class frmListBrokers
         Dim arrFieldNames(3) As String
         Dim arrFieldValues(3) As String
         If ctlInheritedList.SelectedItems.Count = 0 Then
-            CommonDialog.MyMessage.Show("Please select Broker to Delete", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdi_Information)
+            CommonDialog.MyMessage.Show("Please select Broker to Delete", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         Else
             If CommonDialog.MyMessage.Show("Are you sure want to delete" & vbCrLf & _
                                 "Broker : " & ctlInheritedList.SelectedItems.Item(0).SubItems(1).Text, modMDI.gstrMyTitle, Me.MyText, _
-                                CommonDialog.CustomDialogButtons.cdb_YesNo, CommonDialog.CustomDialogIcons.cdi_Question) = _
-                                CommonDialog.CustomDialogResults.cdr_Yes Then
+                                CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Question) = _
+                                CommonDialog.CustomDialogResults.Yes Then
                 Cursor = System.Windows.Forms.Cursors.WaitCursor
 
 
@@ -162,14 +162,14 @@ Public Class frmListBrokers
                     ' Only a first field of "1" counts as a failure here. Any other reply reports
                     ' success and reloads the list with the current filters.
                     If objRecordHelper.getField(0, 0) <> "1" Then
-                        CommonDialog.MyMessage.Show("Deleted Successfully", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdi_Information)
+                        CommonDialog.MyMessage.Show("Deleted Successfully", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                         btnFind_Click(Me, New System.EventArgs())
                     Else
-                        CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdi_Error)
+                        CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                     End If
                     Cursor = System.Windows.Forms.Cursors.Default
                 Catch ex As Exception
-                    CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdi_Error)
+                    CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                 End Try
 
             End If

@@ -103,13 +103,13 @@ Public Class frmListFormula
                     Infrastructure.Logger.WriteLog("Error in frmListFormula.Find : " & ex.Message)
                     ' If the failure happens before FullData is read, lstrError is still empty and
                     ' the message shows no detail.
-                    MyMessage.Show("Error While Retrieving from Local Database : " & lstrError, gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Error While Retrieving from Local Database : " & lstrError, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 End Try
               
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show("Error : " & ex.Message & " occured trying to get list of Formulas", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Error : " & ex.Message & " occured trying to get list of Formulas", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End Try
         Me.Cursor = Cursors.Default
     End Sub
@@ -257,7 +257,7 @@ Public Class frmListFormula
             mobjFrmFormulaEvaluator.ShowDialog()
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -287,11 +287,11 @@ Public Class frmListFormula
                 AddHandler mobjFrmFormulaEvaluator.Cancel, AddressOf Cancel
                 mobjFrmFormulaEvaluator.ShowDialog()
             Else
-                MyMessage.Show("Please select a Row to Edit", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Please select a Row to Edit", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End If
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -310,18 +310,18 @@ Public Class frmListFormula
             If lobjFormulaData.Id = -1 Then
                 lobjFormulaData.CreatedBy = CInt(gobjUtilityLoginDetails.UserId)
                 If Not ZALRORO.FormulaLocal.ADDFormula(mobjFormulaMasterConn, lobjFormulaData) Then
-                    MyMessage.Show("Error in AddingFormula", gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                    MyMessage.Show("Error in AddingFormula", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 Else
-                    MyMessage.Show("Formula Successfully Added.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Formula Successfully Added.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     ' The builder is closed only on success, so after a failed add or edit it
                     ' stays open with the user's input.
                     mobjFrmFormulaEvaluator.Close()
                 End If
             Else
                 If Not ZALRORO.FormulaLocal.EditFormula(mobjFormulaMasterConn, lobjFormulaData) Then
-                    MyMessage.Show("Error in EditingFormula", gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                    MyMessage.Show("Error in EditingFormula", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 Else
-                    MyMessage.Show("Formula Successfully Edited.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Formula Successfully Edited.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     mobjFrmFormulaEvaluator.Close()
                 End If
             End If
@@ -346,7 +346,7 @@ Public Class frmListFormula
             ' For an Integer, Nothing is 0, so an ID of 0 is never deleted and shows no error.
             If lintFormulaId <> Nothing Then
                 If Not ZALRORO.FormulaLocal.DeleteFormula(mobjFormulaMasterConn, lintFormulaId) Then
-                    MyMessage.Show("Error in DeleteFormula", gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                    MyMessage.Show("Error in DeleteFormula", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                     Exit Sub
                 End If
             End If
@@ -392,20 +392,20 @@ Public Class frmListFormula
                     Dim lobjRecordHelper As New RecordSplitter.RecordHelper(strResponse)
                     If Convert.ToInt16(lobjRecordHelper.getField(0, 0)) > 0 Then
                         Me.Cursor = Cursors.Default
-                        MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                        MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                     Else
                         ctlInheritedList.SetMessage(lobjRecordHelper)
                     End If
                 Else
                     Me.Cursor = Cursors.Default
-                    MyMessage.Show("Please select any formula", gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                    MyMessage.Show("Please select any formula", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 End If
             Else
                 DeleteFromLocal(CInt(ctlInheritedList.GetSelectedValue("ID")))
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show("Error : " & ex.Message & " occured trying to get list of Formulas", gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show("Error : " & ex.Message & " occured trying to get list of Formulas", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
         Me.Cursor = Cursors.Default
         ' The list is reloaded after every delete attempt, including failed ones.

@@ -72,7 +72,7 @@ Partial Public Class frmListGappingUpToday
             GetDataFromServer("ListGappingUpDownToday", lstrName, lstrValue, False, objDelegate, False, "")
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
 
     End Sub
@@ -88,7 +88,7 @@ Partial Public Class frmListGappingUpToday
         If Convert.ToInt16(objRecord.getField(0, 0)) = 0 Then
             ctlInheritedList.SetMessage(pstrResult)
         Else
-            MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End If
     End Sub
 
@@ -186,7 +186,7 @@ Partial Public Class frmListGappingUpToday
         ' A Nothing first value means that column is not in the list view. The user is told to add
         ' it, and the collection stays empty.
         If larrExchange(0) Is Nothing OrElse larrMarket(0) Is Nothing OrElse larrToken(0) Is Nothing Then
-            MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return
         End If
 

@@ -42,13 +42,13 @@ Public Class frmListIPAddress
                 ' Restores the cursor before the modal message so the wait cursor is not shown
                 ' behind it.
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(lrecReader.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.CRITICAL)
+                MyMessage.Show(lrecReader.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Else
                 ctlInheritedList.SetMessage(lrecReader)
             End If
         Catch objException As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show("Error : " & objException.Message & " occured trying to get list of IP Addresses", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.CRITICAL)
+            MyMessage.Show("Error : " & objException.Message & " occured trying to get list of IP Addresses", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         Me.Cursor = Cursors.Default
     End Sub
@@ -127,14 +127,14 @@ Public Class frmListIPAddress
                 Exit Sub
             Else
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(lrecreader2.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.CRITICAL)
+                MyMessage.Show(lrecreader2.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             End If
          Else
             MyMessage.Show("Please select a Row to Delete.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.INFORMATION)
          End If
       Catch objException As Exception
          Me.Cursor = Cursors.Default
-         MyMessage.Show("Error : " & objException.Message & " occurred trying to delete the IP Address", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.CRITICAL)
+         MyMessage.Show("Error : " & objException.Message & " occurred trying to delete the IP Address", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
       End Try
         Me.Cursor = Cursors.Default
     End Sub

@@ -425,7 +425,7 @@ Partial Public Class frmListMarketWatch
                     mobjScripColl = gobjUtilityScript.GetOptionContracts(mintExchangeId, mintMarketId, lstrSelectedSymbol, cboOExpiry.Text, 0)
 
                 Else
-                    MyMessage.Show("Please select the ExpiryDate for which your want to view the Option Chain.", "", "Mandatory Parameter Missing", CustomDialogButtons.OKONLY, CustomDialogIcons.INFORMATION)
+                    MyMessage.Show("Please select the ExpiryDate for which your want to view the Option Chain.", "", "Mandatory Parameter Missing", CustomDialogButtons.OK, CustomDialogIcons.INFORMATION)
                     cboOExpiry.Focus()
                     Exit Sub
                 End If
@@ -439,7 +439,7 @@ Partial Public Class frmListMarketWatch
                     mobjScripColl = gobjUtilityScript.GetOptionContracts(mintExchangeId, mintMarketId, lstrSelectedSymbol, "", gobjUtilityScript.GetActualStrikePrice(lstrSelectedStrikePrice, mintMarketId))
 
                 Else
-                    MyMessage.Show("Please select the StrikePrice for which your want to view the Option Chain.", "", "Mandatory Parameter Missing", CustomDialogButtons.OKONLY, CustomDialogIcons.INFORMATION)
+                    MyMessage.Show("Please select the StrikePrice for which your want to view the Option Chain.", "", "Mandatory Parameter Missing", CustomDialogButtons.OK, CustomDialogIcons.INFORMATION)
                     cboOStrikePrice.Focus()
                     Exit Sub
                 End If
@@ -460,11 +460,11 @@ Partial Public Class frmListMarketWatch
                 ' open for another try.
                 Me.Close()
             Else
-                MyMessage.Show("Invalid Scrip.", "", "Contract Not Found", CustomDialogButtons.OKONLY, CustomDialogIcons.INFORMATION)
+                MyMessage.Show("Invalid Scrip.", "", "Contract Not Found", CustomDialogButtons.OK, CustomDialogIcons.INFORMATION)
             End If
 
         Else
-            MyMessage.Show("Please select the Symbol for which you want to view the Option Chain.", "", "Mandatory Parameter Missing", CustomDialogButtons.OKONLY, CustomDialogIcons.INFORMATION)
+            MyMessage.Show("Please select the Symbol for which you want to view the Option Chain.", "", "Mandatory Parameter Missing", CustomDialogButtons.OK, CustomDialogIcons.INFORMATION)
             cboOSymbol.Focus()
             Exit Sub
 

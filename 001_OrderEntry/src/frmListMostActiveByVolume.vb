@@ -145,7 +145,7 @@ Public Class frmListMostActiveByVolume
             End If
 
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.dlgError)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
     End Sub
     ''' <summary>
@@ -189,7 +189,7 @@ Public Class frmListMostActiveByVolume
                 mobjActiveVolumePosColHeaders = ctlInheritedList.GetColumnHeaders()
             End If
         Else
-            CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.dlgInformation)
+            CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         End If
     End Sub
 
@@ -298,7 +298,7 @@ Public Class frmListMostActiveByVolume
         mobjScripColl = New ScriptCollection
         ' A Nothing in the first entry is taken to mean that column is not shown in the list.
         If arrstrExchanges(0) Is Nothing OrElse arrstrMarket(0) Is Nothing OrElse arrstrScrips(0) Is Nothing Then
-            CommonDialog.MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.dlgInformation)
+            CommonDialog.MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
         For intCount1 = 0 To arrstrExchanges.Length - 1

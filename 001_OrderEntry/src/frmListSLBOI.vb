@@ -14,7 +14,7 @@ Public Class frmListSLBOI
         Try
             strMessage = modMDI.GetDataFromServer("ListSLBOpenInt", arrFilterFields, arrFilterValues, False, Nothing, False, "")
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error_)
+            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         ' A failed call leaves strMessage empty, so after the error dialog the list is left as it
         ' was.

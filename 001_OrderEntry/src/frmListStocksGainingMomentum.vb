@@ -69,7 +69,7 @@ Public Class frmListStocksGainingMomentum
             'Fetch the data from the server
             GetDataFromServer("ListStocksGainingLoosingMomentum", strNames, strValues, False, objCallBack, False, "")
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.MessageBoxIcon_Error)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -85,7 +85,7 @@ Public Class frmListStocksGainingMomentum
         If (Convert.ToInt16(objMWRecords.getField(0, 0)) = 0) Then
             ctlInheritedList.SetMessage(pstrResult)
         Else
-            MyMessage.Show(objMWRecords.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.MessageBoxIcon_Warning)
+            MyMessage.Show(objMWRecords.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End If
     End Sub
 
@@ -138,7 +138,7 @@ Public Class frmListStocksGainingMomentum
 
         ' A Nothing first value means the column is not in the grid, so nothing can be built.
         If (arrstrExchanges(0) Is Nothing OrElse arrstrMarkets(0) Is Nothing OrElse arrstrInstrumentNames(0) Is Nothing) Then
-            MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CustomDialogIcons.MessageBoxIcon_Warning)
+            MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
 

@@ -480,7 +480,7 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
                 GetDataFromServer(Constants.TopGainerBean.SERVLET_NAME_LIST_TOP_GAINERS, strCol, strVal, False, objDisplay, False, "")
             End If
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Stop_Sign)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
 
         End Try
 

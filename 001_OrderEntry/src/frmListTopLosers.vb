@@ -168,7 +168,7 @@ Public Class frmListTopLosers
         ' The column arrays are checked only at index 0. A Nothing there is treated as the column
         ' not being shown in the list.
         If strExchArr(0) Is Nothing OrElse strSegArr(0) Is Nothing OrElse strTokenArr(0) Is Nothing Then
-            MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.MyText, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.MyText, CustomDialogIcons.Information)
             Exit Sub
         End If
         Dim strToken, strExchID, strSegmentId As String
@@ -438,7 +438,7 @@ Public Class frmListTopLosers
                 modMDI.GetDataFromServer(SERVLET_NAME_LIST_TOP_LOSERS, strParam, strParamVal, False, obj, False, "")
             End If
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.cdiWarning)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End Try
     End Sub
 
@@ -472,7 +472,7 @@ Public Class frmListTopLosers
             If mobjTopLosersPosColHeaders Is Nothing Then mobjTopLosersPosColHeaders = ctlInheritedList.GetColumnHeaders()
         Else
             'Error Reply
-            MyMessage.Show(objRH.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(objRH.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End If
 
     End Sub

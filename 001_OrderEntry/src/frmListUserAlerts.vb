@@ -373,7 +373,7 @@ Partial Public Class frmListUserAlerts
             lobjfrmUserAlert.Show()
 
         Else
-            MyMessage.Show("Please select User Alert", gstrMyTitle, Text, CustomDialogIcons.Information_Icon)
+            MyMessage.Show("Please select User Alert", gstrMyTitle, Text, CustomDialogIcons.Information)
         End If
     End Sub
 
@@ -397,9 +397,9 @@ Partial Public Class frmListUserAlerts
                 ctlInheritedList.Refresh()
             End If
 
-            MyMessage.Show("Alert Successfully Deleted", gstrMyTitle, Text, CustomDialogIcons.Tick_Icon)
+            MyMessage.Show("Alert Successfully Deleted", gstrMyTitle, Text, CustomDialogIcons.Information)
         Else
-            MyMessage.Show("Please select an Alert to Delete!", gstrMyTitle, Text, CustomDialogIcons.Information_Icon)
+            MyMessage.Show("Please select an Alert to Delete!", gstrMyTitle, Text, CustomDialogIcons.Information)
 
         End If
     End Sub

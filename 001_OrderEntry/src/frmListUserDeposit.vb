@@ -54,7 +54,7 @@ Public Class frmListUserDeposit
         If lstrAccount.Trim.Length > 0 Then
             GetDataByCallingServlet()
         Else
-            CommonDialog.MyMessage.Show("Please select user ID", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.clicdError)
+            CommonDialog.MyMessage.Show("Please select user ID", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
         End If
 
     End Sub
@@ -148,7 +148,7 @@ Public Class frmListUserDeposit
             strResponseFromServer = GetDataFromServer(Constants.UserDepositBean.SERVLET_NAME_LIST_USER_DEPOSIT, mstrFetchParameterNames, mstrFetchParameterValues, False, Nothing, False, "")
 
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.clicdError)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
 
         'now call function to split and display different fields in string into inherited list
@@ -157,7 +157,7 @@ Public Class frmListUserDeposit
             ' A status of "1" in the first field of row 0, or a message of "NULL", counts as
             ' failure; the second field of row 0 is shown as the message.
             If objData.getField(0, 0) = "1" OrElse objData.getField(0, 1) = "NULL" Then
-                CommonDialog.MyMessage.Show(objData.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.clicdError)
+                CommonDialog.MyMessage.Show(objData.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
             Else
                 Dim lintCounter As Integer
                 ' Blank exchange, market, segment and group cells (columns 2 to 5) are shown as
@@ -193,7 +193,7 @@ Public Class frmListUserDeposit
             ctlInheritedList.Focus()
 
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.clicdError)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
 
     End Sub
@@ -306,7 +306,7 @@ Public Class frmListUserDeposit
             AddHandler lfrmUserDeposit.ConsurnedUser, AddressOf ConsurnedUser
             lfrmUserDeposit.Show()
         Else
-            CommonDialog.MyMessage.Show("There is no User Deposit Selected", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.clicdError)
+            CommonDialog.MyMessage.Show("There is no User Deposit Selected", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
         End If
     End Sub
 

@@ -114,11 +114,11 @@ Partial Public Class frmLogin
                 blnRetVal = True
             Else
                 blnRetVal = False
-                MyMessage.Show(lobjRecordHelper.getField(0, 1), "", "", CommonDialog.CustomDialogIcons.mcdInformation)
+                MyMessage.Show(lobjRecordHelper.getField(0, 1), "", "", CommonDialog.CustomDialogIcons.Information)
             End If
             Return blnRetVal
         Else
-            MyMessage.Show("Please Select the Authentication Image.", "", "", CommonDialog.CustomDialogIcons.mcdInformation)
+            MyMessage.Show("Please Select the Authentication Image.", "", "", CommonDialog.CustomDialogIcons.Information)
             Return False
         End If
     End Function
@@ -381,7 +381,7 @@ Partial Public Class frmLogin
         Dim lstrdummy As String
         Dim lstrResponse As String
         If txtFPBackOfficeId.Text = "" Then
-            MyMessage.Show("Please Enter Your LoginID. ", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.mcdError)
+            MyMessage.Show("Please Enter Your LoginID. ", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         Else
             lstrVariables(0) = UserConstants.PARAMLoginID
             lstrVariablesValue(0) = txtFPBackOfficeId.Text
@@ -411,10 +411,10 @@ Partial Public Class frmLogin
             ' A flag of "1" is shown with an error icon, and anything else with an information
             ' icon. The message text comes from the server in both cases.
             If lstrPassWordSend(0) = "1" Then
-                MyMessage.Show(lstrEmailID(0) + " " + lstrEmailIDString, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.mcdError)
+                MyMessage.Show(lstrEmailID(0) + " " + lstrEmailIDString, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                 Cursor = Windows.Forms.Cursors.Default
             Else
-                MyMessage.Show(lstrEmailID(0) + " " + lstrEmailIDString, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.mcdInformation)
+                MyMessage.Show(lstrEmailID(0) + " " + lstrEmailIDString, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Cursor = Windows.Forms.Cursors.Default
             End If
         End If
@@ -447,7 +447,7 @@ Partial Public Class frmLogin
                 Me.picAuthenticationImage.ImageLocation = gstr2FAFileName
 
             Else
-                MyMessage.Show(" You Can Not Exceed The Maximum File Size Limit Of 4kb ", " File Too Large ", "", CommonDialog.CustomDialogIcons.mcdInformation)
+                MyMessage.Show(" You Can Not Exceed The Maximum File Size Limit Of 4kb ", " File Too Large ", "", CommonDialog.CustomDialogIcons.Information)
             End If
         End If
 
@@ -466,9 +466,9 @@ Partial Public Class frmLogin
         Dim lobjRecordHelper As New RecordHelper(lstrResponse)
 
         If lobjRecordHelper.getField(0, 0) = General.SUCCESS_FLAG Then
-            MyMessage.Show("We have sent the Authentication Image to your Registered E-Mail ID.", "", "", CommonDialog.CustomDialogIcons.mcdInformation)
+            MyMessage.Show("We have sent the Authentication Image to your Registered E-Mail ID.", "", "", CommonDialog.CustomDialogIcons.Information)
         Else
-            MyMessage.Show(lobjRecordHelper.getField(0, 1), "", "", CommonDialog.CustomDialogIcons.mcdInformation)
+            MyMessage.Show(lobjRecordHelper.getField(0, 1), "", "", CommonDialog.CustomDialogIcons.Information)
         End If
     End Sub
 

@@ -301,7 +301,7 @@ Public Class frmMTMPL
             Return True
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Critical)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             Return False
         End Try
 

@@ -67,7 +67,7 @@ Public Class frmMaintainArbritrageMarketWatch
     Private Sub txtNoOfLegs_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtNoOfLegs.LostFocus
         If gblnMarketWatchLocal OrElse Me.mblnIsTemporaryMarketWatch Then
             If Not IsNumeric(txtNoOfLegs.Text) OrElse CInt(txtNoOfLegs.Text) < 0 Then
-                MyMessage.Show("Please Insert Numric Value", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Please Insert Numric Value", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Else
                 ' Zero legs is raised to 1; the text is compared as a number here.
                 If txtNoOfLegs.Text = 0.0 Then txtNoOfLegs.Text = 1
@@ -80,7 +80,7 @@ Public Class frmMaintainArbritrageMarketWatch
             End If
         Else
             If Not (IsNumeric(txtNoOfLegs.Text) AndAlso CInt(txtNoOfLegs.Text) >= 0) Then
-                MyMessage.Show("Please provide valid number of Legs.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Please provide valid number of Legs.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Else
                 If txtNoOfLegs.Text = 0.0 Then txtNoOfLegs.Text = 1
                 cmdSave.Enabled = True
@@ -145,7 +145,7 @@ Public Class frmMaintainArbritrageMarketWatch
     Private Sub lvwFormulaColumns_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
         Dim lvwColumns As ListViewItem = sender.Items(e.Index)
         If CInt(lvwColumns.Text) > CInt(txtNoOfLegs.Text) Then
-            MyMessage.Show("This Formula Supports Minimum " & lvwColumns.Text & " Legs.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("This Formula Supports Minimum " & lvwColumns.Text & " Legs.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             e.NewValue = CheckState.Unchecked
         End If
     End Sub
@@ -181,7 +181,7 @@ Public Class frmMaintainArbritrageMarketWatch
             cmdSave.Enabled = False
             Me.AcceptButton = Me.cmdCancel
             mLoaded = False
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -428,7 +428,7 @@ Public Class frmMaintainArbritrageMarketWatch
         ' A formula needing more legs than the watch has is refused by forcing the new state back
         ' to Unchecked, e.g. a 3-leg formula in a 2-leg watch.
         If lintNoOfLeg > CDbl(txtNoOfLegs.Text) Then
-            MyMessage.Show("Formula " & lstrName & " can only be applied to  " & CStr(lintNoOfLeg) & " Legged MarketWatch", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Formula " & lstrName & " can only be applied to  " & CStr(lintNoOfLeg) & " Legged MarketWatch", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             e.NewValue = CheckState.Unchecked
         Else
             Dim lobjField As New ZALRORO.LocalMarketWatch.MarketWatchField
@@ -549,9 +549,9 @@ Public Class frmMaintainArbritrageMarketWatch
                 lblnSave = SaveDataLocal()
                 If lblnSave Then
                     RaiseEvent MarketWatchUpdated(mlngMarketWatchId)
-                    MyMessage.Show("Market Watch Successfully saved.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Market Watch Successfully saved.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     If mblnAddMode Then
-                        Dim lblnOpenwin As Boolean = MyMessage.Show("Do you want to open this Market Watch", gstrMyTitle, Me.Text, CustomDialogButtons.cdYesNo, CustomDialogIcons.cdiQuestion) = CustomDialogResults.cdrYes
+                        Dim lblnOpenwin As Boolean = MyMessage.Show("Do you want to open this Market Watch", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes
                         If lblnOpenwin Then
                             Dim lobjfrm As New frmListMarketWatch
                             lobjfrm.OpenMarketWatch(mobjMarketWatchController.MarketWatch.Id, mobjMarketWatchController.MarketWatch.Name.Trim, False)
@@ -577,22 +577,22 @@ Public Class frmMaintainArbritrageMarketWatch
                 End If
             Else
                 If txtMWName.Text.Trim.Length = 0 Then
-                    MyMessage.Show("Please enter a valid Market Watch Name", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Please enter a valid Market Watch Name", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     Exit Sub
                 ElseIf CInt(txtNoOfLegs.Text.Trim) < 1 Then
-                    MyMessage.Show("Please enter a valid Leg, It should be more then 0", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Please enter a valid Leg, It should be more then 0", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     Exit Sub
                 ElseIf (chkreferancemw.Visible AndAlso chkreferancemw.Checked) AndAlso (cmbMarketWatch.SelectedIndex < 0) Then
-                    MyMessage.Show("Please Select a Existing Marketwatch for use as aTemplate", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Please Select a Existing Marketwatch for use as aTemplate", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     cmbMarketWatch.Focus()
                     Exit Sub
                 Else
                     Dim lstrLegInfo = getLegInfo()
                     If lstrLegInfo.Trim.ToUpper = "ERROR".Trim Then
-                        MyMessage.Show("Please specify the names for each leg.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+                        MyMessage.Show("Please specify the names for each leg.", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                         Exit Sub
                     ElseIf lstrLegInfo.Trim.ToUpper = "CONSTRAINT".Trim Then
-                        MyMessage.Show("Please select a Exchange.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+                        MyMessage.Show("Please select a Exchange.", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                         Exit Sub
                     End If
                     ' The first save of a new watch creates the parameter. In edit the loaded row
@@ -626,7 +626,7 @@ Public Class frmMaintainArbritrageMarketWatch
                         End Try
                         RaiseEvent MarketWatchUpdated(mlngMarketWatchId)
                         If mblnAddMode Then
-                            Dim msgg = MyMessage.Show("Do you want to open this Market Watch", gstrMyTitle, Me.Text, CustomDialogButtons.cdYesNo, CustomDialogIcons.cdiQuestion) = CustomDialogResults.cdrYes
+                            Dim msgg = MyMessage.Show("Do you want to open this Market Watch", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes
                             If msgg Then
                                 Dim frm As New frmListMarketWatch
                                 frm.OpenMarketWatch(mlngMarketWatchId, mobjMarketWatchParameter.lstrMWName, False)
@@ -639,7 +639,7 @@ Public Class frmMaintainArbritrageMarketWatch
             End If
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 #Region "FIELD Setters"
@@ -935,12 +935,12 @@ Public Class frmMaintainArbritrageMarketWatch
                 gintNumberOfMarketWatch = gintNumberOfMarketWatch + 1
             End If
 
-            MyMessage.Show("Market watch is successfully saved", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Market watch is successfully saved", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return True
         Else
             ' A non-zero status shows the server's text from field 1 and returns False, so the
             ' form stays open.
-            MyMessage.Show(lobjActualData.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(lobjActualData.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return False
         End If
 
@@ -1162,7 +1162,7 @@ Public Class frmMaintainArbritrageMarketWatch
             Return lintLastRecordPointer
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             Return 0
         End Try
     End Function
@@ -1348,7 +1348,7 @@ Public Class frmMaintainArbritrageMarketWatch
             Dim lstrMWname As String
             Dim lobjMarketwatch As ZALRORO.LocalMarketWatch.MarketWatch
             If txtMWName.Text.Trim.Length = 0 Then
-                MyMessage.Show("Please enter a valid Marketwatch Name", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Please enter a valid Marketwatch Name", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 Return False
             Else
                 If mlngMarketWatchId <= 0 Then
@@ -1362,7 +1362,7 @@ Public Class frmMaintainArbritrageMarketWatch
                     ' "Nifty" clashes with "NIFTY".
                     For Each lobjMarketwatch In gobjMarketWatchColl
                         If lobjMarketwatch.Name.ToUpper = txtMWName.Text.ToUpper Then
-                            MyMessage.Show("Name already exists : Please change the Marketwatch Name", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                            MyMessage.Show("Name already exists : Please change the Marketwatch Name", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                             Return False
                         End If
                     Next
@@ -1371,10 +1371,10 @@ Public Class frmMaintainArbritrageMarketWatch
 
                 lstrMWname = GetField4()
                 If lstrMWname.Trim.ToUpper = "ERROR".Trim Then
-                    MyMessage.Show("Please Specify the Name Of Each Leg.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+                    MyMessage.Show("Please Specify the Name Of Each Leg.", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                     Return False
                 ElseIf lstrMWname.Trim.ToUpper = "CONSTRAINT".Trim Then
-                    MyMessage.Show("Please Select A Exchange.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+                    MyMessage.Show("Please Select A Exchange.", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                     Return False
                 Else
                     If mlngMarketWatchId <= 0 Then
@@ -1397,7 +1397,7 @@ Public Class frmMaintainArbritrageMarketWatch
                                 gintNumberOfMarketWatch = gintNumberOfMarketWatch + 1
                             End If
                         Else
-                            MyMessage.Show("Number of Market Watches exceed the Max Limit of " & gintMaxNoOfMWsCreatable, gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                            MyMessage.Show("Number of Market Watches exceed the Max Limit of " & gintMaxNoOfMWsCreatable, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                             Return False
                         End If
                     Else
@@ -1844,7 +1844,7 @@ Public Class frmMaintainArbritrageMarketWatch
 
         ' A positive status shows the server message and leaves dctFormula as it was.
         If Convert.ToInt16(lobjRcHelper.getField(0, 0)) > 0 Then
-            MyMessage.Show(lobjRcHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(lobjRcHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         Else
             FillDictionaryData(lobjRcHelper)
@@ -1926,17 +1926,17 @@ Public Class frmMaintainArbritrageMarketWatch
             If lobjFormulaData.Id = -1 Then
                 lobjFormulaData.CreatedBy = gobjUtilityLoginDetails.UserId
                 If Not ZALRORO.FormulaLocal.ADDFormula(lconFormula, lobjFormulaData) Then
-                    MyMessage.Show("Error in AddingFormula", gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+                    MyMessage.Show("Error in AddingFormula", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 Else
-                    MyMessage.Show("Formula Successfully Added.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Formula Successfully Added.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     ' The builder closes only on success, so the user can correct and retry.
                     mobjFormulaBuilder.Close()
                 End If
             Else
                 If Not ZALRORO.FormulaLocal.EditFormula(lconFormula, lobjFormulaData) Then
-                    MyMessage.Show("Error in EditingFormula", gstrMyTitle, Me.Text, CustomDialogIcons.cdiFatal)
+                    MyMessage.Show("Error in EditingFormula", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 Else
-                    MyMessage.Show("Formula Successfully Edited.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Formula Successfully Edited.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     mobjFormulaBuilder.Close()
                 End If
             End If

@@ -98,7 +98,7 @@ Public Class frmMaintainIPAddress
                 mstrUserId = mobjRecordHelper.getField(1, 2)
                 txtUser.Text = mobjRecordHelper.getField(1, 17)
             Else
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 ' Closing here also raises Closing, which shows the list form again.
                 Me.Close()
             End If
@@ -167,7 +167,7 @@ Public Class frmMaintainIPAddress
 
                 objRecordHelper = New RecordSplitter.RecordHelper(strResult)
                 If Convert.ToInt16(objRecordHelper.getField(0, 0)) = 0 Then
-                    MyMessage.Show("Saved successfully.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Saved successfully.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
                     ' FrmListIPAddress must be set before saving. Otherwise this throws after the
                     ' server has already saved, and the Catch reports it as a save error.
@@ -176,13 +176,13 @@ Public Class frmMaintainIPAddress
                     Me.Close()
                 Else
                     Me.Cursor = Cursors.Default
-                    MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                    MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 End If
             End If
             txtIP11.Focus()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show("Error : " & ex.Message & " occurred trying to save the IP Address", gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show("Error : " & ex.Message & " occurred trying to save the IP Address", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
         ' This runs on every path, including failed validation, so the wait cursor is always
         ' cleared.
@@ -195,13 +195,13 @@ Public Class frmMaintainIPAddress
 
     Private Function isDataValid() As Boolean
         If Not isFromIPValid() Then
-            MyMessage.Show("Please enter a valid From IP Address", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please enter a valid From IP Address", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return False
         ElseIf Not isToIPValid() Then
-            MyMessage.Show("Please enter a valid To IP Address", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please enter a valid To IP Address", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return False
         ElseIf Not isUserValid() Then
-            MyMessage.Show("Please Select a valid User", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please Select a valid User", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return False
         Else
             Dim lngFrom As Long
@@ -221,7 +221,7 @@ Public Class frmMaintainIPAddress
 
             ' Equal From and To addresses pass, which stores a single-address range.
             If lngFrom > lngTo Then
-                MyMessage.Show("Please enter proper From and To IPAddresses", gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Please enter proper From and To IPAddresses", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Else
                 Return True
             End If

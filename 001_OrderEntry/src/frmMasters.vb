@@ -649,7 +649,7 @@ Public Class frmMasters
                 ' The limit is checked after that close, so reopening an id that is already open
                 ' succeeds even at the limit.
                 If IsMaxNoOfOpenMWsLimitReached() Then
-                    CommonDialog.MyMessage.Show("Cannot open more than " & MAX_NO_OF_MARKET_WATCHES_OPEN & " Market Watches", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                    CommonDialog.MyMessage.Show("Cannot open more than " & MAX_NO_OF_MARKET_WATCHES_OPEN & " Market Watches", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 End If
 
@@ -957,7 +957,7 @@ Public Class frmMasters
     ''' </summary>
     Private Sub RefreshForms()
         If Me.ctlBackOffice.SubUserLoginId = "" Then
-            CommonDialog.MyMessage.Show("User BackOffice Id is mandatory", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+            CommonDialog.MyMessage.Show("User BackOffice Id is mandatory", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             Me.ctlBackOffice.Focus()
             Exit Sub
         End If

@@ -133,7 +133,7 @@ Public Class frmModifyAuction
 
                 If String.IsNullOrWhiteSpace(ctlBackOfficeId.SubUserLoginId.Trim) Then
 
-                    MyMessage.Show("Please Select Backoffice id.", gstrMyTitle, Me.Text, CustomDialogIcons.SOUND_EXCLAMATION)
+                    MyMessage.Show("Please Select Backoffice id.", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
                     ctlBackOfficeId.Focus()
 
                     Exit Sub
@@ -144,7 +144,7 @@ Public Class frmModifyAuction
                     ' skipped when Pro Client is checked, because the account is then BROKER_ID.
                     If gblnDisallowOrderEntryForSelfFOR_C_OR_T AndAlso gobjUtilityLoginDetails.UserLoginId.Trim.ToUpper = strValue.Trim.ToUpper AndAlso chkProClient.Checked = False Then
 
-                        MyMessage.Show("Order entry for self not allowed.", gstrMyTitle, Me.Text, CustomDialogIcons.SOUND_EXCLAMATION)
+                        MyMessage.Show("Order entry for self not allowed.", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
                         ctlBackOfficeId.Focus()
 
                         Exit Sub
@@ -253,7 +253,7 @@ Public Class frmModifyAuction
 
             If CInt(objRs.getField(0, 0)) > 0 Then
 
-                MyMessage.Show(objRs.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.SOUND_INFORMATION)
+                MyMessage.Show(objRs.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
             Else
 
@@ -273,7 +273,7 @@ Public Class frmModifyAuction
 
         Catch exp As Exception
 
-            MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.SOUND_EXCLAMATION)
+            MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
 
         End Try
 
@@ -310,7 +310,7 @@ Public Class frmModifyAuction
         ' False is returned.
         If CInt(objRs.getField(0, 0)) > 0 Then
 
-            MyMessage.Show(objRs.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.SOUND_INFORMATION)
+            MyMessage.Show(objRs.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
             ' Close Modify Auction Form
             Return False

@@ -180,7 +180,7 @@ Public Class frmModifyTrade
 
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Text, _
-                CommonDialog.CustomDialogIcons.Critical)
+                CommonDialog.CustomDialogIcons.Error)
         End Try
 
         Return ""
@@ -214,7 +214,7 @@ Public Class frmModifyTrade
         ' No request is sent until a back-office id is chosen.
         If ctlBackOfficeTradeMod.SubUserBackOfficeId.Length = 0 Then
             CommonDialog.MyMessage.Show("Please enter the new Backoffice Id", gstrMyTitle, _
-                   Me.Text, CommonDialog.CustomDialogIcons.Critical)
+                   Me.Text, CommonDialog.CustomDialogIcons.Error)
 
         Else
 
@@ -259,7 +259,7 @@ Public Class frmModifyTrade
                 ' below counts as success. A non-numeric status throws and is shown by the Catch.
                 If CInt(objEditRH.getField(0, 0)) > 0 Then
                     CommonDialog.MyMessage.Show(objEditRH.getField(0, 1), gstrMyTitle, _
-                    Me.Text, CommonDialog.CustomDialogIcons.Critical)
+                    Me.Text, CommonDialog.CustomDialogIcons.Error)
 
                 Else
                     If mblnIsOpenFromTrades Then

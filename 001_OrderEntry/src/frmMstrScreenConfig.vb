@@ -208,7 +208,7 @@ Partial Public Class frmMstrScreenConfig
             cmb4.Text.Trim.Length = 0 AndAlso cmb5.Text.Trim.Length = 0 Then
 
 
-            CommonDialog.MyMessage.Show("All blocks should not be blank.Select at least one Form", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.icnCritical)
+            CommonDialog.MyMessage.Show("All blocks should not be blank.Select at least one Form", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
 
             cmb1.Focus()
 
@@ -217,7 +217,7 @@ Partial Public Class frmMstrScreenConfig
         End If
 
         ' The file is written only when the user answers Yes.
-        If CommonDialog.MyMessage.Show("Do You Want Save Configuration? ", modMDI.gstrMyTitle, Me.Text, CustomDialogButtons.btnYesNo, CustomDialogIcons.icnQuestion) = CustomDialogResults.resYes Then
+        If CommonDialog.MyMessage.Show("Do You Want Save Configuration? ", modMDI.gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
             SaveFormsSeqSettings()
         End If
 
@@ -300,7 +300,7 @@ Partial Public Class frmMstrScreenConfig
                     If cmb1.Text.Trim = cmb2.Text.Trim OrElse cmb1.Text.Trim = cmb3.Text.Trim OrElse _
                     cmb1.Text.Trim = cmb4.Text.Trim OrElse cmb1.Text.Trim = cmb5.Text.Trim Then
 
-                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.icnCritical)
+                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                         cmb1.Focus()
                         blnIsAllProperCombosSelected = False
                         Exit Select
@@ -312,7 +312,7 @@ Partial Public Class frmMstrScreenConfig
                     If cmb2.Text.Trim = cmb1.Text.Trim OrElse cmb2.Text.Trim = cmb3.Text.Trim OrElse _
                     cmb2.Text.Trim = cmb4.Text.Trim OrElse cmb2.Text.Trim = cmb5.Text.Trim Then
 
-                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.icnCritical)
+                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                         cmb2.Focus()
                         blnIsAllProperCombosSelected = False
                         Exit Select
@@ -326,7 +326,7 @@ Partial Public Class frmMstrScreenConfig
                     If cmb3.Text.Trim = cmb1.Text.Trim OrElse cmb3.Text.Trim = cmb2.Text.Trim OrElse _
                     cmb3.Text.Trim = cmb4.Text.Trim OrElse cmb3.Text.Trim = cmb5.Text.Trim Then
 
-                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.icnCritical)
+                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                         cmb3.Focus()
                         blnIsAllProperCombosSelected = False
                         Exit Select
@@ -339,7 +339,7 @@ Partial Public Class frmMstrScreenConfig
                     If cmb4.Text.Trim = cmb1.Text.Trim OrElse cmb4.Text.Trim = cmb2.Text.Trim OrElse _
                     cmb4.Text.Trim = cmb3.Text.Trim OrElse cmb4.Text.Trim = cmb5.Text.Trim Then
 
-                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.icnCritical)
+                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                         cmb4.Focus()
                         blnIsAllProperCombosSelected = False
                         Exit Select
@@ -352,7 +352,7 @@ Partial Public Class frmMstrScreenConfig
                     If cmb5.Text.Trim = cmb1.Text.Trim OrElse cmb5.Text.Trim = cmb2.Text.Trim OrElse _
                     cmb5.Text.Trim = cmb3.Text.Trim OrElse cmb5.Text.Trim = cmb4.Text.Trim Then
 
-                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.icnCritical)
+                        CommonDialog.MyMessage.Show("One Form Should be Placed in one Block Only", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                         cmb5.Focus()
                         blnIsAllProperCombosSelected = False
                         Exit Select

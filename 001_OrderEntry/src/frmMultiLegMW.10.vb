@@ -429,7 +429,7 @@ Partial Public Class frmMultiLegMW
         Catch ex As Exception
             ' Errors appear as an information dialog. The cursor is reset on both paths.
             Me.Cursor = System.Windows.Forms.Cursors.Default
-            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         End Try
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub

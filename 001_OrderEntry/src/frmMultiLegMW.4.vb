@@ -190,7 +190,7 @@ Partial Public Class frmMultiLegMW
 
             Catch e As Exception
                 Cursor = Cursors.Default
-                MyMessage.Show(e.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Inform)
+                MyMessage.Show(e.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End Try
             ' The cursor is reset whether or not the dialog opened.
             Cursor = Cursors.Default
@@ -221,7 +221,7 @@ Partial Public Class frmMultiLegMW
             ShowScripSearchForm(pintExchangeId, pintMarketId, mobjSearchedScriptSearchForm, Me, Me.ParentForm, "ReceiveSelectedScript", "", "", "", "", "", False, True)
         Catch ex As Exception
             Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Inform)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End Try
         Cursor = Cursors.Default
     End Sub
@@ -454,7 +454,7 @@ Partial Public Class frmMultiLegMW
                     Catch ex As Exception
                         ' Colours assigned before a failing property stay applied. Only the rest
                         ' are skipped.
-                        MyMessage.Show("Error Reading Color Defaults : " & ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Inform)
+                        MyMessage.Show("Error Reading Color Defaults : " & ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     End Try
                 End If
             End If

@@ -489,7 +489,7 @@ Partial Public Class frmMultiLegMW
 
         If mobjMarketWatchController.SaveMarketWatchSelectedFields() Then
             If pblnShowMessage Then
-                CommonDialog.MyMessage.Show("Screen Settings Successfully Saved.", gstrMyTitle, "Screen Settings", CommonDialog.CustomDialogIcons.MESSAGE)
+                CommonDialog.MyMessage.Show("Screen Settings Successfully Saved.", gstrMyTitle, "Screen Settings", CommonDialog.CustomDialogIcons.Information)
             End If
         End If
 
@@ -610,7 +610,7 @@ Partial Public Class frmMultiLegMW
 
     Private Sub mntTotalNoofScript_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntTotalNoofScript.Click
         If Not mobjMarketWatchHelper Is Nothing Then
-            CommonDialog.MyMessage.Show("Total no of Scripts in " & MyText & " :  " & mobjMarketWatchHelper.getMarketWatchControl.MaxRow(), gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.OK, CommonDialog.CustomDialogIcons.MESSAGE)
+            CommonDialog.MyMessage.Show("Total no of Scripts in " & MyText & " :  " & mobjMarketWatchHelper.getMarketWatchControl.MaxRow(), gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.OK, CommonDialog.CustomDialogIcons.Information)
         End If
     End Sub
 

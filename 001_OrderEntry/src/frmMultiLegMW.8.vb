@@ -159,7 +159,7 @@ Partial Public Class frmMultiLegMW
         ' leg.
         If mobjMarketWatchHelper.NoOfLegs > 1 Then
 
-            CommonDialog.MyMessage.Show("Can not Export MultilegMW", Me.Text, gstrMyTitle, CommonDialog.CustomDialogIcons.INFORMATIONICON)
+            CommonDialog.MyMessage.Show("Can not Export MultilegMW", Me.Text, gstrMyTitle, CommonDialog.CustomDialogIcons.Information)
         Else
             ''Display the dialog
             If objSaveFileDialog.ShowDialog = DialogResult.OK Then
@@ -484,14 +484,14 @@ Partial Public Class frmMultiLegMW
                                 If objScriptCollection IsNot Nothing AndAlso objScriptCollection.Count > 0 Then
                                     AddSearchedScrips(Nothing, objScriptCollection, False)
                                 Else
-                                    MyMessage.Show("No Contract Found For Next Month.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.INFORMATIONICON)
+                                    MyMessage.Show("No Contract Found For Next Month.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                                 End If
                             Else
-                                MyMessage.Show("No Contract Found For Next Month.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.INFORMATIONICON)
+                                MyMessage.Show("No Contract Found For Next Month.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                             End If
                         End If
                     Else
-                        MyMessage.Show("No Contract Found For This Script...", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.INFORMATIONICON)
+                        MyMessage.Show("No Contract Found For This Script...", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     End If
                 End If
             End If

@@ -43,15 +43,15 @@ Partial Public Class frmMultilegOrderEntryPanel
                 Dim ctlScript As MultiLegOrderEntryControl = DirectCast(pnlBase.Controls(legrowno), MultiLegOrderEntryControl)
                 If Not ctlScript.Visible Then Continue For
                 If ctlScript.cbobuysell.Text.Trim.Length = 0 Then
-                    CommonDialog.MyMessage.Show("Select Buy Or Sell.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Icon_Warning)
+                    CommonDialog.MyMessage.Show("Select Buy Or Sell.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
                     ctlScript.cbobuysell.Focus()
                     Return False
                 ElseIf ctlScript.txtqty.Text.Trim.Length = 0 Then
-                    CommonDialog.MyMessage.Show("Please Enter Qty.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Icon_Warning)
+                    CommonDialog.MyMessage.Show("Please Enter Qty.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
                     ctlScript.txtqty.Focus()
                     Return False
                 ElseIf ctlScript.txtrate.Text.Trim.Length = 0 Then
-                    CommonDialog.MyMessage.Show("Please Enter Rate.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Icon_Warning)
+                    CommonDialog.MyMessage.Show("Please Enter Rate.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
                     ctlScript.txtrate.Focus()
                     Return False
                 End If

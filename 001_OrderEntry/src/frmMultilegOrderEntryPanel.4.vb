@@ -47,7 +47,7 @@ Partial Public Class frmMultilegOrderEntryPanel
         ' The panel holds two controls besides the legs, so more than two controls means at least
         ' one leg has been added.
         If pnlBase.Controls.Count <= 2 Then
-            MyMessage.Show("Minimum Two Leg Required.", gstrMyTitle, Me.Text, CustomDialogIcons.MBX_EXCLAMATION)
+            MyMessage.Show("Minimum Two Leg Required.", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             btnAddLeg.Focus()
             Exit Sub
         End If

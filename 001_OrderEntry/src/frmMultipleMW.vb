@@ -429,7 +429,7 @@ Public Class frmMultipleMW
 
             If pblnRetVal Then
                 If IsMaxNoOfOpenMWsLimitReached() Then
-                    CommonDialog.MyMessage.Show("Cannot open more than " & MAX_NO_OF_MARKET_WATCHES_OPEN & " MarketWatch", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.dlgInfo)
+                    CommonDialog.MyMessage.Show("Cannot open more than " & MAX_NO_OF_MARKET_WATCHES_OPEN & " MarketWatch", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
                     ' Exit Function returns Nothing, the default for this return type, so the
                     ' caller leaves the pane empty.
                     Exit Function

@@ -121,16 +121,16 @@ Partial Public Class frmMypf
 
 
         If ctlBackOffice.SubUserBackOfficeId = "" Then
-            MyMessage.Show("Please Enter Client Code !!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please Enter Client Code !!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             ctlBackOffice.Focus()
             Me.Cursor = Cursors.Default
         ElseIf frmdate.Value > todate.Value Then
-            MyMessage.Show("From date should not be greater than To date!!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("From date should not be greater than To date!!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             frmdate.Focus()
             Me.Cursor = Cursors.Default
         ElseIf (cmbMarket.SelectedIndex = "1") And (cmbExchange.SelectedIndex <> "1") Then
 
-            MyMessage.Show("Please select Exchange NSE for Futures & Options.", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please select Exchange NSE for Futures & Options.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             cmbExchange.Focus()
             Me.Cursor = Cursors.Default
         Else
@@ -141,7 +141,7 @@ Partial Public Class frmMypf
             ' Field 0 of "1" marks a failure, and field 1 then holds the message.
             ' GetDataFromServer builds its own errors in this same "1|message|0" form.
             If gstrDataFromServer(0) = "1" Then
-                MyMessage.Show(gstrDataFromServer(1), gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+                MyMessage.Show(gstrDataFromServer(1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 Me.Cursor = Cursors.Default
                 Return
             End If
@@ -185,7 +185,7 @@ Partial Public Class frmMypf
                     ctlInheritedList.SetMessage(objRecord)
 
                 Else
-                    MyMessage.Show("No Records Found !!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+                    MyMessage.Show("No Records Found !!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     ctlInheritedList.Items.Clear()
                 End If
                 Me.Cursor = Cursors.Default
@@ -198,7 +198,7 @@ Partial Public Class frmMypf
                     Dim objRecord As New RecordHelper(gstrdatafromserver1)
                     ctlInheritedList.SetMessage(objRecord)
                 Else
-                    MyMessage.Show("No Records Found !!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+                    MyMessage.Show("No Records Found !!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 End If
 
                 Me.Cursor = Cursors.Default
@@ -334,7 +334,7 @@ Partial Public Class frmMypf
         ' Orders and market depth work on exactly one checked row. None or several checked rows
         ' are refused with a message.
         If ctlInheritedList.CheckedItems.Count > 1 Then
-            MyMessage.Show("Please select only one symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please select only one symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -348,14 +348,14 @@ Partial Public Class frmMypf
         gintCurrentSegment = 1
 
         If ctlInheritedList.CheckedItems.Count = 0 Then
-            MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         ElseIf MBPItem.Index < ctlInheritedList.Items.Count - 1 Then
             glngCMToken = splittoken(MBPItem.Index)
         End If
         ' A row whose second column reads "Total" is a summary row and is refused.
         If ctlInheritedList.CheckedItems.Item(0).SubItems(1).Text = "Total" Then
-            MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -400,12 +400,12 @@ Partial Public Class frmMypf
         End If
 
         If ctlInheritedList.CheckedItems.Count > 1 Then
-            MyMessage.Show("Please select only one symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please select only one symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
         If ctlInheritedList.CheckedItems.Count = 0 Then
-            MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -417,7 +417,7 @@ Partial Public Class frmMypf
         If MBPItem.Index < ctlInheritedList.Items.Count - 1 Then
             glngCMToken = splittoken(MBPItem.Index)
         Else
-            MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -570,7 +570,7 @@ Partial Public Class frmMypf
 
         Dim MBPItem As ListViewItem = Nothing
         If ctlInheritedList.CheckedItems.Count = 0 Then
-            MyMessage.Show("Please select the Symbol which is to modify!!", gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+            MyMessage.Show("Please select the Symbol which is to modify!!", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return ""
         End If
 

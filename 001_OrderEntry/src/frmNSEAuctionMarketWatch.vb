@@ -67,7 +67,7 @@ Public Class frmNSEAuctionMarketWatch
             ' then holds the text to show.
             If Convert.ToInt16(objRecord.getField(0, 0)) > 0 Then
                 Cursor = Cursors.Default
-                CommonDialog.MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.cdInformation)
+                CommonDialog.MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
             Else
                 ' FillCustomControl reads the counts from record 1 and the column layout from
                 ' records 2 to 4, so the server response is passed with a leading "~".

@@ -84,7 +84,7 @@ Public Class frmNew52HidhlowReport
             GetDataFromServer("ListNEW_52_WEEK_HighLow", strFnAdd1, strValAdd1, False, objResponseReturned1, False, "")
 
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.MSG_ERROR)
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
     End Sub
 

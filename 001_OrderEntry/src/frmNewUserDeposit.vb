@@ -310,14 +310,14 @@ Public Class frmNewUserDeposit
                 Try
                     lstrResponse = modMDI.GetDataFromServer(Constants.UserDepositBean.SERVLET_NAME_USERDEPOSIT_PREEDIT, lstrKey, lstrValue, False, Nothing, False, "")
                 Catch ex As Exception
-                    MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                    MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 End Try
 
                 ' A response whose first character is "1" carries an error message after that
                 ' character.
                 If lstrResponse.Substring(0, 1) = "1" Then
                     Me.Cursor = Cursors.Default
-                    MyMessage.Show(lstrResponse.Substring(1), modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+                    MyMessage.Show(lstrResponse.Substring(1), modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                     Exit Sub
                 End If
 
@@ -346,7 +346,7 @@ Public Class frmNewUserDeposit
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-            MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
 
     End Sub
@@ -853,20 +853,20 @@ Public Class frmNewUserDeposit
 
         'Integration of LOgin Id Logic
         If ctlUSBackOfficeId.SubUserBackOfficeId.Trim().Length = 0 Then
-            MyMessage.Show("Please enter LoginId or BackOfficeId for the User ", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please enter LoginId or BackOfficeId for the User ", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return
         End If
         ' Neither radio button starts checked in add mode, so a level must be chosen before
         ' saving.
         If Not optOtherLevelDeposits.Checked And Not optUserLevelDeposits.Checked Then
-            MyMessage.Show("Please select deposit level for the user", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please select deposit level for the user", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Return
         End If
 
         If optOtherLevelDeposits.Checked Then
             ' In other-level mode, each category that has exchanges must have a level above zero.
             If (mblnShowSecurities And mintSecurityDepositLevel <= 0) Or (mblnShowCommodities And mintCommodityDepositLevel <= 0) Then
-                MyMessage.Show("Please select  both the deposit levels for the user", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Please select  both the deposit levels for the user", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 Return
             End If
         End If
@@ -1043,7 +1043,7 @@ Public Class frmNewUserDeposit
                 lstrResponse = modMDI.GetDataFromServer(Constants.UserDepositBean.SERVLET_NAME_USERDEPOSIT_EDIT, lstrKeys, lstrValues, False, Nothing, False, "")
             End If
         Catch ex As Exception
-            MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             Exit Sub
         End Try
 
@@ -1052,12 +1052,12 @@ Public Class frmNewUserDeposit
         lstrResponses = lstrResponse.Split("|"c)
 
         If lstrResponses(0) <> Constants.General.SUCCESS_FLAG Then
-            MyMessage.Show(lstrResponses(1).ToString(), modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(lstrResponses(1).ToString(), modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         Else
             If mlngId = Constants.General.ADD_MODE Then
-                MyMessage.Show("Successfully Added", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Successfully Added", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Else
-                MyMessage.Show("Successfully Updated", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Successfully Updated", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End If
             'Integration of LOgin Id Logic
             RaiseEvent ConsurnedUser(ctlUSBackOfficeId.SubUserDetail.Trim())

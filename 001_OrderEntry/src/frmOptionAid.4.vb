@@ -169,7 +169,7 @@ Partial Public Class frmOptionAid
         ' counts as 0 and 0.4 is stored. Non-numeric text throws here, and nothing in this method
         ' catches it.
         If CInt(objrecRecord.getField(0, 0)) > 0 Then
-            CommonDialog.MyMessage.Show(objrecRecord.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.critical)
+            CommonDialog.MyMessage.Show(objrecRecord.getField(0, 1), gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
         Else
             nudDivRate.Value = CDec(objrecRecord.getField(0, 0))
         End If

@@ -41,7 +41,7 @@ Partial Public Class frmOrderSlicing
         ' prompt.
         If lintRetVal = 9 AndAlso txtQuantity.Text.Length > 0 Then
             If Not lstrErrorMessage Is Nothing AndAlso lstrErrorMessage.Length > 0 AndAlso UCase(lstrErrorMessage).IndexOf("MAX") >= 0 Then
-                If MyMessage.Show(lstrErrorMessage & vbCrLf & " Do you want to proceed ?", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.ErrorIcon) = CustomDialogResults.Yes Then
+                If MyMessage.Show(lstrErrorMessage & vbCrLf & " Do you want to proceed ?", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Error) = CustomDialogResults.Yes Then
 
                     Dim lintSliceCnt As Integer
                     ' After a Yes, every slice is saved again from the first one, without stopping
@@ -95,9 +95,9 @@ Partial Public Class frmOrderSlicing
 
         If lblnShowAdjustedQtyMsg = False AndAlso Not lstrErrorMessage Is Nothing AndAlso lstrErrorMessage.Length > 0 Then 'If action is agreed to place adjusted qty then you should NOT show any errors/message as message - as "ADJUSTED MSGS is true"
             If lintRetVal = 0 Then
-                MyMessage.Show(lstrErrorMessage, gstrMyTitle, Me.Text, CustomDialogIcons.InformationIcon)
+                MyMessage.Show(lstrErrorMessage, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Else
-                MyMessage.Show(lstrErrorMessage, gstrMyTitle, Me.Text, CustomDialogIcons.ErrorIcon)
+                MyMessage.Show(lstrErrorMessage, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             End If
         End If
 

@@ -33,11 +33,11 @@ Public Class frmPartialSquareOffQtyForm
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
         If txtQty.Text.Trim.Length = 0 Then
-            MyMessage.Show("Please Select a Quantity Greater then 0", gstrMyTitle, Me.Text, CustomDialogIcons.DLG_ICO_INFO)
+            MyMessage.Show("Please Select a Quantity Greater then 0", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         ElseIf CDbl(txtQty.Text) > mintMaxQty Then
-            MyMessage.Show("Please Select a Quantity Smaller then " & mintMaxQty, gstrMyTitle, Me.Text, CustomDialogIcons.DLG_ICO_INFO)
+            MyMessage.Show("Please Select a Quantity Smaller then " & mintMaxQty, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         ElseIf CDbl(txtQty.Text) = 0 Then
-            MyMessage.Show("Please Select a Quantity Greater then 0", gstrMyTitle, Me.Text, CustomDialogIcons.DLG_ICO_INFO)
+            MyMessage.Show("Please Select a Quantity Greater then 0", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         Else
             Me.Close()
         End If

@@ -175,7 +175,7 @@ Partial Public Class frmProfile
             ' Call the fill method to fill the profiles
             strResult = GetDataFromServer(Constants.ProfileBean.SERVLET_SEARCH_PROFILE, arrEmailParamNames, arrEmailParamValues, False, Nothing, False, "")
         Catch objException As Exception
-            CommonDialog.MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
 
         If strResult Is Nothing Then
@@ -234,7 +234,7 @@ Partial Public Class frmProfile
         Try
             strResult = GetDataFromServer(Constants.ProfileBean.SERVLET_GET_PROFILEDETAILS, arrEmailParamNames, arrEmailParamValues, False, Nothing, False, "")
         Catch objException As Exception
-            CommonDialog.MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             flgAdd = False
             flgEdit = False
             mstrProfileId = ""
@@ -248,7 +248,7 @@ Partial Public Class frmProfile
         ' On failure the server message follows the leading "1" and is shown without it.
         If strResult.Substring(0, 1) = "1" Then
             Me.Cursor = Cursors.Default
-            CommonDialog.MyMessage.Show(strResult.Substring(1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(strResult.Substring(1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             mstrProfileId = ""
             mstrProfileName = ""
             flgAdd = False
@@ -302,7 +302,7 @@ Partial Public Class frmProfile
         Dim intCounter As Integer
 
         If Not ValidateProfileDetails() Then
-            CommonDialog.MyMessage.Show("Please fill all the Requirements", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show("Please fill all the Requirements", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
@@ -332,7 +332,7 @@ Partial Public Class frmProfile
                 strResult = GetDataFromServer(Constants.ProfileBean.SERVLET_EDIT_PROFILE, arrEmailParamNames, arrEmailParamValues, False, Nothing, False, "")
             End If
         Catch objException As Exception
-            CommonDialog.MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -430,7 +430,7 @@ Partial Public Class frmProfile
             Try
                 strResult = GetDataFromServer(Constants.ProfileBean.SERVLET_DELETE_PROFILE, arrEmailParamNames, arrEmailParamValues, False, Nothing, False, "")
             Catch objException As Exception
-                CommonDialog.MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+                CommonDialog.MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             End Try
 
             mobjRecordHelper = New RecordHelper(strResult)
@@ -438,7 +438,7 @@ Partial Public Class frmProfile
             ' Row 0 field 0 is the status, with 0 meaning success. The item is removed from the
             ' list only on success.
             If mobjRecordHelper.getField(0, 0) <> 0 Then
-                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Else
                 CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Warning)
                 lstProfiles.Items.Remove(objTempProfile)

@@ -115,7 +115,7 @@ Partial Public Class frmQuoteOrderEntry
 
             If Not lstrStrategyErrors Is Nothing AndAlso lstrStrategyErrors.Trim.Length > 0 Then
                 Process = False
-                MyMessage.Show(lstrStrategyErrors, gstrMyTitle, Text, CustomDialogIcons.cdiExclamination)
+                MyMessage.Show(lstrStrategyErrors, gstrMyTitle, Text, CustomDialogIcons.Exclamation)
             Else
                 ' The strategy is added, and StartTime stamped, only when the key is new. Later
                 ' edits of the same strategy keep the first start time, which the trade and order
@@ -130,7 +130,7 @@ Partial Public Class frmQuoteOrderEntry
             End If
         Else
             Process = False
-            MyMessage.Show("Order Entry object empty", gstrMyTitle, Text, CustomDialogIcons.cdiExclamination)
+            MyMessage.Show("Order Entry object empty", gstrMyTitle, Text, CustomDialogIcons.Exclamation)
         End If
     End Function
 
@@ -176,10 +176,10 @@ Partial Public Class frmQuoteOrderEntry
     ''' </summary>
     Private Sub HandleValidation(ByVal pstrMessage As String)
         If pstrMessage Is Nothing OrElse pstrMessage.Trim.Length = 0 Then
-            MyMessage.Show(" Strategy Finished ", gstrMyTitle, Text, CustomDialogIcons.cdiExclamination)
+            MyMessage.Show(" Strategy Finished ", gstrMyTitle, Text, CustomDialogIcons.Exclamation)
 
         Else
-            MyMessage.Show(" Error while sending Order " & vbNewLine & " " & pstrMessage, gstrMyTitle, Text, CustomDialogIcons.cdiExclamination)
+            MyMessage.Show(" Error while sending Order " & vbNewLine & " " & pstrMessage, gstrMyTitle, Text, CustomDialogIcons.Exclamation)
         End If
         lblStatus.Text = GetStatusString("I")
     End Sub

@@ -143,7 +143,7 @@ Partial Public Class frmQuoteStrategies
                     Catch ex As Exception
                     End Try
                 Else
-                    MyMessage.Show("Error while viewing the Stategy Details. Form Object Disposed.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiOkOnly)
+                    MyMessage.Show("Error while viewing the Stategy Details. Form Object Disposed.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 End If
             Else
                 lobjOrderEntryForm = New frmQuoteOrderEntry
@@ -160,7 +160,7 @@ Partial Public Class frmQuoteStrategies
 
             End If
         Else
-            MyMessage.Show("Please select a Scheme to view its details.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiOkOnly)
+            MyMessage.Show("Please select a Scheme to view its details.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End If
     End Sub
 
@@ -192,14 +192,14 @@ Partial Public Class frmQuoteStrategies
             Catch ex As Exception
             End Try
         Else
-            MyMessage.Show("Please select a Strategy to Modify.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiOkOnly)
+            MyMessage.Show("Please select a Strategy to Modify.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End If
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
 
         If ctlInheritedList.CheckedItems.Count > 0 Then
-            If MyMessage.Show("Are you sure; you want to delete the Strategy " & ctlInheritedList.CheckedItems.Item(0).SubItems(1).Text, gstrMyTitle, Me.Text, CustomDialogButtons.cdbYesNo, CustomDialogIcons.cdiQuestion) = CustomDialogResults.cdrYes Then
+            If MyMessage.Show("Are you sure; you want to delete the Strategy " & ctlInheritedList.CheckedItems.Item(0).SubItems(1).Text, gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
                 Dim lstrKey As String
                 Dim lobjStrategy As Strategy
                 Dim lbolResult As Boolean
@@ -227,17 +227,17 @@ Partial Public Class frmQuoteStrategies
 
                 If Not lbolResult Then
 
-                    MyMessage.Show("Failed to Remove Strategy from Database. ", gstrMyTitle, Me.Text, CustomDialogIcons.cdiOkOnly)
+                    MyMessage.Show("Failed to Remove Strategy from Database. ", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     Exit Sub
                 Else
 
-                    MyMessage.Show("Strategy Successfully Deleted.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiOkOnly)
+                    MyMessage.Show("Strategy Successfully Deleted.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     FetchRecords()
 
                 End If
             End If
         Else
-            MyMessage.Show("No Strategy selected for deletion.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiOkOnly)
+            MyMessage.Show("No Strategy selected for deletion.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End If
     End Sub
 
@@ -317,7 +317,7 @@ Partial Public Class frmQuoteStrategies
 
                 If Not (gblnZALROROAll OrElse gblnZALROROSelf) Then
 
-                    CommonDialog.MyMessage.Show("Auto Quote Entry is only configured for ZALRORO user.", gstrMyTitle, Me.Text, CustomDialogIcons.cdiOkOnly)
+                    CommonDialog.MyMessage.Show("Auto Quote Entry is only configured for ZALRORO user.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
                 Else
                     ' The screen object is built once and is given only the order name map. On

@@ -158,7 +158,7 @@ Public Class frmRoleUsers
     ''' </summary>
     Private Sub lvwSelectedRoles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwSelectedRoles.Click
         If (lvwAssociatedUsers.Items.Count > 0) Then
-            If CommonDialog.MyMessage.Show("Selecting A New Role Will Clear The Previous Changes,Do You Want To Save Changes", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.Yes_No, CommonDialog.CustomDialogIcons.Warning_Icon) = CommonDialog.CustomDialogResults.Yes Then
+            If CommonDialog.MyMessage.Show("Selecting A New Role Will Clear The Previous Changes,Do You Want To Save Changes", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Exclamation) = CommonDialog.CustomDialogResults.Yes Then
                 ' SaveRolesAndUsers catches its own errors, so the list is cleared even if the
                 ' save fails.
                 SaveRolesAndUsers()
@@ -183,7 +183,7 @@ Public Class frmRoleUsers
         Try
             SaveRolesAndUsers()
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         End Try
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -215,7 +215,7 @@ Public Class frmRoleUsers
         End If
 
         Try
-            If (CommonDialog.MyMessage.Show("Do You Want To Remove All The Users ", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.Yes_No, CommonDialog.CustomDialogIcons.Warning_Icon) = CommonDialog.CustomDialogResults.Yes) Then
+            If (CommonDialog.MyMessage.Show("Do You Want To Remove All The Users ", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Exclamation) = CommonDialog.CustomDialogResults.Yes) Then
                 For Each lobjAssoicatedUsers In Me.lvwAssociatedUsers.Items
                     lobjRemovedUsers = New RemovedUsers(lobjAssoicatedUsers.AssociatedUserId, lobjAssoicatedUsers.AssociatedUserName, lobjAssoicatedUsers.AssociatedRowState)
 
@@ -254,7 +254,7 @@ Public Class frmRoleUsers
                 Next
             End If
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
@@ -307,10 +307,10 @@ Public Class frmRoleUsers
                     lobjAssoicatedUsers.Remove()
                 Next
             Else
-                CommonDialog.MyMessage.Show("Please Choose An User To Remove", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                CommonDialog.MyMessage.Show("Please Choose An User To Remove", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
@@ -364,10 +364,10 @@ Public Class frmRoleUsers
                     End If
                 Next
             Else
-                CommonDialog.MyMessage.Show("Please Choose An User To Add", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                CommonDialog.MyMessage.Show("Please Choose An User To Add", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
@@ -389,7 +389,7 @@ Public Class frmRoleUsers
         End If
 
         Try
-            If (CommonDialog.MyMessage.Show("Do You Want To Add All The Users ", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.Yes_No, CommonDialog.CustomDialogIcons.Warning_Icon) = CommonDialog.CustomDialogResults.Yes) Then
+            If (CommonDialog.MyMessage.Show("Do You Want To Add All The Users ", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Exclamation) = CommonDialog.CustomDialogResults.Yes) Then
                 For Each lobjAddedUser In Me.lvwSelectedUsers.Items
                     mstrNewUserAdded = lobjAddedUser.SearchedUserId
                     If Not CheckUserAssociatedAlreadyOrNot(mstrNewUserAdded) Then
@@ -412,10 +412,10 @@ Public Class frmRoleUsers
                     End If
                 Next
             Else
-                CommonDialog.MyMessage.Show("Please Choose An User To Add", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                CommonDialog.MyMessage.Show("Please Choose An User To Add", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
@@ -464,12 +464,12 @@ Public Class frmRoleUsers
             lstrSearchString = Trim(txtSearchUsersForEdit.Text)
 
             If lstrSearchString = "" Then
-                CommonDialog.MyMessage.Show("Please Enter  A Valid String To Search Users", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                CommonDialog.MyMessage.Show("Please Enter  A Valid String To Search Users", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 txtSearchUsersForEdit.Clear()
                 txtSearchUsersForEdit.Focus()
                 Return
             ElseIf Not radUserBackOfficeId.Checked AndAlso Not radUserLoginID.Checked AndAlso Not radUserFirstName.Checked Then
-                CommonDialog.MyMessage.Show("Please Select A Pattern To Search Users", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                CommonDialog.MyMessage.Show("Please Select A Pattern To Search Users", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Return
             Else
                 ' These field names are sent as the search field. The text is sent as typed,
@@ -490,7 +490,7 @@ Public Class frmRoleUsers
                 lstrData = GetDataFromServer(Constants.UserRoleBean.SERVLET_GET_SEARCH_USERS, lstrFieldsArray, lstrDesc, False, Nothing, False, "")
                 mobjRecordHelper = New RecordSplitter.RecordHelper(lstrData)
                 If mobjRecordHelper.getField(0, 0) <> 0 Then
-                    CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                    CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Else
                     ' Row 0 is a header: column 0 is a status code (non-zero means an error, with
                     ' its text in column 1), and column 2 is the record count. Convert.ToInt16
@@ -506,12 +506,12 @@ Public Class frmRoleUsers
                         Next lintRows
                         EnableAddUserButtons()
                     Else
-                        CommonDialog.MyMessage.Show("No User starting With  " + lstrSearchString + " Is Found For the Search Pattern " + mstrSearchPattern.ToUpper(), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                        CommonDialog.MyMessage.Show("No User starting With  " + lstrSearchString + " Is Found For the Search Pattern " + mstrSearchPattern.ToUpper(), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     End If
                 End If
             End If
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
@@ -581,7 +581,7 @@ Public Class frmRoleUsers
             lstrData = GetDataFromServer(Constants.UserRoleBean.SERVLET_GET_SEARCH_ROLES, lstrFieldsArray, lstrDesc, False, Nothing, False, "")
             mobjRecordHelper = New RecordSplitter.RecordHelper(lstrData)
             If mobjRecordHelper.getField(0, 0) <> 0 Then
-                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             Else
                 lintFind = Convert.ToInt16(mobjRecordHelper.getField(0, 2).ToString)
 
@@ -596,7 +596,7 @@ Public Class frmRoleUsers
             End If
 
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
@@ -644,11 +644,11 @@ Public Class frmRoleUsers
             lstrSearchString = Trim(Me.txtSearchUserForSelectedRole.Text)
 
             If Me.lvwSelectedRoles.SelectedItems.Count < 1 Then
-                CommonDialog.MyMessage.Show("Please Select A Role", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                CommonDialog.MyMessage.Show("Please Select A Role", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Return
             ElseIf Me.radBackOfficeID.Checked = True Or Me.radLoginID.Checked = True Or Me.radFirstName.Checked = True Then
                 If lstrSearchString = "" And lstrSearchRoleID Is Nothing Then
-                    CommonDialog.MyMessage.Show("Enter something in textbox", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                    CommonDialog.MyMessage.Show("Enter something in textbox", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     Return
 
                 End If
@@ -680,7 +680,7 @@ Public Class frmRoleUsers
 
             'error
             If mobjRecordHelper.getField(0, 0) <> 0 Then
-                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical_Icon)
+                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                 'no exception happend
             Else
                 lintFind = System.Convert.ToInt16(mobjRecordHelper.getField(0, 2).ToString())
@@ -705,13 +705,13 @@ Public Class frmRoleUsers
                     lstrMessageParts(3) = lstrSearchString
                     lstrMessageParts(4) = " Using "
                     lstrMessageParts(5) = mstrSearchPattern.ToUpper
-                    CommonDialog.MyMessage.Show(String.Concat(lstrMessageParts), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+                    CommonDialog.MyMessage.Show(String.Concat(lstrMessageParts), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 End If
 
             End If
 
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
@@ -867,11 +867,11 @@ Public Class frmRoleUsers
 
             lstrData = GetDataFromServer(Constants.UserRoleBean.SERVLET_SAVE_ROLE_USERS, larrByField, larrByValue, False, Nothing, False, "")
             ' Success is reported whenever the call returns without throwing.
-            CommonDialog.MyMessage.Show("Changes has been Saved SuccessFully", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information_Icon)
+            CommonDialog.MyMessage.Show("Changes has been Saved SuccessFully", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
 
             lvwAssociatedUsers.Items.Clear()
         Catch lobjException As Exception
-            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Critical_Icon)
+            CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
         ' These resets run whether or not the save succeeded. A failed save also drops the pending
         ' tables and the role, so the role's users must be reloaded before any further change.

@@ -243,7 +243,7 @@ Public Class frmScreenFieldsSQL
             ' Row 0 is a header: field 0 is an error code (above 0 means failure, with the message
             ' in field 1), and field 2 is the row count. Data rows start at 1.
             If Convert.ToInt16(mobjRecordHelper.getField(0, 0)) > 0 Then
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.StatusError)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.Error)
                 Exit Sub
             End If
 
@@ -425,7 +425,7 @@ Public Class frmScreenFieldsSQL
         Dim pstrMsg As String
 
         pstrMsg = SaveData(Nothing)
-        MyMessage.Show(pstrMsg, "", MY_TITLE, CustomDialogIcons.StatusOK)
+        MyMessage.Show(pstrMsg, "", MY_TITLE, CustomDialogIcons.Information)
         Me.Close()
     End Sub
 

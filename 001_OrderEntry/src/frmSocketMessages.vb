@@ -355,7 +355,7 @@ Public Class frmSocketMessages
             MyMessage.Show("Message Successfully stored In The Path " & pstrFileName.Trim, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
         Catch lEx As Exception
-            MyMessage.Show(lEx.Message.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation_Error)
+            MyMessage.Show(lEx.Message.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         Finally
             ' Closes the writer on both success and failure, so the file is not left open after a
             ' write error.
@@ -385,7 +385,7 @@ Public Class frmSocketMessages
 
             pnlSelectedMessages.Visible = True
         Catch lEx As Exception
-            MyMessage.Show(lEx.Message.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation_Error)
+            MyMessage.Show(lEx.Message.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
 
     End Sub

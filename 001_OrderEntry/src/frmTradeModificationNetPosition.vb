@@ -49,10 +49,10 @@ Public Class frmTradeModificationNetPosition
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If String.IsNullOrWhiteSpace(Me.cboIntradayDelivery.Text) Then
-            CommonDialog.MyMessage.Show("Please Select Intraday Delivery Option.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.icoError)
+            CommonDialog.MyMessage.Show("Please Select Intraday Delivery Option.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Return
         ElseIf String.IsNullOrWhiteSpace(Me.cboBuySell.Text) Then
-            CommonDialog.MyMessage.Show("Please Select Buy Sell Option.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.icoError)
+            CommonDialog.MyMessage.Show("Please Select Buy Sell Option.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Return
         End If
         Me.Close()

@@ -137,7 +137,7 @@ Public Class frmTransferDeposit
         If strValidation = "" Then
             'Do nothing
         Else
-            MyMessage.Show(strValidation, gstrMyTitle, Me.Text, CustomDialogIcons.MB_ICONERROR)
+            MyMessage.Show(strValidation, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             Exit Sub
         End If
 
@@ -177,15 +177,15 @@ Public Class frmTransferDeposit
             ' A status of "0" means success. The parent is told whether to refresh, and the dialog
             ' closes either way. It stays open only when an exception is thrown.
             If objrecTransferUserDeposit.getField(0, 0) = "0" Then
-                MyMessage.Show(objrecTransferUserDeposit.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.MB_ICONERROR)
+                MyMessage.Show(objrecTransferUserDeposit.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 RaiseEvent OnTransferComplete(True)
             Else
-                MyMessage.Show(objrecTransferUserDeposit.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.MB_ICONWARNING)
+                MyMessage.Show(objrecTransferUserDeposit.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
                 RaiseEvent OnTransferComplete(False)
             End If
             Close()
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.MB_ICONWARNING)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End Try
 
     End Sub
@@ -228,7 +228,7 @@ Public Class frmTransferDeposit
             If mobjRecordHelper.getField(0, 0) = "0" Then
                 txtMaxAmount.Text = mobjRecordHelper.getField(1, 0)
             Else
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.MB_ICONWARNING)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             End If
 
 
@@ -240,7 +240,7 @@ Public Class frmTransferDeposit
                 Next
             End If
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Text, CustomDialogIcons.MB_ICONWARNING)
+            MyMessage.Show(ex.Message, gstrMyTitle, Text, CustomDialogIcons.Exclamation)
         End Try
 
 

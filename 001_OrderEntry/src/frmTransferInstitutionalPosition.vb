@@ -130,16 +130,16 @@ Public Class frmTransferInstitutionalPosition
                     ' Field (0,0) carries the status. On any other value, field (0,1) is shown as
                     ' the server's error text.
                     If lobjRecordHelper.getField(0, 0) = General.SUCCESS_FLAG Then
-                        MyMessage.Show("Successfully Transferred", gstrMyTitle, Me.Text, CustomDialogIcons.MyInformation)
+                        MyMessage.Show("Successfully Transferred", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                         ' The form closes only on success. After a failure it stays open so the
                         ' entries can be corrected.
                         Me.Close()
                     Else
-                        MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.MyError)
+                        MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                     End If
 
                 Else
-                    MyMessage.Show(lstrMessage, gstrMyTitle, Me.Text, CustomDialogIcons.MyInformation)
+                    MyMessage.Show(lstrMessage, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 End If
 
             End If
@@ -209,7 +209,7 @@ Public Class frmTransferInstitutionalPosition
                 mstrParameterValues(Parameters.ClientType) = cboClientType.Text
 
             Else
-                MyMessage.Show("Please select a Proper Contract", gstrMyTitle, Me.Text, CustomDialogIcons.MyInformation)
+                MyMessage.Show("Please select a Proper Contract", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 lblnIsValid = False
             End If
 

@@ -95,9 +95,9 @@ Partial Public Class frmUser
 
                     ' The message is a fixed 18-character slice starting at index 2, so a reply
                     ' shorter than 20 characters throws here.
-                    MyMessage.Show(strResponse.Substring(2, 18), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Success)
+                    MyMessage.Show(strResponse.Substring(2, 18), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Else
-                    MyMessage.Show(strResponse.Substring(2, 19), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Success)
+                    MyMessage.Show(strResponse.Substring(2, 19), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     CType(txtADROWSTATE1, System.Windows.Forms.TextBox).Text = mobjRecordHelper1.getField(2, 0)
                 End If
 

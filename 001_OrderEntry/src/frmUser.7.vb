@@ -195,7 +195,7 @@ Partial Public Class frmUser
             ' below.
             strResponse = GetDataFromServer(Constants.UserConstants.SERVLET_USER_SEARCH, arrParameters, arrValues, False, Nothing, False, "")
         Catch ex As Exception
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Cross)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
 
         If strResponse Is Nothing Then
@@ -220,7 +220,7 @@ Partial Public Class frmUser
             lstUsers.Items.Clear()
             ' The message is the response without its two-character prefix and its last two
             ' characters. "1|No users" shows "No use".
-            MyMessage.Show(strResponse.Substring(2, strResponse.Substring(2).Length - 2), gstrMyTitle, Me.Text, CustomDialogIcons.Cross)
+            MyMessage.Show(strResponse.Substring(2, strResponse.Substring(2).Length - 2), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
 
         End If
         Me.Cursor = System.Windows.Forms.Cursors.Default

@@ -166,7 +166,7 @@ Partial Public Class frmUser
                 strMarketWatch = GetDataFromServer(MarketwatchConstants.URL_ADD_DEFAULT_MARKET_WATCH, arrstrKeys, arrstrValues, False, Nothing, False, "")
             Catch ex As Exception
                 ' Returning here keeps RecordHelper from being built on an unassigned reply.
-                MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error1)
+                MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 Return
             End Try
 

@@ -167,35 +167,35 @@ Public Class frmUserAlertMessages
             If cboMessageTypes.Text = Constants.UserAlertMessageTypes.ADMIN OrElse cboMessageTypes.Text = Constants.UserAlertMessageTypes.ALERT Then
                 ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_USER_ALERT_MESSAGE
                 If lstrSubBackOfficeId.Length = 0 AndAlso ctlSendBy.SubUserBackOfficeId.Length = 0 Then
-                    MyMessage.Show("Select either user or sender", gstrMyTitle, Text, CustomDialogIcons.vbInformation)
+                    MyMessage.Show("Select either user or sender", gstrMyTitle, Text, CustomDialogIcons.Information)
                     ctlBackOffice.Focus()
                     Exit Sub
                 End If
             ElseIf cboMessageTypes.Text = Constants.UserAlertMessageTypes.ORDER_TRADE Then
                 ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_USER_ALERT_MESSAGE
                 If lstrSubBackOfficeId.Length = 0 Then
-                    MyMessage.Show("Select user", gstrMyTitle, Text, CustomDialogIcons.vbInformation)
+                    MyMessage.Show("Select user", gstrMyTitle, Text, CustomDialogIcons.Information)
                     ctlBackOffice.Focus()
                     Exit Sub
                 End If
             ElseIf cboMessageTypes.Text = Constants.UserAlertMessageTypes.EXCHANGE_NEWS Then
                 ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_USER_EXCHANGENEWS_MESSAGE
                 If lstrSubBackOfficeId.Length = 0 Then
-                    MyMessage.Show("Select user", gstrMyTitle, Text, CustomDialogIcons.vbInformation)
+                    MyMessage.Show("Select user", gstrMyTitle, Text, CustomDialogIcons.Information)
                     ctlBackOffice.Focus()
                     Exit Sub
                 End If
             ElseIf cboMessageTypes.Text = Constants.UserAlertMessageTypes.EXCHANGE Then
                 ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_USER_EXCHANGE_MESSAGE
                 If lstrSubBackOfficeId.Length = 0 Then
-                    MyMessage.Show("Select user", gstrMyTitle, Text, CustomDialogIcons.vbInformation)
+                    MyMessage.Show("Select user", gstrMyTitle, Text, CustomDialogIcons.Information)
                     ctlBackOffice.Focus()
                     Exit Sub
                 End If
             ElseIf cboMessageTypes.Text = Constants.UserAlertMessageTypes.ALL Then
                 ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_USER_ALL_MESSAGE
                 If lstrSubBackOfficeId.Length = 0 Then
-                    MyMessage.Show("Select user", gstrMyTitle, Text, CustomDialogIcons.vbInformation)
+                    MyMessage.Show("Select user", gstrMyTitle, Text, CustomDialogIcons.Information)
                     ctlBackOffice.Focus()
                     Exit Sub
                 End If
@@ -241,12 +241,12 @@ Public Class frmUserAlertMessages
             Try
                 GetDataFromServer(Constants.AlertsConstants.URL_LIST_USER_ALERT_MESSAGE, larrName, larrValue, False, mobjDelegate, False, "")
             Catch excpException As Exception
-                MyMessage.Show(excpException.Message, gstrMyTitle, Text, CustomDialogIcons.vbExclamation)
+                MyMessage.Show(excpException.Message, gstrMyTitle, Text, CustomDialogIcons.Exclamation)
             End Try
 
         Catch excpException As Exception
             Cursor = Cursors.Default
-            MyMessage.Show(excpException.Message, gstrMyTitle, Text, CustomDialogIcons.vbExclamation)
+            MyMessage.Show(excpException.Message, gstrMyTitle, Text, CustomDialogIcons.Exclamation)
         End Try
 
         Cursor = Cursors.Default
@@ -329,14 +329,14 @@ Public Class frmUserAlertMessages
             mobjRecordHelper = New RecordSplitter.RecordHelper(lstrResult)
             ' Any value other than SUCCESS_FLAG is treated as failure, with the reason in field 1.
             If mobjRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
-                MyMessage.Show("Successfully ReCalled ", gstrMyTitle, Text, CustomDialogIcons.vbInformation)
+                MyMessage.Show("Successfully ReCalled ", gstrMyTitle, Text, CustomDialogIcons.Information)
                 ' The list is reloaded with the current filters after a successful recall.
                 btnGetMessages.PerformClick()
             Else
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Text, CustomDialogIcons.vbExclamation)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Text, CustomDialogIcons.Exclamation)
             End If
         Else
-            MyMessage.Show("Please Select a Message to Re-Call.", gstrMyTitle, Text, CustomDialogIcons.vbInformation)
+            MyMessage.Show("Please Select a Message to Re-Call.", gstrMyTitle, Text, CustomDialogIcons.Information)
         End If
 
     End Sub

@@ -320,7 +320,7 @@ Partial Public Class frmUserAlerts
             ' A non-zero value in the first field of row 0 is a failure status, with its message
             ' in field 1. The form is then left unfilled.
             If mobjRecordHelper.getField(0, 0) <> 0 Then
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 Exit Sub
             End If
             ' A stored index name means the alert is an index alert, even if the index combo

@@ -39,7 +39,7 @@ Partial Public Class frmUserDeposit
 
         ' A user must be chosen before anything else is checked.
         If Me.ctlUSBackOfficeId.SubUserBackOfficeId.Trim.Length = 0 Then
-            MyMessage.Show("Please enter LoginId or BackOfficeId for the User ", gstrMyTitle, Me.Text, CustomDialogIcons.cdiExclamation)
+            MyMessage.Show("Please enter LoginId or BackOfficeId for the User ", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
 
@@ -58,7 +58,7 @@ Partial Public Class frmUserDeposit
             Next
 
             If i = k Then
-                MyMessage.Show("Please enter values for atleast one level entry in User Deposits.", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                MyMessage.Show("Please enter values for atleast one level entry in User Deposits.", "", Me.Text, CustomDialogIcons.Exclamation)
                 Exit Sub
             End If
         End If
@@ -74,19 +74,19 @@ Partial Public Class frmUserDeposit
             Or CType(mtxtUserMTMEffAmt(intCurrCtlIndex), TextBox).Text.Length >= 12 _
             Or CType(mtxtUserDepositAmount(intCurrCtlIndex), TextBox).Text.Length >= 12 Then
 
-            MyMessage.Show("Maxlength exceeded for values entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.cdiExclamation)
+            MyMessage.Show("Maxlength exceeded for values entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
 
         ' A lone "-" or "." would pass through Val as 0 and would make CDbl in the delete check
         ' below throw, so both are rejected here first.
         If CType(mtxtUserOtherDeposits(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserManualCollateral(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserMTMFactor(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserAdhocDeposit(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserMTMEffAmt(intCurrCtlIndex), TextBox).Text.Trim() = "-" Then
-            MyMessage.Show("Please remove '-' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.cdiExclamation)
+            MyMessage.Show("Please remove '-' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
 
         If CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "." Or CType(mtxtUserMTMFactor(intCurrCtlIndex), TextBox).Text.Trim() = "." Or CType(mtxtUserAdhocDeposit(intCurrCtlIndex), TextBox).Text.Trim() = "." Or CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() = "." Or CType(mtxtUserMTMEffAmt(intCurrCtlIndex), TextBox).Text.Trim() = "." Then
-            MyMessage.Show("Please remove '.' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.cdiExclamation)
+            MyMessage.Show("Please remove '.' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
 
@@ -96,7 +96,7 @@ Partial Public Class frmUserDeposit
             If Not (mtxtUserMultiplicationFactor(intCurrCtlIndex) Is Nothing And mtxtUserActualDepositAmount(intCurrCtlIndex) Is Nothing) Then
                 If CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() <> "" Or CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() <> "" Then
                     If CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() = "" And CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() <> "" Or CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() <> "" And CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
-                        MyMessage.Show("Enter value for Cash Deposit/Multiplier at User level Deposit", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                        MyMessage.Show("Enter value for Cash Deposit/Multiplier at User level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
 
                         If CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
                             CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), Control).Focus()
@@ -107,7 +107,7 @@ Partial Public Class frmUserDeposit
                         End If
                         Exit Sub
                     ElseIf CDbl(CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim()) <> 0 And CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
-                        MyMessage.Show("Enter value for Cash Deposit/Multiplier at User level Deposit", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                        MyMessage.Show("Enter value for Cash Deposit/Multiplier at User level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
 
                         If CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
                             CType(mtxtUserActualDepositAmount(intCurrCtlIndex), Control).Focus()
@@ -115,7 +115,7 @@ Partial Public Class frmUserDeposit
                         Exit Sub
                     End If
                 Else
-                    MyMessage.Show("Enter value for Cash Deposit/Multiplier at User level Deposit", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                    MyMessage.Show("Enter value for Cash Deposit/Multiplier at User level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
                     Exit Sub
                 End If
             End If
@@ -450,17 +450,17 @@ Partial Public Class frmUserDeposit
                     Or CType(mtxtMTMEffAmt(intCurrentCount), TextBox).Text.Length >= 12 _
                     Or CType(mtxtDepositAmount(intCurrentCount), TextBox).Text.Length >= 12 Then
 
-                    MyMessage.Show("Maxlength exceeded for values entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                    MyMessage.Show("Maxlength exceeded for values entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
                     Exit Sub
                 End If
 
                 If CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "-" Or CType(mtxtMTMFactor(intCurrentCount), TextBox).Text.Trim() = "-" Or CType(mtxtAdhocDeposit(intCurrentCount), TextBox).Text.Trim() = "-" Or CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() = "-" Or CType(mtxtMTMEffAmt(intCurrentCount), TextBox).Text.Trim() = "-" Then
-                    MyMessage.Show("Please remove '-' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                    MyMessage.Show("Please remove '-' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
                     Exit Sub
                 End If
 
                 If CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "." Or CType(mtxtMTMFactor(intCurrentCount), TextBox).Text.Trim() = "." Or CType(mtxtAdhocDeposit(intCurrentCount), TextBox).Text.Trim() = "." Or CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() = "." Or CType(mtxtMTMEffAmt(intCurrentCount), TextBox).Text.Trim() = "." Then
-                    MyMessage.Show("Please remove '.' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                    MyMessage.Show("Please remove '.' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
                     Exit Sub
                 End If
 
@@ -468,7 +468,7 @@ Partial Public Class frmUserDeposit
                     If Not (mtxtActualDepositAmount(intCurrentCount) Is Nothing And mtxtMultiplicationFactor(intCurrentCount) Is Nothing) Then
                         If CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() <> "" Or CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() <> "" Then
                             If CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() = "" And CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() <> "" Or CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() <> "" And CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "" Then
-                                MyMessage.Show("Enter value for Cash Deposit/Multiplier at Other level Deposit", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                                MyMessage.Show("Enter value for Cash Deposit/Multiplier at Other level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
 
                                 If CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() = "" Then
                                     CType(mtxtMultiplicationFactor(intCurrentCount), Control).Focus()
@@ -479,7 +479,7 @@ Partial Public Class frmUserDeposit
                                 End If
                                 Exit Sub
                             ElseIf CDbl(CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim()) <> 0 And CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "" Then
-                                MyMessage.Show("Enter value for Cash Deposit/Multiplier at Other level Deposit", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                                MyMessage.Show("Enter value for Cash Deposit/Multiplier at Other level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
 
                                 If CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "" Then
                                     CType(mtxtActualDepositAmount(intCurrentCount), Control).Focus()
@@ -487,7 +487,7 @@ Partial Public Class frmUserDeposit
                                 Exit Sub
                             End If
                         Else
-                            MyMessage.Show("Enter value for Cash Deposit/Multiplier at Other level Deposit", "", Me.Text, CustomDialogIcons.cdiExclamation)
+                            MyMessage.Show("Enter value for Cash Deposit/Multiplier at Other level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
                             Exit Sub
                         End If
                     End If
@@ -614,7 +614,7 @@ Partial Public Class frmUserDeposit
                 strMyResponse = modMDI.GetDataFromServer(UserDepositBean.SERVLET_NAME_USERDEPOSIT_EDIT, strMySValues, StrDeposits, False, Nothing, False, "")
             End If
         Catch objException As Exception
-            MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(objException.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             Exit Sub
         End Try
 
@@ -622,14 +622,14 @@ Partial Public Class frmUserDeposit
         ' message and keeps the form open.
         strMyData = strMyResponse.Split("|")
         If strMyData(0) <> General.SUCCESS_FLAG Then
-            MyMessage.Show(strMyData(1).ToString(), gstrMyTitle, Me.Text, CustomDialogIcons.cdiExclamation)
+            MyMessage.Show(strMyData(1).ToString(), gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
 
         If mlngId = General.ADD_MODE Then
-            MyMessage.Show("Successfully Added", gstrMyTitle, Me.Text, CustomDialogIcons.cdiExclamation)
+            MyMessage.Show("Successfully Added", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         Else
-            MyMessage.Show("Successfully Updated", gstrMyTitle, Me.Text, CustomDialogIcons.cdiExclamation)
+            MyMessage.Show("Successfully Updated", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End If
 
         ' Raised before Close so handlers run while the form still exists.

@@ -324,7 +324,7 @@ Partial Public Class frmUserRoles
         ' and row 2 holds the texts, at the same field index.
         If mobjRecordHelper.getField(0, 0) <> 0 Then
             CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle,
-                        MyBase.Text, CommonDialog.CustomDialogIcons.cdiError)
+                        MyBase.Text, CommonDialog.CustomDialogIcons.Error)
         Else
             ' Headers are added only when the catalog loads without error.
             FillListViewsHeader()
@@ -369,7 +369,7 @@ Partial Public Class frmUserRoles
         ' show.
         If mobjRecordHelper.getField(0, 0) <> 0 Then
             CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle,
-                                    MyBase.Text, CommonDialog.CustomDialogIcons.cdiError)
+                                    MyBase.Text, CommonDialog.CustomDialogIcons.Error)
             RefreshTapRoles()
         Else
             lstRoles.Columns.Add(" EXISTING ROLES", lstRoles.Width - 4, HorizontalAlignment.Center)
@@ -390,7 +390,7 @@ Partial Public Class frmUserRoles
             Else
                 btnDeleteRole.Enabled = False
                 btnGetRoleDetails.Enabled = False
-                CommonDialog.MyMessage.Show("No Such Role Present", gstrMyTitle, MyBase.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                CommonDialog.MyMessage.Show("No Such Role Present", gstrMyTitle, MyBase.Text, CommonDialog.CustomDialogIcons.Information)
             End If
             btnSaveRoleActions.Enabled = False
             btnEditRole.Enabled = False
@@ -421,7 +421,7 @@ Partial Public Class frmUserRoles
                 Call MoveSelectedActions(lstActions, lstAllowedActions)
             Else
                 CommonDialog.MyMessage.Show(" Please Select Actions to be Allowed", gstrMyTitle,
-                        MyBase.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                        MyBase.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         End If
 
@@ -433,7 +433,7 @@ Partial Public Class frmUserRoles
                 Call MoveSelectedActions(lstAllowedActions, lstActions)
             Else
                 CommonDialog.MyMessage.Show(" Please Select Actions to be Removed", gstrMyTitle,
-                        MyBase.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                        MyBase.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         End If
     End Sub
@@ -453,7 +453,7 @@ Partial Public Class frmUserRoles
                 Call MoveSelectedActions(lstActions, lstDisAllowedActions)
             Else
                 CommonDialog.MyMessage.Show(" Please Select Actions to be Disallowed", gstrMyTitle,
-                        MyBase.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                        MyBase.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         End If
     End Sub
@@ -464,7 +464,7 @@ Partial Public Class frmUserRoles
                 Call MoveSelectedActions(lstDisAllowedActions, lstActions)
             Else
                 CommonDialog.MyMessage.Show(" Please Select Actions to be Removed", gstrMyTitle,
-                        MyBase.Text, CommonDialog.CustomDialogIcons.cdiInformation)
+                        MyBase.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         End If
     End Sub
@@ -498,7 +498,7 @@ Partial Public Class frmUserRoles
         mobjRecordHelper = New RecordHelper(strReply)
         If mobjRecordHelper.getField(0, 0) <> 0 Then
             CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle,
-                                                MyBase.Text, CommonDialog.CustomDialogIcons.cdiError)
+                                                MyBase.Text, CommonDialog.CustomDialogIcons.Error)
             ' On a server error the role tab is reset, the catalog is shown again, and the role
             ' list is emptied.
             RefreshTapRoles()

@@ -88,9 +88,9 @@ Partial Public Class frmUserRoles
         ' The status in field (0,0) only picks the icon. The message in field (0,1) is shown
         ' either way, and the tab is refreshed whether or not the save succeeded.
         If mobjRecordHelper.getField(0, 0) <> 0 Then
-            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.MyInformation)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         Else
-            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.MyAlert)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End If
         RefreshTapUserRoles()
 
@@ -132,7 +132,7 @@ Partial Public Class frmUserRoles
             If lstUserActions.SelectedItems.Count > 0 Then
                 MoveSelectedActions(lstUserActions, lstAllowedUserActions)
             Else
-                MyMessage.Show(" Please Select Actions to be Allowed", gstrMyTitle, Me.Text, CustomDialogIcons.MyAlert)
+                MyMessage.Show(" Please Select Actions to be Allowed", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             End If
         End If
     End Sub
@@ -142,7 +142,7 @@ Partial Public Class frmUserRoles
             If lstAllowedUserActions.SelectedItems.Count > 0 Then
                 MoveSelectedActions(lstAllowedUserActions, lstUserActions)
             Else
-                MyMessage.Show(" Please Select Actions to be Removed", gstrMyTitle, Me.Text, CustomDialogIcons.MyAlert)
+                MyMessage.Show(" Please Select Actions to be Removed", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             End If
         End If
     End Sub
@@ -164,7 +164,7 @@ Partial Public Class frmUserRoles
             If lstUserActions.SelectedItems.Count > 0 Then
                 MoveSelectedActions(lstUserActions, lstDisAllowedUserActions)
             Else
-                MyMessage.Show(" Please Select Actions to be Disallowed", gstrMyTitle, Me.Text, CustomDialogIcons.MyAlert)
+                MyMessage.Show(" Please Select Actions to be Disallowed", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             End If
         End If
     End Sub
@@ -174,7 +174,7 @@ Partial Public Class frmUserRoles
             If lstDisAllowedUserActions.SelectedItems.Count > 0 Then
                 MoveSelectedActions(lstDisAllowedUserActions, lstUserActions)
             Else
-                MyMessage.Show(" Please Select Actions to be Removed", gstrMyTitle, Me.Text, CustomDialogIcons.MyAlert)
+                MyMessage.Show(" Please Select Actions to be Removed", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             End If
         End If
     End Sub
@@ -226,7 +226,7 @@ Partial Public Class frmUserRoles
             ' A non-zero status ends the load here and resets the tab. mstrUAUserId keeps its
             ' earlier value, so the save guard still compares against the previous user.
             If mobjRecordHelper.getField(0, 0) <> 0 Then
-                MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.MyInformation)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 RefreshTapUserActions()
                 FillUserActionList()
                 Exit Sub
@@ -315,7 +315,7 @@ Partial Public Class frmUserRoles
             EnableUserActionsSelectButtons(True)
             btnSaveUserActions.Enabled = True
         Else
-            MyMessage.Show(" Please Select a User", gstrMyTitle, Me.Text, CustomDialogIcons.MyAlert)
+            MyMessage.Show(" Please Select a User", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End If
 
     End Sub
@@ -447,12 +447,12 @@ Partial Public Class frmUserRoles
         ' A non-zero status closes the edit by disabling save and resetting the tab; a zero status
         ' only shows the message as an alert.
         If mobjRecordHelper.getField(0, 0) <> 0 Then
-            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.MyInformation)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             btnSaveUserActions.Enabled = False
             RefreshTapUserActions()
             FillUserActionList()
         Else
-            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.MyAlert)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
 
             ' Here the reply's rows rebuild the loaded records, with the row state taken from
             ' field 2 rather than field 3 as on load. A count of zero leaves the collection

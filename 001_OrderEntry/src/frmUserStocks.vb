@@ -205,11 +205,11 @@ Partial Public Class frmUserStocks
             If ctlInheritedList.Items.Count > 1 Then
                 If Not ctlInheritedList.Items(0).Text = "" Then
                     If ctlInheritedList.CheckedItems.Count = 0 Then
-                        CommonDialog.MyMessage.Show("Please select a Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                        CommonDialog.MyMessage.Show("Please select a Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                         Exit Sub
                     End If
                 Else
-                    CommonDialog.MyMessage.Show("There is no Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                    CommonDialog.MyMessage.Show("There is no Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 End If
                 ' The checked count only decides whether to go on. GetSelectedRecords builds
@@ -226,11 +226,11 @@ Partial Public Class frmUserStocks
             If ctlInheritedList.Items.Count > 1 Then
                 If Not ctlInheritedList.Items(0).Text = "" Then
                     If ctlInheritedList.CheckedItems.Count = 0 Then
-                        CommonDialog.MyMessage.Show("Please select a Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                        CommonDialog.MyMessage.Show("Please select a Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                         Exit Sub
                     End If
                 Else
-                    CommonDialog.MyMessage.Show("There is no Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                    CommonDialog.MyMessage.Show("There is no Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 End If
                 GetSelectedRecords(EX_NSE_VALUE)
@@ -385,7 +385,7 @@ Partial Public Class frmUserStocks
 
 
                 Else
-                    CommonDialog.MyMessage.Show("Net Available Quantity is 0.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                    CommonDialog.MyMessage.Show("Net Available Quantity is 0.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 End If
 
@@ -410,7 +410,7 @@ Partial Public Class frmUserStocks
 
                 SaveOrderCash(_objCashOrderInfo)
             Else
-                CommonDialog.MyMessage.Show("Security Not found.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                CommonDialog.MyMessage.Show("Security Not found.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         Catch ex As Exception
         End Try
@@ -951,7 +951,7 @@ Partial Public Class frmUserStocks
         ' A positive status or an empty third field shows the server's message and loads no rows.
         If (Convert.ToInt16(objRecord.getField(0, 0)) > 0 OrElse objRecord.getField(0, 2) = "") Then
             Me.Cursor = System.Windows.Forms.Cursors.Default
-            CommonDialog.MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+            CommonDialog.MyMessage.Show(objRecord.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         Else
             ctlInheritedList.SetMessage(objRecord)
             ' Charts are built only when field (0,4) of the reply is positive.
@@ -980,7 +980,7 @@ Partial Public Class frmUserStocks
 
             Else
 
-                CommonDialog.MyMessage.Show("Client does not Exist", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                CommonDialog.MyMessage.Show("Client does not Exist", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 lblHoldingsAsOn.Text = ""
 
             End If
@@ -1114,11 +1114,11 @@ Partial Public Class frmUserStocks
             If ctlInheritedList.Items(0).Text <> "" Then
 
                 If ctlInheritedList.CheckedItems.Count = 0 Then
-                    CommonDialog.MyMessage.Show("Please select a Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                    CommonDialog.MyMessage.Show("Please select a Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 End If
             Else
-                CommonDialog.MyMessage.Show("There is no Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                CommonDialog.MyMessage.Show("There is no Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Exit Sub
             End If
             Dim strExchangeId As String
@@ -1191,7 +1191,7 @@ Partial Public Class frmUserStocks
             _objCashOrderInfo.Token = _objCashOrderInfo.SecurityInfo.Id
             lst.Add(_objCashOrderInfo)
         Else
-            CommonDialog.MyMessage.Show("Security Not found.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+            CommonDialog.MyMessage.Show("Security Not found.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
         End If
 
         Return lst
@@ -1209,7 +1209,7 @@ Partial Public Class frmUserStocks
 
         Try
             If ctlInheritedList.Items(0).Text = "" Then
-                CommonDialog.MyMessage.Show("There is no Stock to SquareoffAll", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_INFORMATION)
+                CommonDialog.MyMessage.Show("There is no Stock to SquareoffAll", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Exit Sub
             End If
             Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -1224,8 +1224,8 @@ Partial Public Class frmUserStocks
             Dim myarr1(MAX_ROWS) As String
             Dim _indxCount As Integer = 0
             If CommonDialog.MyMessage.Show("Are you sure you want to SquareOffAll at Market Price ", gstrMyTitle, Me.Text, _
-                       CommonDialog.CustomDialogButtons.BUTTON_YESNO, CommonDialog.CustomDialogIcons.ICON_QUESTION) = _
-                       CommonDialog.CustomDialogResults.RESULT_YES Then
+                       CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Question) = _
+                       CommonDialog.CustomDialogResults.Yes Then
                 For CounterAsignBuy = 0 To ctlInheritedList.Items.Count - 1
                     With ctlInheritedList
 
@@ -1297,7 +1297,7 @@ Partial Public Class frmUserStocks
             ' refreshed from the server whatever the reply was.
             If arr(0) = "1" Then
                 Me.Cursor = System.Windows.Forms.Cursors.Default
-                CommonDialog.MyMessage.Show(arr(1).ToString, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_ERROR)
+                CommonDialog.MyMessage.Show(arr(1).ToString, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             End If
             btnFind.PerformClick()
         Catch ex As Exception
@@ -1340,13 +1340,13 @@ Partial Public Class frmUserStocks
                         mobjTempMW = New TemporaryMW("My Stocks", mobjSearchEventArg, "Default", False, False, True)
                         Me.Close()
                     Else
-                        CommonDialog.MyMessage.Show("Invalid data ", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_ERROR)
+                        CommonDialog.MyMessage.Show("Invalid data ", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                     End If
                 Else
-                    CommonDialog.MyMessage.Show("No data is available", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_ERROR)
+                    CommonDialog.MyMessage.Show("No data is available", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                 End If
             Else
-                CommonDialog.MyMessage.Show(_objrecordhelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.ICON_ERROR)
+                CommonDialog.MyMessage.Show(_objrecordhelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             End If
             _objrecordhelper = Nothing
             astrNameParameters = Nothing

@@ -118,7 +118,7 @@ Public Class frmWareHouseNCDEX
             Dim intRecordCount As Integer = Convert.ToInt16(mobjRecordHelper.getField(0, 2))
             ' A nonzero status shows the server's message and leaves the lookup table unchanged.
             If mobjRecordHelper.getField(0, 0) <> 0 Then
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.vbCustIcon_Failure)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
 
             Else
 
@@ -156,14 +156,14 @@ Public Class frmWareHouseNCDEX
 
                 Else
                     EnableDisableButtons()
-                    MyMessage.Show("No Data Is Found For the Search String " & strWarehouseLocationName & " " & strWarehouseSymbol, gstrMyTitle, Me.Text, CustomDialogIcons.vbCustIcon_Information)
+                    MyMessage.Show("No Data Is Found For the Search String " & strWarehouseLocationName & " " & strWarehouseSymbol, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
                 End If
 
             End If
 
         Catch ex As Exception
-            MyMessage.Show(ex.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.vbCustIcon_Failure)
+            MyMessage.Show(ex.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
         If ctlInheritedList.Items.Count <= 0 Then EnableDisableButtons()
         Cursor.Current = Cursors.Default
@@ -191,7 +191,7 @@ Public Class frmWareHouseNCDEX
             Next
             EnableDisableButtons()
         Catch ex As Exception
-            MyMessage.Show(ex.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.vbCustIcon_Failure)
+            MyMessage.Show(ex.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
         Cursor.Current = Cursors.Default
     End Sub
@@ -226,7 +226,7 @@ Public Class frmWareHouseNCDEX
             ShowWareHouseDetails()
 
         Catch ex As Exception
-            MyMessage.Show(ex.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.vbCustIcon_Failure)
+            MyMessage.Show(ex.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 

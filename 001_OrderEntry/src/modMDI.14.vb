@@ -220,7 +220,7 @@ Partial Module modMDI
                         ' before the handler is attached and before the form is stored back.
                         objFormObject = Nothing
                         pobjCallerForm.Cursor = System.Windows.Forms.Cursors.Default
-                        MyMessage.Show("Please open any Market Watch", gstrMyTitle, pobjCallerForm.Text, CustomDialogIcons.CDIWARNING)
+                        MyMessage.Show("Please open any Market Watch", gstrMyTitle, pobjCallerForm.Text, CustomDialogIcons.Exclamation)
                         Exit Sub
                     End If
                 End If
@@ -242,7 +242,7 @@ Partial Module modMDI
             ' pobjCallerForm is typed Object, so Cursor and Text are resolved at run time. The
             ' caller must be non-null and must expose both.
             pobjCallerForm.Cursor = System.Windows.Forms.Cursors.Default
-            MyMessage.Show(ex.Message, gstrMyTitle, pobjCallerForm.Text, CustomDialogIcons.CDIWARNING)
+            MyMessage.Show(ex.Message, gstrMyTitle, pobjCallerForm.Text, CustomDialogIcons.Exclamation)
         End Try
         pobjCallerForm.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
@@ -331,7 +331,7 @@ Partial Module modMDI
             AddHandler objFormObject.SelectionFinished, AddressOf ReceiveSelectedScript
         Catch ex As Exception
             pobjCallerForm.Cursor = System.Windows.Forms.Cursors.Default
-            MyMessage.Show(ex.Message, gstrMyTitle, pobjCallerForm.Text, CustomDialogIcons.CDIWARNING)
+            MyMessage.Show(ex.Message, gstrMyTitle, pobjCallerForm.Text, CustomDialogIcons.Exclamation)
         End Try
         pobjCallerForm.Cursor = System.Windows.Forms.Cursors.Default
     End Sub

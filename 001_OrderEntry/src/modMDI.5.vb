@@ -582,7 +582,7 @@ SkipPopup2:
             End If
             OpenMarketWatch = False
         Catch objException As Exception
-            Show(objException.Message, "", "Mod", CommonDialog.CustomDialogIcons.cdiError)
+            Show(objException.Message, "", "Mod", CommonDialog.CustomDialogIcons.Error)
         End Try
         OpenMarketWatch = False
     End Function
@@ -621,7 +621,7 @@ SkipPopup2:
 
     Public Sub ExceptionHandler(ByVal pstrFrmName As String, ByVal pstrMethodName As String, ByRef ex As Exception)
         ' Example text: "frmOrders: Save()", a new line, then "Exception: " and the message.
-        Show(pstrFrmName & ": " & pstrMethodName & "()" & ControlChars.NewLine & "Exception: " & ex.Message, "", "My Broker", CommonDialog.CustomDialogIcons.cdiError)
+        Show(pstrFrmName & ": " & pstrMethodName & "()" & ControlChars.NewLine & "Exception: " & ex.Message, "", "My Broker", CommonDialog.CustomDialogIcons.Error)
     End Sub
 
 #End Region
@@ -644,13 +644,13 @@ SkipPopup2:
             Logger.WriteLog("Application Initialize Phase One")
         Catch ex As Exception
             ' A failure here is shown as a warning and startup goes on.
-            Show("There is some Problem With initialization Trace File." & ex.Message, gstrMyTitle, "Alert", CommonDialog.CustomDialogIcons.cdiWarning)
+            Show("There is some Problem With initialization Trace File." & ex.Message, gstrMyTitle, "Alert", CommonDialog.CustomDialogIcons.Exclamation)
         End Try
 
         Try
             ' Check if app is Already Running
             If UBound(Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName)) > 0 Then
-                Show("Another Instance Of the Application is Currently Running.", gstrMyTitle, "Alert", CommonDialog.CustomDialogIcons.cdiWarning)
+                Show("Another Instance Of the Application is Currently Running.", gstrMyTitle, "Alert", CommonDialog.CustomDialogIcons.Exclamation)
                 Return False
             End If
         Catch ex As Exception

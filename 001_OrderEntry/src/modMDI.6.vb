@@ -74,10 +74,10 @@ Partial Module modMDI
                 If System.IO.File.Exists("DownloadFasTradeConfig.exe") Then
                     Microsoft.VisualBasic.Interaction.Shell("DownloadFasTradeConfig.exe", AppWinStyle.NormalFocus, True)
                     If Not System.IO.File.Exists(Application.StartupPath & "\logo_1024.gif") Then
-                        CommonDialog.MyMessage.Show("Exiting Application - Please select Application.license file from setup instllation folder.", gstrMyTitle, "Missing Application License", CommonDialog.CustomDialogIcons.uncInformation)
+                        CommonDialog.MyMessage.Show("Exiting Application - Please select Application.license file from setup instllation folder.", gstrMyTitle, "Missing Application License", CommonDialog.CustomDialogIcons.Information)
                         End
                     Else
-                        CommonDialog.MyMessage.Show("Application has been configured properly.Please restart the apllication for further usage.", gstrMyTitle, "Restart Application", CommonDialog.CustomDialogIcons.uncInformation)
+                        CommonDialog.MyMessage.Show("Application has been configured properly.Please restart the apllication for further usage.", gstrMyTitle, "Restart Application", CommonDialog.CustomDialogIcons.Information)
                         End
                     End If
                 End If

@@ -65,7 +65,7 @@ Public Class FormMaster
 
             Catch objException As System.Exception
                 ' The exception is not rethrown; control falls through to Return Nothing.
-                CommonDialog.MyMessage.Show(objException.Message.ToString(), GUI.Constants.MY_TITLE, "Form Master", CommonDialog.CustomDialogIcons.CDI_ERROR)
+                CommonDialog.MyMessage.Show(objException.Message.ToString(), GUI.Constants.MY_TITLE, "Form Master", CommonDialog.CustomDialogIcons.Error)
 
             Finally
                 If Not objSQLiteReader Is Nothing Then

@@ -51,7 +51,7 @@ Public Class FormColumnMap
                 Return GetFormColumnMap
 
             Catch ex As Exception
-                CommonDialog.MyMessage.Show(ex.Message.ToString(), GUI.Constants.MY_TITLE, FORM_NAME, CommonDialog.CustomDialogIcons.ErrorIcon)
+                CommonDialog.MyMessage.Show(ex.Message.ToString(), GUI.Constants.MY_TITLE, FORM_NAME, CommonDialog.CustomDialogIcons.Error)
             Finally
                 ' Any unread rows are read through before Close. Every loader here follows the
                 ' same drain-then-close order.
@@ -180,7 +180,7 @@ Public Class ActionMaster
                 End If
                 Return GetActions
             Catch ex As Exception
-                CommonDialog.MyMessage.Show(ex.Message.ToString(), GUI.Constants.MY_TITLE, "ActionMaster", CommonDialog.CustomDialogIcons.ErrorIcon)
+                CommonDialog.MyMessage.Show(ex.Message.ToString(), GUI.Constants.MY_TITLE, "ActionMaster", CommonDialog.CustomDialogIcons.Error)
             Finally
                 If objSQLiteReader IsNot Nothing Then
                     While objSQLiteReader.Read()
@@ -385,7 +385,7 @@ Public Class FormKeyMapping
                 Return GetFormKeyMapping
 
             Catch ex As Exception
-                CommonDialog.MyMessage.Show(ex.Message.ToString(), GUI.Constants.MY_TITLE, "FormKeyMapping Collection", CommonDialog.CustomDialogIcons.ErrorIcon)
+                CommonDialog.MyMessage.Show(ex.Message.ToString(), GUI.Constants.MY_TITLE, "FormKeyMapping Collection", CommonDialog.CustomDialogIcons.Error)
             Finally
                 If objSQLiteReader IsNot Nothing Then
                     While objSQLiteReader.Read()
@@ -434,7 +434,7 @@ Public Class FormKeyMapping
             End If
 
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message.ToString(), GUI.Constants.MY_TITLE, "FormKeyMapping Collection", CommonDialog.CustomDialogIcons.ErrorIcon)
+            CommonDialog.MyMessage.Show(ex.Message.ToString(), GUI.Constants.MY_TITLE, "FormKeyMapping Collection", CommonDialog.CustomDialogIcons.Error)
         Finally
             If objSQLiteReader IsNot Nothing Then objSQLiteReader.Close()
 

@@ -128,7 +128,7 @@ Public Class frmFormMaster
             ' The fields are reset so the next Assign does not reuse this key.
             txtNewShortcutKey.Tag = 0
         Else
-            MyMessage.Show("This Key Cannot Be Modified", "", Me.MyText, CommonDialog.CustomDialogIcons.ExclamationIcon)
+            MyMessage.Show("This Key Cannot Be Modified", "", Me.MyText, CommonDialog.CustomDialogIcons.Exclamation)
         End If
 
     End Sub
@@ -200,7 +200,7 @@ Public Class frmFormMaster
                             strMessage(2) = """" & " Action in the form "
                             strMessage(3) = strFormName
                             strMessage(4) = ". " & vbCrLf & " Please assign a different shortcut key."
-                            MyMessage.Show(String.Concat(strMessage), "", Me.MyText, CommonDialog.CustomDialogIcons.WarningIcon)
+                            MyMessage.Show(String.Concat(strMessage), "", Me.MyText, CommonDialog.CustomDialogIcons.Exclamation)
                             Exit Sub
 
                         End If
@@ -215,7 +215,7 @@ Public Class frmFormMaster
             ' so Nothing is passed.
             lstFormKeyMapping_SelectedIndexChanged(Nothing, Nothing)
         Else
-            MyMessage.Show("Pls Assign a shotcut Key", "", Me.mytext, CommonDialog.CustomDialogIcons.ExclamationIcon)
+            MyMessage.Show("Pls Assign a shotcut Key", "", Me.mytext, CommonDialog.CustomDialogIcons.Exclamation)
         End If
 
     End Sub
@@ -381,7 +381,7 @@ Public Class frmFormMaster
                     ' A key other than Delete or F1 to F12 pressed without Ctrl, Alt or Shift
                     ' is rejected with a message.
                     txtNewShortcutKey.Text = ""
-                    MyMessage.Show("Any One of Ctrl, Alt, Shift should be present as a Modifier Key.", "", Me.MyText, CommonDialog.CustomDialogIcons.ExclamationIcon)
+                    MyMessage.Show("Any One of Ctrl, Alt, Shift should be present as a Modifier Key.", "", Me.MyText, CommonDialog.CustomDialogIcons.Exclamation)
                 End If
 
             End If

@@ -139,7 +139,7 @@ Public Class frmListShortCutKeys
                 End If
 
             Catch ex As Exception
-                MyMessage.Show(ex.Message.ToString, "", "Form Master", CustomDialogIcons.cdi_Error)
+                MyMessage.Show(ex.Message.ToString, "", "Form Master", CustomDialogIcons.Error)
             Finally
                 If objDataReader IsNot Nothing Then
                     While objDataReader.Read
@@ -244,7 +244,7 @@ Public Class frmListShortCutKeys
                         End If
 
                     Catch ex As Exception
-                        MyMessage.Show(ex.Message.ToString, "", "Form Master", CustomDialogIcons.cdi_Error)
+                        MyMessage.Show(ex.Message.ToString, "", "Form Master", CustomDialogIcons.Error)
                     Finally
                         objCommand = Nothing
 
@@ -319,7 +319,7 @@ Public Class frmListShortCutKeys
                         End If
 
                     Catch ex As Exception
-                        MyMessage.Show(ex.Message.ToString, "", "Form Master", CustomDialogIcons.cdi_Error)
+                        MyMessage.Show(ex.Message.ToString, "", "Form Master", CustomDialogIcons.Error)
                     Finally
                         objCommand = Nothing
 
@@ -398,7 +398,7 @@ Public Class frmListShortCutKeys
 
             Catch ex As Exception
 
-                MyMessage.Show(ex.Message.ToString, "", "Form Master", CustomDialogIcons.cdi_Error)
+                MyMessage.Show(ex.Message.ToString, "", "Form Master", CustomDialogIcons.Error)
             Finally
                 objCommand = Nothing
 

@@ -209,7 +209,7 @@ Partial Public Class frmDeltaDownload
             End If
         Else
             'If both unchecked - Send warning msg - Changes for issue ID 237
-            CommonDialog.MyMessage.Show("Select the files to download", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_INFORMATION)
+            CommonDialog.MyMessage.Show("Select the files to download", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Information)
         End If
 
     End Sub
@@ -273,7 +273,7 @@ Partial Public Class frmDeltaDownload
             ' fallback reads as no failure.
             If mstrHttpScriptFileLocation Is Nothing OrElse mstrHttpScriptFileLocation.Trim() = "" Then
                 lblnSucess = False
-                CommonDialog.MyMessage.Show("Http Location not set.", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_EXCLAMATION)
+                CommonDialog.MyMessage.Show("Http Location not set.", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Exclamation)
                 Return ""
             End If
             lwbClient = New Net.WebClient
@@ -327,7 +327,7 @@ Partial Public Class frmDeltaDownload
                             Try
                                 IO.File.Move(DATABASE_FILE_MASTERS, MASTERS_OLD_FILE)
                             Catch ex As Exception
-                                CommonDialog.MyMessage.Show("The Masters.zip have properly been downloaded, but for some reason was not unable to UnZip kindly logout and manually Unzip the file and then relogin. ", "", Me.Text, CommonDialog.CustomDialogIcons.MY_ICON_EXCLAMATION)
+                                CommonDialog.MyMessage.Show("The Masters.zip have properly been downloaded, but for some reason was not unable to UnZip kindly logout and manually Unzip the file and then relogin. ", "", Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
                                 Me.Cursor = Cursors.Default
                                 Return ""
                             End Try
@@ -346,9 +346,9 @@ Partial Public Class frmDeltaDownload
                     lblnSucess = False
                     'message when the file is not present on the server
                     If Not ex.Message Is Nothing AndAlso ex.Message.Trim.Length > 0 AndAlso ex.Message.IndexOf("(404)") > 0 Then
-                        CommonDialog.MyMessage.Show(mstrFtpMastersFileName & " Not found on the server. ", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_EXCLAMATION)
+                        CommonDialog.MyMessage.Show(mstrFtpMastersFileName & " Not found on the server. ", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Exclamation)
                     Else
-                        CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_EXCLAMATION)
+                        CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Exclamation)
                     End If
                     'changes for Issue id 60 Start
                     If IO.File.Exists(DATABASE_FILE_MASTERS) = False Then
@@ -400,15 +400,15 @@ Partial Public Class frmDeltaDownload
                             End If
                         End If
                         Me.Cursor = Cursors.Default
-                        CommonDialog.MyMessage.Show("Successfully download ScreenFields", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_EXCLAMATION)
+                        CommonDialog.MyMessage.Show("Successfully download ScreenFields", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Exclamation)
                     End If
                 Catch ex As Exception
                     lblnSucess = False
                     'message when the file is not present on the server
                     If Not ex.Message Is Nothing AndAlso ex.Message.Trim.Length > 0 AndAlso ex.Message.IndexOf("(404)") > 0 Then
-                        CommonDialog.MyMessage.Show(mstrFtpScreensFileName & " Not found on the server. ", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_EXCLAMATION)
+                        CommonDialog.MyMessage.Show(mstrFtpScreensFileName & " Not found on the server. ", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Exclamation)
                     Else
-                        CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_EXCLAMATION)
+                        CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Exclamation)
                     End If
                     'changes for Issue id 60 Start
                     If IO.File.Exists(DATABASE_FILE_SCREENS) = False Then
@@ -430,7 +430,7 @@ Partial Public Class frmDeltaDownload
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             btnDownload.Enabled = True
-            CommonDialog.MyMessage.Show("File could not be downloaded,Kindly logout and download Masters", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_INFORMATION)
+            CommonDialog.MyMessage.Show("File could not be downloaded,Kindly logout and download Masters", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Information)
         End Try
         Return strDownLoadFileName
     End Function
@@ -514,7 +514,7 @@ Partial Public Class frmDeltaDownload
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             btnDownload.Enabled = True
-            CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.MY_ICON_INFORMATION)
+            CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Information)
         End Try
     End Sub
 

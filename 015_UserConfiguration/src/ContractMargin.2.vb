@@ -39,7 +39,7 @@ Partial Public Class ContractMargin
                 ' strData holds.
                 strData = mobjGetDataFromServer.GetDataFromServer(Constants.ContractMarginBean.SERVLET_NAME_PREEDIT_CONTRACT_MARGIN, astrFields, astrValues, False, Nothing)
             Catch excpExce As Exception
-                MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.cdiWarning)
+                MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.Exclamation)
             End Try
             mobjRecordHelper = New RecordHelper(strData)
             Dim strSegmentId As String
@@ -199,7 +199,7 @@ Partial Public Class ContractMargin
             End If
         Catch excpExce As Exception
             mobjGetControlParent.Cursor = Cursors.Default
-            MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.cdiWarning)
+            MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.Exclamation)
         Finally
             ' Hiding the search form and showing the parent again happens in Finally, so the
             ' parent comes back even when filling fails.
@@ -234,7 +234,7 @@ Partial Public Class ContractMargin
             End If
         Catch excpExce As Exception
             mobjGetControlParent.Cursor = Cursors.Default
-            MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.cdiWarning)
+            MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.Exclamation)
         Finally
             If Not sender Is Nothing Then
                 CType(sender, Object).Hide()
@@ -297,7 +297,7 @@ Partial Public Class ContractMargin
             End If
         Catch excpExce As Exception
             mobjGetControlParent.Cursor = Cursors.Default
-            MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.cdiWarning)
+            MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.Exclamation)
         Finally
             If Not sender Is Nothing Then
                 CType(sender, Object).Hide()
@@ -333,7 +333,7 @@ Partial Public Class ContractMargin
                     ' Anything other than the exact string "Success" is treated as an error
                     ' message to show.
                     If strError <> "Success" Then
-                        MyMessage.Show(strError, MY_TITLE, Me.Text, CustomDialogIcons.cdiWarning)
+                        MyMessage.Show(strError, MY_TITLE, Me.Text, CustomDialogIcons.Exclamation)
                         ctrCommon.Select()
                         Return False
                     End If
@@ -341,7 +341,7 @@ Partial Public Class ContractMargin
                 ElseIf ctrCommon.Tag = Constants.General.AMOUNT_OPTIONAL_TAG Then
                     strError = Utilities.UtilityValidateChar.ValidatePrice(ctrCommon.Text, 99999999, -1, 2, True)
                     If strError <> "Success" Then
-                        MyMessage.Show(strError, MY_TITLE, Me.Text, CustomDialogIcons.cdiWarning)
+                        MyMessage.Show(strError, MY_TITLE, Me.Text, CustomDialogIcons.Exclamation)
                         ctrCommon.Select()
                         Return False
                     End If

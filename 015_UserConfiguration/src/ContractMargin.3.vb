@@ -35,7 +35,7 @@ Partial Public Class ContractMargin
 		' Index 0 is USER when the combo is filled by FillUserProfileLevel. A user-level
 		' margin needs both the login id and the back-office id.
 		If cboUserProfilelevel.SelectedIndex = 0 AndAlso (txtUSLOGINID.Text.Trim = "" OrElse txtUSBackOfficeId.Text.Trim = "") Then
-			MyMessage.Show("Enter User details", "", Me.mobjGetControlParent.Text, CustomDialogIcons.Stop_Icon)
+			MyMessage.Show("Enter User details", "", Me.mobjGetControlParent.Text, CustomDialogIcons.Error)
 			Exit Sub
 		End If
 		If cboCMEXID.Text.Trim = "" OrElse cboCMEXID.Text.Trim = "ALL" Then
@@ -176,7 +176,7 @@ Partial Public Class ContractMargin
 		Catch exp As Exception
 			' A send error exits here with the form untouched and mstrToken kept. The user can
 			' retry without picking the contract again.
-			MyMessage.Show(exp.Message, GUI.Constants.MY_TITLE, Me.mobjGetControlParent.Text, CustomDialogIcons.Stop_Icon)
+			MyMessage.Show(exp.Message, GUI.Constants.MY_TITLE, Me.mobjGetControlParent.Text, CustomDialogIcons.Error)
 			Exit Sub
 		End Try
 
@@ -390,7 +390,7 @@ Partial Public Class ContractMargin
 
 		Catch exp As Exception
 			Me.mobjGetControlParent.Cursor = Cursors.Default
-			MyMessage.Show(exp.Message, GUI.Constants.MY_TITLE, Me.mobjGetControlParent.Text, CustomDialogIcons.Stop_Icon)
+			MyMessage.Show(exp.Message, GUI.Constants.MY_TITLE, Me.mobjGetControlParent.Text, CustomDialogIcons.Error)
 			Exit Sub
 		Finally
 			Me.mobjGetControlParent.Cursor = Cursors.Default
@@ -430,7 +430,7 @@ Partial Public Class ContractMargin
 
 		Catch exp As Exception
 			Me.mobjGetControlParent.Parent.Cursor = Cursors.Default
-			MyMessage.Show(exp.Message, GUI.Constants.MY_TITLE, Me.mobjGetControlParent.Text, CustomDialogIcons.Stop_Icon)
+			MyMessage.Show(exp.Message, GUI.Constants.MY_TITLE, Me.mobjGetControlParent.Text, CustomDialogIcons.Error)
 			Exit Sub
 		Finally
 			Me.mobjGetControlParent.Parent.Cursor = Cursors.Default

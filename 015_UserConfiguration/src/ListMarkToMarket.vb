@@ -223,7 +223,7 @@ Public Class ListMarkToMarket
             ctlMarkToMarket.ListMarkToMarket = Me
             ctlInheritedList.ShowSelectColumns = False
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.clsICON_ERROR)
+            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Error)
             Exit Try
         End Try
     End Sub
@@ -291,10 +291,10 @@ Public Class ListMarkToMarket
             Else
                 ' The dialog title comes from the parent form, so GetParentForm must be set before
                 ' these messages can show.
-                CommonDialog.MyMessage.Show("There is no Record Selected", "", mobjGetControlParent.Text, CustomDialogIcons.clsICON_ERROR)
+                CommonDialog.MyMessage.Show("There is no Record Selected", "", mobjGetControlParent.Text, CustomDialogIcons.Error)
             End If
         Else
-            CommonDialog.MyMessage.Show("There is no Record Selected", "", mobjGetControlParent.Text, CustomDialogIcons.clsICON_ERROR)
+            CommonDialog.MyMessage.Show("There is no Record Selected", "", mobjGetControlParent.Text, CustomDialogIcons.Error)
         End If
     End Sub
 
@@ -303,7 +303,7 @@ Public Class ListMarkToMarket
             'Getting Data from the server & fill the list view
             FillInheritedListView()
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.clsICON_ERROR)
+            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Error)
             Exit Try
         End Try
     End Sub
@@ -396,7 +396,7 @@ Public Class ListMarkToMarket
             ctlInheritedList.AutoAdjustSize = False
             Me.FillInheritedListView(mobjRecordhelper)
         Else
-            CommonDialog.MyMessage.Show(mobjRecordhelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.clsICON_ERROR)
+            CommonDialog.MyMessage.Show(mobjRecordhelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.Error)
         End If
     End Sub
 
@@ -488,10 +488,10 @@ Public Class ListMarkToMarket
         Dim lstrRequestValues(3) As String
         If ctlInheritedList.Items.Count > 0 Then
             If ctlInheritedList.SelectedItems.Count = 0 Then
-                CommonDialog.MyMessage.Show("Please Select A Record to delete", "", MY_TITLE, CustomDialogIcons.clsICON_INFORMATION)
+                CommonDialog.MyMessage.Show("Please Select A Record to delete", "", MY_TITLE, CustomDialogIcons.Information)
             Else
                 Try
-                    If CommonDialog.MyMessage.Show("Are you sure you want to Delete the selected Mark-to-Market Record ?", "", MY_TITLE, CustomDialogButtons.clsYES_NO, CustomDialogIcons.clsICON_WARNING) = CustomDialogResults.clsYES Then
+                    If CommonDialog.MyMessage.Show("Are you sure you want to Delete the selected Mark-to-Market Record ?", "", MY_TITLE, CustomDialogButtons.YesNo, CustomDialogIcons.Exclamation) = CustomDialogResults.Yes Then
                         lstrRequestParameters(0) = f_MTMPID
                         ' The id of the first selected row is the only key sent for the delete.
                         lstrRequestValues(0) = ctlInheritedList.SelectedItems.Item(0).Text
@@ -503,7 +503,7 @@ Public Class ListMarkToMarket
                         If Convert.ToInt16(lobjRecordHelper.getField(0, 0)) = CDbl(Constants.General.SUCCESS_FLAG) Then
                             FillInheritedListView()
                         Else
-                            CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.clsICON_ERROR)
+                            CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.Error)
                         End If
 
                     End If
@@ -511,9 +511,9 @@ Public Class ListMarkToMarket
                     ' If the server reply was parsed before the exception, its error text is shown
                     ' rather than the exception message.
                     If lobjRecordHelper Is Nothing Then
-                        CommonDialog.MyMessage.Show(ex.Message, "", MY_TITLE, CustomDialogIcons.clsICON_ERROR)
+                        CommonDialog.MyMessage.Show(ex.Message, "", MY_TITLE, CustomDialogIcons.Error)
                     Else
-                        CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.clsICON_ERROR)
+                        CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.Error)
                     End If
                 End Try
             End If

@@ -352,7 +352,7 @@ Public Class ListTradingRights
                 If lobjRecord.getField(0, 0) <> "1" And lobjRecord.getField(0, 1) <> "NULL" Then
                     ctlInheritedList.SetMessage(lstrServerData)
                 Else
-                    CommonDialog.MyMessage.Show(lobjRecord.getField(0, 1), "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.ErrorIcon)
+                    CommonDialog.MyMessage.Show(lobjRecord.getField(0, 1), "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Error)
                 End If
                 Me.Cursor = Cursors.Default
             Else
@@ -360,7 +360,7 @@ Public Class ListTradingRights
             End If
 
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.ErrorIcon)
+            CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Error)
 
         End Try
 
@@ -410,7 +410,7 @@ Public Class ListTradingRights
                     ctlTradingRights.CheckMode()
                 End If
             Else
-                CommonDialog.MyMessage.Show("There is no Trading Right Selected", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.ErrorIcon)
+                CommonDialog.MyMessage.Show("There is no Trading Right Selected", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Error)
             End If
         End If
     End Sub
@@ -604,11 +604,11 @@ Public Class ListTradingRights
         ' An empty list exits without a message. A list with no selection shows one.
         If ctlInheritedList.Items.Count <= 0 Then Exit Sub
         If ctlInheritedList.SelectedItems.Count = 0 Then
-            CommonDialog.MyMessage.Show("There is no Trading Right Selected", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.InformationIcon)
+            CommonDialog.MyMessage.Show("There is no Trading Right Selected", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
         Try
-            If CommonDialog.MyMessage.Show("Are you sure you want to Delete the selected Trading Right Record ?", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.QuestionIcon) = CommonDialog.CustomDialogResults.Yes Then
+            If CommonDialog.MyMessage.Show("Are you sure you want to Delete the selected Trading Right Record ?", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Question) = CommonDialog.CustomDialogResults.Yes Then
 
                 ' Slot 0 is overwritten below with all selected ids joined by commas. For example,
                 ' rows 12 and 15 send "12,15".
@@ -633,14 +633,14 @@ Public Class ListTradingRights
                 If CInt(lobjRecord.getField(0, 0)) = SUCCESS_FLAG Then
                     btnFind_Click(Me, New System.EventArgs())
                 Else
-                    CommonDialog.MyMessage.Show(lobjRecord.getField(0, 1), "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.ErrorIcon)
+                    CommonDialog.MyMessage.Show(lobjRecord.getField(0, 1), "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Error)
                 End If
             End If
         Catch ex As Exception
             If lobjRecord Is Nothing Then
-                CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.ErrorIcon)
+                CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Error)
             Else
-                CommonDialog.MyMessage.Show(lobjRecord.getField(0, 1), "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.ErrorIcon)
+                CommonDialog.MyMessage.Show(lobjRecord.getField(0, 1), "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Error)
             End If
 
         End Try

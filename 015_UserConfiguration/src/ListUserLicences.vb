@@ -78,7 +78,7 @@ Public Class ListUserLicences
         ' show.
         If mobjRecordHelper.getField(0, 0) <> SUCCESS_FLAG Then
             ''Show Error 
-            CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CommonDialog.CustomDialogIcons.cdiError)
+            CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CommonDialog.CustomDialogIcons.Error)
         Else
             If radSearchByExMkt.Checked Then
                 pnlUserControl.Visible = False
@@ -125,7 +125,7 @@ Public Class ListUserLicences
             If lstListView.Visible = True Then
                 ' SelectedItems(0) below fails when nothing is selected.
                 If lstListView.SelectedItems.Count = 0 Then
-                    CommonDialog.MyMessage.Show("Please select a record for editing.", "", Me.Text, CommonDialog.CustomDialogIcons.cdiError)
+                    CommonDialog.MyMessage.Show("Please select a record for editing.", "", Me.Text, CommonDialog.CustomDialogIcons.Error)
                     Exit Sub
                 End If
                 ' btnAdd_Click clears the licence control and hides the list, so the list is shown

@@ -308,7 +308,7 @@ Public Class MarkToMarket
         Catch SaveException As Exception
             ' Error boxes take their title from mobjGetControlParent.Text, so GetParentForm must
             ' be set before any handler can fail.
-            CommonDialog.MyMessage.Show(SaveException.Message, "", mobjGetControlParent.Text, CustomDialogIcons.cdiCritical)
+            CommonDialog.MyMessage.Show(SaveException.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -329,7 +329,7 @@ Public Class MarkToMarket
             End If
 
         Catch excp As Exception
-            CommonDialog.MyMessage.Show(excp.Message, "", mobjGetControlParent.Text, CustomDialogIcons.cdiCritical)
+            CommonDialog.MyMessage.Show(excp.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Error)
         End Try
     End Sub
     Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
@@ -352,7 +352,7 @@ Public Class MarkToMarket
             AddHandler mobjfrmSearchUsers.SelectionFinished, AddressOf ReceiveSelectedUser
             mobjfrmSearchUsers.Show()
         Catch excp As Exception
-            CommonDialog.MyMessage.Show(excp.Message, "", mobjGetControlParent.Text, CustomDialogIcons.cdiCritical)
+            CommonDialog.MyMessage.Show(excp.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -463,7 +463,7 @@ Public Class MarkToMarket
         ' The reply uses the same layout. A nonzero status shows the server message and stops the
         ' load, leaving the controls as CheckMode reset them.
         If CDbl(mobjRecordHelper.getField(0, 0)) <> 0 Then
-            MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CustomDialogIcons.cdiCritical)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CustomDialogIcons.Error)
             Exit Sub
         End If
 
@@ -789,7 +789,7 @@ Public Class MarkToMarket
                                         objCustomTextBox.Text = Format(Convert.ToDouble(objCustomTextBox.Text), "###.####")
                                         strConcatWarning = strConcatWarning & (Convert.ToDouble((Trim(objCustomTextBox.Text)) * 10000))
                                     Else
-                                        MyMessage.Show("Warning level should not be <= 0. Please enter valid value", "", mobjGetControlParent.Text, CustomDialogIcons.cdiInformation)
+                                        MyMessage.Show("Warning level should not be <= 0. Please enter valid value", "", mobjGetControlParent.Text, CustomDialogIcons.Information)
                                         objCustomTextBox.Focus()
                                         Return ("")
                                     End If
@@ -889,10 +889,10 @@ Public Class MarkToMarket
         ' The first field of the reply is the status, where 0 means success and anything else
         ' means failure. The second field is the server message, which is shown in both cases.
         If (mobjRecordHelper.getField(0, 0) = 0) Then
-            MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CustomDialogIcons.Information)
             Return True
         Else
-            MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CustomDialogIcons.Information)
             Return False
         End If
 
@@ -951,28 +951,28 @@ Public Class MarkToMarket
         Dim arrIntWarningLevels(4) As Integer
         Dim intCount As Integer = 0
         If cboCategory.SelectedIndex = -1 Then
-            MyMessage.Show("Please Select Category", "MarkToMarket", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please Select Category", "MarkToMarket", Me.Text, CustomDialogIcons.Information)
             cboWarningType.Focus()
             Return False
         End If
         If cboExchange.SelectedIndex = -1 Then
-            MyMessage.Show("Please Select Exchange", "MarkToMarket", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please Select Exchange", "MarkToMarket", Me.Text, CustomDialogIcons.Information)
             cboWarningType.Focus()
             Return False
         End If
         If cboMarket.SelectedIndex = -1 Then
-            MyMessage.Show("Please Select Market", "MarkToMarket", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please Select Market", "MarkToMarket", Me.Text, CustomDialogIcons.Information)
             cboWarningType.Focus()
             Return False
         End If
 
         If cboWarningCategory.SelectedIndex < 0 Then
-            MyMessage.Show("Please Select a  Warning Category", "MarkToMarket", mobjGetControlParent.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please Select a  Warning Category", "MarkToMarket", mobjGetControlParent.Text, CustomDialogIcons.Information)
             cboWarningCategory.Focus()
             Return False
         End If
         If cboWarningType.SelectedIndex < 0 Then
-            MyMessage.Show("Please Select the Number Of Levels Of Warning To Impose", "MarkToMarket", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please Select the Number Of Levels Of Warning To Impose", "MarkToMarket", Me.Text, CustomDialogIcons.Information)
             cboWarningType.Focus()
             Return False
         End If
@@ -980,12 +980,12 @@ Public Class MarkToMarket
         ' is "ALL".
         If cboMarket.SelectedIndex > 0 Then
             If cboCategory.SelectedIndex <= 0 Then
-                MyMessage.Show("Please select any specific Category value for Market Selected", "", mobjGetControlParent.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Please select any specific Category value for Market Selected", "", mobjGetControlParent.Text, CustomDialogIcons.Information)
                 cboCategory.Focus()
                 Return False
             End If
             If cboExchange.SelectedIndex <= 0 Then
-                MyMessage.Show("Please select any specific Exchange value for Market Selected", "", mobjGetControlParent.Text, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Please select any specific Exchange value for Market Selected", "", mobjGetControlParent.Text, CustomDialogIcons.Information)
                 cboCategory.Focus()
                 Return False
             End If
@@ -993,7 +993,7 @@ Public Class MarkToMarket
 
         ' Auto square-off cannot be saved without a cut-off level.
         If chkAutoSquareoff.Checked And txtCutOffPercentage.Text.Trim() = "" Then
-            MyMessage.Show("CutOff Level value cannot be blank for AutoSquareOff Selected", "", mobjGetControlParent.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("CutOff Level value cannot be blank for AutoSquareOff Selected", "", mobjGetControlParent.Text, CustomDialogIcons.Information)
             txtCutOffPercentage.Focus()
             Return False
         End If
@@ -1003,7 +1003,7 @@ Public Class MarkToMarket
 
         strDummyError = mobjUtilityEMS.ValidCategoryEMSCombination(cboCategory.Text.Trim(), cboExchange.Text.Trim(), "", cboMarket.Text.Trim, False)
         If strDummyError <> "" Then
-            MyMessage.Show(strDummyError, "", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(strDummyError, "", Me.Text, CustomDialogIcons.Information)
             cboExchange.Focus()
             Return False
         End If
@@ -1012,7 +1012,7 @@ Public Class MarkToMarket
         ' instead of returning, so the warning boxes are still checked, and any failure among them
         ' returns with its own message.
         If strError.Trim.ToUpper <> "True".Trim.ToUpper Then
-            MyMessage.Show(strError, "", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(strError, "", Me.Text, CustomDialogIcons.Information)
             txtCutOffPercentage.Clear()
             txtCutOffPercentage.Focus()
             blnValid = False
@@ -1034,7 +1034,7 @@ Public Class MarkToMarket
                         If objCustomTextBox.Name = strControlName Then
 
                             If objCustomTextBox.Text.Trim = "" Then
-                                MyMessage.Show("Warning Levels should not be Blank !!!", "MarkToMarket", Me.Text, CustomDialogIcons.cdiInformation)
+                                MyMessage.Show("Warning Levels should not be Blank !!!", "MarkToMarket", Me.Text, CustomDialogIcons.Information)
                                 Return False
                             End If
                             strError = ""
@@ -1044,7 +1044,7 @@ Public Class MarkToMarket
                                 strError = Utilities.ValidateNumber(True, objCustomTextBox.Text, 0, 9999999999, 0, 0, "", 10)
                             End If
                             If strError <> "True" Then
-                                MyMessage.Show(strError, "", Me.Text, CustomDialogIcons.cdiInformation)
+                                MyMessage.Show(strError, "", Me.Text, CustomDialogIcons.Information)
                                 objCustomTextBox.Clear()
                                 objCustomTextBox.Focus()
                                 Return False
@@ -1069,7 +1069,7 @@ Public Class MarkToMarket
         For intCounter2 = 1 To (arrIntWarningLevels.Length - 1)
             If arrIntWarningLevels(intCounter2) <> 0 Then
                 If arrIntWarningLevels(intCounter2) < arrIntWarningLevels(intCounter2 - 1) Then
-                    MyMessage.Show("Warning Levels should be higher with levels", "MarkToMarket", Me.Text, CustomDialogIcons.cdiInformation)
+                    MyMessage.Show("Warning Levels should be higher with levels", "MarkToMarket", Me.Text, CustomDialogIcons.Information)
                     Return False
                 End If
             End If

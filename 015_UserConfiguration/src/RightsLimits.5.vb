@@ -22,17 +22,17 @@ Partial Public Class RightsLimits
         End If
         ' At level index 0, both the login id and the back-office id must be filled in.
         If cboUserProfileLevel.SelectedIndex = 0 AndAlso (txtUSLOGINID.Text.Trim() = "" OrElse txtUSBackOfficeId.Text.Trim() = "") Then
-            CommonDialog.MyMessage.Show("Enter User details", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIErr)
+            CommonDialog.MyMessage.Show("Enter User details", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Error)
             Exit Sub
         ElseIf cboRLCategory.Text.Trim() = "ALL" OrElse cboRLCategory.Text.Trim() = "" Then
-            CommonDialog.MyMessage.Show("Category value can not be Blank", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+            CommonDialog.MyMessage.Show("Category value can not be Blank", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
             cboRLCategory.Focus()
             Exit Sub
         ElseIf (cboRLMarket.SelectedIndex > 0 AndAlso cboRLExchange.SelectedIndex > 0) Or _
                (cboRLMarket.SelectedIndex > 0 AndAlso cboRLExchange.SelectedIndex <= 0) Then
 
             If cboRLCategory.Text.Trim() = "ALL" OrElse cboRLCategory.Text.Trim() = "" Then
-                CommonDialog.MyMessage.Show("Category value can not be Blank for selected combination for Rights limits", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                CommonDialog.MyMessage.Show("Category value can not be Blank for selected combination for Rights limits", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                 cboRLCategory.Focus()
                 Exit Sub
             End If
@@ -41,7 +41,7 @@ Partial Public Class RightsLimits
         ' than index 0, plus a selected category.
         If cboRLCommInstType.SelectedIndex > 0 OrElse ctlContractSelector.Symbol <> "" OrElse ctlContractSelector.InstrumentName <> "" Then
             If cboRLMarket.SelectedIndex <= 0 OrElse cboRLExchange.SelectedIndex <= 0 OrElse cboRLCategory.SelectedIndex < 0 Then
-                CommonDialog.MyMessage.Show("Category/Exchange/Market value can not be Blank for Instrument Type/Symbol Selected", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                CommonDialog.MyMessage.Show("Category/Exchange/Market value can not be Blank for Instrument Type/Symbol Selected", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                 cboRLExchange.Focus()
                 Exit Sub
 
@@ -51,7 +51,7 @@ Partial Public Class RightsLimits
         ' A product (segment) other than index 0 requires a market.
         If cboRLSegment.SelectedIndex > 0 Then
             If cboRLMarket.SelectedIndex <= 0 Then
-                CommonDialog.MyMessage.Show("Market value can not be blank for Product Selected", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                CommonDialog.MyMessage.Show("Market value can not be blank for Product Selected", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                 cboRLMarket.Focus()
                 Exit Sub
             End If
@@ -68,12 +68,12 @@ Partial Public Class RightsLimits
 
                     If Not ctlContractSelector.OptionType = "XX" Then
                         If ctlContractSelector.Symbol = "" Or ctlContractSelector.ExpiryDate = "" Or ctlContractSelector.DisplayStrikePrice = "-1" Or ctlContractSelector.OptionType = "" Then
-                            CommonDialog.MyMessage.Show("Symbol/ExpiryDate/StrikePrice/OptionType can not be Blank for selected combination.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                            CommonDialog.MyMessage.Show("Symbol/ExpiryDate/StrikePrice/OptionType can not be Blank for selected combination.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                             Exit Sub
                         End If
                     Else
                         If ctlContractSelector.Symbol = "" Or ctlContractSelector.ExpiryDate = "" Then
-                            CommonDialog.MyMessage.Show("Symbol/ExpiryDate can not be Blank for selected combination.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                            CommonDialog.MyMessage.Show("Symbol/ExpiryDate can not be Blank for selected combination.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                             Exit Sub
                         End If
                     End If
@@ -83,18 +83,18 @@ Partial Public Class RightsLimits
                 ' reduces to expiry, strike price or option type being filled in.
                 If ctlContractSelector.ExpiryDate <> "" Or ctlContractSelector.DisplayStrikePrice <> "-1" Or (ctlContractSelector.InstrumentName.StartsWith("FUT") And Not ctlContractSelector.OptionType = "XX") _
                 Or (Not ctlContractSelector.InstrumentName.StartsWith("FUT") And Not ctlContractSelector.OptionType = "") Then
-                    CommonDialog.MyMessage.Show("Invalid Non-Equity combination entry for Right Limits.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                    CommonDialog.MyMessage.Show("Invalid Non-Equity combination entry for Right Limits.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 End If
             ElseIf ctlContractSelector.ExpiryDate <> "" Or ctlContractSelector.DisplayStrikePrice <> "-1" Or (Not ctlContractSelector.OptionType = "XX" And Not ctlContractSelector.OptionType = "") Then
                 If cboRLSegment.SelectedIndex <= 0 Then
-                    CommonDialog.MyMessage.Show("Please select Product for this Non-Equity combination entry for Right Limits.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                    CommonDialog.MyMessage.Show("Please select Product for this Non-Equity combination entry for Right Limits.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 ElseIf ctlContractSelector.InstrumentName = "" Then
-                    CommonDialog.MyMessage.Show("Please select Instrument Name for this Non-Equity combination entry for Right Limits.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                    CommonDialog.MyMessage.Show("Please select Instrument Name for this Non-Equity combination entry for Right Limits.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 Else
-                    CommonDialog.MyMessage.Show("Invalid Non-Equity combination entry for Right Limits.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                    CommonDialog.MyMessage.Show("Invalid Non-Equity combination entry for Right Limits.", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
                 End If
                 Exit Sub
             End If
@@ -136,7 +136,7 @@ Partial Public Class RightsLimits
             End If
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, _
-                                        CommonDialog.CustomDialogIcons.CDIErr)
+                                        CommonDialog.CustomDialogIcons.Error)
             Exit Sub
         End Try
         ' The reply is split on "|". Element 0 is the status flag and element 1 is the message
@@ -144,15 +144,15 @@ Partial Public Class RightsLimits
         Dim strArray() As String = strResponse.Split(CChar("|"))
 
         If Not strArray(0) = Constants.General.SUCCESS_FLAG Then
-            CommonDialog.MyMessage.Show(strArray(1).ToString(), "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIErr)
+            CommonDialog.MyMessage.Show(strArray(1).ToString(), "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Error)
             ' A failed save leaves the list without a refresh.
             mobjListRightLimits.DoRefresh = False
             Exit Sub
         Else
             If mlngId = Constants.General.ADD_MODE Then
-                CommonDialog.MyMessage.Show("Successfully Added", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                CommonDialog.MyMessage.Show("Successfully Added", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
             Else
-                CommonDialog.MyMessage.Show("Successfully Updated", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                CommonDialog.MyMessage.Show("Successfully Updated", "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Information)
             End If
             Me.ResetControls(Me.Controls, True)
             ' When opened from a calling form, the host closes. The caller is shown again only if
@@ -237,7 +237,7 @@ Partial Public Class RightsLimits
                 ScriptSearch(CType(exchangeid, Integer), Constants.General.MKT_EQUITY_VALUE)
             End If
         Else
-            CommonDialog.MyMessage.Show(" Please select a proper combination of exchange, market  and segment . ", "", Text, CommonDialog.CustomDialogIcons.CDIInformation)
+            CommonDialog.MyMessage.Show(" Please select a proper combination of exchange, market  and segment . ", "", Text, CommonDialog.CustomDialogIcons.Information)
         End If
     End Sub
 
@@ -251,11 +251,11 @@ Partial Public Class RightsLimits
             If exchangeid <> 0 AndAlso marketid <> 0 AndAlso marketid <> Constants.General.MKT_EQUITY_VALUE Then
                 ScriptSearch(exchangeid, marketid)
             Else
-                CommonDialog.MyMessage.Show(" Please select proper exchange market combination .", "", Text, CommonDialog.CustomDialogIcons.CDIInformation)
+                CommonDialog.MyMessage.Show(" Please select proper exchange market combination .", "", Text, CommonDialog.CustomDialogIcons.Information)
             End If
         Catch ex As Exception
             mobjGetControlParent.Cursor = Cursors.Default
-            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIErr)
+            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Error)
         Finally
             mobjGetControlParent.Cursor = Cursors.Default
         End Try
@@ -275,7 +275,7 @@ Partial Public Class RightsLimits
 
         Catch ex As Exception
             mobjGetControlParent.Parent.Cursor = Cursors.Default
-            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CDIErr)
+            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Error)
         Finally
             mobjGetControlParent.Parent.Cursor = Cursors.Default
         End Try
@@ -327,7 +327,7 @@ Partial Public Class RightsLimits
             End If
         Catch ex As Exception
             mobjGetControlParent.Cursor = Cursors.Default
-            CommonDialog.MyMessage.Show(ex.Message, "", Me.Text, CommonDialog.CustomDialogIcons.CDIErr)
+            CommonDialog.MyMessage.Show(ex.Message, "", Me.Text, CommonDialog.CustomDialogIcons.Error)
         Finally
             ' Whatever the outcome, the search form is hidden, the host is shown again, and the
             ' handler is detached. The form reference is dropped, so the next search starts with a

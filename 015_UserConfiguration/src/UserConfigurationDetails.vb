@@ -325,7 +325,7 @@ Public Class UserConfigurationDetails
             End If
         Catch ex As Exception
             mobjGetControlParent.Cursor = Windows.Forms.Cursors.Default
-            CommonDialog.MyMessage.Show(ex.Message, "", MY_TITLE, CommonDialog.CustomDialogIcons.CP_Error)
+            CommonDialog.MyMessage.Show(ex.Message, "", MY_TITLE, CommonDialog.CustomDialogIcons.Error)
         Finally
             If sender IsNot Nothing Then
                 sender.Hide()
@@ -362,7 +362,7 @@ Public Class UserConfigurationDetails
             End If
         Catch ex As Exception
             mobjGetControlParent.Cursor = Windows.Forms.Cursors.Default
-            CommonDialog.MyMessage.Show(ex.Message, "", MY_TITLE, CommonDialog.CustomDialogIcons.CP_Error)
+            CommonDialog.MyMessage.Show(ex.Message, "", MY_TITLE, CommonDialog.CustomDialogIcons.Error)
         Finally
             If sender IsNot Nothing Then
                 sender.Hide()
@@ -516,7 +516,7 @@ Public Class UserConfigurationDetails
         Try
             strResult = mobjGetDataFromServer.GetDataFromServer(SERVLET_NAME_EDIT_USERCONFIGURATION, lstrColumn, lstrValues, False, Nothing)
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.CP_Error)
+            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Error)
 
             Return
         End Try
@@ -527,7 +527,7 @@ Public Class UserConfigurationDetails
         ' Field (0,0) of the reply is the status, where 0 means success. Field (0,1) holds the
         ' message shown in either case.
         If (lobjRecordHelper.getField(0, 0) = 0) Then
-            CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1).ToString, "", MY_TITLE, CommonDialog.CustomDialogIcons.CP_Information)
+            CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1).ToString, "", MY_TITLE, CommonDialog.CustomDialogIcons.Information)
 
             ResetControls(Me.Controls)
 
@@ -547,7 +547,7 @@ Public Class UserConfigurationDetails
                 SetUserConfigurationDetails()
             End If
         Else
-            CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1).ToString, "", MY_TITLE, CommonDialog.CustomDialogIcons.CP_Information)
+            CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1).ToString, "", MY_TITLE, CommonDialog.CustomDialogIcons.Information)
         End If
 
     End Sub

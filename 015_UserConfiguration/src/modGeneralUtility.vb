@@ -306,7 +306,7 @@ Module modGeneralUtility
             AddHandler pobjSearchFormObject.SelectionFinished, AddressOf ReceiveSelectedScript
         Catch ex As Exception
             pobjCallerForm.Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, "", pobjCallerForm.Text, CustomDialogIcons.Log)
+            MyMessage.Show(ex.Message, "", pobjCallerForm.Text, CustomDialogIcons.Information)
         Finally
             ' Finally also runs after the early Exit Sub, so the cursor is reset on every path.
             pobjCallerForm.Cursor = Cursors.Default

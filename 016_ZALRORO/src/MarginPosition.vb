@@ -813,7 +813,7 @@ Public Class MarginPosition
                 strIdList = objStringBuilder.ToString.Substring(0, objStringBuilder.Length - 1)
             End If
         Catch objException As Exception
-            MyMessage.Show("Error in getIdList : " & objException.Message, "", "Error", CommonDialog.CustomDialogIcons.cdiError)
+            MyMessage.Show("Error in getIdList : " & objException.Message, "", "Error", CommonDialog.CustomDialogIcons.Error)
             Return strIdList
         Finally
             If Not (objSqlCommand Is Nothing) Then objSqlCommand = Nothing

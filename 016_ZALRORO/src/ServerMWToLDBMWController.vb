@@ -237,7 +237,7 @@ Public Class ServerMWToLDBMWController
 
                 ' A non-success reply shows field 1 of the first record as the message and writes
                 ' nothing.
-                CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1), "", "ServerMW Convertion. ", CommonDialog.CustomDialogIcons.ci_Error)
+                CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1), "", "ServerMW Convertion. ", CommonDialog.CustomDialogIcons.Error)
                 Return False
             End If
 

@@ -115,7 +115,7 @@ Public Class frmExport
             pbar.Visible = False
         Else
             CommonDialog.MyMessage.Show("Unable to export " & FormName & " data to " & pstrMag, _
-                           MY_TITLE, Me.Text, CommonDialog.CustomDialogIcons.Errors)
+                           MY_TITLE, Me.Text, CommonDialog.CustomDialogIcons.Error)
             ' The Finally block of the export also closes the form, so failure paths reach Close
             ' twice.
             Me.Close 'Let's close the form

@@ -833,11 +833,11 @@ Public Class InheritedList
             Dim lobjRecordHelper As RecordSplitter.RecordHelper
             lobjRecordHelper = New RecordSplitter.RecordHelper(lstrMessage)
             ' The reply here is a record string, and its field 1 holds the text shown.
-            MyMessage.Show(lobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(lobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.Information)
 
         Else
             lstrMessage = lfrmScreenFields.PersistInformation(Me.Columns)
-            MyMessage.Show(lstrMessage, "", MY_TITLE, CustomDialogIcons.cdiInformation)
+            MyMessage.Show(lstrMessage, "", MY_TITLE, CustomDialogIcons.Information)
         End If
 
         lfrmScreenFields = Nothing
@@ -1098,7 +1098,7 @@ Public Class InheritedList
                 lobjFileWriter.Close()
                 lobjFileWriter = Nothing
                 Me.Cursor = Cursors.Default
-                MyMessage.Show("Data Successfully stored to " & lstrFileName, "", MY_TITLE, CustomDialogIcons.cdiInformation)
+                MyMessage.Show("Data Successfully stored to " & lstrFileName, "", MY_TITLE, CustomDialogIcons.Information)
                 Me.Cursor = Cursors.WaitCursor
 
                 ' The extension test uses the last three characters, case-insensitive. A .csv file
@@ -1117,7 +1117,7 @@ Public Class InheritedList
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show("Some Error Occured While Saving the File " & vbNewLine & ex.Message, "", MY_TITLE, CustomDialogIcons.cdiError)
+            MyMessage.Show("Some Error Occured While Saving the File " & vbNewLine & ex.Message, "", MY_TITLE, CustomDialogIcons.Error)
         Finally
             If Not lobjFileWriter Is Nothing Then lobjFileWriter.Close()
         End Try
@@ -1185,7 +1185,7 @@ Public Class InheritedList
         Next
 
         Logger.WriteLog("----------------------")
-        MyMessage.Show(lsbColWidths.ToString, "", MY_TITLE, CustomDialogIcons.cdiInformation)
+        MyMessage.Show(lsbColWidths.ToString, "", MY_TITLE, CustomDialogIcons.Information)
 
     End Sub
 

@@ -141,7 +141,7 @@ Public Class ColorSettingInfo
         Try
             lblFont.Font = New Font(pstrFont, CSng(pstrValue), lngFontStyle, GraphicsUnit.Pixel)
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, GUI.Constants.MY_TITLE, Me.Text, CommonDialog.CustomDialogIcons.Critical)
+            CommonDialog.MyMessage.Show(ex.Message, GUI.Constants.MY_TITLE, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
 
     End Sub

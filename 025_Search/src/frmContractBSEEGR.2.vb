@@ -105,7 +105,7 @@ Partial Public Class frmContractBSEEGR
         ' token" shows "Invalid token" and no record is kept.
         If strReply.Substring(0, 1) = "1" Then
             Cursor = System.Windows.Forms.Cursors.Default
-            CommonDialog.MyMessage.Show(strReply.Substring(1), "", Me.Text, CommonDialog.CustomDialogIcons.DLG_ICO_ERROR)
+            CommonDialog.MyMessage.Show(strReply.Substring(1), "", Me.Text, CommonDialog.CustomDialogIcons.Error)
             Return False
         End If
 

@@ -110,7 +110,7 @@ Public Class frmContractNMCE
             ' user.
             If strData.Substring(0, 1) = "1" Then
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(strData.Substring(1), "", Me.Text, CustomDialogIcons.cdiError)
+                MyMessage.Show(strData.Substring(1), "", Me.Text, CustomDialogIcons.Error)
                 Return False
             Else
                 mobjRecordHelper = New RecordHelper(strData)
@@ -224,7 +224,7 @@ Public Class frmContractNMCE
             ' Symbol is the only required search field; the others are sent as entered, even when
             ' empty.
             If txtSymbol.Text = "" Then
-                MyMessage.Show("Please enter the Symbol", "", Text, CustomDialogIcons.cdiExclamation)
+                MyMessage.Show("Please enter the Symbol", "", Text, CustomDialogIcons.Exclamation)
                 txtSymbol.Focus()
                 Exit Sub
             End If
@@ -251,7 +251,7 @@ Public Class frmContractNMCE
             Try
                 strWorkaroundData = mobjGetDataForStock.GetDataFromServer(NMCEContractBean.SERVLET_NAME_NMCE_CONTRACTS_SEARCH, pstrDelimitedParamNames, pstrDelimitedParamValues, False, Nothing)
             Catch ex As Exception
-                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.cdiError)
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
             End Try
 
             ' A leading "1" marks an error reply, and "NULL" in characters 2 to 5 marks a search
@@ -279,7 +279,7 @@ Public Class frmContractNMCE
             Else
                 ' The text from character 2 on is shown as the server's message for both the error
                 ' and the no-match case.
-                MyMessage.Show(strWorkaroundData.Substring(2), "", Me.Text, CustomDialogIcons.cdiError)
+                MyMessage.Show(strWorkaroundData.Substring(2), "", Me.Text, CustomDialogIcons.Error)
 
             End If
         Catch ex As Exception

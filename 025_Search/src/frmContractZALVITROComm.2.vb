@@ -106,7 +106,7 @@ Partial Public Class frmContractZALVITROComm
             ' A leading "1" marks an error reply; the rest is the message.
             If strReturn.Substring(0, 1) = "1" Then
                 Cursor = Cursors.Default
-                MyMessage.Show(strReturn.Substring(1), , Text, CustomDialogIcons.CDIcontError)
+                MyMessage.Show(strReturn.Substring(1), , Text, CustomDialogIcons.Error)
                 FetchAllData = False
             Else
                 mobjRecordHelper = New RecordHelper(strReturn)
@@ -305,7 +305,7 @@ Partial Public Class frmContractZALVITROComm
                 FillContractListBox(objRecordHelper)
             Else
                 MyMessage.Show(strReturn.Substring(2), , Me.Text, _
-                        CustomDialogIcons.CDIcontError)
+                        CustomDialogIcons.Error)
             End If
         Catch ex As Exception
             WriteLog("Error in frmContractBSECOMM inside btnFind_Click" & ex.Message)
@@ -340,7 +340,7 @@ Partial Public Class frmContractZALVITROComm
             End If
         Catch ex As Exception
             Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, , Me.Text, CustomDialogIcons.CDIcontError)
+            MyMessage.Show(ex.Message, , Me.Text, CustomDialogIcons.Error)
             Exit Sub
         Finally
             Cursor = Cursors.Default

@@ -134,7 +134,7 @@ Public Class frmContractZALVITRORepo
         ' show.
         If strZALVITRORepoContractData.Substring(0, 1) = "1" Then
             Cursor = Cursors.Default
-            CommonDialog.MyMessage.Show(strZALVITRORepoContractData.Substring(1), "", Text, CommonDialog.CustomDialogIcons.cdiError)
+            CommonDialog.MyMessage.Show(strZALVITRORepoContractData.Substring(1), "", Text, CommonDialog.CustomDialogIcons.Error)
             Return False
         End If
 
@@ -221,7 +221,7 @@ Public Class frmContractZALVITRORepo
         lstContract.Items.Clear()
         Try
             If txtSymbol.Text = "" Then
-                CommonDialog.MyMessage.Show("Please enter the Symbol", "", Me.Text, CommonDialog.CustomDialogIcons.cdiExclamation)
+                CommonDialog.MyMessage.Show("Please enter the Symbol", "", Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
                 txtSymbol.Focus()
                 ' Exit Sub inside Try still runs Finally, so the wait cursor is reset.
                 Exit Sub
@@ -248,7 +248,7 @@ Public Class frmContractZALVITRORepo
                 strZALVITRORepoContractData = mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_ZALVITRO_CONTRACTS_SEARCH, pastrFieldNames, pastrFieldValues, False, Nothing)
             Catch ex As Exception
                 ' The error is shown but execution continues with empty data into the check below.
-                CommonDialog.MyMessage.Show(ex.Message, "", Me.Text, CommonDialog.CustomDialogIcons.cdiError)
+                CommonDialog.MyMessage.Show(ex.Message, "", Me.Text, CommonDialog.CustomDialogIcons.Error)
             End Try
 
             ' A reply starting with "1" is an error whose text follows. "NULL" at offset 2 means
@@ -267,7 +267,7 @@ Public Class frmContractZALVITRORepo
                 ' The Get button stays disabled from load until a search has produced rows.
                 btnGetSelectedContract.Enabled = True
             Else
-                CommonDialog.MyMessage.Show(strZALVITRORepoContractData.Substring(2), "", Me.Text, CommonDialog.CustomDialogIcons.cdiError)
+                CommonDialog.MyMessage.Show(strZALVITRORepoContractData.Substring(2), "", Me.Text, CommonDialog.CustomDialogIcons.Error)
             End If
 
         Catch Exp As Exception

@@ -231,12 +231,12 @@ Partial Public Class frmSearchContracts
                     Me.Close()
                 End If
             Else
-                MyMessage.Show("Select a Scrip", "", MY_TITLE, CustomDialogIcons.Wrong)
+                MyMessage.Show("Select a Scrip", "", MY_TITLE, CustomDialogIcons.Error)
             End If
             txtSymbol.Text = ""
             Me.Cursor = Cursors.Default
         Else
-            MyMessage.Show("Please Select a Contract Or Security To Add", "", MY_TITLE, CustomDialogIcons.Wrong)
+            MyMessage.Show("Please Select a Contract Or Security To Add", "", MY_TITLE, CustomDialogIcons.Error)
 
         End If
     End Sub

@@ -52,7 +52,7 @@ Public Class frmSearchWareHouse
             Else
                 ' The wait cursor is reset before the modal message so it does not stay on.
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), "", GUI.Constants.MY_TITLE, CustomDialogIcons.DIALOG_ICON_WARNING)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), "", GUI.Constants.MY_TITLE, CustomDialogIcons.Exclamation)
             End If
         End If
         If cboList.Text = "Local" Then
@@ -61,7 +61,7 @@ Public Class frmSearchWareHouse
             Catch ex As Exception
                 Cursor = Cursors.Default
                 If Not objReader Is Nothing Then objReader.Close()
-                MyMessage.Show("Error " & ex.Message & vbCrLf & "Description :  occured when trying to Fetch List of Users.", "", GUI.Constants.MY_TITLE, CustomDialogIcons.DIALOG_ICON_WARNING)
+                MyMessage.Show("Error " & ex.Message & vbCrLf & "Description :  occured when trying to Fetch List of Users.", "", GUI.Constants.MY_TITLE, CustomDialogIcons.Exclamation)
             End Try
         End If
     End Sub
@@ -74,7 +74,7 @@ Public Class frmSearchWareHouse
             Dim objEventArgs As New WarehouseSearchEventargs(mobjWarehouse)
             RaiseEvent SelectionFinished(Me, objEventArgs)
         Else
-            MyMessage.Show("Select a User", "", Text, CustomDialogIcons.DIALOG_ICON_WARNING)
+            MyMessage.Show("Select a User", "", Text, CustomDialogIcons.Exclamation)
         End If
     End Sub
 #End Region

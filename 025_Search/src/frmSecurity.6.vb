@@ -163,7 +163,7 @@ Partial Public Class frmSecurity
             mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_GET_SECURITY_DETAIL, strColumnNames, strColumnValues, False, pDelSecurity)
         Catch objException As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(objException.Message, , Me.Text, CustomDialogIcons.CRITICAL)
+            MyMessage.Show(objException.Message, , Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -327,7 +327,7 @@ Partial Public Class frmSecurity
             Dim strResponse As String
             Dim arrResponseData As String()
             If validatesecurity() = False Then
-                MyMessage.Show("Please fill requirements properly", , Me.Text, CustomDialogIcons.CRITICAL)
+                MyMessage.Show("Please fill requirements properly", , Me.Text, CustomDialogIcons.Error)
                 Exit Sub
             Else
                 Dim arrColumnNames() As String
@@ -359,7 +359,7 @@ Partial Public Class frmSecurity
                 Catch objException As Exception
                     ' flgAdd and flgEdit are left set here, so Save can be pressed again with the
                     ' same input.
-                    MyMessage.Show(objException.Message.ToString(), , Me.Text, CustomDialogIcons.CRITICAL)
+                    MyMessage.Show(objException.Message.ToString(), , Me.Text, CustomDialogIcons.Error)
                     btnAddSecurity.Enabled = True
                     btnEditSecurity.Enabled = True
                     Exit Sub
@@ -369,7 +369,7 @@ Partial Public Class frmSecurity
                 ' message when the call fails.
                 arrResponseData = strResponse.Split("|"c)
                 If Not (arrResponseData(0) = SUCCESS_FLAG) Then
-                    MyMessage.Show(arrResponseData(1).ToString(), , Me.Text, CustomDialogIcons.CRITICAL)
+                    MyMessage.Show(arrResponseData(1).ToString(), , Me.Text, CustomDialogIcons.Error)
                     Exit Sub
                 Else
                     If txtSCID.Text.Trim = "" Then
@@ -413,7 +413,7 @@ Partial Public Class frmSecurity
             mobjRecordHelper = New RecordHelper(strContent)
         Catch Ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(Ex.Message, , Me.Text, CustomDialogIcons.CRITICAL)
+            MyMessage.Show(Ex.Message, , Me.Text, CustomDialogIcons.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try

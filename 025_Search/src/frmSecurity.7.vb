@@ -283,7 +283,7 @@ Partial Public Class frmSecurity
                 End If
             End If
         Catch ex As Exception
-            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
         End Try
 
     End Sub
@@ -305,7 +305,7 @@ Partial Public Class frmSecurity
         Me.Cursor = Cursors.WaitCursor
 
         If (txtSymbol.Text = "") Then
-            MyMessage.Show("Please enter the Symbol", "", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please enter the Symbol", "", Me.Text, CustomDialogIcons.Information)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
@@ -321,7 +321,7 @@ Partial Public Class frmSecurity
         Catch ex As Exception
             ' On failure strResponse stays empty, and the check below then raises into its own
             ' Catch.
-            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
         End Try
 
         Try
@@ -343,12 +343,12 @@ Partial Public Class frmSecurity
 
             Else
                 btnGetSelectedSecurity.Enabled = False
-                MyMessage.Show(strResponse.Substring(2), "", Me.Text, CustomDialogIcons.cdiError)
+                MyMessage.Show(strResponse.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             End If
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
         End Try
 
     End Sub
@@ -366,7 +366,7 @@ Partial Public Class frmSecurity
 
         ' Checks the symbol text box, not pstrSymbol.
         If (txtSymbol.Text = "") Then
-            MyMessage.Show("Please enter the Symbol", "", Me.Text, CustomDialogIcons.cdiInformation)
+            MyMessage.Show("Please enter the Symbol", "", Me.Text, CustomDialogIcons.Information)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
@@ -391,7 +391,7 @@ Partial Public Class frmSecurity
             mobjGetDataForStock.GetDataFromServer(SecurityConstants.SERVLET_NAME_SEARCH_SECURITY, strParamName, strParamValue, False, lDelResult)
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
         End Try
 
     End Sub
@@ -437,14 +437,14 @@ Partial Public Class frmSecurity
 
             Else
                 btnGetSelectedSecurity.Enabled = False
-                MyMessage.Show(pstrResult.Substring(2), "", Me.Text, CustomDialogIcons.cdiError)
+                MyMessage.Show(pstrResult.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             End If
             ' The asynchronous search set the wait cursor, and it is reset only here after the
             ' response.
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.cdiError)
+            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
     Private Sub btnClearAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearAll.Click

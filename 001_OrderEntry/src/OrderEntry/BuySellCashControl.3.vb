@@ -283,7 +283,7 @@ Partial Public Class BuySellCashControl
                         Me.mobjOrderEntry.ParticipantCode = Me.cboCPCode.Text.Trim()
                     ElseIf CommonDialog.MyMessage.Show("CPCode is changed from " & Me.mobjOrderEntry.ParticipantCode & " to " & Me.cboCPCode.Text.Trim() & ". Do you want to continue ?", _
                                gstrMyTitle, CStr(Me.Text), CStr(CommonDialog.CustomDialogButtons.YesNo), CommonDialog.CustomDialogButtons.YesNo, _
-                               CommonDialog.CustomDialogIcons.QuestionIcon, CommonDialog.CustomDialogResults.No) = CommonDialog.CustomDialogResults.No Then
+                               CommonDialog.CustomDialogIcons.Question, CommonDialog.CustomDialogResults.No) = CommonDialog.CustomDialogResults.No Then
                         ' Answering No leaves the volume, price, trigger, protection, back office,
                         ' pro/client and retention values already copied above on the order.
                         ' Delivery, BlockDeal, SecurityInfo, IOC, order type and user ids are not

@@ -56,10 +56,10 @@ Partial Public Class BuySellCashControl
         If Not lstrMessage Is Nothing AndAlso lstrMessage.Length > 0 Then
             'General error. Just pop it up.
             If lintErrorCode = 0 Then
-                CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.btnOK)
+                CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.Information)
                 'Field specific error. Pop it up and set the focus into the field
             Else
-                CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.btnExclamation)
+                CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.Exclamation)
             End If
         End If
 
@@ -107,7 +107,7 @@ Partial Public Class BuySellCashControl
             End If
 
             If lintErrorCode = ErrorCodes.enuValidateSaveError.ConfirmOrder Then
-                If (CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogButtons.btnYesNo, CommonDialog.CustomDialogIcons.btnQuestion) = CommonDialog.CustomDialogResults.Cancel) Then
+                If (CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Question) = CommonDialog.CustomDialogResults.Cancel) Then
                     Return False
                 Else
                     Dim blnDefaultConfirmation As Boolean = False
@@ -138,7 +138,7 @@ Partial Public Class BuySellCashControl
             ' The trigger message is shown here and flagged so the general message block below
             ' does not show it a second time. It only appears when a volume was typed.
             If lintErrorCode = ErrorCodes.enuValidateSaveError.TriggerFired AndAlso txtVolume.Text.Length > 0 Then
-                CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.btnOK)
+                CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.Information)
                 lblnIsTriggerFired = True
             End If
 
@@ -231,10 +231,10 @@ Partial Public Class BuySellCashControl
             If lintErrorCode <> ErrorCodes.enuValidateSaveError.ConfirmOrder AndAlso Not lblnIsTriggerFired AndAlso Not lstrMessage Is Nothing AndAlso lstrMessage.Length > 0 Then
                 'General error. Just pop it up.
                 If lintErrorCode = ErrorCodes.enuValidateSaveError.NormalError Then
-                    CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.btnOK)
+                    CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.Information)
                     'Field specific error. Pop it up and set the focus into the field
                 Else
-                    CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.btnExclamation)
+                    CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogIcons.Exclamation)
                 End If
             End If
 

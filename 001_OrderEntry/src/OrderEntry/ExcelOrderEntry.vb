@@ -420,7 +420,7 @@ Namespace OrderEntry
                 End If
 
             Catch ex As Exception
-                CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, "ExcelOrderEntry", CommonDialog.CustomDialogIcons.ButtonOK + CommonDialog.CustomDialogIcons.ImageCritical)
+                CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, "ExcelOrderEntry", CommonDialog.CustomDialogIcons.Information + CommonDialog.CustomDialogIcons.Error)
             End Try
 
             Return lstrOrdeImage
@@ -684,7 +684,7 @@ Namespace OrderEntry
             Else
                 ' The dialog is modal and blocks this thread while every shared lock taken so far
                 ' is still held.
-                CommonDialog.MyMessage.Show("Scrip Not found.", gstrMyTitle, "ExcelOrderEntry", CommonDialog.CustomDialogIcons.ButtonOK + CommonDialog.CustomDialogIcons.ImageCritical)
+                CommonDialog.MyMessage.Show("Scrip Not found.", gstrMyTitle, "ExcelOrderEntry", CommonDialog.CustomDialogIcons.Information + CommonDialog.CustomDialogIcons.Error)
             End If
             Return lcolOrderInfo
         End Function

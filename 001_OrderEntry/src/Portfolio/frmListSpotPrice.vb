@@ -41,7 +41,7 @@ Partial Public Class frmListSpotPrice
                 Me.ctlInheritedList.Clear()
                 Me.Cursor = System.Windows.Forms.Cursors.Default
                 ' A reply of just "1" with no second field throws here and only reaches the log.
-                MyMessage.Show(arrResult(1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.OK)
+                MyMessage.Show(arrResult(1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Else
                 Me.ctlInheritedList.SetMessage(strResult)
             End If

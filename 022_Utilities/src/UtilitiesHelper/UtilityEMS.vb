@@ -1726,7 +1726,7 @@ Namespace UtilitiesHelper
             Catch ex As Exception
                 ' Any exception is shown to the user in a dialog instead of being rethrown, and
                 ' the function then returns 0.
-                MyMessage.Show(ex.Message, "Error in getting Segment id based on Instrument", "", "UtilityEms", CustomDialogIcons.CritialError)
+                MyMessage.Show(ex.Message, "Error in getting Segment id based on Instrument", "", "UtilityEms", CustomDialogIcons.Error)
             End Try
 
             Return 0
