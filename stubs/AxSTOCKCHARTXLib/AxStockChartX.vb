@@ -171,8 +171,8 @@ Namespace AxSTOCKCHARTXLib
 
         Public Property BarColor(ByVal record As Integer, ByVal name As String) As Integer
             Get
-                Dim value As Integer = FindSeries(name).Color
-                FindSeries(name).BarColors.TryGetValue(record, value)
+                Dim value As Integer
+                If Not FindSeries(name).BarColors.TryGetValue(record, value) Then value = FindSeries(name).Color
                 Return value
             End Get
             Set(ByVal value As Integer)
@@ -620,8 +620,8 @@ Namespace AxSTOCKCHARTXLib
             Dim points As New List(Of Point)
             For record As Integer = first To last
                 Dim x As Integer = GetXPixel(record), y As Integer = GetYPixel(s.Panel, s.Values(record - 1))
-                Dim ole As Integer = s.Color
-                s.BarColors.TryGetValue(record, ole)
+                Dim ole As Integer
+                If Not s.BarColors.TryGetValue(record, ole) Then ole = s.Color
                 If s.Type = otVolumeChart Then
                     Using pen As New Pen(ColorTranslator.FromOle(ole), Math.Max(1, s.Weight))
                         g.DrawLine(pen, x, baseY, x, y)

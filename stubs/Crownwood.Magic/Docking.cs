@@ -50,18 +50,16 @@ namespace Crownwood.Magic.Docking
     /// <summary>A docked window: a caption with hide and pin buttons above the contents' controls.</summary>
     public class WindowContent : Panel
     {
-        internal readonly Label Caption = new Label();
+        internal readonly Panel Caption = new Panel();
+        private readonly Label title = new Label();
         private readonly Button pin = new Button();
         private readonly Button close = new Button();
-        private readonly DockingManager manager;
         internal readonly ContentCollection Contents = new ContentCollection();
 
         internal WindowContent(DockingManager manager)
         {
-            this.manager = manager;
             Caption.Dock = DockStyle.Top;
             Caption.Height = 20;
-            Caption.TextAlign = ContentAlignment.MiddleLeft;
             foreach (var button in new[] { close, pin })
             {
                 button.Dock = DockStyle.Right;
@@ -70,11 +68,15 @@ namespace Crownwood.Magic.Docking
                 button.FlatAppearance.BorderSize = 0;
                 Caption.Controls.Add(button);
             }
+            title.Dock = DockStyle.Fill;
+            title.TextAlign = ContentAlignment.MiddleLeft;
+            Caption.Controls.Add(title);
+            title.BringToFront();
             close.Text = "x";
             pin.Text = "-";
             close.Click += (s, e) => { foreach (var c in Contents) manager.HideContent(c); };
             pin.Click += (s, e) => { foreach (var c in Contents) manager.AutoHide(c); };
-            Caption.MouseUp += (s, e) => { if (e.Button == MouseButtons.Right) manager.ShowContextMenu(Caption, e.Location); };
+            title.MouseUp += (s, e) => { if (e.Button == MouseButtons.Right) manager.ShowContextMenu(Caption, e.Location); };
             Controls.Add(Caption);
         }
 
@@ -83,7 +85,7 @@ namespace Crownwood.Magic.Docking
             if (Contents.Contains(content)) return;
             Contents.Add(content);
             content.Window = this;
-            Caption.Text = content.FullTitle ?? content.Title;
+            title.Text = content.FullTitle ?? content.Title;
             close.Visible = content.CloseButton;
             if (content.Control != null)
             {
@@ -196,7 +198,7 @@ namespace Crownwood.Magic.Docking
             {
                 if (c.Window == null) continue;
                 c.Window.Caption.BackColor = backColor;
-                c.Window.Caption.ForeColor = c.Window.ContainsFocus ? activeTextColor : inactiveTextColor;
+                c.Window.Caption.ForeColor = c.Window.IsHandleCreated && c.Window.ContainsFocus ? activeTextColor : inactiveTextColor;
             }
         }
 
@@ -275,16 +277,22 @@ namespace Crownwood.Magic.Docking
             else if (c.Window != null) Show(c.Window);
         }
 
-        private static void Show(WindowContent window)
+        /// <summary>The floating window that holds a content's window, or null while it is docked.</summary>
+        private Form FloatingForm(WindowContent window)
         {
-            window.Visible = true;
-            if (window.Parent is Form form && form.TopLevel) form.Show();
+            return window.Parent != Container ? window.Parent as Form : null;
         }
 
-        private static void Hide(WindowContent window)
+        private void Show(WindowContent window)
+        {
+            window.Visible = true;
+            FloatingForm(window)?.Show();
+        }
+
+        private void Hide(WindowContent window)
         {
             window.Visible = false;
-            if (window.Parent is Form form && form.TopLevel) form.Hide();
+            FloatingForm(window)?.Hide();
         }
 
         internal void HideContent(Content c)
