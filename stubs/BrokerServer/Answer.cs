@@ -1,0 +1,82 @@
+// Stand-in for the broker's server (not part of the product): builds the plain-text answers that
+// RecordSplitter.RecordHelper reads. Records are split on "~" and fields on "|"; record 0 is the
+// header (status "0" success or "1" failure, message, number of data records, number of fields),
+// records 1..4 the field names, types, lengths and positions, and the data records follow from 5.
+using System.Collections.Generic;
+using System.Globalization;
+using System.Text;
+
+namespace BrokerServer
+{
+    public static class Answer
+    {
+        public static string Failure(string pstrMessage)
+        {
+            return "1|" + Clean(pstrMessage) + "|0";
+        }
+
+        public static string Success(string pstrMessage)
+        {
+            return "0|" + Clean(pstrMessage) + "|0";
+        }
+
+        /// <summary>
+        /// A list answer: the rows' values in the order of pobjFields, missing values empty.
+        /// </summary>
+        public static string Table(string pstrMessage, IList<string> pobjFields, IEnumerable<IDictionary<string, string>> pobjRows)
+        {
+            List<IDictionary<string, string>> lobjRows = new List<IDictionary<string, string>>(pobjRows);
+            StringBuilder lobjText = new StringBuilder();
+            lobjText.Append("0|").Append(Clean(pstrMessage)).Append('|').Append(lobjRows.Count).Append('|').Append(pobjFields.Count);
+            string[] larrTypes = new string[pobjFields.Count], larrLengths = new string[pobjFields.Count], larrPositions = new string[pobjFields.Count];
+            for (int lintField = 0; lintField < pobjFields.Count; lintField++)
+            {
+                bool lblnNumber = false, lblnText = false;
+                int lintLength = 1;
+                foreach (IDictionary<string, string> lobjRow in lobjRows)
+                {
+                    string lstrValue = Value(lobjRow, pobjFields[lintField]);
+                    decimal ldecNumber;
+                    if (lstrValue.Length > 0 && decimal.TryParse(lstrValue, NumberStyles.Float, CultureInfo.InvariantCulture, out ldecNumber)) lblnNumber = true;
+                    else if (lstrValue.Length > 0) lblnText = true;
+                    if (lstrValue.Length > lintLength) lintLength = lstrValue.Length;
+                }
+                larrTypes[lintField] = lblnNumber && !lblnText ? "N" : "S";
+                larrLengths[lintField] = lintLength.ToString();
+                larrPositions[lintField] = (lintField + 1).ToString();
+            }
+            AppendRecord(lobjText, pobjFields);
+            AppendRecord(lobjText, larrTypes);
+            AppendRecord(lobjText, larrLengths);
+            AppendRecord(lobjText, larrPositions);
+            foreach (IDictionary<string, string> lobjRow in lobjRows)
+            {
+                List<string> lobjValues = new List<string>();
+                foreach (string lstrField in pobjFields) lobjValues.Add(Value(lobjRow, lstrField));
+                AppendRecord(lobjText, lobjValues);
+            }
+            return lobjText.ToString();
+        }
+
+        static void AppendRecord(StringBuilder pobjText, IEnumerable<string> pobjValues)
+        {
+            List<string> lobjClean = new List<string>();
+            foreach (string lstrValue in pobjValues) lobjClean.Add(Clean(lstrValue));
+            pobjText.Append('~').Append(string.Join("|", lobjClean));
+        }
+
+        static string Value(IDictionary<string, string> pobjRow, string pstrField)
+        {
+            string lstrValue;
+            return pobjRow.TryGetValue(pstrField, out lstrValue) && lstrValue != null ? lstrValue : "";
+        }
+
+        /// <summary>
+        /// The separators cannot stand inside a value.
+        /// </summary>
+        static string Clean(string pstrValue)
+        {
+            return (pstrValue ?? "").Replace("~", " ").Replace("|", " ");
+        }
+    }
+}

@@ -1,0 +1,558 @@
+// Stand-in for the broker's server (not part of the product): what each servlet does with the
+// Store. Login, logout and password changes; orders, which fill by the rule of Match; trades; net
+// positions computed from the trades; limits; the market by price of the stand-in's own book; and
+// list, view, add, edit and delete of every other table by the table's name in the servlet's.
+using System;
+using System.Collections.Generic;
+using System.Collections.Specialized;
+using System.Globalization;
+using System.Linq;
+
+namespace BrokerServer
+{
+    public class Servlets
+    {
+        const string ADMINISTRATOR = "A";
+        const string PENDING = "Pending", TRADED = "Traded", CANCELLED = "Cancelled";
+        static readonly CultureInfo INVARIANT = CultureInfo.InvariantCulture;
+        static readonly string[] LOGIN_DETAILS = { "UserId", "LoginKeyValue", "UserFirstName", "UserLastName", "UserBackOfficeId", "UserType", "AllowDownload", "ZALROROAll", "ZALROROSelf", "Speculative", "ProOrders", "BrokerId", "InstitutionalOrders", "DownloadScripts", "TransactionPassword", "MTMADMIN", "CategoryExchgMkt", "DealerCertExpiry" };
+        static readonly string[] ORDER_FIELDS = { "OEID", "OEOrderNumber", "OEUSID", "OEUSLOGINID", "OEUSBackOfficeId", "OESource", "OEMarket", "OEToken", "OESymbol", "OESeries", "OEBuySellIndicator", "OEVolume", "OEVolumeRemaining", "OEVolumeFilledToday", "OEPrice", "OEStatus", "OEProClientIndicator", "OEEntryDateTime", "OELastModifiedDateTime" };
+        static readonly string[] TRADE_FIELDS = { "TRID", "TRNumber", "TROrderNumber", "TRUSID", "TRUSBackOfficeId", "TRSource", "TRMarket", "TRToken", "TRSymbol", "TRSeries", "TRBuySellIndicator", "TRVolume", "TRPrice", "TRTradeTime" };
+        static readonly string[] POSITION_FIELDS = { "SELECT", "USERID", "Dealer Id", "Client", "EXCH", "MKT", "Token", "Symbol", "Series", "B. Qty", "B. Val", "S. Qty.", "S. Val", "B/F Qty", "C/F Qty", "C/F Av Pr", "CMP", "P/L", "M2M", "Intra/CNC", "Intra/CNC Flag", "Unique Identifier", "CMP Identifier" };
+        static readonly string[] OPERATIONS = { "PreAdd", "PreEdit", "Add", "Edit", "Delete", "List", "View", "Get" };
+        static readonly HashSet<string> ADMIN_TABLES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Role", "UserRole", "RoleAction", "Action", "UserAction", "RightLimit", "TradingRight", "UserDeposit", "Broker", "Profile", "SecurityGroup", "BroadcastMessage" };
+
+        readonly Store mobjStore;
+        readonly Dictionary<string, Dictionary<string, string>> mobjSessions = new Dictionary<string, Dictionary<string, string>>();
+
+        public Servlets(Store pobjStore)
+        {
+            mobjStore = pobjStore;
+        }
+
+        public string Answer(string pstrServlet, NameValueCollection pobjParameters)
+        {
+            lock (mobjStore)
+            {
+                if (pstrServlet.Equals("LoginServlet", StringComparison.OrdinalIgnoreCase)) return Login(pobjParameters);
+                string lstrKey;
+                Dictionary<string, string> lobjUser = SessionUser(pobjParameters, out lstrKey);
+                if (lobjUser == null) return BrokerServer.Answer.Failure("Session expired. Please login again.");
+                bool lblnAdmin = lobjUser["USType"] == ADMINISTRATOR;
+                switch (pstrServlet.ToLowerInvariant())
+                {
+                    case "logout": mobjSessions.Remove(lstrKey); return BrokerServer.Answer.Success("Logged out");
+                    case "changepassword": return ChangePassword(lobjUser, "USPassword", pobjParameters);
+                    case "changetransactionpassword": return ChangePassword(lobjUser, "USTransactionPassword", pobjParameters);
+                    case "addorder": return AddOrder(lobjUser, pobjParameters);
+                    case "editorder": return EditOrder(lobjUser, lblnAdmin, pobjParameters);
+                    case "deleteorder": case "admindeleteorder": case "cancelunsentorders": return DeleteOrders(lobjUser, lblnAdmin, pobjParameters);
+                    case "listorder": case "preeditorder": case "vieworder":
+                        return BrokerServer.Answer.Table("", ORDER_FIELDS, Filter(Own(mobjStore.Table("Order"), "OEUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
+                    case "listtrade": case "tradelistservlet": case "viewtrade":
+                        return BrokerServer.Answer.Table("", TRADE_FIELDS, Filter(Own(mobjStore.Table("Trade"), "TRUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
+                    case "listnetposition": return BrokerServer.Answer.Table("", POSITION_FIELDS, Positions(lobjUser, lblnAdmin, pobjParameters));
+                    case "squareoff": case "adminsquareoff": return SquareOff(lobjUser, lblnAdmin, pobjParameters);
+                    case "getmarketbyprice": return MarketByPrice(pobjParameters);
+                    case "marginsummary": case "margindetails": case "drarinexlimitssummary": return Limits(lobjUser, lblnAdmin);
+                    case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
+                }
+                if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase) || (pstrServlet.StartsWith("List", StringComparison.OrdinalIgnoreCase) && (pstrServlet.IndexOf("Contract", StringComparison.OrdinalIgnoreCase) >= 0 || pstrServlet.IndexOf("Securit", StringComparison.OrdinalIgnoreCase) >= 0)))
+                    return Rows(mobjStore.Table("Contract"), pobjParameters, lstrKey);
+                return Generic(pstrServlet, lobjUser, lblnAdmin, pobjParameters, lstrKey);
+            }
+        }
+
+        #region Login
+        string Login(NameValueCollection pobjParameters)
+        {
+            string lstrLoginId = Parameter(pobjParameters, n => n.IndexOf("loginid", StringComparison.OrdinalIgnoreCase) >= 0 && n.IndexOf("key", StringComparison.OrdinalIgnoreCase) < 0);
+            string lstrPassword = Parameter(pobjParameters, n => n.IndexOf("password", StringComparison.OrdinalIgnoreCase) >= 0 && n.IndexOf("trans", StringComparison.OrdinalIgnoreCase) < 0);
+            string lstrTransPassword = Parameter(pobjParameters, n => n.IndexOf("transactionpassword", StringComparison.OrdinalIgnoreCase) >= 0);
+            Dictionary<string, string> lobjUser = mobjStore.Table("User").FirstOrDefault(r => string.Equals(r["USLoginId"], lstrLoginId, StringComparison.OrdinalIgnoreCase));
+            if (lobjUser == null || lobjUser["USPassword"] != lstrPassword) return BrokerServer.Answer.Failure("Invalid Login Id or Password");
+            if (!string.IsNullOrEmpty(lstrTransPassword) && Field(lobjUser, "USTransactionPassword") != lstrTransPassword) return BrokerServer.Answer.Failure("Invalid Transaction Password");
+            if (Field(lobjUser, "USStatus") != "Active") return BrokerServer.Answer.Failure("User " + lstrLoginId + " is " + Field(lobjUser, "USStatus"));
+            string lstrKey = Guid.NewGuid().ToString("N");
+            mobjSessions[lstrKey] = lobjUser;
+            Dictionary<string, string> lobjDetails = Store.NewRow();
+            foreach (string lstrName in LOGIN_DETAILS) lobjDetails[lstrName] = Field(lobjUser, lstrName);
+            lobjDetails["UserId"] = lobjUser["USID"];
+            lobjDetails["LoginKeyValue"] = lstrKey;
+            lobjDetails["UserFirstName"] = Field(lobjUser, "USFirstName");
+            lobjDetails["UserLastName"] = Field(lobjUser, "USLastName");
+            lobjDetails["UserBackOfficeId"] = Field(lobjUser, "USBackOfficeId");
+            lobjDetails["UserType"] = lobjUser["USType"];
+            lobjDetails["TransactionPassword"] = Field(lobjUser, "USTransactionPassword").Length > 0 ? "1" : "0";
+            return BrokerServer.Answer.Table("Login successful", LOGIN_DETAILS, new[] { lobjDetails });
+        }
+
+        /// <summary>
+        /// The user of the login key that one of the parameters carries (the terminal posts it
+        /// under its LoginKeyName), or null.
+        /// </summary>
+        Dictionary<string, string> SessionUser(NameValueCollection pobjParameters, out string pstrKey)
+        {
+            foreach (string lstrName in pobjParameters.AllKeys)
+                foreach (string lstrValue in pobjParameters.GetValues(lstrName) ?? new string[0])
+                    if (lstrValue != null && mobjSessions.ContainsKey(lstrValue))
+                    {
+                        pstrKey = lstrValue;
+                        return mobjSessions[lstrValue];
+                    }
+            pstrKey = null;
+            return null;
+        }
+
+        string ChangePassword(Dictionary<string, string> pobjUser, string pstrField, NameValueCollection pobjParameters)
+        {
+            string lstrNew = pobjParameters["PHPassword"] ?? "";
+            if (Field(pobjUser, pstrField) != (pobjParameters["OldPassword"] ?? "")) return BrokerServer.Answer.Failure("Old password is wrong");
+            if (lstrNew.Length == 0 || lstrNew != (pobjParameters["ConfirmPassword"] ?? lstrNew)) return BrokerServer.Answer.Failure("New password and confirmation differ");
+            if (lstrNew == Field(pobjUser, pstrField)) return BrokerServer.Answer.Failure("New password must differ from the old one");
+            pobjUser[pstrField] = lstrNew;
+            mobjStore.Save();
+            return BrokerServer.Answer.Success("Password changed");
+        }
+        #endregion
+
+        #region Orders and trades
+        string AddOrder(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjContract = Contract(pobjParameters["OEToken"], pobjParameters["OEDestination"] ?? pobjParameters["OESource"]);
+            if (lobjContract == null) return BrokerServer.Answer.Failure("Contract " + pobjParameters["OEToken"] + " not found");
+            string lstrSide = Side(pobjParameters["OEBuySellIndicator"]);
+            decimal ldecVolume = Number(pobjParameters["OEVolume"]), ldecPrice = Number(pobjParameters["OEPrice"]);
+            if (lstrSide == null) return BrokerServer.Answer.Failure("Buy or sell is missing");
+            string lstrCheck = CheckOrder(pobjUser, lobjContract, lstrSide, ldecVolume, ldecPrice, null);
+            if (lstrCheck != null) return BrokerServer.Answer.Failure(lstrCheck);
+            Dictionary<string, string> lobjOrder = Store.NewRow();
+            long llngId = mobjStore.NextId("Order", "OEID");
+            lobjOrder["OEID"] = llngId.ToString();
+            lobjOrder["OEOrderNumber"] = (1000000000L + llngId).ToString();
+            lobjOrder["OEUSID"] = pobjUser["USID"];
+            lobjOrder["OEUSLOGINID"] = pobjUser["USLoginId"];
+            string lstrClient = Parameter(pobjParameters, n => n.EndsWith("BackOfficeId", StringComparison.OrdinalIgnoreCase));
+            lobjOrder["OEUSBackOfficeId"] = string.IsNullOrEmpty(lstrClient) ? Field(pobjUser, "USBackOfficeId") : lstrClient;
+            lobjOrder["OESource"] = lobjContract["Exchange"];
+            lobjOrder["OEMarket"] = lobjContract["Market"];
+            lobjOrder["OEToken"] = lobjContract["Token"];
+            lobjOrder["OESymbol"] = lobjContract["Symbol"];
+            lobjOrder["OESeries"] = lobjContract["Series"];
+            lobjOrder["OEBuySellIndicator"] = lstrSide;
+            lobjOrder["OEVolume"] = Text(ldecVolume);
+            lobjOrder["OEVolumeRemaining"] = Text(ldecVolume);
+            lobjOrder["OEVolumeFilledToday"] = "0";
+            lobjOrder["OEPrice"] = Text(ldecPrice);
+            lobjOrder["OEStatus"] = PENDING;
+            lobjOrder["OEProClientIndicator"] = pobjParameters["OEProClientIndicator"] ?? "1";
+            lobjOrder["OEEntryDateTime"] = lobjOrder["OELastModifiedDateTime"] = Now();
+            mobjStore.Table("Order").Add(lobjOrder);
+            Match(lobjContract);
+            mobjStore.Save();
+            return BrokerServer.Answer.Table("Order " + lobjOrder["OEOrderNumber"] + " " + lobjOrder["OEStatus"], ORDER_FIELDS, new[] { lobjOrder });
+        }
+
+        string EditOrder(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjOrder = FindOrder(pobjParameters["OEID"], pobjParameters["OEOrderNumber"]);
+            if (lobjOrder == null || (!pblnAdmin && lobjOrder["OEUSID"] != pobjUser["USID"])) return BrokerServer.Answer.Failure("Order not found");
+            if (lobjOrder["OEStatus"] != PENDING) return BrokerServer.Answer.Failure("Order " + lobjOrder["OEOrderNumber"] + " is " + lobjOrder["OEStatus"] + " and cannot be modified");
+            Dictionary<string, string> lobjContract = Contract(lobjOrder["OEToken"], lobjOrder["OESource"]);
+            decimal ldecVolume = pobjParameters["OEVolume"] != null ? Number(pobjParameters["OEVolume"]) : Number(lobjOrder["OEVolume"]);
+            decimal ldecPrice = pobjParameters["OEPrice"] != null ? Number(pobjParameters["OEPrice"]) : Number(lobjOrder["OEPrice"]);
+            string lstrCheck = CheckOrder(pobjUser, lobjContract, lobjOrder["OEBuySellIndicator"], ldecVolume, ldecPrice, lobjOrder);
+            if (lstrCheck != null) return BrokerServer.Answer.Failure(lstrCheck);
+            lobjOrder["OEVolume"] = lobjOrder["OEVolumeRemaining"] = Text(ldecVolume);
+            lobjOrder["OEPrice"] = Text(ldecPrice);
+            lobjOrder["OELastModifiedDateTime"] = Now();
+            Match(lobjContract);
+            mobjStore.Save();
+            return BrokerServer.Answer.Table("Order " + lobjOrder["OEOrderNumber"] + " modified, " + lobjOrder["OEStatus"], ORDER_FIELDS, new[] { lobjOrder });
+        }
+
+        /// <summary>
+        /// Cancels the pending orders whose ids (OEID, comma separated) or numbers are posted.
+        /// </summary>
+        string DeleteOrders(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            List<string> lobjDone = new List<string>(), lobjRefused = new List<string>();
+            IEnumerable<string> lobjIds = (pobjParameters["OEID"] ?? "").Split(',').Select(s => s.Trim()).Where(s => s.Length > 0);
+            IEnumerable<string> lobjNumbers = (pobjParameters["OEOrderNumber"] ?? "").Split(',').Select(s => s.Trim()).Where(s => s.Length > 0);
+            foreach (Dictionary<string, string> lobjOrder in lobjIds.Select(i => FindOrder(i, null)).Concat(lobjNumbers.Select(n => FindOrder(null, n))))
+            {
+                if (lobjOrder == null) continue;
+                if (lobjOrder["OEStatus"] == PENDING && (pblnAdmin || lobjOrder["OEUSID"] == pobjUser["USID"]))
+                {
+                    lobjOrder["OEStatus"] = CANCELLED;
+                    lobjOrder["OELastModifiedDateTime"] = Now();
+                    lobjDone.Add(lobjOrder["OEOrderNumber"]);
+                }
+                else lobjRefused.Add(lobjOrder["OEOrderNumber"]);
+            }
+            if (lobjDone.Count == 0) return BrokerServer.Answer.Failure("No pending order to cancel" + (lobjRefused.Count > 0 ? ": " + string.Join(",", lobjRefused) : ""));
+            mobjStore.Save();
+            return BrokerServer.Answer.Success("Cancelled " + string.Join(",", lobjDone) + (lobjRefused.Count > 0 ? "; not cancelled " + string.Join(",", lobjRefused) : ""));
+        }
+
+        /// <summary>
+        /// Null when the order may stand, else why not: a volume that is not a positive multiple
+        /// of the lot, a negative price or one off the tick, or a buy worth more than the user's
+        /// available limit.
+        /// </summary>
+        string CheckOrder(Dictionary<string, string> pobjUser, Dictionary<string, string> pobjContract, string pstrSide, decimal pdecVolume, decimal pdecPrice, Dictionary<string, string> pobjReplaced)
+        {
+            decimal ldecLot = Math.Max(1, Number(Field(pobjContract, "LotSize"))), ldecTick = Number(Field(pobjContract, "TickSize"));
+            if (pdecVolume <= 0 || pdecVolume % ldecLot != 0) return "Quantity must be a positive multiple of " + Text(ldecLot);
+            if (pdecPrice < 0 || (ldecTick > 0 && pdecPrice % ldecTick != 0)) return "Price must be a multiple of " + Text(ldecTick);
+            Dictionary<string, string> lobjLimit = mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == pobjUser["USID"]);
+            if (lobjLimit == null || pstrSide != "1") return null;
+            decimal ldecValue = pdecVolume * (pdecPrice > 0 ? pdecPrice : Number(pobjContract["LastPrice"]));
+            decimal ldecAvailable = Number(Field(lobjLimit, "RLLimit")) - Used(pobjUser["USID"], pobjReplaced);
+            return ldecValue > ldecAvailable ? "Order value " + Text(ldecValue) + " exceeds the available limit " + Text(ldecAvailable) : null;
+        }
+
+        /// <summary>
+        /// The limit a user uses: the value of the pending buy orders (but the one being replaced)
+        /// and of the open long positions at their average price.
+        /// </summary>
+        decimal Used(string pstrUserId, Dictionary<string, string> pobjReplaced)
+        {
+            decimal ldecUsed = 0;
+            foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order"))
+                if (lobjOrder != pobjReplaced && lobjOrder["OEUSID"] == pstrUserId && lobjOrder["OEStatus"] == PENDING && lobjOrder["OEBuySellIndicator"] == "1")
+                {
+                    decimal ldecPrice = Number(lobjOrder["OEPrice"]);
+                    if (ldecPrice == 0) ldecPrice = Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]);
+                    ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * ldecPrice;
+                }
+            foreach (Dictionary<string, string> lobjPosition in PositionRows(pstrUserId))
+                if (Number(lobjPosition["C/F Qty"]) > 0) ldecUsed += Number(lobjPosition["C/F Qty"]) * Number(lobjPosition["C/F Av Pr"]);
+            return ldecUsed;
+        }
+
+        /// <summary>
+        /// The stand-in's matching rule: a pending order fills in full as soon as the contract's
+        /// last price reaches it. A market order (price 0) fills at once at the last price; a buy
+        /// limit fills when its price is at or above the last price, a sell limit when at or below,
+        /// at the limit price. Each fill is a trade and its price the new last price, so the other
+        /// pending orders of the contract are looked at again, oldest first.
+        /// </summary>
+        void Match(Dictionary<string, string> pobjContract)
+        {
+            bool lblnFilled = true;
+            while (lblnFilled)
+            {
+                lblnFilled = false;
+                decimal ldecLast = Number(pobjContract["LastPrice"]);
+                foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order"))
+                {
+                    if (lobjOrder["OEStatus"] != PENDING || lobjOrder["OEToken"] != pobjContract["Token"] || lobjOrder["OESource"] != pobjContract["Exchange"]) continue;
+                    decimal ldecPrice = Number(lobjOrder["OEPrice"]);
+                    bool lblnBuy = lobjOrder["OEBuySellIndicator"] == "1";
+                    if (ldecPrice != 0 && (lblnBuy ? ldecPrice < ldecLast : ldecPrice > ldecLast)) continue;
+                    decimal ldecFill = ldecPrice == 0 ? ldecLast : ldecPrice;
+                    Dictionary<string, string> lobjTrade = Store.NewRow();
+                    long llngId = mobjStore.NextId("Trade", "TRID");
+                    lobjTrade["TRID"] = llngId.ToString();
+                    lobjTrade["TRNumber"] = (2000000000L + llngId).ToString();
+                    lobjTrade["TROrderNumber"] = lobjOrder["OEOrderNumber"];
+                    lobjTrade["TRUSID"] = lobjOrder["OEUSID"];
+                    lobjTrade["TRUSBackOfficeId"] = lobjOrder["OEUSBackOfficeId"];
+                    lobjTrade["TRSource"] = lobjOrder["OESource"];
+                    lobjTrade["TRMarket"] = lobjOrder["OEMarket"];
+                    lobjTrade["TRToken"] = lobjOrder["OEToken"];
+                    lobjTrade["TRSymbol"] = lobjOrder["OESymbol"];
+                    lobjTrade["TRSeries"] = lobjOrder["OESeries"];
+                    lobjTrade["TRBuySellIndicator"] = lobjOrder["OEBuySellIndicator"];
+                    lobjTrade["TRVolume"] = lobjOrder["OEVolumeRemaining"];
+                    lobjTrade["TRPrice"] = Text(ldecFill);
+                    lobjTrade["TRTradeTime"] = Now();
+                    mobjStore.Table("Trade").Add(lobjTrade);
+                    lobjOrder["OEVolumeFilledToday"] = lobjOrder["OEVolume"];
+                    lobjOrder["OEVolumeRemaining"] = "0";
+                    lobjOrder["OEStatus"] = TRADED;
+                    pobjContract["LastPrice"] = Text(ldecFill);
+                    lblnFilled = ldecFill != ldecLast;
+                    if (lblnFilled) break;
+                }
+            }
+        }
+
+        Dictionary<string, string> FindOrder(string pstrId, string pstrNumber)
+        {
+            return mobjStore.Table("Order").FirstOrDefault(r => (!string.IsNullOrEmpty(pstrId) && r["OEID"] == pstrId) || (!string.IsNullOrEmpty(pstrNumber) && r["OEOrderNumber"] == pstrNumber));
+        }
+
+        /// <summary>
+        /// The contract of the token, on that exchange when one of the token's contracts is there.
+        /// </summary>
+        Dictionary<string, string> Contract(string pstrToken, string pstrExchange)
+        {
+            List<Dictionary<string, string>> lobjContracts = mobjStore.Table("Contract").Where(r => r["Token"] == (pstrToken ?? "").Trim()).ToList();
+            return lobjContracts.FirstOrDefault(r => r["Exchange"] == pstrExchange) ?? lobjContracts.FirstOrDefault();
+        }
+        #endregion
+
+        #region Positions, limits, market by price
+        /// <summary>
+        /// Net positions of the user (all users for an administrator), one per client, exchange,
+        /// market and token, computed from the trades and valued at the contract's last price.
+        /// </summary>
+        IEnumerable<Dictionary<string, string>> Positions(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            string lstrUser = pblnAdmin ? Parameter(pobjParameters, n => n.Equals("USID", StringComparison.OrdinalIgnoreCase) || n.Equals("userId", StringComparison.OrdinalIgnoreCase)) : pobjUser["USID"];
+            return PositionRows(string.IsNullOrEmpty(lstrUser) ? null : lstrUser);
+        }
+
+        List<Dictionary<string, string>> PositionRows(string pstrUserId)
+        {
+            List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            foreach (IGrouping<string, Dictionary<string, string>> lobjGroup in mobjStore.Table("Trade").Where(t => pstrUserId == null || t["TRUSID"] == pstrUserId)
+                .GroupBy(t => t["TRUSID"] + "^" + t["TRUSBackOfficeId"] + "^" + t["TRSource"] + "^" + t["TRMarket"] + "^" + t["TRToken"]))
+            {
+                Dictionary<string, string> lobjFirst = lobjGroup.First();
+                decimal ldecBuyQty = 0, ldecBuyValue = 0, ldecSellQty = 0, ldecSellValue = 0;
+                foreach (Dictionary<string, string> lobjTrade in lobjGroup)
+                {
+                    decimal ldecQty = Number(lobjTrade["TRVolume"]), ldecValue = ldecQty * Number(lobjTrade["TRPrice"]);
+                    if (lobjTrade["TRBuySellIndicator"] == "1") { ldecBuyQty += ldecQty; ldecBuyValue += ldecValue; }
+                    else { ldecSellQty += ldecQty; ldecSellValue += ldecValue; }
+                }
+                decimal ldecNet = ldecBuyQty - ldecSellQty;
+                decimal ldecLast = Number(Contract(lobjFirst["TRToken"], lobjFirst["TRSource"])["LastPrice"]);
+                decimal ldecAverage = ldecNet > 0 ? ldecBuyValue / ldecBuyQty : ldecNet < 0 ? ldecSellValue / ldecSellQty : 0;
+                Dictionary<string, string> lobjRow = Store.NewRow();
+                lobjRow["SELECT"] = "0";
+                lobjRow["USERID"] = lobjFirst["TRUSID"];
+                lobjRow["Dealer Id"] = Field(mobjStore.Table("User").FirstOrDefault(u => u["USID"] == lobjFirst["TRUSID"]) ?? Store.NewRow(), "USLoginId");
+                lobjRow["Client"] = lobjFirst["TRUSBackOfficeId"];
+                lobjRow["EXCH"] = lobjFirst["TRSource"];
+                lobjRow["MKT"] = lobjFirst["TRMarket"];
+                lobjRow["Token"] = lobjFirst["TRToken"];
+                lobjRow["Symbol"] = lobjFirst["TRSymbol"];
+                lobjRow["Series"] = lobjFirst["TRSeries"];
+                lobjRow["B. Qty"] = Text(ldecBuyQty);
+                lobjRow["B. Val"] = Text(ldecBuyValue);
+                lobjRow["S. Qty."] = Text(ldecSellQty);
+                lobjRow["S. Val"] = Text(ldecSellValue);
+                lobjRow["B/F Qty"] = "0";
+                lobjRow["C/F Qty"] = Text(ldecNet);
+                lobjRow["C/F Av Pr"] = Text(Math.Round(ldecAverage, 2));
+                lobjRow["CMP"] = Text(ldecLast);
+                lobjRow["P/L"] = lobjRow["M2M"] = Text(ldecSellValue - ldecBuyValue + ldecNet * ldecLast);
+                lobjRow["Intra/CNC"] = "Intraday";
+                lobjRow["Intra/CNC Flag"] = "0";
+                lobjRow["Unique Identifier"] = lobjGroup.Key;
+                lobjRow["CMP Identifier"] = lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"] + "^" + lobjFirst["TRToken"];
+                lobjRows.Add(lobjRow);
+            }
+            return lobjRows;
+        }
+
+        /// <summary>
+        /// Closes the open positions (of the posted token only, when one is posted) with market
+        /// orders of the opposite side, which fill by the matching rule.
+        /// </summary>
+        string SquareOff(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            string lstrToken = Parameter(pobjParameters, n => n.EndsWith("Token", StringComparison.OrdinalIgnoreCase) || n.Equals("CMP Identifier", StringComparison.OrdinalIgnoreCase));
+            List<string> lobjDone = new List<string>();
+            foreach (Dictionary<string, string> lobjPosition in Positions(pobjUser, pblnAdmin, pobjParameters).ToList())
+            {
+                decimal ldecNet = Number(lobjPosition["C/F Qty"]);
+                if (ldecNet == 0 || (!string.IsNullOrEmpty(lstrToken) && lstrToken != lobjPosition["Token"] && lstrToken != lobjPosition["CMP Identifier"])) continue;
+                Dictionary<string, string> lobjOwner = mobjStore.Table("User").First(u => u["USID"] == lobjPosition["USERID"]);
+                NameValueCollection lobjOrder = new NameValueCollection(StringComparer.OrdinalIgnoreCase);
+                lobjOrder["OEToken"] = lobjPosition["Token"];
+                lobjOrder["OEDestination"] = lobjPosition["EXCH"];
+                lobjOrder["OEBuySellIndicator"] = ldecNet > 0 ? "2" : "1";
+                lobjOrder["OEVolume"] = Text(Math.Abs(ldecNet));
+                lobjOrder["OEPrice"] = "0";
+                lobjOrder["USBackOfficeId"] = lobjPosition["Client"];
+                string lstrAnswer = AddOrder(lobjOwner, lobjOrder);
+                lobjDone.Add(lobjPosition["Symbol"] + (lstrAnswer.StartsWith("0|") ? " squared off" : ": " + lstrAnswer.Split('|')[1]));
+            }
+            return lobjDone.Count == 0 ? BrokerServer.Answer.Failure("No open position") : BrokerServer.Answer.Success(string.Join("; ", lobjDone));
+        }
+
+        /// <summary>
+        /// Limit, used and available per user with a limit (the user's own row for a trader).
+        /// </summary>
+        string Limits(Dictionary<string, string> pobjUser, bool pblnAdmin)
+        {
+            List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            foreach (Dictionary<string, string> lobjLimit in mobjStore.Table("RightLimit").Where(r => pblnAdmin || Field(r, "RLUSID") == pobjUser["USID"]))
+            {
+                decimal ldecUsed = Used(Field(lobjLimit, "RLUSID"), null);
+                Dictionary<string, string> lobjRow = Store.NewRow();
+                lobjRow["USERID"] = Field(lobjLimit, "RLUSID");
+                lobjRow["Limit"] = Field(lobjLimit, "RLLimit");
+                lobjRow["Used"] = Text(ldecUsed);
+                lobjRow["Available"] = Text(Number(Field(lobjLimit, "RLLimit")) - ldecUsed);
+                lobjRows.Add(lobjRow);
+            }
+            return BrokerServer.Answer.Table("", new[] { "USERID", "Limit", "Used", "Available" }, lobjRows);
+        }
+
+        /// <summary>
+        /// One record laid out as the broadcast's market by price message shifted by six fields
+        /// (exchange 2, market 3, token 4 of the message at 8, 9, 10): last price at 14, then five
+        /// buy levels of quantity, price and orders from 21, five sell levels from 36, total buy
+        /// and sell quantities at 51 and 52. The levels are the pending limit orders of the
+        /// stand-in's book, best first.
+        /// </summary>
+        string MarketByPrice(NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjContract = Contract(pobjParameters["marketbypricetoken"], pobjParameters["marketbypricesource"]);
+            if (lobjContract == null) return BrokerServer.Answer.Failure("Contract " + pobjParameters["marketbypricetoken"] + " not found");
+            string[] larrFields = new string[53];
+            for (int lintField = 0; lintField < larrFields.Length; lintField++) larrFields[lintField] = "F" + lintField;
+            Dictionary<string, string> lobjRow = Store.NewRow();
+            lobjRow["F8"] = lobjContract["Exchange"];
+            lobjRow["F9"] = lobjContract["Market"];
+            lobjRow["F10"] = lobjContract["Token"];
+            lobjRow["F14"] = lobjContract["LastPrice"];
+            List<Dictionary<string, string>> lobjPending = mobjStore.Table("Order").Where(o => o["OEStatus"] == PENDING && o["OEToken"] == lobjContract["Token"] && o["OESource"] == lobjContract["Exchange"] && Number(o["OEPrice"]) > 0).ToList();
+            foreach (bool lblnBuy in new[] { true, false })
+            {
+                var lobjLevels = lobjPending.Where(o => (o["OEBuySellIndicator"] == "1") == lblnBuy).GroupBy(o => Number(o["OEPrice"]))
+                    .OrderBy(g => lblnBuy ? -g.Key : g.Key).Select(g => new { Price = g.Key, Qty = g.Sum(o => Number(o["OEVolumeRemaining"])), Orders = g.Count() }).ToList();
+                int lintStart = lblnBuy ? 21 : 36;
+                for (int lintLevel = 0; lintLevel < 5 && lintLevel < lobjLevels.Count; lintLevel++)
+                {
+                    lobjRow["F" + (lintStart + 3 * lintLevel)] = Text(lobjLevels[lintLevel].Qty);
+                    lobjRow["F" + (lintStart + 3 * lintLevel + 1)] = Text(lobjLevels[lintLevel].Price);
+                    lobjRow["F" + (lintStart + 3 * lintLevel + 2)] = lobjLevels[lintLevel].Orders.ToString();
+                }
+                lobjRow[lblnBuy ? "F51" : "F52"] = Text(lobjLevels.Sum(l => l.Qty));
+            }
+            return BrokerServer.Answer.Table("", larrFields, new[] { lobjRow });
+        }
+        #endregion
+
+        #region Tables by name
+        /// <summary>
+        /// PreAdd/PreEdit/Add/Edit/Delete/List/View/Get + table name ("EditRoles" and
+        /// "GetRoleDetails" name the table Role). Writes to the administration tables are for
+        /// administrators. A row's id is its first field ending in "ID".
+        /// </summary>
+        string Generic(string pstrServlet, Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters, string pstrKey)
+        {
+            string lstrOperation = OPERATIONS.FirstOrDefault(o => pstrServlet.StartsWith(o, StringComparison.OrdinalIgnoreCase));
+            if (lstrOperation == null || pstrServlet.Length == lstrOperation.Length) return BrokerServer.Answer.Failure("Unknown servlet " + pstrServlet);
+            string lstrTable = pstrServlet.Substring(lstrOperation.Length);
+            if (lstrTable.EndsWith("Details", StringComparison.OrdinalIgnoreCase) && lstrTable.Length > 7) lstrTable = lstrTable.Substring(0, lstrTable.Length - 7);
+            if (!mobjStore.Tables.ContainsKey(lstrTable) && lstrTable.EndsWith("s") && mobjStore.Tables.ContainsKey(lstrTable.Substring(0, lstrTable.Length - 1))) lstrTable = lstrTable.Substring(0, lstrTable.Length - 1);
+            List<Dictionary<string, string>> lobjRows = mobjStore.Table(lstrTable);
+            // The last pair the terminal posts is its thick-client flag, no field of the table.
+            Dictionary<string, string> lobjPosted = Store.NewRow();
+            foreach (string lstrName in pobjParameters.AllKeys.Take(pobjParameters.Count - 1))
+                if (!string.IsNullOrEmpty(lstrName) && pobjParameters[lstrName] != pstrKey) lobjPosted[lstrName] = pobjParameters[lstrName];
+            string lstrId = lobjRows.SelectMany(r => r.Keys).Concat(lobjPosted.Keys).FirstOrDefault(n => n.EndsWith("ID", StringComparison.OrdinalIgnoreCase)) ?? "ID";
+            bool lblnWrite = lstrOperation == "Add" || lstrOperation == "Edit" || lstrOperation == "Delete";
+            if (lblnWrite && !pblnAdmin && ADMIN_TABLES.Contains(lstrTable)) return BrokerServer.Answer.Failure("Only an administrator may change " + lstrTable);
+            switch (lstrOperation)
+            {
+                case "PreAdd":
+                    return BrokerServer.Answer.Table("", Columns(lobjRows, lobjPosted), new Dictionary<string, string>[0]);
+                case "Add":
+                    Dictionary<string, string> lobjNew = Store.NewRow();
+                    foreach (KeyValuePair<string, string> lobjField in lobjPosted) lobjNew[lobjField.Key] = lobjField.Value;
+                    lobjNew[lstrId] = mobjStore.NextId(lstrTable, lstrId).ToString();
+                    lobjRows.Add(lobjNew);
+                    mobjStore.Save();
+                    return BrokerServer.Answer.Table(lstrTable + " added", Columns(lobjRows, lobjPosted), new[] { lobjNew });
+                case "Edit":
+                    Dictionary<string, string> lobjRow = lobjRows.FirstOrDefault(r => Field(r, lstrId) == Field(lobjPosted, lstrId) && Field(lobjPosted, lstrId).Length > 0);
+                    if (lobjRow == null) return BrokerServer.Answer.Failure(lstrTable + " " + Field(lobjPosted, lstrId) + " not found");
+                    foreach (KeyValuePair<string, string> lobjField in lobjPosted) lobjRow[lobjField.Key] = lobjField.Value;
+                    mobjStore.Save();
+                    return BrokerServer.Answer.Table(lstrTable + " saved", Columns(lobjRows, lobjPosted), new[] { lobjRow });
+                case "Delete":
+                    HashSet<string> lobjIds = new HashSet<string>(Field(lobjPosted, lstrId).Split(',').Select(s => s.Trim()).Where(s => s.Length > 0));
+                    int lintRemoved = lobjRows.RemoveAll(r => lobjIds.Contains(Field(r, lstrId)));
+                    if (lintRemoved == 0) return BrokerServer.Answer.Failure(lstrTable + " " + Field(lobjPosted, lstrId) + " not found");
+                    mobjStore.Save();
+                    return BrokerServer.Answer.Success(lintRemoved + " " + lstrTable + " deleted");
+            }
+            return Rows(lobjRows, pobjParameters, pstrKey);
+        }
+
+        /// <summary>
+        /// The rows whose fields equal every posted parameter of the same name with a value.
+        /// </summary>
+        string Rows(List<Dictionary<string, string>> pobjRows, NameValueCollection pobjParameters, string pstrKey)
+        {
+            return BrokerServer.Answer.Table("", Columns(pobjRows, Store.NewRow()), Filter(pobjRows, pobjParameters, pstrKey));
+        }
+
+        static IEnumerable<Dictionary<string, string>> Filter(IEnumerable<Dictionary<string, string>> pobjRows, NameValueCollection pobjParameters, string pstrKey)
+        {
+            List<Dictionary<string, string>> lobjRows = pobjRows.ToList();
+            HashSet<string> lobjColumns = new HashSet<string>(lobjRows.SelectMany(r => r.Keys), StringComparer.OrdinalIgnoreCase);
+            foreach (string lstrName in pobjParameters.AllKeys)
+            {
+                string lstrValue = lstrName == null ? null : pobjParameters[lstrName];
+                if (lstrName == null || !lobjColumns.Contains(lstrName) || string.IsNullOrEmpty(lstrValue) || lstrValue == pstrKey) continue;
+                HashSet<string> lobjValues = new HashSet<string>(lstrValue.Split(',').Select(s => s.Trim()), StringComparer.OrdinalIgnoreCase);
+                lobjRows = lobjRows.Where(r => lobjValues.Contains(Field(r, lstrName))).ToList();
+            }
+            return lobjRows;
+        }
+
+        static IEnumerable<Dictionary<string, string>> Own(IEnumerable<Dictionary<string, string>> pobjRows, string pstrUserField, Dictionary<string, string> pobjUser, bool pblnAdmin)
+        {
+            return pblnAdmin ? pobjRows : pobjRows.Where(r => r[pstrUserField] == pobjUser["USID"]);
+        }
+
+        static List<string> Columns(IEnumerable<Dictionary<string, string>> pobjRows, Dictionary<string, string> pobjPosted)
+        {
+            return pobjRows.SelectMany(r => r.Keys).Concat(pobjPosted.Keys).Where(n => n.IndexOf("password", StringComparison.OrdinalIgnoreCase) < 0).Distinct(StringComparer.OrdinalIgnoreCase).ToList();
+        }
+        #endregion
+
+        #region Values
+        static string Parameter(NameValueCollection pobjParameters, Func<string, bool> pobjName)
+        {
+            string lstrName = pobjParameters.AllKeys.FirstOrDefault(n => n != null && pobjName(n));
+            return lstrName == null ? null : pobjParameters[lstrName];
+        }
+
+        static string Field(Dictionary<string, string> pobjRow, string pstrName)
+        {
+            string lstrValue;
+            return pobjRow.TryGetValue(pstrName, out lstrValue) && lstrValue != null ? lstrValue : "";
+        }
+
+        /// <summary>
+        /// "1" buy, "2" sell, null for anything else; B/S and BUY/SELL are taken too.
+        /// </summary>
+        static string Side(string pstrValue)
+        {
+            switch ((pstrValue ?? "").Trim().ToUpperInvariant())
+            {
+                case "1": case "B": case "BUY": return "1";
+                case "2": case "S": case "SELL": return "2";
+            }
+            return null;
+        }
+
+        static decimal Number(string pstrValue)
+        {
+            decimal ldecValue;
+            return decimal.TryParse((pstrValue ?? "").Trim(), NumberStyles.Float, INVARIANT, out ldecValue) ? ldecValue : 0;
+        }
+
+        static string Text(decimal pdecValue)
+        {
+            return pdecValue.ToString("0.##", INVARIANT);
+        }
+
+        static string Now()
+        {
+            return DateTime.Now.ToString("dd-MMM-yyyy HH:mm:ss", INVARIANT);
+        }
+        #endregion
+    }
+}
