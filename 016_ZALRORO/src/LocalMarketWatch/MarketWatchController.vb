@@ -330,7 +330,7 @@ Public Class MarketWatchController
                         ' A field already saved for this leg is marked selected and takes its
                         ' names, format and flags from the current screen definition. The saved
                         ' values are replaced.
-                        objMWField = mobjMWActualFields.Item(i, objField.SFId) 'if Db does not have some entry then objMWField will be nothing
+                        objMWField = mobjMWActualFields.MarketWatchField(i, objField.SFId) 'if Db does not have some entry then objMWField will be nothing
                         If Not objMWField Is Nothing Then 'In Db we had marketwatchfields
                             objMWField.Selected = True
                             objMWField.Removeable = objField.IsRemovable

@@ -672,7 +672,7 @@ Public Class Screen
         Dim lblnIsLastTradedPriceCalculated As Boolean
         Dim lobjCNSScript As Utilities.IScript
         Try
-            SyncLock modMDI.gobjUtilityScript
+            SyncLock gobjZALROROUtilityScript
 
                 If Not pobjArr Is Nothing AndAlso pobjArr.Length >= 3 Then
                     lintNumPow = 100000
@@ -725,7 +725,7 @@ Public Class Screen
                                 pstrGetIt = CStr(llngNetPosition)
                             ElseIf lintCurrentExchId = mobjUtilityEMS.GetExchangeId(Constants.General.EX_USE) AndAlso lintMarket = CDbl(Constants.General.MKT_CURRENCY_VALUE) Then
                                 'NetPosition = (netPosn from above * conversion Factor FROM The Attack Dks file)
-                                lobjCNSScript = modMDI.gobjUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
+                                lobjCNSScript = gobjZALROROUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
                                 If Not lobjCNSScript Is Nothing Then
                                     pstrGetIt = CStr(((llngNetPosition * CType(lobjCNSScript, Utilities.ContractBase).BoardLotQuantity) / lintDenomPow))
                                 End If
@@ -737,7 +737,7 @@ Public Class Screen
                                 If lintCurrentExchId = CDbl(Constants.General.EX_NSE_VALUE) Then 'NNF
                                     pstrGetIt = CStr(llngNetPosition)
                                 ElseIf lintCurrentExchId = mobjUtilityEMS.GetExchangeId(Constants.General.EX_USE) Then
-                                    lobjCNSScript = modMDI.gobjUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
+                                    lobjCNSScript = gobjZALROROUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
                                     If Not lobjCNSScript Is Nothing Then
                                         pstrGetIt = CStr(((llngNetPosition * CType(lobjCNSScript, Utilities.ContractBase).BoardLotQuantity) / lintDenomPow))
                                     End If
@@ -747,7 +747,7 @@ Public Class Screen
                         ElseIf mintScreenId = CDbl(Constants.ScreenConstants.SCREEN_LIST_NETPOSITION) OrElse mintScreenId = CDbl(Constants.ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED) Then
                             If lintMarket = CDbl(Constants.General.MKT_CURRENCY_VALUE) Then
                                 If Not lintCurrentExchId = CDbl(Constants.General.EX_NSE_VALUE) Then
-                                    lobjCNSScript = modMDI.gobjUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
+                                    lobjCNSScript = gobjZALROROUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
                                     If Not lobjCNSScript Is Nothing Then
                                         pstrGetIt = CStr(((llngNetPosition * CType(lobjCNSScript, Utilities.ContractBase).BoardLotQuantity) / lintDenomPow))
                                         pstrGetIt = CStr(CDbl(pstrGetIt) / 100)
@@ -761,7 +761,7 @@ Public Class Screen
                             End If
                         Else
                             If lintCurrentExchId = CDbl(Constants.General.EX_MCX_VALUE) AndAlso lintMarket = CDbl(Constants.General.MKT_COMMODITIES_VALUE) Then 'MCX
-                                lobjCNSScript = modMDI.gobjUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
+                                lobjCNSScript = gobjZALROROUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
                                 If Not lobjCNSScript Is Nothing Then
                                     llngTradAbleMarketLotQty = CType(lobjCNSScript, Utilities.ContractBase).BoardLotQuantity
                                     lintNumerator = CType(lobjCNSScript, Utilities.ContractBase).Numerator
@@ -769,7 +769,7 @@ Public Class Screen
                                     pstrGetIt = CStr((CDbl(llngTradAbleMarketLotQty * lintNumerator * llngNetPosition) / (lintDenominator * lintDecimals)))
                                 End If
                             ElseIf lintCurrentExchId = CDbl(Constants.General.EX_NCDEX_VALUE) Then
-                                lobjCNSScript = modMDI.gobjUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
+                                lobjCNSScript = gobjZALROROUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
                                 If Not lobjCNSScript Is Nothing Then
                                     llngTradAbleMarketLotQty = CType(lobjCNSScript, Utilities.ContractBase).BoardLotQuantity
                                     lintNumerator = CType(lobjCNSScript, Utilities.ContractBase).Numerator
@@ -783,10 +783,10 @@ Public Class Screen
 
                     'Name="LTP" because by default LTP should come from CMBP to avoid calculation errors. Bug id 1267
                     If lblnIsLastTradedPriceCalculated Then
-                        lobjLtp = ZALRORO.CurrentMarketByPrice.GetLTP(gobjTransactionConn, gobjUtilityLoginDetails.UserId, lintCurrentExchId, lintMarket, lintCurrentSegment, False)
+                        lobjLtp = ZALRORO.CurrentMarketByPrice.GetLTP(Nothing, mlngUsId, lintCurrentExchId, lintMarket, lintCurrentSegment, False)
                         llngLastTradedPrice_10000 = Convert.ToInt64(lobjLtp.LTP)
                         If Not lintMarket = CDbl(Constants.General.MKT_EQUITY_VALUE) Then
-                            lobjCNSScript = modMDI.gobjUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
+                            lobjCNSScript = gobjZALROROUtilityScript.GetScript(lintCurrentExchId, lintCurrentSegment, lintMarket)
                             If Not lobjCNSScript Is Nothing Then
                                 If Not lintCurrentExchId = CDbl(Constants.General.EX_NSE_VALUE) Then
                                     llngTradAbleMarketLotQty = CType(lobjCNSScript, Utilities.ContractBase).BoardLotQuantity
@@ -835,7 +835,7 @@ Public Class Screen
                     End If
 
                     If Is_LTP Then
-                        lobjLtp = ZALRORO.CurrentMarketByPrice.GetLTP(gobjTransactionConn, gobjUtilityLoginDetails.UserId, lintCurrentExchId, lintMarket, lintCurrentSegment, False)
+                        lobjLtp = ZALRORO.CurrentMarketByPrice.GetLTP(Nothing, mlngUsId, lintCurrentExchId, lintMarket, lintCurrentSegment, False)
                         llngLastTradedPrice_10000 = Convert.ToInt64(lobjLtp.LTP)
                         If lintCurrentExchId = mobjUtilityEMS.GetExchangeId(Constants.General.EX_USE) AndAlso lintMarket = CDbl(Constants.General.MKT_CURRENCY_VALUE) Then
                             pstrGetIt = CStr(llngLastTradedPrice_10000 * 10 / ldblAttackDksDenom)
