@@ -286,7 +286,7 @@ Partial Public Class UserControl1
                         End If
                     Case "MarketReport".ToUpper
                         If strarray.Length > 1 Then
-                            RemoveMenuFromOrderEntry(strarray)
+                            RemoveMenuFromMarketReport(strarray)
                         Else
                             mntMarketReport.Visibility = Visibility.Collapsed
                             tabMarketReport.Visibility = Visibility.Collapsed

@@ -1065,4 +1065,22 @@ Partial Public Class UserControl1
     ''' </summary>
     Private _contentLoaded As Boolean
 
+    '''<summary>
+    '''InitializeComponent
+    '''</summary>
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+    Public Sub InitializeComponent() Implements System.Windows.Markup.IComponentConnector.InitializeComponent
+        If _contentLoaded Then
+            Return
+        End If
+        _contentLoaded = True
+        Dim resourceLocater As System.Uri = New System.Uri("/WPFMyMenuUserControl;component/usercontrol1.xaml", System.UriKind.Relative)
+        System.Windows.Application.LoadComponent(Me, resourceLocater)
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+    Sub System_Windows_Markup_IComponentConnector_Connect(ByVal connectionId As Integer, ByVal target As Object) Implements System.Windows.Markup.IComponentConnector.Connect
+        Me._contentLoaded = True
+    End Sub
+
 End Class

@@ -13,6 +13,9 @@ Public Class ContractSearchController
     Public Sub New()
 
         If System.IO.File.Exists(Application.StartupPath & "\Masters.db") Then
+            CreateViewMyContracts()
+            CreateViewMyExpiryDates()
+            CreateViewMySymbols()
         End If
     End Sub
 

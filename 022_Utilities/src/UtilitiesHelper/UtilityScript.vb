@@ -19,7 +19,8 @@ Namespace UtilitiesHelper
         Public gobjIndicesById As Hashtable
         Public gobjSpreadScripIDTokenMap As Hashtable
         Public DTEXMKTINSTNMwise As DataSet
-        Public SecureServlets As String()
+        ''' <summary>Servlets reached over https, keyed by name without "/".</summary>
+        Public SecureServlets As Hashtable
         Public ZalvitroScriptCodes As String()
 
         Private mobjScripts As GlobalCollection
@@ -40,7 +41,10 @@ Namespace UtilitiesHelper
 
         Public Overridable Function ConnectMasters() As Boolean
             Try
-                Return LocalDbUtility.OpenDatabase(MastersConnection, DATABASE_MASTERS)
+                Dim lblnOpen As Boolean = LocalDbUtility.OpenDatabase(MastersConnection, DATABASE_MASTERS)
+                ' The lookups below read the views that ContractSearchController creates.
+                If lblnOpen Then Dim lobjViews As New ContractSearchController
+                Return lblnOpen
             Catch ex As Exception
                 Logger.WriteLog("UtilityScript.ConnectMasters : " & ex.Message)
                 Return False
@@ -146,6 +150,175 @@ Namespace UtilitiesHelper
             Return CStr(Math.Round(CDec(pstrStrikePrice) * lintFactor))
         End Function
 
+#Region "Equity"
+        ''' <summary>
+        ''' The equity scripts of an exchange from the Securities table, under the column names
+        ''' of the script classes: NSE rows carry an NSE token, ZALVITRO rows a scrip code.
+        ''' </summary>
+        Private Shared Function SecuritiesOf(ByVal pintExchangeId As Integer, Optional ByVal pintMarketId As Integer = MKT_EQUITY_VALUE) As String
+            If pintExchangeId = EX_NSE_VALUE Then
+                Return "(SELECT SCID AS Id, NSCToken AS Token, SCSymbol AS Symbol, SCSymbol AS Name, SCSeries AS Series, SCCompanyName AS CompanyName, SCISIN AS ISIN, '' AS [Group], NSCBoardLotQuantity AS BoardLotQuantity, NSCTickSize AS TickSize, SCSequenceId AS SequenceId, " & EX_NSE_VALUE & " AS Exchange, " & pintMarketId & " AS Market FROM Securities WHERE NSCToken > 0)"
+            End If
+            Return "(SELECT SCID AS Id, BSCScripCode AS Token, SCSymbol AS Symbol, BSCScriptName AS Name, SCSeries AS Series, SCCompanyName AS CompanyName, SCISIN AS ISIN, BSCGroupName AS [Group], BSCBoardLot AS BoardLotQuantity, BSCTickSize AS TickSize, SCSequenceId AS SequenceId, " & EX_ZALVITRO_VALUE & " AS Exchange, " & pintMarketId & " AS Market FROM Securities WHERE BSCScripCode > 0)"
+        End Function
+
+        ''' <summary>The equity script of a symbol and, when given, series.</summary>
+        Public Function GetScript(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrSeries As String) As IScript
+            Return FirstScript(Query("SELECT * FROM " & SecuritiesOf(pintExchangeId, pintMarketId) & " WHERE UPPER(Symbol) = @p0 AND (@p1 = '' OR UPPER(Series) = @p1)", Upper(pstrSymbol), Upper(pstrSeries)))
+        End Function
+
+        ''' <summary>The equity script of an ISIN, of one symbol when one is given.</summary>
+        Public Function GetSecurityWithISIN_No(ByVal pintExchangeId As Integer, ByVal pstrISIN As String, ByVal pstrSymbol As String) As SecurityBase
+            Return FirstScript(Query("SELECT * FROM " & SecuritiesOf(pintExchangeId) & " WHERE UPPER(ISIN) = @p0 AND (@p1 = '' OR UPPER(Symbol) = @p1)", Upper(pstrISIN), Upper(pstrSymbol)))
+        End Function
+
+        Public Function GetScripWithISINforUsrStock(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrISIN As String) As IScript
+            Return FirstScript(Query("SELECT * FROM " & SecuritiesOf(pintExchangeId, pintMarketId) & " WHERE UPPER(ISIN) = @p0", Upper(pstrISIN)))
+        End Function
+
+        ''' <summary>The ZALVITRO equity script of a scrip code.</summary>
+        Public Function GetSecurityWithZalvitroScripCode(ByVal pstrScripCode As String) As SecurityBase
+            Return FirstScript(Query("SELECT * FROM " & SecuritiesOf(EX_ZALVITRO_VALUE) & " WHERE Token = @p0", Val(pstrScripCode)))
+        End Function
+
+        ''' <summary>Company names of an exchange's equities that begin with the text given, sorted.</summary>
+        Public Function GetScriptCompanyName(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrStartsWith As String) As String()
+            Return Column(Query("SELECT DISTINCT CompanyName FROM " & SecuritiesOf(pintExchangeId, pintMarketId) & " WHERE UPPER(CompanyName) LIKE @p0 || '%' ORDER BY CompanyName", Upper(pstrStartsWith)))
+        End Function
+
+        ''' <summary>The NSE equity series, after a blank entry when asked for one.</summary>
+        Public Function GetDistinctSeries(ByVal pblnAddBlank As Boolean) As String()
+            Return WithBlank(Column(Query("SELECT DISTINCT Series FROM " & SecuritiesOf(EX_NSE_VALUE) & " ORDER BY Series")), pblnAddBlank)
+        End Function
+
+        ''' <summary>The ZALVITRO equity groups, after a blank entry when asked for one.</summary>
+        Public Function GetDistinctGroup(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pblnAddBlank As Boolean) As String()
+            Return WithBlank(Column(Query("SELECT DISTINCT [Group] FROM " & SecuritiesOf(pintExchangeId, pintMarketId) & " WHERE [Group] <> '' ORDER BY [Group]")), pblnAddBlank)
+        End Function
+
+        ''' <summary>Equity scripts whose symbol, name, company name, group and series begin with the texts given.</summary>
+        Public Function GetSecurities(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrName As String, ByVal pstrCompanyName As String, ByVal pstrGroup As String, ByVal pstrSeries As String) As ScriptCollection
+            Return Scripts(Query("SELECT * FROM " & SecuritiesOf(pintExchangeId, pintMarketId) & " WHERE UPPER(Symbol) LIKE @p0 || '%' AND UPPER(Name) LIKE @p1 || '%' AND UPPER(CompanyName) LIKE @p2 || '%' AND UPPER([Group]) LIKE @p3 || '%' AND UPPER(Series) LIKE @p4 || '%' ORDER BY Symbol", Upper(pstrSymbol), Upper(pstrName), Upper(pstrCompanyName), Upper(pstrGroup), Upper(pstrSeries)))
+        End Function
+#End Region
+
+#Region "Contracts"
+        ''' <summary>The symbol column matched: Name when the selector shows names, else Symbol.</summary>
+        Private Shared Function SymbolColumn(ByVal pblnShowName As Boolean) As String
+            Return If(pblnShowName, "UPPER(Name)", "UPPER(Symbol)")
+        End Function
+
+        ''' <summary>Instrument names of an exchange and market, sorted; every segment of it shares them.</summary>
+        Public Function FetchInstrumentNames(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, Optional ByVal pintSegmentId As Integer = 0) As String()
+            Return Column(Query("SELECT DISTINCT InstrumentName FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 ORDER BY InstrumentName", pintExchangeId, pintMarketId))
+        End Function
+
+        Public Function FetchInstrumentNamesForOrdEntry(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer) As String()
+            Return FetchInstrumentNames(pintExchangeId, pintMarketId)
+        End Function
+
+        ''' <summary>Expiry dates (long form) of an exchange and market, loading them on first use.</summary>
+        Public Function FetchScriptLongExpiryDates(ByVal pstrExchangeId As String, Optional ByVal pstrMarketId As String = "-1") As String()
+            FetchScriptExpiryDates(pstrExchangeId, pstrMarketId)
+            Return mobjExpiryDates.GetLongExpiryDates(CInt(pstrExchangeId), If(IsNumeric(pstrMarketId), CInt(pstrMarketId), -1))
+        End Function
+
+        ''' <summary>Expiry dates (display form) of the contracts of a symbol and instrument, nearest first.</summary>
+        Public Function GetExpiryDates(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrInstrumentName As String, ByVal pblnShowName As Boolean, Optional ByVal pblnDerivative As Boolean = False) As String()
+            Return DisplayDates(Query("SELECT DISTINCT ExpiryDate, DisplayExpiryDate FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND " & SymbolColumn(pblnShowName) & " = @p2 AND (@p3 = '' OR UPPER(InstrumentName) = @p3) ORDER BY ExpiryDate", pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(pstrInstrumentName)))
+        End Function
+
+        ''' <summary>Expiry dates (display form) of the instruments whose names begin with a segment's (FUT, OPT).</summary>
+        Public Function GetExpiryDatesSegWise(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrSegment As String) As String()
+            Return DisplayDates(Query("SELECT DISTINCT ExpiryDate, DisplayExpiryDate FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND (@p2 = '' OR UPPER(Symbol) = @p2) AND UPPER(InstrumentName) LIKE @p3 || '%' ORDER BY ExpiryDate", pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(pstrSegment)))
+        End Function
+
+        ''' <summary>Strike prices (display form) of the options of a symbol and expiry (long form, 0 for all), ascending.</summary>
+        Public Function GetStrikePrices(ByVal pintExchangeId As Integer, ByVal pstrSymbol As String, ByVal pstrInstrumentName As String, ByVal plngExpiryDate As Long, ByVal pintMarketId As Integer, ByVal pblnShowName As Boolean) As String()
+            Dim lobjTable As DataTable = Query("SELECT DISTINCT StrikePrice FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND " & SymbolColumn(pblnShowName) & " = @p2 AND (@p3 = '' OR UPPER(InstrumentName) = @p3) AND (@p4 = 0 OR ExpiryDate = @p4) AND StrikePrice > 0 ORDER BY StrikePrice", pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(pstrInstrumentName), plngExpiryDate)
+            Return lobjTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(GetDisplayStrikePrice(CDbl(r(0)), pintMarketId))).ToArray()
+        End Function
+
+        ''' <summary>Option types of the contracts of a symbol, instrument and expiry (long form, 0 for all).</summary>
+        Public Function GetOptionTypes(ByVal pintExchangeId As Integer, ByVal pstrSymbol As String, ByVal pstrInstrumentName As String, ByVal plngExpiryDate As Long, ByVal pintMarketId As Integer, ByVal pblnShowName As Boolean) As String()
+            Return Column(Query("SELECT DISTINCT OptionType FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND " & SymbolColumn(pblnShowName) & " = @p2 AND (@p3 = '' OR UPPER(InstrumentName) = @p3) AND (@p4 = 0 OR ExpiryDate = @p4) AND OptionType <> '' ORDER BY OptionType", pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(pstrInstrumentName), plngExpiryDate))
+        End Function
+
+        ''' <summary>Names of the contracts that match the selector's fields; an empty field matches all.</summary>
+        Public Function GetDistinctLongName(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrInstrumentName As String, ByVal pstrMCFMNF As String, ByVal pstrSymbol As String, ByVal pstrExpiryDate As String, ByVal pstrStrikePrice As String, ByVal pstrOptionType As String) As String()
+            Return Column(Query("SELECT DISTINCT Name FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND (@p2 = '' OR UPPER(InstrumentName) = @p2) AND (@p3 = '' OR UPPER(Symbol) = @p3) AND (@p4 = '' OR UPPER(DisplayExpiryDate) = @p4) AND (@p5 = 0 OR StrikePrice = @p5) AND (@p6 = '' OR UPPER(OptionType) = @p6) ORDER BY Name", pintExchangeId, pintMarketId, Upper(pstrInstrumentName), Upper(pstrSymbol), Upper(ContractBase.GetFormatedExpiryDate(pstrExpiryDate)), Val(GetActualStrikePrice(pstrStrikePrice, pintMarketId)), Upper(pstrOptionType)))
+        End Function
+
+        ''' <summary>The options of a symbol, of one expiry (display form) and strike (actual form) when given.</summary>
+        Public Function GetOptionContracts(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrExpiryDate As String, ByVal pstrStrikePrice As String) As ScriptCollection
+            Return Scripts(Query("SELECT * FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND UPPER(Symbol) = @p2 AND OptionType <> '' AND (@p3 = '' OR UPPER(DisplayExpiryDate) = @p3) AND (@p4 = 0 OR StrikePrice = @p4) ORDER BY ExpiryDate, StrikePrice, OptionType", pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(ContractBase.GetFormatedExpiryDate(pstrExpiryDate)), Val(pstrStrikePrice)))
+        End Function
+
+        ''' <summary>
+        ''' The contracts of an exchange and market that expire after a date (as seconds from
+        ''' 1 Jan 1970), at most as many as given.
+        ''' </summary>
+        Public Function GetContracts(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrExpiryAfter As String, ByVal plngMaxCount As Long) As ScriptCollection
+            Dim llngAfter As Long = CLng((CDate(pstrExpiryAfter) - New Date(1970, 1, 1)).TotalSeconds)
+            Return Scripts(Query("SELECT * FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND ExpiryDate > @p2 ORDER BY Symbol, ExpiryDate LIMIT @p3", pintExchangeId, pintMarketId, llngAfter, plngMaxCount))
+        End Function
+
+        ''' <summary>The nearest future of an equity symbol.</summary>
+        Public Function GetFOScriptfromEqSym(ByVal pintExchangeId As Integer, ByVal pstrSymbol As String, ByVal pintMarketId As Integer) As IScript
+            Return FirstScript(Query("SELECT * FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND UPPER(Symbol) = @p2 AND UPPER(InstrumentName) LIKE 'FUT%' ORDER BY ExpiryDate LIMIT 1", pintExchangeId, pintMarketId, Upper(pstrSymbol)))
+        End Function
+
+        ''' <summary>
+        ''' Adds to a collection the scripts of a symbol: the contracts whose instrument begins
+        ''' with the text given (all when blank), or in the equity markets, unless pblnContracts,
+        ''' its equity script.
+        ''' </summary>
+        Public Sub GetScrips(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByRef pobjScripts As ScriptCollection, ByVal pstrInstrument As String, ByVal pblnContracts As Boolean)
+            GetScrips(pintExchangeId, pintMarketId, pstrSymbol, 0, pobjScripts, pstrInstrument, pblnContracts)
+        End Sub
+
+        ''' <summary>As above; a scrip code other than 0 picks the equity script of that token.</summary>
+        Public Sub GetScrips(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal plngScripCode As Long, ByRef pobjScripts As ScriptCollection, ByVal pstrInstrument As String, ByVal pblnContracts As Boolean)
+            If pobjScripts Is Nothing Then pobjScripts = New ScriptCollection
+            Dim lobjTable As DataTable
+            If pblnContracts OrElse (pintMarketId <> MKT_EQUITY_VALUE AndAlso pintMarketId <> MKT_EGR_VALUE) Then
+                lobjTable = Query("SELECT * FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND UPPER(Symbol) = @p2 AND UPPER(InstrumentName) LIKE @p3 || '%' ORDER BY InstrumentName, ExpiryDate, StrikePrice", pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(pstrInstrument))
+            Else
+                lobjTable = Query("SELECT * FROM " & SecuritiesOf(pintExchangeId, pintMarketId) & " WHERE (@p0 = 0 AND UPPER(Symbol) = @p1) OR (@p0 <> 0 AND Token = @p0)", plngScripCode, Upper(pstrSymbol))
+            End If
+            For Each lobjScript As IScript In Scripts(lobjTable)
+                If Not pobjScripts.Contains(lobjScript) Then pobjScripts.Add(lobjScript)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' The search screen's contracts: each text given narrows the list (symbol, name and
+        ''' instrument by their beginning); the repo, SLB and roll-over fields have no column in
+        ''' the masters' contracts and narrow nothing.
+        ''' </summary>
+        Public Function GetScrips(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrName As String, ByVal pstrInstrumentName As String, ByVal pstrExpiryDate As String, ByVal pstrOptionType As String, ByVal pstrSeries As String, ByVal pstrSecurityType As String, ByVal pstrSettlementType As String, ByVal pstrRepoType As String, ByVal pstrRepoTenure As String, ByVal pstrMCFMNF As String, ByVal pstrRollOver As String) As ScriptCollection
+            Return Scripts(Query("SELECT * FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND UPPER(Symbol) LIKE @p2 || '%' AND UPPER(Name) LIKE @p3 || '%' AND UPPER(InstrumentName) LIKE @p4 || '%' AND (@p5 = '' OR UPPER(DisplayExpiryDate) = @p5) AND (@p6 = '' OR UPPER(OptionType) = @p6) AND (@p7 = '' OR UPPER(SERIES) = @p7) ORDER BY Symbol, InstrumentName, ExpiryDate, StrikePrice", pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(pstrName), Upper(pstrInstrumentName), Upper(ContractBase.GetFormatedExpiryDate(pstrExpiryDate)), Upper(pstrOptionType), Upper(pstrSeries)))
+        End Function
+
+        ''' <summary>
+        ''' True when the script exists: an equity by symbol and series (or ZALVITRO scrip code),
+        ''' a contract by all its fields (expiry in long form, strike as shown).
+        ''' </summary>
+        Public Function ValidateScript(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrInstrumentName As String, ByVal pstrExpiryDate As String, ByVal pstrStrikePrice As String, ByVal pstrOptionType As String, ByVal pstrSymbol As String, ByVal pstrSeries As String, Optional ByVal pstrScripCode As String = "") As Boolean
+            If pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE Then
+                If Val(pstrScripCode) > 0 Then Return GetSecurityWithZalvitroScripCode(pstrScripCode) IsNot Nothing
+                Return GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrSeries) IsNot Nothing
+            End If
+            Return GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrInstrumentName, pstrExpiryDate, GetActualStrikePrice(pstrStrikePrice, pintMarketId), pstrOptionType, pstrSeries) IsNot Nothing
+        End Function
+
+        ''' <summary>The strike as shown from the one stored: the inverse of GetActualStrikePrice.</summary>
+        Public Shared Function GetDisplayStrikePrice(ByVal pdblStrikePrice As Double, ByVal pintMarketId As Integer) As Double
+            If pdblStrikePrice <= 0 Then Return pdblStrikePrice
+            Return pdblStrikePrice / If(pintMarketId = CInt(MKT_CURRENCY_VALUE), 10000, 100)
+        End Function
+#End Region
+
 #Region "Helpers"
         Private Function Query(ByVal pstrSql As String, ByVal ParamArray pobjValues() As Object) As DataTable
             Dim lobjTable As New DataTable
@@ -158,7 +331,15 @@ Namespace UtilitiesHelper
                     lobjCommand.Parameters.Add(lobjParameter)
                 Next
                 Using lobjReader As IDataReader = lobjCommand.ExecuteReader()
-                    lobjTable.Load(lobjReader)
+                    ' Filled by hand: the provider's reader gives no schema table for DataTable.Load.
+                    For i As Integer = 0 To lobjReader.FieldCount - 1
+                        lobjTable.Columns.Add(lobjReader.GetName(i), GetType(Object))
+                    Next
+                    While lobjReader.Read()
+                        Dim lobjValues(lobjReader.FieldCount - 1) As Object
+                        lobjReader.GetValues(lobjValues)
+                        lobjTable.Rows.Add(lobjValues)
+                    End While
                 End Using
             End Using
             Return lobjTable
@@ -168,30 +349,51 @@ Namespace UtilitiesHelper
             Return If(pstrValue, "").Trim.ToUpper
         End Function
 
+        Private Shared Function WithBlank(ByVal pstrValues() As String, ByVal pblnAddBlank As Boolean) As String()
+            If Not pblnAddBlank Then Return pstrValues
+            Return New String() {""}.Concat(pstrValues).ToArray()
+        End Function
+
+        ''' <summary>The display column (the second) of expiry rows, formatted.</summary>
+        Private Shared Function DisplayDates(ByVal pobjTable As DataTable) As String()
+            Return pobjTable.Rows.Cast(Of DataRow).Select(Function(r) ContractBase.GetFormatedExpiryDate(LocalDbUtility.GetStringValue(r(1)))).ToArray()
+        End Function
+
         Private Shared Function Column(ByVal pobjTable As DataTable) As String()
             Return pobjTable.Rows.Cast(Of DataRow).Select(Function(r) LocalDbUtility.GetStringValue(r(0))).ToArray()
         End Function
 
-        ''' <summary>The contract class of an exchange and market, filled from the first row by column name.</summary>
+        ''' <summary>The script of the first row, or Nothing.</summary>
         Private Shared Function FirstScript(ByVal pobjTable As DataTable) As IScript
-            If pobjTable.Rows.Count = 0 Then Return Nothing
-            Dim lobjRow As DataRow = pobjTable.Rows(0)
-            Dim lintExchange As Integer = CInt(lobjRow("Exchange"))
-            Dim lintMarket As Integer = CInt(lobjRow("Market"))
-            Dim lobjScript As IScript = IScripFactory.CreateInstance(ContractClass(lintExchange, lintMarket))
-            lobjScript.ExchangeId = lintExchange
-            lobjScript.MarketId = lintMarket
-            For Each lobjColumn As DataColumn In pobjTable.Columns
-                Dim lobjProperty = lobjScript.GetType.GetProperty(lobjColumn.ColumnName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
-                If lobjProperty IsNot Nothing AndAlso lobjProperty.CanWrite AndAlso Not IsDBNull(lobjRow(lobjColumn)) Then
-                    lobjProperty.SetValue(lobjScript, Convert.ChangeType(lobjRow(lobjColumn), lobjProperty.PropertyType), Nothing)
-                End If
+            Dim lobjScripts As ScriptCollection = Scripts(pobjTable)
+            If lobjScripts.Count = 0 Then Return Nothing
+            Return lobjScripts.Item(0)
+        End Function
+
+        ''' <summary>One script a row, of the class of its exchange and market, filled by column name.</summary>
+        Private Shared Function Scripts(ByVal pobjTable As DataTable) As ScriptCollection
+            Dim lobjScripts As New ScriptCollection
+            For Each lobjRow As DataRow In pobjTable.Rows
+                Dim lintExchange As Integer = CInt(lobjRow("Exchange"))
+                Dim lintMarket As Integer = CInt(lobjRow("Market"))
+                Dim lobjScript As IScript = IScripFactory.CreateInstance(ContractClass(lintExchange, lintMarket))
+                lobjScript.ExchangeId = lintExchange
+                lobjScript.MarketId = lintMarket
+                For Each lobjColumn As DataColumn In pobjTable.Columns
+                    Dim lobjProperty = lobjScript.GetType.GetProperty(lobjColumn.ColumnName, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+                    If lobjProperty IsNot Nothing AndAlso lobjProperty.CanWrite AndAlso Not IsDBNull(lobjRow(lobjColumn)) Then
+                        lobjProperty.SetValue(lobjScript, Convert.ChangeType(lobjRow(lobjColumn), lobjProperty.PropertyType), Nothing)
+                    End If
+                Next
+                lobjScripts.Add(lobjScript)
             Next
-            Return lobjScript
+            Return lobjScripts
         End Function
 
         Private Shared Function ContractClass(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer) As String
             Dim lblnCurrency As Boolean = (pintMarketId = CInt(MKT_CURRENCY_VALUE))
+            If pintMarketId = MKT_EGR_VALUE Then Return "BSEEGR"
+            If pintMarketId = MKT_EQUITY_VALUE Then Return If(pintExchangeId = EX_NSE_VALUE, "NSESecurity", "ZALVITROSecurity")
             Select Case pintExchangeId
                 Case CInt(EX_NSE_VALUE) : Return If(lblnCurrency, "NSECurrencyContract", "NSEContract")
                 Case CInt(EX_ZALVITRO_VALUE) : Return If(lblnCurrency, "ZALVITROCurrencyContract", "ZALVITROContract")

@@ -1,0 +1,72 @@
+Imports Finisar.SQLite
+Imports Utilities
+Imports Utilities.UtilitiesHelper
+Imports Xunit
+
+''' <summary>The masters lookups on a small Masters database made from the shipped schema.</summary>
+Public Class UtilityScriptTests
+    Inherits UtilityScript
+
+    Private Shared ReadOnly mstrFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "MastersTest" & Guid.NewGuid.ToString("N") & ".db")
+
+    Shared Sub New()
+        MastersConnection = New SQLiteConnection("Data Source=" & mstrFile & ";New=True")
+        MastersConnection.Open()
+        Dim lstrSchema As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+        Execute(lstrSchema & _
+            "INSERT INTO Contracts VALUES (1, 35001, 'FUTSTK', 'ACC', 1356566400, '27 Dec 2012', -1, 'XX', 250, 5, 'ACC', 0, 0, 0, 1);" & _
+            "INSERT INTO Contracts VALUES (2, 35002, 'OPTSTK', 'ACC', 1356566400, '27 Dec 2012', 125000, 'CE', 250, 5, 'ACC', 0, 0, 0, 2);" & _
+            "INSERT INTO Contracts VALUES (3, 35003, 'OPTSTK', 'ACC', 1356566400, '27 Dec 2012', 120050, 'PE', 250, 5, 'ACC', 0, 0, 0, 3);" & _
+            "INSERT INTO Securities VALUES (10, 'ACC', 'EQ', 'ACC LIMITED', 'INE012A01025', 500410, 22, 1, 1, 5, 5, 'ACC', 'ACC LTD', 'A', 1);")
+        Dim lobjViews As Reflection.MethodInfo = GetType(ContractSearchController).GetMethod("CreateViewMyContracts", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        lobjViews.Invoke(Activator.CreateInstance(GetType(ContractSearchController)), Nothing)
+    End Sub
+
+    Private Shared Sub Execute(ByVal pstrSql As String)
+        Using lobjCommand As IDbCommand = MastersConnection.CreateCommand()
+            lobjCommand.CommandText = pstrSql
+            lobjCommand.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContractsAreFoundThroughTheViewWithDisplayStrikesAndTypes()
+        Dim lobjFuture As ContractBase = CType(GetScript(2, 2, "acc", "FUTSTK", "1356566400", "", "", ""), ContractBase)
+        Assert.IsType(Of NSEContract)(lobjFuture)
+        Assert.Equal(35001L, lobjFuture.Token)
+        Assert.Equal("27 Dec 2012", lobjFuture.DisplayExpiryDate)
+        Assert.Equal({"1200.5", "1250"}, GetStrikePrices(2, "ACC", "OPTSTK", 1356566400, 2, False))
+        Assert.Equal({"CE", "PE"}, GetOptionTypes(2, "ACC", "OPTSTK", 0, 2, False))
+        Assert.Null(GetScript(2, 2, "ACC", "OPTSTK", "1356566400", "125000", "PE"))
+        Assert.True(ValidateScript(2, 2, "OPTSTK", "1356566400", "1250", "CE", "ACC", ""))
+        Assert.Equal("ACC", GetFOScriptfromEqSym(2, "ACC", 2).Symbol)
+    End Sub
+
+    <Fact>
+    Public Sub EquitiesAreReadPerExchangeFromSecurities()
+        Dim lobjNse As SecurityBase = CType(GetScript(2, 1, "ACC", "EQ"), SecurityBase)
+        Assert.IsType(Of NSESecurity)(lobjNse)
+        Assert.Equal(22L, lobjNse.Token)
+        Dim lobjZalvitro As SecurityBase = GetSecurityWithZalvitroScripCode("500410")
+        Assert.IsType(Of ZALVITROSecurity)(lobjZalvitro)
+        Assert.Equal("ACC LTD", lobjZalvitro.Name)
+        Assert.Equal(10L, GetSecurityWithISIN_No(1, "ine012a01025", "").Id)
+        Assert.Equal({"", "A"}, GetDistinctGroup(1, 1, True))
+        Assert.Null(GetScript(2, 1, "ACC", "BE"))
+    End Sub
+
+    <Fact>
+    Public Sub StrikesConvertBetweenShownAndStoredPerMarket()
+        Assert.Equal("125000", GetActualStrikePrice("1250", 2))
+        Assert.Equal("745000", GetActualStrikePrice("74.5", 4))
+        Assert.Equal(74.5, GetDisplayStrikePrice(745000, 4))
+        Assert.Equal("ALL", GetActualStrikePrice("ALL", 2))
+    End Sub
+
+    <Fact>
+    Public Sub SegmentFollowsInstrumentOrEquitySymbol()
+        Assert.Equal(Constants.General.SGT_FUTURES_VALUE, UtilityEMS.GetSegment(" futidx ", ""))
+        Assert.Equal(Constants.General.SGT_EQUITY_VALUE, UtilityEMS.GetSegment("", "ACC"))
+        Assert.Equal(-1, UtilityEMS.GetSegment(Nothing, ""))
+    End Sub
+End Class
