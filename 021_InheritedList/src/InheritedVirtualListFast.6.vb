@@ -5,7 +5,7 @@ Imports Constants.OrderConstants
 Imports Utilities.UtilitiesHelper
 
 Partial Public Class InheritedVirtualListfast
-    Inherits RenmeRioListview.FastObjectListView
+    Inherits FasTradeListview.FastObjectListView
 
 #Region "Variable Declarations"
 

@@ -1,10 +1,10 @@
 Imports RecordSplitter
 Imports System.Data.SQLite
-Imports Constants.ScreensConstants
+Imports InheritedList.ScreensConstants
 Imports InheritedList.LocalDb
 Imports InheritedList.LocalDb.ScreenSQL
 Imports InheritedList.LocalDb.RecordAccess
-Imports RenmeRioListview
+Imports FasTradeListview
 Imports Infrastructure
 
 Partial Public Class InheritedVirtualListfast

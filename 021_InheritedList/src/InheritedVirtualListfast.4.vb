@@ -1,5 +1,5 @@
 Imports GetDataForStocks
-Imports RenmeRioListview
+Imports FasTradeListview
 Imports RecordSplitter
 Imports Utilities
 Imports System.Reflection
@@ -10,7 +10,7 @@ Imports CommonDialog
 Imports System.Threading
 
 Partial Public Class InheritedVirtualListfast
-    Inherits RenmeRioListview.FastObjectListView
+    Inherits FasTradeListview.FastObjectListView
 #Region "Variables"
 #End Region
     Public Function insertItem(ByVal lobjRecordHelper As RecordHelper, Optional ByVal pintRecordIndex As Integer = 5, Optional ByVal pstrColumnNames() As String = Nothing) As Boolean

@@ -3,7 +3,7 @@ Imports Infrastructure
 Imports GUI.Constants
 
 Partial Public Class InheritedVirtualListfast
-    Inherits RenmeRioListview.FastObjectListView
+    Inherits FasTradeListview.FastObjectListView
 
 
 #Region "Private Declares"

@@ -420,7 +420,7 @@ Public Class ColorInfo
                 strValue(ColorInfoStructure.ColumnId) = GetSQLStringValue(pobjColorInfo.ColumnId)
                 strValue(ColorInfoStructure.ShowInfo) = GetSQLStringValue(pobjColorInfo.ShowInfo)
                 strValue(ColorInfoStructure.IsListView) = GetSQLStringValue(pobjColorInfo.IsListView)
-                Dim strQuery As String = LocalDbUtilitySQL.GetInsertQuery("ColorInfo", strField, strValue, ColorInfoStructure.Id, True)
+                Dim strQuery As String = LocalDbUtilitySQL.GetInsertQuery("ColorInfo", strField, strValue, ColorInfoStructure.IsListView, True)
                 objCommand.CommandText = strQuery
                 objCommand.ExecuteNonQuery()
                 pobjColorInfoColl.Add(pobjColorInfo)

@@ -109,6 +109,14 @@ Public Class RecordHelper
         Return String.Join(StockConstants.RECORDSEPARATOR, lstrRecords)
     End Function
 
+    ''' <summary>
+    ''' Each record as it stands now, joined back into its text; a list answer's first five are
+    ''' the header, the field names, types, lengths and positions.
+    ''' </summary>
+    Public Function getColumnHeader() As String()
+        Return GetActualData().Split(StockConstants.RECORDSEPARATOR.ToCharArray())
+    End Function
+
     Public Overrides Function ToString() As String
         Return GetActualData()
     End Function
