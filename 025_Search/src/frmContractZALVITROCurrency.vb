@@ -80,12 +80,6 @@ Partial Public Class frmContractZALVITROCurrency
     Private mobjUtilityEMS As Utilities.UtilitiesHelper.UtilityEMS
 #End Region
 
-    ''' <summary>
-    ''' The caller sets both properties. A String property left unset stays Nothing, so code that
-    ''' reads them must allow for that.
-    ''' </summary>
-    Public Property Exchange As String
-    Public Property Is_USECurrency As String
 
     ''' <summary>
     ''' Keep this order. The control fields are Nothing until InitializeComponent creates them, so

@@ -322,3 +322,12 @@ Module modGeneric
     End Class
 
 End Module
+
+''' <summary>Dock positions some contract forms name for their search panel: the same position (3) the other forms pass.</summary>
+Public Enum FormDockManager
+    epnlSearchCriteria = 3
+End Enum
+
+Public Enum EnumWindows
+    SearchContractWindow = 3
+End Enum

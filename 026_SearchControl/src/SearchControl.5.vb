@@ -11,7 +11,6 @@ Partial Public Class SearchControl
 #Region "Class Variables"
 
 
-    Public Delegate Sub PopulateSLBSymbol_Delegate()
 #End Region
 
 #Region "Events"
