@@ -47,7 +47,7 @@ Public Class frmAddUserBankDetails
             txtAccountNo.Text = ""
             txtBranchId.Text = ""
         Catch exp As Exception
-            CommonDialog.MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information, , , , )
+            CommonDialog.MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End Try
 
     End Sub
@@ -73,7 +73,7 @@ Public Class frmAddUserBankDetails
         Try
             'check the input parameter
             If txtBackOfficeID.Text = "" OrElse cboBankName.Text = "" OrElse txtAccountNo.Text = "" OrElse txtBranchId.Text = "" Then
-                CommonDialog.MyMessage.Show("Please Enter all the Fields", gstrMyTitle, Me.Text, CustomDialogIcons.Warning, , , , )
+                CommonDialog.MyMessage.Show("Please Enter all the Fields", gstrMyTitle, Me.Text, CustomDialogIcons.Warning)
                 Exit Sub
             End If
 
@@ -108,14 +108,14 @@ Public Class frmAddUserBankDetails
             ' non-numeric first field throws and is reported by the handler below.
             If Convert.ToInt16(objRecordHelper.getField(0, 0)) > 0 Then
                 Me.Cursor = Cursors.Default
-                CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information, , , , )
+                CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 Clear_TextFields()
             Else
                 Me.Cursor = Cursors.Default
-                CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information, , , , )
+                CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End If
         Catch exp As Exception
-            CommonDialog.MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information, , , , )
+            CommonDialog.MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End Try
 
     End Sub

@@ -86,7 +86,7 @@ Partial Public Class RightsLimits
                             ' Only the exact text "Success" passes, and the "-1" replacement above
                             ' cannot change that text.
                             If lErrorMessage <> "Success" Then
-                                MyMessage.Show(lErrorMessage, , Me.Text, CustomDialogIcons.Error)
+                                MyMessage.Show(lErrorMessage, "", Me.Text, CustomDialogIcons.Error)
                                 lchildcontrol.Select()
                                 Return False
                             End If
@@ -97,7 +97,7 @@ Partial Public Class RightsLimits
                             lErrorMessage = Utilities.UtilityValidateChar.ValidateVolume(lchildcontrol.Text, 999999999999999, -1, 0)
                             lErrorMessage = lErrorMessage.Replace("-1", "0")
                             If lErrorMessage <> "Success" Then
-                                MyMessage.Show("Quantity fields " & lErrorMessage, , Me.Text, CustomDialogIcons.Error)
+                                MyMessage.Show("Quantity fields " & lErrorMessage, "", Me.Text, CustomDialogIcons.Error)
                                 lchildcontrol.Select()
                                 Return False
                             End If
@@ -182,7 +182,7 @@ Partial Public Class RightsLimits
             Try
                 strData = mobjGetDataFromServer.GetDataFromServer(SERVLET_NAME_PREEDIT_RIGHTSLIMITS, arrstrFieldName, arrstrFieldValue)
             Catch ex As Exception
-                MyMessage.Show(ex.Message, , Me.Text, CustomDialogIcons.Information)
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Information)
             End Try
             mobjRecordHelper = New RecordSplitter.RecordHelper(strData)
             FillControlsWithValues()

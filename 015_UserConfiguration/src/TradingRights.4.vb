@@ -114,38 +114,38 @@ Partial Public Class TradingRights
 
         strSegmentId = mobjUtilityEMS.GetSegmentId(cboTRGSegment)
         If txtUSLOGINID.Text.Trim = "" Then
-            MyMessage.Show("Please enter login id.", , Me.Text, _
+            MyMessage.Show("Please enter login id.", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         ElseIf cboTRGCategory.Text.Trim = "" Then
-            MyMessage.Show("Category value can not be blank for Trading Rights", , Me.Text, _
+            MyMessage.Show("Category value can not be blank for Trading Rights", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Error)
             cboTRGCategory.Focus()
             Exit Sub
         ElseIf cboTRGExchange.Text.Trim = "" OrElse cboTRGExchange.Text.Trim = "ALL" Then
-            MyMessage.Show("Exchange value can not be blank or All for Trading Rights", , Me.Text, _
+            MyMessage.Show("Exchange value can not be blank or All for Trading Rights", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Error)
             cboTRGExchange.Focus()
             Exit Sub
         ElseIf ((strMarketId > MKT_EQUITY_VALUE) AndAlso ((CDbl(ctlContractSelector.DisplayStrikePrice) > 0 OrElse ctlContractSelector.OptionType <> "")) AndAlso CDbl(strSegmentId) = 0) Then
-            MyMessage.Show("Please specify a Segment.", , Me.Text, _
+            MyMessage.Show("Please specify a Segment.", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         ElseIf CDbl(strSegmentId) > 0 AndAlso strMarketId = "0" Then
-            MyMessage.Show("Please specify a Market for selected Segment.", , Me.Text, _
+            MyMessage.Show("Please specify a Market for selected Segment.", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Information)
             Exit Sub
             'Feedback 382--[Display Dialog box if Instrument name blank-ADDED save functionality by  passing blank instrumentname.]
         ElseIf (strMarketId > MKT_EQUITY_VALUE AndAlso ctlContractSelector.OptionType <> "" AndAlso (CDbl(strSegmentId) <= 0)) Then
-            MyMessage.Show("Please specify a Segment .", , Me.Text, _
+            MyMessage.Show("Please specify a Segment .", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         ElseIf (strMarketId > MKT_EQUITY_VALUE AndAlso ctlContractSelector.OptionType <> "" AndAlso ctlContractSelector.InstrumentName = "") Then
-            MyMessage.Show("Please specify a InstrumentName .", , Me.Text, _
+            MyMessage.Show("Please specify a InstrumentName .", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         ElseIf (strMarketId > MKT_EQUITY_VALUE AndAlso ctlContractSelector.OptionType <> "") AndAlso ctlContractSelector.Symbol.Trim.Length <= 0 Then
-            MyMessage.Show("Please specify a Symbol .", , Me.Text, _
+            MyMessage.Show("Please specify a Symbol .", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
@@ -153,23 +153,23 @@ Partial Public Class TradingRights
         ' and option type must all be present.
         If (strMarketId > MKT_EQUITY_VALUE AndAlso CDbl(ctlContractSelector.DisplayStrikePrice) > 0) Then
             If CDbl(strSegmentId) <= 0 Then
-                MyMessage.Show("Please specify a Segment .", , Me.Text, _
+                MyMessage.Show("Please specify a Segment .", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Information)
                 Exit Sub
             ElseIf ctlContractSelector.InstrumentName = "" Then
-                MyMessage.Show("Please specify a InstrumentName .", , Me.Text, _
+                MyMessage.Show("Please specify a InstrumentName .", "", Me.Text, _
                                      CommonDialog.CustomDialogIcons.Information)
                 Exit Sub
             ElseIf ctlContractSelector.Symbol.Trim.Length <= 0 Then
-                MyMessage.Show("Please specify a Symbol .", , Me.Text, _
+                MyMessage.Show("Please specify a Symbol .", "", Me.Text, _
                               CommonDialog.CustomDialogIcons.Information)
                 Exit Sub
             ElseIf ctlContractSelector.ExpiryDate = "" Then
-                MyMessage.Show("Please specify a ExpiryDate .", , Me.Text, _
+                MyMessage.Show("Please specify a ExpiryDate .", "", Me.Text, _
                               CommonDialog.CustomDialogIcons.Information)
                 Exit Sub
             ElseIf ctlContractSelector.OptionType = "" Then
-                MyMessage.Show("Please specify a OptionType .", , Me.Text, _
+                MyMessage.Show("Please specify a OptionType .", "", Me.Text, _
                              CommonDialog.CustomDialogIcons.Information)
                 Exit Sub
             End If
@@ -253,7 +253,7 @@ Partial Public Class TradingRights
             End If
         Catch ex As Exception
 
-            CommonDialog.MyMessage.Show(ex.Message, , mobjGetControlParent.Text, _
+            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, _
                                   CommonDialog.CustomDialogIcons.Error)
 
         End Try
@@ -263,7 +263,7 @@ Partial Public Class TradingRights
         strResult = strData1.Split("|")
 
         If strResult(0) <> SUCCESS_FLAG Then
-            CommonDialog.MyMessage.Show(strResult(1).ToString(), , mobjGetControlParent.Text, _
+            CommonDialog.MyMessage.Show(strResult(1).ToString(), "", mobjGetControlParent.Text, _
                                    CommonDialog.CustomDialogIcons.Error)
             If strResult.Length >= 3 Then
                 If strResult(2).ToUpper <> "NULL" And strResult(2).ToUpper <> "" Then
@@ -275,7 +275,7 @@ Partial Public Class TradingRights
                     If Me.mlngId > 0 Then
 
                         Dim result As CustomDialogResults
-                        result = CommonDialog.MyMessage.Show("Do You Want to Modify the Existing Record" + vbCrLf + " 'Yes' will fetch the existing record to be modified ", , _
+                        result = CommonDialog.MyMessage.Show("Do You Want to Modify the Existing Record" + vbCrLf + " 'Yes' will fetch the existing record to be modified ", "", _
                                                               mobjGetControlParent.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question)
 
                         ' Yes reloads the existing record into this screen for editing. Here the
@@ -319,7 +319,7 @@ Partial Public Class TradingRights
                 End If
             End If
         Else
-            CommonDialog.MyMessage.Show(strResult(1).ToString(), , mobjGetControlParent.Text, _
+            CommonDialog.MyMessage.Show(strResult(1).ToString(), "", mobjGetControlParent.Text, _
                                                         CommonDialog.CustomDialogIcons.Information)
             Call ResetControls(Controls)
             ' When opened from another form, the hosting form closes, the caller is shown again
@@ -355,7 +355,7 @@ Partial Public Class TradingRights
         Try
             strResult = mobjGetDataFromServer.GetDataFromServer(SERVLET_NAME_PRE_EDIT_TRADING_RIGHT, strMethodName, strMethodValue, False, Nothing)
         Catch ex As Exception
-            CommonDialog.MyMessage.Show(ex.Message, , mobjGetControlParent.Text, _
+            CommonDialog.MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, _
                                                         CommonDialog.CustomDialogIcons.Error)
             ' Cleared on failure so callers can test for Nothing instead of parsing a partial
             ' reply.

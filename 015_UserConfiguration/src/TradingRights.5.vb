@@ -112,7 +112,7 @@ Partial Public Class TradingRights
             End If
         Catch ex As Exception
             ' Errors are shown, not rethrown. mobjGetControlParent must be set before this runs.
-            MyMessage.Show(ex.Message, , mobjGetControlParent.Text, CustomDialogIcons.Error)
+            MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 #End Region
@@ -135,7 +135,7 @@ Partial Public Class TradingRights
             End If
         Catch ex As Exception
             mobjGetControlParent.Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, , mobjGetControlParent.Text, CustomDialogIcons.Error)
+            MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Error)
         End Try
         ' The cursor is reset on both the success and the error path.
         mobjGetControlParent.Cursor = Cursors.Default
@@ -161,7 +161,7 @@ Partial Public Class TradingRights
             End If
         Catch ex As Exception
             mobjGetControlParent.Parent.Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, , mobjGetControlParent.Text, CustomDialogIcons.Error)
+            MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Error)
         End Try
         mobjGetControlParent.Parent.Cursor = Cursors.Default
     End Sub
@@ -210,7 +210,7 @@ Partial Public Class TradingRights
             End If
         Catch ex As Exception
             mobjGetControlParent.Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
         End Try
         ' These steps run whether or not the selection succeeded. Removing the handler means it
         ' stays attached for a single search only.

@@ -81,7 +81,7 @@ Public Class FrmServerMWtoLDBMW
                     ' Names are compared case-insensitively, with only the server name trimmed. A
                     ' clash ends the whole copy and leaves the server items checked.
                     If lObjMW.Name.ToUpper = LstrName.Trim.ToUpper Then
-                        Call MyMessage.Show(LstrName & " Name already exists : Please change the Marketwatch Name", , Me.Text, CustomDialogIcons.Information)
+                        Call MyMessage.Show(LstrName & " Name already exists : Please change the Marketwatch Name", "", Me.Text, CustomDialogIcons.Information)
                         'Select the Item in ZALRORO ListBox
                         Me.lstLDBMW.SelectedValue = lObjMW.Id
                         Return
@@ -98,7 +98,7 @@ Public Class FrmServerMWtoLDBMW
                         Exit Sub
                     End If
                 Else
-                    If MyMessage.Show("Market Watch With Same Id Is Present in Local DataBase Do you want to overwrite it", , Me.Text, CustomDialogButtons.YesNo + CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
+                    If MyMessage.Show("Market Watch With Same Id Is Present in Local DataBase Do you want to overwrite it", "", Me.Text, CustomDialogButtons.YesNo + CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
                         mobjServerMWToLDBMWController.DeleteEntryFromLDBMW(LintId)
                         If mobjServerMWToLDBMWController.AddServerMWToLDBMW(LintId, mobjGetDataForStocks) Then
                             mintNoOfCreatableLocalMW += 1
@@ -110,7 +110,7 @@ Public Class FrmServerMWtoLDBMW
                 End If
                 LoadLDBMWList()
             Else
-                MyMessage.Show("Number of Market Watches exceed the Max Limit of " & mintMaxNoOfMWAllowed & " Delete Market Watch From Local Data Base", , Me.Text, CustomDialogIcons.Information)
+                MyMessage.Show("Number of Market Watches exceed the Max Limit of " & mintMaxNoOfMWAllowed & " Delete Market Watch From Local Data Base", "", Me.Text, CustomDialogIcons.Information)
                 Exit Sub
             End If
         Next
@@ -126,7 +126,7 @@ Public Class FrmServerMWtoLDBMW
     Sub DeleteLDBMW()
         Dim LintId As Integer
         If Me.lstLDBMW.CheckedItems.Count > 0 Then
-            If MyMessage.Show("Are you sure you want to delete Checked marketwatch(es) ", , Me.Text, CustomDialogButtons.YesNo + CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
+            If MyMessage.Show("Are you sure you want to delete Checked marketwatch(es) ", "", Me.Text, CustomDialogButtons.YesNo + CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
                 For Each lRowView As DataRowView In Me.lstLDBMW.CheckedItems
                     LintId = lRowView("ID")
                     mobjServerMWToLDBMWController.DeleteEntryFromLDBMW(LintId)

@@ -104,7 +104,7 @@ Partial Public Class frmContractDGCX
         ' response throws, and the caller shows that exception's message.
         If strResponse.Substring(0, 1) = "1" Then
             Me.Cursor = Cursors.Default
-            MyMessage.Show(strResponse.Substring(1), , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(strResponse.Substring(1), "", Me.Text, CustomDialogIcons.Error)
             Return False
         End If
 
@@ -239,7 +239,7 @@ Partial Public Class frmContractDGCX
         Try
             'If user do not enter the Symbol, give him a warning.
             If txtSymbol.Text = "" Then
-                MyMessage.Show("Please enter the Symbol", , Text, CustomDialogIcons.Information)
+                MyMessage.Show("Please enter the Symbol", "", Text, CustomDialogIcons.Information)
                 txtSymbol.Focus()
                 Exit Sub
             End If
@@ -286,7 +286,7 @@ Partial Public Class frmContractDGCX
                 ' the injected names.
                 FillContractListBox(objRecordHelper)
             Else
-                MyMessage.Show(strOutput.Substring(2), , Text, CustomDialogIcons.Error)
+                MyMessage.Show(strOutput.Substring(2), "", Text, CustomDialogIcons.Error)
             End If
         Catch ex As Exception
             Logger.WriteLog("Error in frmContractDGCX in btnFind_Click" & ex.Message)
@@ -298,7 +298,7 @@ Partial Public Class frmContractDGCX
         Dim objContractItem As ContractItem
         Try
             If lstContract.SelectedItems.Count = 0 Then
-                MyMessage.Show("Please select some contract first.", , Text, CustomDialogIcons.Information)
+                MyMessage.Show("Please select some contract first.", "", Text, CustomDialogIcons.Information)
                 Exit Sub
             End If
 
@@ -315,7 +315,7 @@ Partial Public Class frmContractDGCX
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, , Text, CustomDialogIcons.Error)
+            MyMessage.Show(ex.Message, "", Text, CustomDialogIcons.Error)
         End Try
         Me.Cursor = Cursors.Default
     End Sub

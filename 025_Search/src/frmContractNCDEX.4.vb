@@ -131,7 +131,7 @@ Partial Public Class frmContractNCDEX
         ' makes Substring throw to the caller's Catch.
         If strData.Substring(0, 1) = "1" Then
             Me.Cursor = Cursors.Default
-            MyMessage.Show(strData.Substring(1), , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(strData.Substring(1), "", Me.Text, CustomDialogIcons.Error)
             Return False
         Else
             mobjRecordHelper = New RecordSplitter.RecordHelper(strData)
@@ -214,7 +214,7 @@ Partial Public Class frmContractNCDEX
             ' The symbol is the only required filter. Exit Sub still runs Finally, so the cursor
             ' is restored.
             If txtSymbol.Text = "" Then
-                MyMessage.Show("Please enter the Symbol", , Me.Text, CustomDialogIcons.Information)
+                MyMessage.Show("Please enter the Symbol", "", Me.Text, CustomDialogIcons.Information)
                 txtSymbol.Focus()
                 Exit Sub
             End If
@@ -239,7 +239,7 @@ Partial Public Class frmContractNCDEX
             Try
                 lstrErrorMessage = mobjGetDataForStock.GetDataFromServer(NCDEXContractBean.SERVLET_NAME_CONTRACTS_SEARCH, lstrParamNames, lstrParamValues)
             Catch ex As Exception
-                MyMessage.Show(ex.Message, , Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
             End Try
 
             ' A leading "1" marks an error, and "NULL" in characters 2 to 5 means no matches.
@@ -255,7 +255,7 @@ Partial Public Class frmContractNCDEX
                 FillContractListBox(lobjRecordHelper)
                 btnGetSelectedContract.Enabled = True
             Else
-                MyMessage.Show(lstrErrorMessage.Substring(2), , Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show(lstrErrorMessage.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             End If
 
         Catch ex As Exception

@@ -106,7 +106,7 @@ Partial Public Class frmContractZALVITROComm
             ' A leading "1" marks an error reply; the rest is the message.
             If strReturn.Substring(0, 1) = "1" Then
                 Cursor = Cursors.Default
-                MyMessage.Show(strReturn.Substring(1), , Text, CustomDialogIcons.Error)
+                MyMessage.Show(strReturn.Substring(1), "", Text, CustomDialogIcons.Error)
                 FetchAllData = False
             Else
                 mobjRecordHelper = New RecordHelper(strReturn)
@@ -258,7 +258,7 @@ Partial Public Class frmContractZALVITROComm
         Try
             ' Symbol is the only required search field.
             If txtSymbol.Text = "" Then
-                MyMessage.Show("Please enter the Symbol", , Me.Text)
+                MyMessage.Show("Please enter the Symbol", "", Me.Text)
                 txtSymbol.Focus()
                 Exit Sub
             End If
@@ -304,7 +304,7 @@ Partial Public Class frmContractZALVITROComm
                 btnGetSelectedContract.Enabled = True
                 FillContractListBox(objRecordHelper)
             Else
-                MyMessage.Show(strReturn.Substring(2), , Me.Text, _
+                MyMessage.Show(strReturn.Substring(2), "", Me.Text, _
                         CustomDialogIcons.Error)
             End If
         Catch ex As Exception
@@ -322,7 +322,7 @@ Partial Public Class frmContractZALVITROComm
     Public Sub GetSelectedContractDetails()
         Try
             If lstContract.SelectedItems.Count = 0 Then
-                MyMessage.Show("Please select some contract first.", , Me.Text)
+                MyMessage.Show("Please select some contract first.", "", Me.Text)
                 Exit Sub
             ElseIf lstContract.SelectedItems.Count > 0 Then
                 tapBSECOMMContract.Enabled = True
@@ -340,7 +340,7 @@ Partial Public Class frmContractZALVITROComm
             End If
         Catch ex As Exception
             Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
             Exit Sub
         Finally
             Cursor = Cursors.Default

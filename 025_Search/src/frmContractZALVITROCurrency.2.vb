@@ -118,7 +118,7 @@ Partial Public Class frmContractZALVITROCurrency
         If lstrData.Substring(0, 1) = "1" Then
 
             Me.Cursor = Cursors.Default
-            MyMessage.Show(lstrData.Substring(1), , Me.Text)
+            MyMessage.Show(lstrData.Substring(1), "", Me.Text)
             FetchAllData = False
 
         Else
@@ -238,7 +238,7 @@ Partial Public Class frmContractZALVITROCurrency
 
             If txtSymbol.Text = "" Then
 
-                MyMessage.Show("Please enter the Symbol", , Me.Text, CustomDialogIcons.WARNING)
+                MyMessage.Show("Please enter the Symbol", "", Me.Text, CustomDialogIcons.WARNING)
                 txtSymbol.Focus()
                 Exit Sub
 
@@ -270,7 +270,7 @@ Partial Public Class frmContractZALVITROCurrency
                 End If
 
             Catch ex As Exception
-                MyMessage.Show(ex.Message, , Me.Text)
+                MyMessage.Show(ex.Message, "", Me.Text)
                 ' Execution goes on to the reply check with strFetchedData still empty.
                 Exit Try
             End Try
@@ -291,7 +291,7 @@ Partial Public Class frmContractZALVITROCurrency
                 btnGetSelectedContract.Enabled = True
 
             Else
-                MyMessage.Show(strFetchedData.Substring(2), , Me.Text)
+                MyMessage.Show(strFetchedData.Substring(2), "", Me.Text)
             End If
 
         Catch ex As Exception

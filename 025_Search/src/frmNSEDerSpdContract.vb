@@ -172,7 +172,7 @@ Public Class frmNSEDerSpdContract
         ' already returned False above.
         If strServerResponse.Substring(0, 1) = "1" Then
             Me.Cursor = System.Windows.Forms.Cursors.Default
-            MyMessage.Show(strServerResponse.Substring(1), , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(strServerResponse.Substring(1), "", Me.Text, CustomDialogIcons.Error)
             Return False
         End If
 
@@ -237,7 +237,7 @@ Public Class frmNSEDerSpdContract
 
 
             If lstContract.SelectedItems.Count = 0 Then
-                MyMessage.Show("Please select some contract first.", , Me.Text, CustomDialogIcons.Information)
+                MyMessage.Show("Please select some contract first.", "", Me.Text, CustomDialogIcons.Information)
                 Return
             End If
 
@@ -258,7 +258,7 @@ Public Class frmNSEDerSpdContract
 
         Catch exp As Exception
             Me.Cursor = System.Windows.Forms.Cursors.Default
-            MyMessage.Show(exp.Message, , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(exp.Message, "", Me.Text, CustomDialogIcons.Error)
         Finally
             Me.Cursor = System.Windows.Forms.Cursors.Default
         End Try
@@ -279,7 +279,7 @@ Public Class frmNSEDerSpdContract
             ' Symbol is the only required field. Exit Sub still runs the Finally that restores the
             ' cursor.
             If txtSymbol.Text = "" Then
-                MyMessage.Show("Please enter the Symbol", , Me.Text, CustomDialogIcons.Information)
+                MyMessage.Show("Please enter the Symbol", "", Me.Text, CustomDialogIcons.Information)
                 txtSymbol.Focus()
                 Exit Sub
             End If
@@ -330,7 +330,7 @@ Public Class frmNSEDerSpdContract
                 btnGetSelectedContract.Enabled = True
                 FillContractListBox(objRecord)
             Else
-                MyMessage.Show(strServerResponse.Substring(2), , Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show(strServerResponse.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             End If
 
 

@@ -52,12 +52,12 @@ Public Class frmProfileSearch
                 ' The cursor is reset before the modal message so the wait cursor does not stay
                 ' during it.
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), , Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show("Error " & ex.Message & " occured when trying to Fetch List of Profiles.", , Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
+            MyMessage.Show("Error " & ex.Message & " occured when trying to Fetch List of Profiles.", "", Me.Text, CommonDialog.CustomDialogIcons.Exclamation)
         End Try
     End Sub
 
@@ -90,7 +90,7 @@ Public Class frmProfileSearch
             objEventArgs = New ProfileSearchEventArgs(mobjProfiles)
             RaiseEvent SelectionFinished(Me, objEventArgs)
         Else
-            MyMessage.Show("Select a Profile",  , Me.Text, CustomDialogIcons.Information)
+            MyMessage.Show("Select a Profile", "", Me.Text, CustomDialogIcons.Information)
         End If
     End Sub
 

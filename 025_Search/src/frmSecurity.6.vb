@@ -163,7 +163,7 @@ Partial Public Class frmSecurity
             mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_GET_SECURITY_DETAIL, strColumnNames, strColumnValues, False, pDelSecurity)
         Catch objException As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(objException.Message, , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(objException.Message, "", Me.Text, CustomDialogIcons.Error)
         End Try
     End Sub
 
@@ -206,7 +206,7 @@ Partial Public Class frmSecurity
                 btnCancelSecurity.Visible() = False
                 Me.Cursor = Cursors.Default()
             Else
-                MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), , Me.Text, CustomDialogButtons.OK, CustomDialogIcons.INFORMATION)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), "", Me.Text, CustomDialogButtons.OK, CustomDialogIcons.INFORMATION)
             End If
         Catch Ex As Exception
             Logger.WriteLog("Error : " & Ex.Message)
@@ -327,7 +327,7 @@ Partial Public Class frmSecurity
             Dim strResponse As String
             Dim arrResponseData As String()
             If validatesecurity() = False Then
-                MyMessage.Show("Please fill requirements properly", , Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show("Please fill requirements properly", "", Me.Text, CustomDialogIcons.Error)
                 Exit Sub
             Else
                 Dim arrColumnNames() As String
@@ -359,7 +359,7 @@ Partial Public Class frmSecurity
                 Catch objException As Exception
                     ' flgAdd and flgEdit are left set here, so Save can be pressed again with the
                     ' same input.
-                    MyMessage.Show(objException.Message.ToString(), , Me.Text, CustomDialogIcons.Error)
+                    MyMessage.Show(objException.Message.ToString(), "", Me.Text, CustomDialogIcons.Error)
                     btnAddSecurity.Enabled = True
                     btnEditSecurity.Enabled = True
                     Exit Sub
@@ -369,17 +369,17 @@ Partial Public Class frmSecurity
                 ' message when the call fails.
                 arrResponseData = strResponse.Split("|"c)
                 If Not (arrResponseData(0) = SUCCESS_FLAG) Then
-                    MyMessage.Show(arrResponseData(1).ToString(), , Me.Text, CustomDialogIcons.Error)
+                    MyMessage.Show(arrResponseData(1).ToString(), "", Me.Text, CustomDialogIcons.Error)
                     Exit Sub
                 Else
                     If txtSCID.Text.Trim = "" Then
-                        MyMessage.Show("Sucessfully Added Security", , Me.Text, CustomDialogIcons.INFORMATION)
+                        MyMessage.Show("Sucessfully Added Security", "", Me.Text, CustomDialogIcons.INFORMATION)
                         ' On add, the server returns the new ID in row 1 and the row state in row
                         ' 2. The ID is kept, so a later save on this form goes down the edit path.
                         txtSCID.Text = mobjRecordHelper1.getField(1, 0)
                         txtSCROWSTATE.Text = mobjRecordHelper1.getField(2, 0)
                     Else
-                        MyMessage.Show("Sucessfully Updated Securiy", , Me.Text, CustomDialogIcons.INFORMATION)
+                        MyMessage.Show("Sucessfully Updated Securiy", "", Me.Text, CustomDialogIcons.INFORMATION)
                         txtSCROWSTATE.Text = mobjRecordHelper1.getField(2, 0)
                     End If
                 End If
@@ -413,7 +413,7 @@ Partial Public Class frmSecurity
             mobjRecordHelper = New RecordHelper(strContent)
         Catch Ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(Ex.Message, , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(Ex.Message, "", Me.Text, CustomDialogIcons.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try

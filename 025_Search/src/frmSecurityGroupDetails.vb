@@ -96,7 +96,7 @@ Public Class frmSecurityGroupDetails
 
         If txtSecurityGroupName.Text.Trim = "" Then
             ' If Txt Control Is Null Give a messagebox to type a name 
-            MyMessage.Show("Please Enter a securityGroup Name ", , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show("Please Enter a securityGroup Name ", "", Me.Text, CustomDialogIcons.Exclamation)
         Else
             Me.Cursor = Cursors.WaitCursor
             ' Clear The List before Every Search 
@@ -113,7 +113,7 @@ Public Class frmSecurityGroupDetails
                 lstrResult = mobjGetDataForStock.GetDataFromServer(SERVLET_LIST_SECURITYGROUP, larrParameters, larrValues, False, Nothing)
             Catch excp As Exception
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(excp.Message, , Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show(excp.Message, "", Me.Text, CustomDialogIcons.Error)
                 Exit Sub
             End Try
 
@@ -139,7 +139,7 @@ Public Class frmSecurityGroupDetails
                 End If
 
             Else
-                MyMessage.Show(mobjRecordHelper.getField(0, 1), , Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show(mobjRecordHelper.getField(0, 1), "", Me.Text, CustomDialogIcons.Error)
             End If
             Me.Cursor = Cursors.Default
         End If
@@ -157,12 +157,12 @@ Public Class frmSecurityGroupDetails
         larrValues(0) = txtSelectSecurityName.Text.Trim()
         ' A market must be chosen because the market text decides which search request is sent.
         If cboMarket.SelectedIndex = -1 Then
-            MyMessage.Show("Please select a Market", , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show("Please select a Market", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
         ' An empty symbol is refused before any request.
         If txtSelectSecurityName.Text.Length = 0 Then
-            MyMessage.Show("Please Enter initials for security/Contract", , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show("Please Enter initials for security/Contract", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
         ' CLear Securities Or Contracts List 
@@ -180,7 +180,7 @@ Public Class frmSecurityGroupDetails
                 lstrResult = mobjGetDataForStock.GetDataFromServer(NCDEXContractBean.SERVLET_NAME_CONTRACTS_SEARCH, larrParameters, larrValues, False, Nothing)
             End If
         Catch excp As Exception
-            MyMessage.Show(excp.Message, , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(excp.Message, "", Me.Text, CustomDialogIcons.Error)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -216,7 +216,7 @@ Public Class frmSecurityGroupDetails
 
         If CType(lstrResult.Substring(0, 1), Double) = 1 Then
             ' On failure the message text starts at index 2 of the reply.
-            MyMessage.Show(lstrResult.Substring(2), , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(lstrResult.Substring(2), "", Me.Text, CustomDialogIcons.Error)
         End If
         Me.Cursor = Cursors.Default
 
@@ -257,7 +257,7 @@ Public Class frmSecurityGroupDetails
             Exit Sub
         End If
         If lvwSecurities.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select  the Securities to be Assigned", , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show("Please select  the Securities to be Assigned", "", Me.Text, CustomDialogIcons.Exclamation)
         Else
             For lintIndex = 0 To lvwSecurities.SelectedItems.Count - 1
                 lobjSecurityToRemove = lvwSecurities.SelectedItems(lintIndex)
@@ -284,7 +284,7 @@ Public Class frmSecurityGroupDetails
             Exit Sub
         End If
         If lbxAssignedSecurities.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select Securities to be removed", , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show("Please select Securities to be removed", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
         lobjDialogResult = MyMessage.Show("Do you really want to remove Selected Securities?", Me.MyText, CustomDialogButtons.YesNo)
@@ -326,7 +326,7 @@ Public Class frmSecurityGroupDetails
         Dim lintNSEOffset, lintNCDEXOffset, lintTotalNSERecords, lintTotalNCDEXRecords, lintTotalEQRecords As Integer
 
         If lvwSecurityGroup.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please Select a SecurityGroup", , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show("Please Select a SecurityGroup", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
         ' The assigned list is emptied before the request. A failed fetch therefore leaves it
@@ -347,7 +347,7 @@ Public Class frmSecurityGroupDetails
 
         Catch excp As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(excp.Message, , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(excp.Message, "", Me.Text, CustomDialogIcons.Error)
             Exit Sub
 
         End Try
@@ -606,7 +606,7 @@ Public Class frmSecurityGroupDetails
             End If
         Catch excp As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(excp.Message, , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(excp.Message, "", Me.Text, CustomDialogIcons.Error)
             Exit Sub
         End Try
         mobjRecordHelper = New RecordHelper(lstrResult)
@@ -614,12 +614,12 @@ Public Class frmSecurityGroupDetails
         ' On failure the form stays in add or edit mode with its input kept, so Save can be
         ' pressed again.
         If CType(mobjRecordHelper.getField(0, 0), Double) <> 0 Then
-            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), , Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), "", Me.Text, CustomDialogIcons.Error)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
-        MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), , Me.Text, CustomDialogIcons.Exclamation)
+        MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), "", Me.Text, CustomDialogIcons.Exclamation)
         ClearControls()
         If flgAdd = True Then
             ' The new group id and the other two fields come from row 1 of the reply. The name is
@@ -718,7 +718,7 @@ Public Class frmSecurityGroupDetails
             lstrMessage(2) = "' to  '"
             lstrMessage(3) = lobjSecurityGroup.SecurityGroupName
             lstrMessage(4) = " during Edit"
-            MyMessage.Show(String.Concat(lstrMessage), , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show(String.Concat(lstrMessage), "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
         flgAdd = False
@@ -745,7 +745,7 @@ Public Class frmSecurityGroupDetails
             Select Case lstrUserType
                 Case UserBean.USER_TYPE_ADMINISTRATOR
                     If mobjUtilityLoginDetails.UserType <> UserBean.USER_TYPE_ADMINISTRATOR Then
-                        MyMessage.Show("Loggedin User can not Modify Selected Group", , Me.Text, CustomDialogIcons.Exclamation)
+                        MyMessage.Show("Loggedin User can not Modify Selected Group", "", Me.Text, CustomDialogIcons.Exclamation)
                         ' The form stays in edit mode with the group list locked. Cancel is the
                         ' way back to normal buttons.
                         btnSaveSecurityGroupDetails.Enabled = False
@@ -753,7 +753,7 @@ Public Class frmSecurityGroupDetails
                     End If
                 Case UserBean.USER_TYPE_EMPLOYEE
                     If mobjUtilityLoginDetails.UserType <> UserBean.USER_TYPE_ADMINISTRATOR And mobjUtilityLoginDetails.UserType <> UserBean.USER_TYPE_EMPLOYEE Then
-                        MyMessage.Show("Loggedin User can not Modify Selected Group", , Me.Text, CustomDialogIcons.Exclamation)
+                        MyMessage.Show("Loggedin User can not Modify Selected Group", "", Me.Text, CustomDialogIcons.Exclamation)
                         btnSaveSecurityGroupDetails.Enabled = False
                         EnableDisableSelectionButtons(False)
                     End If
@@ -768,7 +768,7 @@ Public Class frmSecurityGroupDetails
         Dim lstrResult As String
 
         If lvwSecurityGroup.SelectedItems.Count = 0 Then
-            MyMessage.Show("Please select the Security group to be deleted", , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show("Please select the Security group to be deleted", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
@@ -786,13 +786,13 @@ Public Class frmSecurityGroupDetails
 
             lstrResult = mobjGetDataForStock.GetDataFromServer(SERVLET_DELETE_SECURITYGROUP, larrParameters, larrValues, False, Nothing)
         Catch excp As Exception
-            MyMessage.Show(excp.Message, , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show(excp.Message, "", Me.Text, CustomDialogIcons.Exclamation)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
         mobjRecordHelper = New RecordHelper(lstrResult)
         If CType(mobjRecordHelper.getField(0, 0), Double) = 0 Then
-            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), "", Me.Text, CustomDialogIcons.Exclamation)
             ' The group is removed from the list only after the server reports success.
             lvwSecurityGroup.Items.Remove(lobjSecurityGroup)
             btnAddSecurityGroup.Enabled = True
@@ -806,7 +806,7 @@ Public Class frmSecurityGroupDetails
                 btnDeleteSecurityGroup.Enabled = False
             End If
         Else
-            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), , Me.Text, CustomDialogIcons.Exclamation)
+            MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), "", Me.Text, CustomDialogIcons.Exclamation)
         End If
         Me.Cursor = Cursors.Default
 

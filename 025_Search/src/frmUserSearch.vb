@@ -58,12 +58,12 @@ Public Class frmUserSearch
                 End If
             Else
                 Me.Cursor = Cursors.Default
-                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1), , "Please Specify The Search Criteria", CommonDialog.CustomDialogIcons.Error)
+                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1), "", "Please Specify The Search Criteria", CommonDialog.CustomDialogIcons.Error)
             End If
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            CommonDialog.MyMessage.Show("Error : " & ex.Message & " occured when trying to Fetch List of Users.", , Me.Text, CommonDialog.CustomDialogIcons.Error)
+            CommonDialog.MyMessage.Show("Error : " & ex.Message & " occured when trying to Fetch List of Users.", "", Me.Text, CommonDialog.CustomDialogIcons.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -185,9 +185,9 @@ Public Class frmUserSearch
             ' Clear assigns a new Collection, so the one handed to the handlers is left as it was.
             Clear()
         ElseIf mblnMultiSelect Then
-            CommonDialog.MyMessage.Show(" First Add a user to the AddList then press done", , Me.Text, CommonDialog.CustomDialogIcons.Error)
+            CommonDialog.MyMessage.Show(" First Add a user to the AddList then press done", "", Me.Text, CommonDialog.CustomDialogIcons.Error)
         Else
-            CommonDialog.MyMessage.Show("Select a User", , Me.Text, CommonDialog.CustomDialogIcons.Error)
+            CommonDialog.MyMessage.Show("Select a User", "", Me.Text, CommonDialog.CustomDialogIcons.Error)
         End If
     End Sub
 
