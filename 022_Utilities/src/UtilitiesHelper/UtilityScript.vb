@@ -115,18 +115,18 @@ Namespace UtilitiesHelper
         End Function
 
         ''' <summary>Symbols of an exchange and market, optionally of one instrument, sorted.</summary>
-        Public Function GetScriptSymbols(ByVal pintExchangeId As Integer, Optional ByVal pintMarketId As Integer = -1, Optional ByVal pstrInstrumentName As String = "", Optional ByVal pstrSeries As String = "", Optional ByVal pblnShowName As Boolean = False, Optional ByVal pblnAll As Boolean = False, Optional ByVal pstrExpiryDate As String = "", Optional ByVal pstrOptionType As String = "") As String()
+        Public Function GetScriptSymbols(ByVal Exchange As Integer, Optional ByVal Market As Integer = -1, Optional ByVal pstrInstrumentName As String = "", Optional ByVal pstrSeries As String = "", Optional ByVal pblnShowName As Boolean = False, Optional ByVal pblnAll As Boolean = False, Optional ByVal pstrExpiryDate As String = "", Optional ByVal pstrOptionType As String = "") As String()
             Dim lstrSql As String = "SELECT DISTINCT Symbol FROM MYCONTRACTS WHERE Exchange = @p0 AND (@p1 <= 0 OR Market = @p1) AND (@p2 = '' OR UPPER(InstrumentName) = @p2) ORDER BY Symbol"
-            Return Column(Query(lstrSql, pintExchangeId, pintMarketId, Upper(pstrInstrumentName)))
+            Return Column(Query(lstrSql, Exchange, Market, Upper(pstrInstrumentName)))
         End Function
 
         ''' <summary>Expiry dates (display form) of an exchange and market, loading them on first use.</summary>
-        Public Function FetchScriptExpiryDates(ByVal pstrExchangeId As String, Optional ByVal pstrMarketId As String = "-1") As String()
-            Dim lintMarketId As Integer = If(IsNumeric(pstrMarketId), CInt(pstrMarketId), -1)
-            If mobjExpiryDates Is Nothing OrElse mobjExpiryDates.GetStringExpiryDates(CInt(pstrExchangeId), lintMarketId) Is Nothing Then
-                Initialize(CInt(pstrExchangeId), lintMarketId)
+        Public Function FetchScriptExpiryDates(ByVal Exchange As String, Optional ByVal Market As String = "-1") As String()
+            Dim lintMarketId As Integer = If(IsNumeric(Market), CInt(Market), -1)
+            If mobjExpiryDates Is Nothing OrElse mobjExpiryDates.GetStringExpiryDates(CInt(Exchange), lintMarketId) Is Nothing Then
+                Initialize(CInt(Exchange), lintMarketId)
             End If
-            Return mobjExpiryDates.GetStringExpiryDates(CInt(pstrExchangeId), lintMarketId)
+            Return mobjExpiryDates.GetStringExpiryDates(CInt(Exchange), lintMarketId)
         End Function
 
         Public Function GetStringExpiryDate(ByVal pintExchangeId As Integer, ByVal plngExpiryDate As Long, Optional ByVal pstrMarketId As String = "-1") As String
@@ -224,7 +224,7 @@ Namespace UtilitiesHelper
         End Function
 
         ''' <summary>Expiry dates (display form) of the contracts of a symbol and instrument, nearest first.</summary>
-        Public Function GetExpiryDates(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrInstrumentName As String, ByVal pblnShowName As Boolean, Optional ByVal pblnDerivative As Boolean = False) As String()
+        Public Function GetExpiryDates(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrInstrumentName As String, Optional ByVal pblnShowName As Boolean = False, Optional ByVal pblnDerivative As Boolean = False) As String()
             Return DisplayDates(Query("SELECT DISTINCT ExpiryDate, DisplayExpiryDate FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND " & SymbolColumn(pblnShowName) & " = @p2 AND (@p3 = '' OR UPPER(InstrumentName) = @p3) ORDER BY ExpiryDate", pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(pstrInstrumentName)))
         End Function
 
