@@ -609,6 +609,90 @@ ErrHandler:
         Me.Hide()
     End Sub
 
+    ''' <summary>
+    ''' Posts the login id, passwords, version and the masters' sequence ids to the server. A
+    ''' failed answer shows the server's message and leaves the form open; a good one fills the
+    ''' login details, asks for a new password when the server wants one, and hides the form.
+    ''' </summary>
+    Private Sub btnLogin_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnLogin.Click
+        If txtUserId.Text.Trim.Length = 0 OrElse txtPassword.Text.Length = 0 Then
+            MyMessage.Show("Please Enter Login Id and Password.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
+            Exit Sub
+        End If
+        If gblnEnable2FA AndAlso Not SendFileForAuthentication() Then Exit Sub
+
+        btnLogin.Enabled = False
+        Cursor = Windows.Forms.Cursors.WaitCursor
+        LoginStatus()
+        mstrParameterValues(0) = txtBrokerId.Text.Trim
+        mstrParameterValues(1) = txtUserId.Text.Trim
+        mstrParameterValues(2) = txtPassword.Text
+        mstrParameterValues(3) = txtTranPassword.Text
+        mstrParameterValues(4) = Application.ProductVersion
+        For lintIndex As Integer = 5 To 13
+            mstrParameterValues(lintIndex) = "0"
+        Next
+        mstrParameterValues(14) = CStr(gblnEnable2FA)
+
+        Dim lstrMessage As String = ApplyLoginDetails(New RecordHelper(GetDataFromServer(URL_LOGIN, mstrParameterNames, mstrParameterValues)))
+        Cursor = Windows.Forms.Cursors.Default
+        btnLogin.Enabled = True
+        If lstrMessage.Length > 0 Then
+            MyMessage.Show(lstrMessage, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
+            txtPassword.Text = ""
+            txtPassword.Focus()
+            Exit Sub
+        End If
+
+        gobjUtilityLoginDetails.UserLoginId = txtUserId.Text.Trim
+        saveLastLoggedUser()
+        ShowDealerCertExpiryMessage()
+        HideLoginForm()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the login answer: record 0 holds the status and the message, the data record the
+    ''' LOGIN_DETAILS_RECD fields in enum order. Returns "" after a good login, else the message.
+    ''' </summary>
+    Public Shared Function ApplyLoginDetails(ByVal pobjRecordHelper As RecordHelper) As String
+        If pobjRecordHelper.getField(0, 0) <> General.SUCCESS_FLAG OrElse pobjRecordHelper.numberOfRecords() <= LOGIN_DATA_RECORD Then
+            Dim lstrMessage As String = pobjRecordHelper.getField(0, 1)
+            If String.IsNullOrEmpty(lstrMessage) Then lstrMessage = "Unable to connect to the server."
+            Return lstrMessage
+        End If
+        Dim lstrFields() As String = pobjRecordHelper.getRecord(LOGIN_DATA_RECORD)
+        gobjUtilityLoginDetails = UtilitiesHelper.UtilityLoginDetails.GETInstance
+        gobjUtilityConnParameters = UtilitiesHelper.UtilityConnParameters.GetInstance
+        With gobjUtilityLoginDetails
+            .UserId = CInt(lstrFields(LOGIN_DETAILS_RECD.UserId))
+            .LoginKey = lstrFields(LOGIN_DETAILS_RECD.LoginKeyValue)
+            .LoginKeyValue = lstrFields(LOGIN_DETAILS_RECD.LoginKeyValue)
+            .UserBackOfficeId = lstrFields(LOGIN_DETAILS_RECD.UserBackOfficeId)
+            .UserType = lstrFields(LOGIN_DETAILS_RECD.UserType)
+            .MTMAdmin = lstrFields(LOGIN_DETAILS_RECD.MTMADMIN)
+            .InstitutionalClient = lstrFields(LOGIN_DETAILS_RECD.InstitutionalOrders) = "1"
+        End With
+        gobjUtilityConnParameters.UserId = gobjUtilityLoginDetails.UserId
+        gobjUtilityConnParameters.LoginKeyName = "LoginKey"
+        gobjUtilityConnParameters.LoginKeyValue = gobjUtilityLoginDetails.LoginKeyValue
+        gblnZALROROAll = lstrFields(LOGIN_DETAILS_RECD.ZALROROAll) = "1"
+        gblnZALROROSelf = lstrFields(LOGIN_DETAILS_RECD.ZALROROSelf) = "1"
+        gblnSpeculative = lstrFields(LOGIN_DETAILS_RECD.Speculative) = "1"
+        gblnProOrders = lstrFields(LOGIN_DETAILS_RECD.ProOrders) = "1"
+        gblnInstitutionalOrders = gobjUtilityLoginDetails.InstitutionalClient
+        BROKER_ID = lstrFields(LOGIN_DETAILS_RECD.BrokerId)
+        gstrCatExMkt = lstrFields(LOGIN_DETAILS_RECD.CategoryExchgMkt)
+        gstrDealCerExp = lstrFields(LOGIN_DETAILS_RECD.DealerCertExpiry)
+        gobjUtilityLoginDetails.LoginDone = True
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Record 0 is the answer's header and records 1 to 4 describe the fields.
+    ''' </summary>
+    Private Const LOGIN_DATA_RECORD As Integer = 5
+
+
 #End Region
 
 End Class

@@ -333,7 +333,7 @@ Partial Public Class frmUser
         End If
 
     End Sub
-    Private Sub chkCOM_DER_FUT_CFS_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkCOM_DER_FUT_CFS_CheckedChanged(sender As Object, e As EventArgs) Handles chkCOM_DER_FUT_CFS.CheckedChanged
         If chkCOM_DER_FUT_CFS.Checked Then
             Me.ValDepositPreference = Me.ValDepositPreference + (2 ^ CLng(chkCOM_DER_FUT_CFS.Tag))
             txtDepositPrefValue.Text = ValDepositPreference

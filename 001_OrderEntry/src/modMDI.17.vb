@@ -12,7 +12,7 @@ Partial Module modMDI
     ''' every write, and the window layout save when it is enabled, has finished. Returns False when
     ''' nobody is logged in or when any call throws.
     ''' </summary>
-    Private Function SaveUserSettings() As Boolean
+    Private Function TaskToSaveUserSettings() As Boolean
         Dim objStackTrace As StackTrace
         Try
             ' A UserId of 0 counts as no logged-in user, so nothing is opened or written for it.

@@ -15,8 +15,6 @@ Imports Infrastructure
 
 Partial Module modMDI
 
-    Private Delegate Sub del_AlertUpdate(ByVal pobjUserAlertHitNotification As UserAlertHitNotification)
-
     Public Delegate Sub ForceFullExcelOrderSentEventHandler(ByVal pstrMessage As String)
 
     Public Enum BCAST_MAP As Integer
@@ -325,6 +323,142 @@ Partial Module modMDI
 
     End Class
 
+    ''' <summary>
+    ''' The server, proxy, FTP and timing settings of one link type, kept like ConnPorts in a
+    ''' key=value text file of the start-up folder (settings.txt for LAN).
+    ''' </summary>
+    Public Class ConnSettings
+
+        Public Property Server As String = ""
+        Public Property ProxyServer As String = ""
+        Public Property ProxyPort As Integer
+        Public Property ProxySocksPort As Integer
+        Public Property ProxyUser As String = ""
+        Public Property ProxyPassword As String = ""
+        Public Property VSATUser As Boolean
+        Public Property FtpServer As String = ""
+        Public Property FtpUserName As String = ""
+        Public Property FtpPassword As String = ""
+        Public Property FtpPath As String = ""
+        Public Property FtpMastersFileName As String = ""
+        Public Property FtpScreensFileName As String = ""
+        Public Property FtpCommoditiesFileName As String = ""
+        Public Property LockInterval As Long
+        Public Property LogOutTime As Long
+        Public Property HTTPTimeOut As Integer
+        Public Property HTTPCompressed As Boolean
+        Public Property UseSecureHTTP As Boolean
+        Public Property SocketCompression As String = ""
+        Public Property CombinedMBP As Boolean
+        Public Property Multicast As Boolean
+        Public Property OrdInteractiveResp As Boolean
+
+        Private Shared ReadOnly KEYS() As String = {"SERVER", "PROXYSERVER", "PROXYPORT", "PROXYSOCKSPORT", "PROXYUSER", "PROXYPASSWORD", "VSATUSER", "FTPSERVER", "FTPUSERNAME", "FTPPASSWORD", "FTPPATH", "FTPMASTERSFILENAME", "FTPSCREENSFILENAME", "FTPCOMMODITIESFILENAME", "LOCKINTERVAL", "LOGOUTTIME", "HTTPTIMEOUT", "HTTPCOMPRESSED", "USESECUREHTTP", "SOCKETCOMPRESSION", "COMBINEDMBP", "MULTICAST", "ORDINTERACTIVERESP"}
+
+        ''' <summary>
+        ''' The link types use the file names of ConnPorts with "settings" for "ports".
+        ''' </summary>
+        Private Shared Function GetFileName(ByVal pstrFilename As String) As String
+            Select Case pstrFilename
+                Case "INTERNET" : Return "Isettings.txt"
+                Case "LEASED LINE" : Return "Lsettings.txt"
+                Case "DR LEASED LINE" : Return "DRsettings.txt"
+                Case "DR INTERNET" : Return "DRIsettings.txt"
+                Case Else : Return "settings.txt"
+            End Select
+        End Function
+
+        ''' <summary>
+        ''' A missing file or key leaves the setting at its default; failures are logged.
+        ''' </summary>
+        Public Sub ReadSettings(ByVal pstrFilename As String)
+            Dim strFile As String = Application.StartupPath & "\" & GetFileName(pstrFilename)
+            Try
+                If Not IO.File.Exists(strFile) Then
+                    Logger.WriteLog("modMDI:Error in ReadSettings. File not found." & strFile)
+                    Exit Sub
+                End If
+                For Each strLine As String In IO.File.ReadAllLines(strFile)
+                    Dim intPos As Integer = strLine.IndexOf("="c)
+                    If intPos > 0 Then SetValue(strLine.Substring(0, intPos).Trim.ToUpper, strLine.Substring(intPos + 1).Trim)
+                Next
+            Catch exp As Exception
+                Logger.WriteLog("modMDI:Error in ReadSettings : " & exp.Message)
+            End Try
+        End Sub
+
+        Public Sub SaveSettings(ByVal pstrFilename As String)
+            Dim strFile As String = Application.StartupPath & "\" & GetFileName(pstrFilename)
+            Try
+                If IO.File.Exists(strFile) Then IO.File.SetAttributes(strFile, FileAttributes.Normal)
+                Dim objLines As New List(Of String)
+                For Each strKey As String In KEYS
+                    objLines.Add(strKey & "=" & GetValue(strKey))
+                Next
+                IO.File.WriteAllLines(strFile, objLines.ToArray())
+            Catch exp As Exception
+                Logger.WriteLog("modMDI:Error in SaveSettings : " & exp.Message)
+            End Try
+        End Sub
+
+        Private Function GetValue(ByVal pstrKey As String) As String
+            Select Case pstrKey
+                Case "SERVER" : Return Server
+                Case "PROXYSERVER" : Return ProxyServer
+                Case "PROXYPORT" : Return CStr(ProxyPort)
+                Case "PROXYSOCKSPORT" : Return CStr(ProxySocksPort)
+                Case "PROXYUSER" : Return ProxyUser
+                Case "PROXYPASSWORD" : Return ProxyPassword
+                Case "VSATUSER" : Return CStr(VSATUser)
+                Case "FTPSERVER" : Return FtpServer
+                Case "FTPUSERNAME" : Return FtpUserName
+                Case "FTPPASSWORD" : Return FtpPassword
+                Case "FTPPATH" : Return FtpPath
+                Case "FTPMASTERSFILENAME" : Return FtpMastersFileName
+                Case "FTPSCREENSFILENAME" : Return FtpScreensFileName
+                Case "FTPCOMMODITIESFILENAME" : Return FtpCommoditiesFileName
+                Case "LOCKINTERVAL" : Return CStr(LockInterval)
+                Case "LOGOUTTIME" : Return CStr(LogOutTime)
+                Case "HTTPTIMEOUT" : Return CStr(HTTPTimeOut)
+                Case "HTTPCOMPRESSED" : Return CStr(HTTPCompressed)
+                Case "USESECUREHTTP" : Return CStr(UseSecureHTTP)
+                Case "SOCKETCOMPRESSION" : Return SocketCompression
+                Case "COMBINEDMBP" : Return CStr(CombinedMBP)
+                Case "MULTICAST" : Return CStr(Multicast)
+                Case Else : Return CStr(OrdInteractiveResp)
+            End Select
+        End Function
+
+        Private Sub SetValue(ByVal pstrKey As String, ByVal pstrValue As String)
+            Select Case pstrKey
+                Case "SERVER" : Server = pstrValue
+                Case "PROXYSERVER" : ProxyServer = pstrValue
+                Case "PROXYPORT" : ProxyPort = CInt(Val(pstrValue))
+                Case "PROXYSOCKSPORT" : ProxySocksPort = CInt(Val(pstrValue))
+                Case "PROXYUSER" : ProxyUser = pstrValue
+                Case "PROXYPASSWORD" : ProxyPassword = pstrValue
+                Case "VSATUSER" : VSATUser = (pstrValue.ToUpper = "TRUE")
+                Case "FTPSERVER" : FtpServer = pstrValue
+                Case "FTPUSERNAME" : FtpUserName = pstrValue
+                Case "FTPPASSWORD" : FtpPassword = pstrValue
+                Case "FTPPATH" : FtpPath = pstrValue
+                Case "FTPMASTERSFILENAME" : FtpMastersFileName = pstrValue
+                Case "FTPSCREENSFILENAME" : FtpScreensFileName = pstrValue
+                Case "FTPCOMMODITIESFILENAME" : FtpCommoditiesFileName = pstrValue
+                Case "LOCKINTERVAL" : LockInterval = CLng(Val(pstrValue))
+                Case "LOGOUTTIME" : LogOutTime = CLng(Val(pstrValue))
+                Case "HTTPTIMEOUT" : HTTPTimeOut = CInt(Val(pstrValue))
+                Case "HTTPCOMPRESSED" : HTTPCompressed = (pstrValue.ToUpper = "TRUE")
+                Case "USESECUREHTTP" : UseSecureHTTP = (pstrValue.ToUpper = "TRUE")
+                Case "SOCKETCOMPRESSION" : SocketCompression = pstrValue
+                Case "COMBINEDMBP" : CombinedMBP = (pstrValue.ToUpper = "TRUE")
+                Case "MULTICAST" : Multicast = (pstrValue.ToUpper = "TRUE")
+                Case "ORDINTERACTIVERESP" : OrdInteractiveResp = (pstrValue.ToUpper = "TRUE")
+            End Select
+        End Sub
+
+    End Class
+
     Enum LastLoggedInConfig
         LoginId = 1
         FilePath = 2
@@ -347,8 +481,6 @@ Partial Module modMDI
 
     Partial Public Class RequestBookFilterParameters
 
-        Public Property RequestScreenID As String
-        Public Property Exchange As String
 
         Public Property Market As String
             Get
@@ -379,30 +511,6 @@ Partial Module modMDI
         End Property
 
 
-        Public Property Symbol As String
-        Public Property Series As String
-        Public Property InstrumentType As String
-        Public Property ExpiryDate As String
-        Public Property StrikePrice As String
-        Public Property OptionType As String
-        Public Property Token As String
-        Public Property BuySellIndicator As String
-        Public Property SelectedBackOfficeID As String
-        Public Property AdminUsID As String
-        Public Property IntraDay As String
-        Public Property Group As String
-        Public Property BookType As String
-        Public Property Aggregate As String
-        Public Property Status As String
-        Public Property OrderNumber As String
-        Public Property TRNumber As String
-        Public Property StartTime As String
-        Public Property EndTime As String
-        Public Property BroughtForward As String
-        Public Property CarryForward As String
-        Public Property DaysPosition As String
-        Public Property ShowOnlyRejectedOrders As String
-        Public Property CompressionMode As String
 
 
         ''' <summary>

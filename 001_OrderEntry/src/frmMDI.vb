@@ -1,0 +1,1697 @@
+Imports System.Collections.Generic
+Imports Infrastructure
+
+''' <summary>
+''' How LogOut ends the session.
+''' </summary>
+Public Enum LogOutType As Integer
+    BeforeLogin = 1
+    LogOutExit = 2
+    LogOutShowLogin = 3
+    OnPasswordCancel = 4
+End Enum
+
+''' <summary>
+''' The terminal's main MDI window: it asks for the login, hosts the menu (UserControl1 in
+''' ElementHost1) and opens every screen that a menu item or a mapped key names.
+''' </summary>
+Public Class frmMDI
+
+#Region "Variables"
+    Public LoginStarted As Boolean
+
+    ''' <summary>
+    ''' The queues of the terminal's feeds; the status screen shows their lengths.
+    ''' </summary>
+    Public mobjSync_MsgQueue As Queue = Queue.Synchronized(New Queue)
+    Public mobjSync_InteractiveQueue As Queue = Queue.Synchronized(New Queue)
+    Public mobjSync_DirectBCastQueue As Queue = Queue.Synchronized(New Queue)
+    Public mobjSync_BroadcastMsgQueue As Queue = Queue.Synchronized(New Queue)
+    Public mobjAdminMessages As Queue = Queue.Synchronized(New Queue)
+    Public mstrRefreshData As Queue = Queue.Synchronized(New Queue)
+    Public mstrNetPositionRefreshData As Queue = Queue.Synchronized(New Queue)
+    Public mstrNetPositionInsertData As Queue = Queue.Synchronized(New Queue)
+    Public mstrMTMToolbarRefreshData As Queue = Queue.Synchronized(New Queue)
+    Public mstrMBPData As Queue = Queue.Synchronized(New Queue)
+    Public mstrLTPData As Queue = Queue.Synchronized(New Queue)
+    Public mstrInsertData As Queue = Queue.Synchronized(New Queue)
+
+    Public Event RefreshTradeBookAfterPartialDownload()
+    Public Event RefreshNetPositionBookAfterPartialDownload()
+    Public Event RefreshActivityLogAfterPartialDownload()
+
+    ''' <summary>
+    ''' The last broadcast record of each contract, by GetMBPFormatKey, in BCAST_MAP order.
+    ''' </summary>
+    Private mobjPriceHash As Hashtable = Hashtable.Synchronized(New Hashtable)
+    ''' <summary>
+    ''' The mapped keys (MenuDataAccess.AssignShortCuts), each with its menu id, and the handler
+    ''' of each menu id: a key runs the same handler as its menu item.
+    ''' </summary>
+    Private mobjShortCuts As New Dictionary(Of Keys, Integer)
+    Private mobjMenuHandlers As Dictionary(Of Integer, MethodInvoker)
+    Private WithEvents ctlMenu As WPFMyMenuUserControl.UserControl1
+    Private WithEvents tmrLock As New Timer
+    Private mobjLogin As frmLogin
+#End Region
+
+#Region "Start, login and logout"
+    Private Sub frmMDI_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        gfrmMDIMain = Me
+        Me.Text = gstrMyTitle
+        getCurrSettingsFile()
+        ReadSettingsInGlobalVars()
+        ReadPortsInGlobalVar()
+        mobjMenuHandlers = New Dictionary(Of Integer, MethodInvoker) From {
+            {1, AddressOf mnu_ProductHelp_Clicked},
+            {2, AddressOf mnu_DealerTerminalHelp_Clicked},
+            {3, AddressOf mnu_SIP_Clicked},
+            {4, AddressOf mnu_ExchangeReport_Clicked},
+            {5, AddressOf mnu_ExchangeLimit_Clicked},
+            {6, AddressOf mnu_ContactUs_Clicked},
+            {7, AddressOf mnu_DP_Clicked},
+            {8, AddressOf mnu_SpreadHelp_Clicked},
+            {9, AddressOf mnu_DownloadClientMasters_Clicked},
+            {10, AddressOf mnu_SyncToServer_Clicked},
+            {11, AddressOf mnu_MTMUser_Clicked},
+            {12, AddressOf mnu_MyMarketWatch_Clicked},
+            {13, AddressOf mnu_MyMarketWatchDef_Clicked},
+            {14, AddressOf mnu_NewMarketWatch_Clicked},
+            {15, AddressOf mnu_MultipleMarketWatch_Clicked},
+            {16, AddressOf mnu_Myhome_Clicked},
+            {17, AddressOf mnu_ManualQuoteEntry_Clicked},
+            {18, AddressOf mnu_AutoQuoteEntry_Clicked},
+            {19, AddressOf mnu_AutoOrderSlicing_Clicked},
+            {20, AddressOf mnu_Buy_Clicked},
+            {21, AddressOf mnu_Sell_Clicked},
+            {22, AddressOf mnu_Buy_FNOClicked},
+            {23, AddressOf mnu_Sell_FNOClicked},
+            {24, AddressOf mnu_Buy_FastClicked},
+            {25, AddressOf mnu_Sell_FastClicked},
+            {26, AddressOf mnu_Createbasket_Clicked},
+            {27, AddressOf mnu_PlaceBasketOrder_Clicked},
+            {28, AddressOf mnu_OddLots_Clicked},
+            {29, AddressOf mnu_Add6A7A_Clicked},
+            {30, AddressOf mnu_Exercise_Clicked},
+            {31, AddressOf mnu_ExerciseDeliveryNCDEX_Clicked},
+            {32, AddressOf mnu_LatestReports_Clicked},
+            {33, AddressOf mnu_AddScript_Clicked},
+            {34, AddressOf mnu_AddContract_Clicked},
+            {35, AddressOf mnu_AddZALVITROCurrencyContract_Clicked},
+            {36, AddressOf mnu_AddNSECurrencyContract_Clicked},
+            {37, AddressOf mnu_AddNCDEXContract_Clicked},
+            {38, AddressOf mnu_AddNMCEContract_Clicked},
+            {39, AddressOf mnu_AddMCXContract_Clicked},
+            {40, AddressOf mnu_AddGBOTContracts_Clicked},
+            {41, AddressOf mnu_DeleteScrip_Clicked},
+            {42, AddressOf mnu_Minimize_Clicked},
+            {43, AddressOf mnu_NewAlert_Clicked},
+            {44, AddressOf mnu_Close_Clicked},
+            {45, AddressOf mnu_OpenAdminMessages_Clicked},
+            {46, AddressOf mnu_OpenAlertMessages_Clicked},
+            {47, AddressOf mnu_OpenBroadcastMessages_Clicked},
+            {48, AddressOf mnu_ReConnect_Clicked},
+            {49, AddressOf mnu_LogOut_Clicked},
+            {50, AddressOf mnu_Exit_Clicked},
+            {51, AddressOf mnu_BuyOrderCM_Clicked},
+            {52, AddressOf mnu_SellOrderCM_Clicked},
+            {53, AddressOf mnu_BuyOrderFNO_Clicked},
+            {54, AddressOf mnu_SellOrderFNO_Clicked},
+            {55, AddressOf mnu_BuyOrderNMCE_Clicked},
+            {56, AddressOf mnu_SellOrderNMCE_Clicked},
+            {57, AddressOf mnu_BuyOrderMCX_Clicked},
+            {58, AddressOf mnu_SellOrderMCX_Clicked},
+            {59, AddressOf mnu_SpreadOrder_Clicked},
+            {60, AddressOf mnu_TwoLeggedOrder_Clicked},
+            {61, AddressOf mnu_ThreeLeggedOrder_Clicked},
+            {62, AddressOf mnu_ButterflyOrder_Clicked},
+            {63, AddressOf mnu_MyMargins_Clicked},
+            {64, AddressOf mnu_MyOrderBook_Clicked},
+            {65, AddressOf mnu_MyTradeBook_Clicked},
+            {66, AddressOf mnu_MyNetPosition_Clicked},
+            {67, AddressOf mnu_MyTradeNetPosition_Clicked},
+            {68, AddressOf mnu_MyInstitutionalTrades_Clicked},
+            {69, AddressOf mnu_MySLBTrades_Clicked},
+            {70, AddressOf mnu_MySLBOI_Clicked},
+            {71, AddressOf mnu_MySLBMktData_Clicked},
+            {72, AddressOf mnu_MySLBOIData_Clicked},
+            {73, AddressOf mnu_MySLBNEWTRADEDWD_Clicked},
+            {74, AddressOf mnu_MyDP_Clicked},
+            {75, AddressOf mnu_DPTransfer_Clicked},
+            {76, AddressOf mnu_ZALVITROAuctions_Clicked},
+            {77, AddressOf mnu_NSEAuctions_Clicked},
+            {78, AddressOf mnu_BSEEGRAuctions_Clicked},
+            {79, AddressOf mnu_ListExercise_Clicked},
+            {80, AddressOf mnu_BroadcastMessages_Clicked},
+            {81, AddressOf mnu_AdminMessages_Clicked},
+            {82, AddressOf mnu_SecurityDetails_Clicked},
+            {83, AddressOf mnu_ActivityLog_Clicked},
+            {84, AddressOf mnu_MessageLog_Clicked},
+            {85, AddressOf mnu_BhavCopy_Clicked},
+            {86, AddressOf mnu_DetailsSecurityContract_Clicked},
+            {87, AddressOf mnu_Top20_Clicked},
+            {88, AddressOf mnu_MostActiveByVolume_Clicked},
+            {89, AddressOf mnu_MostActiveByValue_Clicked},
+            {90, AddressOf mnu_TopGainers_Clicked},
+            {91, AddressOf mnu_TopLosers_Clicked},
+            {92, AddressOf mnu_MarketMovement_Clicked},
+            {93, AddressOf mnu_IndicesByQuarter_Clicked},
+            {94, AddressOf mnu_MarketDepth_Clicked},
+            {95, AddressOf mnu_DownloadTouchLineScripts_Clicked},
+            {96, AddressOf mnu_AllOrdersandTradeMessages_Clicked},
+            {97, AddressOf mnu_NCDEXWarehouseDetails_Clicked},
+            {98, AddressOf mnu_NMCEWarehouseDetails_Clicked},
+            {99, AddressOf mnu_OptionsCalculator_Clicked},
+            {100, AddressOf mnu_ClientReport_Clicked},
+            {101, AddressOf mnu_ShowTradeTicker_Clicked},
+            {102, AddressOf mnu_FixedDepositReport_Clicked},
+            {103, AddressOf mnu_InsuranceReport_Clicked},
+            {104, AddressOf mnu_ListFormula_Clicked},
+            {105, AddressOf mnu_ArbitragePortfolio_Clicked},
+            {106, AddressOf mnu_Portfolio_Clicked},
+            {107, AddressOf mnu_PortfolioMapping_Clicked},
+            {108, AddressOf mnu_UploadBulkOrder_Clicked},
+            {109, AddressOf mnu_SpotPrice_Clicked},
+            {110, AddressOf mnu_SpanMargin_Clicked},
+            {111, AddressOf mnu_Users_Clicked},
+            {112, AddressOf mnu_ZALVITROSurveillance_Clicked},
+            {113, AddressOf mnu_Securities_Clicked},
+            {114, AddressOf mnu_Contracts_Clicked},
+            {115, AddressOf mnu_ZALVITROContracts_Clicked},
+            {116, AddressOf mnu_ZALVITROCurrencyContracts_Clicked},
+            {117, AddressOf mnu_NseCurrencyContracts_Clicked},
+            {118, AddressOf mnu_NCDEXContracts_Clicked},
+            {119, AddressOf mnu_NMCEContracts_Clicked},
+            {120, AddressOf mnu_MCXContracts_Clicked},
+            {121, AddressOf mnu_GBOTContracts_Clicked},
+            {122, AddressOf mnu_Messages_Clicked},
+            {123, AddressOf mnu_Trades_Clicked},
+            {124, AddressOf mnu_Orders_Clicked},
+            {125, AddressOf mnu_Logins_Clicked},
+            {126, AddressOf mnu_Branch_Clicked},
+            {127, AddressOf mnu_IPAddress_Clicked},
+            {128, AddressOf mnu_Limits_Clicked},
+            {129, AddressOf mnu_Margins_Clicked},
+            {130, AddressOf mnu_UserDeposit_Clicked},
+            {131, AddressOf mnu_NewUserDeposit_Clicked},
+            {132, AddressOf mnu_AddLimits_Clicked},
+            {133, AddressOf mnu_UserLevel_Clicked},
+            {134, AddressOf mnu_UserGroupLevel_Clicked},
+            {135, AddressOf mnu_SecurityLevel_Clicked},
+            {136, AddressOf mnu_TradingRights_Clicked},
+            {137, AddressOf mnu_MarketWatchTest_Clicked},
+            {138, AddressOf mnu_ListLoginInfo_Clicked},
+            {139, AddressOf mnu_UserPrefExch_Clicked},
+            {140, AddressOf mnu_SendMessages_Clicked},
+            {141, AddressOf mnu_MarginSummary_Clicked},
+            {142, AddressOf mnu_TurnOverSummary_Clicked},
+            {143, AddressOf mnu_LimitsSummary_Clicked},
+            {144, AddressOf mnu_UserExchangeIdentifier_Clicked},
+            {145, AddressOf mnu_EmployeeUsers_Clicked},
+            {146, AddressOf mnu_RolesAndActions_Clicked},
+            {147, AddressOf mnu_RolesAndUsers_Clicked},
+            {148, AddressOf mnu_DownloadBankTransaction_Clicked},
+            {149, AddressOf mnu_Profiles_Clicked},
+            {150, AddressOf mnu_MarkToMarket_Clicked},
+            {151, AddressOf mnu_DownloadDepositTransactions_Clicked},
+            {152, AddressOf mnu_DownloadUserPayoutTransaction_Clicked},
+            {153, AddressOf mnu_AddDMATAccountNumber_Clicked},
+            {154, AddressOf mnu_AddUserBankDetails_Clicked},
+            {155, AddressOf mnu_CancelUnsentOrders_Clicked},
+            {156, AddressOf mnu_SecurityGroupDetails_Clicked},
+            {157, AddressOf mnu_UserAlertDetails_Clicked},
+            {158, AddressOf mnu_Status_Clicked},
+            {159, AddressOf mnu_AdminReport_Clicked},
+            {160, AddressOf mnu_UserConfigurations_Clicked},
+            {161, AddressOf mnu_ViewClientMasters_Clicked},
+            {162, AddressOf mnu_ErrorRectification_Clicked},
+            {163, AddressOf mnu_MaintainBankAccount_Clicked},
+            {164, AddressOf mnu_MaintainDPAccount_Clicked},
+            {165, AddressOf mnu_DownloadDPRelease_Clicked},
+            {166, AddressOf mnu_DownloadPaymentRelease_Clicked},
+            {167, AddressOf mnu_Employee_Clicked},
+            {168, AddressOf mnu_TransferFunds_Clicked},
+            {169, AddressOf mnu_FontColorSetting_Clicked},
+            {170, AddressOf mnu_Charts_Clicked},
+            {171, AddressOf mnu_NewsPlus_Clicked},
+            {172, AddressOf mnu_SetParameters_Clicked},
+            {173, AddressOf mnu_OpenKeyMap_Clicked},
+            {174, AddressOf mnu_ChangeTransactionPassword_Clicked},
+            {175, AddressOf mnu_ContractMarginFile_Clicked},
+            {176, AddressOf mnu_Settings_Clicked},
+            {177, AddressOf mnu_DefaultExchange_Clicked},
+            {178, AddressOf mnu_MyHistory_Clicked},
+            {179, AddressOf mnu_MyPortFolio_Clicked},
+            {180, AddressOf mnu_MyPayOut_Clicked},
+            {181, AddressOf mnu_ELRANIXFunds_Clicked},
+            {182, AddressOf mnu_ELRANIXStocks_Clicked},
+            {183, AddressOf mnu_DownloadOrders_Clicked},
+            {184, AddressOf mnu_DownloadTrades_Clicked},
+            {185, AddressOf mnu_ChangePassword_Clicked},
+            {186, AddressOf mnu_ChangeAuthenticationImage_Clicked},
+            {187, AddressOf mnu_LockTerminal_Clicked},
+            {188, AddressOf mnu_UserSettings_Clicked},
+            {189, AddressOf mnu_ExchangeStatus_Clicked},
+            {190, AddressOf mnu_ZALROROSummary_Clicked},
+            {191, AddressOf mnu_OtherServices_Clicked},
+            {192, AddressOf mnu_DownloadMasters_Clicked},
+            {193, AddressOf mnu_DownloadUpdates_Clicked},
+            {194, AddressOf mnu_KeyMapping_Clicked},
+            {195, AddressOf mnu_UsefullLinks_Clicked},
+            {196, AddressOf mnu_CorporateInformation_Clicked},
+            {197, AddressOf mnu_AddNewLink_Clicked},
+            {198, AddressOf mnu_TileHorizontal_Clicked},
+            {199, AddressOf mnu_TileVertical_Clicked},
+            {200, AddressOf mnu_Cascade_Clicked},
+            {201, AddressOf mnu_SaveLayout_Clicked},
+            {202, AddressOf mnu_Help_Clicked},
+            {203, AddressOf mnu_About_Clicked},
+            {204, AddressOf mnu_NewReleaseChanges_Clicked},
+            {205, AddressOf mnu_Feedback_Clicked},
+            {206, AddressOf mnu_TellAFriend_Clicked},
+            {207, AddressOf mnu_ReleaseNote_Clicked},
+            {208, AddressOf mnu_OrderTradeSummary_Clicked},
+            {209, AddressOf mnu_OrderExecutionSummary_Clicked},
+            {210, AddressOf mnu_OFSOrderBulkModificationBook_Clicked},
+            {211, AddressOf mnu_MyPaymentsBook_Clicked},
+            {212, AddressOf mnu_UserRiskPreferences_Clicked},
+            {213, AddressOf mnu_MutualFund_Clicked},
+            {214, AddressOf mnu_OFS_Clicked},
+            {215, AddressOf mnu_ExchangeTime_Clicked},
+            {216, AddressOf mnu_SingleSingOn_Clicked},
+            {217, AddressOf mnu_ExportToExcel_Clicked},
+            {218, AddressOf mnu_DisConnect_Clicked},
+            {219, AddressOf mnu_ZALVITROCharts_Clicked},
+            {220, AddressOf mnu_WelcomeLetter_Clicked},
+            {221, AddressOf mnu_IndicesBoard_Clicked},
+            {222, AddressOf mnu_AuctionMbp_Clicked},
+            {223, AddressOf mnu_ActionWatch_Clicked},
+            {224, AddressOf mnu_CorporateInfoAnalysis_Clicked},
+            {225, AddressOf mnu_GappingUpToday_Clicked},
+            {226, AddressOf mnu_GappingDownToday_Clicked},
+            {227, AddressOf mnu_BullishBarReversal_Clicked},
+            {228, AddressOf mnu_BearishBarReversal_Clicked},
+            {229, AddressOf mnu_MarketStatistics_Clicked},
+            {230, AddressOf mnu_New52WeekHighLow_Clicked},
+            {231, AddressOf mnu_StockLoosingMomentum_Clicked},
+            {232, AddressOf mnu_StockGainingMomentum_Clicked},
+            {233, AddressOf mnu_MultiLegOrder_Clicked},
+            {234, AddressOf mnu_ZALVITROStarMF_Clicked},
+            {235, AddressOf mnu_NSE_Clicked},
+            {236, AddressOf mnu_ZALVITRO_Clicked},
+            {237, AddressOf mnu_NCDEX_Clicked},
+            {238, AddressOf mnu_NMCE_Clicked},
+            {239, AddressOf mnu_MCX_Clicked},
+            {240, AddressOf mnu_GBOT_Clicked}
+        }
+        HostMenu()
+        Me.Show()
+        ShowLogin()
+    End Sub
+
+    ''' <summary>
+    ''' WPF does not load under Mono; the window then opens without the ribbon and the screens
+    ''' stay reachable through the key map.
+    ''' </summary>
+    Private Sub HostMenu()
+        Try
+            CreateMenu()
+        Catch ex As Exception
+            ElementHost1.Visible = False
+            Logger.WriteLog("frmMDI: the menu cannot be shown here. " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' ElementHost1 is the panel that holds the host, so that the window loads without WPF.
+    ''' </summary>
+    Private Sub CreateMenu()
+        ctlMenu = New WPFMyMenuUserControl.UserControl1
+        ElementHost1.Controls.Add(New System.Windows.Forms.Integration.ElementHost With {.Dock = DockStyle.Fill, .Child = ctlMenu})
+    End Sub
+
+    Private Sub ShowLogin()
+        gobjUtilityLoginDetails = Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance
+        gobjUtilityLoginDetails.LoginDone = False
+        gblnMDIClosing = False
+        mobjLogin = New frmLogin
+        mobjLogin.ShowDialog(Me)
+        If gobjUtilityLoginDetails Is Nothing OrElse Not gobjUtilityLoginDetails.LoginDone Then Exit Sub
+        Me.Text = gstrMyTitle & " - " & gobjUtilityLoginDetails.UserLoginId
+        AssignShortCuts()
+        SetLockTerminal()
+    End Sub
+
+    Private Sub AssignShortCuts()
+        mobjShortCuts.Clear()
+        Try
+            Dim lobjMenuColl As Hashtable = New MenuDataAccess(gobjUtilityLoginDetails.UserId).AssignShortCuts()
+            For Each lobjEntry As DictionaryEntry In lobjMenuColl
+                Dim lobjKey As Keys = ParseKeyCode(CStr(lobjEntry.Value))
+                If lobjKey <> Keys.None AndAlso Not mobjShortCuts.ContainsKey(lobjKey) Then mobjShortCuts.Add(lobjKey, CInt(lobjEntry.Key))
+            Next
+            If ctlMenu IsNot Nothing Then ctlMenu.AssignShortCut(lobjMenuColl, True)
+        Catch ex As Exception
+            Logger.WriteLog("frmMDI AssignShortCuts : " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A KeyCode of the key map names the modifiers, then the key: "F3" or "Shift ,F3".
+    ''' </summary>
+    Public Shared Function ParseKeyCode(ByVal pstrKeyCode As String) As Keys
+        Dim lobjKey As Keys = Keys.None
+        If String.IsNullOrEmpty(pstrKeyCode) Then Return Keys.None
+        For Each lstrPart As String In pstrKeyCode.Split(","c, "+"c)
+            Dim lstrName As String = lstrPart.Trim
+            If lstrName.Length = 0 Then Continue For
+            If lstrName.Equals("Ctrl", StringComparison.OrdinalIgnoreCase) Then lstrName = "Control"
+            lobjKey = lobjKey Or CType([Enum].Parse(GetType(Keys), lstrName, True), Keys)
+        Next
+        Return lobjKey
+    End Function
+
+    ''' <summary>
+    ''' Runs the menu handler mapped to the key; False when the key has none.
+    ''' </summary>
+    Public Function CallKeyMappedFunction(ByVal e As KeyEventArgs, Optional ByVal pobjActiveForm As Form = Nothing) As Boolean
+        Dim lintMenuId As Integer
+        If mobjShortCuts.TryGetValue(e.KeyData, lintMenuId) AndAlso mobjMenuHandlers.ContainsKey(lintMenuId) Then
+            mobjMenuHandlers(lintMenuId).Invoke()
+            e.Handled = True
+            Return True
+        End If
+        Return False
+    End Function
+
+    Public Sub frmMDI_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
+        CallKeyMappedFunction(e)
+    End Sub
+
+    ''' <summary>
+    ''' Ends the session at the server, closes the screens and shows the login again, or ends
+    ''' the program.
+    ''' </summary>
+    Public Sub LogOut(ByVal pintLogOutType As Integer, ByVal pstrMessage As String, ByVal pblnAsk As Boolean)
+        If pblnAsk AndAlso MessageBox.Show(Me, "Do you want to log out?", gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
+        tmrLock.Stop()
+        EndSession()
+        For Each lobjChild As Form In Me.MdiChildren
+            lobjChild.Close()
+        Next
+        If pstrMessage.Length > 0 Then MessageBox.Show(Me, pstrMessage, gstrMyTitle)
+        If pintLogOutType = LogOutType.LogOutShowLogin Then
+            ShowLogin()
+        Else
+            gblnMDIClosing = True
+            If mobjLogin IsNot Nothing Then mobjLogin.Close()
+            Me.Close()
+        End If
+    End Sub
+
+    Private Sub EndSession()
+        If gobjUtilityLoginDetails IsNot Nothing AndAlso gobjUtilityLoginDetails.LoginDone Then
+            gobjUtilityLoginDetails.LoginDone = False
+            Try
+                GetDataFromServer("logout", New String(1) {}, New String(1) {})
+            Catch ex As Exception
+                Logger.WriteLog("frmMDI LogOut : " & ex.Message)
+            End Try
+        End If
+    End Sub
+
+    Private Sub frmMDI_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        gblnMDIClosing = True
+        EndSession()
+    End Sub
+
+    ''' <summary>
+    ''' Locks the terminal after the idle time of the connection settings (never when 0).
+    ''' </summary>
+    Public Sub SetLockTerminal()
+        tmrLock.Stop()
+        If glngLockInterval > 0 Then
+            tmrLock.Interval = CInt(Math.Min(glngLockInterval, Integer.MaxValue))
+            tmrLock.Start()
+        End If
+    End Sub
+
+    Private Sub tmrLock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrLock.Tick
+        LockTerminal()
+    End Sub
+
+    Private Sub LockTerminal()
+        tmrLock.Stop()
+        Using lobjLock As New frmLockTerminal()
+            lobjLock.ShowDialog(Me)
+        End Using
+        If gobjUtilityLoginDetails IsNot Nothing AndAlso gobjUtilityLoginDetails.LoginDone Then SetLockTerminal()
+    End Sub
+#End Region
+
+#Region "Screens"
+    ''' <summary>
+    ''' Shows the screen of that class name (modMDI.GetFormFromString), or the one already open.
+    ''' </summary>
+    Public Sub OpenScreen(ByVal pstrFormName As String)
+        Dim lobjForm As Form = TryCast(GetFormFromString(pstrFormName), Form)
+        If lobjForm Is Nothing Then Exit Sub
+        If lobjForm.MdiParent Is Nothing AndAlso lobjForm.Owner Is Nothing Then lobjForm.MdiParent = Me
+        lobjForm.Show()
+        lobjForm.Activate()
+    End Sub
+
+    Private Sub ShowOwnedScreen(ByVal pobjForm As Form)
+        Me.AddOwnedForm(pobjForm)
+        pobjForm.Show()
+    End Sub
+
+    Public Function IsFormAlreadyOpen(ByVal pobjType As Type, ByVal pblnActivate As Boolean, ByVal pblnClose As Boolean, ByVal pblnOwned As Boolean) As Boolean
+        For Each lobjForm As Form In If(pblnOwned, Me.OwnedForms, Me.MdiChildren)
+            If lobjForm.GetType Is pobjType Then
+                If pblnClose Then
+                    lobjForm.Close()
+                ElseIf pblnActivate Then
+                    lobjForm.Activate()
+                End If
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
+    Public Sub OpenOrderList(ByVal e As KeyEventArgs)
+        OpenScreen("frmListOrders")
+    End Sub
+
+    Public Sub OpenTradeBook(ByVal e As KeyEventArgs)
+        OpenScreen("frmListTrades")
+    End Sub
+
+    Public Sub OpenNetPosition(ByVal e As KeyEventArgs)
+        OpenScreen("frmListNetPosition")
+    End Sub
+
+    Public Sub OpenUploadBulkOrders(ByVal e As KeyEventArgs)
+        OpenScreen("frmUploadBulkOrders")
+    End Sub
+
+    Public Sub OpenUserSettings(ByVal e As KeyEventArgs, ByVal pblnShowConnection As Boolean)
+        OpenScreen("frmUserSettings")
+    End Sub
+
+    Public Sub OpenRightLimits(ByVal e As KeyEventArgs, ByVal pstrUserName As String)
+        OpenScreen("frmListRightLimits")
+    End Sub
+
+    Public Sub OpenKeyMappings(ByVal e As KeyEventArgs)
+        ShowOwnedScreen(New KeyMaps.frmListShortCutKeys(gobjUtilityLoginDetails.UserId))
+    End Sub
+
+    Public Sub ShowMarketByPrice(ByVal e As KeyEventArgs)
+        OpenScreen("frmMarketByPrice")
+    End Sub
+
+    Public Sub ShowMarketByPrice(ByVal pintExchangeId As Integer, ByVal pstrMarket As String, ByVal pstrToken As String)
+        OpenScreen("frmMarketByPrice")
+    End Sub
+
+    Public Sub ShowBSEEGRAuctionMarketByPrice(ByVal e As KeyEventArgs)
+        OpenScreen("frmBSEEGRAuctionMBP")
+    End Sub
+
+    Public Sub ShowMarketMovement(ByVal e As KeyEventArgs)
+        OpenScreen("frmListMostActiveByVolume")
+    End Sub
+
+    Public Sub OpenMultiLegOrder(ByVal pintNoOfLegs As Integer, ByVal pstrKey As String, ByVal e As KeyEventArgs)
+        OpenScreen("frmMultilegOrderEntryPanel")
+    End Sub
+
+    Private Sub OpenNewMarketWatch()
+        OpenScreen("frmMultiLegMW")
+    End Sub
+
+    Public Sub CMBuyOrder(ByVal e As KeyEventArgs)
+        OpenOrderEntry()
+    End Sub
+
+    Public Sub CMSellOrder(ByVal e As KeyEventArgs)
+        OpenOrderEntry()
+    End Sub
+
+    Public Sub FNOBuyOrder(ByVal e As KeyEventArgs)
+        OpenOrderEntry()
+    End Sub
+
+    Public Sub FNOSellOrder(ByVal e As KeyEventArgs)
+        OpenOrderEntry()
+    End Sub
+
+    Public Sub CommoditiesBuyOrder(ByVal e As KeyEventArgs)
+        OpenOrderEntry()
+    End Sub
+
+    Public Sub CommoditiesSellOrder(ByVal e As KeyEventArgs)
+        OpenOrderEntry()
+    End Sub
+
+    Public Sub CurrencyBuyOrder(ByVal e As KeyEventArgs)
+        OpenOrderEntry()
+    End Sub
+
+    Public Sub CurrencySellOrder(ByVal e As KeyEventArgs)
+        OpenOrderEntry()
+    End Sub
+
+    ''' <summary>
+    ''' The order entry window (frmDeptOrderEntryPanel), one for the session.
+    ''' </summary>
+    Private Sub OpenOrderEntry()
+        If gfrmDeptOrderEntry Is Nothing OrElse gfrmDeptOrderEntry.IsDisposed Then
+            gfrmDeptOrderEntry = New frmDeptOrderEntryPanel
+            Me.AddOwnedForm(gfrmDeptOrderEntry)
+        End If
+        gfrmDeptOrderEntry.Show()
+        gfrmDeptOrderEntry.Activate()
+    End Sub
+
+    Public Sub EditFromListOrderForFastOrdEntry()
+        OpenOrderEntry()
+    End Sub
+
+    Public Sub setFocusToOrdFormParent()
+        Me.Activate()
+    End Sub
+
+    Private Sub CloseActiveWindow()
+        If Me.ActiveMdiChild IsNot Nothing Then Me.ActiveMdiChild.Close()
+    End Sub
+
+    Private Sub DeleteScripFromMarketWatch()
+        If gfrmActiveMarketWatch IsNot Nothing Then gfrmActiveMarketWatch.Activate()
+    End Sub
+
+    Private Sub ActivateWindow(ByVal pstrWindowName As String, ByVal pstrHeader As String)
+        For Each lobjForm As Form In Me.MdiChildren
+            If lobjForm.Name = pstrWindowName OrElse lobjForm.Text = pstrHeader Then
+                lobjForm.Activate()
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    Private Sub ApplyTheme(ByVal pstrTheme As String)
+        If ctlMenu IsNot Nothing Then ctlMenu.setTheme(pstrTheme)
+    End Sub
+
+    Private Sub SetDefaultExchange(ByVal pstrExchange As String)
+        gstrDefaultExchange = pstrExchange
+    End Sub
+
+    Private Sub ReconnectToServer()
+        ReadSettingsInGlobalVars()
+    End Sub
+
+    Private Sub DisconnectFromServer()
+        LogOut(LogOutType.LogOutShowLogin, "", False)
+    End Sub
+#End Region
+
+#Region "Messages and prices"
+    Public Sub AddMessageToMessageBoard(ByVal pstrMessage As String)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New Action(Of String)(AddressOf AddMessageToMessageBoard), pstrMessage)
+        Else
+            txtBroadcast.AppendText(Now.ToString("HH:mm:ss") & " " & pstrMessage & Environment.NewLine)
+        End If
+    End Sub
+
+    Public Sub OrderSentShowBroadCastMsg(ByVal pstrMessage As String, ByVal pstrBuySellIndicator As String)
+        AddMessageToMessageBoard(pstrMessage)
+    End Sub
+
+    Public Sub ShowHideMsgPnl()
+        txtBroadcast.Visible = Not txtBroadcast.Visible
+    End Sub
+
+    Public Sub insertDataIntoTables(ByVal pstrData As String, ByVal pstrMessageCode As String)
+        mstrInsertData.Enqueue(pstrMessageCode & "|" & pstrData)
+    End Sub
+
+    Public Sub addDataIntoNetPosInsertQue(ByVal pstrData As String)
+        mstrNetPositionInsertData.Enqueue(pstrData)
+    End Sub
+
+    ''' <summary>
+    ''' Keeps a broadcast record ("|"-separated, fields in BCAST_MAP order) as the contract's
+    ''' latest prices.
+    ''' </summary>
+    Public Sub UpdatePriceHash(ByVal pstrMessage As String)
+        Dim lstrFields() As String = pstrMessage.Split("|"c)
+        If lstrFields.Length <= BCAST_MAP.ClosePrice Then Exit Sub
+        mobjPriceHash(GetMBPFormatKey(lstrFields(BCAST_MAP.Source), lstrFields(BCAST_MAP.Market), lstrFields(BCAST_MAP.Token))) = lstrFields
+    End Sub
+
+    Private Function GetFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String, ByVal pintField As BCAST_MAP) As String
+        Dim lstrFields() As String = TryCast(mobjPriceHash(GetMBPFormatKey(pstrExchange, pstrMarket, pstrToken)), String())
+        If lstrFields Is Nothing OrElse lstrFields(pintField).Length = 0 Then Return "0"
+        Return lstrFields(pintField)
+    End Function
+
+    Public Function GetLTPFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
+        Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.LTP))
+    End Function
+
+    Public Function GetBidPriceFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
+        Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.BidPrice))
+    End Function
+
+    Public Function GetAskPriceFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
+        Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.AskPrice))
+    End Function
+
+    Public Function GetBidQtyFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Long
+        Return CLng(Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.BidQty)))
+    End Function
+
+    Public Function GetAskQtyFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Long
+        Return CLng(Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.AskQty)))
+    End Function
+
+    Public Function GetClosePriceFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
+        Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.ClosePrice))
+    End Function
+
+    Public Function GetMultiplierFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As String
+        Return GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.Numerator)
+    End Function
+
+    Public Function GetMktlotFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As String
+        Return GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.MktLot)
+    End Function
+
+    ''' <summary>
+    ''' Cuts, without rounding, to the given number of decimals: 12.349 to 2 gives "12.34".
+    ''' </summary>
+    Public Function TruncateNumber(ByVal pdblNumber As Double, ByVal pintDecimals As Integer) As String
+        Dim ldblFactor As Double = Math.Pow(10, pintDecimals)
+        Return (Math.Truncate(pdblNumber * ldblFactor) / ldblFactor).ToString("F" & pintDecimals)
+    End Function
+
+    ''' <summary>
+    ''' The names of the indices in the indices panel, "~"-separated.
+    ''' </summary>
+    Public Function GetIndicesByTag() As String
+        Dim lobjNames As New List(Of String)
+        For Each lobjControl As Control In pnlIndicesContainer.Controls
+            If TypeOf lobjControl Is IndexInfoControl Then lobjNames.Add(CType(lobjControl, IndexInfoControl).IndiceNameTag)
+        Next
+        Return String.Join("~", lobjNames.ToArray())
+    End Function
+#End Region
+
+#Region "Menu events"
+    Private Sub mnu_ProductHelp_Clicked() Handles ctlMenu.ProductHelp_Clicked
+        OpenScreen("frmDownloadProductHelp")
+    End Sub
+
+    Private Sub mnu_DealerTerminalHelp_Clicked() Handles ctlMenu.DealerTerminalHelp_Clicked
+        OpenScreen("frmDownloadProductHelp")
+    End Sub
+
+    Private Sub mnu_SIP_Clicked() Handles ctlMenu.SIP_Clicked
+        OpenScreen("frmMFSIP")
+    End Sub
+
+    Private Sub mnu_ExchangeReport_Clicked() Handles ctlMenu.ExchangeReport_Clicked
+        OpenScreen("frmExchangeAdminReport")
+    End Sub
+
+    Private Sub mnu_ExchangeLimit_Clicked() Handles ctlMenu.ExchangeLimit_Clicked
+        OpenScreen("frmExchangeLimit")
+    End Sub
+
+    Private Sub mnu_ContactUs_Clicked() Handles ctlMenu.ContactUs_Clicked
+        OpenScreen("frmContactUs")
+    End Sub
+
+    Private Sub mnu_DP_Clicked() Handles ctlMenu.DP_Clicked
+        OpenScreen("frmDPAccount")
+    End Sub
+
+    Private Sub mnu_SpreadHelp_Clicked() Handles ctlMenu.SpreadHelp_Clicked
+        OpenScreen("frmDownloadProductHelp")
+    End Sub
+
+    Private Sub mnu_DownloadClientMasters_Clicked() Handles ctlMenu.DownloadClientMasters_Clicked
+        OpenScreen("frmDownloadClientMaster")
+    End Sub
+
+    Private Sub mnu_SyncToServer_Clicked() Handles ctlMenu.SyncToServer_Clicked
+        SaveSettings()
+    End Sub
+
+    Private Sub mnu_MTMUser_Clicked() Handles ctlMenu.MTMUser_Clicked
+        OpenScreen("FrmMTMBlockedUser")
+    End Sub
+
+    Private Sub mnu_MyMarketWatch_Clicked() Handles ctlMenu.MyMarketWatch_Clicked
+        OpenScreen("frmListMarketWatch")
+    End Sub
+
+    Private Sub mnu_MyMarketWatchDef_Clicked() Handles ctlMenu.MyMarketWatchDef_Clicked
+        OpenScreen("frmListMarketWatch")
+    End Sub
+
+    Private Sub mnu_NewMarketWatch_Clicked() Handles ctlMenu.NewMarketWatch_Clicked
+        OpenNewMarketWatch()
+    End Sub
+
+    Private Sub mnu_MultipleMarketWatch_Clicked() Handles ctlMenu.MultipleMarketWatch_Clicked
+        OpenScreen("frmMultipleMW")
+    End Sub
+
+    Private Sub mnu_Myhome_Clicked() Handles ctlMenu.Myhome_Clicked
+        OpenScreen("frmListMarketWatch")
+    End Sub
+
+    Private Sub mnu_ManualQuoteEntry_Clicked() Handles ctlMenu.ManualQuoteEntry_Clicked
+        OpenScreen("frmQuoteOrderEntry")
+    End Sub
+
+    Private Sub mnu_AutoQuoteEntry_Clicked() Handles ctlMenu.AutoQuoteEntry_Clicked
+        OpenScreen("frmQuoteStrategies")
+    End Sub
+
+    Private Sub mnu_AutoOrderSlicing_Clicked() Handles ctlMenu.AutoOrderSlicing_Clicked
+        OpenScreen("frmOrderSlicing")
+    End Sub
+
+    Private Sub mnu_Buy_Clicked() Handles ctlMenu.Buy_Clicked
+        CMBuyOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_Sell_Clicked() Handles ctlMenu.Sell_Clicked
+        CMSellOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_Buy_FNOClicked() Handles ctlMenu.Buy_FNOClicked
+        FNOBuyOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_Sell_FNOClicked() Handles ctlMenu.Sell_FNOClicked
+        FNOSellOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_Buy_FastClicked() Handles ctlMenu.Buy_FastClicked
+        CMBuyOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_Sell_FastClicked() Handles ctlMenu.Sell_FastClicked
+        CMSellOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_Createbasket_Clicked() Handles ctlMenu.Createbasket_Clicked
+        OpenScreen("frmAddBasketOrders")
+    End Sub
+
+    Private Sub mnu_PlaceBasketOrder_Clicked() Handles ctlMenu.PlaceBasketOrder_Clicked
+        OpenScreen("frmListBasket")
+    End Sub
+
+    Private Sub mnu_OddLots_Clicked() Handles ctlMenu.OddLots_Clicked
+        OpenScreen("FrmOddLot")
+    End Sub
+
+    Private Sub mnu_Add6A7A_Clicked() Handles ctlMenu.Add6A7A_Clicked
+        OpenScreen("frmModifyTrade")
+    End Sub
+
+    Private Sub mnu_Exercise_Clicked() Handles ctlMenu.Exercise_Clicked
+        OpenScreen("frmExercise")
+    End Sub
+
+    Private Sub mnu_ExerciseDeliveryNCDEX_Clicked() Handles ctlMenu.ExerciseDeliveryNCDEX_Clicked
+        OpenScreen("frmExerciseNCDEX")
+    End Sub
+
+    Private Sub mnu_LatestReports_Clicked() Handles ctlMenu.LatestReports_Clicked
+        OpenScreen("frmReportsClient")
+    End Sub
+
+    Private Sub mnu_AddScript_Clicked() Handles ctlMenu.AddScript_Clicked
+        OpenScreen("frmScripAdd")
+    End Sub
+
+    Private Sub mnu_AddContract_Clicked() Handles ctlMenu.AddContract_Clicked
+        OpenScreen("frmScripAdd")
+    End Sub
+
+    Private Sub mnu_AddZALVITROCurrencyContract_Clicked() Handles ctlMenu.AddZALVITROCurrencyContract_Clicked
+        OpenScreen("frmScripAdd")
+    End Sub
+
+    Private Sub mnu_AddNSECurrencyContract_Clicked() Handles ctlMenu.AddNSECurrencyContract_Clicked
+        OpenScreen("frmScripAdd")
+    End Sub
+
+    Private Sub mnu_AddNCDEXContract_Clicked() Handles ctlMenu.AddNCDEXContract_Clicked
+        OpenScreen("frmScripAdd")
+    End Sub
+
+    Private Sub mnu_AddNMCEContract_Clicked() Handles ctlMenu.AddNMCEContract_Clicked
+        OpenScreen("frmScripAdd")
+    End Sub
+
+    Private Sub mnu_AddMCXContract_Clicked() Handles ctlMenu.AddMCXContract_Clicked
+        OpenScreen("frmScripAdd")
+    End Sub
+
+    Private Sub mnu_AddGBOTContracts_Clicked() Handles ctlMenu.AddGBOTContracts_Clicked
+        OpenScreen("frmScripAdd")
+    End Sub
+
+    Private Sub mnu_DeleteScrip_Clicked() Handles ctlMenu.DeleteScrip_Clicked
+        DeleteScripFromMarketWatch()
+    End Sub
+
+    Private Sub mnu_Minimize_Clicked() Handles ctlMenu.Minimize_Clicked
+        Me.WindowState = FormWindowState.Minimized
+    End Sub
+
+    Private Sub mnu_NewAlert_Clicked() Handles ctlMenu.NewAlert_Clicked
+        OpenScreen("frmUserAlerts")
+    End Sub
+
+    Private Sub mnu_Close_Clicked() Handles ctlMenu.Close_Clicked
+        CloseActiveWindow()
+    End Sub
+
+    Private Sub mnu_OpenAdminMessages_Clicked() Handles ctlMenu.OpenAdminMessages_Clicked
+        OpenScreen("frmAdminMessages")
+    End Sub
+
+    Private Sub mnu_OpenAlertMessages_Clicked() Handles ctlMenu.OpenAlertMessages_Clicked
+        OpenScreen("frmUserAlertMessages")
+    End Sub
+
+    Private Sub mnu_OpenBroadcastMessages_Clicked() Handles ctlMenu.OpenBroadcastMessages_Clicked
+        OpenScreen("frmClientMessages")
+    End Sub
+
+    Private Sub mnu_ReConnect_Clicked() Handles ctlMenu.ReConnect_Clicked
+        ReconnectToServer()
+    End Sub
+
+    Private Sub mnu_LogOut_Clicked() Handles ctlMenu.LogOut_Clicked
+        LogOut(LogOutType.LogOutShowLogin, "", True)
+    End Sub
+
+    Private Sub mnu_Exit_Clicked() Handles ctlMenu.Exit_Clicked
+        Me.Close()
+    End Sub
+
+    Private Sub mnu_BuyOrderCM_Clicked() Handles ctlMenu.BuyOrderCM_Clicked
+        CMBuyOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_SellOrderCM_Clicked() Handles ctlMenu.SellOrderCM_Clicked
+        CMSellOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_BuyOrderFNO_Clicked() Handles ctlMenu.BuyOrderFNO_Clicked
+        FNOBuyOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_SellOrderFNO_Clicked() Handles ctlMenu.SellOrderFNO_Clicked
+        FNOSellOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_BuyOrderNMCE_Clicked() Handles ctlMenu.BuyOrderNMCE_Clicked
+        CommoditiesBuyOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_SellOrderNMCE_Clicked() Handles ctlMenu.SellOrderNMCE_Clicked
+        CommoditiesSellOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_BuyOrderMCX_Clicked() Handles ctlMenu.BuyOrderMCX_Clicked
+        CommoditiesBuyOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_SellOrderMCX_Clicked() Handles ctlMenu.SellOrderMCX_Clicked
+        CommoditiesSellOrder(Nothing)
+    End Sub
+
+    Private Sub mnu_SpreadOrder_Clicked() Handles ctlMenu.SpreadOrder_Clicked
+        OpenMultiLegOrder(2, "", Nothing)
+    End Sub
+
+    Private Sub mnu_TwoLeggedOrder_Clicked() Handles ctlMenu.TwoLeggedOrder_Clicked
+        OpenMultiLegOrder(2, "", Nothing)
+    End Sub
+
+    Private Sub mnu_ThreeLeggedOrder_Clicked() Handles ctlMenu.ThreeLeggedOrder_Clicked
+        OpenMultiLegOrder(3, "", Nothing)
+    End Sub
+
+    Private Sub mnu_ButterflyOrder_Clicked() Handles ctlMenu.ButterflyOrder_Clicked
+        OpenMultiLegOrder(3, "", Nothing)
+    End Sub
+
+    Private Sub mnu_MyMargins_Clicked() Handles ctlMenu.MyMargins_Clicked
+        OpenScreen("frmUserMarginDetail")
+    End Sub
+
+    Private Sub mnu_MyOrderBook_Clicked() Handles ctlMenu.MyOrderBook_Clicked
+        OpenOrderList(Nothing)
+    End Sub
+
+    Private Sub mnu_MyTradeBook_Clicked() Handles ctlMenu.MyTradeBook_Clicked
+        OpenTradeBook(Nothing)
+    End Sub
+
+    Private Sub mnu_MyNetPosition_Clicked() Handles ctlMenu.MyNetPosition_Clicked
+        OpenNetPosition(Nothing)
+    End Sub
+
+    Private Sub mnu_MyTradeNetPosition_Clicked() Handles ctlMenu.MyTradeNetPosition_Clicked
+        OpenScreen("frmListNetPosition_TradeWise")
+    End Sub
+
+    Private Sub mnu_MyInstitutionalTrades_Clicked() Handles ctlMenu.MyInstitutionalTrades_Clicked
+        OpenScreen("frmInstitutionalClients")
+    End Sub
+
+    Private Sub mnu_MySLBTrades_Clicked() Handles ctlMenu.MySLBTrades_Clicked
+        OpenScreen("frmListSLBTrades")
+    End Sub
+
+    Private Sub mnu_MySLBOI_Clicked() Handles ctlMenu.MySLBOI_Clicked
+        OpenScreen("frmListSLBOI")
+    End Sub
+
+    Private Sub mnu_MySLBMktData_Clicked() Handles ctlMenu.MySLBMktData_Clicked
+        OpenScreen("frmSLBMarketData")
+    End Sub
+
+    Private Sub mnu_MySLBOIData_Clicked() Handles ctlMenu.MySLBOIData_Clicked
+        OpenScreen("frmListSLBOI")
+    End Sub
+
+    Private Sub mnu_MySLBNEWTRADEDWD_Clicked() Handles ctlMenu.MySLBNEWTRADEDWD_Clicked
+        OpenScreen("frmEarlyRecallReturn")
+    End Sub
+
+    Private Sub mnu_MyDP_Clicked() Handles ctlMenu.MyDP_Clicked
+        OpenScreen("frmDPAccount")
+    End Sub
+
+    Private Sub mnu_DPTransfer_Clicked() Handles ctlMenu.DPTransfer_Clicked
+        OpenScreen("frmDPTransfer")
+    End Sub
+
+    Private Sub mnu_ZALVITROAuctions_Clicked() Handles ctlMenu.ZALVITROAuctions_Clicked
+        OpenScreen("frmAuctionMBP")
+    End Sub
+
+    Private Sub mnu_NSEAuctions_Clicked() Handles ctlMenu.NSEAuctions_Clicked
+        OpenScreen("frmNSEAuctionMarketWatch")
+    End Sub
+
+    Private Sub mnu_BSEEGRAuctions_Clicked() Handles ctlMenu.BSEEGRAuctions_Clicked
+        OpenScreen("frmListBSEEGRAuction")
+    End Sub
+
+    Private Sub mnu_ListExercise_Clicked() Handles ctlMenu.ListExercise_Clicked
+        OpenScreen("frmListExercise")
+    End Sub
+
+    Private Sub mnu_BroadcastMessages_Clicked() Handles ctlMenu.BroadcastMessages_Clicked
+        OpenScreen("frmClientMessages")
+    End Sub
+
+    Private Sub mnu_AdminMessages_Clicked() Handles ctlMenu.AdminMessages_Clicked
+        OpenScreen("frmAdminMessages")
+    End Sub
+
+    Private Sub mnu_SecurityDetails_Clicked() Handles ctlMenu.SecurityDetails_Clicked
+        OpenScreen("frmCorporateInfo")
+    End Sub
+
+    Private Sub mnu_ActivityLog_Clicked() Handles ctlMenu.ActivityLog_Clicked
+        OpenScreen("frmListActivityLog")
+    End Sub
+
+    Private Sub mnu_MessageLog_Clicked() Handles ctlMenu.MessageLog_Clicked
+        OpenScreen("frmListOrderTradeMessages")
+    End Sub
+
+    Private Sub mnu_BhavCopy_Clicked() Handles ctlMenu.BhavCopy_Clicked
+        OpenScreen("frmBhavCopy")
+    End Sub
+
+    Private Sub mnu_DetailsSecurityContract_Clicked() Handles ctlMenu.DetailsSecurityContract_Clicked
+        OpenScreen("frmCorporateInfo")
+    End Sub
+
+    Private Sub mnu_Top20_Clicked() Handles ctlMenu.Top20_Clicked
+        OpenScreen("frmListTopGainers")
+    End Sub
+
+    Private Sub mnu_MostActiveByVolume_Clicked() Handles ctlMenu.MostActiveByVolume_Clicked
+        OpenScreen("frmListMostActiveByVolume")
+    End Sub
+
+    Private Sub mnu_MostActiveByValue_Clicked() Handles ctlMenu.MostActiveByValue_Clicked
+        OpenScreen("frmListMostActiveByValue")
+    End Sub
+
+    Private Sub mnu_TopGainers_Clicked() Handles ctlMenu.TopGainers_Clicked
+        OpenScreen("frmListTopGainers")
+    End Sub
+
+    Private Sub mnu_TopLosers_Clicked() Handles ctlMenu.TopLosers_Clicked
+        OpenScreen("frmListTopLosers")
+    End Sub
+
+    Private Sub mnu_MarketMovement_Clicked() Handles ctlMenu.MarketMovement_Clicked
+        ShowMarketMovement(Nothing)
+    End Sub
+
+    Private Sub mnu_IndicesByQuarter_Clicked() Handles ctlMenu.IndicesByQuarter_Clicked
+        OpenScreen("frmListIndicesByQuarter")
+    End Sub
+
+    Private Sub mnu_MarketDepth_Clicked() Handles ctlMenu.MarketDepth_Clicked
+        ShowMarketByPrice(Nothing)
+    End Sub
+
+    Private Sub mnu_DownloadTouchLineScripts_Clicked() Handles ctlMenu.DownloadTouchLineScripts_Clicked
+        OpenScreen("frmDownloadTouchLineScripts")
+    End Sub
+
+    Private Sub mnu_AllOrdersandTradeMessages_Clicked() Handles ctlMenu.AllOrdersandTradeMessages_Clicked
+        OpenScreen("frmListOrderTradeMessages")
+    End Sub
+
+    Private Sub mnu_NCDEXWarehouseDetails_Clicked() Handles ctlMenu.NCDEXWarehouseDetails_Clicked
+        OpenScreen("frmWareHouseNCDEX")
+    End Sub
+
+    Private Sub mnu_NMCEWarehouseDetails_Clicked() Handles ctlMenu.NMCEWarehouseDetails_Clicked
+        OpenScreen("frmWareHouseNCDEX")
+    End Sub
+
+    Private Sub mnu_OptionsCalculator_Clicked() Handles ctlMenu.OptionsCalculator_Clicked
+        OpenScreen("frmOptionAid")
+    End Sub
+
+    Private Sub mnu_ClientReport_Clicked() Handles ctlMenu.ClientReport_Clicked
+        OpenScreen("frmReportsClient")
+    End Sub
+
+    Private Sub mnu_ShowTradeTicker_Clicked() Handles ctlMenu.ShowTradeTicker_Clicked
+        sbarTradeTicker.Visible = Not sbarTradeTicker.Visible
+    End Sub
+
+    Private Sub mnu_FixedDepositReport_Clicked() Handles ctlMenu.FixedDepositReport_Clicked
+        OpenScreen("frmReportOtherServices")
+    End Sub
+
+    Private Sub mnu_InsuranceReport_Clicked() Handles ctlMenu.InsuranceReport_Clicked
+        OpenScreen("frmReportOtherServices")
+    End Sub
+
+    Private Sub mnu_ListFormula_Clicked() Handles ctlMenu.ListFormula_Clicked
+        OpenScreen("frmListFormula")
+    End Sub
+
+    Private Sub mnu_ArbitragePortfolio_Clicked() Handles ctlMenu.ArbitragePortfolio_Clicked
+        OpenScreen("frmMaintainArbritrageMarketWatch")
+    End Sub
+
+    Private Sub mnu_Portfolio_Clicked() Handles ctlMenu.Portfolio_Clicked
+        OpenScreen("frmMypf")
+    End Sub
+
+    Private Sub mnu_PortfolioMapping_Clicked() Handles ctlMenu.PortfolioMapping_Clicked
+        OpenScreen("frmMypf")
+    End Sub
+
+    Private Sub mnu_UploadBulkOrder_Clicked() Handles ctlMenu.UploadBulkOrder_Clicked
+        OpenUploadBulkOrders(Nothing)
+    End Sub
+
+    Private Sub mnu_SpotPrice_Clicked() Handles ctlMenu.SpotPrice_Clicked
+        OpenScreen("frmListSpotPrice")
+    End Sub
+
+    Private Sub mnu_SpanMargin_Clicked() Handles ctlMenu.SpanMargin_Clicked
+        OpenScreen("frmSpanMarginReport")
+    End Sub
+
+    Private Sub mnu_Users_Clicked() Handles ctlMenu.Users_Clicked
+        OpenScreen("frmUser")
+    End Sub
+
+    Private Sub mnu_ZALVITROSurveillance_Clicked() Handles ctlMenu.ZALVITROSurveillance_Clicked
+        OpenScreen("frmExchangeAdminReportUSE")
+    End Sub
+
+    Private Sub mnu_Securities_Clicked() Handles ctlMenu.Securities_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_Contracts_Clicked() Handles ctlMenu.Contracts_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_ZALVITROContracts_Clicked() Handles ctlMenu.ZALVITROContracts_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_ZALVITROCurrencyContracts_Clicked() Handles ctlMenu.ZALVITROCurrencyContracts_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_NseCurrencyContracts_Clicked() Handles ctlMenu.NseCurrencyContracts_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_NCDEXContracts_Clicked() Handles ctlMenu.NCDEXContracts_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_NMCEContracts_Clicked() Handles ctlMenu.NMCEContracts_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_MCXContracts_Clicked() Handles ctlMenu.MCXContracts_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_GBOTContracts_Clicked() Handles ctlMenu.GBOTContracts_Clicked
+        OpenScreen("frmMasters")
+    End Sub
+
+    Private Sub mnu_Messages_Clicked() Handles ctlMenu.Messages_Clicked
+        OpenScreen("frmClientMessages")
+    End Sub
+
+    Private Sub mnu_Trades_Clicked() Handles ctlMenu.Trades_Clicked
+        OpenTradeBook(Nothing)
+    End Sub
+
+    Private Sub mnu_Orders_Clicked() Handles ctlMenu.Orders_Clicked
+        OpenOrderList(Nothing)
+    End Sub
+
+    Private Sub mnu_Logins_Clicked() Handles ctlMenu.Logins_Clicked
+        OpenScreen("frmListLoginInfo")
+    End Sub
+
+    Private Sub mnu_Branch_Clicked() Handles ctlMenu.Branch_Clicked
+        OpenScreen("frmListBrokers")
+    End Sub
+
+    Private Sub mnu_IPAddress_Clicked() Handles ctlMenu.IPAddress_Clicked
+        OpenScreen("frmListIPAddress")
+    End Sub
+
+    Private Sub mnu_Limits_Clicked() Handles ctlMenu.Limits_Clicked
+        OpenRightLimits(Nothing, "")
+    End Sub
+
+    Private Sub mnu_Margins_Clicked() Handles ctlMenu.Margins_Clicked
+        OpenScreen("frmUserMarginDetail")
+    End Sub
+
+    Private Sub mnu_UserDeposit_Clicked() Handles ctlMenu.UserDeposit_Clicked
+        OpenScreen("frmListUserDeposit")
+    End Sub
+
+    Private Sub mnu_NewUserDeposit_Clicked() Handles ctlMenu.NewUserDeposit_Clicked
+        OpenScreen("frmNewListUserDeposit")
+    End Sub
+
+    Private Sub mnu_AddLimits_Clicked() Handles ctlMenu.AddLimits_Clicked
+        OpenScreen("frmRightsLimits")
+    End Sub
+
+    Private Sub mnu_UserLevel_Clicked() Handles ctlMenu.UserLevel_Clicked
+        OpenScreen("frmUser")
+    End Sub
+
+    Private Sub mnu_UserGroupLevel_Clicked() Handles ctlMenu.UserGroupLevel_Clicked
+        OpenScreen("frmGroupUsers")
+    End Sub
+
+    Private Sub mnu_SecurityLevel_Clicked() Handles ctlMenu.SecurityLevel_Clicked
+        OpenScreen("frmSearchGroups")
+    End Sub
+
+    Private Sub mnu_TradingRights_Clicked() Handles ctlMenu.TradingRights_Clicked
+        OpenScreen("frmListTradingRights")
+    End Sub
+
+    Private Sub mnu_MarketWatchTest_Clicked() Handles ctlMenu.MarketWatchTest_Clicked
+        OpenScreen("frmListMarketWatch")
+    End Sub
+
+    Private Sub mnu_ListLoginInfo_Clicked() Handles ctlMenu.ListLoginInfo_Clicked
+        OpenScreen("frmListLoginInfo")
+    End Sub
+
+    Private Sub mnu_UserPrefExch_Clicked() Handles ctlMenu.UserPrefExch_Clicked
+        OpenScreen("frmUserPrefExch")
+    End Sub
+
+    Private Sub mnu_SendMessages_Clicked() Handles ctlMenu.SendMessages_Clicked
+        OpenScreen("frmAdminMessages")
+    End Sub
+
+    Private Sub mnu_MarginSummary_Clicked() Handles ctlMenu.MarginSummary_Clicked
+        OpenScreen("frmAdminMarginSummary")
+    End Sub
+
+    Private Sub mnu_TurnOverSummary_Clicked() Handles ctlMenu.TurnOverSummary_Clicked
+        OpenScreen("frmAdminTurnoverSummary")
+    End Sub
+
+    Private Sub mnu_LimitsSummary_Clicked() Handles ctlMenu.LimitsSummary_Clicked
+        OpenScreen("frmLimitsSummary")
+    End Sub
+
+    Private Sub mnu_UserExchangeIdentifier_Clicked() Handles ctlMenu.UserExchangeIdentifier_Clicked
+        OpenScreen("frmUserExchangeIdentifier")
+    End Sub
+
+    Private Sub mnu_EmployeeUsers_Clicked() Handles ctlMenu.EmployeeUsers_Clicked
+        OpenScreen("frmEmployeeUsers")
+    End Sub
+
+    Private Sub mnu_RolesAndActions_Clicked() Handles ctlMenu.RolesAndActions_Clicked
+        OpenScreen("frmUserRoles")
+    End Sub
+
+    Private Sub mnu_RolesAndUsers_Clicked() Handles ctlMenu.RolesAndUsers_Clicked
+        OpenScreen("frmRoleUsers")
+    End Sub
+
+    Private Sub mnu_DownloadBankTransaction_Clicked() Handles ctlMenu.DownloadBankTransaction_Clicked
+        OpenScreen("frmDownloadBankTransaction")
+    End Sub
+
+    Private Sub mnu_Profiles_Clicked() Handles ctlMenu.Profiles_Clicked
+        OpenScreen("frmProfile")
+    End Sub
+
+    Private Sub mnu_MarkToMarket_Clicked() Handles ctlMenu.MarkToMarket_Clicked
+        OpenScreen("frmMarkToMarket")
+    End Sub
+
+    Private Sub mnu_DownloadDepositTransactions_Clicked() Handles ctlMenu.DownloadDepositTransactions_Clicked
+        OpenScreen("frmDownloadDepositTransaction")
+    End Sub
+
+    Private Sub mnu_DownloadUserPayoutTransaction_Clicked() Handles ctlMenu.DownloadUserPayoutTransaction_Clicked
+        OpenScreen("frmDownloadUserPayoutTransaction")
+    End Sub
+
+    Private Sub mnu_AddDMATAccountNumber_Clicked() Handles ctlMenu.AddDMATAccountNumber_Clicked
+        OpenScreen("frmAddDMatAccountNumber")
+    End Sub
+
+    Private Sub mnu_AddUserBankDetails_Clicked() Handles ctlMenu.AddUserBankDetails_Clicked
+        OpenScreen("frmUserBankDetails")
+    End Sub
+
+    Private Sub mnu_CancelUnsentOrders_Clicked() Handles ctlMenu.CancelUnsentOrders_Clicked
+        OpenOrderList(Nothing)
+    End Sub
+
+    Private Sub mnu_SecurityGroupDetails_Clicked() Handles ctlMenu.SecurityGroupDetails_Clicked
+        OpenScreen("frmSearchGroups")
+    End Sub
+
+    Private Sub mnu_UserAlertDetails_Clicked() Handles ctlMenu.UserAlertDetails_Clicked
+        OpenScreen("frmListUserAlerts")
+    End Sub
+
+    Private Sub mnu_Status_Clicked() Handles ctlMenu.Status_Clicked
+        OpenScreen("frmStatus")
+    End Sub
+
+    Private Sub mnu_AdminReport_Clicked() Handles ctlMenu.AdminReport_Clicked
+        OpenScreen("frmReportsAdmin")
+    End Sub
+
+    Private Sub mnu_UserConfigurations_Clicked() Handles ctlMenu.UserConfigurations_Clicked
+        OpenScreen("frmListUserConfiguration")
+    End Sub
+
+    Private Sub mnu_ViewClientMasters_Clicked() Handles ctlMenu.ViewClientMasters_Clicked
+        OpenScreen("frmClientMasters")
+    End Sub
+
+    Private Sub mnu_ErrorRectification_Clicked() Handles ctlMenu.ErrorRectification_Clicked
+        OpenScreen("frmErrorRectification")
+    End Sub
+
+    Private Sub mnu_MaintainBankAccount_Clicked() Handles ctlMenu.MaintainBankAccount_Clicked
+        OpenScreen("frmBankAccount")
+    End Sub
+
+    Private Sub mnu_MaintainDPAccount_Clicked() Handles ctlMenu.MaintainDPAccount_Clicked
+        OpenScreen("frmDPAccount")
+    End Sub
+
+    Private Sub mnu_DownloadDPRelease_Clicked() Handles ctlMenu.DownloadDPRelease_Clicked
+        OpenScreen("frmDownloadDPRelease")
+    End Sub
+
+    Private Sub mnu_DownloadPaymentRelease_Clicked() Handles ctlMenu.DownloadPaymentRelease_Clicked
+        OpenScreen("frmDownloadPaymentRelease")
+    End Sub
+
+    Private Sub mnu_Employee_Clicked() Handles ctlMenu.Employee_Clicked
+        OpenScreen("frmEmployeeUsers")
+    End Sub
+
+    Private Sub mnu_TransferFunds_Clicked() Handles ctlMenu.TransferFunds_Clicked
+        OpenScreen("frmTransferDeposit")
+    End Sub
+
+    Private Sub mnu_FontColorSetting_Clicked() Handles ctlMenu.FontColorSetting_Clicked
+        OpenUserSettings(Nothing, False)
+    End Sub
+
+    Private Sub mnu_Charts_Clicked() Handles ctlMenu.Charts_Clicked
+        OpenChartWindow()
+    End Sub
+
+    Private Sub mnu_NewsPlus_Clicked() Handles ctlMenu.NewsPlus_Clicked
+        OpenNewsWindow()
+    End Sub
+
+    Private Sub mnu_SetParameters_Clicked() Handles ctlMenu.SetParameters_Clicked
+        OpenUserSettings(Nothing, False)
+    End Sub
+
+    Private Sub mnu_OpenKeyMap_Clicked() Handles ctlMenu.OpenKeyMap_Clicked
+        OpenKeyMappings(Nothing)
+    End Sub
+
+    Private Sub mnu_ChangeTransactionPassword_Clicked() Handles ctlMenu.ChangeTransactionPassword_Clicked
+        OpenScreen("frmChangeTransPwd")
+    End Sub
+
+    Private Sub mnu_ContractMarginFile_Clicked() Handles ctlMenu.ContractMarginFile_Clicked
+        OpenScreen("frmListContractMargin")
+    End Sub
+
+    Private Sub mnu_Settings_Clicked() Handles ctlMenu.Settings_Clicked
+        OpenUserSettings(Nothing, False)
+    End Sub
+
+    Private Sub mnu_DefaultExchange_Clicked() Handles ctlMenu.DefaultExchange_Clicked
+        OpenUserSettings(Nothing, False)
+    End Sub
+
+    Private Sub mnu_MyHistory_Clicked() Handles ctlMenu.MyHistory_Clicked
+        OpenScreen("frmReportsClient")
+    End Sub
+
+    Private Sub mnu_MyPortFolio_Clicked() Handles ctlMenu.MyPortFolio_Clicked
+        OpenScreen("frmReportPortFolio")
+    End Sub
+
+    Private Sub mnu_MyPayOut_Clicked() Handles ctlMenu.MyPayOut_Clicked
+        OpenScreen("frmReportPayOut")
+    End Sub
+
+    Private Sub mnu_ELRANIXFunds_Clicked() Handles ctlMenu.ELRANIXFunds_Clicked
+        OpenScreen("frmELRANIXFunds")
+    End Sub
+
+    Private Sub mnu_ELRANIXStocks_Clicked() Handles ctlMenu.ELRANIXStocks_Clicked
+        OpenScreen("frmELRANIXStocks")
+    End Sub
+
+    Private Sub mnu_DownloadOrders_Clicked() Handles ctlMenu.DownloadOrders_Clicked
+        OpenOrderList(Nothing)
+    End Sub
+
+    Private Sub mnu_DownloadTrades_Clicked() Handles ctlMenu.DownloadTrades_Clicked
+        OpenTradeBook(Nothing)
+    End Sub
+
+    Private Sub mnu_ChangePassword_Clicked() Handles ctlMenu.ChangePassword_Clicked
+        OpenScreen("frmChangePwd")
+    End Sub
+
+    Private Sub mnu_ChangeAuthenticationImage_Clicked() Handles ctlMenu.ChangeAuthenticationImage_Clicked
+        OpenScreen("frmChangeAuthenticationImage")
+    End Sub
+
+    Private Sub mnu_LockTerminal_Clicked() Handles ctlMenu.LockTerminal_Clicked
+        LockTerminal()
+    End Sub
+
+    Private Sub mnu_UserSettings_Clicked() Handles ctlMenu.UserSettings_Clicked
+        OpenUserSettings(Nothing, False)
+    End Sub
+
+    Private Sub mnu_ExchangeStatus_Clicked() Handles ctlMenu.ExchangeStatus_Clicked
+        OpenScreen("frmExchangeErrorMessages")
+    End Sub
+
+    Private Sub mnu_ZALROROSummary_Clicked() Handles ctlMenu.ZALROROSummary_Clicked
+        ShowOwnedScreen(New ZALRORO.frmZALROROSummary())
+    End Sub
+
+    Private Sub mnu_OtherServices_Clicked() Handles ctlMenu.OtherServices_Clicked
+        OpenScreen("frmReportOtherServices")
+    End Sub
+
+    Private Sub mnu_DownloadMasters_Clicked() Handles ctlMenu.DownloadMasters_Clicked
+        OpenScreen("frmZALRORODeltaDownloadStatus")
+    End Sub
+
+    Private Sub mnu_DownloadUpdates_Clicked() Handles ctlMenu.DownloadUpdates_Clicked
+        Shell(DOWNLOAD_APP_EXE_NAME, AppWinStyle.NormalFocus)
+    End Sub
+
+    Private Sub mnu_KeyMapping_Clicked() Handles ctlMenu.KeyMapping_Clicked
+        OpenKeyMappings(Nothing)
+    End Sub
+
+    Private Sub mnu_UsefullLinks_Clicked() Handles ctlMenu.UsefullLinks_Clicked
+        OpenScreen("frmUseFullLinks")
+    End Sub
+
+    Private Sub mnu_CorporateInformation_Clicked() Handles ctlMenu.CorporateInformation_Clicked
+        OpenScreen("frmCorporateInfo")
+    End Sub
+
+    Private Sub mnu_AddNewLink_Clicked() Handles ctlMenu.AddNewLink_Clicked
+        OpenScreen("frmAddingUsefullLink")
+    End Sub
+
+    Private Sub mnu_RemoveSelectedLink_Clicked(ByVal lstrStringBuilder As String) Handles ctlMenu.RemoveSelectedLink_Clicked
+        OpenScreen("frmUseFullLinks")
+    End Sub
+
+    Private Sub mnu_TileHorizontal_Clicked() Handles ctlMenu.TileHorizontal_Clicked
+        Me.LayoutMdi(MdiLayout.TileHorizontal)
+    End Sub
+
+    Private Sub mnu_TileVertical_Clicked() Handles ctlMenu.TileVertical_Clicked
+        Me.LayoutMdi(MdiLayout.TileVertical)
+    End Sub
+
+    Private Sub mnu_Cascade_Clicked() Handles ctlMenu.Cascade_Clicked
+        Me.LayoutMdi(MdiLayout.Cascade)
+    End Sub
+
+    Private Sub mnu_SaveLayout_Clicked() Handles ctlMenu.SaveLayout_Clicked
+        SaveSettings()
+    End Sub
+
+    Private Sub mnu_Help_Clicked() Handles ctlMenu.Help_Clicked
+        OpenScreen("frmDownloadProductHelp")
+    End Sub
+
+    Private Sub mnu_About_Clicked() Handles ctlMenu.About_Clicked
+        OpenScreen("frmContactUs")
+    End Sub
+
+    Private Sub mnu_NewReleaseChanges_Clicked() Handles ctlMenu.NewReleaseChanges_Clicked
+        OpenScreen("frmNewReleaseChanges")
+    End Sub
+
+    Private Sub mnu_Feedback_Clicked() Handles ctlMenu.Feedback_Clicked
+        OpenScreen("frmFeedBack")
+    End Sub
+
+    Private Sub mnu_TellAFriend_Clicked() Handles ctlMenu.TellAFriend_Clicked
+        OpenScreen("frmTellAFriend")
+    End Sub
+
+    Private Sub mnu_ReleaseNote_Clicked() Handles ctlMenu.ReleaseNote_Clicked
+        OpenScreen("frmNewReleaseChanges")
+    End Sub
+
+    Private Sub mnu_OrderTradeSummary_Clicked() Handles ctlMenu.OrderTradeSummary_Clicked
+        OpenScreen("frmOrdTrdSummary")
+    End Sub
+
+    Private Sub mnu_OrderExecutionSummary_Clicked() Handles ctlMenu.OrderExecutionSummary_Clicked
+        OpenScreen("frmOrdTrdSummary")
+    End Sub
+
+    Private Sub mnu_OFSOrderBulkModificationBook_Clicked() Handles ctlMenu.OFSOrderBulkModificationBook_Clicked
+        OpenScreen("frmOFSBulkOrderModificationBook")
+    End Sub
+
+    Private Sub mnu_MyPaymentsBook_Clicked() Handles ctlMenu.MyPaymentsBook_Clicked
+        OpenScreen("frmListBankTransactions")
+    End Sub
+
+    Private Sub mnu_UserRiskPreferences_Clicked() Handles ctlMenu.UserRiskPreferences_Clicked
+        OpenScreen("frmListRiskPreferences")
+    End Sub
+
+    Private Sub mnu_HandleUsefullMenuClicks(ByVal lstrLinkName As String, ByVal lstrUrlToOpen As String) Handles ctlMenu.HandleUsefullMenuClicks
+        OpenWebReport(lstrUrlToOpen, lstrLinkName)
+    End Sub
+
+    Private Sub mnu_HandleWindowActivate(ByVal lstrWindowName As String, ByVal lstrHeader As String) Handles ctlMenu.HandleWindowActivate
+        ActivateWindow(lstrWindowName, lstrHeader)
+    End Sub
+
+    Private Sub mnu_HideMenu_Click(ByVal Height As Integer) Handles ctlMenu.HideMenu_Click
+        ElementHost1.Height = Height
+    End Sub
+
+    Private Sub mnu_MutualFund_Clicked() Handles ctlMenu.MutualFund_Clicked
+        OpenScreen("frmMutualFundPlatform")
+    End Sub
+
+    Private Sub mnu_OFS_Clicked() Handles ctlMenu.OFS_Clicked
+        OpenScreen("frmOFS")
+    End Sub
+
+    Private Sub mnu_ExchangeTime_Clicked() Handles ctlMenu.ExchangeTime_Clicked
+        OpenScreen("frmExchangeTime")
+    End Sub
+
+    Private Sub mnu_SingleSingOn_Clicked() Handles ctlMenu.SingleSingOn_Clicked
+        OpenScreen("frmSingleSignOn")
+    End Sub
+
+    Private Sub mnu_ExportToExcel_Clicked() Handles ctlMenu.ExportToExcel_Clicked
+        OpenScreen("frmListOrders")
+    End Sub
+
+    Private Sub mnu_DisConnect_Clicked() Handles ctlMenu.DisConnect_Clicked
+        DisconnectFromServer()
+    End Sub
+
+    Private Sub mnu_ZALVITROCharts_Clicked() Handles ctlMenu.ZALVITROCharts_Clicked
+        OpenScreen("frmZALVITROCharts")
+    End Sub
+
+    Private Sub mnu_WelcomeLetter_Clicked() Handles ctlMenu.WelcomeLetter_Clicked
+        OpenScreen("frmReportsClient")
+    End Sub
+
+    Private Sub mnu_IndicesBoard_Clicked() Handles ctlMenu.IndicesBoard_Clicked
+        OpenScreen("frmIndices")
+    End Sub
+
+    Private Sub mnu_AuctionMbp_Clicked() Handles ctlMenu.AuctionMbp_Clicked
+        OpenScreen("frmAuctionMBP")
+    End Sub
+
+    Private Sub mnu_ActionWatch_Clicked() Handles ctlMenu.ActionWatch_Clicked
+        OpenScreen("frmListMostActiveByVolume")
+    End Sub
+
+    Private Sub mnu_CorporateInfoAnalysis_Clicked() Handles ctlMenu.CorporateInfoAnalysis_Clicked
+        OpenScreen("frmCorporateAnalysis")
+    End Sub
+
+    Private Sub mnu_GappingUpToday_Clicked() Handles ctlMenu.GappingUpToday_Clicked
+        OpenScreen("frmListGappingUpToday")
+    End Sub
+
+    Private Sub mnu_GappingDownToday_Clicked() Handles ctlMenu.GappingDownToday_Clicked
+        OpenScreen("frmListGappingUpToday")
+    End Sub
+
+    Private Sub mnu_BullishBarReversal_Clicked() Handles ctlMenu.BullishBarReversal_Clicked
+        OpenScreen("frmBullish")
+    End Sub
+
+    Private Sub mnu_BearishBarReversal_Clicked() Handles ctlMenu.BearishBarReversal_Clicked
+        OpenScreen("frmBearish")
+    End Sub
+
+    Private Sub mnu_MarketStatistics_Clicked() Handles ctlMenu.MarketStatistics_Clicked
+        OpenScreen("frmListTopGainers")
+    End Sub
+
+    Private Sub mnu_New52WeekHighLow_Clicked() Handles ctlMenu.New52WeekHighLow_Clicked
+        OpenScreen("frmNew52HidhlowReport")
+    End Sub
+
+    Private Sub mnu_StockLoosingMomentum_Clicked() Handles ctlMenu.StockLoosingMomentum_Clicked
+        OpenScreen("frmListStocksLoosingMomentum")
+    End Sub
+
+    Private Sub mnu_StockGainingMomentum_Clicked() Handles ctlMenu.StockGainingMomentum_Clicked
+        OpenScreen("frmListStocksGainingMomentum")
+    End Sub
+
+    Private Sub mnu_ApplyTheme_Clicked(ByVal lstrString As String) Handles ctlMenu.ApplyTheme_Clicked
+        ApplyTheme(lstrString)
+    End Sub
+
+    Private Sub mnu_MultiLegOrder_Clicked() Handles ctlMenu.MultiLegOrder_Clicked
+        OpenMultiLegOrder(2, "", Nothing)
+    End Sub
+
+    Private Sub mnu_ZALVITROStarMF_Clicked() Handles ctlMenu.ZALVITROStarMF_Clicked
+        OpenScreen("frmStarMF")
+    End Sub
+
+    Private Sub mnu_NSE_Clicked() Handles ctlMenu.NSE_Clicked
+        SetDefaultExchange(Constants.General.EX_NSE)
+    End Sub
+
+    Private Sub mnu_ZALVITRO_Clicked() Handles ctlMenu.ZALVITRO_Clicked
+        SetDefaultExchange(Constants.General.EX_ZALVITRO)
+    End Sub
+
+    Private Sub mnu_NCDEX_Clicked() Handles ctlMenu.NCDEX_Clicked
+        SetDefaultExchange(Constants.General.EX_NCDEX)
+    End Sub
+
+    Private Sub mnu_NMCE_Clicked() Handles ctlMenu.NMCE_Clicked
+        SetDefaultExchange(Constants.General.EX_NMCE)
+    End Sub
+
+    Private Sub mnu_MCX_Clicked() Handles ctlMenu.MCX_Clicked
+        SetDefaultExchange(Constants.General.EX_MCX)
+    End Sub
+
+    Private Sub mnu_GBOT_Clicked() Handles ctlMenu.GBOT_Clicked
+        SetDefaultExchange("GBOT")
+    End Sub
+
+#End Region
+
+End Class
