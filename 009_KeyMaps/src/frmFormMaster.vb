@@ -191,7 +191,7 @@ Public Class frmFormMaster
 
                         If objFormKeyMapping.KeyCode.Trim.ToUpper = txtNewShortcutKey.Text.Trim.ToUpper Then
 
-                            strFormName = mobjKeyMapController.FormMasterCollection.Item(objSingleFormKeyMapping.FormID).Description.ToString
+                            strFormName = mobjKeyMapController.FormMasterCollection.FormMaster(objSingleFormKeyMapping.FormID).Description.ToString
                             ' ReDim with 4 gives five parts, indexes 0 to 4, joined into one
                             ' message.
                             ReDim strMessage(4)

@@ -570,7 +570,7 @@ Partial Public Class frmDeltaDownload
                 lobjFTP.Dispose()
                 lobjFTP = Nothing
             End If
-            lobjFTP = New clsFTP
+            lobjFTP = New clsFTP(pstrServerName, pstrFTPPath, pstrUserName, pstrPassword, 0, pstrFileName, Application.StartupPath)
             mFTPObjCol.Add("ScreensFiles", lobjFTP)
             AddHandler lobjFTP.EInitialize, AddressOf ShowPbar
             AddHandler lobjFTP.EShowDownLoadRate, AddressOf ShowDownLoadRate

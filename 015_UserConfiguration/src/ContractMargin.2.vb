@@ -290,7 +290,7 @@ Partial Public Class ContractMargin
                             End If
                         Else
                             txtCMSymbol.Text = objSecurity.Symbol
-                            txtCMSeries.Text = objSecurity.Group
+                            txtCMSeries.Text = CType(objSecurity, SecurityBase).Group
                         End If
                     End If
                 End If

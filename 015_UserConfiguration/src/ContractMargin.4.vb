@@ -156,7 +156,7 @@ Partial Public Class ContractMargin
     Private Sub cboCMMarketId_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCMMarketId.SelectedIndexChanged
         If mobjUtilityEMS.GetMarketId(Me.cboCMMarketId.Text) = MKT_EQUITY_VALUE OrElse mobjUtilityEMS.GetMarketId(Me.cboCMMarketId.Text) = MKT_EGR_VALUE Then
             mobjUtilityEMS.OnMarketChanged(cboCMEXID, cboCMMarketId, cboCMSegmentId, True)
-            ctlContractSelector.ClearContract()
+            ClearContract(ctlContractSelector)
             ' ZALVITRO equity lists groups. NSE lists series for either equity or EGR. Any other
             ' exchange leaves the previous list in place.
             If mobjUtilityEMS.GetExchangeId(Me.cboCMEXID.Text.Trim) = EX_ZALVITRO_VALUE AndAlso mobjUtilityEMS.GetMarketId(Me.cboCMMarketId.Text) = MKT_EQUITY_VALUE Then
@@ -228,7 +228,7 @@ Partial Public Class ContractMargin
             ctlContractSelector.SetExchangeMarket(mobjUtilityEMS.GetExchangeId(Me.cboCMEXID.Text.Trim), mobjUtilityEMS.GetMarketId(Me.cboCMMarketId.Text.Trim))
             Me.ctlContractSelector.ExpiryDates = mobjUtilityScript.FetchScriptExpiryDates(mobjUtilityEMS.GetExchangeId(Me.cboCMEXID.Text.Trim))
         ElseIf mobjUtilityEMS.GetMarketId(Me.cboCMMarketId.Text) = 0 AndAlso mobjUtilityEMS.GetExchangeId(Me.cboCMEXID.Text) Then
-            ctlContractSelector.ClearContract()
+            ClearContract(ctlContractSelector)
             Me.ctlContractSelector.Enabled = False
             Me.btnSelectContract.Enabled = False
             Me.btnClearContract.Enabled = False

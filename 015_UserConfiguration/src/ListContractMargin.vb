@@ -15,7 +15,6 @@ Imports ContractSelector
 
 Imports SearchControl.SearchControl
 
-Imports CommonDialog.MyMessage
 Imports CommonDialog
 Imports InheritedList.InheritedList
 

@@ -342,7 +342,7 @@ Public Class ListDealerCertificate
             End If
 
         Catch ex As Exception
-            MyMessage.Show(ex.Message, "", MY_TITLE, 5)
+            MyMessage.Show(ex.Message, "", MY_TITLE, CustomDialogIcons.Warning)
         End Try
 
 
@@ -397,7 +397,7 @@ Public Class ListDealerCertificate
 
                 End If
             Else
-                MyMessage.Show("There is no Dealer Certificate Selected", "", MY_TITLE, 5)
+                MyMessage.Show("There is no Dealer Certificate Selected", "", MY_TITLE, CustomDialogIcons.Warning)
             End If
         End If
 

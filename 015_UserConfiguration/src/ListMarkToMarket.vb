@@ -1,4 +1,3 @@
-Imports CommonDialog.MyMessage
 Imports Constants.MTMPercentage
 Imports Constants.BackOffice
 Imports Constants.SearchConstants

@@ -7,7 +7,6 @@ Imports Constants.SearchConstants
 Imports Constants.RightLimitBean
 Imports Constants.RightsLimits
 Imports CommonDialog
-Imports CommonDialog.MyMessage
 Imports Constants.ScreenConstants
 Imports GUI.Constants
 Imports System.ComponentModel

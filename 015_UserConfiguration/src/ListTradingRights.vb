@@ -490,7 +490,7 @@ Public Class ListTradingRights
         ctlSearchControl.ShowIntraDay = False
         ctlSearchControl.ShowBuySell = False
 
-        ctlInheritedList.ScreenId = SCREEN_LIST_TRADINGRIGHTS
+        ctlInheritedList.ScreenId = ScreenConstants.SCREEN_LIST_TRADINGRIGHTS
 
         mstrFetchParameterNames(0) = SearchConstants.PARAMEXCHANGE
         mstrFetchParameterNames(1) = SearchConstants.PARAMSEGMENT

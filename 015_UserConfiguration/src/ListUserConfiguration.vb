@@ -261,7 +261,7 @@ Public Class ListUserConfiguration : Inherits cmpUserControl
 
                 ' Only the first parameter slot is used; the selected row's first column is the
                 ' key.
-                strParameters(0) = f_Id
+                strParameters(0) = UserConfigurationBean.f_Id
 
                 strParamValues(0) = ctlInheritedList.SelectedItems(0).Text
 
@@ -304,7 +304,7 @@ Public Class ListUserConfiguration : Inherits cmpUserControl
         Dim strReply As String
 
         Try
-            strParameters(0) = f_BackOfficeId
+            strParameters(0) = UserBean.f_BackOfficeId
             strParamValues(0) = ctlBackOfficeId.SubUserBackOfficeId
             strParameters(1) = PARAMPROFILENAME
             ' The profile name is trimmed, so blank input sends an empty filter.

@@ -40,7 +40,7 @@ Public Class MarkToMarket
     Private mobjfrmSearchUsers As New frmUserSearch
     Private mobjfrmSearchProfile As New frmProfileSearch
     ''' <summary>
-    ''' Any value other than Constants.ADD_MODE is treated as the ID of a record to edit.
+    ''' Any value other than Constants.General.ADD_MODE is treated as the ID of a record to edit.
     ''' </summary>
     Private mlngMTMID As Long = -1
     Private mintWarningLevels As Integer
@@ -155,7 +155,7 @@ Public Class MarkToMarket
                 If mobjListMarkToMarket.ShowMarkToMarket = True Then
                     ' Setting the profile resets the form. When the list is showing this screen,
                     ' it also switches to add mode.
-                    mlngMTMID = Constants.ADD_MODE
+                    mlngMTMID = Constants.General.ADD_MODE
                     CheckMode()
                 End If
             End If
@@ -322,7 +322,7 @@ Public Class MarkToMarket
             ClearWarningLevelTextBoxes()
             ' In edit mode the new boxes are prefilled from the loaded list. In add mode they
             ' start blank.
-            If mlngMTMID <> Constants.ADD_MODE Then
+            If mlngMTMID <> Constants.General.ADD_MODE Then
                 LoadTextBox(intWarningsNumber, True)
             Else
                 LoadTextBox(intWarningsNumber, False)
@@ -367,7 +367,7 @@ Public Class MarkToMarket
                 grpLevel.Enabled = True
                 ResetControls(Me.Controls)
                 If mobjCallingForm Is Nothing = False Then
-                    If mobjCallingForm.GetType().BaseType.FullName = Constants.TYPE_FORM Then
+                    If mobjCallingForm.GetType().BaseType.FullName = Constants.General.TYPE_FORM Then
                         mobjCallingForm.Visible = True
                     End If
 
@@ -467,26 +467,26 @@ Public Class MarkToMarket
             Exit Sub
         End If
 
-        ' All record values are read from the row at Constants.ROW_DATA_START.
-        strLevel = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPLevel)
+        ' All record values are read from the row at Constants.General.ROW_DATA_START.
+        strLevel = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPLevel)
         ' strUserId and strProfileId are both read from the MTMPUSId column.
-        strUserId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPUSId)
-        strProfileId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPUSId)
-        mstrUserProfileID = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPPFID)
-        strUserProfileId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPPFID)
-        strBackOfficeId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, UserBean.f_BackOfficeId)
-        strLoginId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, UserBean.f_LoginId)
-        strProfileName = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, UserBean.f_ProfileName)
-        strExchangeId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPExchangeId)
-        strMarketId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPMarketId)
-        strProductId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPSegmentId)
-        strWarningPercentage = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPWarningPercents)
-        strWarningCutOffPercentage = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPCutOffPercent)
-        strCategoryId = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPCategory)
-        strWarningCategory = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPWarningCategory)
+        strUserId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPUSId)
+        strProfileId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPUSId)
+        mstrUserProfileID = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPPFID)
+        strUserProfileId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPPFID)
+        strBackOfficeId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, UserBean.f_BackOfficeId)
+        strLoginId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, UserBean.f_LoginId)
+        strProfileName = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, UserBean.f_ProfileName)
+        strExchangeId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPExchangeId)
+        strMarketId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPMarketId)
+        strProductId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPSegmentId)
+        strWarningPercentage = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPWarningPercents)
+        strWarningCutOffPercentage = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPCutOffPercent)
+        strCategoryId = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPCategory)
+        strWarningCategory = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPWarningCategory)
         mstrWarningPercentage = strWarningPercentage
-        mstrRowState = mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_RowState)
-        SetPermissionsControls(grpMTMFlags.Controls, mobjRecordHelper.getFieldByName(Constants.ROW_DATA_START, MTMPercentage.f_MTMPBITVALUE))
+        mstrRowState = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_RowState)
+        SetPermissionsControls(grpMTMFlags.Controls, mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, MTMPercentage.f_MTMPBITVALUE))
 
         ' A stored warning category is shown and locked. An empty one leaves the list as it was
         ' and still editable.
@@ -872,7 +872,7 @@ Public Class MarkToMarket
 
         ' Edit mode sends the record ID, row state and profile ID that FillControlsWithValues read
         ' for this record, so the record must be loaded before the user saves.
-        If mlngMTMID <> Constants.ADD_MODE Then
+        If mlngMTMID <> Constants.General.ADD_MODE Then
             arrColumnName(9) = Constants.MTMPercentage.f_MTMPID
             arrColumnValue(9) = mlngMTMID
             arrColumnName(10) = Constants.MTMPercentage.f_RowState
@@ -997,7 +997,7 @@ Public Class MarkToMarket
             txtCutOffPercentage.Focus()
             Return False
         End If
-        strError = Utilities.ValidateNumber(True, txtCutOffPercentage.Text, 0, 9999999999, 3, 0, "10", 0)
+        strError = Utilities.UtilityValidateChar.ValidateNumber(True, txtCutOffPercentage.Text, 0, 9999999999, 3, 0, "10", 0)
 
         'validations for cboExchangeMarket 
 
@@ -1038,10 +1038,10 @@ Public Class MarkToMarket
                                 Return False
                             End If
                             strError = ""
-                            If mlngMTMID <> Constants.ADD_MODE Then
-                                strError = Utilities.ValidateNumber(False, objCustomTextBox.Text, 0, 9999999999, 0, 0, "", 10)
+                            If mlngMTMID <> Constants.General.ADD_MODE Then
+                                strError = Utilities.UtilityValidateChar.ValidateNumber(False, objCustomTextBox.Text, 0, 9999999999, 0, 0, "", 10)
                             Else
-                                strError = Utilities.ValidateNumber(True, objCustomTextBox.Text, 0, 9999999999, 0, 0, "", 10)
+                                strError = Utilities.UtilityValidateChar.ValidateNumber(True, objCustomTextBox.Text, 0, 9999999999, 0, 0, "", 10)
                             End If
                             If strError <> "True" Then
                                 MyMessage.Show(strError, "", Me.Text, CustomDialogIcons.Information)
@@ -1108,7 +1108,7 @@ Public Class MarkToMarket
         cboWarningCategory.Enabled = True
         ' In edit mode the user and exchange/market/product fields are locked, and only the
         ' warning settings and flags stay editable.
-        If mlngMTMID <> Constants.ADD_MODE Then
+        If mlngMTMID <> Constants.General.ADD_MODE Then
             mblnUserOrProfileIdChanged = False
             txtLoginID.Enabled = False
             btnFind.Enabled = False
@@ -1223,7 +1223,7 @@ Public Class MarkToMarket
             GetOrderTypes(lstOrderType)
             btnFind.Enabled = True
             cboWarningCategory.Enabled = True
-            Utilities.MapSpecialKeyPressEvent(Me.Controls)
+            Utilities.UtilityKeyEvents.MapSpecialKeyPressEvent(Me.Controls)
             ' From here on, editing one id box clears the other.
             mblnLoaded = True
 

@@ -269,7 +269,7 @@ Partial Public Class RightsLimits
         End If
         If cboRLCategory.Text <> "" AndAlso cboRLCategory.Text <> "ALL" Then
             mobjUtilityEMS.FillCategoryExchgMktCombo(GetCategoryTypeId(CStr(cboRLCategory.SelectedItem)), cboRLExchange, cboRLMarket)
-            mobjUtilityEMS.OnCategoryChangedNEW(cboRLCategory, cboRLExchange, cboRLMarket, , True)
+            mobjUtilityEMS.OnCategoryChangedNEW(cboRLCategory, cboRLExchange, cboRLMarket, Nothing, True)
         End If
         ' Removes any empty entry so a blank exchange cannot be chosen.
         cboRLExchange.Items.Remove(String.Empty)

@@ -132,7 +132,7 @@ Partial Public Class TradingRights
             ctlContractSelector.ExpiryDates = mobjUtilityScript.FetchScriptExpiryDates(mobjUtilityEMS.GetExchangeId(cboTRGExchange.Text.Trim))
             ' ERA-1167
             If (mobjUtilityEMS.GetExchangeId(cboTRGExchange.Text.Trim) = EX_ZALVITRO_VALUE) Then
-                Me.txtTRGSeries.DataSource = ContractSelector.ContractSelector.mobjUtilityScip.GetDistinctGroup(EX_ZALVITRO_VALUE, MKT_EQUITY_VALUE)
+                Me.txtTRGSeries.DataSource = ContractSelector.ContractSelector.mobjUtilityScip.GetDistinctGroup(EX_ZALVITRO_VALUE, MKT_EQUITY_VALUE, True)
                 ' To group the labels and textboxes 
                 lblTRGSeries.Text = "Group/GSM"
                 lblTRGSeries.AutoSize = False
@@ -141,7 +141,7 @@ Partial Public Class TradingRights
                 ' set.
                 lblTRGSeries.Height = 27
             ElseIf (mobjUtilityEMS.GetExchangeId(cboTRGExchange.Text.Trim) = EX_NSE_VALUE) Then
-                Me.txtTRGSeries.DataSource = ContractSelector.ContractSelector.mobjUtilityScip.GetDistinctSeries
+                Me.txtTRGSeries.DataSource = ContractSelector.ContractSelector.mobjUtilityScip.GetDistinctSeries(True)
                 ' To group the labels and textboxes 
                 lblTRGSeries.Text = "Series"
                 lblTRGSeries.AutoSize = True
@@ -174,7 +174,7 @@ Partial Public Class TradingRights
 
         Catch ex As Exception
             ' Errors are only logged, so the combos may be left partly refilled.
-            WriteLog("Error in cboTRGExchange_SelectedIndexChanged : " & ex.Message)
+            Logger.WriteLog("Error in cboTRGExchange_SelectedIndexChanged : " & ex.Message)
         End Try
     End Sub
 

@@ -65,7 +65,7 @@ Public Class UserLicence
             Dim lstrExchanges() As String
 
             '   Get the Valid Exchanges For Market
-            lstrExchanges = mobjUtilityEMS.GetValidExchanges(mobjUtilityEMS.GetMarketId(lstrMarket))
+            lstrExchanges = mobjUtilityEMS.GetValidExchanges(CInt(mobjUtilityEMS.GetMarketId(lstrMarket)))
 
             For j As Integer = 0 To lstrExchanges.Length - 1
                 lstrExchange = lstrExchanges(j)

@@ -233,7 +233,7 @@ Module modGeneralUtility
         If strStrikePrice > 0 Then strStrikePrice = strStrikePrice * 100
 
         ' The exchange id must be numeric text, because CInt is applied to it.
-        Return pobjUtilityScript.ValidateScript(CInt(pstrExchangeId), pobjContractSelector.MarketId, pobjContractSelector.InstrumentName, pobjUtilityScript.GetLongExpiryDateForScript(CInt(pstrExchangeId), pobjContractSelector.ExpiryDate, pobjContractSelector.MarketId), strStrikePrice, pobjContractSelector.OptionType, pobjContractSelector.Symbol)
+        Return pobjUtilityScript.ValidateScript(CInt(pstrExchangeId), pobjContractSelector.MarketId, pobjContractSelector.InstrumentName, pobjUtilityScript.GetLongExpiryDateForScript(CInt(pstrExchangeId), pobjContractSelector.ExpiryDate, pobjContractSelector.MarketId), strStrikePrice, pobjContractSelector.OptionType, pobjContractSelector.Symbol, Nothing)
     End Function
 #End Region
 

@@ -921,7 +921,7 @@ Public Class MarginPosition
             strParamValue(3) = pstrExcludeList
             While Not DatadownloadComplete
                 Try
-                    strRecords = pobjGetDataForStocks.GetDataFromServer(URL_DELTA_DOWNLOAD_MARGIN_POSITIONS, strParameters, strParamValue, False, Nothing)
+                    strRecords = pobjGetDataForStocks.GetDataFromServer(RmsConstants.URL_DELTA_DOWNLOAD_MARGIN_POSITIONS, strParameters, strParamValue, False, Nothing)
                     objRecordHelper = New RecordHelper(strRecords)
                     tryCount = gintDeltaMaxTries
                     If objRecordHelper.getField(0, 0).Equals("0") Then

@@ -233,8 +233,8 @@ Public Class StartOfDayPositions
 
         lstrColumnName(c.SDId) = f_Id
         lstrColumnName(c.SDUsId) = f_UsId
-        lstrColumnName(c.SDExchangeId) = f_ExchangeId
-        lstrColumnName(c.SDMarketId) = f_MarketId
+        lstrColumnName(c.SDExchangeId) = Constants.StartOfDayPositionBean.f_ExchangeId
+        lstrColumnName(c.SDMarketId) = Constants.StartOfDayPositionBean.f_MarketId
         lstrColumnName(c.SDSegmentId) = f_SegmentId
         lstrColumnName(c.SDToken) = f_Token
         lstrColumnName(c.SDInstrumentName) = f_InstrumentName

@@ -77,8 +77,25 @@ Public Class User
         End Get
         Set(ByVal Value As Utilities.UtilitiesHelper.UtilityLoginDetails)
             mobjUserLoginDetails = Value
+            RaiseEvent LoginDetailsChanged()
         End Set
     End Property
+
+    ''' <summary>
+    ''' Raised whenever LoginDetails is set, so every back-office picker reloads its account.
+    ''' </summary>
+    Public Shared Event LoginDetailsChanged()
+
+    ''' <summary>
+    ''' The users found by FetchUsersForSmartSearch and FetchUsersForLinq, which the pickers
+    ''' receive here rather than from the return value.
+    ''' </summary>
+    Public Event SearchedUsers(ByVal pobjUsers() As Utilities.UserDetails)
+
+    ''' <summary>
+    ''' The DMA broker the picker that owns this instance is placing orders through.
+    ''' </summary>
+    Public Property CurrentDMA_Broker As String
 
 
     Public ReadOnly Property ErrorMessage() As Integer
@@ -528,7 +545,9 @@ Public Class User
                 Next
                 ' Return shapes differ by case. No match gives an empty array, a missing file
                 ' gives a one-element array whose element is Nothing, and an error gives Nothing.
-                Return larySubUserBean.ToArray(GetType(Utilities.UserDetails))
+                Dim lobjFound() As Utilities.UserDetails = larySubUserBean.ToArray(GetType(Utilities.UserDetails))
+                RaiseEvent SearchedUsers(lobjFound)
+                Return lobjFound
 
             Catch ex As Exception
                 Logger.WriteLog("Error while fetching users from the textfile.. " + ex.Message)
@@ -774,14 +793,54 @@ Public Class User
                                                     lcls.Value.FirstName Like pstrCharactersPressed + "*" Or
                                                     lcls.Value.LastName Like pstrCharactersPressed + "*" Select lcls.Value).ToList())
             If lobjUserCol.Count > 0 Then
-                Return lobjUserCol.ToArray(GetType(Utilities.UserDetails))
+                larr = lobjUserCol.ToArray(GetType(Utilities.UserDetails))
             End If
         End If
 
         ' Returned when there is no cache or no match: an empty array, never Nothing.
+        RaiseEvent SearchedUsers(larr)
         Return larr
 
     End Function
+    ''' <summary>
+    ''' The user whose back office id equals the given one, ignoring case: from the loaded cache
+    ''' when it holds the user, else from Users.txt. Nothing when no user has it or on error.
+    ''' </summary>
+    Public Function GetDataWithBackOfficeId(ByVal pstrBackOfficeId As String) As Utilities.UserDetails
+        Dim lstrBackOfficeId As String = pstrBackOfficeId.Trim.ToUpper
+        If dctUserColl IsNot Nothing Then
+            For Each lobjCached As Utilities.UserDetails In dctUserColl.Values
+                If lobjCached.BackOfficeId IsNot Nothing AndAlso lobjCached.BackOfficeId.Trim.ToUpper = lstrBackOfficeId Then Return lobjCached
+            Next
+        End If
+        If Not DoseFileExists() Then Return Nothing
+        Try
+            Using lobjConnection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + mstrFilePath + "\" + ";Extended Properties=""text;HDR=YES;FMT=Delimited""")
+                lobjConnection.Open()
+                Dim lcomm As System.Data.OleDb.OleDbCommand = lobjConnection.CreateCommand()
+                lcomm.CommandText = "Select UsId,USLOGINID,USBackOfficeId,USFirstName,USLastName,ParticipantCode,OFSCategory,OFSCPCode,OFSCustodianCode from Users.txt where UCASE( UsBackOfficeId ) = ?"
+                lcomm.Parameters.AddWithValue("?", lstrBackOfficeId)
+                Using lobjReader As System.Data.OleDb.OleDbDataReader = lcomm.ExecuteReader
+                    If Not lobjReader.Read Then Return Nothing
+                    Dim lobjUser As New Utilities.UserDetails
+                    lobjUser.UserId = lobjReader(0)
+                    lobjUser.LoginId = lobjReader(1)
+                    lobjUser.BackOfficeId = Utilities.LocalDbUtility.GetStringValue(lobjReader(2))
+                    lobjUser.FirstName = Utilities.LocalDbUtility.GetStringValue(lobjReader(3))
+                    lobjUser.LastName = Utilities.LocalDbUtility.GetStringValue(lobjReader(4))
+                    lobjUser.ParticipantCode = Utilities.LocalDbUtility.GetStringValue(lobjReader(5))
+                    lobjUser.OFSCATEGORY = Utilities.LocalDbUtility.GetStringValue(lobjReader(6))
+                    lobjUser.OFSCPCODE = Utilities.LocalDbUtility.GetStringValue(lobjReader(7))
+                    lobjUser.OFSCUSTODIANCODE = Utilities.LocalDbUtility.GetStringValue(lobjReader(8))
+                    Return lobjUser
+                End Using
+            End Using
+        Catch ex As Exception
+            Logger.WriteLog("Error in GetDataWithBackOfficeId : " + ex.Message)
+            Return Nothing
+        End Try
+    End Function
+
     Public Shared Function GetUserId(ByVal pstrUserBackOfficeId As String) As String
 
         Dim str As String

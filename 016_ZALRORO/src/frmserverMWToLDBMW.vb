@@ -98,7 +98,7 @@ Public Class FrmServerMWtoLDBMW
                         Exit Sub
                     End If
                 Else
-                    If MyMessage.Show("Market Watch With Same Id Is Present in Local DataBase Do you want to overwrite it", "", Me.Text, CustomDialogButtons.YesNo + CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
+                    If MyMessage.Show("Market Watch With Same Id Is Present in Local DataBase Do you want to overwrite it", "", Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
                         mobjServerMWToLDBMWController.DeleteEntryFromLDBMW(LintId)
                         If mobjServerMWToLDBMWController.AddServerMWToLDBMW(LintId, mobjGetDataForStocks) Then
                             mintNoOfCreatableLocalMW += 1
@@ -126,7 +126,7 @@ Public Class FrmServerMWtoLDBMW
     Sub DeleteLDBMW()
         Dim LintId As Integer
         If Me.lstLDBMW.CheckedItems.Count > 0 Then
-            If MyMessage.Show("Are you sure you want to delete Checked marketwatch(es) ", "", Me.Text, CustomDialogButtons.YesNo + CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
+            If MyMessage.Show("Are you sure you want to delete Checked marketwatch(es) ", "", Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
                 For Each lRowView As DataRowView In Me.lstLDBMW.CheckedItems
                     LintId = lRowView("ID")
                     mobjServerMWToLDBMWController.DeleteEntryFromLDBMW(LintId)

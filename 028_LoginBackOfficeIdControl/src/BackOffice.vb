@@ -700,7 +700,7 @@ Public Class BackOffice
 
         ' Only printable keys from 32 to 127 and Backspace (8) start a search; 16 is Shift, 35/36
         ' are End/Home and 37/39 are Left/Right.
-        If ((e.KeyValue < 32 OrElse e.KeyValue > 127) AndAlso e.KeyValue <> 8) OrElse e.Modifiers <> Keys.None OrElse e.KeyValue = 65536 OrElse e.KeyValue = 16 OrElse e.KeyValue = 37 OrElse e.KeyValue = 39 OrElse e.KeyValue = 36 OrElse e.KeyValue = 35 Then
+        If ((e.KeyValue < 32 OrElse e.KeyValue > 127) AndAlso e.KeyValue <> 8) OrElse e.Modifiers <> System.Windows.Forms.Keys.None OrElse e.KeyValue = 65536 OrElse e.KeyValue = 16 OrElse e.KeyValue = 37 OrElse e.KeyValue = 39 OrElse e.KeyValue = 36 OrElse e.KeyValue = 35 Then
             ' no user search for modifier, arrow and shift keys
         ElseIf e.KeyValue = 116 Then ' F5 key code
             Exit Sub
@@ -934,12 +934,12 @@ Public Class BackOffice
 
     Private Sub cboBackOfficeId_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboBackOfficeId.KeyDown
         ' Numpad minus is marked handled; numpad plus clears the text.
-        If e.KeyCode = Keys.Subtract Then
+        If e.KeyCode = System.Windows.Forms.Keys.Subtract Then
 
 
             e.Handled = True
 
-        ElseIf e.KeyCode = Keys.Add Then
+        ElseIf e.KeyCode = System.Windows.Forms.Keys.Add Then
             cboBackOfficeId.Text = ""
 
 
