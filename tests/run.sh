@@ -8,11 +8,14 @@ packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //'
 runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 export MONO_IOMAP=all
 out=$(mktemp -d)
-status=0
-for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
-  name=$(basename "$dll" .dll)
-  xvfb-run -a mono "$runner" "$dll" -noshadow -xml "$out/$name.xml" || status=1
-done
+# One X display for the whole run: the forms' tests share it.
+xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
+  status=0
+  for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
+    mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml" || status=1
+  done
+  exit $status' "$runner" "$out"
+status=$?
 python3 - "$out" <<'PY'
 import glob, sys, xml.etree.ElementTree as ET
 passed = failed = 0

@@ -16,8 +16,8 @@ Partial Public Class frmPortfolioMapping
             If lstPortfolio2.SelectedItems.Count > 0 Then
                 ' The cell text is converted to a number, so a sign is dropped. Non-numeric text
                 ' throws and is shown below.
-                txtWeightage2.Text = Math.Abs(lstPortfolio2.SelectedItems(0).SubItems(3).Text)
-                TxtActulLot2.Text = Math.Abs(lstPortfolio2.SelectedItems(0).SubItems(8).Text)
+                txtWeightage2.Text = Math.Abs(CDbl(lstPortfolio2.SelectedItems(0).SubItems(3).Text))
+                TxtActulLot2.Text = Math.Abs(CDbl(lstPortfolio2.SelectedItems(0).SubItems(8).Text))
             End If
 
         Catch ex As Exception
