@@ -30,6 +30,19 @@ namespace Constants
         public const string EX_DGCX_VALUE = "6";
         public const int EX_USE_VALUE = 7;
         public const int EX_BSEINX_VALUE = 8;
+        /// <summary>The "All" entry of the exchange, market and segment combos.</summary>
+        public const string ALL = "All";
+
+        // Vendor codes (3 characters) and program codes of the exchange identifiers (NNF/location ids)
+        public const string ZALVITRO_VENDOR_CODE = "001";
+        public const string BOLTPlus_VENDOR_CODE = "002";
+        public const string NSE_VENDOR_CODE = "003";
+        public const string NSE_FOW_VENDOR_CODE = "004";
+        public const string USE_VENDOR_CODE = "005";
+        public const string MCX_VENDOR_CODE_BOLTPlus = "006";
+        public const string NCDEX_VENDOR_CODE = "007";
+        public const string PROGRAM_CODE_ZERO = "0";
+        public const string PROGRAM_CODE_ONE = "1";
 
         // Markets
         public const string MKT_EQUITY = "Equity";
@@ -167,6 +180,12 @@ namespace Constants
 
         public const string PRODUCT_TYPE_CNC = "CNC";
         public const string PRODUCT_TYPE_INTRADAY = "Intraday";
+        /// <summary>Index of "IntraDay" in the product lists {"ALL", "IntraDay", "Delivery"}.</summary>
+        public const int PR_INTRADY_VALUE = 1;
+
+        // Levels a configuration applies at, as the level combos show them
+        public const string LEVEL_USER = "USER";
+        public const string LEVEL_PROFILE = "PROFILE";
 
         // Retention
         public const string RETEN_IOC = "IOC";
@@ -220,7 +239,9 @@ namespace Constants
         public const string USER_BANKDETAILS_STATUS_Suspended = "Suspended";
 
         public const string ARBITRAGE_ORDERPRICE_TYPE_LTP = "LTP";
+        public const string ARBITRAGE_ORDERPRICE_TYPE_BESTBUYBESTSELL = "Best Buy/Sell";
         public const string ARBITRAGE_ORDERVOLUME_TYPE_FIXED = "Fixed";
+        public const string ARBITRAGE_ORDERVOLUME_TYPE_MINOFBUYSELL = "Min of Buy/Sell";
 
         // Comparison conditions of alerts
         public const string Equal = "=";
@@ -249,6 +270,9 @@ namespace Constants
         public const string AMOUNT_OPTIONAL_TAG = "AMOUNT_OPTIONAL";
         public const string NUMERIC_TAG = "NUMERIC";
         public const string PERCENTAGE_TAG = "PERCENTAGE";
+
+        // NSE security stage (NSCIssueRate) of the first GSM stage
+        public const string NSE_GSM_STAGE0 = "0";
 
         // Server parameters and servlets
         public const string VERSION = "Version";

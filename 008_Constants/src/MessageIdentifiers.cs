@@ -7,5 +7,8 @@ namespace Constants
     {
         public const string MESSAGE_MARKET_WATCH_TEXT = "61";
         public const string MESSAGE_OPEN_INTEREST_TEXT = "62";
+        /// <summary>Order and trade confirmations the broker's server streams to the terminal.</summary>
+        public const string MESSAGE_ORDER_STREAM = "50";
+        public const string MESSAGE_TRADE_STREAM = "52";
     }
 }

@@ -10,7 +10,6 @@ Public MustInherit Class ContractBase
     Public Property ExpiryDate As Long
     Public Property StrikePrice As Long
     Public Property OptionType As String
-    Public Property Series As String
     Public Property NegativeFlag As String
     Public Property TradingLot As Long
     Public Property TradingUnit As Long

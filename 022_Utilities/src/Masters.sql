@@ -63,3 +63,16 @@ CREATE TABLE GBOTContracts (
     GBContractCode TEXT, GBStrikePrice INTEGER, GBOptionType TEXT, GBExpiryDate INTEGER,
     GBDisplayExpiryDate TEXT, GBContractDescription TEXT, GBQuotationUnit TEXT, GBQuotationMetric TEXT,
     GBBoardLot INTEGER, GBPriceTick INTEGER, GBPQFactor INTEGER, GBTradingUnit INTEGER, GBSequenceId INTEGER);
+-- ZALVITRO repo contracts and SLB contracts: columns named after the properties of BSEREPOContract
+-- that UtilityScript fills; the maturity is ExpiryDate in long form, DisplayMaturityDate as shown.
+CREATE TABLE ZALVITRORepoContracts (
+    Id INTEGER PRIMARY KEY, Token INTEGER, Symbol TEXT, Name TEXT, BasketId TEXT, SecurityType TEXT,
+    SettlementType TEXT, Transferable TEXT, RepoTenure TEXT, IssuerType TEXT, BoardLotQuantity INTEGER,
+    MultiplierLotSize INTEGER, MaxOrderSize INTEGER, DecimalLocator INTEGER, TickSize INTEGER,
+    ExpiryDate INTEGER, DisplayMaturityDate TEXT, SequenceId INTEGER);
+CREATE TABLE SLBContracts (Token INTEGER PRIMARY KEY, Symbol TEXT, MCFMNF TEXT);
+-- Debt bonds (T0 = 1 for the same-day settled ones): columns named after the properties of BOND.
+CREATE TABLE DebtBonds (
+    Id INTEGER PRIMARY KEY, Token INTEGER, Symbol TEXT, Name TEXT, ISIN TEXT, Segment TEXT,
+    SettlementType INTEGER, FaceValue REAL, IssueDate TEXT, Coupon REAL, Accrued_Interest REAL,
+    Last_Trading_Date TEXT, TickSize INTEGER, BoardLotQuantity INTEGER, Exchange INTEGER, T0 INTEGER);

@@ -102,4 +102,13 @@ Imports Utilities.ScreensConstants.SFTypePosition
         Public Shared ALIGNMENT_POSITION As String = TYPE_STRING_LENGTH - 4
         Public Shared EXCHANGE_POSITION As String = TYPE_STRING_LENGTH - 5
     End Class
+
+    ''' <summary>
+    ''' The alignment digit of a screen field's type string, in HorizontalAlignment's order.
+    ''' </summary>
+    Public Enum ColumnAlignment As Integer
+        LEFT_ALIGN = 0
+        RIGHT_ALIGN = 1
+        CENTER_ALIGN = 2
+    End Enum
 End Class

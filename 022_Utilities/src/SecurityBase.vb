@@ -26,12 +26,13 @@ Public MustInherit Class SecurityBase
     Public Property TickSize As Long Implements IScript.TickSize
     Public Property BoardLotQuantity As Long Implements IScript.BoardLotQuantity
     ''' <summary>
-    ''' ISIN, Group, CompanyName and DecimalLocator are not part of IScript, so callers holding
+    ''' ISIN, Group, CompanyName, Series and DecimalLocator are not part of IScript, so callers holding
     ''' only the interface cannot read them.
     ''' </summary>
     Public Property ISIN As String
     Public Property Group As String
     Public Property CompanyName As String
+    Public Property Series As String
 
     ''' <summary>
     ''' The default order values are kept as strings; nothing here parses or checks them.

@@ -54,10 +54,8 @@ namespace FasTradeListview
     }
 
     /// <summary>The text drawn over the list, e.g. when it is empty.</summary>
-    public class TextAdornment
+    public class TextAdornment : RenmeRioListview.TextAdornment
     {
-        public string Text { get; set; } = "";
-        public System.Drawing.Color TextColor { get; set; } = System.Drawing.Color.DarkBlue;
     }
 
     public delegate void CellEditEventHandler(object sender, CellEditEventArgs e);
@@ -119,5 +117,15 @@ namespace FasTradeListview
             }
             return false;
         }
+    }
+}
+
+// The same library under the other name some forms give it.
+namespace RenmeRioListview
+{
+    public class TextAdornment
+    {
+        public string Text { get; set; } = "";
+        public System.Drawing.Color TextColor { get; set; } = System.Drawing.Color.DarkBlue;
     }
 }

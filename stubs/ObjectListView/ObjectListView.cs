@@ -7,8 +7,12 @@ using System.Windows.Forms;
 
 namespace FasTradeListview
 {
-    public class ObjectListView : ListView
+    public class ObjectListView : ListView, System.ComponentModel.ISupportInitialize
     {
+        // The designers bracket their settings with these; the list applies each setting as it comes.
+        public void BeginInit() { }
+        public void EndInit() { }
+
         public enum ColumnSelectBehaviour { None, InlineMenu, Submenu, ModelDialog }
 
         public enum CellEditActivateMode { None, SingleClick, DoubleClick, F2Only }
@@ -36,6 +40,33 @@ namespace FasTradeListview
         public bool UseFiltering { get; set; } = true;
         public TextAdornment OverlayText { get; } = new TextAdornment();
         public List<OLVGroup> OLVGroups { get; } = new List<OLVGroup>();
+
+        // Settings the forms' designers give every list; the stand-in keeps them.
+        public bool IsCollapsed { get; set; }
+        public bool IsSkipOverrideBackColor { get; set; }
+        public bool IsSkipOverrideFont { get; set; }
+        public bool IsSkipOverrideForeColor { get; set; }
+        public System.Drawing.Font OverriddeFont { get; set; }
+        public bool ShowFilterMenuOnRightClick { get; set; }
+        public bool SelectAllOnControlA { get; set; }
+        public bool SelectColumnsMenuStaysOpen { get; set; }
+        public bool SelectColumnsOnRightClick { get; set; }
+
+        /// <summary>The index of the first selected row, -1 when none; setting it selects that row alone.</summary>
+        public int SelectedIndex
+        {
+            get { return SelectedIndices.Count > 0 ? SelectedIndices[0] : -1; }
+            set
+            {
+                SelectedIndices.Clear();
+                if (value >= 0 && value < Items.Count) SelectedIndices.Add(value);
+            }
+        }
+
+        public OLVListItem SelectedItem
+        {
+            get { return SelectedIndex < 0 ? null : Items[SelectedIndex] as OLVListItem; }
+        }
 
         public List<OLVColumn> ColumnsInDisplayOrder
         {
@@ -74,13 +105,19 @@ namespace FasTradeListview
             if (CellEditActivation == CellEditActivateMode.SingleClick) StartCellEdit(e.Location);
         }
 
-        /// <summary>Opens a text box over the clicked cell; CellEditStarting may cancel it.</summary>
         private void StartCellEdit(System.Drawing.Point location)
         {
             var hit = HitTest(location);
             var item = hit.Item as OLVListItem;
             if (item == null || hit.SubItem == null) return;
-            int subItemIndex = item.SubItems.IndexOf(hit.SubItem);
+            EditSubItem(item, item.SubItems.IndexOf(hit.SubItem));
+        }
+
+        /// <summary>Opens a text box over a cell; CellEditStarting may cancel it.</summary>
+        public virtual void EditSubItem(OLVListItem item, int subItemIndex)
+        {
+            if (item == null || subItemIndex < 0 || subItemIndex >= item.SubItems.Count) return;
+            var hit = new ListViewHitTestInfo(item, item.SubItems[subItemIndex], ListViewHitTestLocations.Label);
             var column = Columns[subItemIndex] as OLVColumn;
             var args = new CellEditEventArgs(column, item, subItemIndex, hit.SubItem.Text);
             CellEditStarting?.Invoke(this, args);

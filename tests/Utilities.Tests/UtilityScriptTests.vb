@@ -17,7 +17,9 @@ Public Class UtilityScriptTests
             "INSERT INTO Contracts VALUES (1, 35001, 'FUTSTK', 'ACC', 1356566400, '27 Dec 2012', -1, 'XX', 250, 5, 'ACC', 0, 0, 0, 1);" & _
             "INSERT INTO Contracts VALUES (2, 35002, 'OPTSTK', 'ACC', 1356566400, '27 Dec 2012', 125000, 'CE', 250, 5, 'ACC', 0, 0, 0, 2);" & _
             "INSERT INTO Contracts VALUES (3, 35003, 'OPTSTK', 'ACC', 1356566400, '27 Dec 2012', 120050, 'PE', 250, 5, 'ACC', 0, 0, 0, 3);" & _
-            "INSERT INTO Securities VALUES (10, 'ACC', 'EQ', 'ACC LIMITED', 'INE012A01025', 500410, 22, 1, 1, 5, 5, 'ACC', 'ACC LTD', 'A', 1);")
+            "INSERT INTO Securities VALUES (10, 'ACC', 'EQ', 'ACC LIMITED', 'INE012A01025', 500410, 22, 1, 1, 5, 5, 'ACC', 'ACC LTD', 'A', 1);" & _
+            "INSERT INTO ZALVITRORepoContracts VALUES (7, 900007, 'GS2016', 'GS2016', 'B1', 'GSEC', 'T+1', 'TRANSFERABLE', '3', '', 1, 1, 100, 2, 1, 1356566400, '27 Dec 2012', 7);" & _
+            "INSERT INTO DebtBonds VALUES (5, 800005, 'GOI2030', 'GOI 2030', 'IN0020200001', 'WDM', 1, 100, '', 7.5, 1.25, '', 1, 1, 2, 1);")
         Dim lobjViews As Reflection.MethodInfo = GetType(ContractSearchController).GetMethod("CreateViewMyContracts", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         lobjViews.Invoke(Activator.CreateInstance(GetType(ContractSearchController)), Nothing)
     End Sub
@@ -53,6 +55,25 @@ Public Class UtilityScriptTests
         Assert.Equal(10L, GetSecurityWithISIN_No(1, "ine012a01025", "").Id)
         Assert.Equal({"", "A"}, GetDistinctGroup(1, 1, True))
         Assert.Null(GetScript(2, 1, "ACC", "BE"))
+    End Sub
+
+    <Fact>
+    Public Sub RepoContractsNarrowByEachFieldAndConvertTheirMaturity()
+        Assert.Equal({"T+1"}, GetRepoSettlementType(1, 9, "gsec", "GS2016"))
+        Assert.Empty(GetRepoTransferable(1, 9, "GSEC", "GS2016", "T+2"))
+        Assert.Equal({"27 Dec 2012"}, GetRepoExpiryDates(1, 9, "", "", "", "", "3"))
+        Dim llngMaturity As Long = GetLongExpiryDateForScript(1, "27 Dec 2012", "9")
+        Dim lobjRepo As BSEREPOContract = CType(GetRepoScript(1, 9, "GSEC", "GS2016", "T+1", "TRANSFERABLE", "3", CStr(llngMaturity)), BSEREPOContract)
+        Assert.Equal(900007L, lobjRepo.Token)
+        Assert.Equal("27 Dec 2012", lobjRepo.DisplayMaturityDate)
+        Assert.False(ValidateRepoScript(1, 2, "GSEC", "GS2016", "T+1", "TRANSFERABLE", "3", llngMaturity))
+    End Sub
+
+    <Fact>
+    Public Sub DebtBondsAreFoundBySymbolOrIsinOfTheirSettlement()
+        Assert.Equal(1.25D, GetDeptBondT0OnISIN("in0020200001").Accrued_Interest)
+        Assert.Equal("WDM", GetDeptBondT0("GOI2030").Segment)
+        Assert.Null(GetDeptBond("GOI2030"))
     End Sub
 
     <Fact>

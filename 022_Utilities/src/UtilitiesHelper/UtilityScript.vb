@@ -79,7 +79,7 @@ Namespace UtilitiesHelper
         ''' </summary>
         Public Sub Initialize(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer)
             If mobjExpiryDates Is Nothing Then InitializeCollections()
-            Dim lobjTable As DataTable = Query("SELECT DISTINCT ExpiryDate, DisplayExpiryDate FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 ORDER BY ExpiryDate", pintExchangeId, pintMarketId)
+            Dim lobjTable As DataTable = Query("SELECT DISTINCT ExpiryDate, DisplayExpiryDate FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 UNION SELECT ExpiryDate, DisplayMaturityDate FROM " & REPO_CONTRACTS & " WHERE Exchange = @p0 AND Market = @p1 ORDER BY 1", pintExchangeId, pintMarketId)
             Dim lstrLong(lobjTable.Rows.Count - 1) As String
             Dim lstrDisplay(lobjTable.Rows.Count - 1) As String
             For i As Integer = 0 To lobjTable.Rows.Count - 1
@@ -319,6 +319,111 @@ Namespace UtilitiesHelper
         End Function
 #End Region
 
+#Region "Repo and SLB"
+        ''' <summary>The ZALVITRO repo contracts, tagged with their exchange and market.</summary>
+        Private Shared ReadOnly REPO_CONTRACTS As String = "(SELECT *, " & EX_ZALVITRO_VALUE & " AS Exchange, " & MKT_REPO_VALUE & " AS Market FROM ZALVITRORepoContracts)"
+
+        ''' <summary>
+        ''' One column of the repo contracts that match the fields given, distinct and sorted; a
+        ''' blank field matches all.
+        ''' </summary>
+        Private Function RepoColumn(ByVal pstrColumn As String, ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, Optional ByVal pstrSecurityType As String = "", Optional ByVal pstrSymbol As String = "", Optional ByVal pstrSettlementType As String = "", Optional ByVal pstrRepoType As String = "", Optional ByVal pstrRepoTenure As String = "") As DataTable
+            Return Query("SELECT DISTINCT " & pstrColumn & " FROM " & REPO_CONTRACTS & " WHERE Exchange = @p0 AND Market = @p1 AND (@p2 = '' OR UPPER(SecurityType) = @p2) AND (@p3 = '' OR UPPER(Symbol) = @p3) AND (@p4 = '' OR UPPER(SettlementType) = @p4) AND (@p5 = '' OR UPPER(Transferable) = @p5) AND (@p6 = '' OR UPPER(RepoTenure) = @p6) ORDER BY 1", pintExchangeId, pintMarketId, Upper(pstrSecurityType), Upper(pstrSymbol), Upper(pstrSettlementType), Upper(pstrRepoType), Upper(pstrRepoTenure))
+        End Function
+
+        Public Function GetDistinctRepoSecurityType(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer) As String()
+            Return Column(RepoColumn("SecurityType", pintExchangeId, pintMarketId))
+        End Function
+
+        Public Function GetScriptRepoSymbols(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, Optional ByVal pstrSecurityType As String = "") As String()
+            Return Column(RepoColumn("Symbol", pintExchangeId, pintMarketId, pstrSecurityType))
+        End Function
+
+        Public Function GetScriptRepoSettlementTypes(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer) As String()
+            Return Column(RepoColumn("SettlementType", pintExchangeId, pintMarketId))
+        End Function
+
+        ''' <summary>The repo types: the Transferable column.</summary>
+        Public Function GetScriptRepoTypes(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer) As String()
+            Return Column(RepoColumn("Transferable", pintExchangeId, pintMarketId))
+        End Function
+
+        Public Function GetScriptRepoTenures(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer) As String()
+            Return Column(RepoColumn("RepoTenure", pintExchangeId, pintMarketId))
+        End Function
+
+        ''' <summary>Maturity dates (display form), nearest first.</summary>
+        Public Function GetScriptRepoExpiryDates(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer) As String()
+            Return DisplayDates(RepoColumn("ExpiryDate, DisplayMaturityDate", pintExchangeId, pintMarketId))
+        End Function
+
+        Public Function GetRepoSettlementType(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSecurityType As String, ByVal pstrSymbol As String) As String()
+            Return Column(RepoColumn("SettlementType", pintExchangeId, pintMarketId, pstrSecurityType, pstrSymbol))
+        End Function
+
+        Public Function GetRepoTransferable(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSecurityType As String, ByVal pstrSymbol As String, ByVal pstrSettlementType As String) As String()
+            Return Column(RepoColumn("Transferable", pintExchangeId, pintMarketId, pstrSecurityType, pstrSymbol, pstrSettlementType))
+        End Function
+
+        Public Function GetRepoTenure(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSecurityType As String, ByVal pstrSymbol As String, ByVal pstrSettlementType As String, ByVal pstrRepoType As String) As String()
+            Return Column(RepoColumn("RepoTenure", pintExchangeId, pintMarketId, pstrSecurityType, pstrSymbol, pstrSettlementType, pstrRepoType))
+        End Function
+
+        Public Function GetRepoExpiryDates(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSecurityType As String, ByVal pstrSymbol As String, ByVal pstrSettlementType As String, ByVal pstrRepoType As String, ByVal pstrRepoTenure As String) As String()
+            Return DisplayDates(RepoColumn("ExpiryDate, DisplayMaturityDate", pintExchangeId, pintMarketId, pstrSecurityType, pstrSymbol, pstrSettlementType, pstrRepoType, pstrRepoTenure))
+        End Function
+
+        ''' <summary>The repo contract of all its fields, the maturity in long form.</summary>
+        Public Function GetRepoScript(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSecurityType As String, ByVal pstrSymbol As String, ByVal pstrSettlementType As String, ByVal pstrRepoType As String, ByVal pstrRepoTenure As String, ByVal pstrMaturityDate As String) As ContractBase
+            Return FirstScript(Query("SELECT * FROM " & REPO_CONTRACTS & " WHERE Exchange = @p0 AND Market = @p1 AND UPPER(SecurityType) = @p2 AND UPPER(Symbol) = @p3 AND UPPER(SettlementType) = @p4 AND UPPER(Transferable) = @p5 AND UPPER(RepoTenure) = @p6 AND ExpiryDate = @p7", pintExchangeId, pintMarketId, Upper(pstrSecurityType), Upper(pstrSymbol), Upper(pstrSettlementType), Upper(pstrRepoType), Upper(pstrRepoTenure), Val(pstrMaturityDate)))
+        End Function
+
+        Public Function ValidateRepoScript(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSecurityType As String, ByVal pstrSymbol As String, ByVal pstrSettlementType As String, ByVal pstrRepoType As String, ByVal pstrRepoTenure As String, ByVal plngMaturityDate As Long) As Boolean
+            Return GetRepoScript(pintExchangeId, pintMarketId, pstrSecurityType, pstrSymbol, pstrSettlementType, pstrRepoType, pstrRepoTenure, CStr(plngMaturityDate)) IsNot Nothing
+        End Function
+
+        ''' <summary>The MCF/MNF marks of the ZALVITRO SLB contracts, after a blank entry when asked for one.</summary>
+        Public Function GetDistinctSLB_MCF_MNF(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pblnAddBlank As Boolean) As String()
+            Return WithBlank(Column(Query("SELECT DISTINCT MCFMNF FROM SLBContracts WHERE @p0 = " & EX_ZALVITRO_VALUE & " AND @p1 = " & MKT_SLB_VALUE & " AND MCFMNF <> '' ORDER BY MCFMNF", pintExchangeId, pintMarketId)), pblnAddBlank)
+        End Function
+#End Region
+
+#Region "Debt"
+        ''' <summary>The debt bonds, of the debt market.</summary>
+        Private Shared ReadOnly DEBT_BONDS As String = "(SELECT *, " & MKT_DEBT_VALUE & " AS Market FROM DebtBonds)"
+
+        ''' <summary>Symbols of the debt bonds that begin with the text given, sorted.</summary>
+        Public Function GetDeptSymbols(ByVal pstrStartsWith As String) As String()
+            Return Column(Query("SELECT DISTINCT Symbol FROM DebtBonds WHERE UPPER(Symbol) LIKE @p0 || '%' ORDER BY Symbol", Upper(pstrStartsWith)))
+        End Function
+
+        ''' <summary>ISINs of the debt bonds that begin with the text given, sorted.</summary>
+        Public Function GetDeptISINs(ByVal pstrStartsWith As String) As String()
+            Return Column(Query("SELECT DISTINCT ISIN FROM DebtBonds WHERE UPPER(ISIN) LIKE @p0 || '%' ORDER BY ISIN", Upper(pstrStartsWith)))
+        End Function
+
+        ''' <summary>The bond whose column (Symbol or ISIN) holds the value, of the T0 bonds or the others.</summary>
+        Private Function DebtBond(ByVal pstrColumn As String, ByVal pstrValue As String, ByVal pblnT0 As Boolean) As BOND
+            Return CType(FirstScript(Query("SELECT * FROM " & DEBT_BONDS & " WHERE UPPER(" & pstrColumn & ") = @p0 AND T0 = @p1", Upper(pstrValue), If(pblnT0, 1, 0))), BOND)
+        End Function
+
+        Public Function GetDeptBond(ByVal pstrSymbol As String) As BOND
+            Return DebtBond("Symbol", pstrSymbol, False)
+        End Function
+
+        Public Function GetDeptBondT0(ByVal pstrSymbol As String) As BOND
+            Return DebtBond("Symbol", pstrSymbol, True)
+        End Function
+
+        Public Function GetDeptBondOnISIN(ByVal pstrISIN As String) As BOND
+            Return DebtBond("ISIN", pstrISIN, False)
+        End Function
+
+        Public Function GetDeptBondT0OnISIN(ByVal pstrISIN As String) As BOND
+            Return DebtBond("ISIN", pstrISIN, True)
+        End Function
+#End Region
+
 #Region "Helpers"
         Private Function Query(ByVal pstrSql As String, ByVal ParamArray pobjValues() As Object) As DataTable
             Dim lobjTable As New DataTable
@@ -393,6 +498,8 @@ Namespace UtilitiesHelper
         Private Shared Function ContractClass(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer) As String
             Dim lblnCurrency As Boolean = (pintMarketId = CInt(MKT_CURRENCY_VALUE))
             If pintMarketId = MKT_EGR_VALUE Then Return "BSEEGR"
+            If pintMarketId = MKT_REPO_VALUE Then Return "BSEREPOContract"
+            If pintMarketId = MKT_DEBT_VALUE Then Return "BOND"
             If pintMarketId = MKT_EQUITY_VALUE Then Return If(pintExchangeId = EX_NSE_VALUE, "NSESecurity", "ZALVITROSecurity")
             Select Case pintExchangeId
                 Case CInt(EX_NSE_VALUE) : Return If(lblnCurrency, "NSECurrencyContract", "NSEContract")
