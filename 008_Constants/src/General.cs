@@ -253,6 +253,10 @@ namespace Constants
         // Server answers: the first field of the header record is "0" on success, and the data
         // records start at ROW_DATA_START (RecordSplitter.RecordHelper).
         public const string SUCCESS_FLAG = "0";
+        /// <summary>Separators of a server answer: records by "~", fields by "|", and the status from its message by "|".</summary>
+        public const string RECORD_SEPERATOR = "~";
+        public const string COL_SEPERATOR = "|";
+        public const string MESSAGE_SEPERATOR = "|";
         public const int ROW_COLUMN_NAME = 1;
         public const int ROW_DATA_START = 5;
         public const string COMMA = ",";

@@ -5,8 +5,11 @@ namespace Constants
     /// </summary>
     public partial class MessageIdentifiers
     {
+        public const string MESSAGE_MARKET_BY_PRICE_TEXT = "60";
         public const string MESSAGE_MARKET_WATCH_TEXT = "61";
         public const string MESSAGE_OPEN_INTEREST_TEXT = "62";
+        /// <summary>An index's value in short; index alerts are keyed by it.</summary>
+        public const string MESSAGE_Concise_Index = "69";
         /// <summary>Order and trade confirmations the broker's server streams to the terminal.</summary>
         public const string MESSAGE_ORDER_STREAM = "50";
         public const string MESSAGE_TRADE_STREAM = "52";

@@ -8,6 +8,8 @@ namespace Constants
     public class TradeBean
     {
         public static string f_Id = "TRID";
+        /// <summary>Parameter of /ChangeTradeForDelivery: "Y" marks the listed trades for delivery, "N" unmarks them.</summary>
+        public static string TRADETODELIVERY = "TRDelivery";
         public static string f_Source = "TRSource";
         public static string f_Exchange = "TRSource";
         public static string f_Market = "TRMarket";

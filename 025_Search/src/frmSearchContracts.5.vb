@@ -272,6 +272,10 @@ Partial Public Class frmSearchContracts
         ' Cleared last, only after the list has been refilled.
         mblnsearchincomplete = False
     End Sub
+
+    ' The worker reports no progress, so nothing is shown while it runs.
+    Private Sub mobjScriptMasterBW_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs)
+    End Sub
 #End Region
 
     Private Sub txtname_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtname.KeyPress

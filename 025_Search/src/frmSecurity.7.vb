@@ -224,7 +224,7 @@ Partial Public Class frmSecurity
                 strSymbol = pobjRecordHelper.getFieldByName(lintLoopCounter, SecurityBean.f_Symbol)
                 strCompanyName = pobjRecordHelper.getFieldByName(lintLoopCounter, SecurityBean.f_CompanyName)
                 strSeries = pobjRecordHelper.getFieldByName(lintLoopCounter, SecurityBean.f_Series)
-                strNScID = pobjRecordHelper.getFieldByName(lintLoopCounter, NSESecurityBean.f_Id)
+                strNScID = pobjRecordHelper.getFieldByName(lintLoopCounter, NSCSecurities.NSC_ID)
                 strBScID = pobjRecordHelper.getFieldByName(lintLoopCounter, ZALVITROSecurityBean.f_Id)
 
 

@@ -14,7 +14,19 @@ Partial Public Class SearchControl
 #End Region
 
 #Region "Private Methods"
-    Private Sub ctlListSearchControl_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        ' Index 0 of each list means no filter: SelectedBuySell "0", SelectDay "", SelectedOptionType "".
+        mstrArrBuySell = New String() {"All", Constants.General.BUY, Constants.General.SELL}
+        mstrArrIntraday = New String() {"All", "Intra", "CNC"}
+        mstrArrOptionType = New String() {"All", "CE", "PE"}
+        mlngSecurityTokens = New Long() {}
+        mlngContractTokens = New Long() {}
+        messagesLock = New Object()
+    End Sub
+
+    Private Sub ctlListSearchControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim lngCtr As Int32
         cmbBuySell.Items.Clear()
         cmbBuySell.Items.AddRange(mstrArrBuySell)
@@ -89,7 +101,7 @@ Partial Public Class SearchControl
             'Do nothing
         End Try
     End Sub
-    Private Sub SearchControl_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SearchControl_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
         cmbExchanges.Focus()
     End Sub
 

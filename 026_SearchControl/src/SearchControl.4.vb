@@ -57,7 +57,7 @@ Partial Public Class SearchControl
         End If
     End Sub
 
-    Private Sub cmbSegments_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbSegments_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSegments.LostFocus
         If cmbSegments.SelectedIndex = 1 Then
             txtInstrumentName.Text = ""
             cmbOptionType.SelectedIndex = -1
@@ -111,7 +111,7 @@ Partial Public Class SearchControl
         End If
     End Sub
 
-    Private Sub cmbSegments_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbSegments_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSegments.SelectedIndexChanged
         Me.DoubleBuffered = True
 
         If mblnDisableFields Then
@@ -209,7 +209,7 @@ Partial Public Class SearchControl
 
     End Sub
 
-    Private Sub cmbExchanges_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbExchanges_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbExchanges.SelectedIndexChanged
         Me.DoubleBuffered = True
         mobjUtilityEMS.OnExchangesChanged(Me.cmbExchanges, Me.cmbMarket, Me.cmbSegments, True, Nothing, Me.ShowDeliverySegments)
 
@@ -233,7 +233,7 @@ Partial Public Class SearchControl
         Me.ctlExpiryDateControl.ExpiryDates = Nothing
     End Sub
 
-    Private Sub cmbMarket_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbMarket_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbMarket.SelectedIndexChanged
         Me.DoubleBuffered = True
         Dim intMarket As Integer
         Dim strMarketId As String
@@ -321,14 +321,14 @@ Partial Public Class SearchControl
         End If
     End Sub
 
-    Private Sub BkgrdWrk_PopulateSLB_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BkgrdWrk_PopulateSLB_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BkgrdWrk_PopulateSYM.DoWork
         ' The wait happens on the worker thread, but the symbol lookup then runs on the UI thread
         ' through Invoke, so the form stays blocked for as long as the lookup takes.
         Thread.Sleep(900)
         PopulateSYM_ThreadSafe()
     End Sub
 
-    Private Sub BkgrdWrk_PopulateSYM_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BkgrdWrk_PopulateSYM_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BkgrdWrk_PopulateSYM.RunWorkerCompleted
 
     End Sub
 

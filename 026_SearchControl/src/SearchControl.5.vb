@@ -19,7 +19,7 @@ Partial Public Class SearchControl
     ''' A blank symbol clears the expiry date only while the expiry panel is visible. A hidden panel
     ''' keeps its value.
     ''' </summary>
-    Private Sub txtSymbol_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSymbol_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSymbol.TextChanged
         If txtSymbol.Text.Trim = "" Then
             If pnlExpiryDate.Visible = True Then
                 cmbExpiryDate.Text = ""
@@ -50,6 +50,27 @@ Partial Public Class SearchControl
 
 #Region "POS Tab"
 #Region "Cash Tab Repo Related Code"
+
+    ' Each choice fills the next list of the repo cascade.
+    Private Sub OnCboSecurityTypeSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        FillSmartSearchControl()
+    End Sub
+
+    Private Sub OnTxtRepoSymbolSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        FillSettlementType()
+    End Sub
+
+    Private Sub OnCboSettlementTypeSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        FillRepoTypeBasedOnSymbol()
+    End Sub
+
+    Private Sub OnCboRepoTypeSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        FillRepoTenure()
+    End Sub
+
+    Private Sub OnCboRepoTenureSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        FillExpiryDates()
+    End Sub
 
 
     ''' <summary>

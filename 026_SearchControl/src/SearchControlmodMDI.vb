@@ -67,4 +67,9 @@ Module SearchControlmodMDI
     End Sub
 #End Region
 
+    ''' <summary>True when the host process is the designer (devenv).</summary>
+    Public Function IsInDesignerMode() As Boolean
+        Return Process.GetCurrentProcess().ProcessName.Trim().ToUpper() = "DEVENV"
+    End Function
+
 End Module

@@ -46,6 +46,9 @@ namespace FasTradeListview
         public OLVListItem(object model) { RowObject = model; }
 
         public object RowObject { get; private set; }
+
+        /// <summary>The cell of one column, or null past the last cell.</summary>
+        public ListViewSubItem GetSubItem(int index) { return index >= 0 && index < SubItems.Count ? SubItems[index] : null; }
     }
 
     public class OLVGroup

@@ -36,6 +36,9 @@ namespace FasTradeListview
 
         public ColumnSelectBehaviour SelectColumnsOnRightClickBehaviour { get; set; }
         public bool ShowCommandMenuOnRightClick { get; set; }
+        /// <summary>Display settings of the row under the mouse; the stand-in draws rows plainly.</summary>
+        public bool UseHotItem { get; set; }
+        public bool UseTranslucentHotItem { get; set; }
         public CellEditActivateMode CellEditActivation { get; set; }
         public bool UseFiltering { get; set; } = true;
         public TextAdornment OverlayText { get; } = new TextAdornment();

@@ -71,6 +71,9 @@ namespace FasTradeListview
 
         public void ClearObjects() { SetObjects(null); }
 
+        /// <summary>Empties the list and drops its columns; a virtual list has no items of its own to clear.</summary>
+        public new void Clear() { ClearObjects(); Columns.Clear(); }
+
         public void CheckObject(object model) { if (!mChecked.Contains(model)) mChecked.Add(model); RedrawModel(model); }
         public void UncheckObject(object model) { mChecked.Remove(model); RedrawModel(model); }
         public void ToggleCheckObject(object model) { if (mChecked.Contains(model)) UncheckObject(model); else CheckObject(model); }
