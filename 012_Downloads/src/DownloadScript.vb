@@ -913,7 +913,7 @@ Friend Class DownloadScript
         Dim lstrQuery As New System.Text.StringBuilder()
         lstrQuery.Append("UPDATE ZALVITROContracts " & "set ")
         lstrQuery.Append("BCNToken  =" & SqlNumber(lstrQueryValues(1)) & ", ")
-        lstrQuery.Append("BCNInstrumentName  = '" & SqlText(lstrQueryValues(2).Trim()) & "' , ")
+        lstrQuery.Append("BCNInstrumentType  = '" & SqlText(lstrQueryValues(2).Trim()) & "' , ")
         lstrQuery.Append("BCNProductType  = '" & SqlText(lstrQueryValues(3).Trim()) & "' , ")
         lstrQuery.Append("BCNAssetCode  = '" & SqlText(lstrQueryValues(4).Trim()) & "' , ")
         lstrQuery.Append("BCNExpiryDate  =" & SqlNumber(lstrQueryValues(5)) & ", ")

@@ -93,6 +93,13 @@ Public Class User
     Public Event SearchedUsers(ByVal pobjUsers() As Utilities.UserDetails)
 
     ''' <summary>
+    ''' The fields FetchUsersForLinq matches the typed text on, as the terminal's settings choose them.
+    ''' </summary>
+    Public Shared Property SearchByLoginId As Boolean = True
+    Public Shared Property SearchByFirstName As Boolean = True
+    Public Shared Property SearchByLastName As Boolean = True
+
+    ''' <summary>
     ''' The DMA broker the picker that owns this instance is placing orders through.
     ''' </summary>
     Public Property CurrentDMA_Broker As String
@@ -788,10 +795,10 @@ Public Class User
             ' Searches only the in-memory cache, so the result is empty until MaxUserInColl has
             ' loaded it. Back office id is not matched, and the institutional arguments are not
             ' applied. Like follows the file's Option Compare setting, and ?, # and [ in the input
-            ' act as pattern characters.
-            lobjUserCol = New ArrayList((From lcls In dctUserColl Where lcls.Value.LoginId Like pstrCharactersPressed + "*" Or
-                                                    lcls.Value.FirstName Like pstrCharactersPressed + "*" Or
-                                                    lcls.Value.LastName Like pstrCharactersPressed + "*" Select lcls.Value).ToList())
+            ' act as pattern characters. The SearchBy settings choose the fields matched.
+            lobjUserCol = New ArrayList((From lcls In dctUserColl Where (SearchByLoginId AndAlso lcls.Value.LoginId Like pstrCharactersPressed + "*") Or
+                                                    (SearchByFirstName AndAlso lcls.Value.FirstName Like pstrCharactersPressed + "*") Or
+                                                    (SearchByLastName AndAlso lcls.Value.LastName Like pstrCharactersPressed + "*") Select lcls.Value).ToList())
             If lobjUserCol.Count > 0 Then
                 larr = lobjUserCol.ToArray(GetType(Utilities.UserDetails))
             End If

@@ -117,6 +117,15 @@ Public Class InheritedList
 
     End Sub
 
+    ''' <summary>
+    ''' The list itself, for callers that reach its items through ListView.
+    ''' </summary>
+    Public ReadOnly Property ListView() As System.Windows.Forms.ListView
+        Get
+            Return Me
+        End Get
+    End Property
+
     Private mblnStopFlicker As Boolean = False
     Public Property stopFlicker() As Boolean
         Get

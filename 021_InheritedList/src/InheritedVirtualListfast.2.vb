@@ -18,13 +18,6 @@ Partial Public Class InheritedVirtualListfast
     Public Property MaxIdColumnIndex As Integer
     Public Property MaxIdColumnName As String
 
-    ''' <summary>True while a filter narrows the rows shown.</summary>
-    Public ReadOnly Property Filtered As Boolean
-        Get
-            Return IsFiltering
-        End Get
-    End Property
-
 #End Region
 
 #Region "Sub Procedures"

@@ -204,7 +204,7 @@ Partial Public Class InheritedVirtualListfast
     ''' <param name="pblnIsLastRow">Is this row last</param>
     ''' <param name="pblnIsRoundOff">Should value to roundoff</param>
     ''' <remarks>Thread safe and used to set values in Record/Object on Modify</remarks>
-    Public Sub SetModifiedValueToRecord(ByVal lstrValue As String, ByVal pintIndexOfRecord As Integer, ByVal pintSubItemIndex As Integer, ByVal pblnIsLastRow As Boolean, Optional ByVal pblnIsRoundOff As Boolean = True)
+    Public Sub SetModifiedValueToRecord(ByVal lstrValue As String, ByVal pintIndexOfRecord As Integer, ByVal pintSubItemIndex As Integer, Optional ByVal pblnIsLastRow As Boolean = False, Optional ByVal pblnIsRoundOff As Boolean = True)
         Dim lobjInstance As Object
         Dim lstrValueType As String
         SyncLock mobjLockObject
@@ -269,7 +269,7 @@ Partial Public Class InheritedVirtualListfast
     ''' <param name="pblnIsLastRow">Is this row last</param>
     ''' <param name="pblnIsRoundOff">Should value to roundoff</param>
     ''' <remarks>Thread safe and used to set values in Record/Object on Modify</remarks>
-    Public Sub SetModifiedValueToRecordNew(ByVal lstrValue As String, ByVal pintIndexOfRecord As Integer, ByVal pintSubItemIndex As Integer, ByVal pblnIsLastRow As Boolean, Optional ByVal pblnIsRoundOff As Boolean = True)
+    Public Sub SetModifiedValueToRecordNew(ByVal lstrValue As String, ByVal pintIndexOfRecord As Integer, ByVal pintSubItemIndex As Integer, Optional ByVal pblnIsLastRow As Boolean = False, Optional ByVal pblnIsRoundOff As Boolean = True)
         Dim lobjInstance As Object
         Dim lstrValueType As String
         SyncLock mobjLockObject

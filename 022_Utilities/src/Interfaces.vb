@@ -43,6 +43,9 @@ Public Interface IScript
     '           pstrName as String represents the script Name
     Property Name() As String
 
+    'Purpose : Get/Set Series
+    Property Series() As String
+
     'Purpose : Get/Set Id 
     'Parameters: 
     '           plngId as Long represents the script id
@@ -118,5 +121,9 @@ Public Interface IScript
     '           pintStage as String represents the script.Stage
     Property Stage() As String
 
+    'Purpose : Control DecimalLocator
+    'Parameters: 
+    '           pintDecimalLocator as Int32 represents the script's decimal locator
+    Property DecimalLocator() As Int32
 
 End Interface

@@ -76,3 +76,13 @@ CREATE TABLE DebtBonds (
     Id INTEGER PRIMARY KEY, Token INTEGER, Symbol TEXT, Name TEXT, ISIN TEXT, Segment TEXT,
     SettlementType INTEGER, FaceValue REAL, IssueDate TEXT, Coupon REAL, Accrued_Interest REAL,
     Last_Trading_Date TEXT, TickSize INTEGER, BoardLotQuantity INTEGER, Exchange INTEGER, T0 INTEGER);
+-- StarMF schemes: one row per scheme, the 29 fields in the order of the StarMF screens' columns.
+CREATE TABLE StarMFContracts (
+    UniqueNo INTEGER PRIMARY KEY, SchemeCode TEXT, RTASchemeCode TEXT, AMCSchemeCode TEXT, ISIN TEXT,
+    AMCCode TEXT, SchemeName TEXT, PurchaseTransactionMode TEXT, MinimumPurchaseAmount REAL,
+    AdditionalPurchaseAmountMultiple REAL, MaximumPurchaseAmount REAL, PurchaseAllowed TEXT,
+    PurchaseCutoffTime TEXT, RedemptionTransactionMode TEXT, MinimumRedemptionQty REAL,
+    RedemptionQtyMultiplier REAL, MaximumRedemptionQty REAL, RedemptionAllowed TEXT,
+    RedemptionCutoffTime TEXT, RTAAgentCode TEXT, AMCActiveFlag TEXT, DividendReinvestmentFlag TEXT,
+    SchemeType TEXT, SIPFlag TEXT, STPFlag TEXT, SWPFlag TEXT, SettlementType TEXT,
+    PurchaseAmountMultiplier REAL, NAV REAL);

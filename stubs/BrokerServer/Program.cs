@@ -2,7 +2,8 @@
 // answers the servlets the terminal posts to (form posts, UTF-8). The servlet is the last part of
 // the path, so both Server ("127.0.0.1:8080") and the interactive server ("127.0.0.1:8080/stocks")
 // reach it. Arguments: port (8080) and data folder ("data" beside the program); the seed is seed.json
-// beside the program.
+// beside the program. A GET of Masters.zip answers the masters of the contracts (Masters.cs);
+// "masters <file> [data folder]" only writes that zip to the file, for the FTP stand-in.
 using System;
 using System.Collections.Specialized;
 using System.IO;
@@ -14,11 +15,21 @@ namespace BrokerServer
 {
     public static class Program
     {
+        static readonly string MASTERS_SCHEMA = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Masters.sql");
+        static Store mobjStore;
+
         public static void Main(string[] args)
         {
-            int lintPort = args.Length > 0 ? int.Parse(args[0]) : 8080;
-            string lstrData = args.Length > 1 ? args[1] : Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data");
-            Servlets lobjServlets = new Servlets(new Store(lstrData, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "seed.json")));
+            bool lblnMasters = args.Length > 0 && args[0] == "masters";
+            int lintPort = args.Length > 0 && !lblnMasters ? int.Parse(args[0]) : 8080;
+            string lstrData = args.Length > (lblnMasters ? 2 : 1) ? args[lblnMasters ? 2 : 1] : Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data");
+            mobjStore = new Store(lstrData, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "seed.json"));
+            if (lblnMasters)
+            {
+                File.WriteAllBytes(args[1], Masters.Zip(mobjStore, MASTERS_SCHEMA));
+                return;
+            }
+            Servlets lobjServlets = new Servlets(mobjStore);
             HttpListener lobjListener = new HttpListener();
             lobjListener.Prefixes.Add("http://127.0.0.1:" + lintPort + "/");
             lobjListener.Start();
@@ -35,6 +46,17 @@ namespace BrokerServer
             string lstrAnswer;
             string lstrServlet = pobjContext.Request.Url.AbsolutePath.TrimEnd('/');
             lstrServlet = lstrServlet.Substring(lstrServlet.LastIndexOf('/') + 1);
+            if (pobjContext.Request.HttpMethod == "GET" && lstrServlet.Equals("Masters.zip", StringComparison.OrdinalIgnoreCase))
+            {
+                byte[] larrZip;
+                lock (mobjStore) larrZip = Masters.Zip(mobjStore, MASTERS_SCHEMA);
+                Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") + " GET " + lstrServlet + " -> " + larrZip.Length + " bytes");
+                pobjContext.Response.ContentType = "application/zip";
+                pobjContext.Response.ContentLength64 = larrZip.Length;
+                pobjContext.Response.OutputStream.Write(larrZip, 0, larrZip.Length);
+                pobjContext.Response.Close();
+                return;
+            }
             try
             {
                 string lstrBody;

@@ -10,7 +10,7 @@ using System.Linq;
 
 namespace BrokerServer
 {
-    public class Servlets
+    public partial class Servlets
     {
         const string ADMINISTRATOR = "A";
         const string PENDING = "Pending", TRADED = "Traded", CANCELLED = "Cancelled";
@@ -56,9 +56,13 @@ namespace BrokerServer
                     case "getmarketbyprice": return MarketByPrice(pobjParameters);
                     case "marginsummary": case "margindetails": case "drarinexlimitssummary": return Limits(lobjUser, lblnAdmin);
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
+                    case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
+                    case "listarbitragetransaction": return ArbitrageTransactions(pobjParameters["APID"]);
+                    case "getlistofcashandfutureprice": return CashAndFuturePrices(pobjParameters["SecurityKeys"]);
+                    case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);
                 }
                 if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase) || (pstrServlet.StartsWith("List", StringComparison.OrdinalIgnoreCase) && (pstrServlet.IndexOf("Contract", StringComparison.OrdinalIgnoreCase) >= 0 || pstrServlet.IndexOf("Securit", StringComparison.OrdinalIgnoreCase) >= 0)))
-                    return Rows(mobjStore.Table("Contract"), pobjParameters, lstrKey);
+                    return ContractSearch(pstrServlet, pobjParameters, lstrKey);
                 return Generic(pstrServlet, lobjUser, lblnAdmin, pobjParameters, lstrKey);
             }
         }

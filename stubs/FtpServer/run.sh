@@ -2,7 +2,8 @@
 # Stand-in for the broker's FTP server of upgrades and downloads: a plain FTP server
 # (Debian's python3-pyftpdlib) on 127.0.0.1 that serves the folder root/ beside this script.
 # Before it starts, the folder Application_Version4/ is zipped into root/Application_Version4.zip,
-# the file the upgrade downloader (031_UpgradeVersion) fetches.
+# the file the upgrade downloader (031_UpgradeVersion) fetches; and root/Masters.zip, the masters of
+# the full download (012_Downloads), is written by the broker stand-in from its contracts.
 # Usage: stubs/FtpServer/run.sh [port]   (port also from FTP_PORT; default 2121)
 # User and password: FTP_USER / FTP_PASSWORD, default upgrade / upgrade.
 set -euo pipefail
@@ -27,6 +28,13 @@ with zipfile.ZipFile(target, "w", zipfile.ZIP_DEFLATED) as z:
             full = os.path.join(folder, name)
             z.write(full, os.path.relpath(full, src))
 PY
+
+broker="$here/../BrokerServer/bin/Debug/BrokerServer.exe"
+if [ -f "$broker" ]; then
+    mono "$broker" masters "$here/root/Masters.zip"
+else
+    echo "No Masters.zip: build stubs/BrokerServer first" >&2
+fi
 
 exec $py - "$here/root" "$port" "$user" "$password" <<'PY'
 import sys

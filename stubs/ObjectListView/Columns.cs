@@ -82,16 +82,9 @@ namespace FasTradeListview
         public object NewValue { get; set; }
     }
 
-    public class ItemsChangedEventArgs : EventArgs
+    public class ItemsChangedEventArgs : RenmeRioListview.ItemsChangedEventArgs
     {
-        public ItemsChangedEventArgs(int oldObjectCount, int newObjectCount)
-        {
-            OldObjectCount = oldObjectCount;
-            NewObjectCount = newObjectCount;
-        }
-
-        public int OldObjectCount { get; private set; }
-        public int NewObjectCount { get; private set; }
+        public ItemsChangedEventArgs(int oldObjectCount, int newObjectCount) : base(oldObjectCount, newObjectCount) { }
     }
 
     /// <summary>Keeps rows where the text of a column (or of any searchable column) starts with one of the given texts.</summary>
@@ -130,5 +123,17 @@ namespace RenmeRioListview
     {
         public string Text { get; set; } = "";
         public System.Drawing.Color TextColor { get; set; } = System.Drawing.Color.DarkBlue;
+    }
+
+    public class ItemsChangedEventArgs : System.EventArgs
+    {
+        public ItemsChangedEventArgs(int oldObjectCount, int newObjectCount)
+        {
+            OldObjectCount = oldObjectCount;
+            NewObjectCount = newObjectCount;
+        }
+
+        public int OldObjectCount { get; private set; }
+        public int NewObjectCount { get; private set; }
     }
 }

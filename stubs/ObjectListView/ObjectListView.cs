@@ -39,6 +39,11 @@ namespace FasTradeListview
         /// <summary>Display settings of the row under the mouse; the stand-in draws rows plainly.</summary>
         public bool UseHotItem { get; set; }
         public bool UseTranslucentHotItem { get; set; }
+        public bool ShowImagesOnSubItems { get; set; }
+        /// <summary>Whether the colour settings repaint the colour columns; kept for the forms.</summary>
+        public bool UpdateColorColumns { get; set; } = true;
+        /// <summary>The text typed in the list's search box.</summary>
+        public string GetSearchText { get; set; } = "";
         public CellEditActivateMode CellEditActivation { get; set; }
         public bool UseFiltering { get; set; } = true;
         public TextAdornment OverlayText { get; } = new TextAdornment();

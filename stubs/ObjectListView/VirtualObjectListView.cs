@@ -45,6 +45,23 @@ namespace FasTradeListview
             get { return SelectedIndices.Cast<int>().Where(i => i < mShown.Count).Select(i => mShown[i]).ToList(); }
         }
 
+        /// <summary>Whether the header's filter row is on; switching it applies the filters again.</summary>
+        public bool Filtered
+        {
+            get { return mFiltered; }
+            set { mFiltered = value; BuildList(false); }
+        }
+        private bool mFiltered;
+
+        /// <summary>Milliseconds the filter row waits after typing before it filters; kept for the forms.</summary>
+        public int setTimeOut { get; set; }
+
+        /// <summary>The window the forms send header messages to (the filter row's edit box is the list's own here).</summary>
+        public IntPtr handleForTab { get { return Handle; } }
+
+        /// <summary>The row at a shown index, or null past the end.</summary>
+        public OLVListItem GetItem(int index) { return index >= 0 && index < mShown.Count ? MakeListViewItem(index) : null; }
+
         public int GetItemCount() { return mShown.Count; }
         public int GetFullListCount() { return mObjects.Count; }
         public object GetModelObject(int index) { return index >= 0 && index < mShown.Count ? mShown[index] : null; }

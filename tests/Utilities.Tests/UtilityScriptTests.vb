@@ -19,7 +19,10 @@ Public Class UtilityScriptTests
             "INSERT INTO Contracts VALUES (3, 35003, 'OPTSTK', 'ACC', 1356566400, '27 Dec 2012', 120050, 'PE', 250, 5, 'ACC', 0, 0, 0, 3);" & _
             "INSERT INTO Securities VALUES (10, 'ACC', 'EQ', 'ACC LIMITED', 'INE012A01025', 500410, 22, 1, 1, 5, 5, 'ACC', 'ACC LTD', 'A', 1);" & _
             "INSERT INTO ZALVITRORepoContracts VALUES (7, 900007, 'GS2016', 'GS2016', 'B1', 'GSEC', 'T+1', 'TRANSFERABLE', '3', '', 1, 1, 100, 2, 1, 1356566400, '27 Dec 2012', 7);" & _
-            "INSERT INTO DebtBonds VALUES (5, 800005, 'GOI2030', 'GOI 2030', 'IN0020200001', 'WDM', 1, 100, '', 7.5, 1.25, '', 1, 1, 2, 1);")
+            "INSERT INTO DebtBonds VALUES (5, 800005, 'GOI2030', 'GOI 2030', 'IN0020200001', 'WDM', 1, 100, '', 7.5, 1.25, '', 1, 1, 2, 1);" & _
+            "INSERT INTO ZALVITROContracts VALUES (4, 60000001, 'OS', 'S', 'ACC', 1356566400, '27 Dec 2012', 'DEC', 0, '', '', 0, 50, 0, 'ACCDECSPD', '870001', 1, 1, 5, 4);" & _
+            "INSERT INTO StarMFContracts VALUES (1, 'AXF1', 'R1', 'A1', 'INF1', 'AXIS', 'AXIS FUND', 'DP', 5000, 1, 99999, 'Y', '14:00', 'DP', 10, 1, 999, 'Y', '15:00', 'KARVY', 'Y', 'N', 'EQUITY', 'Y', 'N', 'N', 'T2', 1, 25.5);" & _
+            "INSERT INTO StarMFContracts VALUES (2, 'AXF2', 'R2', 'A2', 'INF2', 'AXIS', 'AXIS FUND', 'DP', 1000, 1, 99999, 'Y', '14:00', 'DP', 1, 1, 999, 'Y', '15:00', 'KARVY', 'Y', 'N', 'EQUITY', 'N', 'N', 'N', 'T2', 1, 11);")
         Dim lobjViews As Reflection.MethodInfo = GetType(ContractSearchController).GetMethod("CreateViewMyContracts", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         lobjViews.Invoke(Activator.CreateInstance(GetType(ContractSearchController)), Nothing)
     End Sub
@@ -74,6 +77,22 @@ Public Class UtilityScriptTests
         Assert.Equal(1.25D, GetDeptBondT0OnISIN("in0020200001").Accrued_Interest)
         Assert.Equal("WDM", GetDeptBondT0("GOI2030").Segment)
         Assert.Null(GetDeptBond("GOI2030"))
+    End Sub
+
+    <Fact>
+    Public Sub StarMFSchemesAndSpreadsAreReadFromTheMasters()
+        Dim lstrFields() As String = GetStraMFContracts(New Text.StringBuilder, "axf1", "", "", "").ToString.Split("|"c)
+        Assert.Equal({"1", "5000", "14:00", "10", "15:00"}, {lstrFields(0), lstrFields(8), lstrFields(12), lstrFields(14), lstrFields(18)})
+        Assert.Equal(1, GetSchemeDetails("NONE").Split("|"c).Length)
+        Assert.Equal(3, GetStraMFContracts(Nothing, "AXIS", "AXIS FUND", False).ToString.Split("~"c).Length)
+        Dim lstrSIP() As String = GetStraMFContracts(Nothing, "AXIS", "AXIS FUND", True).ToString.Split("~"c)
+        Assert.Equal({"1|AXF1", ""}, {lstrSIP(0).Substring(0, 6), lstrSIP(1)})
+        Dim lobjSpread As ContractBase = CType(GetScriptByTokenSpreads(1, 60000001, 200, "60000001"), ContractBase)
+        Assert.True(lobjSpread.IsSpreadContract)
+        Assert.Equal({200, 50L}, {lobjSpread.MarketId, lobjSpread.BoardLotQuantity})
+        Assert.Equal(60000001L, GetScriptSpreads(1, 400, "accdecspd", "").Token)
+        InitializeSpreadTokenCollection()
+        Assert.Equal(870001L, gobjSpreadScripIDTokenMap("1^2")(60000001L))
     End Sub
 
     <Fact>

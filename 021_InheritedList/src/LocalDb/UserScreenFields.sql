@@ -10,3 +10,8 @@ CREATE TABLE ColorInfo (
     CompareCondition TEXT, BackColor INTEGER, ForeColor INTEGER, Font TEXT, ControlName TEXT,
     Priority INTEGER, ColumnId TEXT, ShowInfo TEXT, IsListView TEXT);
 CREATE TABLE FormMaster (Id INTEGER PRIMARY KEY, Name TEXT, Description TEXT);
+-- The user's settings (UserSettings: one value per key) and order-entry settings (OrderSettings:
+-- one row per exchange, segment and transaction key, columns in Constants.General.OrdSettingParams order).
+CREATE TABLE UserSettings (UStKey TEXT, UStValue TEXT);
+CREATE TABLE OrderSettings (
+    OSExchFlag TEXT, OSExchSegTransKey TEXT, OSMaxOrderQuantity TEXT, OSMinOrderQuantity TEXT, OSMaxOrderValue TEXT, OSPriceAlert TEXT, OSTrigPriceAlert TEXT, OSShowOrderDetails TEXT, OSControlOnOrderEntry TEXT, OSPromptUserForTGroup TEXT, OSCustomOrdKeys TEXT, OSOrdKey1 TEXT, OSOrdKey2 TEXT, OSFresh TEXT, OSModify TEXT, OSCancel TEXT, OSMarket TEXT, OSQtyPickUpFrom TEXT, OSDefaultQty TEXT, OSDQPercentage TEXT, OSFocusOnFrac TEXT, OSDefaultProtectionPrice TEXT, OSOrdAccPrefix TEXT, OSRetainClient TEXT, OSSubUserDetail TEXT, OSDefClientId TEXT, OSProCli TEXT, OSProductType TEXT, OSOrderType TEXT, OSOrdRetentionStatus TEXT, OSOrderEntryControls TEXT);

@@ -424,6 +424,91 @@ Namespace UtilitiesHelper
         End Function
 #End Region
 
+#Region "StarMF"
+        ''' <summary>
+        ''' Appends to the builder (a new one when Nothing) one record a StarMF scheme that matches,
+        ''' each "~"-ended with the 29 fields of StarMFContracts "|"-separated in the order of the
+        ''' StarMF screens' columns; a failure appends its message alone.
+        ''' </summary>
+        Private Function StarMFRecords(ByVal pobjRecords As System.Text.StringBuilder, ByVal pstrWhere As String, ByVal ParamArray pobjValues() As Object) As System.Text.StringBuilder
+            If pobjRecords Is Nothing Then pobjRecords = New System.Text.StringBuilder
+            Try
+                For Each lobjRow As DataRow In Query("SELECT * FROM StarMFContracts WHERE " & pstrWhere & " ORDER BY SchemeCode", pobjValues).Rows
+                    pobjRecords.Append(String.Join("|", lobjRow.ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)))).Append("~")
+                Next
+            Catch ex As Exception
+                Logger.WriteLog("UtilityScript.GetStraMFContracts : " & ex.Message)
+                pobjRecords.Append(ex.Message)
+            End Try
+            Return pobjRecords
+        End Function
+
+        ''' <summary>The schemes of a code, AMC, name and type; a blank one matches all.</summary>
+        Public Function GetStraMFContracts(ByVal pobjRecords As System.Text.StringBuilder, ByVal pstrSchemeCode As String, ByVal pstrAMCCode As String, ByVal pstrSchemeName As String, ByVal pstrSchemeType As String) As System.Text.StringBuilder
+            Return StarMFRecords(pobjRecords, "(@p0 = '' OR UPPER(SchemeCode) = @p0) AND (@p1 = '' OR UPPER(AMCCode) = @p1) AND (@p2 = '' OR UPPER(SchemeName) = @p2) AND (@p3 = '' OR UPPER(SchemeType) = @p3)", Upper(pstrSchemeCode), Upper(pstrAMCCode), Upper(pstrSchemeName), Upper(pstrSchemeType))
+        End Function
+
+        ''' <summary>The schemes of an AMC and name, only those open to SIP when asked.</summary>
+        Public Function GetStraMFContracts(ByVal pobjRecords As System.Text.StringBuilder, ByVal pstrAMCCode As String, ByVal pstrSchemeName As String, ByVal pblnSIPOnly As Boolean) As System.Text.StringBuilder
+            Return StarMFRecords(pobjRecords, "(@p0 = '' OR UPPER(AMCCode) = @p0) AND (@p1 = '' OR UPPER(SchemeName) = @p1) AND (@p2 = 0 OR UPPER(SIPFlag) = 'Y')", Upper(pstrAMCCode), Upper(pstrSchemeName), If(pblnSIPOnly, 1, 0))
+        End Function
+
+        ''' <summary>The record of a scheme code, empty when there is none.</summary>
+        Public Function GetSchemeDetails(ByVal pstrSchemeCode As String) As String
+            Return GetStraMFContracts(New System.Text.StringBuilder, pstrSchemeCode, "", "", "").ToString
+        End Function
+
+        Public Function GetStarMFSchemeCode() As String()
+            Return Column(Query("SELECT DISTINCT SchemeCode FROM StarMFContracts ORDER BY SchemeCode"))
+        End Function
+
+        ''' <summary>Scheme names of an AMC (all when blank), only those open to SIP when asked.</summary>
+        Public Function GetStarMFSchemeName(ByVal pstrAMCCode As String, ByVal pblnSIPOnly As Boolean) As String()
+            Return Column(Query("SELECT DISTINCT SchemeName FROM StarMFContracts WHERE (@p0 = '' OR UPPER(AMCCode) = @p0) AND (@p1 = 0 OR UPPER(SIPFlag) = 'Y') ORDER BY SchemeName", Upper(pstrAMCCode), If(pblnSIPOnly, 1, 0)))
+        End Function
+
+        Public Function GetDistinctStarMFAMCCode() As String()
+            Return Column(Query("SELECT DISTINCT AMCCode FROM StarMFContracts ORDER BY AMCCode"))
+        End Function
+
+        Public Function GetDistinctStarMFSchemeType() As String()
+            Return Column(Query("SELECT DISTINCT SchemeType FROM StarMFContracts ORDER BY SchemeType"))
+        End Function
+#End Region
+
+#Region "Spreads"
+        ''' <summary>
+        ''' The ZALVITRO spread contracts (product type "S") of F&amp;O and currency, under the
+        ''' names of the contract classes; ContractMarket is the market of their table, ScriptID
+        ''' the series code that the spread broadcast carries.
+        ''' </summary>
+        Private Shared ReadOnly SPREAD_CONTRACTS As String = "(SELECT BCNID AS Id, BCNToken AS Token, BCNInstrumentType AS InstrumentName, BCNProductType AS ProductType, BCNAssetCode AS Symbol, BCNExpiryDate AS ExpiryDate, BCNDisplayExpiryDate AS DisplayExpiryDate, BCNStrikePrice AS StrikePrice, BCNOptionStyle AS OptionType, BCNSeriesName AS Name, CAST(BCNSeriesCode AS INTEGER) AS ScriptID, BCNMarketLot AS BoardLotQuantity, BCNTickSize AS TickSize, BCNPQFactor AS PQFactor, BCNSequenceId AS SequenceId, " & EX_ZALVITRO_VALUE & " AS Exchange, " & MKT_DERIVATIVE_VALUE & " AS ContractMarket FROM ZALVITROContracts WHERE UPPER(BCNProductType) = 'S'" & _
+            " UNION ALL SELECT BCCID, BCCToken, BCCInstrumentType, BCCProductType, BCCAssetCode, BCCExpiryDate, BCCDisplayExpiryDate, BCCStrikePrice, BCCOptionStyle, BCCSeriesName, CAST(BCCSeriesCode AS INTEGER), BCCMarketLot, BCCTickSize, BCCPQFactor, BCCSequenceId, " & EX_ZALVITRO_VALUE & ", " & MKT_CURRENCY_VALUE & " FROM ZALVITROCurrencyContracts WHERE UPPER(BCCProductType) = 'S')"
+
+        ''' <summary>The spread of a scrip id (its name), tagged with the spread market asked for (200 options, 400 futures).</summary>
+        Public Function GetScriptSpreads(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrScripId As String, ByVal pstrSeries As String) As IScript
+            Return FirstScript(Query("SELECT *, @p1 AS Market FROM " & SPREAD_CONTRACTS & " WHERE Exchange = @p0 AND UPPER(Name) = @p2", pintExchangeId, pintMarketId, Upper(pstrScripId)))
+        End Function
+
+        ''' <summary>The spread of a token, tagged with the spread market asked for; the token alone picks it.</summary>
+        Public Function GetScriptByTokenSpreads(ByVal pintExchangeId As Integer, ByVal plngToken As Long, ByVal pintMarketId As Integer, ByVal pstrScripCode As String) As IScript
+            Return FirstScript(Query("SELECT *, @p1 AS Market FROM " & SPREAD_CONTRACTS & " WHERE Exchange = @p0 AND Token = @p2", pintExchangeId, pintMarketId, plngToken))
+        End Function
+
+        ''' <summary>
+        ''' Fills gobjSpreadScripIDTokenMap: for each "exchange^market" of the spreads, their
+        ''' tokens to the ScriptID that the direct broadcast is asked for.
+        ''' </summary>
+        Public Sub InitializeSpreadTokenCollection()
+            If gobjSpreadScripIDTokenMap Is Nothing Then gobjSpreadScripIDTokenMap = New Hashtable
+            For Each lobjRow As DataRow In Query("SELECT Exchange, ContractMarket, Token, ScriptID FROM " & SPREAD_CONTRACTS).Rows
+                Dim lstrKey As String = lobjRow(0) & "^" & lobjRow(1)
+                If gobjSpreadScripIDTokenMap(lstrKey) Is Nothing Then gobjSpreadScripIDTokenMap(lstrKey) = New Hashtable
+                CType(gobjSpreadScripIDTokenMap(lstrKey), Hashtable)(CLng(lobjRow(2))) = CLng(lobjRow(3))
+            Next
+        End Sub
+#End Region
+
 #Region "Helpers"
         Private Function Query(ByVal pstrSql As String, ByVal ParamArray pobjValues() As Object) As DataTable
             Dim lobjTable As New DataTable
