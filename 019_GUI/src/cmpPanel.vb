@@ -3,6 +3,11 @@
 ''' </summary>
 Public Class cmpPanel
 
+    ''' <summary>Where ShowDockableMsgPnl docks a panel (the docking manager's State values).</summary>
+    Public Enum DockPosition
+        DockLeft = 3
+    End Enum
+
     Private mblnSkipBackColorOverride As Boolean = False
     Public Overrides Property BackColor() As Color
         Get
