@@ -9,6 +9,10 @@ namespace Constants
 		{
 		}
 
+        /// <summary>The Mode of an order entry: a new order, or the modification of one (General.ModifyOrderEntry).</summary>
+        public const int ADD_ORDER_MODE = 1;
+        public const int EDIT_ORDER_MODE = General.ModifyOrderEntry;
+
         /// <summary>
         /// Relative paths and prefixes shared by pages; ScreenConstants holds the same WEBAPPPATH,
         /// so changing one without the other splits the two areas.

@@ -32,6 +32,29 @@ Public MustInherit Class ContractBase
         End Set
     End Property
 
+    ''' <summary>
+    ''' The two legs of a spread: leg 1 (NCNSPNCNID1, Symbol1, SPTICKSIZE1) is the near future,
+    ''' leg 2 the next; an outright contract leaves them empty.
+    ''' </summary>
+    Public Property NCNSPNCNID1 As Long
+    Public Property NCNSPNCNID2 As Long
+    Public Property Symbol1 As String
+    Public Property Symbol2 As String
+    Public Property Token2 As Long
+    Public Property ExpiryDate2 As Long
+    Public Property BoardLotQuantity2 As Long
+    Public Property SPTICKSIZE1 As Long
+
+    Private mstrDisplayExpiryDate2 As String
+    Public Property DisplayExpiryDate2 As String
+        Get
+            Return mstrDisplayExpiryDate2
+        End Get
+        Set(ByVal value As String)
+            mstrDisplayExpiryDate2 = GetFormatedExpiryDate(value)
+        End Set
+    End Property
+
     Public MustOverride ReadOnly Property DisplayStrikePrice As Double
     Public MustOverride ReadOnly Property IsSpreadContract As Boolean
 

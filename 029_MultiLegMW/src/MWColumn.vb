@@ -15,6 +15,11 @@ Public Class MWColumn
     Public Exchange As Integer
     Public Alignment As GridConstants.TextAlignment
     Public SortDirection As GridConstants.SortDirection
+    ''' <summary>The watch's field id, the screen field it shows, its formula and its sort rank.</summary>
+    Public ID As Integer
+    Public FieldID As Integer
+    Public FormulaText As String = ""
+    Public SortSequence As Integer
 
     ''' <summary>
     ''' Sets the kind from the server's text, a name or number of GridConstants.DataType.

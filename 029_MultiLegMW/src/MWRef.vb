@@ -83,6 +83,43 @@ Public Class MWRef
         End Set
     End Property
 
+    ''' <summary>
+    ''' Set once the row has asked for the data it lacks; the fields asked for are kept until
+    ''' ApplyFields starts a new request.
+    ''' </summary>
+    Public Property HasBlankData As Boolean
+    Public ReadOnly Property RequestedFields As New List(Of Integer)
+
+    ''' <summary>The last traded price, "" when the row has none yet.</summary>
+    Public ReadOnly Property Last As String
+        Get
+            Dim lobjCell As MWData = mobjMWData(MultiLegMW.BROADCAST_MSG_NEW.LastTradePrice)
+            If lobjCell Is Nothing OrElse lobjCell.Value Is Nothing OrElse Not IsNumeric(lobjCell.Value) OrElse CDbl(lobjCell.Value) = 0 Then Return ""
+            Return lobjCell.Value
+        End Get
+    End Property
+
+    ''' <summary>The first grid row that shows this token, Nothing when none does.</summary>
+    Public ReadOnly Property DataRow As MWRow
+        Get
+            If marrRows.Count = 0 Then Return Nothing
+            Return CType(marrRows(0), MWRow)
+        End Get
+    End Property
+
+    Public Sub ApplyFields()
+        RequestedFields.Clear()
+    End Sub
+
+    Public Sub SetField(ByVal pintField As Integer)
+        If Not RequestedFields.Contains(pintField) Then RequestedFields.Add(pintField)
+    End Sub
+
+    ''' <summary>Lets go of the alert timer; the alert colour then stays until the next alert.</summary>
+    Public Sub Dispose()
+        mobjTimer = Nothing
+    End Sub
+
     Public Shared Property ShowSymbolColor As Boolean
         Get
             Return mblnShowSymbolColor

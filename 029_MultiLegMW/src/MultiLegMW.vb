@@ -15,6 +15,9 @@ Imports Infrastructure
 Public Class MultiLegMW
     Inherits UserControl
 
+    ''' <summary>The broadcast field a row without a price asks for.</summary>
+    Public ReadOnly REUTERS_LAST_FIELD As Integer = BROADCAST_MSG_NEW.LastTradePrice
+
     Public Declare Function GetInputState Lib "user32" () As Long
     ''' <summary>
     ''' Field positions within a broadcast record. Values 65 to 76 have no member, so SIZE is not

@@ -1,10 +1,10 @@
 ''' <summary>
-''' One saved formula as listed to the user.
+''' One saved formula as listed to the user; a class, so a listed formula is updated in place in its dictionary.
 ''' </summary>
-Public Structure struFormula
+Public Class struFormula
     Public intFormulaId As Integer
     Public strFormulaName As String
     Public strFormula As String
     Public strUser As String
     Public strFormulaDesc As String
-End Structure
+End Class

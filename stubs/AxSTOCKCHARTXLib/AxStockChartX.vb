@@ -362,9 +362,11 @@ Namespace AxSTOCKCHARTXLib
             End Get
         End Property
 
-        ''' <summary>Adds a value at the date; a date already held replaces that record's value.</summary>
+        ''' <summary>Adds a value at the date; a date already held replaces that record's value;
+        ''' a value for a series that was never added is dropped.</summary>
         Public Sub AppendValue(ByVal name As String, ByVal jdate As Double, ByVal value As Double)
-            Dim s As Series = FindSeries(name)
+            Dim s As Series = FindSeriesOrNothing(name)
+            If s Is Nothing Then Exit Sub
             Dim index As Integer = s.JDates.IndexOf(jdate)
             If index >= 0 Then
                 s.Values(index) = value

@@ -60,6 +60,7 @@ namespace BrokerServer
                     case "listarbitragetransaction": return ArbitrageTransactions(pobjParameters["APID"]);
                     case "getlistofcashandfutureprice": return CashAndFuturePrices(pobjParameters["SecurityKeys"]);
                     case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);
+                    case "dataforfinchart": return FinChart(pobjParameters);
                 }
                 if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase) || (pstrServlet.StartsWith("List", StringComparison.OrdinalIgnoreCase) && (pstrServlet.IndexOf("Contract", StringComparison.OrdinalIgnoreCase) >= 0 || pstrServlet.IndexOf("Securit", StringComparison.OrdinalIgnoreCase) >= 0)))
                     return ContractSearch(pstrServlet, pobjParameters, lstrKey);

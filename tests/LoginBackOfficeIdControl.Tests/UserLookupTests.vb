@@ -23,4 +23,24 @@ Public Class UserLookupTests
         Assert.Equal({7}, lobjFound.Select(Function(u) u.UserId).ToArray())
     End Sub
 
+    ''' <summary>
+    ''' The terminal's search settings choose the fields the typed text is matched on.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSearchSettingsChooseTheFieldsMatched()
+        Dim lobjUser As New LoginBackOfficeIdControl.User
+        lobjUser.dctUserColl = New Dictionary(Of Long, UserDetails) From {
+            {7, New UserDetails With {.UserId = 7, .LoginId = "ravi", .BackOfficeId = "AB12", .FirstName = "Ravi", .LastName = "Shah"}},
+            {8, New UserDetails With {.UserId = 8, .LoginId = "Shanti", .BackOfficeId = "CD34", .FirstName = "Meena", .LastName = "Rao"}}}
+        Try
+            LoginBackOfficeIdControl.User.SearchByLastName = False
+            Assert.Equal({8}, lobjUser.FetchUsersForLinq("Sh").Select(Function(u) u.UserId).ToArray())
+            LoginBackOfficeIdControl.User.SearchByLoginId = False
+            Assert.Empty(lobjUser.FetchUsersForLinq("Sh"))
+        Finally
+            LoginBackOfficeIdControl.User.SearchByLastName = True
+            LoginBackOfficeIdControl.User.SearchByLoginId = True
+        End Try
+    End Sub
+
 End Class

@@ -104,4 +104,43 @@ Public Class MarketWatchRowTests
         Assert.Same(lobjLeg0.MWDataArray(19), lobjMWRow.FormulaContext.GetVarValue("0.SellPrice"))
         Assert.Null(lobjMWRow.FormulaContext.GetVarValue("2.LastTradePrice"))
     End Sub
+
+    ''' A two-leg watch as the local database answers it: one column per leg (the last price)
+    ''' and a spread formula column.
+    Private Function SpreadWatch() As String
+        Dim lstrInfo(19) As String
+        lstrInfo(0) = "9" : lstrInfo(2) = "Spread" : lstrInfo(12) = "Near^1^2,Far^1^2" : lstrInfo(16) = "2"
+        Dim lstrNear() As String = Broadcast("1") : lstrNear(3) = "2" : lstrNear(4) = "500" : lstrNear(8) = "100"
+        Dim lstrFar() As String = Broadcast("1") : lstrFar(3) = "2" : lstrFar(4) = "600" : lstrFar(8) = "103"
+        Return String.Join("~", New String() {"0||19", String.Join("|", lstrInfo), "0||3|14",
+            "1|8|0|0|LTP|||2|80|2|8|0|0|1", "2|8|1|1|LTP|||2|80|2|8|0|0|1", "3|0|0|2|Spread|Far.LastTradePrice - Near.LastTradePrice||2|80|2|0|0|0|1",
+            "0||2|77", String.Join("|", lstrNear), String.Join("|", lstrFar), "0||1|12", "7|1|2|500|1||8|1|2|600|1||"})
+    End Function
+
+    <Fact>
+    Public Sub ABroadcastUpdatesTheLegAndItsSpreadAndDeleteForgetsTheTokens()
+        Dim lctlGrid As New MultiLegMW
+        Dim lfrmHost As New System.Windows.Forms.Form
+        lctlGrid.GridFont = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel)
+        lfrmHost.Controls.Add(lctlGrid)
+        lfrmHost.Show()
+        Dim lobjHelper As New MarketWatchHelper(SpreadWatch(), lctlGrid, False)
+        Assert.Equal(2, lobjHelper.NoOfLegs)
+        Assert.Equal("Far", lobjHelper.LegNames(1))
+        Assert.Equal(1, lctlGrid.MaxRow)
+        Assert.Equal("Near.LTP", lctlGrid.GetColumnInfo(0).Name)
+        Assert.Equal("3", lctlGrid.GetCellData(0, 2))
+
+        Dim lstrTick() As String = Broadcast("1") : lstrTick(3) = "2" : lstrTick(4) = "500" : lstrTick(8) = "101.5"
+        Dim lobjUpdated As ArrayList = lobjHelper.FillDatahash_BC_And_Attribute(-1, String.Join("|", lstrTick))
+        lobjHelper.EvaluateFormulasFromBroadcast(CType(lobjUpdated(0), MWRef), Nothing)
+        Assert.Equal("101.5", lctlGrid.GetCellData(0, 0))
+        Assert.Equal("1.5", lctlGrid.GetCellData(0, 2))
+        lstrTick(4) = "999"
+        Assert.Null(lobjHelper.FillDatahash_BC_And_Attribute(-1, String.Join("|", lstrTick)))
+
+        lobjHelper.DeleteRow(0, lctlGrid.GetRowInfo(0), False)
+        Assert.Equal(0, lobjHelper.MW_Datahash.Count)
+        lfrmHost.Close()
+    End Sub
 End Class

@@ -21,6 +21,10 @@ Public Class UtilityScriptTests
             "INSERT INTO ZALVITRORepoContracts VALUES (7, 900007, 'GS2016', 'GS2016', 'B1', 'GSEC', 'T+1', 'TRANSFERABLE', '3', '', 1, 1, 100, 2, 1, 1356566400, '27 Dec 2012', 7);" & _
             "INSERT INTO DebtBonds VALUES (5, 800005, 'GOI2030', 'GOI 2030', 'IN0020200001', 'WDM', 1, 100, '', 7.5, 1.25, '', 1, 1, 2, 1);" & _
             "INSERT INTO ZALVITROContracts VALUES (4, 60000001, 'OS', 'S', 'ACC', 1356566400, '27 Dec 2012', 'DEC', 0, '', '', 0, 50, 0, 'ACCDECSPD', '870001', 1, 1, 5, 4);" & _
+            "INSERT INTO ZALVITROContracts VALUES (5, 60000005, 'SO', 'O', 'ACC', 1356566400, '27 Dec 2012', 'DEC', 125000, 'CE', 'E', 0, 50, 0, 'ACCDEC1250CE', '870005', 1, 1, 5, 5);" & _
+            "INSERT INTO ZALVITROContracts VALUES (6, 60000006, 'SF', 'F', 'ACC', 1362009600, '28 Feb 2013', 'FEB', 0, '', '', 0, 50, 0, 'ACCFEBFUT', '870006', 1, 1, 5, 6);" & _
+            "INSERT INTO ZALVITROContracts VALUES (7, 60000007, 'SF', 'F', 'ACC', 1359590400, '31 Jan 2013', 'JAN', 0, '', '', 0, 75, 0, 'ACCJANFUT', '870007', 1, 1, 10, 7);" & _
+            "INSERT INTO ZALVITROContracts VALUES (8, 60000008, 'SF', 'F', 'ACC', 1356566400, '27 Dec 2012', 'DEC', 0, '', '', 0, 50, 0, 'ACCDECFUT', '870008', 1, 1, 5, 8);" & _
             "INSERT INTO StarMFContracts VALUES (1, 'AXF1', 'R1', 'A1', 'INF1', 'AXIS', 'AXIS FUND', 'DP', 5000, 1, 99999, 'Y', '14:00', 'DP', 10, 1, 999, 'Y', '15:00', 'KARVY', 'Y', 'N', 'EQUITY', 'Y', 'N', 'N', 'T2', 1, 25.5);" & _
             "INSERT INTO StarMFContracts VALUES (2, 'AXF2', 'R2', 'A2', 'INF2', 'AXIS', 'AXIS FUND', 'DP', 1000, 1, 99999, 'Y', '14:00', 'DP', 1, 1, 999, 'Y', '15:00', 'KARVY', 'Y', 'N', 'EQUITY', 'N', 'N', 'N', 'T2', 1, 11);")
         Dim lobjViews As Reflection.MethodInfo = GetType(ContractSearchController).GetMethod("CreateViewMyContracts", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -96,6 +100,13 @@ Public Class UtilityScriptTests
     End Sub
 
     <Fact>
+    Public Sub SpreadLegsAreTheNearAndNextFuturesOfItsAsset()
+        Dim lobjSpread As ContractBase = CType(GetScriptSpreads(1, 200, "ACCDECSPD", ""), ContractBase)
+        Assert.Equal({8L, 5L, 7L, 60000007L, 1359590400L, 75L}, {lobjSpread.NCNSPNCNID1, lobjSpread.SPTICKSIZE1, lobjSpread.NCNSPNCNID2, lobjSpread.Token2, lobjSpread.ExpiryDate2, lobjSpread.BoardLotQuantity2})
+        Assert.Equal({"ACC", "ACC", "31 Jan 2013"}, {lobjSpread.Symbol1, lobjSpread.Symbol2, lobjSpread.DisplayExpiryDate2})
+    End Sub
+
+    <Fact>
     Public Sub StrikesConvertBetweenShownAndStoredPerMarket()
         Assert.Equal("125000", GetActualStrikePrice("1250", 2))
         Assert.Equal("745000", GetActualStrikePrice("74.5", 4))
@@ -108,5 +119,30 @@ Public Class UtilityScriptTests
         Assert.Equal(Constants.General.SGT_FUTURES_VALUE, UtilityEMS.GetSegment(" futidx ", ""))
         Assert.Equal(Constants.General.SGT_EQUITY_VALUE, UtilityEMS.GetSegment("", "ACC"))
         Assert.Equal(-1, UtilityEMS.GetSegment(Nothing, ""))
+    End Sub
+
+    <Fact>
+    Public Sub BusinessLogicRoundTripsThroughTheFileTheTerminalHandsToTheChart()
+        Dim lobjLogic As BusinessLogic = BusinessLogic.GetInstance()
+        lobjLogic.LoginDetails = UtilityLoginDetails.GETInstance()
+        lobjLogic.LoginDetails.UserLoginId = "DEALER1"
+        lobjLogic.ConnectionParameters = UtilityConnParameters.GetInstance()
+        lobjLogic.EMS = UtilityEMS.GetInstance
+        lobjLogic.ScriptDetails = UtilityScript.GetInstance
+        lobjLogic.ScriptDetails.InitializeCollections()
+        ' The script is now cached in a collection with a timer.
+        Assert.Equal("ACC", lobjLogic.ScriptDetails.GetScript(2, 35001, 2).Symbol)
+
+        ' As the terminal's SerializeBO writes it and the chart's Main reads it.
+        Dim lobjFormatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+        Dim lobjCopy As BusinessLogic
+        Using lobjStream As New IO.MemoryStream
+            lobjFormatter.Serialize(lobjStream, lobjLogic)
+            lobjStream.Position = 0
+            lobjCopy = CType(lobjFormatter.Deserialize(lobjStream), BusinessLogic)
+        End Using
+        Assert.Equal("DEALER1", lobjCopy.LoginDetails.UserLoginId)
+        lobjCopy.ScriptDetails.InitializeCollections()
+        Assert.Equal(35001L, lobjCopy.ScriptDetails.GetScript(2, 35001, 2).Token)
     End Sub
 End Class

@@ -120,7 +120,7 @@ Public Class ScriptSearch
                 mstrMarket = mobjBusinessLogic.EMS.GetMarketString(CStr(lobjScript.MarketId))
                 mstrSymbol = lobjScript.Symbol
                 If lobjScript.MarketId = Constants.General.MKT_EQUITY_VALUE Then
-                    mstrSeries = lobjScript.Group
+                    mstrSeries = CObj(lobjScript).Group
                 Else
                     ' Any script outside the equity market must be a ContractBase; another type
                     ' makes these casts throw.

@@ -377,7 +377,7 @@ Partial Public Class frmChart
     End Sub
 
     Private Sub ShowNewsData(ByVal pobjNewsItem As NewsItem)
-        CommonDialog.MyMessage.Show(pobjNewsItem.NewsData, pobjNewsItem.NewsTime.ToString, pobjNewsItem.NewsHeadline, , CommonDialog.CustomDialogIcons.Information)
+        CommonDialog.MyMessage.Show(pobjNewsItem.NewsData, pobjNewsItem.NewsTime.ToString, pobjNewsItem.NewsHeadline, CommonDialog.CustomDialogIcons.Information)
     End Sub
 
     Private Sub mniDeleteSeries_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mniDeleteSeries.Click

@@ -15,8 +15,6 @@ Partial Public Class frmChart
 
 #Region "Variables"
 
-    Public Const SRCCOPY As Integer = &HCC0020
-
 #End Region
 
 #Region "ToolBar Click Function"
@@ -221,7 +219,10 @@ Partial Public Class frmChart
                     Call SaveChartFile()
 
                 Case "EMAIL"
-
+                    ' The snapshot is taken now; frmEmail's SetEmailParams hands back the address.
+                    mPrintBitMap = CreateBitmap(StockChartX1)
+                    mobjEmail = New frmEmail
+                    mobjEmail.Show()
             End Select
             Exit Sub
         Catch ex As Exception
@@ -566,6 +567,14 @@ Partial Public Class frmChart
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Detaches this chart from the shared events that LoadInitialSettings subscribed it to.
+    ''' </summary>
+    Private Sub unsubscribeSM()
+        RemoveHandler frmEmail.SetEmailParams, AddressOf getEmailParams
+        RemoveHandler frmCombinationalCharts.onChartTypeSelection, AddressOf SetCombinationalCharts
     End Sub
 
     Private Sub SaveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveToolStripMenuItem.Click

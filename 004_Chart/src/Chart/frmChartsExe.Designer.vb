@@ -1,4 +1,5 @@
 Namespace Chart
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmChartsExe
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

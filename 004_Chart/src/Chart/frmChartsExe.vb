@@ -404,7 +404,7 @@ Public Class frmChartsExe
                     mintMarketId = psrtScriptDetails.MarketId
                     mintToken = psrtScriptDetails.Id
                     mstrSymbol = psrtScriptDetails.Symbol
-                    mstrSeries = psrtScriptDetails.Group
+                    mstrSeries = CObj(psrtScriptDetails).Group
                     mstrInstrumentName = ""
                     mstrOptionType = ""
                     mstrExpiryDate = ""
@@ -1094,6 +1094,7 @@ Public Class frmChartsExe
             Case "LOAD"
                 LoadChartFile()
             Case "EMAIL"
+                If Not Me.ActiveMdiChild Is Nothing Then CType(Me.ActiveMdiChild, frmChart).toolBarFucntion("EMAIL")
             Case "PREVIEW"
                 If Not Me.ActiveMdiChild Is Nothing Then CType(Me.ActiveMdiChild, frmChart).printPicture(True)
             Case "PRINT"

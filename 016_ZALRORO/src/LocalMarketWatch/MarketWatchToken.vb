@@ -616,4 +616,10 @@ Namespace LocalMarketWatch
 #End Region
 
     End Class
+    ''' <summary>
+    ''' Row states of a watch token; rows above 0 are live, and an edit adds 1.
+    ''' </summary>
+    Public Enum EnumMarketWatchTokenState
+        Added = 1
+    End Enum
 End Namespace

@@ -23,7 +23,8 @@ Namespace UtilitiesHelper
         Public SecureServlets As Hashtable
         Public ZalvitroScriptCodes As String()
 
-        Private mobjScripts As GlobalCollection
+        ''' <summary>A cache with a timer: not written with the rest; InitializeCollections makes a new one.</summary>
+        <NonSerialized()> Private mobjScripts As GlobalCollection
         Private mobjExpiryDates As MyExpiryDatesHash
 
         Protected Sub New()
@@ -60,6 +61,8 @@ Namespace UtilitiesHelper
 
         Protected Overridable ReadOnly Property Connection() As IDbConnection
             Get
+                ' Another process (the charts program) that reads this object from a file opens its own.
+                If MastersConnection Is Nothing Then ConnectMasters()
                 Return MastersConnection
             End Get
         End Property
@@ -478,21 +481,50 @@ Namespace UtilitiesHelper
 
 #Region "Spreads"
         ''' <summary>
-        ''' The ZALVITRO spread contracts (product type "S") of F&amp;O and currency, under the
-        ''' names of the contract classes; ContractMarket is the market of their table, ScriptID
-        ''' the series code that the spread broadcast carries.
+        ''' The ZALVITRO contracts of F&amp;O and currency under the names of the contract classes;
+        ''' ContractMarket is the market of their table, ScriptID the series code that the spread
+        ''' broadcast carries.
         ''' </summary>
-        Private Shared ReadOnly SPREAD_CONTRACTS As String = "(SELECT BCNID AS Id, BCNToken AS Token, BCNInstrumentType AS InstrumentName, BCNProductType AS ProductType, BCNAssetCode AS Symbol, BCNExpiryDate AS ExpiryDate, BCNDisplayExpiryDate AS DisplayExpiryDate, BCNStrikePrice AS StrikePrice, BCNOptionStyle AS OptionType, BCNSeriesName AS Name, CAST(BCNSeriesCode AS INTEGER) AS ScriptID, BCNMarketLot AS BoardLotQuantity, BCNTickSize AS TickSize, BCNPQFactor AS PQFactor, BCNSequenceId AS SequenceId, " & EX_ZALVITRO_VALUE & " AS Exchange, " & MKT_DERIVATIVE_VALUE & " AS ContractMarket FROM ZALVITROContracts WHERE UPPER(BCNProductType) = 'S'" & _
-            " UNION ALL SELECT BCCID, BCCToken, BCCInstrumentType, BCCProductType, BCCAssetCode, BCCExpiryDate, BCCDisplayExpiryDate, BCCStrikePrice, BCCOptionStyle, BCCSeriesName, CAST(BCCSeriesCode AS INTEGER), BCCMarketLot, BCCTickSize, BCCPQFactor, BCCSequenceId, " & EX_ZALVITRO_VALUE & ", " & MKT_CURRENCY_VALUE & " FROM ZALVITROCurrencyContracts WHERE UPPER(BCCProductType) = 'S')"
+        Private Shared ReadOnly ZALVITRO_FO_CONTRACTS As String = "(SELECT BCNID AS Id, BCNToken AS Token, BCNInstrumentType AS InstrumentName, BCNProductType AS ProductType, BCNAssetCode AS Symbol, BCNExpiryDate AS ExpiryDate, BCNDisplayExpiryDate AS DisplayExpiryDate, BCNStrikePrice AS StrikePrice, BCNOptionStyle AS OptionType, BCNSeriesName AS Name, CAST(BCNSeriesCode AS INTEGER) AS ScriptID, BCNMarketLot AS BoardLotQuantity, BCNTickSize AS TickSize, BCNPQFactor AS PQFactor, BCNSequenceId AS SequenceId, " & EX_ZALVITRO_VALUE & " AS Exchange, " & MKT_DERIVATIVE_VALUE & " AS ContractMarket FROM ZALVITROContracts" & _
+            " UNION ALL SELECT BCCID, BCCToken, BCCInstrumentType, BCCProductType, BCCAssetCode, BCCExpiryDate, BCCDisplayExpiryDate, BCCStrikePrice, BCCOptionStyle, BCCSeriesName, CAST(BCCSeriesCode AS INTEGER), BCCMarketLot, BCCTickSize, BCCPQFactor, BCCSequenceId, " & EX_ZALVITRO_VALUE & ", " & MKT_CURRENCY_VALUE & " FROM ZALVITROCurrencyContracts)"
+
+        ''' <summary>The spread contracts among them: product type "S".</summary>
+        Private Shared ReadOnly SPREAD_CONTRACTS As String = "(SELECT * FROM " & ZALVITRO_FO_CONTRACTS & " WHERE UPPER(ProductType) = 'S')"
 
         ''' <summary>The spread of a scrip id (its name), tagged with the spread market asked for (200 options, 400 futures).</summary>
         Public Function GetScriptSpreads(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrScripId As String, ByVal pstrSeries As String) As IScript
-            Return FirstScript(Query("SELECT *, @p1 AS Market FROM " & SPREAD_CONTRACTS & " WHERE Exchange = @p0 AND UPPER(Name) = @p2", pintExchangeId, pintMarketId, Upper(pstrScripId)))
+            Return SpreadWithLegs(Query("SELECT *, @p1 AS Market FROM " & SPREAD_CONTRACTS & " WHERE Exchange = @p0 AND UPPER(Name) = @p2", pintExchangeId, pintMarketId, Upper(pstrScripId)))
         End Function
 
         ''' <summary>The spread of a token, tagged with the spread market asked for; the token alone picks it.</summary>
         Public Function GetScriptByTokenSpreads(ByVal pintExchangeId As Integer, ByVal plngToken As Long, ByVal pintMarketId As Integer, ByVal pstrScripCode As String) As IScript
-            Return FirstScript(Query("SELECT *, @p1 AS Market FROM " & SPREAD_CONTRACTS & " WHERE Exchange = @p0 AND Token = @p2", pintExchangeId, pintMarketId, plngToken))
+            Return SpreadWithLegs(Query("SELECT *, @p1 AS Market FROM " & SPREAD_CONTRACTS & " WHERE Exchange = @p0 AND Token = @p2", pintExchangeId, pintMarketId, plngToken))
+        End Function
+
+        ''' <summary>
+        ''' The spread of the first row with its legs: the futures (not spreads, no strike) of its
+        ''' asset in its table, the nearest at or after its expiry as leg 1 and the next as leg 2.
+        ''' </summary>
+        Private Function SpreadWithLegs(ByVal pobjTable As DataTable) As IScript
+            Dim lobjSpread As ContractBase = CType(FirstScript(pobjTable), ContractBase)
+            If lobjSpread Is Nothing Then Return Nothing
+            Dim lobjLegs As ScriptCollection = Scripts(Query("SELECT *, ContractMarket AS Market FROM " & ZALVITRO_FO_CONTRACTS & " WHERE ContractMarket = @p0 AND UPPER(Symbol) = @p1 AND UPPER(ProductType) <> 'S' AND COALESCE(StrikePrice, 0) <= 0 AND ExpiryDate >= @p2 ORDER BY ExpiryDate LIMIT 2", pobjTable.Rows(0)("ContractMarket"), Upper(lobjSpread.Symbol), lobjSpread.ExpiryDate))
+            If lobjLegs.Count > 0 Then
+                Dim lobjLeg1 As ContractBase = CType(lobjLegs.Item(0), ContractBase)
+                lobjSpread.NCNSPNCNID1 = lobjLeg1.Id
+                lobjSpread.Symbol1 = lobjLeg1.Symbol
+                lobjSpread.SPTICKSIZE1 = lobjLeg1.TickSize
+            End If
+            If lobjLegs.Count > 1 Then
+                Dim lobjLeg2 As ContractBase = CType(lobjLegs.Item(1), ContractBase)
+                lobjSpread.NCNSPNCNID2 = lobjLeg2.Id
+                lobjSpread.Symbol2 = lobjLeg2.Symbol
+                lobjSpread.Token2 = lobjLeg2.Token
+                lobjSpread.ExpiryDate2 = lobjLeg2.ExpiryDate
+                lobjSpread.DisplayExpiryDate2 = lobjLeg2.DisplayExpiryDate
+                lobjSpread.BoardLotQuantity2 = lobjLeg2.BoardLotQuantity
+            End If
+            Return lobjSpread
         End Function
 
         ''' <summary>
