@@ -686,15 +686,15 @@ Public Class ConnectionSettings
                 ' the server's reply. A non-numeric first field throws and ends up in the general
                 ' error message.
                 If CInt(objResponseHelper.getField(0, 0)) > 0 Then
-                    System.Windows.Forms.MessageBox.Show(objResponseHelper.getField(0, 1), modMDI.gstrMyTitle, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+                    System.Windows.Forms.MessageBox.Show(objResponseHelper.getField(0, 1), modMDI.gstrMyTitle, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
                 End If
 
             ElseIf (DirectCast(sender, Process).ExitCode = ExitCodeBow.FileNotGenerated) Then
-                System.Windows.Forms.MessageBox.Show("There Some problem While Gnerating a File", modMDI.gstrMyTitle, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+                System.Windows.Forms.MessageBox.Show("There Some problem While Gnerating a File", modMDI.gstrMyTitle, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
             End If
         Catch ex As InvalidOperationException
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show("There Some problem While Gnerating a File" & ex.Message, modMDI.gstrMyTitle, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+            System.Windows.Forms.MessageBox.Show("There Some problem While Gnerating a File" & ex.Message, modMDI.gstrMyTitle, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
         End Try
 
 

@@ -193,7 +193,7 @@ Public Class DefaultOrderSettingsSqlite
             lobjCommand.ExecuteNonQuery()
 
         Catch ex As Exception
-            WriteLog("Error while setting scrip wise default values." & ex.Message)
+            Logger.WriteLog("Error while setting scrip wise default values." & ex.Message)
         Finally
             If lobjCommand Is Nothing = False Then
                 lobjCommand.Dispose()

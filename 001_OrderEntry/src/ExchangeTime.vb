@@ -1,4 +1,5 @@
 Imports Infrastructure
+Imports Infrastructure.Logger
 
 Public Class ExchangeTime
 

@@ -1,3 +1,4 @@
+Imports Constants
 Imports Constants.UserBean
 Imports GuiSplitGrid
 Imports Components.ColumnInfo
@@ -39,7 +40,7 @@ Partial Public Class frmEmployeeUsers
 
 
         If Not rbUserFirstName.Checked And Not rbUserLoginID.Checked And Not rbUserBackOfficeId.Checked And Not rbUserOwnerId.Checked Then
-            MyMessage.Show("Please Select an Option", Me.Text, MyMessage.SmallButtons.btnOK)
+            MyMessage.Show("Please Select an Option", Me.Text, Me.Text, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
         ' With no employee selected, lngUSId stays 0 and is sent as "0".
@@ -342,7 +343,7 @@ Partial Public Class frmEmployeeUsers
                 lstrUSId = objEmp.USId
                 Call CheckDuplicateSubUsers(lstrUSId, lstrAddUser)
                 If mblnRemoveDuplicate Then
-                    CommonDialog.MyMessage.Show("Record already exists", Me.Text, MyMessage.SmallButtons.btnOK)
+                    CommonDialog.MyMessage.Show("Record already exists", Me.Text, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 End If
                 Try

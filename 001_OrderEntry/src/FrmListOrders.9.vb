@@ -30,6 +30,17 @@ Partial Public Class frmListOrders
     Private mstrValue08, mstrValue925 As String
     Private mstrValue2629, mstrValue3045 As String
     Private mstrValue4760, mstrValue65 As String
+    Private mstrHeader04Mod, mstrHeader921A, mstrHeader921B, mstrHeader921C As String
+    Private mstrValue08Mod, mstrValue919, mstrValue2125 As String
+    Private mobjPortfolio As Object
+
+    <System.Runtime.InteropServices.DllImport("user32.dll")>
+    Private Shared Function SendMessageW(ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As Int32, ByVal lParam As Int32) As Int32
+    End Function
+
+    Private Sub ResetColumnFilter()
+        btnResetFilters_Click(Nothing, EventArgs.Empty)
+    End Sub
 
 #End Region
 

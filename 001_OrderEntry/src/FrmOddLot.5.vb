@@ -90,7 +90,7 @@ Partial Public Class FrmOddLot
         If cboScripCode.Text.Trim.Length > 0 Then
             ' The query is always built with the buy value; both sides come back in one response
             ' and are split in ViewResponse.
-            GetDataFromServer("ViewOddLotQuery", GetNamesCash(), GetValuesCash(BUY_VALUE), False, Me.mobjMessageViewDelegate, False, "")
+            GetDataFromServer("ViewOddLotQuery", GetNamesCash(), GetValuesCash(CStr(BUY_VALUE)), False, Me.mobjMessageViewDelegate, False, "")
         Else
             MessageBox_Show(Me, "Please Select proper Scrip.", gstrMyTitle, "", MessageBoxIcon.Exclamation)
             cboScripCode.Focus()
@@ -382,7 +382,7 @@ Partial Public Class FrmOddLot
                         For lintcounter = 5 To lstrResponse.Length - 1
                             Dim lstrTemp() As String = lstrResponse(lintcounter).Split(CType("|", Char()))
                             If txtmaxupperlimit.Text.Trim.Length = 0 OrElse CInt(txtmaxupperlimit.Text) = 0 OrElse CInt(lstrTemp(2)) <= CInt(txtmaxupperlimit.Text) Then
-                                If lstrTemp(3) = BUY_VALUE Then
+                                If lstrTemp(3) = CStr(BUY_VALUE) Then
                                     ' Quantities are parsed as Double and then converted back to
                                     ' Integer, so a fractional quantity is rounded into the total.
                                     lintTotalQtyBuy = CInt(lintTotalQtyBuy + CDbl(lstrTemp(2)))

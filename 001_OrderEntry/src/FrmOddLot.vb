@@ -98,6 +98,4 @@ Partial Public Class FrmOddLot
     'Events
     Public Event OrderSent As OrderSentEventHandler
 
-    Private Property OddLotPosition() As Integer
-
 End Class

@@ -2,6 +2,7 @@ Imports Finisar.SQLite
 Imports System.Text
 Imports System.Globalization
 Imports Infrastructure
+Imports Utilities
 
 
 Public Class LocalDbUtility

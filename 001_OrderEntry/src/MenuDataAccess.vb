@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports GUI.LocalDbUtility
+Imports LocalDbUtility
 
 Public Class MenuDataAccess
     Private mobjKeyMapConn As Finisar.SQLite.SQLiteConnection
@@ -52,5 +52,21 @@ Public Class MenuDataAccess
             ' On any error, the ids read so far are returned.
             Return mobjMenuColl
         End Try
+    End Function
+
+    ''' <summary>
+    ''' The event name of each menu id (MYMenuItem.Name), so that a mapped key runs the same
+    ''' handler as its menu item.
+    ''' </summary>
+    Public Function GetMenuNames() As Hashtable
+        Dim lobjNames As New Hashtable
+        Dim lCommand As Finisar.SQLite.SQLiteCommand = mobjKeyMapConn.CreateCommand()
+        lCommand.CommandText = "SELECT Id, Name FROM MYMenuItem"
+        Using lRdr As Finisar.SQLite.SQLiteDataReader = lCommand.ExecuteReader()
+            While lRdr.Read()
+                lobjNames(lRdr("Id")) = lRdr("Name").ToString()
+            End While
+        End Using
+        Return lobjNames
     End Function
 End Class

@@ -1,6 +1,7 @@
 Imports System.ComponentModel
-Imports ScreensConstants
+Imports Utilities.ScreensConstants
 Imports Infrastructure
+Imports LocalDbUtility
 
 ''' <summary>
 ''' Copies a stored template market watch and its field rows into a new market watch on the user

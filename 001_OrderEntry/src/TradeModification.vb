@@ -4,7 +4,7 @@
 Public Class TradeModification
     Public Property ModifiedQty As Integer
     Public Property BuySellIndicator As Short
-    Public Property IntrdayDeliver As Char
+    Public Property IntrdayDeliver As String
     Public Property SegmentID As Short
     Public Property SDID As String
 End Class

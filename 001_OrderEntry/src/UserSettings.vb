@@ -1,4 +1,5 @@
 Imports Finisar.SQLite
+Imports LocalDbUtility
 Imports Infrastructure
 
 Public Class UserSettings

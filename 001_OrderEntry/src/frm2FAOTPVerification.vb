@@ -18,6 +18,11 @@ Public Class frm2FAOTPVerification
         MSG
     End Enum
 
+    ' The answer's status and message stand in its first record.
+    Enum RecordIndex
+        Index0
+    End Enum
+
     '~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~
     'TAG                      : OTP_AUTH_PARM_DECLARATION 
     'CHANGE                   : Declaration of OTP authentication Parameters

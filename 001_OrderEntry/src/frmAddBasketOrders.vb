@@ -728,7 +728,7 @@ Public Class frmAddBasketOrders
 
 
     Private Sub frmAddBasketOrders_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
-        If (e.KeyCode = Keys.Escape) Then
+        If (e.KeyCode = System.Windows.Forms.Keys.Escape) Then
             Me.Close()
         End If
     End Sub

@@ -727,7 +727,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
     ''' Runs on a thread-pool thread from the one-shot timer. FetchDataFromServer marshals itself
     ''' onto the UI thread.
     ''' </summary>
-    Private Sub MarginSummaryLoadOptimizer()
+    Private Sub MarginSummaryLoadOptimizer(ByVal state As Object)
         Try
             If mobjCachedTradeClients IsNot Nothing Then
                 ' With more than two cached clients all users are refreshed

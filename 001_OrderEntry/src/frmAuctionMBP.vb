@@ -741,7 +741,7 @@ Partial Public Class frmAuctionMBP
         End If
         lstrValid = gobjUtilityEMS.ValidEMSCombination(lstrExchangeText, pstrSegment, lstrMarketText)
         If lstrValid <> "" Then
-            MyMessage.Show(lstrValid, gstrMyTitle, Text, 5)
+            MyMessage.Show(lstrValid, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Warning)
         Else
             If (cboMarket.Text.Trim.ToUpper = Constants.General.MKT_EQUITY.Trim.ToUpper) AndAlso (gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_ZALVITRO_VALUE _
             OrElse gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_NSE_VALUE) Then

@@ -166,7 +166,7 @@ Public Class frmBearish
         mobjScripColl = New ScriptCollection
         ' A Nothing in the first slot is taken to mean that column is not in the list.
         If larrExchange(0) Is Nothing OrElse larrStrEMSMkt(0) Is Nothing OrElse larrStrToken(0) Is Nothing Then
-            CommonDialog.MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, 1)
+            CommonDialog.MyMessage.Show("Please select Exchange,Segment and Token Columns from the SelectColumn option.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -213,7 +213,7 @@ Public Class frmBearish
             ctlInheritedList.SetMessage(pstrResult)
             Exit Sub
         End If
-        CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, 1)
+        CommonDialog.MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
     End Sub
 #End Region
 

@@ -159,7 +159,7 @@ Partial Public Class frmBroker
             End Try
             mobjRecordHelper = New RecordHelper(strData)
             FillControlsWithValues()
-            strMarket = mobjRecordHelper.getFieldByName(ROW_DATA_START, f_Market)
+            strMarket = mobjRecordHelper.getFieldByName(ROW_DATA_START, Constants.BrokerBean.f_Market)
 
         Else
             mobjRecordHelper = New RecordHelper(MakeDataString())

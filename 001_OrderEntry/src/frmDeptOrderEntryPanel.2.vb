@@ -54,6 +54,33 @@ Partial Public Class frmDeptOrderEntryPanel
     End Sub
 #End Region
 
+    Private Sub frmDepthOrderEntryPanel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        mobjSize = Me.Size
+        mobjMessageArrivedDelegate = New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf OrderResponseArrived)
+        FillClientType()
+        FillGoodTillCancel()
+        SetSizeNLoc()
+        mCurrFormLocation = Me.Location
+    End Sub
+
+    ''' <summary>
+    ''' The panel is dragged by its body: MouseDown keeps the grip, MouseMove follows it until
+    ''' MouseUp, and the place reached is the one SaveWinSizenLoc stores.
+    ''' </summary>
+    Private Sub frmDepthOrderEntryPanel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+        mblnClick = True
+        mouse_offset = New Point(-e.X, -e.Y)
+    End Sub
+
+    Private Sub frmDepthOrderEntryPanel_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+        If mblnClick Then
+            newLocation = Control.MousePosition
+            newLocation.Offset(mouse_offset.X, mouse_offset.Y)
+            Me.Location = newLocation
+            mCurrFormLocation = newLocation
+        End If
+    End Sub
+
     Private Sub frmDepthOrderEntryPanel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
 
         mblnClick = False

@@ -300,7 +300,7 @@ Partial Public Class frmDeptOrderEntryPanel
     Public Sub EditOrder(ByRef pobjDeptOrderEntry As OrderEntry.DeptOrderEntry)
         ClearControls()
         Me.mobjDeptOrderEntry = pobjDeptOrderEntry
-        mobjDeptOrderEntry.Mode = Utilities.Enums.OrderUpdateMode.Modification
+        mobjDeptOrderEntry.Mode = Constants.OrderConstants.EDIT_ORDER_MODE
 
         ' In modify mode the symbol, ISIN, back office, client type, settlement type and negotiate
         ' controls are locked.
@@ -318,7 +318,7 @@ Partial Public Class frmDeptOrderEntryPanel
         'Cleared controls inorder to load the latest positions before negotiating.
         ClearControls()
         Me.mobjDeptOrderEntry = pobjDeptOrderEntry
-        mobjDeptOrderEntry.Mode = Utilities.Enums.OrderUpdateMode.Insertion
+        mobjDeptOrderEntry.Mode = Constants.OrderConstants.ADD_ORDER_MODE
         'set BO for login 
         'TP-520
         If Not modMDI.gobjUtilityLoginDetails Is Nothing Then
@@ -473,7 +473,7 @@ Partial Public Class frmDeptOrderEntryPanel
         End If
         ' Modification mode overrides the Buy or Sell caption. The ampersand makes Alt+M the
         ' mnemonic.
-        If mobjDeptOrderEntry.Mode = Utilities.Enums.OrderUpdateMode.Modification Then
+        If mobjDeptOrderEntry.Mode = Constants.OrderConstants.EDIT_ORDER_MODE Then
             btnBuySell.Text = "&Modify"
         End If
         Me.ResumeLayout()

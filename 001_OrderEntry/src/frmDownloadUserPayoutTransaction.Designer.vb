@@ -1,4 +1,4 @@
-Public Class frmDownloadUserPayoutTransaction
+Partial Public Class frmDownloadUserPayoutTransaction
     Inherits GUI.cmpForm
 
     'Form overrides dispose to clean up the component list.

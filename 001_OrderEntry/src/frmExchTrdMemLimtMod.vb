@@ -11,7 +11,7 @@ Public Class frmExchTrdMemLimtMod
     Private mobjDelegate As ResponseReturned
     Private mstrLimitNameParam(9) As String
     Private mstrLimitValueParam(9) As String
-    Private mobjFrmCMExchLimt As frmCMExchangeLimit
+    Private mobjFrmCMExchLimt As frmExchangeLimit
     Private mstrClientCode As String
     ''' <summary>
     ''' Maps member code to member name and is shared by all instances. It must be filled before
@@ -35,8 +35,8 @@ Public Class frmExchTrdMemLimtMod
         TOTAL
     End Enum
 
-    Public WriteOnly Property setParentForm() As frmCMExchangeLimit
-        Set(ByVal Value As frmCMExchangeLimit)
+    Public WriteOnly Property setParentForm() As frmExchangeLimit
+        Set(ByVal Value As frmExchangeLimit)
             mobjFrmCMExchLimt = Value
         End Set
     End Property

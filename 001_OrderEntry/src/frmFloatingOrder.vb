@@ -399,6 +399,23 @@ Public Class frmFloatingOrder
         Me.Visible = False
     End Sub
 
+    ''' <summary>
+    ''' The form is dragged by its body: MouseDown keeps the grip, MouseMove follows it until MouseUp.
+    ''' </summary>
+    Private Sub frmFloatingOrder_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        mblnClick = True
+        mouse_offset = New Point(-e.X, -e.Y)
+    End Sub
+
+    Private Sub frmFloatingOrder_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If mblnClick Then
+            newLocation = Control.MousePosition
+            newLocation.Offset(mouse_offset.X, mouse_offset.Y)
+            Me.Location = newLocation
+            mCurrFormLocation = newLocation
+        End If
+    End Sub
+
     Private Sub frmFloatingOrder_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         mblnClick = False
 

@@ -48,7 +48,7 @@ Partial Class frmIndices
         Me.ctlIndices.ColumnHeaderSpacing = 20
         Me.ctlIndices.DisallowEventsOnControl = False
         Me.ctlIndices.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ctlIndices.FillStyle = Constant.GridConstants.FillStyleBorder.None
+        Me.ctlIndices.FillStyle = MultiLegMW.Constant.GridConstants.FillStyleBorder.None
         Me.ctlIndices.ForceScrollBarCheck = True
         Me.ctlIndices.GridFont = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel)
         Me.ctlIndices.IsActive = False

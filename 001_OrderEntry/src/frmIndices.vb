@@ -168,7 +168,7 @@ Public Class frmIndices
 
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
-                MyMessage.Show("Error : " + ex.Message + " occured trying to get list of Indices values", gstrMyTitle, Me.Text, 5)
+                MyMessage.Show("Error : " + ex.Message + " occured trying to get list of Indices values", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Warning)
             End Try
             Me.Cursor = Cursors.Default
         End If
@@ -194,7 +194,7 @@ Public Class frmIndices
                     ' field 1. A non-numeric status throws and is only logged.
                     If Convert.ToInt16(lobjResponseParser.getField(0, 0)) > 0 Then
                         Me.Cursor = Cursors.Default
-                        MyMessage.Show(lobjResponseParser.getField(0, 1), gstrMyTitle, Me.Text, 5)
+                        MyMessage.Show(lobjResponseParser.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Warning)
                     Else
                         ' FillCustomControl reads the row count from record 1, the headers from
                         ' records 2 to 4 and the data from record 5. The "~" prefix lines the
@@ -276,10 +276,10 @@ Public Class frmIndices
                     ' Only Decimal and Double columns keep their type and every other column is
                     ' stored as text. UpdateCustomControl never rewrites text columns, so names
                     ' stay as loaded.
-                    If larrColType(lintCol).Type = Constant.GridConstants.DataType.Decimal OrElse larrColType(lintCol).Type = Constant.GridConstants.DataType.Double Then
+                    If larrColType(lintCol).Type = MultiLegMW.Constant.GridConstants.DataType.Decimal OrElse larrColType(lintCol).Type = MultiLegMW.Constant.GridConstants.DataType.Double Then
                         larrMWData(lintRow)(lintCol) = New MWData(lobjParser.getField(lintRow + IndicesSequence.Value, lintCol), larrColType(lintCol).Type)
                     Else
-                        larrMWData(lintRow)(lintCol) = New MWData(lobjParser.getField(lintRow + IndicesSequence.Value, lintCol), Constant.GridConstants.DataType.String)
+                        larrMWData(lintRow)(lintCol) = New MWData(lobjParser.getField(lintRow + IndicesSequence.Value, lintCol), MultiLegMW.Constant.GridConstants.DataType.String)
                     End If
                 Next
             Next
@@ -405,7 +405,7 @@ Public Class frmIndices
                             lobjMWColumn = ctlIndices.MW_Columns_Array(lintMWColCtr)
                             ' Text columns are skipped. Each numeric cell takes the update field
                             ' at its PositionInMessage, even when that field is blank.
-                            If lobjMWColumn.Type <> Constant.GridConstants.DataType.String Then
+                            If lobjMWColumn.Type <> MultiLegMW.Constant.GridConstants.DataType.String Then
                                 ctlIndices.SetCellData(lintRow, lobjMWColumn.Position, lobjUpdate.getField(0, lobjMWColumn.PositionInMessage), "", True)
                             End If
                         Next

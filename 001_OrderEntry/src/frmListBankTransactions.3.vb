@@ -582,6 +582,30 @@ Partial Public Class frmListBankTransactions
         End Try
     End Function
 
+    ''' <summary>
+    ''' Shows the server's answer to a trade request in the trade list.
+    ''' </summary>
+    Private Sub RefreshFormTrade(ByVal pstrResult As String)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New ResponseReturned(AddressOf RefreshFormTrade), pstrResult)
+        Else
+            ctlTradeInheritedListview.SetMessage(pstrResult)
+            EnabledDisable(True)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the payments again once the server has answered a resent request.
+    ''' </summary>
+    Private Sub ResendReqRefreshFrom(ByVal pstrResult As String)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New ResponseReturned(AddressOf ResendReqRefreshFrom), pstrResult)
+        Else
+            EnabledDisable(True)
+            RefreshPaymentBook()
+        End If
+    End Sub
+
     Public Sub RefreshForm(ByVal pstrResult As String, ByVal pstrOrdNumber As String)
         If mblnLoadComplete = False Then Exit Sub
 

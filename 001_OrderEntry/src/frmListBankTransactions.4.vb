@@ -388,6 +388,19 @@ Partial Public Class frmListBankTransactions
         Task.Factory.StartNew(Sub() Call SaveColumnSettingsOnResize())
     End Sub
     ''' <summary>
+    ''' Saves the payment list's column settings after the user resized a column.
+    ''' </summary>
+    Private Sub SaveColumnSettingsOnResize()
+        Try
+            If Not mobjOrderScreen Is Nothing Then
+                mobjOrderScreen.ColumnSettingChanged()
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' This Event is called to save the setting of the screen when the column has
     ''' been resized by the user
     ''' </summary>

@@ -68,7 +68,6 @@ Partial Public Class frmListBankTransactions
         StrikePrice
         SIZE ' this is a dummy
     End Enum
-    Private Delegate Sub RefreshBook()
     Public Delegate Sub SetDelegatedMessage(ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
     Private Delegate Sub del_EnabledDisable(ByVal pblnEnabled As Boolean)
     Public Delegate Sub del_ListPayments(ByVal pblnGetValuesFromControl As Boolean, ByVal pblnSetPrefix As Boolean, ByVal pstrOrdNum As String, ByVal pstrUsId As String, ByVal pstrExch As String, ByVal pstrToken As String, ByVal pstrTrdNum As String, ByVal pstrOrdTrnsCd As String, ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
@@ -78,10 +77,6 @@ Partial Public Class frmListBankTransactions
 
 #Region "ResendTrans Event Implementation"
     Public Delegate Sub ResendTransEventEventHandler(ByVal plngOrderId As Long)
-#End Region
-
-#Region "Order Confirmation Event Implementation"
-    Public Event RefreshForm As del_RefreshForm
 #End Region
 
 #Region "User Defined Method to Retrieve values "

@@ -27,4 +27,12 @@ Public Class frmListContractMargin : Inherits GUI.cmpForm
 
     End Sub
 
+    ''' <summary>
+    ''' Hands the list the form that hosts it, so the editor it opens joins the same main window.
+    ''' </summary>
+    Private Sub InitializeCustomComponent()
+        ctlListContractMargin.GetParentForm = Me
+        ctlListContractMargin.IsMdiChild = True
+    End Sub
+
 End Class

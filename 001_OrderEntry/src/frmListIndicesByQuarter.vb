@@ -98,7 +98,7 @@ Public Class frmListIndicesByQuarter
             cmbIndexName.SelectedIndex = 0
         End If
         btnQuery_Click(Me, New System.EventArgs)
-        ShowDockableMsgPnl(Me, pnlSearch, "Index Movement", PK_DOCK_STATE.DOCK_LEFT_MIDDLE, ctlInheritedList, dockmanger)
+        ShowDockableMsgPnl(Me, pnlSearch, "Index Movement", 3, ctlInheritedList, dockmanger)
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click

@@ -25,4 +25,13 @@ Public Class frmListMTM
 
     Public Event FormClosing1()
     Public Event FormClosing2()
+
+    ''' <summary>
+    ''' Hands the list the form that hosts it, so the editor it opens joins the same main window.
+    ''' </summary>
+    Private Sub InitializeCustomComponent()
+        ctlListMarkToMarket.GetParentForm = Me
+        ctlListMarkToMarket.IsMdiChild = True
+    End Sub
+
 End Class

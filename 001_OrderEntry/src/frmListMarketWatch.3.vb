@@ -10,6 +10,13 @@ Imports KeyMaps
 Partial Public Class frmListMarketWatch
     Inherits cmpForm
 
+    ' Positions in the server's answer: row 0 is the status header (0 status, 1 message, 2 row
+    ' count) and row 1 holds the field names.
+    Private Const ROW_POSITION_ZERO As Integer = 0
+    Private Const FIELD_POSITION_ZERO As Integer = 0
+    Private Const FIELD_POSITION_ONE As Integer = 1
+    Private Const FIELD_POSITION_TWO As Integer = 2
+
 #Region "Tab Events"
 
     Private Sub cboIndicesExchange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboIndicesExchange.SelectedIndexChanged

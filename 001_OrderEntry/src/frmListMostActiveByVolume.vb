@@ -203,7 +203,7 @@ Public Class frmListMostActiveByVolume
         lblGroupSeries.Visible = False
         cboGroupSeries.Visible = False
         CboTop.SelectedIndex = CboTop.FindString("20")
-        ShowDockableMsgPnl(Me, pnlSearch, "Most Active By Volume", EM_SCREEN_TYPE.SCR_PRICE, ctlInheritedList, dockmanger)
+        ShowDockableMsgPnl(Me, pnlSearch, "Most Active By Volume", 3, ctlInheritedList, dockmanger)
         cboGroupSeries.SelectedValue = 0
         tbhigh.Text = ""
         tbLow.Text = ""

@@ -398,6 +398,23 @@ Partial Public Class frmListNetPosition
         Denominator = 66
     End Enum
 
+    ''' <summary>Record of a day-position message that holds the self buy and sell values.</summary>
+    Private Enum RECIndex
+        BDIndex = 0
+    End Enum
+
+    ''' <summary>Report types as cboReportType lists them; AggregateBoth is "Consolidated Summary".</summary>
+    Private Enum enmAggregateType
+        AggregateBoth = 3
+    End Enum
+
+    ''' <summary>
+    ''' Queued from Closing, as frmListOrders queues its filter reset: the kept instance comes
+    ''' back with no column filter.
+    ''' </summary>
+    Private Sub ChangePipeConnection_Sync()
+        ctlInheritedList.ResetColumnFiltering()
+    End Sub
     Private Delegate Sub RefreshBook()
     Public Delegate Sub SetDelegatedMessage(ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
 

@@ -18,6 +18,7 @@ Imports Constants
 Imports Constants.General
 Imports Constants.UserBean
 Imports System.Runtime.InteropServices
+Imports Keys = System.Windows.Forms.Keys
 
 
 #End Region
@@ -26,22 +27,6 @@ Partial Public Class frmListNetPosition
 
 #Region " Enum "
 
-    ''' <summary>
-    ''' With this mask bit, only iOrder in LV_COLUMN is read.
-    ''' </summary>
-    Private Const LVCF_ORDER As Integer = 32
-    ''' <summary>
-    ''' LVM_FIRST (&amp;H1000) plus 96 is the Unicode form of LVM_SETCOLUMN. Declare Auto marshals
-    ''' as Unicode, which matches it.
-    ''' </summary>
-    Private Const LVM_SETCOLUMN As Int32 = &H1000 + 96
-    ' Define the API Declarations
-    Declare Auto Function SendMessage Lib "user32.dll" (ByVal hWnd As IntPtr, _
-       ByVal Message As Int32, ByVal wParam As Int32, _
-       ByRef objLVCOLUMN As LV_COLUMN) As Int32
-    <DllImport("user32.dll")> _
-    Private Shared Function SendMessageW(ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As Int32, ByVal lParam As Int32) As Int32
-    End Function
 #End Region
 
 
@@ -634,7 +619,7 @@ Partial Public Class frmListNetPosition
         mstrNameParameters(5) = SearchConstants.PARAMINTRADAY
         mstrNameParameters(6) = SearchConstants.PARAMINSTRUMENTTYPE
         mstrNameParameters(7) = SearchConstants.PARAMOPTIONTYPE
-        mstrNameParameters(8) = f_BackOfficeId
+        mstrNameParameters(8) = UserBean.f_BackOfficeId
         mstrNameParameters(9) = SearchConstants.PARAMGROUP
         mstrNameParameters(10) = SearchConstants.PARAMAGGREGATE
         mstrNameParameters(12) = "broughtforward"

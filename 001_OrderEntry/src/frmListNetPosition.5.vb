@@ -432,9 +432,9 @@ Partial Public Class frmListNetPosition
         'Return the string
         If mblnAggregateData = 3 OrElse _
         cboReportType.Text.Trim = "Consolidated Summary" Then 'Consolidated Summary
-            Return frmScreenFields.ConvertResponseAsPerLocalSetting(New RecordHelper(strTemp), gobjUtilityLoginDetails.UserId, ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED, True)
+            Return InheritedList.frmScreenFields.ConvertResponseAsPerLocalSetting(New RecordHelper(strTemp), gobjUtilityLoginDetails.UserId, ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED, True)
         Else
-            Return frmScreenFields.ConvertResponseAsPerLocalSetting(New RecordHelper(strTemp), gobjUtilityLoginDetails.UserId, ScreenConstants.SCREEN_LIST_NETPOSITION, True)
+            Return InheritedList.frmScreenFields.ConvertResponseAsPerLocalSetting(New RecordHelper(strTemp), gobjUtilityLoginDetails.UserId, ScreenConstants.SCREEN_LIST_NETPOSITION, True)
         End If
     End Function
 #End Region

@@ -68,10 +68,10 @@ Partial Public Class frmListNetPosition
                             ' reordered to the user's local column settings.
                             If mblnAggregateData <> 3 Then
                                 ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_NETPOSITION
-                                objDatasource = New RecordHelper(frmScreenFields.ConvertResponseAsPerLocalSetting(objDatasource, gobjUtilityLoginDetails.UserId, Constants.ScreenConstants.SCREEN_LIST_NETPOSITION, True))
+                                objDatasource = New RecordHelper(InheritedList.frmScreenFields.ConvertResponseAsPerLocalSetting(objDatasource, gobjUtilityLoginDetails.UserId, Constants.ScreenConstants.SCREEN_LIST_NETPOSITION, True))
                             Else
                                 ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED
-                                objDatasource = New RecordHelper(frmScreenFields.ConvertResponseAsPerLocalSetting(objDatasource, gobjUtilityLoginDetails.UserId, Constants.ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED, True))
+                                objDatasource = New RecordHelper(InheritedList.frmScreenFields.ConvertResponseAsPerLocalSetting(objDatasource, gobjUtilityLoginDetails.UserId, Constants.ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED, True))
                                 Logger.WriteLog("RefreshForm NetPosition SCREEN_LIST_NETPOSITION_CONSOLIDATED ")
                             End If
 

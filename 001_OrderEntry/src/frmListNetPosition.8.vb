@@ -473,7 +473,7 @@ Partial Public Class frmListNetPosition
                         ' Only the first character of the contract's option type is checked
                         ' against the start of the filter. For example, type "CE" with filter
                         ' "CALL" counts as unchanged.
-                        If Not mstrFilterParam(7) Is Nothing AndAlso mstrFilterParam(7).Trim.Length > 0 AndAlso (Not String.IsNullOrWhiteSpace(objScrip.OptionType)) AndAlso Not mstrFilterParam(7).Trim.StartsWith(objScrip.OptionType.ToCharArray(0)) Then
+                        If Not mstrFilterParam(7) Is Nothing AndAlso mstrFilterParam(7).Trim.Length > 0 AndAlso (Not String.IsNullOrWhiteSpace(objScrip.OptionType)) AndAlso Not mstrFilterParam(7).Trim.StartsWith(objScrip.OptionType.ToCharArray()(0)) Then
                             blnHasScripSelectionChanged = True
                         End If
                     End If

@@ -11,6 +11,7 @@ Imports Constants.ScreenConstants
 Imports Constants.UserBean
 Imports Constants.General
 Imports Infrastructure.Logger
+Imports Keys = System.Windows.Forms.Keys
 
 #End Region
 
@@ -25,7 +26,6 @@ Partial Public Class frmListNetPosition_TradeWise
 #Region "Check Search Pnl"
 #End Region
 
-    Private Declare Unicode Function SendMessageW Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
     ' Starting Value of Column width used to toggle column widths by user
 
@@ -240,7 +240,7 @@ Partial Public Class frmListNetPosition_TradeWise
         mstrNameParameters(5) = PARAMINTRADAY
         mstrNameParameters(6) = PARAMINSTRUMENTTYPE
         mstrNameParameters(7) = PARAMOPTIONTYPE
-        mstrNameParameters(8) = f_BackOfficeId
+        mstrNameParameters(8) = UserBean.f_BackOfficeId
         mstrNameParameters(9) = PARAMGROUP
         mstrNameParameters(10) = PARAMAGGREGATE
         mstrNameParameters(12) = "broughtforward"

@@ -12,7 +12,6 @@ Partial Public Class frmListNetPosition_TradeWise
     Inherits cmpForm
     Implements IBaseForm
 
-    Private Const LVCF_ORDER As Integer = 32
 
 
     Private Function checkForFilter(ByRef pobjRecordHelper As RecordSplitter.RecordHelper) As Boolean

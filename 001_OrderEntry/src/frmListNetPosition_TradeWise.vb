@@ -183,6 +183,51 @@ Partial Public Class frmListNetPosition_TradeWise
 
 #End Region
 
+    ''' <summary>
+    ''' Field positions in record 0 of a trade broadcast, the trade record that frmListTrades and
+    ''' checkForFilter read by number (Download.MsgTrdReplyIndexpFastTradeIndex): exchange 3, segment 4,
+    ''' token 5, quantity 9, price 10, user 17, dealer 32, instrument 35, scrip 36, buy/sell 41,
+    ''' intraday/delivery 42 and value 43.
+    ''' </summary>
+    Private Enum FIELD
+        EXCHANGE = 3
+        SEGMENT = 4
+        TOKEN = 5
+        LASTQTY = 5
+        SIDE = 9
+        AUC_FLAG = 10
+        USERID = 17
+        DEALER_ID = 32
+        COLUMNS = 34
+        INSTRUMENT_NAME = 35
+        INSTRUMENT_IDENTIFIER = 36
+        UACC_STATUS = 41
+        INTRA_CNC = 42
+        MARKET_SEGMENT_ID = 43
+        CLIENT_NAME = 44
+    End Enum
+
+    ''' <summary>
+    ''' The same positions under the names GetListViewRecordFromBroadcastMessageNew reads them by.
+    ''' </summary>
+    Private Enum ComonFieldLocation
+        audit_or_exchange_id = FIELD.EXCHANGE
+        market_segment_id = FIELD.SEGMENT
+        token = FIELD.TOKEN
+        Contract_Mulitplier = FIELD.SIDE
+        cm_account = FIELD.USERID
+        dealer_id = FIELD.DEALER_ID
+        CM_symbol = FIELD.INSTRUMENT_NAME
+        cm_scrip = FIELD.INSTRUMENT_IDENTIFIER
+        client_code = FIELD.COLUMNS
+        account_info = FIELD.CLIENT_NAME
+        CP = FIELD.AUC_FLAG
+        VBE = FIELD.MARKET_SEGMENT_ID
+        is_cover_order_original_qty = FIELD.LASTQTY
+        buy_or_sell = FIELD.UACC_STATUS
+        intra_client = FIELD.INTRA_CNC
+    End Enum
+
 #Region "API Declarations"
 
     ''' <summary>

@@ -1,3 +1,6 @@
+Imports ZALRORO
+Imports Infrastructure
+Imports LocalDbUtility
 Public Class frmListOrderTradeMessages
     Inherits GUI.cmpForm
 

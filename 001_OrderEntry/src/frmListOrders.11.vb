@@ -10,6 +10,7 @@ Imports GUI
 Imports Constants
 Imports OrderEntry
 Imports Infrastructure
+Imports Constants.General
 
 Partial Public Class frmListOrders
     Inherits cmpForm
@@ -328,9 +329,9 @@ Partial Public Class frmListOrders
                 lintInsulationId = litmSelItem.SubItems(mintTokenIndex).Text.Trim
             End If
 
-            If lstrMarketId = Constants.MKT_EQUITY OrElse lstrMarketId = Constants.MKT_EGR OrElse
-                        lstrMarketId = Constants.MKT_DERIVATIVE OrElse lstrMarketId = Constants.MKT_CURRENCY OrElse
-                         lstrMarketId = Constants.MKT_COMMODITIES Then
+            If lstrMarketId = Constants.General.MKT_EQUITY OrElse lstrMarketId = Constants.General.MKT_EGR OrElse
+                        lstrMarketId = Constants.General.MKT_DERIVATIVE OrElse lstrMarketId = Constants.General.MKT_CURRENCY OrElse
+                         lstrMarketId = Constants.General.MKT_COMMODITIES Then
                 If mintBookTypeIndex <> -999 Then
                     lstrBktype = litmSelItem.SubItems(mintBookTypeIndex).Text.Trim
                 End If
@@ -364,7 +365,7 @@ Partial Public Class frmListOrders
 
                 ' Both variables reference one object, so fields set through lobjOrderInfo also
                 ' land on the typed object.
-                If lstrMarketId = Constants.MKT_EQUITY OrElse lstrMarketId = Constants.MKT_EGR Then
+                If lstrMarketId = Constants.General.MKT_EQUITY OrElse lstrMarketId = Constants.General.MKT_EGR Then
                     lobjCashOrderInfo = New CashOrderInfo
                     lobjOrderInfo = lobjCashOrderInfo
                 Else
@@ -398,8 +399,8 @@ Partial Public Class frmListOrders
                     End If
                 End If
 
-                If lobjOrderInfo.Market <> Constants.MKT_EQUITY AndAlso
-                        lobjOrderInfo.Market <> Constants.MKT_EGR Then
+                If lobjOrderInfo.Market <> Constants.General.MKT_EQUITY AndAlso
+                        lobjOrderInfo.Market <> Constants.General.MKT_EGR Then
 
                     lobjDerivativesOrderInfo.Segment = "0"
                     If mintInstrumentIndex <> -999 Then
@@ -497,8 +498,8 @@ Partial Public Class frmListOrders
                         ' 86400 against the default base. CDate parses with the current culture.
                         strtdt = "1980-01-01"
 
-                        If gobjUtilityEMS.GetExchangeId(lobjDerivativesOrderInfo.Exchange) = Constants.EX_MCX_VALUE OrElse
-                             gobjUtilityEMS.GetExchangeId(lobjDerivativesOrderInfo.Exchange) = Constants.EX_DGCX_VALUE Then
+                        If gobjUtilityEMS.GetExchangeId(lobjDerivativesOrderInfo.Exchange) = Constants.General.EX_MCX_VALUE OrElse
+                             gobjUtilityEMS.GetExchangeId(lobjDerivativesOrderInfo.Exchange) = Constants.General.EX_DGCX_VALUE Then
                             strtdt = "1970-01-01"
                         End If
                         ' A blank GTD cell leaves GoodTillDate unchanged.
@@ -519,7 +520,7 @@ Partial Public Class frmListOrders
 
                     ' An OWN client is flagged as pro and its BackOfficeId is forced to "BROKER",
                     ' overwriting the client id read earlier.
-                    If lobjDerivativesOrderInfo.ClientType = Constants.OWN.ToUpper Then
+                    If lobjDerivativesOrderInfo.ClientType = Constants.General.OWN.ToUpper Then
                         lobjDerivativesOrderInfo.ProClientIndicator = True
                         lobjDerivativesOrderInfo.BackOfficeId = "BROKER"
                     Else
@@ -709,7 +710,7 @@ Partial Public Class frmListOrders
                     ' (CashOrderInfo for equity/EGR, DerivativesOrderInfo otherwise), or CType
                     ' throws InvalidCastException. This test reads MarketID, not the Market text
                     ' used there, so the two must agree.
-                    If lobjOrderInfo.MarketID = Constants.MKT_EQUITY_VALUE OrElse lobjOrderInfo.MarketID = Constants.MKT_EGR_VALUE Then
+                    If lobjOrderInfo.MarketID = Constants.General.MKT_EQUITY_VALUE OrElse lobjOrderInfo.MarketID = Constants.General.MKT_EGR_VALUE Then
                         gobjFastOrderPanel.PlaceOrder(CType(lobjOrderInfo, CashOrderInfo))
                     Else
                         gobjFastOrderPanel.PlaceOrder(CType(lobjOrderInfo, DerivativesOrderInfo))
@@ -722,7 +723,7 @@ Partial Public Class frmListOrders
 
                     ' Equity and derivatives each keep their own cached floating form.
                     ' gfrmFloatingOrder points to the one in use.
-                    If lobjOrderInfo.Market = Constants.MKT_EQUITY OrElse lobjOrderInfo.Market = Constants.MKT_EGR Then
+                    If lobjOrderInfo.Market = Constants.General.MKT_EQUITY OrElse lobjOrderInfo.Market = Constants.General.MKT_EGR Then
                         If gfrmEQFloatingOrder Is Nothing Then
                             gfrmEQFloatingOrder = New frmFloatingOrder
                             AddOwnedForm(gfrmEQFloatingOrder)

@@ -15,7 +15,7 @@ Partial Public Class frmListOrders : Inherits GUI.cmpForm
     Private Delegate Sub del_EnabledDisable(ByVal pblnEnabled As Boolean)
     Private Delegate Sub RefreshBook()
     Private Delegate Sub del_RefreshTradeBook(ByVal pstrResult As String)
-    Public Delegate Sub del_RefreshForm(ByVal pstrResult As String, ByVal pstrOrdNumber As String)
+    Public Delegate Sub EditOrderEventEventHandler(ByVal plngOrderId As Long)
     Public Delegate Sub del_ListOrders(ByVal pblnGetValuesFromControl As Boolean, ByVal pblnSetPrefix As Boolean, ByVal pstrOrdNum As String, ByVal pstrUsId As String, ByVal pstrExch As String, ByVal pstrToken As String, ByVal pstrTrdNum As String, ByVal pstrOrdTrnsCd As String, ByVal pobjRecordHelper As RecordHelper)
 
 #End Region

@@ -496,7 +496,7 @@ Partial Public Class frmListOrders
             mblnTradeFetching = False
             ctlTradeInheritedListview.UpdateColorColumns = False
             RemoveHandler pobjClassInstance.ReturnZALROROData, AddressOf GetDataFromZALRORO
-            ProcessZALRORODataTradeBook(pstrListMessage, pobjClassInstance)
+            RefreshTradeBook(pstrListMessage)
 
             Me.Cursor = Cursors.Default
         End If

@@ -22,6 +22,7 @@ Imports ZALRORO
 Imports BOWTickerBusinessLogic
 Imports BOW.TickerUserControl
 Imports Trading
+Imports Constants.General
 
 
 Partial Public Class frmListOrders

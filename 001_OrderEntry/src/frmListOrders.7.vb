@@ -9,9 +9,6 @@ Partial Public Class frmListOrders
     Inherits GUI.cmpForm
     Implements IBaseForm
 
-    Private Property sbpQty As ToolStripStatusLabel
-    Private Property sbpPendingQty As ToolStripStatusLabel
-    Private Property sbpValue As ToolStripStatusLabel
 
     ''' <summary>
     ''' Keeps modMDI.gOrderMap current from one broadcast. An order message (pstrMessage) replaces

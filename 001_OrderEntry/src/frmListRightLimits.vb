@@ -44,4 +44,12 @@ Public Class frmListRightLimits
         RaiseEvent FormClosing2()
     End Sub
 
+    ''' <summary>
+    ''' Hands the list the form that hosts it, so the editor it opens joins the same main window.
+    ''' </summary>
+    Private Sub InitializeCustomComponent()
+        ctlListRightLimits.GetParentForm = Me
+        ctlListRightLimits.IsMdiChild = True
+    End Sub
+
 End Class

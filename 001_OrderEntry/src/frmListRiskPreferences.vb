@@ -33,4 +33,12 @@ Public Class frmListRiskPreferences
         RaiseEvent FormClosing2()
     End Sub
 
+    ''' <summary>
+    ''' Hands the list the form that hosts it, so the editor it opens joins the same main window.
+    ''' </summary>
+    Private Sub InitializeCustomComponent()
+        ctlListRiskPreferences.GetParentForm = Me
+        ctlListRiskPreferences.IsMdiChild = True
+    End Sub
+
 End Class

@@ -496,6 +496,24 @@ Partial Public Class frmListSLBTrades
         End Try
     End Function
 
+    Private Sub frmListSLBTrades_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            For i As Integer = 0 To CInt(mStrBookType.Length / 2 - 1)
+                cboBookType.Items.Add(mStrBookType(i, 1))
+            Next i
+            cboBookType.SelectedIndex = 0
+            ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_TRADES
+            ctlSearchControl.LoginDetails = gobjUtilityLoginDetails
+            Me.AcceptButton = cmdFind
+            SetNameParameters()
+            RemoveHandler gfrmMDIMain.RefreshTradeBookAfterPartialDownload, AddressOf HandleTradeBookRefreshAfterPartialDownload
+            AddHandler gfrmMDIMain.RefreshTradeBookAfterPartialDownload, AddressOf HandleTradeBookRefreshAfterPartialDownload
+            mblnLoadComplete = True
+        Catch ex As Exception
+            Logger.WriteLog("Error while loading SLB Trade Book ." & ex.Message)
+        End Try
+    End Sub
+
     Private Sub frmListSLBTrades_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' This records the form as the active popup window each time it gains focus. When
         ' gblnSetBlankBankOfficeId is set, the account box is also cleared.

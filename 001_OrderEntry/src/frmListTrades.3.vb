@@ -407,7 +407,7 @@ Partial Public Class frmListTrades
         sbpValue.Text = ""
         sbpVWAP.Text = ""
     End Sub
-    Private Sub GetLablelNSetFocus(ByVal pobjDumpVariable As RecordSplitter.RecordHelper)
+    Private Sub GetLablelNSetFocus(Optional ByVal pobjDumpVariable As RecordSplitter.RecordHelper = Nothing)
         If ctlInheritedList.GetItemCount > 0 Then
             sbarTotal.Text = "TT =" & ctlInheritedList.GetItemCount
             SetTotalsToStatusStrip()

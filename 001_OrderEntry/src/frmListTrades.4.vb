@@ -548,7 +548,7 @@ Partial Public Class frmListTrades
         lintExchIndex = ctlInheritedList.GetColumnIndex("Exch")
         lintMarketIndex = ctlInheritedList.GetColumnIndex("Market")
         lintTokenIndex = ctlInheritedList.GetColumnIndex("Token")
-        lintSymbolIndex = ctlInheritedList.GetColumnIndex(PARAMSYMBOL)
+        lintSymbolIndex = ctlInheritedList.GetColumnIndex(Constants.SearchConstants.PARAMSYMBOL)
 
         If lintSymbolIndex = -999 OrElse lintExchIndex = -999 OrElse lintMarketIndex = -999 OrElse lintTokenIndex = -999 Then
         Else

@@ -9,6 +9,9 @@ Imports Search.ResultEventArgs
 Imports Infrastructure.Interfaces
 Imports SearchControl
 Imports Infrastructure
+Imports CommonDialog
+Imports Constants.General
+Imports Constants.SearchConstants
 
 Partial Public Class frmListTrades
     Inherits GUI.cmpForm

@@ -93,9 +93,6 @@ Partial Public Class frmListTrades
 #Region "Windows API"
 
 
-    <DllImportAttribute("user32.dll")> _
-     Private Shared Function SendMessageW(ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As Int32, ByVal lParam As Int32) As Int32
-    End Function
 
 #End Region
 

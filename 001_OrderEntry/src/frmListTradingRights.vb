@@ -43,4 +43,12 @@ Public Class frmListTradingRights
         InitializeCustomComponent()
     End Sub
 
+    ''' <summary>
+    ''' Hands the list the form that hosts it, so the editor it opens joins the same main window.
+    ''' </summary>
+    Private Sub InitializeCustomComponent()
+        ctlListTradingRights.GetParentForm = Me
+        ctlListTradingRights.IsMdiChild = True
+    End Sub
+
 End Class

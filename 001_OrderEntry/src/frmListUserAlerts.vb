@@ -11,6 +11,8 @@ Imports System.Data.Common
 Imports GUI
 Imports CommonDialog
 Imports Constants
+Imports Constants.General
+Imports Constants.UserAlertBean
 Imports InheritedList
 Imports Downloads
 Imports Finisar.SQLite

@@ -27,4 +27,15 @@ Public Class frmListUserConfiguration
         RaiseEvent FormClosing2()
     End Sub
 
+    ''' <summary>
+    ''' Hands the list the form that hosts it, so the editor it opens joins the same main window.
+    ''' </summary>
+    Private Sub InitializeCustomComponent()
+        ctlListUserConfiguration.GetParentForm = Me
+        ctlListUserConfiguration.IsMdiChild = True
+        ctlListUserConfiguration.GetDataFromServer = gobjGetDataForStocks
+        ctlListUserConfiguration.BusinessLayer = gobjBusinessLogic
+        ctlListUserConfiguration.LoginDetails = gobjUtilityLoginDetails
+    End Sub
+
 End Class

@@ -25,6 +25,8 @@ Partial Public Class frmLogin
     End Enum
 #End Region
 
+    Private Delegate Sub del_LoginStatus()
+
     ' Shows the login status on the MDI progress bar.
     Private Sub LoginStatus()
 
@@ -661,8 +663,8 @@ ErrHandler:
             Return lstrMessage
         End If
         Dim lstrFields() As String = pobjRecordHelper.getRecord(LOGIN_DATA_RECORD)
-        gobjUtilityLoginDetails = UtilitiesHelper.UtilityLoginDetails.GETInstance
-        gobjUtilityConnParameters = UtilitiesHelper.UtilityConnParameters.GetInstance
+        gobjUtilityLoginDetails = Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance
+        gobjUtilityConnParameters = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance
         With gobjUtilityLoginDetails
             .UserId = CInt(lstrFields(LOGIN_DETAILS_RECD.UserId))
             .LoginKey = lstrFields(LOGIN_DETAILS_RECD.LoginKeyValue)
@@ -675,6 +677,13 @@ ErrHandler:
         gobjUtilityConnParameters.UserId = gobjUtilityLoginDetails.UserId
         gobjUtilityConnParameters.LoginKeyName = "LoginKey"
         gobjUtilityConnParameters.LoginKeyValue = gobjUtilityLoginDetails.LoginKeyValue
+        gobjUtilityEMS = Utilities.UtilitiesHelper.UtilityEMS.GetInstance
+        gobjBusinessLogic.LoginDetails = gobjUtilityLoginDetails
+        gobjBusinessLogic.ConnectionParameters = gobjUtilityConnParameters
+        gobjBusinessLogic.EMS = gobjUtilityEMS
+        ZALRORO.PoplulateGlobal.LoginDetails = gobjUtilityLoginDetails
+        ZALRORO.PoplulateGlobal.ConnectionParameters = gobjUtilityConnParameters
+        ZALRORO.PoplulateGlobal.Ems = gobjUtilityEMS
         gblnZALROROAll = lstrFields(LOGIN_DETAILS_RECD.ZALROROAll) = "1"
         gblnZALROROSelf = lstrFields(LOGIN_DETAILS_RECD.ZALROROSelf) = "1"
         gblnSpeculative = lstrFields(LOGIN_DETAILS_RECD.Speculative) = "1"

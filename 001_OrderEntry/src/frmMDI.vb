@@ -45,11 +45,10 @@ Public Class frmMDI
     ''' </summary>
     Private mobjPriceHash As Hashtable = Hashtable.Synchronized(New Hashtable)
     ''' <summary>
-    ''' The mapped keys (MenuDataAccess.AssignShortCuts), each with its menu id, and the handler
-    ''' of each menu id: a key runs the same handler as its menu item.
+    ''' The mapped keys (MenuDataAccess.AssignShortCuts), each with the name of its menu item's
+    ''' event (MYMenuItem.Name): a key runs the handler of that event, mnu_ and the name.
     ''' </summary>
-    Private mobjShortCuts As New Dictionary(Of Keys, Integer)
-    Private mobjMenuHandlers As Dictionary(Of Integer, MethodInvoker)
+    Private mobjShortCuts As New Dictionary(Of Keys, String)
     Private WithEvents ctlMenu As WPFMyMenuUserControl.UserControl1
     Private WithEvents tmrLock As New Timer
     Private mobjLogin As frmLogin
@@ -62,248 +61,6 @@ Public Class frmMDI
         getCurrSettingsFile()
         ReadSettingsInGlobalVars()
         ReadPortsInGlobalVar()
-        mobjMenuHandlers = New Dictionary(Of Integer, MethodInvoker) From {
-            {1, AddressOf mnu_ProductHelp_Clicked},
-            {2, AddressOf mnu_DealerTerminalHelp_Clicked},
-            {3, AddressOf mnu_SIP_Clicked},
-            {4, AddressOf mnu_ExchangeReport_Clicked},
-            {5, AddressOf mnu_ExchangeLimit_Clicked},
-            {6, AddressOf mnu_ContactUs_Clicked},
-            {7, AddressOf mnu_DP_Clicked},
-            {8, AddressOf mnu_SpreadHelp_Clicked},
-            {9, AddressOf mnu_DownloadClientMasters_Clicked},
-            {10, AddressOf mnu_SyncToServer_Clicked},
-            {11, AddressOf mnu_MTMUser_Clicked},
-            {12, AddressOf mnu_MyMarketWatch_Clicked},
-            {13, AddressOf mnu_MyMarketWatchDef_Clicked},
-            {14, AddressOf mnu_NewMarketWatch_Clicked},
-            {15, AddressOf mnu_MultipleMarketWatch_Clicked},
-            {16, AddressOf mnu_Myhome_Clicked},
-            {17, AddressOf mnu_ManualQuoteEntry_Clicked},
-            {18, AddressOf mnu_AutoQuoteEntry_Clicked},
-            {19, AddressOf mnu_AutoOrderSlicing_Clicked},
-            {20, AddressOf mnu_Buy_Clicked},
-            {21, AddressOf mnu_Sell_Clicked},
-            {22, AddressOf mnu_Buy_FNOClicked},
-            {23, AddressOf mnu_Sell_FNOClicked},
-            {24, AddressOf mnu_Buy_FastClicked},
-            {25, AddressOf mnu_Sell_FastClicked},
-            {26, AddressOf mnu_Createbasket_Clicked},
-            {27, AddressOf mnu_PlaceBasketOrder_Clicked},
-            {28, AddressOf mnu_OddLots_Clicked},
-            {29, AddressOf mnu_Add6A7A_Clicked},
-            {30, AddressOf mnu_Exercise_Clicked},
-            {31, AddressOf mnu_ExerciseDeliveryNCDEX_Clicked},
-            {32, AddressOf mnu_LatestReports_Clicked},
-            {33, AddressOf mnu_AddScript_Clicked},
-            {34, AddressOf mnu_AddContract_Clicked},
-            {35, AddressOf mnu_AddZALVITROCurrencyContract_Clicked},
-            {36, AddressOf mnu_AddNSECurrencyContract_Clicked},
-            {37, AddressOf mnu_AddNCDEXContract_Clicked},
-            {38, AddressOf mnu_AddNMCEContract_Clicked},
-            {39, AddressOf mnu_AddMCXContract_Clicked},
-            {40, AddressOf mnu_AddGBOTContracts_Clicked},
-            {41, AddressOf mnu_DeleteScrip_Clicked},
-            {42, AddressOf mnu_Minimize_Clicked},
-            {43, AddressOf mnu_NewAlert_Clicked},
-            {44, AddressOf mnu_Close_Clicked},
-            {45, AddressOf mnu_OpenAdminMessages_Clicked},
-            {46, AddressOf mnu_OpenAlertMessages_Clicked},
-            {47, AddressOf mnu_OpenBroadcastMessages_Clicked},
-            {48, AddressOf mnu_ReConnect_Clicked},
-            {49, AddressOf mnu_LogOut_Clicked},
-            {50, AddressOf mnu_Exit_Clicked},
-            {51, AddressOf mnu_BuyOrderCM_Clicked},
-            {52, AddressOf mnu_SellOrderCM_Clicked},
-            {53, AddressOf mnu_BuyOrderFNO_Clicked},
-            {54, AddressOf mnu_SellOrderFNO_Clicked},
-            {55, AddressOf mnu_BuyOrderNMCE_Clicked},
-            {56, AddressOf mnu_SellOrderNMCE_Clicked},
-            {57, AddressOf mnu_BuyOrderMCX_Clicked},
-            {58, AddressOf mnu_SellOrderMCX_Clicked},
-            {59, AddressOf mnu_SpreadOrder_Clicked},
-            {60, AddressOf mnu_TwoLeggedOrder_Clicked},
-            {61, AddressOf mnu_ThreeLeggedOrder_Clicked},
-            {62, AddressOf mnu_ButterflyOrder_Clicked},
-            {63, AddressOf mnu_MyMargins_Clicked},
-            {64, AddressOf mnu_MyOrderBook_Clicked},
-            {65, AddressOf mnu_MyTradeBook_Clicked},
-            {66, AddressOf mnu_MyNetPosition_Clicked},
-            {67, AddressOf mnu_MyTradeNetPosition_Clicked},
-            {68, AddressOf mnu_MyInstitutionalTrades_Clicked},
-            {69, AddressOf mnu_MySLBTrades_Clicked},
-            {70, AddressOf mnu_MySLBOI_Clicked},
-            {71, AddressOf mnu_MySLBMktData_Clicked},
-            {72, AddressOf mnu_MySLBOIData_Clicked},
-            {73, AddressOf mnu_MySLBNEWTRADEDWD_Clicked},
-            {74, AddressOf mnu_MyDP_Clicked},
-            {75, AddressOf mnu_DPTransfer_Clicked},
-            {76, AddressOf mnu_ZALVITROAuctions_Clicked},
-            {77, AddressOf mnu_NSEAuctions_Clicked},
-            {78, AddressOf mnu_BSEEGRAuctions_Clicked},
-            {79, AddressOf mnu_ListExercise_Clicked},
-            {80, AddressOf mnu_BroadcastMessages_Clicked},
-            {81, AddressOf mnu_AdminMessages_Clicked},
-            {82, AddressOf mnu_SecurityDetails_Clicked},
-            {83, AddressOf mnu_ActivityLog_Clicked},
-            {84, AddressOf mnu_MessageLog_Clicked},
-            {85, AddressOf mnu_BhavCopy_Clicked},
-            {86, AddressOf mnu_DetailsSecurityContract_Clicked},
-            {87, AddressOf mnu_Top20_Clicked},
-            {88, AddressOf mnu_MostActiveByVolume_Clicked},
-            {89, AddressOf mnu_MostActiveByValue_Clicked},
-            {90, AddressOf mnu_TopGainers_Clicked},
-            {91, AddressOf mnu_TopLosers_Clicked},
-            {92, AddressOf mnu_MarketMovement_Clicked},
-            {93, AddressOf mnu_IndicesByQuarter_Clicked},
-            {94, AddressOf mnu_MarketDepth_Clicked},
-            {95, AddressOf mnu_DownloadTouchLineScripts_Clicked},
-            {96, AddressOf mnu_AllOrdersandTradeMessages_Clicked},
-            {97, AddressOf mnu_NCDEXWarehouseDetails_Clicked},
-            {98, AddressOf mnu_NMCEWarehouseDetails_Clicked},
-            {99, AddressOf mnu_OptionsCalculator_Clicked},
-            {100, AddressOf mnu_ClientReport_Clicked},
-            {101, AddressOf mnu_ShowTradeTicker_Clicked},
-            {102, AddressOf mnu_FixedDepositReport_Clicked},
-            {103, AddressOf mnu_InsuranceReport_Clicked},
-            {104, AddressOf mnu_ListFormula_Clicked},
-            {105, AddressOf mnu_ArbitragePortfolio_Clicked},
-            {106, AddressOf mnu_Portfolio_Clicked},
-            {107, AddressOf mnu_PortfolioMapping_Clicked},
-            {108, AddressOf mnu_UploadBulkOrder_Clicked},
-            {109, AddressOf mnu_SpotPrice_Clicked},
-            {110, AddressOf mnu_SpanMargin_Clicked},
-            {111, AddressOf mnu_Users_Clicked},
-            {112, AddressOf mnu_ZALVITROSurveillance_Clicked},
-            {113, AddressOf mnu_Securities_Clicked},
-            {114, AddressOf mnu_Contracts_Clicked},
-            {115, AddressOf mnu_ZALVITROContracts_Clicked},
-            {116, AddressOf mnu_ZALVITROCurrencyContracts_Clicked},
-            {117, AddressOf mnu_NseCurrencyContracts_Clicked},
-            {118, AddressOf mnu_NCDEXContracts_Clicked},
-            {119, AddressOf mnu_NMCEContracts_Clicked},
-            {120, AddressOf mnu_MCXContracts_Clicked},
-            {121, AddressOf mnu_GBOTContracts_Clicked},
-            {122, AddressOf mnu_Messages_Clicked},
-            {123, AddressOf mnu_Trades_Clicked},
-            {124, AddressOf mnu_Orders_Clicked},
-            {125, AddressOf mnu_Logins_Clicked},
-            {126, AddressOf mnu_Branch_Clicked},
-            {127, AddressOf mnu_IPAddress_Clicked},
-            {128, AddressOf mnu_Limits_Clicked},
-            {129, AddressOf mnu_Margins_Clicked},
-            {130, AddressOf mnu_UserDeposit_Clicked},
-            {131, AddressOf mnu_NewUserDeposit_Clicked},
-            {132, AddressOf mnu_AddLimits_Clicked},
-            {133, AddressOf mnu_UserLevel_Clicked},
-            {134, AddressOf mnu_UserGroupLevel_Clicked},
-            {135, AddressOf mnu_SecurityLevel_Clicked},
-            {136, AddressOf mnu_TradingRights_Clicked},
-            {137, AddressOf mnu_MarketWatchTest_Clicked},
-            {138, AddressOf mnu_ListLoginInfo_Clicked},
-            {139, AddressOf mnu_UserPrefExch_Clicked},
-            {140, AddressOf mnu_SendMessages_Clicked},
-            {141, AddressOf mnu_MarginSummary_Clicked},
-            {142, AddressOf mnu_TurnOverSummary_Clicked},
-            {143, AddressOf mnu_LimitsSummary_Clicked},
-            {144, AddressOf mnu_UserExchangeIdentifier_Clicked},
-            {145, AddressOf mnu_EmployeeUsers_Clicked},
-            {146, AddressOf mnu_RolesAndActions_Clicked},
-            {147, AddressOf mnu_RolesAndUsers_Clicked},
-            {148, AddressOf mnu_DownloadBankTransaction_Clicked},
-            {149, AddressOf mnu_Profiles_Clicked},
-            {150, AddressOf mnu_MarkToMarket_Clicked},
-            {151, AddressOf mnu_DownloadDepositTransactions_Clicked},
-            {152, AddressOf mnu_DownloadUserPayoutTransaction_Clicked},
-            {153, AddressOf mnu_AddDMATAccountNumber_Clicked},
-            {154, AddressOf mnu_AddUserBankDetails_Clicked},
-            {155, AddressOf mnu_CancelUnsentOrders_Clicked},
-            {156, AddressOf mnu_SecurityGroupDetails_Clicked},
-            {157, AddressOf mnu_UserAlertDetails_Clicked},
-            {158, AddressOf mnu_Status_Clicked},
-            {159, AddressOf mnu_AdminReport_Clicked},
-            {160, AddressOf mnu_UserConfigurations_Clicked},
-            {161, AddressOf mnu_ViewClientMasters_Clicked},
-            {162, AddressOf mnu_ErrorRectification_Clicked},
-            {163, AddressOf mnu_MaintainBankAccount_Clicked},
-            {164, AddressOf mnu_MaintainDPAccount_Clicked},
-            {165, AddressOf mnu_DownloadDPRelease_Clicked},
-            {166, AddressOf mnu_DownloadPaymentRelease_Clicked},
-            {167, AddressOf mnu_Employee_Clicked},
-            {168, AddressOf mnu_TransferFunds_Clicked},
-            {169, AddressOf mnu_FontColorSetting_Clicked},
-            {170, AddressOf mnu_Charts_Clicked},
-            {171, AddressOf mnu_NewsPlus_Clicked},
-            {172, AddressOf mnu_SetParameters_Clicked},
-            {173, AddressOf mnu_OpenKeyMap_Clicked},
-            {174, AddressOf mnu_ChangeTransactionPassword_Clicked},
-            {175, AddressOf mnu_ContractMarginFile_Clicked},
-            {176, AddressOf mnu_Settings_Clicked},
-            {177, AddressOf mnu_DefaultExchange_Clicked},
-            {178, AddressOf mnu_MyHistory_Clicked},
-            {179, AddressOf mnu_MyPortFolio_Clicked},
-            {180, AddressOf mnu_MyPayOut_Clicked},
-            {181, AddressOf mnu_ELRANIXFunds_Clicked},
-            {182, AddressOf mnu_ELRANIXStocks_Clicked},
-            {183, AddressOf mnu_DownloadOrders_Clicked},
-            {184, AddressOf mnu_DownloadTrades_Clicked},
-            {185, AddressOf mnu_ChangePassword_Clicked},
-            {186, AddressOf mnu_ChangeAuthenticationImage_Clicked},
-            {187, AddressOf mnu_LockTerminal_Clicked},
-            {188, AddressOf mnu_UserSettings_Clicked},
-            {189, AddressOf mnu_ExchangeStatus_Clicked},
-            {190, AddressOf mnu_ZALROROSummary_Clicked},
-            {191, AddressOf mnu_OtherServices_Clicked},
-            {192, AddressOf mnu_DownloadMasters_Clicked},
-            {193, AddressOf mnu_DownloadUpdates_Clicked},
-            {194, AddressOf mnu_KeyMapping_Clicked},
-            {195, AddressOf mnu_UsefullLinks_Clicked},
-            {196, AddressOf mnu_CorporateInformation_Clicked},
-            {197, AddressOf mnu_AddNewLink_Clicked},
-            {198, AddressOf mnu_TileHorizontal_Clicked},
-            {199, AddressOf mnu_TileVertical_Clicked},
-            {200, AddressOf mnu_Cascade_Clicked},
-            {201, AddressOf mnu_SaveLayout_Clicked},
-            {202, AddressOf mnu_Help_Clicked},
-            {203, AddressOf mnu_About_Clicked},
-            {204, AddressOf mnu_NewReleaseChanges_Clicked},
-            {205, AddressOf mnu_Feedback_Clicked},
-            {206, AddressOf mnu_TellAFriend_Clicked},
-            {207, AddressOf mnu_ReleaseNote_Clicked},
-            {208, AddressOf mnu_OrderTradeSummary_Clicked},
-            {209, AddressOf mnu_OrderExecutionSummary_Clicked},
-            {210, AddressOf mnu_OFSOrderBulkModificationBook_Clicked},
-            {211, AddressOf mnu_MyPaymentsBook_Clicked},
-            {212, AddressOf mnu_UserRiskPreferences_Clicked},
-            {213, AddressOf mnu_MutualFund_Clicked},
-            {214, AddressOf mnu_OFS_Clicked},
-            {215, AddressOf mnu_ExchangeTime_Clicked},
-            {216, AddressOf mnu_SingleSingOn_Clicked},
-            {217, AddressOf mnu_ExportToExcel_Clicked},
-            {218, AddressOf mnu_DisConnect_Clicked},
-            {219, AddressOf mnu_ZALVITROCharts_Clicked},
-            {220, AddressOf mnu_WelcomeLetter_Clicked},
-            {221, AddressOf mnu_IndicesBoard_Clicked},
-            {222, AddressOf mnu_AuctionMbp_Clicked},
-            {223, AddressOf mnu_ActionWatch_Clicked},
-            {224, AddressOf mnu_CorporateInfoAnalysis_Clicked},
-            {225, AddressOf mnu_GappingUpToday_Clicked},
-            {226, AddressOf mnu_GappingDownToday_Clicked},
-            {227, AddressOf mnu_BullishBarReversal_Clicked},
-            {228, AddressOf mnu_BearishBarReversal_Clicked},
-            {229, AddressOf mnu_MarketStatistics_Clicked},
-            {230, AddressOf mnu_New52WeekHighLow_Clicked},
-            {231, AddressOf mnu_StockLoosingMomentum_Clicked},
-            {232, AddressOf mnu_StockGainingMomentum_Clicked},
-            {233, AddressOf mnu_MultiLegOrder_Clicked},
-            {234, AddressOf mnu_ZALVITROStarMF_Clicked},
-            {235, AddressOf mnu_NSE_Clicked},
-            {236, AddressOf mnu_ZALVITRO_Clicked},
-            {237, AddressOf mnu_NCDEX_Clicked},
-            {238, AddressOf mnu_NMCE_Clicked},
-            {239, AddressOf mnu_MCX_Clicked},
-            {240, AddressOf mnu_GBOT_Clicked}
-        }
         HostMenu()
         Me.Show()
         ShowLogin()
@@ -340,15 +97,18 @@ Public Class frmMDI
         Me.Text = gstrMyTitle & " - " & gobjUtilityLoginDetails.UserLoginId
         AssignShortCuts()
         SetLockTerminal()
+        StartDirectBroadcast()
     End Sub
 
     Private Sub AssignShortCuts()
         mobjShortCuts.Clear()
         Try
-            Dim lobjMenuColl As Hashtable = New MenuDataAccess(gobjUtilityLoginDetails.UserId).AssignShortCuts()
+            Dim lobjMenuData As New MenuDataAccess(gobjUtilityLoginDetails.UserId)
+            Dim lobjMenuColl As Hashtable = lobjMenuData.AssignShortCuts()
+            Dim lobjMenuNames As Hashtable = lobjMenuData.GetMenuNames()
             For Each lobjEntry As DictionaryEntry In lobjMenuColl
                 Dim lobjKey As Keys = ParseKeyCode(CStr(lobjEntry.Value))
-                If lobjKey <> Keys.None AndAlso Not mobjShortCuts.ContainsKey(lobjKey) Then mobjShortCuts.Add(lobjKey, CInt(lobjEntry.Key))
+                If lobjKey <> Keys.None AndAlso lobjMenuNames.ContainsKey(lobjEntry.Key) AndAlso Not mobjShortCuts.ContainsKey(lobjKey) Then mobjShortCuts.Add(lobjKey, CStr(lobjMenuNames(lobjEntry.Key)))
             Next
             If ctlMenu IsNot Nothing Then ctlMenu.AssignShortCut(lobjMenuColl, True)
         Catch ex As Exception
@@ -375,13 +135,13 @@ Public Class frmMDI
     ''' Runs the menu handler mapped to the key; False when the key has none.
     ''' </summary>
     Public Function CallKeyMappedFunction(ByVal e As KeyEventArgs, Optional ByVal pobjActiveForm As Form = Nothing) As Boolean
-        Dim lintMenuId As Integer
-        If mobjShortCuts.TryGetValue(e.KeyData, lintMenuId) AndAlso mobjMenuHandlers.ContainsKey(lintMenuId) Then
-            mobjMenuHandlers(lintMenuId).Invoke()
-            e.Handled = True
-            Return True
-        End If
-        Return False
+        Dim lstrMenuName As String = Nothing
+        If Not mobjShortCuts.TryGetValue(e.KeyData, lstrMenuName) Then Return False
+        Dim lobjHandler As Reflection.MethodInfo = GetType(frmMDI).GetMethod("mnu_" & lstrMenuName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, Type.EmptyTypes, Nothing)
+        If lobjHandler Is Nothing Then Return False
+        lobjHandler.Invoke(Me, Nothing)
+        e.Handled = True
+        Return True
     End Function
 
     Public Sub frmMDI_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
@@ -616,6 +376,37 @@ Public Class frmMDI
     Private Sub DisconnectFromServer()
         LogOut(LogOutType.LogOutShowLogin, "", False)
     End Sub
+
+    ''' <summary>
+    ''' Copies the rows of each table of the SQLite database pstrLocalDatabase (the user's copy, or
+    ''' the shared file when pblnGlobal) into the table of that name in the SQL Server database
+    ''' pstrExpressDatabase, opened on pobjConnection when closed. A table the server lacks is
+    ''' skipped; a failure is logged, and shown too when pblnShowMessage.
+    ''' </summary>
+    Public Sub CopyDataBases(ByVal pstrExpressDatabase As String, ByVal pstrLocalDatabase As String, ByRef pobjConnection As SqlClient.SqlConnection, ByVal pblnGlobal As Boolean, ByVal pintUserId As Integer, ByVal pblnShowMessage As Boolean)
+        Dim lobjLocal As Finisar.SQLite.SQLiteConnection = Nothing
+        Try
+            If pblnGlobal Then LocalDbUtility.OpenDatabase(lobjLocal, pstrLocalDatabase) Else LocalDbUtility.OpenUserSpecificDatabase(lobjLocal, pintUserId, pstrLocalDatabase)
+            If pobjConnection Is Nothing OrElse pobjConnection.State <> ConnectionState.Open Then Utilities.LocalDbUtilitySQL.OpenDatabase(pobjConnection, pstrExpressDatabase)
+            Dim lobjTables As New DataTable
+            Call New Finisar.SQLite.SQLiteDataAdapter("SELECT name FROM sqlite_master WHERE type = 'table'", lobjLocal).Fill(lobjTables)
+            For Each lobjTable As DataRow In lobjTables.Rows
+                Dim lstrTable As String = CStr(lobjTable(0))
+                If Not Utilities.LocalDbUtilitySQL.DoesTableExist(lstrTable, pobjConnection) Then Continue For
+                Dim lobjRows As New DataTable
+                Call New Finisar.SQLite.SQLiteDataAdapter("SELECT * FROM [" & lstrTable & "]", lobjLocal).Fill(lobjRows)
+                Using lobjCopy As New SqlClient.SqlBulkCopy(pobjConnection)
+                    lobjCopy.DestinationTableName = "[" & lstrTable & "]"
+                    lobjCopy.WriteToServer(lobjRows)
+                End Using
+            Next
+        Catch ex As Exception
+            Logger.WriteLog("frmMDI CopyDataBases : " & ex.Message)
+            If pblnShowMessage Then MessageBox.Show(Me, ex.Message, gstrMyTitle)
+        Finally
+            If lobjLocal IsNot Nothing Then lobjLocal.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "Messages and prices"
@@ -633,6 +424,24 @@ Public Class frmMDI
 
     Public Sub ShowHideMsgPnl()
         txtBroadcast.Visible = Not txtBroadcast.Visible
+    End Sub
+
+    ''' <summary>The font of the index tiles in the indices panel, as the user settings choose it.</summary>
+    Public WriteOnly Property SetIndicesFont() As Font
+        Set(ByVal value As Font)
+            pnlIndicesContainer.Font = value
+            For Each lobjControl As Control In pnlIndicesContainer.Controls
+                lobjControl.Font = value
+            Next
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Redraws the indices panel after the settings changed: it stays docked unless the user chose
+    ''' floating indices (gblnFloatingIndices). The settings screen passes False for both flags.
+    ''' </summary>
+    Public Sub ShowFloatingIndicesPnl(ByVal pblnIsFloatingVisible As Boolean, ByVal pblnSingleLineBroadcast As Boolean)
+        pnlIndicesContainer.Visible = Not gblnFloatingIndices OrElse pblnIsFloatingVisible
     End Sub
 
     Public Sub insertDataIntoTables(ByVal pstrData As String, ByVal pstrMessageCode As String)
@@ -658,6 +467,72 @@ Public Class frmMDI
         If lstrFields Is Nothing OrElse lstrFields(pintField).Length = 0 Then Return "0"
         Return lstrFields(pintField)
     End Function
+
+    ''' <summary>
+    ''' The order for a scrip of a market watch key "code^exchange id^market id" (market 200 and
+    ''' 400 are the spreads of markets 2 and 4), on the side given (1 buy, 2 sell), with the volume
+    ''' given when it is above 0 and priced as GetCurrentlySelectedScriptPrice prices it. An unknown
+    ''' scrip gives an empty list.
+    ''' </summary>
+    Public Function GetCurrentlySelectedScript(ByVal pstrKey As String, ByVal pintBuySell As Integer, ByVal plngVolume As Long, ByVal ParamArray pobjOptions() As Object) As ArrayList
+        Dim lobjOrders As New ArrayList
+        Dim lstrParts() As String = pstrKey.Split("^"c)
+        If lstrParts.Length < 3 OrElse Not IsNumeric(lstrParts(0)) Then Return lobjOrders
+        Dim lintMarket As Integer = CInt(lstrParts(2))
+        Dim lobjScript As Utilities.IScript
+        If lintMarket = 200 OrElse lintMarket = 400 Then
+            lobjScript = gobjUtilityScript.GetScriptByTokenSpreads(CInt(lstrParts(1)), CLng(lstrParts(0)), lintMarket, "")
+        Else
+            lobjScript = gobjUtilityScript.GetScriptByToken(CInt(lstrParts(1)), CLng(lstrParts(0)), lintMarket)
+        End If
+        If lobjScript Is Nothing Then Return lobjOrders
+        Dim lobjOrder As OrderEntry.OrderInfo
+        If TypeOf lobjScript Is Utilities.SecurityBase Then
+            lobjOrder = New OrderEntry.CashOrderInfo With {.SecurityInfo = lobjScript, .Symbol = lobjScript.Symbol, .Series = lobjScript.Series}
+        Else
+            Dim lobjContract As Utilities.ContractBase = DirectCast(lobjScript, Utilities.ContractBase)
+            lobjOrder = New OrderEntry.DerivativesOrderInfo With {.ContractInfo = lobjContract, .Symbol = lobjContract.Symbol, .InstrumentName = lobjContract.InstrumentName,
+                                                                   .ExpiryDate = lobjContract.DisplayExpiryDate, .StrikePrice = lobjContract.StrikePrice, .OptionType = lobjContract.OptionType}
+        End If
+        lobjOrder.Exchange = lstrParts(1)
+        lobjOrder.Market = CStr(If(lintMarket = 200, MKT_DERIVATIVE_VALUE, If(lintMarket = 400, MKT_CURRENCY_VALUE, lintMarket)))
+        lobjOrder.Token = lobjScript.Token
+        lobjOrder.BuySellIndicator = If(pintBuySell = SELL_VALUE, SELL, BUY)
+        lobjOrder.BackOfficeId = gobjUtilityLoginDetails.UserBackOfficeId
+        If plngVolume > 0 Then lobjOrder.Volume = CStr(plngVolume)
+        lobjOrder.Price = GetCurrentlySelectedScriptPrice(pstrKey, pintBuySell)
+        lobjOrders.Add(lobjOrder)
+        Return lobjOrders
+    End Function
+
+    ''' <summary>
+    ''' The price an order on a market watch key starts at: a buy the best offer, a sell the best
+    ''' bid, and the last traded price while that side is empty; "" with no price known.
+    ''' </summary>
+    Public Function GetCurrentlySelectedScriptPrice(ByVal pstrKey As String, ByVal pintBuySell As Integer) As String
+        Dim lstrParts() As String = pstrKey.Split("^"c)
+        If lstrParts.Length < 3 Then Return ""
+        Dim lstrMarket As String = CStr(If(lstrParts(2) = "200", MKT_DERIVATIVE_VALUE, If(lstrParts(2) = "400", MKT_CURRENCY_VALUE, Val(lstrParts(2)))))
+        Dim ldblPrice As Double = If(pintBuySell = SELL_VALUE, GetBidPriceFromHash(lstrParts(0), lstrParts(1), lstrMarket), GetAskPriceFromHash(lstrParts(0), lstrParts(1), lstrMarket))
+        If ldblPrice = 0 Then ldblPrice = GetLTPFromHash(lstrParts(0), lstrParts(1), lstrMarket)
+        Return If(ldblPrice = 0, "", CStr(ldblPrice))
+    End Function
+
+    ''' <summary>
+    ''' Opens an order on a market watch key (token^exchange id^market id) on the side given (1 buy,
+    ''' 2 sell) in the floating order window, as My Stocks opens its square-off orders.
+    ''' </summary>
+    Public Sub PlaceOrderFromView(ByVal pintBuySell As Integer, ByVal pintMarketId As Integer, ByVal pstrKey As String, ByVal pblnIsEdit As Boolean)
+        Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(pstrKey, pintBuySell, 0)
+        If lobjOrders.Count = 0 Then Exit Sub
+        If gfrmFloatingOrder Is Nothing OrElse gfrmFloatingOrder.IsDisposed Then
+            gfrmFloatingOrder = New frmFloatingOrder()
+            Me.AddOwnedForm(gfrmFloatingOrder)
+            gfrmFloatingOrder.Show()
+        End If
+        gfrmFloatingOrder.Addorder(lobjOrders)
+        gfrmFloatingOrder.Activate()
+    End Sub
 
     Public Function GetLTPFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
         Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.LTP))
@@ -698,6 +573,45 @@ Public Class frmMDI
         Dim ldblFactor As Double = Math.Pow(10, pintDecimals)
         Return (Math.Truncate(pdblNumber * ldblFactor) / ldblFactor).ToString("F" & pintDecimals)
     End Function
+
+    ''' <summary>
+    ''' The subscription message of each index in the indices panel, as frmIndices builds it.
+    ''' </summary>
+    Public Function GetConcizeIndexMessageString(ByVal pblnOpen As Boolean) As String()
+        Dim lobjMessages As New List(Of String)
+        For Each lobjControl As Control In pnlIndicesContainer.Controls
+            If TypeOf lobjControl Is IndexInfoControl Then lobjMessages.Add(If(pblnOpen, "OPENINDEX|", "CLOSEINDEX|") & gobjUtilityLoginDetails.UserId & "|" & gobjUtilityConnParameters.LoginKeyValue & "|" & CType(lobjControl, IndexInfoControl).IndiceNameTag)
+        Next
+        Return lobjMessages.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The message board's font, kept in a file of the start-up folder; reading it fills
+    ''' changefontstring, which then wins over the stored setting.
+    ''' </summary>
+    Private Shared ReadOnly Property MsgBoardFontFile As String
+        Get
+            Return IO.Path.Combine(Application.StartupPath, "MsgBoardFont.txt")
+        End Get
+    End Property
+
+    Public Shared Sub createMsgBoardFontFile(ByVal pstrFont As String)
+        IO.File.WriteAllText(MsgBoardFontFile, pstrFont)
+    End Sub
+
+    Public Shared Sub readMsgBoardFontFileString()
+        If IO.File.Exists(MsgBoardFontFile) Then changefontstring = IO.File.ReadAllText(MsgBoardFontFile).Trim
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds gobjSortedIndicesByName: the names of the indices that gobjUtilityScript knows, sorted.
+    ''' </summary>
+    Public Sub RefreshIndicesCollection()
+        gobjSortedIndicesByName = New ArrayList
+        If gobjUtilityScript.gobjIndicesByName Is Nothing Then Exit Sub
+        gobjSortedIndicesByName.AddRange(gobjUtilityScript.gobjIndicesByName.Keys)
+        gobjSortedIndicesByName.Sort()
+    End Sub
 
     ''' <summary>
     ''' The names of the indices in the indices panel, "~"-separated.

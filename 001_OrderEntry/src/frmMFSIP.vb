@@ -13,6 +13,16 @@ Public Class frmMFSIP
 
     Private SchemeDetailList As List(Of SchemeDetail)
 
+    Enum SIPType
+        SIP
+        X_SIP
+    End Enum
+    Enum TransactionModeIndex
+        CDSL_Demat
+        NSDL_Demat
+        Physical
+    End Enum
+
     Private Sub cmbSIPtype_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSIPtype.SelectedIndexChanged
         If cmbSIPtype.Text = "SIP" Then
             Me.txtbrokerage.Enabled = False

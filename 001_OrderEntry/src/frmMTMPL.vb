@@ -1336,6 +1336,21 @@ Public Class frmMTMPL
     End Function
 
 
+    ''' <summary>
+    ''' The labels and boxes pass their mouse events here, so the small window is dragged by any of
+    ''' them: the press keeps the window's offset from the pointer, a left-button move keeps it.
+    ''' </summary>
+    Private Sub frmMTMPL_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        mouse_offset = New Point(Me.Left - Control.MousePosition.X, Me.Top - Control.MousePosition.Y)
+    End Sub
+
+    Private Sub frmMTMPL_MouseMOve(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If e.Button = MouseButtons.Left Then
+            newLocation = Control.MousePosition
+            newLocation.Offset(mouse_offset.X, mouse_offset.Y)
+            Me.Location = newLocation
+        End If
+    End Sub
     Private Sub frmMTMPL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Both arrays must be filled before the request reads them.
         SetNameParameters()

@@ -1879,9 +1879,11 @@ Public Class frmMaintainArbritrageMarketWatch
                     objFormula.strFormulaDesc = strFormulaDesc
                     dctFormula.Add(strName, objFormula)
                 Else
-                    dctFormula(strName).strFormula = strFormula
-                    dctFormula(strName).strUser = straUser
-                    dctFormula(strName).strFormulaDesc = strFormulaDesc
+                    objFormula = dctFormula(strName)
+                    objFormula.strFormula = strFormula
+                    objFormula.strUser = straUser
+                    objFormula.strFormulaDesc = strFormulaDesc
+                    dctFormula(strName) = objFormula
                 End If
             Catch ex As Exception
                 Infrastructure.Logger.WriteLog("Error While getting record from ")

@@ -103,6 +103,34 @@ Partial Public Class frmMultiLegMW
         OpenMWInExcelAPI(False)
     End Sub
 
+    ''' <summary>
+    ''' Opens the market watch in a new Excel workbook whose sheet the grid rewrites on every
+    ''' refresh. With pblnAutoOrder (the ATS workbook) the scrips are kept for the orders that the
+    ''' sheet sends, and the books that the configuration names are added after it.
+    ''' </summary>
+    Private Sub OpenMWInExcelAPI(ByVal pblnAutoOrder As Boolean)
+        Try
+            Dim oExcel As Object = CreateObject("Excel.Application")
+            Dim oWB As Object = oExcel.Workbooks.Add()
+            Dim oSheet As Object = oWB.Worksheets(1)
+            oSheet.Name = "Market Watch - " + Me.mstrMarketWatchName
+            ctlMarketWatchControl.setExcelApplication(oExcel)
+            ctlMarketWatchControl.setExcelWorkSheet(oSheet)
+            If pblnAutoOrder Then
+                FillExcelScriptCollection()
+                ReadExcelConfigration()
+                If gblnOpenExcelOrderBook Then SetOrderBookInExcelSheet(oWB)
+                If gblnOpenExcelTradeBook Then SetTradeBookInExcelSheet(oWB)
+                If gblnOpenExcelNetPosition Then SetNetPositionInExcelSheet(oWB)
+                If gblnOpenExcelMBP Then SetMarketByPriceInExcelSheet(oWB)
+                gblnIsAtsMarketWatchOpen = True
+            End If
+            oExcel.Visible = True
+        Catch ex As Exception
+            Logger.WriteLog("Error While OpenMWInExcelAPI : " & ex.Message)
+        End Try
+    End Sub
+
     Private Sub FillExcelScriptCollection()
         Try
 

@@ -9,12 +9,11 @@ Imports RecordSplitter
 
 Partial Public Class frmMultiLegMW
     Inherits GUI.cmpForm
-    Implements Infrastructure.IBaseForm
+    Implements IBaseForm
 
     ''' <summary>
     ''' A jagged array with one inner array per record.
     ''' </summary>
-    Private mobjCelldata()() As MWData ' in this variable all the data will be stored.
 
     'from the market watch . Like any rows removed or moved or added.
 

@@ -6,8 +6,6 @@ Imports System.Threading
 Partial Public Class frmMultiLegMW
     Inherits GUI.cmpForm
 
-    Private mobjCelldata()() As MWData
-
     ' -=== NEW CODE: ID:CN20110404-001 On: 07-Apr-2011 === BEGIN
     ' -=== NEW CODE === END
 
@@ -91,16 +89,16 @@ Partial Public Class frmMultiLegMW
             mobjCelldata(intRows - 6) = objCellData
 
             ' Column 0 always holds the row key, so the type-driven copy starts at column 1.
-            mobjCelldata(intRows - 6)(0) = New MWData(strKey, GridConstants.DataType.CHAR)
+            mobjCelldata(intRows - 6)(0) = New MWData(strKey, MultiLegMW.Constant.GridConstants.DataType.CHAR)
             For i As Int32 = 1 To mintNumberOfColumns - 1
-                If mobjMWColumns(i).Type = GridConstants.DataType.CurrencyType Then
-                    mobjCelldata(intRows - 6)(i) = New MWData(mobjRecordHelper.getField(intRows, i), GridConstants.DataType.CurrencyType)
-                ElseIf mobjMWColumns(i).Type = GridConstants.DataType.NumberType Then
-                    mobjCelldata(intRows - 6)(i) = New MWData(mobjRecordHelper.getField(intRows, i), GridConstants.DataType.NumberType)
-                ElseIf mobjMWColumns(i).Type = GridConstants.DataType.Float Then
-                    mobjCelldata(intRows - 6)(i) = New MWData(mobjRecordHelper.getField(intRows, i), GridConstants.DataType.Float)
+                If mobjMWColumns(i).Type = MultiLegMW.Constant.GridConstants.DataType.CurrencyType Then
+                    mobjCelldata(intRows - 6)(i) = New MWData(mobjRecordHelper.getField(intRows, i), MultiLegMW.Constant.GridConstants.DataType.CurrencyType)
+                ElseIf mobjMWColumns(i).Type = MultiLegMW.Constant.GridConstants.DataType.NumberType Then
+                    mobjCelldata(intRows - 6)(i) = New MWData(mobjRecordHelper.getField(intRows, i), MultiLegMW.Constant.GridConstants.DataType.NumberType)
+                ElseIf mobjMWColumns(i).Type = MultiLegMW.Constant.GridConstants.DataType.Float Then
+                    mobjCelldata(intRows - 6)(i) = New MWData(mobjRecordHelper.getField(intRows, i), MultiLegMW.Constant.GridConstants.DataType.Float)
                 Else
-                    mobjCelldata(intRows - 6)(i) = New MWData(mobjRecordHelper.getField(intRows, i), GridConstants.DataType.CHAR)
+                    mobjCelldata(intRows - 6)(i) = New MWData(mobjRecordHelper.getField(intRows, i), MultiLegMW.Constant.GridConstants.DataType.CHAR)
                 End If
             Next
         Next
@@ -594,6 +592,17 @@ Partial Public Class frmMultiLegMW
             ' Runs CloseActiveMarketWatch for indices 0 to Count - 1 concurrently and waits for
             ' all of them to finish.
             Parallel.For(0, gfrmMarketWatch.Count, AddressOf CloseActiveMarketWatch)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Stops the broadcast of market watch pintIndex when it is not the active window, so only the
+    ''' window in use keeps its feed.
+    ''' </summary>
+    Private Shared Sub CloseActiveMarketWatch(ByVal pintIndex As Integer)
+        Dim lfrmMarketWatch As frmMultiLegMW = gfrmMarketWatch(pintIndex)
+        If lfrmMarketWatch IsNot Nothing AndAlso lfrmMarketWatch IsNot gfrmActiveMarketWatch Then
+            lfrmMarketWatch.SendCloseBroadcastMsg()
         End If
     End Sub
 

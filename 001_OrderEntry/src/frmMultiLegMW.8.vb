@@ -15,7 +15,7 @@ Imports MultiLegMW
 
 Partial Public Class frmMultiLegMW
     Inherits GUI.cmpForm
-    Implements Infrastructure.Interface.IBaseForm
+    Implements IBaseForm
 
 
 #Region "Global Variables"
@@ -396,6 +396,40 @@ Partial Public Class frmMultiLegMW
 
     Public Sub mntOpenAutoOrderExcel_Click(sender As Object, e As EventArgs) Handles mntOpenAutoOrderExcel.Click
         OpenAutoOrderExcel()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the visible columns of the market watch to a CSV file in the temporary folder and,
+    ''' with pobjOpenFile True, opens it with the program that the system gives CSV files.
+    ''' </summary>
+    Private Sub ExportAsCSVInbackGround(ByVal pobjOpenFile As Object)
+        Try
+            Dim objMWColumns() As MultiLegMW.MWColumn = ctlMarketWatchControl.MW_Columns_Array
+            Dim objLines As New List(Of String)
+            objLines.Add(String.Join(",", objMWColumns.Where(Function(c) c.Width > 0).Select(Function(c) c.Name)))
+            For Each objRow() As MultiLegMW.MWData In ctlMarketWatchControl.MWData_2D_Array
+                Dim objValues As New List(Of String)
+                For intCol As Integer = 0 To objRow.Length - 1
+                    If objMWColumns(intCol).Width > 0 Then objValues.Add(If(objRow(intCol) Is Nothing, "", CStr(objRow(intCol).Value)))
+                Next
+                objLines.Add(String.Join(",", objValues))
+            Next
+            Dim strFileName As String = IO.Path.Combine(IO.Path.GetTempPath(), Me.mstrMarketWatchName & ".csv")
+            IO.File.WriteAllLines(strFileName, objLines)
+            If CBool(pobjOpenFile) Then Process.Start(strFileName)
+        Catch ex As Exception
+            Logger.WriteLog("Error While ExportAsCSV : " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens the market watch in the ATS Excel workbook, through which orders are sent.
+    ''' </summary>
+    Private Sub OpenAutoOrderExcel()
+        Dim objThread As New System.Threading.Thread(Sub() OpenMWInExcelAPI(True))
+        objThread.SetApartmentState(System.Threading.ApartmentState.STA)
+        objThread.IsBackground = True
+        objThread.Start()
     End Sub
 
 #End Region

@@ -418,7 +418,7 @@ Partial Public Class frmMultiLegMW
         Me.ctlMarketWatchControl.ContextMenuStrip = Me.mnuRightClick
         Me.ctlMarketWatchControl.DisallowEventsOnControl = False
         Me.ctlMarketWatchControl.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ctlMarketWatchControl.FillStyle = Constant.GridConstants.FillStyleBorder.Solid
+        Me.ctlMarketWatchControl.FillStyle = MultiLegMW.Constant.GridConstants.FillStyleBorder.Solid
         Me.ctlMarketWatchControl.ForceScrollBarCheck = True
         Me.ctlMarketWatchControl.GridFont = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel)
         Me.ctlMarketWatchControl.IsActive = False

@@ -62,6 +62,11 @@ Partial Public Class frmMultiLegMW
     Private mobjRecordHelperExcelMKT As RecordSplitter.RecordHelper 'It is used to split the record
     Private mlngMarketWatchId As Long
     Private mlngMarketWatchType As Long
+    ''' <summary>Kinds of market watch: 0 is the normal watch.</summary>
+    Public Enum MarketWatchTemplateType
+        NORMAL = 0
+        CALL_AND_TRADE = 1
+    End Enum
     Public mobjSearchedScript As IScript
     Private mstrSecurities As String
     Private mblnLoaded As Boolean

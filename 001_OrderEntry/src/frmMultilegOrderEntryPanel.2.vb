@@ -1,6 +1,7 @@
 Imports Search
 Imports Utilities
 Imports Constants
+Imports Constants.UserBean
 Imports Connection
 Imports Order
 Imports System.Windows.Forms
@@ -12,8 +13,6 @@ Partial Public Class frmMultilegOrderEntryPanel
 
 #Region "Private Variables"
     Private mobjSearchedScriptSearchForm As frmSearchContracts
-    Public Property TotalNoLeg As Integer
-    Private Property MaxLeg As Integer
 #End Region
 
 #Region "Private Methods"

@@ -67,8 +67,8 @@ Partial Public Class frmMultilegOrderEntryPanel
                 lintScriptCount = 0
 
                 'Multileg has only two exchanges ZALVITRO and NSE.
-                If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo)).ExchangeID <> Constants.EX_ZALVITRO_VALUE) AndAlso
-                    ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo)).ExchangeID <> Constants.EX_NSE_VALUE) Then
+                If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo)).ExchangeID <> Constants.General.EX_ZALVITRO_VALUE) AndAlso
+                    ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo)).ExchangeID <> Constants.General.EX_NSE_VALUE) Then
                     MyMessage.Show("MultiLeg Order Only Allowed for ZALVITRO Exchange.", gstrMyTitle, Text, CustomDialogIcons.Information)
                     Exit Sub
                 End If
@@ -77,14 +77,14 @@ Partial Public Class frmMultilegOrderEntryPanel
                 ' retained-controls branch runs only otherwise.
                 If TotalNoLeg < MaxLeg Then
 
-                    If (CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID <> Constants.EX_ZALVITRO_VALUE) Then
+                    If (CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID <> Constants.General.EX_ZALVITRO_VALUE) Then
                     End If
 
                     ' Only the derivative, currency and equity segments continue. Anything else is
                     ' rejected with a message before any leg is filled.
-                    If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.MKT_DERIVATIVE_VALUE) OrElse
-                        CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.MKT_CURRENCY_VALUE OrElse
-                        CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.MKT_EQUITY_VALUE) Then
+                    If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.General.MKT_DERIVATIVE_VALUE) OrElse
+                        CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.General.MKT_CURRENCY_VALUE OrElse
+                        CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.General.MKT_EQUITY_VALUE) Then
                     Else
                         MyMessage.Show("Only Equity/Derivative And Currency Segment Allowed.", gstrMyTitle, Text, CustomDialogIcons.Information)
                         Exit Sub
@@ -92,8 +92,8 @@ Partial Public Class frmMultilegOrderEntryPanel
                     ' Derivative and currency instruments push the ZALVITRO equity scrip boxes of all
                     ' four legs behind the others. The equity path brings them to the front
                     ' instead.
-                    If (CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.MKT_DERIVATIVE_VALUE OrElse
-                        CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.MKT_CURRENCY_VALUE) Then
+                    If (CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.General.MKT_DERIVATIVE_VALUE OrElse
+                        CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.General.MKT_CURRENCY_VALUE) Then
                         lobjMultiLegOrderEntryControl.txtBSEEQScripCode.SendToBack()
                         lobjMultiLegOrderEntryControl.txtBSEEQScripId.SendToBack()
                         lobjMultiLegOrderEntryControl1.txtBSEEQScripCode.SendToBack()
@@ -137,7 +137,7 @@ Partial Public Class frmMultilegOrderEntryPanel
 
                         ' A contract whose MarketId is below MKT_DERIVATIVE_VALUE fills no leg in
                         ' this path and skips the capacity-group check.
-                        If lobjFutCMS.MarketId >= Constants.MKT_DERIVATIVE_VALUE Then
+                        If lobjFutCMS.MarketId >= Constants.General.MKT_DERIVATIVE_VALUE Then
                             ' The rejection comes before any leg is filled, so the panel keeps the
                             ' height 114 and count 0 set at the top of the method.
                             If CapacityGroup <> lobjContract.Group Then
@@ -209,9 +209,9 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 ' shows its own string. IIf is a function, so both GetMarketString
                                 ' calls run every time.
                                 If lobjContract.MarketId = 200 Then
-                                    lobjMultiLegOrderEntryControl.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                    lobjMultiLegOrderEntryControl.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.General.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                 Else
-                                    lobjMultiLegOrderEntryControl.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                    lobjMultiLegOrderEntryControl.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.General.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                 End If
                                 lobjMultiLegOrderEntryControl.changeMarket = True
                                 ' All scrip boxes and the market selector of leg one are disabled,
@@ -241,14 +241,14 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 ' BuySell as it was on both legs.
                                 If buysellindicator = 0 Then
                                     If TotalNoLeg Mod 2 = 0 Then
-                                        lobjMultiLegOrderEntryControl.BuySell = Constants.SELL
+                                        lobjMultiLegOrderEntryControl.BuySell = Constants.General.SELL
                                     Else
-                                        lobjMultiLegOrderEntryControl.BuySell = Constants.BUY
+                                        lobjMultiLegOrderEntryControl.BuySell = Constants.General.BUY
                                     End If
                                 ElseIf buysellindicator = 1 Then
-                                    lobjMultiLegOrderEntryControl.BuySell = Constants.BUY
+                                    lobjMultiLegOrderEntryControl.BuySell = Constants.General.BUY
                                 ElseIf buysellindicator = 2 Then
-                                    lobjMultiLegOrderEntryControl.BuySell = Constants.SELL
+                                    lobjMultiLegOrderEntryControl.BuySell = Constants.General.SELL
                                 End If
                                 ' Edit mode takes quantity, rate and back-office id from
                                 ' mobjDerOrderInfo and locks the side, back-office id and panel
@@ -311,9 +311,9 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 lobjMultiLegOrderEntryControl1.txtrate.Focus()
                                 lobjMultiLegOrderEntryControl1.changeMarket = False
                                 If lobjContract.MarketId = 200 Then
-                                    lobjMultiLegOrderEntryControl1.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                    lobjMultiLegOrderEntryControl1.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.General.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                 Else
-                                    lobjMultiLegOrderEntryControl1.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                    lobjMultiLegOrderEntryControl1.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.General.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                 End If
                                 lobjMultiLegOrderEntryControl1.changeMarket = True
                                 lobjMultiLegOrderEntryControl1.cboMkt.Enabled = False
@@ -337,19 +337,19 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Me.ResumeLayout()
                                 If buysellindicator = 0 Then
                                     If TotalNoLeg Mod 2 = 0 Then
-                                        lobjMultiLegOrderEntryControl1.BuySell = Constants.SELL
+                                        lobjMultiLegOrderEntryControl1.BuySell = Constants.General.SELL
                                     Else
-                                        lobjMultiLegOrderEntryControl1.BuySell = Constants.BUY
+                                        lobjMultiLegOrderEntryControl1.BuySell = Constants.General.BUY
                                     End If
                                 ElseIf buysellindicator = 1 Then
                                     ' With an explicit side, leg two takes the opposite side and
                                     ' copies leg one's Qty and Rate, so both legs start at the
                                     ' same quantity and price.
-                                    lobjMultiLegOrderEntryControl1.BuySell = Constants.SELL
+                                    lobjMultiLegOrderEntryControl1.BuySell = Constants.General.SELL
                                     lobjMultiLegOrderEntryControl1.Qty = lobjMultiLegOrderEntryControl.Qty
                                     lobjMultiLegOrderEntryControl1.Rate = lobjMultiLegOrderEntryControl.Rate
                                 ElseIf buysellindicator = 2 Then
-                                    lobjMultiLegOrderEntryControl1.BuySell = Constants.BUY
+                                    lobjMultiLegOrderEntryControl1.BuySell = Constants.General.BUY
                                     lobjMultiLegOrderEntryControl1.Qty = lobjMultiLegOrderEntryControl.Qty
                                     lobjMultiLegOrderEntryControl1.Rate = lobjMultiLegOrderEntryControl.Rate
                                 End If
@@ -395,7 +395,7 @@ Partial Public Class frmMultilegOrderEntryPanel
 
                             Else
                                 'derivative only scrip
-                                If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID <> Constants.EX_ZALVITRO_VALUE)) Then
+                                If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID <> Constants.General.EX_ZALVITRO_VALUE)) Then
                                     MyMessage.Show("MultiLeg Order Only Allowed for ZALVITRO Exchange.", gstrMyTitle, Text, CustomDialogIcons.Information)
                                     Exit Sub
                                 End If
@@ -424,7 +424,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 ' other pair is removed from the tab order, so Tab moves only
                                 ' through the boxes in use. Pairs not enabled here keep whatever
                                 ' Enabled state they already had.
-                                If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID = Constants.EX_ZALVITRO_VALUE) AndAlso (CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.MKT_DERIVATIVE_VALUE)) Then
+                                If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID = Constants.General.EX_ZALVITRO_VALUE) AndAlso (CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.General.MKT_DERIVATIVE_VALUE)) Then
                                     lobjMultiLegOrderEntryControl.txtZALVITRODerScripCode.Enabled = True
                                     lobjMultiLegOrderEntryControl.txtZALVITRODerScripId.Enabled = True
                                     lobjMultiLegOrderEntryControl1.txtZALVITRODerScripCode.Enabled = True
@@ -480,7 +480,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     lobjMultiLegOrderEntryControl3.txtZALVITROCurrScripID.TabStop = False
 
                                 Else
-                                    If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID = Constants.EX_ZALVITRO_VALUE) AndAlso (CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.MKT_CURRENCY_VALUE)) Then
+                                    If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID = Constants.General.EX_ZALVITRO_VALUE) AndAlso (CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.General.MKT_CURRENCY_VALUE)) Then
 
                                         lobjMultiLegOrderEntryControl.txtZALVITROCurrScripCode.Enabled = True
                                         lobjMultiLegOrderEntryControl.txtZALVITROCurrScripID.Enabled = True
@@ -608,7 +608,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 ' front. The same four-way choice decides which property pair
                                 ' receives Token and Name further down, so the two blocks must
                                 ' stay in step for each leg.
-                                If lobjContract.ExchangeId = Constants.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                If lobjContract.ExchangeId = Constants.General.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                     lobjMultiLegOrderEntryControl.txtDerScripID.BringToFront()
                                     lobjMultiLegOrderEntryControl.txtDerScripcode.BringToFront()
                                     lobjMultiLegOrderEntryControl.txtScriptID.SendToBack()
@@ -617,7 +617,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     lobjMultiLegOrderEntryControl.txtZALVITRODerScripId.SendToBack()
                                     lobjMultiLegOrderEntryControl.txtZALVITROCurrScripCode.SendToBack()
                                     lobjMultiLegOrderEntryControl.txtZALVITROCurrScripID.SendToBack()
-                                ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                     lobjMultiLegOrderEntryControl.txtDerScripID.SendToBack()
                                     lobjMultiLegOrderEntryControl.txtDerScripcode.SendToBack()
                                     lobjMultiLegOrderEntryControl.txtScriptID.SendToBack()
@@ -626,7 +626,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     lobjMultiLegOrderEntryControl.txtZALVITRODerScripId.BringToFront()
                                     lobjMultiLegOrderEntryControl.txtZALVITROCurrScripCode.SendToBack()
                                     lobjMultiLegOrderEntryControl.txtZALVITROCurrScripID.SendToBack()
-                                ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_CURRENCY_VALUE Then
+                                ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_CURRENCY_VALUE Then
                                     lobjMultiLegOrderEntryControl.txtDerScripID.SendToBack()
                                     lobjMultiLegOrderEntryControl.txtDerScripcode.SendToBack()
                                     lobjMultiLegOrderEntryControl.txtScriptID.SendToBack()
@@ -651,19 +651,19 @@ Partial Public Class frmMultilegOrderEntryPanel
 
                                 lobjMultiLegOrderEntryControl.changeMarket = False
                                 If lobjContract.MarketId = 200 Then
-                                    lobjMultiLegOrderEntryControl.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                    lobjMultiLegOrderEntryControl.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.General.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                 Else
-                                    lobjMultiLegOrderEntryControl.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                    lobjMultiLegOrderEntryControl.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.General.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                 End If
 
                                 lobjMultiLegOrderEntryControl.changeMarket = True
-                                If lobjContract.ExchangeId = Constants.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                If lobjContract.ExchangeId = Constants.General.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                     lobjMultiLegOrderEntryControl.DerScripCode = CStr(lobjContract.Token)
                                     lobjMultiLegOrderEntryControl.DerScripId = lobjContract.Name
-                                ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                     lobjMultiLegOrderEntryControl.ZALVITRODerScripCode = CStr(lobjContract.Token)
                                     lobjMultiLegOrderEntryControl.ZALVITRODerScripId = lobjContract.Name
-                                ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_CURRENCY_VALUE Then
+                                ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_CURRENCY_VALUE Then
                                     lobjMultiLegOrderEntryControl.ZALVITROCurrScripCode = CStr(lobjContract.Token)
                                     lobjMultiLegOrderEntryControl.ZALVITROCurrScripId = lobjContract.Name
                                 Else
@@ -691,10 +691,10 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 ' priced with 2. Leg one is BUY, two SELL, three BUY and four
                                 ' SELL.
                                 If TotalNoLeg Mod 2 = 0 Then
-                                    lobjMultiLegOrderEntryControl.BuySell = Constants.SELL
+                                    lobjMultiLegOrderEntryControl.BuySell = Constants.General.SELL
                                     lobjMultiLegOrderEntryControl.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentifier, 2)
                                 Else
-                                    lobjMultiLegOrderEntryControl.BuySell = Constants.BUY
+                                    lobjMultiLegOrderEntryControl.BuySell = Constants.General.BUY
                                     lobjMultiLegOrderEntryControl.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentifier, 1)
                                 End If
 
@@ -711,7 +711,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Me.cboExchange.Text = gobjUtilityEMS.GetExchangeString(lobjContract.ExchangeId)
                                 lobjMultiLegOrderEntryControl1.Token = CInt(lobjContract.Id)
 
-                                If lobjContract.ExchangeId = Constants.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                If lobjContract.ExchangeId = Constants.General.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                     lobjMultiLegOrderEntryControl1.txtDerScripID.BringToFront()
                                     lobjMultiLegOrderEntryControl1.txtDerScripcode.BringToFront()
                                     lobjMultiLegOrderEntryControl1.txtScriptID.SendToBack()
@@ -720,7 +720,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     lobjMultiLegOrderEntryControl1.txtZALVITRODerScripId.SendToBack()
                                     lobjMultiLegOrderEntryControl1.txtZALVITROCurrScripCode.SendToBack()
                                     lobjMultiLegOrderEntryControl1.txtZALVITROCurrScripID.SendToBack()
-                                ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                     lobjMultiLegOrderEntryControl1.txtDerScripID.SendToBack()
                                     lobjMultiLegOrderEntryControl1.txtDerScripcode.SendToBack()
                                     lobjMultiLegOrderEntryControl1.txtScriptID.SendToBack()
@@ -729,7 +729,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     lobjMultiLegOrderEntryControl1.txtZALVITRODerScripId.BringToFront()
                                     lobjMultiLegOrderEntryControl1.txtZALVITROCurrScripCode.SendToBack()
                                     lobjMultiLegOrderEntryControl1.txtZALVITROCurrScripID.SendToBack()
-                                ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_CURRENCY_VALUE Then
+                                ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_CURRENCY_VALUE Then
                                     lobjMultiLegOrderEntryControl1.txtDerScripID.SendToBack()
                                     lobjMultiLegOrderEntryControl1.txtDerScripcode.SendToBack()
                                     lobjMultiLegOrderEntryControl1.txtScriptID.SendToBack()
@@ -753,19 +753,19 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 lobjMultiLegOrderEntryControl1.changeMarket = False
 
                                 If lobjContract.MarketId = 200 Then
-                                    lobjMultiLegOrderEntryControl1.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                    lobjMultiLegOrderEntryControl1.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.General.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                 Else
-                                    lobjMultiLegOrderEntryControl1.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                    lobjMultiLegOrderEntryControl1.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.General.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                 End If
 
                                 lobjMultiLegOrderEntryControl1.changeMarket = True
-                                If lobjContract.ExchangeId = Constants.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                If lobjContract.ExchangeId = Constants.General.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                     lobjMultiLegOrderEntryControl1.DerScripCode = CStr(lobjContract.Token)
                                     lobjMultiLegOrderEntryControl1.DerScripId = lobjContract.Name
-                                ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                     lobjMultiLegOrderEntryControl1.ZALVITRODerScripCode = CStr(lobjContract.Token)
                                     lobjMultiLegOrderEntryControl1.ZALVITRODerScripId = lobjContract.Name
-                                ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_CURRENCY_VALUE Then
+                                ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_CURRENCY_VALUE Then
                                     lobjMultiLegOrderEntryControl1.ZALVITROCurrScripCode = CStr(lobjContract.Token)
                                     lobjMultiLegOrderEntryControl1.ZALVITROCurrScripId = lobjContract.Name
                                 Else
@@ -785,10 +785,10 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Me.ResumeLayout()
 
                                 If TotalNoLeg Mod 2 = 0 Then
-                                    lobjMultiLegOrderEntryControl1.BuySell = Constants.SELL
+                                    lobjMultiLegOrderEntryControl1.BuySell = Constants.General.SELL
                                     lobjMultiLegOrderEntryControl1.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentifier, 2)
                                 Else
-                                    lobjMultiLegOrderEntryControl1.BuySell = Constants.BUY
+                                    lobjMultiLegOrderEntryControl1.BuySell = Constants.General.BUY
                                     lobjMultiLegOrderEntryControl1.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentifier, 1)
                                 End If
 
@@ -820,7 +820,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     Me.cboExchange.Text = gobjUtilityEMS.GetExchangeString(lobjContract.ExchangeId)
                                     lobjMultiLegOrderEntryControl2.Token = CInt(lobjContract.Id)
 
-                                    If lobjContract.ExchangeId = Constants.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                    If lobjContract.ExchangeId = Constants.General.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                         lobjMultiLegOrderEntryControl2.txtDerScripID.BringToFront()
                                         lobjMultiLegOrderEntryControl2.txtDerScripcode.BringToFront()
                                         lobjMultiLegOrderEntryControl2.txtScriptID.SendToBack()
@@ -829,7 +829,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                         lobjMultiLegOrderEntryControl2.txtZALVITRODerScripId.SendToBack()
                                         lobjMultiLegOrderEntryControl2.txtZALVITROCurrScripCode.SendToBack()
                                         lobjMultiLegOrderEntryControl2.txtZALVITROCurrScripID.SendToBack()
-                                    ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                    ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                         lobjMultiLegOrderEntryControl2.txtDerScripID.SendToBack()
                                         lobjMultiLegOrderEntryControl2.txtDerScripcode.SendToBack()
                                         lobjMultiLegOrderEntryControl2.txtScriptID.SendToBack()
@@ -838,7 +838,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                         lobjMultiLegOrderEntryControl2.txtZALVITRODerScripId.BringToFront()
                                         lobjMultiLegOrderEntryControl2.txtZALVITROCurrScripCode.SendToBack()
                                         lobjMultiLegOrderEntryControl2.txtZALVITROCurrScripID.SendToBack()
-                                    ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_CURRENCY_VALUE Then
+                                    ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_CURRENCY_VALUE Then
                                         lobjMultiLegOrderEntryControl2.txtDerScripID.SendToBack()
                                         lobjMultiLegOrderEntryControl2.txtDerScripcode.SendToBack()
                                         lobjMultiLegOrderEntryControl2.txtScriptID.SendToBack()
@@ -861,19 +861,19 @@ Partial Public Class frmMultilegOrderEntryPanel
 
                                     lobjMultiLegOrderEntryControl2.changeMarket = False
                                     If lobjContract.MarketId = 200 Then
-                                        lobjMultiLegOrderEntryControl2.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                        lobjMultiLegOrderEntryControl2.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.General.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                     Else
-                                        lobjMultiLegOrderEntryControl2.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                        lobjMultiLegOrderEntryControl2.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.General.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                     End If
 
                                     lobjMultiLegOrderEntryControl2.changeMarket = True
-                                    If lobjContract.ExchangeId = Constants.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                    If lobjContract.ExchangeId = Constants.General.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                         lobjMultiLegOrderEntryControl2.DerScripCode = CStr(lobjContract.Token)
                                         lobjMultiLegOrderEntryControl2.DerScripId = lobjContract.Name
-                                    ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                    ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                         lobjMultiLegOrderEntryControl2.ZALVITRODerScripCode = CStr(lobjContract.Token)
                                         lobjMultiLegOrderEntryControl2.ZALVITRODerScripId = lobjContract.Name
-                                    ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_CURRENCY_VALUE Then
+                                    ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_CURRENCY_VALUE Then
                                         lobjMultiLegOrderEntryControl2.ZALVITROCurrScripCode = CStr(lobjContract.Token)
                                         lobjMultiLegOrderEntryControl2.ZALVITROCurrScripId = lobjContract.Name
                                     Else
@@ -893,10 +893,10 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     Me.ResumeLayout()
 
                                     If TotalNoLeg Mod 2 = 0 Then
-                                        lobjMultiLegOrderEntryControl2.BuySell = Constants.SELL
+                                        lobjMultiLegOrderEntryControl2.BuySell = Constants.General.SELL
                                         lobjMultiLegOrderEntryControl2.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentifier, 2)
                                     Else
-                                        lobjMultiLegOrderEntryControl2.BuySell = Constants.BUY
+                                        lobjMultiLegOrderEntryControl2.BuySell = Constants.General.BUY
                                         lobjMultiLegOrderEntryControl2.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentifier, 1)
                                     End If
 
@@ -918,14 +918,14 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     Me.cboExchange.Text = gobjUtilityEMS.GetExchangeString(lobjContract.ExchangeId)
                                     lobjMultiLegOrderEntryControl3.Token = CInt(lobjContract.Id)
 
-                                    If lobjContract.ExchangeId = Constants.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                    If lobjContract.ExchangeId = Constants.General.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                         lobjMultiLegOrderEntryControl3.txtDerScripID.BringToFront()
                                         lobjMultiLegOrderEntryControl3.txtDerScripcode.BringToFront()
                                         lobjMultiLegOrderEntryControl3.txtScriptID.SendToBack()
                                         lobjMultiLegOrderEntryControl3.txtscripCode.SendToBack()
                                         lobjMultiLegOrderEntryControl3.txtZALVITRODerScripCode.SendToBack()
                                         lobjMultiLegOrderEntryControl3.txtZALVITRODerScripId.SendToBack()
-                                    ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                    ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                         lobjMultiLegOrderEntryControl3.txtDerScripID.SendToBack()
                                         lobjMultiLegOrderEntryControl3.txtDerScripcode.SendToBack()
                                         lobjMultiLegOrderEntryControl3.txtScriptID.SendToBack()
@@ -934,7 +934,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                         lobjMultiLegOrderEntryControl3.txtZALVITRODerScripId.BringToFront()
                                         lobjMultiLegOrderEntryControl3.txtZALVITROCurrScripCode.SendToBack()
                                         lobjMultiLegOrderEntryControl3.txtZALVITROCurrScripID.SendToBack()
-                                    ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_CURRENCY_VALUE Then
+                                    ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_CURRENCY_VALUE Then
                                         lobjMultiLegOrderEntryControl3.txtDerScripID.SendToBack()
                                         lobjMultiLegOrderEntryControl3.txtDerScripcode.SendToBack()
                                         lobjMultiLegOrderEntryControl3.txtScriptID.SendToBack()
@@ -957,19 +957,19 @@ Partial Public Class frmMultilegOrderEntryPanel
 
                                     lobjMultiLegOrderEntryControl3.changeMarket = False
                                     If lobjContract.MarketId = 200 Then
-                                        lobjMultiLegOrderEntryControl3.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                        lobjMultiLegOrderEntryControl3.Market = IIf(lobjContract.MarketId = 200, gobjUtilityEMS.GetMarketString(Constants.General.MKT_DERIVATIVE_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                     Else
-                                        lobjMultiLegOrderEntryControl3.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
+                                        lobjMultiLegOrderEntryControl3.Market = IIf(lobjContract.MarketId = 400, gobjUtilityEMS.GetMarketString(Constants.General.MKT_CURRENCY_VALUE), gobjUtilityEMS.GetMarketString(CStr(lobjContract.MarketId)))
                                     End If
 
                                     lobjMultiLegOrderEntryControl3.changeMarket = True
-                                    If lobjContract.ExchangeId = Constants.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                    If lobjContract.ExchangeId = Constants.General.EX_NSE_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                         lobjMultiLegOrderEntryControl3.DerScripCode = CStr(lobjContract.Token)
                                         lobjMultiLegOrderEntryControl3.DerScripId = lobjContract.Name
-                                    ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_DERIVATIVE_VALUE Then
+                                    ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                         lobjMultiLegOrderEntryControl3.ZALVITRODerScripCode = CStr(lobjContract.Token)
                                         lobjMultiLegOrderEntryControl3.ZALVITRODerScripId = lobjContract.Name
-                                    ElseIf lobjContract.ExchangeId = Constants.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.MKT_CURRENCY_VALUE Then
+                                    ElseIf lobjContract.ExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso lobjContract.MarketId = Constants.General.MKT_CURRENCY_VALUE Then
                                         lobjMultiLegOrderEntryControl3.ZALVITROCurrScripCode = CStr(lobjContract.Token)
                                         lobjMultiLegOrderEntryControl3.ZALVITROCurrScripId = lobjContract.Name
                                     Else
@@ -990,10 +990,10 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     Me.ResumeLayout()
 
                                     If TotalNoLeg Mod 2 = 0 Then
-                                        lobjMultiLegOrderEntryControl3.BuySell = Constants.SELL
+                                        lobjMultiLegOrderEntryControl3.BuySell = Constants.General.SELL
                                         lobjMultiLegOrderEntryControl3.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentifier, 2)
                                     Else
-                                        lobjMultiLegOrderEntryControl3.BuySell = Constants.BUY
+                                        lobjMultiLegOrderEntryControl3.BuySell = Constants.General.BUY
                                         lobjMultiLegOrderEntryControl3.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentifier, 1)
                                     End If
 
@@ -1012,7 +1012,7 @@ Partial Public Class frmMultilegOrderEntryPanel
 
                         ' Equity path: every requested leg is filled from the one CashOrderInfo
                         ' security.
-                        If CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.MKT_EQUITY_VALUE Then
+                        If CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).MarketID = Constants.General.MKT_EQUITY_VALUE Then
 
                             ' cboLegType stays open here so the user can choose two to four equity
                             ' legs.
@@ -1161,10 +1161,10 @@ Partial Public Class frmMultilegOrderEntryPanel
                             Me.ResumeLayout()
 
                             If TotalNoLeg Mod 2 = 0 Then
-                                lobjMultiLegOrderEntryControl.BuySell = Constants.SELL
+                                lobjMultiLegOrderEntryControl.BuySell = Constants.General.SELL
                                 lobjMultiLegOrderEntryControl.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentiier_CM, 2)
                             Else
-                                lobjMultiLegOrderEntryControl.BuySell = Constants.BUY
+                                lobjMultiLegOrderEntryControl.BuySell = Constants.General.BUY
                                 lobjMultiLegOrderEntryControl.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentiier_CM, 1)
                             End If
 
@@ -1211,10 +1211,10 @@ Partial Public Class frmMultilegOrderEntryPanel
                             ' side as the first. The third and fourth equity legs raise the count
                             ' first and get 3 (BUY) and 4 (SELL).
                             If TotalNoLeg Mod 2 = 0 Then
-                                lobjMultiLegOrderEntryControl1.BuySell = Constants.SELL
+                                lobjMultiLegOrderEntryControl1.BuySell = Constants.General.SELL
                                 lobjMultiLegOrderEntryControl1.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentiier_CM, 2)
                             Else
-                                lobjMultiLegOrderEntryControl1.BuySell = Constants.BUY
+                                lobjMultiLegOrderEntryControl1.BuySell = Constants.General.BUY
                                 lobjMultiLegOrderEntryControl1.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentiier_CM, 1)
                             End If
 
@@ -1275,10 +1275,10 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Me.ResumeLayout()
 
                                 If TotalNoLeg Mod 2 = 0 Then
-                                    lobjMultiLegOrderEntryControl2.BuySell = Constants.SELL
+                                    lobjMultiLegOrderEntryControl2.BuySell = Constants.General.SELL
                                     lobjMultiLegOrderEntryControl2.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentiier_CM, 2)
                                 Else
-                                    lobjMultiLegOrderEntryControl2.BuySell = Constants.BUY
+                                    lobjMultiLegOrderEntryControl2.BuySell = Constants.General.BUY
                                     lobjMultiLegOrderEntryControl2.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentiier_CM, 1)
                                 End If
 
@@ -1325,10 +1325,10 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Me.ResumeLayout()
 
                                 If TotalNoLeg Mod 2 = 0 Then
-                                    lobjMultiLegOrderEntryControl3.BuySell = Constants.SELL
+                                    lobjMultiLegOrderEntryControl3.BuySell = Constants.General.SELL
                                     lobjMultiLegOrderEntryControl3.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentiier_CM, 2)
                                 Else
-                                    lobjMultiLegOrderEntryControl3.BuySell = Constants.BUY
+                                    lobjMultiLegOrderEntryControl3.BuySell = Constants.General.BUY
                                     lobjMultiLegOrderEntryControl3.Rate = gfrmMDIMain.GetCurrentlySelectedScriptPrice(lstrUniqueIdentiier_CM, 1)
                                 End If
 

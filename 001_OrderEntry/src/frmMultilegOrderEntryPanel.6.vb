@@ -549,4 +549,56 @@ Partial Public Class frmMultilegOrderEntryPanel
 
 
 #End Region
+
+#Region "Leg handlers"
+    ''' <summary>Run after a close is cancelled: focus goes to the visible active MDI child, else to the main window.</summary>
+    Private Sub SetFocusOnMDIChild()
+        If gfrmMDIMain.ActiveMdiChild IsNot Nothing AndAlso gfrmMDIMain.ActiveMdiChild.Visible Then
+            gfrmMDIMain.ActiveMdiChild.Focus()
+        Else
+            gfrmMDIMain.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The second leg (pnlBase.Controls(3)) leads the first (pnlBase.Controls(4)): a quantity or
+    ''' rate typed in the second leg is copied into the first, as a spread's legs must trade one
+    ''' quantity at one price, and a side chosen in either leg gives the other the opposite side.
+    ''' </summary>
+    Private Function LegControl(ByVal pintIndex As Integer) As MultiLegOrderEntryControl
+        Return CType(Me.pnlBase.Controls(pintIndex), MultiLegOrderEntryControl)
+    End Function
+
+    Private Sub txtQty_DERTextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
+        LegControl(4).Qty = CType(sender, Control).Text
+    End Sub
+
+    Private Sub txtRate_DERTextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
+        LegControl(4).Rate = CType(sender, Control).Text
+    End Sub
+
+    Private Sub txtQty_TextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
+        LegControl(4).Qty = CType(sender, Control).Text
+    End Sub
+
+    Private Sub txtRate_TextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
+        LegControl(4).Rate = CType(sender, Control).Text
+    End Sub
+
+    Private Sub txtQty_CurrTextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
+        LegControl(4).Qty = CType(sender, Control).Text
+    End Sub
+
+    Private Sub txtRate_CurrTextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
+        LegControl(4).Rate = CType(sender, Control).Text
+    End Sub
+
+    Private Sub cbobuysell_CURSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        LegControl(4).BuySell = If(LegControl(3).BuySell.Trim.ToUpper = "BUY", "SELL", "BUY")
+    End Sub
+
+    Private Sub CmbLeg_DER_CM_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        LegControl(3).BuySell = If(LegControl(4).BuySell.Trim.ToUpper = "BUY", "SELL", "BUY")
+    End Sub
+#End Region
 End Class

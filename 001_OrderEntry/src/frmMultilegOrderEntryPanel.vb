@@ -175,11 +175,7 @@ Partial Public Class frmMultilegOrderEntryPanel
 
     End Sub
 
-    Public Property TotalNoLeg As Integer
-
-    Private Property MaxLeg As Integer
-
-    Public Event OrderSent As OrderSentEventHandler
+    Public Event OrderSent(ByVal pstrMessage As String, ByVal pstrBuySellIndicator As String)
 
     ''' <summary>
     ''' Undoes the locks set by DisableQty and DisableRate so both fields can be typed into again.

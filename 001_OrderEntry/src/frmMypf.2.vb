@@ -5,6 +5,7 @@ Imports Utilities.DateFormat
 Imports Utilities.FormatNumeric
 Imports GUI
 Imports Constants
+Imports Constants.General
 Imports RecordSplitter
 Imports CommonDialog
 Imports System.Collections.Hashtable
@@ -111,6 +112,16 @@ Partial Public Class frmMypf
         strDate = gstrDateString(1) & "-" & gstrDateString(0) & "-" & gstrDateString(2)
         Return strDate
     End Function
+
+    ''' <summary>
+    ''' The search starts on the first exchange, market and portfolio type, for the login's clients.
+    ''' </summary>
+    Private Sub frmMypf_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ctlBackOffice.LoginDetails = gobjUtilityLoginDetails
+        cmbExchange.SelectedIndex = 0
+        cmbMarket.SelectedIndex = 0
+        cmbPFType.SelectedIndex = 0
+    End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         Dim gstrDataFromServer() As String

@@ -34,7 +34,7 @@ Partial Class frmNSEAuctionMarketWatch
         Me.ctlNSEAuctionMarketWatch.ColumnHeaderSpacing = 20
         Me.ctlNSEAuctionMarketWatch.DisallowEventsOnControl = False
         Me.ctlNSEAuctionMarketWatch.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ctlNSEAuctionMarketWatch.FillStyle = Constant.GridConstants.FillStyleBorder.Fixed
+        Me.ctlNSEAuctionMarketWatch.FillStyle = MultiLegMW.Constant.GridConstants.FillStyleBorder.Fixed
         Me.ctlNSEAuctionMarketWatch.ForceScrollBarCheck = True
         Me.ctlNSEAuctionMarketWatch.GridFont = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel)
         Me.ctlNSEAuctionMarketWatch.Location = New System.Drawing.Point(0, 0)

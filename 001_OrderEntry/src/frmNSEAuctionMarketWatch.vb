@@ -126,7 +126,7 @@ Public Class frmNSEAuctionMarketWatch
                             New MultiLegMW.MWData(objMsg.getField(intCounter + 6, intNewCounter), objColumns(intNewCounter).Type)
                     Else
                         objData(intCounter)(intNewCounter) = _
-                            New MultiLegMW.MWData(objMsg.getField(intCounter + 6, intNewCounter), GridConstants.DataType.String)
+                            New MultiLegMW.MWData(objMsg.getField(intCounter + 6, intNewCounter), MultiLegMW.Constant.GridConstants.DataType.String)
                     End If
                 Next
             Next

@@ -13,6 +13,8 @@ Imports RecordSplitter
 Imports RecordSplitter.RecordHelper
 Imports CommonFormFields
 Imports Infrastructure
+Imports Constants.General
+Imports Constants.Orders
 
 Partial Public Class frmOFSBulkOrderModificationBook
     Inherits GUI.cmpForm

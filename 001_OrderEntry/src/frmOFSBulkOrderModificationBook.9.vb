@@ -9,6 +9,10 @@ Imports RecordSplitter
 Imports LocalDb
 Imports FasTradeListview
 Imports Infrastructure
+Imports Download.DownloadEnums
+Imports Constants.General
+Imports Constants.Orders
+Imports Constants.OrderConstants
 
 Partial Public Class frmOFSBulkOrderModificationBook
     Inherits cmpForm
@@ -88,7 +92,6 @@ Partial Public Class frmOFSBulkOrderModificationBook
     End Enum
 #End Region
 
-    Private Delegate Sub del_EnabledDisable(ByVal pblnEnabled As Boolean)
 
 
     'Added because KeyDown in inheritedlist does not work with CTRL+M
@@ -127,7 +130,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                         lblnScripSelectionChanged = True
                     ElseIf Not mstrFilterParam(ListOrderFilterParams.FilterMarket) Is Nothing AndAlso mstrFilterParam(ListOrderFilterParams.FilterMarket).Trim.Length > 0 AndAlso UCase(mstrFilterParam(ListOrderFilterParams.FilterMarket)) <> "ALL" AndAlso lstrMarket.Trim.ToUpper <> mstrFilterParam(ListOrderFilterParams.FilterMarket).Trim.ToUpper() Then
                         lblnScripSelectionChanged = True
-                    ElseIf pobjIScrip.MarketId > Constants.MKT_EQUITY_VALUE Then
+                    ElseIf pobjIScrip.MarketId > Constants.General.MKT_EQUITY_VALUE Then
                         Dim lobjContract As ContractBase
                         lobjContract = pobjIScrip
 

@@ -682,4 +682,17 @@ Partial Class frmOFSBulkOrderModificationBook
 
 #End Region
 
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents btnCancel As GUI.cmpButton
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents lblBook As GUI.cmpLabel
+    Friend WithEvents lblNote As System.Windows.Forms.Label
+    Friend WithEvents lblOFSPrice As System.Windows.Forms.Label
+    Friend WithEvents lblOrderNumber As GUI.cmpLabel
+    Friend WithEvents lblStatus As GUI.cmpLabel
+    Friend WithEvents lblTrades As System.Windows.Forms.Label
+    Friend WithEvents lblfrmname As System.Windows.Forms.Label
+    Friend WithEvents plnSearchControlExtraControls As GUI.cmpPanel
+    Friend WithEvents pnlSearch As GUI.cmpPanel
+    Friend WithEvents pnlSearchResult As GUI.cmpPanel
 End Class

@@ -540,7 +540,7 @@ Partial Public Class frmOrderSlicing
                     CType(objOrderInfo, OrderEntry.CashOrderInfo).OrderType = mstrOrderType
                     CType(objOrderInfo, OrderEntry.CashOrderInfo).TriggerPrice = mdecTriggerPrice
                     objCashOrderEntry = New OrderEntry.CashOrderEntry(CType(objOrderInfo, OrderEntry.CashOrderInfo))
-                    objCashOrderEntry.Mode = OrderEntry.OrderEntryUIMode.SendOrder
+                    objCashOrderEntry.Mode = OrderEntry.CashOrderEntry.MODES.Add
                     objCashOrderEntry.BusinessLogic = gobjBusinessLogic
                     objCashOrderEntry.BuySellIndicator = objOrderInfo.BuySellIndicator
                     ' Copies this form's shared flag onto the shared CashOrderEntry flag, which
@@ -558,7 +558,7 @@ Partial Public Class frmOrderSlicing
                     CType(objOrderInfo, OrderEntry.DerivativesOrderInfo).OrderType = mstrOrderType
                     CType(objOrderInfo, OrderEntry.DerivativesOrderInfo).TriggerPrice = mdecTriggerPrice
                     objDerivativeOrderEntry = New OrderEntry.DerivativesOrderEntry(CType(objOrderInfo, OrderEntry.DerivativesOrderInfo))
-                    objDerivativeOrderEntry.Mode = OrderEntry.OrderEntryUIMode.SendOrder
+                    objDerivativeOrderEntry.Mode = OrderEntry.CashOrderEntry.MODES.Add
                     objDerivativeOrderEntry.BusinessLogic = gobjBusinessLogic
                     objDerivativeOrderEntry.BuySellIndicator = objOrderInfo.BuySellIndicator
 

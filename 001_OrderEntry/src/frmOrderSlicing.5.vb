@@ -7,8 +7,6 @@ Imports Infrastructure
 Partial Public Class frmOrderSlicing
     Inherits GUI.cmpForm
 
-    Private Declare Function Putfocus Lib "user32" Alias "SetFocus" (ByVal hwnd As IntPtr) As IntPtr
-    Private Shared Property DynamicMBPDataCollection As Dictionary(Of String, PriceTypePrices)
 
 #Region "Private functions"
 
@@ -371,9 +369,9 @@ Partial Public Class frmOrderSlicing
             ' With default keys, Return starts in STARTORDER state. Ctrl saves in SAVEORDER state,
             ' and only when CONTROL_ON_ORDER_ENTRY is set.
             If (e.KeyCode = Keys.Return OrElse e.KeyCode = Keys.ControlKey) Then
-                If (e.KeyCode = Keys.Return OrElse e.KeyCode = Keys.Return) AndAlso mintOrderEntryState = Constants.StockConstants.OrderEntryStates.STARTORDER Then
+                If (e.KeyCode = Keys.Return OrElse e.KeyCode = Keys.Return) AndAlso mintOrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.ValidationRequired Then
                     Start()
-                ElseIf e.KeyCode = Keys.ControlKey AndAlso mintOrderEntryState = Constants.StockConstants.OrderEntryStates.SAVEORDER AndAlso CONTROL_ON_ORDER_ENTRY = True Then
+                ElseIf e.KeyCode = Keys.ControlKey AndAlso mintOrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation AndAlso CONTROL_ON_ORDER_ENTRY = True Then
                     Call SaveOrder()
                 End If
             End If
@@ -381,11 +379,11 @@ Partial Public Class frmOrderSlicing
             ' Custom keys are compared by key name text, as given by KeyCode.ToString. Both keys
             ' must be set, or neither one acts.
             If gstrOrderKey1.Trim.Length > 0 AndAlso gstrOrderKey2.Trim.Length > 0 Then
-                If e.KeyCode.ToString = gstrOrderKey1 AndAlso mintOrderEntryState = Constants.StockConstants.OrderEntryStates.STARTORDER Then
+                If e.KeyCode.ToString = gstrOrderKey1 AndAlso mintOrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.ValidationRequired Then
                     mintOrderPuncedCount = mintOrderPuncedCount + 1
                     Logger.WriteLog("Order Punced Count " & mintOrderPuncedCount)
                     Start()
-                ElseIf e.KeyCode.ToString = gstrOrderKey2 AndAlso mintOrderEntryState = Constants.StockConstants.OrderEntryStates.SAVEORDER Then
+                ElseIf e.KeyCode.ToString = gstrOrderKey2 AndAlso mintOrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation Then
                     mintOrderPuncedCount = mintOrderPuncedCount + 1
                     Logger.WriteLog("Order Punced Count " & mintOrderPuncedCount)
                     Call SaveOrder()

@@ -488,6 +488,11 @@ Partial Public Class frmOrderSlicing
         ctlInheritedList.ResumeLayout(True)
     End Sub
 
+    ''' <summary>Each round of slices that is placed is logged with its number.</summary>
+    Private Sub SlicedOrderSentToServer(ByVal plngID As Long)
+        Logger.WriteLog("Order slicing: round " & plngID & " placed")
+    End Sub
+
     Private Sub UndetermenisticMessage(ByVal pstrMessage As String)
         CheckForIllegalCrossThreadCalls = False
         Call MyMessage.Show("", "Order Slicing", pstrMessage, CustomDialogButtons.OK, CustomDialogIcons.Information)

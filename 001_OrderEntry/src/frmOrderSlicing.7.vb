@@ -8,9 +8,9 @@ Partial Public Class frmOrderSlicing
 #Region "Delegates"
 
     Public Delegate Sub ForceFullOrderSentEventHandler(pstrMessage As String, pstrBuySellIndicator As String)
-    Private Delegate Sub SlicedOrder_SentEventHandler(plngID As Long)
-    Private Delegate Sub SlicedOrders_ForListViewEventHandler(pstrListViewItem As String)
-    Private Delegate Sub SlicedOrders_UndetermenisticEventHandler(pstrMessage As String)
+    Public Delegate Sub SlicedOrder_SentEventHandler(plngID As Long)
+    Public Delegate Sub SlicedOrders_ForListViewEventHandler(pstrListViewItem As String)
+    Public Delegate Sub SlicedOrders_UndetermenisticEventHandler(pstrMessage As String)
     Private Delegate Sub del_DisplaySlicedOrder(pstrListViewItemString As String)
 
 #End Region 'Delegates

@@ -144,11 +144,6 @@ Partial Public Class frmOrderSlicing
 
 #End Region
 
-    ''' <summary>
-    ''' This shared auto-property stays Nothing until something assigns it, so readers must allow
-    ''' for an unset collection.
-    ''' </summary>
-    Public Shared Property DynamicMBPDataCollection() As Dictionary(Of String, PriceTypePrices)
 
 
     ''' <summary>

@@ -321,7 +321,7 @@ Partial Public Class frmQuoteOrderEntry
                 ' Equity market orders are built as cash orders and all others as derivatives.
                 ' Both use the same quantity, with the buy limit for buy orders and the sell limit
                 ' for sell orders.
-                If mintMarketId = CDouble(Constants.General.MKT_EQUITY_VALUE) Then
+                If mintMarketId = CDbl(Constants.General.MKT_EQUITY_VALUE) Then
 
                     CType(objOrderInfo, OrderEntry.CashOrderInfo).Volume = txtQuantity.Text
 

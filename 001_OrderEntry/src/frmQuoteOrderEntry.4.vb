@@ -17,13 +17,8 @@ Partial Public Class frmQuoteOrderEntry
 
 #Region "Variables"
 
-    ''' <summary>
-    ''' Ansi import of user32 SetFocus, used to give focus back to another window when this form is
-    ''' hidden.
-    ''' </summary>
-    Private Declare Ansi Function Putfocus Lib "user32" Alias "SetFocus" (ByVal hwnd As IntPtr) As IntPtr
-
 #End Region
+
 
 #Region "GetCurrently Selected Script"
     ''' <summary>

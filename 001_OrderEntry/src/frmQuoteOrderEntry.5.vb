@@ -14,6 +14,7 @@ Partial Public Class frmQuoteOrderEntry
         Edit = 2
         View = 3
         SavedAfterAdd = 4
+        Modify = 5
     End Enum
 #End Region
 

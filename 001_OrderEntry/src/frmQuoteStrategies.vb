@@ -924,8 +924,8 @@ Partial Public Class frmQuoteStrategies
                             ctlInheritedList.Items(intI).SubItems(25).Text = pobjStrategy.ExecutedRounds(General.SELL_VALUE)
                             ctlInheritedList.Items(intI).SubItems(30).Text = pobjStrategy.PendingQty(General.BUY_VALUE)
                             ctlInheritedList.Items(intI).SubItems(31).Text = pobjStrategy.PendingQty(General.SELL_VALUE)
-                            ctlInheritedList.Items(intI).SubItems(26).Text = pobjStrategy.CurrentOrderDetailsId(General.BUY_VALUE)
-                            ctlInheritedList.Items(intI).SubItems(27).Text = pobjStrategy.CurrentOrderDetailsId(General.SELL_VALUE)
+                            ctlInheritedList.Items(intI).SubItems(26).Text = pobjStrategy.PendingRounds(General.BUY_VALUE)
+                            ctlInheritedList.Items(intI).SubItems(27).Text = pobjStrategy.PendingRounds(General.SELL_VALUE)
                             Exit For
                         End If
                     End If

@@ -22,7 +22,7 @@ Partial Class frmReportStarMF
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmReportInsurance))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmReportStarMF))
         Me.ctlWebBrowser = New AxSHDocVw.AxWebBrowser
         CType(Me.ctlWebBrowser, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()

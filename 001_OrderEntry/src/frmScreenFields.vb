@@ -50,7 +50,7 @@ Public Class frmScreenFields
     Dim mintNumberOfRecords As Integer
 
     Private mobjGetDataForStocks As DataForStocks.GetDataForStocks
-    Private mobjScreens As LocalDb.Screen
+    Private mobjScreens As InheritedList.LocalDb.Screen
     Private mlngUserId As Long
     Private mblnFetchNSaveToZALRORO As Boolean
     Dim mobjSQLLiteScreensCon As SQLLiteConnection
@@ -226,7 +226,7 @@ Public Class frmScreenFields
         If FetchNSaveToZALRORO Then
             ' This is created once and reused for every later load and save in this form.
             If mobjScreens Is Nothing Then
-                mobjScreens = New LocalDb.Screen(mlngUserId, mlngScreenId, mobjSQLLiteScreensCon, mobjSQLLiteUserScreenFieldsCon)
+                mobjScreens = New InheritedList.LocalDb.Screen(mlngUserId, mlngScreenId, mobjSQLLiteScreensCon, mobjSQLLiteUserScreenFieldsCon)
             End If
             strReply = mobjScreens.GetPreEditUserScreenFields()
         Else

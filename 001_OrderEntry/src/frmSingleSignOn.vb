@@ -83,7 +83,7 @@ Public Class frmSingleSignOn
         For i As Integer = 1 To Len(pstrClientCode)
             lintCode = Asc(Mid(pstrClientCode, i, 1))
             lintCode = lintCode Xor 111 'key=111
-            EncryptedClientCode += Right("0" & Hex(lintCode), 2)
+            EncryptedClientCode += Strings.Right("0" & Hex(lintCode), 2)
         Next
         Return EncryptedClientCode
     End Function

@@ -414,7 +414,7 @@ Public Class frmSocketMessages
 
             dlgSave.Filter = "Text files (*.txt)|*.txt"
 
-            If dlgSave.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If dlgSave.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 lstrFilePath = dlgSave.FileName.ToString.Trim
                 ExportToTextFile(lstrFilePath, lobjListView)
             End If

@@ -110,7 +110,7 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
             Dim strParameter(4) As String
             Dim strStream(4) As String
             If (Me.LvwOrdDetails.GetItemCount > 0) Then
-                Dim cnt As IList = Me.LvwOrdDetails.GetCheckedObjects
+                Dim cnt As IList = Me.LvwOrdDetails.CheckedObjects
                 If cnt.Count = 0 Then
                     MessageBox_Show(Me, "Tick(Check) atleast one order to Upload.", gstrMyTitle, Me.Text, MessageBoxIcon.Exclamation)
                     Exit Sub
@@ -959,7 +959,7 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
                 Me.Cursor = Cursors.WaitCursor
                 Dim strOrder As String
                 Dim intItemCount As Integer = Me.LvwOrdDetails.GetItemCount
-                Dim lobjCheckedObj As IList = Me.LvwOrdDetails.GetCheckedObjects
+                Dim lobjCheckedObj As IList = Me.LvwOrdDetails.CheckedObjects
                 If lobjCheckedObj.Count = 0 Then
                     MessageBox_Show(Me, "Tick(Check) atleast one order to release.", gstrMyTitle, Me.Text, MessageBoxIcon.Exclamation)
                     Me.ReleaseToExch.Enabled = True

@@ -479,6 +479,53 @@ Partial Public Class frmUser
         Return False
     End Function
 
+    ''' <summary>
+    ''' Bit positions of the user's permission flags: each check box's Tag holds its position, and the
+    ''' permission value sent to the server is the sum of 2 ^ position over the checked boxes.
+    ''' </summary>
+    Private Enum enumPermissionField
+        LoginWeb
+        LoginCTCL
+        LoginMobile
+        ChangePassword
+        ChangeTransactinalPassword
+        OrderApproval
+        ExceedLimits
+        IsSpeculative
+        AllowCredit
+        MobileCredit
+        SeperateDepost
+        CheckExpiryPassword
+        CheckExpiryTransactionPassword
+        CheckExpiryMobilePassword
+        AllowFetchFromServer
+        SendAllData
+        EnableZALRORO
+        LoadGroupMargin
+        UseUserMargin
+        UseVaRMargin
+        UseHighestMargin
+        Institutional
+        ProClient
+        EnforceTradingRights
+        AutoSquareOff
+        MTMCutOff
+        UseSPANMargin
+        UseSPANExposure
+        AllowTradeModify
+        DepositHoldings
+        AllowTradeWithZeroDepositOrMargin
+        AllowBTST
+        AllowOnlyCurrentMonthTrading
+        ExculdeFromSquareOff
+        AllowTradeWithoutDP
+        AllowExchangeAlert
+        FillSLBPosotion
+        UpFrontMargin
+        ViewOnlyUser
+        UpFrontMarignForPoolT1
+    End Enum
+
     Private Sub SetPermissionsTagValues()
         'Assign tags
         chkLoginWeb.Tag = enumPermissionField.LoginWeb

@@ -13,6 +13,13 @@ Imports Infrastructure.Delegates
 Partial Public Class frmUser
     Inherits cmpForm
 
+    ''' <summary>
+    ''' Where the search panel docks, as the docking manager numbers its positions.
+    ''' </summary>
+    Private Enum enumDockPositions
+        DockLeft = 3
+    End Enum
+
 #Region "Form events"
     Private Sub frmUser_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try

@@ -1,6 +1,7 @@
 Imports RecordSplitter
 Imports Finisar.SQLite
 Imports Infrastructure
+Imports Utilities
 
 Partial Public Class frmUserAlerts
     Inherits GUI.cmpForm

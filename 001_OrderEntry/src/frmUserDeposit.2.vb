@@ -265,7 +265,7 @@ Partial Public Class frmUserDeposit
                                 ConstructUserLevelForm(lintDepositLevel, lintDepositLevelint)
                                 PopulateUserForm()
                             Else
-                                If Convert.ToString(mlngId) = mobjPreviousRH.getFieldByName(lintCount, f_Id) Then
+                                If Convert.ToString(mlngId) = mobjPreviousRH.getFieldByName(lintCount, Constants.UserDepositBean.f_Id) Then
                                     lintErrorCode = CInt(mobjPreviousRH.getFieldByName(lintCount, f_DepositLevel))
                                     If lintErrorCode > 10 Then
                                         lintDepositLevel = CInt(Math.Floor(lintErrorCode / 10))

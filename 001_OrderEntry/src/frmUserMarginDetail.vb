@@ -86,7 +86,7 @@ Public Class frmUserMarginDetail
             Return True
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, 5)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Warning)
             btnRefresh.Enabled = True
             Return False
         End Try
@@ -129,7 +129,7 @@ Public Class frmUserMarginDetail
                     ' screen. Exit Sub still runs the Finally block, so Refresh is enabled again.
                     If CInt(mobjDetails.getField(0, 0)) > 0 Then
                         Me.Cursor = Cursors.Default
-                        MyMessage.Show(mobjDetails.getField(0, 1), gstrMyTitle, Me.Text, 1)
+                        MyMessage.Show(mobjDetails.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                         lvwDepositDetails.Items.Clear()
                         lvwMarginDetails.Items.Clear()
                         Exit Sub
@@ -214,7 +214,7 @@ Public Class frmUserMarginDetail
                     SaveMarginsSizeToFit()
                 Catch ex As Exception
                     Me.Cursor = Cursors.Default
-                    MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, 5)
+                    MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Warning)
                 Finally
                     btnRefresh.Enabled = True
                 End Try
@@ -357,7 +357,7 @@ Public Class frmUserMarginDetail
 
                 pfrmDeposit.Show()
             Catch ex As Exception
-                MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, 5)
+                MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Warning)
             End Try
         Else
             Dim pstrMsg As String
@@ -367,7 +367,7 @@ Public Class frmUserMarginDetail
                 pstrMsg = "Please Select a Deposit to view the details."
             End If
 
-            MyMessage.Show(pstrMsg, gstrMyTitle, Me.Text, 1)
+            MyMessage.Show(pstrMsg, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             Exit Sub
         End If
     End Sub

@@ -9,6 +9,13 @@ Partial Public Class frmUserSettings
 
     Public Delegate Sub ColorSettingChangedEventHandler()
 
+    ''' <summary>
+    ''' Tells the screens that listen for it that the colour settings were saved.
+    ''' </summary>
+    Private Sub ChangeColors()
+        RaiseEvent ColorSettingChanged()
+    End Sub
+
     Public Enum FontParameters As Integer
         FontFamilyName = 0
         FontSize = 1

@@ -1,4 +1,5 @@
 Imports Constants
+Imports Constants.General
 Imports Infrastructure
 Imports RecordSplitter
 Imports Utilities
@@ -118,7 +119,7 @@ Partial Public Class frmUserSettings
         Dim objColorInfoCollection As ColorInfoCollection = Nothing
         ' The selected item must be a FormMaster; if GetInfo finds nothing for its Id, the tabs
         ' from the previous selection stay shown.
-        objColorInfoCollection = mobjColorInfoCollection.GetInfo(CType(lstFormName.SelectedItem, FormMaster).Id)
+        objColorInfoCollection = mobjColorInfoCollection.GetInfo(CType(lstFormName.SelectedItem, MyColorConfiguration.FormMaster).Id)
 
         If (Not objColorInfoCollection Is Nothing) Then
             DisplayCurrentColorInfoInPanel(objColorInfoCollection)
@@ -190,13 +191,13 @@ Partial Public Class frmUserSettings
             End If
 
 
-            Dim gcolFormNameCollection As FormMasterCollection
+            Dim gcolFormNameCollection As MyColorConfiguration.FormMasterCollection
             gcolFormNameCollection = objColorController.FormMasterCollection
 
             ' Form names are listed only after mobjColorInfoCollection has been loaded.
             If mobjColorInfoCollection IsNot Nothing Then
 
-                For Each gobjColorInfo As FormMaster In gcolFormNameCollection.Values
+                For Each gobjColorInfo As MyColorConfiguration.FormMaster In gcolFormNameCollection.Values
                     lstFormName.Items.Add(gobjColorInfo)
                 Next
             End If

@@ -215,7 +215,7 @@ Partial Module modMDI
             strZALVITROCommodityMultiCastInterfaceIP = host.AddressList(0).ToString
 
             Dim conFilePath As String = System.Windows.Forms.Application.StartupPath + "/DirectController.exe.config"
-            Dim configSettings As Configuration.ConfigXmlDocument = New Configuration.ConfigXmlDocument
+            Dim configSettings As System.Configuration.ConfigXmlDocument = New System.Configuration.ConfigXmlDocument
             configSettings.Load(System.Windows.Forms.Application.StartupPath + "\DirectController.exe.config")
 
             'Retrieve an XmlNodeList containing the AppSettings

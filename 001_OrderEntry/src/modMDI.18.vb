@@ -329,6 +329,12 @@ Partial Module modMDI
     ''' </summary>
     Public Class ConnSettings
 
+        ''' <summary>
+        ''' Until a settings file gives them, the terminal neither locks nor logs out by itself.
+        ''' </summary>
+        Public Const DEFAULT_LOCK_INTERVAL As Long = 0
+        Public Const DEFAULT_LOGOUT_INTERVAL As Long = 0
+
         Public Property Server As String = ""
         Public Property ProxyServer As String = ""
         Public Property ProxyPort As Integer

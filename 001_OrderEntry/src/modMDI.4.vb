@@ -287,6 +287,8 @@ Partial Module modMDI
             ' ConnectMasters result.
             If gobjUtilityScript Is Nothing Then
                 gobjUtilityScript = UtilitiesHelper.UtilityScript.GetInstance
+                gobjBusinessLogic.ScriptDetails = gobjUtilityScript
+                ZALRORO.PoplulateGlobal.UtilityScrip = gobjUtilityScript
                 If Not gobjGetDataForStocks Is Nothing Then
                     gobjGetDataForStocks.SecureServletList = gobjUtilityScript.SecureServlets
                 End If

@@ -291,7 +291,7 @@ Partial Module modMDI
     ''' key with fewer than three parts throws outside the inner Try, and the caller's Catch handles
     ''' it.
     ''' </summary>
-    Public Sub CreateRequestMessageAsPerSpecificRestrictions(ByRef pstrMessageType As String, ByRef pstrKey As String, ByRef pobjFasTradeMessage As Text.StringBuilder, ByRef pobjDirectBroadcastMessage As Text.StringBuilder)
+    Public Sub CreateRequestMessageAsPerSpecificRestrictions(ByRef pstrMessageType As String, ByRef pstrKey As String, ByRef pobjFasTradeMessage As System.Text.StringBuilder, ByRef pobjDirectBroadcastMessage As System.Text.StringBuilder)
         '=====================================================================================================================================================================================================
         'when the Client is sending the Open on the token from All Token-NSE CASH. Then only the exchange, marketid and token is being sent to the server to save the bandwidth and in response the server is sending the detailed message to the client which includes all the fields and it is very highly used compared to any other functionality so it will save the bandwidth.
         'Then I had modified the code for the All Token-ZALVITRO CASH. Then I had to think about the All Token-ZALVITRO CURRENCY also because it is sending the 7directbroadcastkey as the tokens and then it will send 7(direct broadcast count Key)^5(exchange)^5(market-cash)^478228903 and when the BOLTPLUS ORDER will come to the server then it is not able to locate the order and Modid. So, the server will return the error message that OrderID is not valid. So, for that reasonI modified the presently code as below:

@@ -45,6 +45,20 @@ Partial Module modMDI
 #End Region
 
 #Region "Send Async for Excel User"
+    ''' <summary>
+    ''' Runs on gobjExcelAndChartMsgMessagePumpThread, which InitializeServerSocket starts: hands
+    ''' each queued message on to SendDataToExcel until the terminal closes.
+    ''' </summary>
+    Private Sub ExcelAndChartMsgPump()
+        While Not gblnMDIClosing
+            If gobjSync_ExcelAndChartMsgQueue IsNot Nothing AndAlso gobjSync_ExcelAndChartMsgQueue.Count > 0 Then
+                SendDataToExcel(CType(gobjSync_ExcelAndChartMsgQueue.Dequeue(), MessageArrivedEventArgs))
+            Else
+                Thread.Sleep(10)
+            End If
+        End While
+    End Sub
+
     Public Sub SendDataToExcel(ByVal pobjMessageString As MessageArrivedEventArgs)
         Dim lstrMessageString As String
         ' Only code 60 gets instrument details added. All other messages are forwarded unchanged.

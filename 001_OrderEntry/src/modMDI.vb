@@ -501,7 +501,7 @@ Partial Module modMDI
     Public gfrmDetailsSecurityContract As GUI.cmpForm
     Public gfrmClientMessages As frmClientMessages
     Public gfrmAdminMessages As frmAdminMessages
-    Public gfrmBroadCastMessages As frmMessages
+    Public gfrmBroadCastMessages As frmClientMessages
     Public gfrmExchMessages As frmUserAlertMessages
     Public gfrmMarketAlerts As frmMarketAlerts
 

@@ -169,6 +169,9 @@ namespace FasTradeListview
 
         public void InitializeCache() { ClearCache(); }
 
+        /// <summary>Forgets the last row the list handed out, so the next request builds it again.</summary>
+        public void ClearCachedInfo() { lastRetrieveVirtualItemIndex = -1; lastRetrieveVirtualItem = null; }
+
         public void ClearCache()
         {
             lock (myListViewItemHash) myListViewItemHash.Clear();

@@ -107,13 +107,13 @@ Public Class MarketWatchRowTests
 
     ''' A two-leg watch as the local database answers it: one column per leg (the last price)
     ''' and a spread formula column.
-    Private Function SpreadWatch() As String
+    Private Function SpreadWatch(Optional ByVal pstrSpread As String = "Far.LastTradePrice - Near.LastTradePrice") As String
         Dim lstrInfo(19) As String
         lstrInfo(0) = "9" : lstrInfo(2) = "Spread" : lstrInfo(12) = "Near^1^2,Far^1^2" : lstrInfo(16) = "2"
         Dim lstrNear() As String = Broadcast("1") : lstrNear(3) = "2" : lstrNear(4) = "500" : lstrNear(8) = "100"
         Dim lstrFar() As String = Broadcast("1") : lstrFar(3) = "2" : lstrFar(4) = "600" : lstrFar(8) = "103"
         Return String.Join("~", New String() {"0||19", String.Join("|", lstrInfo), "0||3|14",
-            "1|8|0|0|LTP|||2|80|2|8|0|0|1", "2|8|1|1|LTP|||2|80|2|8|0|0|1", "3|0|0|2|Spread|Far.LastTradePrice - Near.LastTradePrice||2|80|2|0|0|0|1",
+            "1|8|0|0|LTP|||2|80|2|8|0|0|1", "2|8|1|1|LTP|||2|80|2|8|0|0|1", "3|0|0|2|Spread|" & pstrSpread & "||2|80|2|0|0|0|1",
             "0||2|77", String.Join("|", lstrNear), String.Join("|", lstrFar), "0||1|12", "7|1|2|500|1||8|1|2|600|1||"})
     End Function
 
@@ -142,5 +142,49 @@ Public Class MarketWatchRowTests
         lobjHelper.DeleteRow(0, lctlGrid.GetRowInfo(0), False)
         Assert.Equal(0, lobjHelper.MW_Datahash.Count)
         lfrmHost.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheBuilderWritesLegColumnTermsTheWatchEvaluatesAndRefusesAnEmptyName()
+        Dim lobjSaved As New List(Of FormulaData)
+        Dim lintRefused As Integer
+        Dim lobjBuilder As New frmFormulaBuilder With {.LoadFromLocal = True, .NoOfLegs = 2}
+        AddHandler lobjBuilder.SaveLocal, Sub(pobjData) lobjSaved.Add(pobjData)
+        ' The refusal's message box is answered by closing it.
+        Dim lobjCloser As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler lobjCloser.Tick, Sub()
+                                        For Each lobjOpen As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                            If lobjOpen.Modal Then lobjOpen.Close() : lintRefused += 1
+                                        Next
+                                    End Sub
+        Dim Click = Sub(pstrButton As String) CType(lobjBuilder.Controls(pstrButton), Button).PerformClick()
+        Dim lcboLeg As ComboBox = CType(lobjBuilder.Controls("cboLeg"), ComboBox)
+        Dim lcboColumn As ComboBox = CType(lobjBuilder.Controls("cboColumn"), ComboBox)
+        Try
+            lobjCloser.Start()
+            lobjBuilder.Show()
+            Click("btnOpenBracket")
+            lcboLeg.SelectedItem = "1" : lcboColumn.SelectedItem = "LastTradePrice" : Click("btnAddColumn")
+            Click("btnMinus")
+            lcboLeg.SelectedItem = "0" : Click("btnAddColumn")
+            Click("btnCloseBracket")
+            Click("btnSave")
+            Assert.Equal(1, lintRefused)
+            Assert.Empty(lobjSaved)
+
+            lobjBuilder.FormulaName = "SPREAD"
+            Click("btnSave")
+            Assert.Equal("( 1.LastTradePrice - 0.LastTradePrice )", lobjSaved.Single.Formula)
+            Assert.Equal(-1, lobjSaved.Single.Id)
+            Assert.Equal(2, lobjSaved.Single.NoOfLegs)
+        Finally
+            lobjCloser.Dispose()
+            lobjBuilder.Dispose()
+        End Try
+
+        ' The market watch reads the text: far 103 less near 100.
+        Dim lctlGrid As New MultiLegMW With {.GridFont = New System.Drawing.Font("Arial", 10.0!)}
+        Dim lobjHelper As New MarketWatchHelper(SpreadWatch(lobjSaved.Single.Formula), lctlGrid, False)
+        Assert.Equal("3", lctlGrid.GetCellData(0, 2))
     End Sub
 End Class

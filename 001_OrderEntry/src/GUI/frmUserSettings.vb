@@ -6,9 +6,8 @@ Imports KeyMaps
 Imports Infrastructure.Interfaces
 Imports DealerBondTrading
 Imports Infrastructure.Delegates
-Namespace GUI
 Partial Public Class frmUserSettings
-    Inherits cmpForm
+    Inherits GUI.cmpForm
 
     Private Sub InitializeComponentPart6()
         '
@@ -615,4 +614,3 @@ Partial Public Class frmUserSettings
     End Sub
 
 End Class
-End Namespace

@@ -1,6 +1,7 @@
 Option Explicit On
 
 Imports Utilities
+Imports GUI
 Imports Infrastructure.CustomException
 Imports System.Collections.Generic
 Imports GUI.ReportUserControl
@@ -8,8 +9,6 @@ Imports SharedProperty.Property
 Imports System.Threading
 Imports System.Speech.Synthesis
 Imports Utilities.MyUtilities
-
-Namespace GUI
 
 Partial Friend Module modMDI
 
@@ -220,6 +219,7 @@ Partial Friend Module modMDI
         gstrArbitrageOrderVolumeValue = ""
         ' VB array bounds are upper bounds, so New Thread(0) {} holds exactly one slot, index 0.
         gobjBroadCastMessagePumpAdditionalThreads = New Thread(0) {}
+        gobjExcelAndChartMsgMessagePumpThread = New Thread(AddressOf ExcelAndChartMsgPump) With {.IsBackground = True}
         gblnSendOrderOverInteractiveIP = False
         gblnOrdOverTCP = False
         gblnBooksOverTCP = False
@@ -277,15 +277,6 @@ Partial Friend Module modMDI
         glnSyncServerCnt = 0
         _isAutoPosition = False
     End Sub
-
-    Public Property SocketCompressionType() As String
-        Get
-            Return SocketConnection.SocketHelper.Compression_Normal
-        End Get
-        Set(ByVal value As String)
-
-        End Set
-    End Property
 
     ''' <summary>
     ''' Maps each valid exchange ID to the display name at the same index in EXCHANGES. The two
@@ -637,4 +628,3 @@ Partial Friend Module modMDI
     End Sub
 
 End Module
-End Namespace

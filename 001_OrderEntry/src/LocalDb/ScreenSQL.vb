@@ -59,7 +59,7 @@ Public Class ScreenSQL
   Private mstrHeaderPartial As String
   Private mstrHeaderFull As String
   Private mobjScreenFieldsHashColl As Hashtable = New Hashtable()
-  Private mobjScreenFieldsColl As New ScreenFieldsArraylistSQL()
+  Private mobjScreenFieldsColl As New InheritedList.LocalDb.ScreenFieldsArraylistSQL()
   Private mobjUserScreenFieldsColl As New ArrayList()
   Private mobjDtResult As New DataTable()
   Private mintDtTblLastColIndx As Int16 = 1
@@ -1411,7 +1411,7 @@ Public Class ScreenSQL
 
       If Not lobjDatarowcoll Is Nothing AndAlso Not lobjDatacolumncoll Is Nothing Then
 
-        mobjScreenFieldsColl = New ScreenFieldsArraylistSQL()
+        mobjScreenFieldsColl = New InheritedList.LocalDb.ScreenFieldsArraylistSQL()
         mobjScreenFieldsHashColl = New Hashtable()
         mblnAggregateFunctionIsPresent = IsColumnPresentInTable(lobjDatacolumncoll, "SFAggregateFunction")
 

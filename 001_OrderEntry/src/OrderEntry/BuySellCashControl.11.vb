@@ -66,7 +66,7 @@ Namespace OrderEntry
         ''' </summary>        
         Public Delegate Sub SetFocusToOrderBookEventHandler()
 
-        Private Delegate Sub IVRS_UserChangedEventHandler(ByVal pstrUserLoginID As String)
+        Public Delegate Sub IVRS_UserChangedEventHandler(ByVal pstrUserLoginID As String)
 
 #Region "Search"
         Public Delegate Sub ForceFullOrderSentEventHandler(ByVal pstrMessage As String, ByVal pstrBuySellIndicator As String)

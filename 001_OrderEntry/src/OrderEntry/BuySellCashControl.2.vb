@@ -48,7 +48,7 @@ Partial Public Class BuySellCashControl
     End Property
 
     Public Sub ForcefullySetOrderModeToEdit()
-        mobjOrderEntry.Mode = OrderEntryModeEnum.EditMode
+        mobjOrderEntry.Mode = MODES.Edit
     End Sub
 
 #Region " IBuySellControl Functions "
@@ -181,7 +181,7 @@ Partial Public Class BuySellCashControl
 
             lbInitialiseControls = True
             ' Edit mode reselects the order's own book type; new orders start with none.
-            If Not mobjOrderEntry Is Nothing AndAlso mobjOrderEntry.Mode = OrderEntryModeEnum.EditMode Then
+            If Not mobjOrderEntry Is Nothing AndAlso mobjOrderEntry.Mode = MODES.Edit Then
                 FillBookType(mobjOrderEntry.BookType)
             Else
                 FillBookType("")
@@ -214,7 +214,7 @@ Partial Public Class BuySellCashControl
 
 
             ' In edit mode the flag goes back off once the values have been applied.
-            If mobjOrderEntry.Mode = OrderEntryModeEnum.EditMode Then
+            If mobjOrderEntry.Mode = MODES.Edit Then
                 lbInitialiseControls = False
             End If
             ' Bulk and DP orders always lock the exchange, whatever glbSymDisableInOrdEntry says.

@@ -30,12 +30,12 @@ Partial Public Class BuySellCashControl
         With Me
             ' Both Normal and AddNew count as new entry, and the mode is then stored as Normal.
             Select Case CType(Me.mobjOrderEntry.Mode, Integer)
-                Case CInt(OrderEntryMode.Normal), CInt(OrderEntryMode.AddNew)
+                Case CInt(MODES.Add), CInt(MODES.Add)
                     frmNewMode = True
             End Select
 
             If frmNewMode = True Then
-                Me.mobjOrderEntry.Mode = OrderEntryMode.Normal
+                Me.mobjOrderEntry.Mode = MODES.Add
                 Me.mobjOrderEntry.Exchange = Me.cboExchange.Text
                 If (Me.mobjOrderEntry.Exchange = General.EX_ZALVITRO) Then
                     If (Me.mobjOrderEntry.MarketID = General.MKT_EQUITY_VALUE) Then
@@ -243,7 +243,7 @@ Partial Public Class BuySellCashControl
 
                 Me.mobjOrderEntry.BookType = Me.cboBookType.Text.Trim
 
-            ElseIf Me.mobjOrderEntry.Mode = OrderEntryMode.Edit Then
+            ElseIf Me.mobjOrderEntry.Mode = MODES.Edit Then
                 Me.mobjOrderEntry.Volume = (Me.txtVolume.Text.Trim())
                 Me.mobjOrderEntry.DisclosedVolume = (Me.txtDisclosedVolume.Text.Trim())
                 Me.mobjOrderEntry.Price = (Me.txtPrice.Text.Trim())
@@ -275,7 +275,7 @@ Partial Public Class BuySellCashControl
                     Me.mobjOrderEntry.InstitutionalClient = ""
                 End If
 
-                If Me.mobjOrderEntry.Mode = OrderEntryMode.Edit Then
+                If Me.mobjOrderEntry.Mode = MODES.Edit Then
                     ' The code is compared with mstrCPCodeInEditOrder, the value held when the
                     ' edit began, but the prompt quotes the order's current ParticipantCode as the
                     ' old value.

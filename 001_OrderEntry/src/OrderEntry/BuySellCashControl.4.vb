@@ -463,7 +463,7 @@ Namespace OrderEntry
                 End If
                 If (cboProClient.Text <> Constants.General.PRO) Then
                     If (blnIsDQdefaultcalculation) Then
-                        If ((mobjOrderEntry.Mode = OrderEntryMode.EntryOrder) OrElse (mobjOrderEntry.Mode = OrderEntryMode.VoucherEntryOrder)) Then
+                        If ((mobjOrderEntry.Mode = MODES.Add) OrElse (mobjOrderEntry.Mode = MODES.None)) Then
                             ' A BROKER client code or an institutional category leaves the
                             ' back-office ID as it is.
                             If ((strDefaultClientCode.Trim().ToUpper() = "BROKER") OrElse (cboProClient.Text.Trim() = Constants.General.INSTITUTION)) Then
@@ -482,7 +482,7 @@ Namespace OrderEntry
                             End If
                         End If
                     ElseIf ((Not ctlBackOfficeId.LoginDetails Is Nothing)) Then
-                        If (mobjOrderEntry.Mode = OrderEntryMode.VoucherEntryOrder) Then
+                        If (mobjOrderEntry.Mode = MODES.None) Then
                             ' Voucher entries take slot 22, then slot 25, then blank. Other modes
                             ' keep the order's own back-office ID.
                             If (strDefaultBackOffice.Trim().Length > 0) Then
@@ -499,7 +499,7 @@ Namespace OrderEntry
                         End If
                     End If
                 Else
-                    If (mobjOrderEntry.Mode = OrderEntryMode.VoucherEntryOrder) Then
+                    If (mobjOrderEntry.Mode = MODES.None) Then
                         If (cboProClient.Text = Constants.General.PRO) Then
                             ctlBackOfficeId.SetTxtBackOfficeId = (BROKER_ID)
                         End If

@@ -68,7 +68,7 @@ Partial Public Class BuySellCashControl
                 ' Unbinding first stops the previous order's CP-code list from showing while the
                 ' new order loads.
                 cboCPCode.DataSource = Nothing
-                pobjCashOrderInfo.Mode = OrderMode.NewOrder
+                pobjCashOrderInfo.Mode = MODES.Add
                 mobjOrderEntry = New CashOrderEntry(pobjCashOrderInfo)
 
                 ' With pblnPrcNQty set, the existing field values are kept and only the
@@ -148,12 +148,12 @@ Partial Public Class BuySellCashControl
 
                 ' A change-scrip modification always repopulates without keeping price and
                 ' quantity, and it skips the CP-code setup.
-                If mobjOldOrderEntry.Mode = OrderMode.ModifyOrderChangeScrip Then
+                If mobjOldOrderEntry.Mode = MODES.Edit Then
                     PopulateControls(True, False)
                 Else
                     PopulateControls(True, pblnPrcNQty)
 
-                    If mobjOrderEntry.Mode = OrderMode.NewOrder Then
+                    If mobjOrderEntry.Mode = MODES.Add Then
 
 
                         ' CP codes are offered only for new orders and only when dtCPCodes is
@@ -234,7 +234,7 @@ Partial Public Class BuySellCashControl
 
                 ' Unlike AddOrder, this always clears the fields, loads no saved preferences and
                 ' sets up no CP codes or brokerage button.
-                pobjCashOrderInfo.Mode = OrderMode.NewArbitrageOrder
+                pobjCashOrderInfo.Mode = MODES.Arbitrage
                 mobjOrderEntry = New CashOrderEntry(pobjCashOrderInfo)
                 mobjOrderEntry.BusinessLogic = mobjBusinessLogic
                 ClearControls()
@@ -253,6 +253,34 @@ Partial Public Class BuySellCashControl
             Return False
         End Try
         Return False
+    End Function
+
+    ''' <summary>
+    ''' Opens an order of the book for modification: its values are shown, the scrip cannot be
+    ''' changed and the values it had are kept to show what the user changes.
+    ''' </summary>
+    Public Function EditOrder(ByVal pobjCashOrderInfo As CashOrderInfo, ByRef pstrErrorMessage As String) As Boolean
+        Try
+            If pobjCashOrderInfo Is Nothing Then Return False
+            pobjCashOrderInfo.Mode = MODES.Edit
+            mobjOrderEntry = New CashOrderEntry(pobjCashOrderInfo)
+            mobjOrderEntry.BusinessLogic = mobjBusinessLogic
+            mobjOldOrderEntry = New ChangedOrderDetails(mobjOrderEntry)
+            Dim lstrKey As String = CStr(pobjCashOrderInfo.ExchangeID) & "|" & CStr(pobjCashOrderInfo.MarketID) & "|" & SideValue(pobjCashOrderInfo.BuySellIndicator)
+            If gstrOrdSettings IsNot Nothing AndAlso gstrOrdSettings.ContainsKey(lstrKey) Then mobjOrderEntry.OrderPrefSettings.Copy(gstrOrdSettings(lstrKey), mobjOrderEntry.OrderPrefSettings, 31)
+            mlbnOrderEntered = False
+            RemoveHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
+            AddHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
+            ClearControls()
+            SetBuySellIndicatorColor()
+            PopulateControls(False, False)
+            EnableDisableControls(True)
+            DisabledScripChangingControls()
+            Return True
+        Catch ex As Exception
+            pstrErrorMessage = ex.Message
+            Return False
+        End Try
     End Function
     Private Sub DisabledScripChangingControls()
         cboExchange.Enabled = False
@@ -471,7 +499,7 @@ Partial Public Class BuySellCashControl
         cboCPCode.Enabled = pblnEnable
         ' In the cash-order-confirm state the save button keeps its visibility, except for bulk
         ' orders.
-        If mobjOrderEntry.OrderEntryState <> OrderEntryState.CashOrderConfirm OrElse _
+        If mobjOrderEntry.OrderEntryState <> ORDER_ENTRY_STATE.SendForConfirmation OrElse _
             mobjOrderEntry.UsedForBulkOrders Then
             btnSaveOrder.Visible = pblnEnable
         End If
@@ -518,9 +546,9 @@ Partial Public Class BuySellCashControl
         End If
         ' With combo order entry disabled in clear-scrip modify mode, the modify button is left as
         ' it is.
-        If blnDisableComboOrderEntry AndAlso mobjOrderEntry.Mode = OrderMode.ModifyOrderClearScrip Then
+        If blnDisableComboOrderEntry AndAlso mobjOrderEntry.Mode = MODES.Edit Then
             'Commented as the controls will not be available on the screen..
-        ElseIf mobjOrderEntry.Mode = OrderMode.ModifyOrderClearScrip Then
+        ElseIf mobjOrderEntry.Mode = MODES.Edit Then
             ' In clear-scrip modify mode, disabling leaves the modify button unchanged. Only
             ' enabling shows it.
             If pblnEnable Then
@@ -534,7 +562,7 @@ Partial Public Class BuySellCashControl
         End If
 
         ' In clear-scrip modify mode the symbol boxes stay disabled even when pblnEnable is True.
-        If mobjOrderEntry.Mode = OrderMode.ModifyOrderClearScrip Then
+        If mobjOrderEntry.Mode = MODES.Edit Then
             txtSymbol.Enabled = False
             txtSymbolNse.Enabled = False
         End If
@@ -543,22 +571,22 @@ Partial Public Class BuySellCashControl
 
 
     Private Sub MapControlToProperties()
-        mobjControls(CmpName.Exchange) = cboExchange
+        mobjControls(enumOrderEntryControls.Exchange) = cboExchange
         ' The symbol mapping is fixed when this runs, which is from Load. The exchange text at
         ' that moment decides which symbol box is used.
         If cboExchange.Text = Constants.General.EX_ZALVITRO Then
-            mobjControls(CmpName.Symbol) = txtSymbol
+            mobjControls(enumOrderEntryControls.Symbol) = txtSymbol
         Else
-            mobjControls(CmpName.Symbol) = txtSymbolNse
+            mobjControls(enumOrderEntryControls.Symbol) = txtSymbolNse
         End If
-        mobjControls(CmpName.ExpectedQty) = txtVolume
-        mobjControls(CmpName.Price) = txtPrice
-        mobjControls(CmpName.TriggerPrice) = txtTriggerPrice
-        mobjControls(CmpName.DisclosedQty) = txtDisclosedVolume
-        mobjControls(CmpName.BackOfficeID) = ctlBackOfficeId
-        mobjControls(CmpName.OrderFlag) = cboProClient
-        mobjControls(CmpName.CPCode) = cboCPCode
-        mobjControls(CmpName.ScripCode) = txtScripCode
+        mobjControls(enumOrderEntryControls.Volume) = txtVolume
+        mobjControls(enumOrderEntryControls.Price) = txtPrice
+        mobjControls(enumOrderEntryControls.StopLoss) = txtTriggerPrice
+        mobjControls(enumOrderEntryControls.DisclosedVolume) = txtDisclosedVolume
+        mobjControls(enumOrderEntryControls.BackOfficeId) = ctlBackOfficeId
+        mobjControls(enumOrderEntryControls.ProClient) = cboProClient
+        mobjControls(enumOrderEntryControls.CPCode) = cboCPCode
+        mobjControls(enumOrderEntryControls.ScripCode) = txtScripCode
     End Sub
 
 

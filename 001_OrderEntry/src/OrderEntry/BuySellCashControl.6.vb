@@ -1,6 +1,7 @@
 Imports ApplicationScriptHandling
 Imports MultiLegMW
 Imports Constants
+Imports Constants.General
 Imports GUI
 Imports Utilities
 Imports CtlTextbox
@@ -91,7 +92,7 @@ Partial Public Class BuySellCashControl
             PopulateCurrentToken()
             lstrKey = CurrentKey
             'Assign values from control to order entry object.
-            If mobjOrderEntry.OrderEntryState = OrderEntryState.FirstClickPending Then
+            If mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired Then
                 ' Control values are copied only on the first click. On the second click the
                 ' values already held by the order entry object are submitted, so edits made
                 ' between the clicks are not read here.
@@ -102,7 +103,7 @@ Partial Public Class BuySellCashControl
             lblnResult = mobjOrderEntry.SaveOrder(Me.ParentForm, lstrMessage, lintErrorCode, False, False, chkIsSOR.Checked)
 
             'Check for the enter state i.e whether the order entry can be further used to enter same order with different symbol.
-            If mobjOrderEntry.OrderEntryState = OrderEntryState.EnterState Then
+            If mobjOrderEntry.OrderEntryState = CashOrderEntry.ORDER_ENTRY_STATE.OrderEntered Then
                 mlbnOrderEntered = True
             End If
 
@@ -114,20 +115,20 @@ Partial Public Class BuySellCashControl
                     ' Preferences are stored as strings. Empty means False. A non-empty value goes
                     ' through CBool, so "1" or "True" gives True, and any non-boolean text throws
                     ' InvalidCastException.
-                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashDefaultConfirmation).Trim()) Then
-                        blnDefaultConfirmation = CBool(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashDefaultConfirmation).Trim())
+                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim()) Then
+                        blnDefaultConfirmation = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim())
                     End If
 
                     Dim strOrderConfirmChoice As String = ""
-                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmOrderConfirmationKeyParam).Trim()) Then
-                        strOrderConfirmChoice = mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmOrderConfirmationKeyParam).Trim()
+                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim()) Then
+                        strOrderConfirmChoice = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim()
                     End If
 
                     ' Once the user accepts, the state moves to SecondClickPending. If a
                     ' confirmation key or default confirmation is set, or the entry serves bulk
                     ' orders, the save is not repeated and the user confirms separately. Otherwise
                     ' the second save call runs at once.
-                    mobjOrderEntry.OrderEntryState = OrderEntryState.SecondClickPending
+                    mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation
                     If (Not String.IsNullOrWhiteSpace(strOrderConfirmChoice) OrElse blnDefaultConfirmation) OrElse mobjOrderEntry.UsedForBulkOrders Then
                         lblnResult = True
                     Else
@@ -147,25 +148,25 @@ Partial Public Class BuySellCashControl
                 Dim lblnClientCodeinOrd As Boolean = False
                 Dim lstrCPCode As String = ""
                 Dim lstrClientCode As String = ""
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashRetainClientCode).Trim()) Then
-                    lblnClientCodeinOrd = CBool(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashRetainClientCode).Trim())
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.RetainClient).Trim()) Then
+                    lblnClientCodeinOrd = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.RetainClient).Trim())
                 End If
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashRetainClientCodeVal).Trim()) Then
-                    lstrClientCode = mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashRetainClientCodeVal).Trim()
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail).Trim()) Then
+                    lstrClientCode = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail).Trim()
                 End If
-                lstrCPCode = mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCPCodeRetain).Trim()
-                Dim lstrGStrOrdSetting() As String = DirectCast(gstrOrdSettings(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmOrderType)), String())
+                lstrCPCode = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail).Trim()
+                Dim lstrGStrOrdSetting() As String = DirectCast(gstrOrdSettings(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ExchSegTransKey)), String())
                 Dim lstrBookTypeDefaultAfterOrder As String = ""
                 ' With retain client code on, the sub-user detail is stored as the retained code
                 ' for new and arbitrage orders. The broker id is never pushed to all settings.
                 If lblnClientCodeinOrd Then
-                    If mobjOrderEntry.Mode = OrderEntryMode.NewOrderMode OrElse mobjOrderEntry.Mode = OrderEntryMode.ArbitrageOrderMode Then
+                    If mobjOrderEntry.Mode = MODES.Add OrElse mobjOrderEntry.Mode = MODES.Arbitrage Then
                         If lstrCPCode = "" OrElse lstrCPCode <> ctlBackOfficeId.SubUserDetail OrElse lstrCPCode <> BROKER_ID Then
-                            mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCPCodeRetain) = ctlBackOfficeId.SubUserDetail
+                            mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail) = ctlBackOfficeId.SubUserDetail
 
                             If Not lstrGStrOrdSetting Is Nothing AndAlso lstrGStrOrdSetting.Length > 1 AndAlso Not ctlBackOfficeId.SubUserDetail = BROKER_ID Then
-                                lstrGStrOrdSetting(OrderWindowPreferences.enmCPCodeRetain) = ctlBackOfficeId.SubUserDetail
-                                UserSettings.ApplyvalueToAll(OrderWindowPreferences.enmCashRetainClientCode, "1", OrderWindowPreferences.enmCPCodeRetain, ctlBackOfficeId.SubUserDetail)
+                                lstrGStrOrdSetting(Constants.General.OrdSettingParamsCode.SubUserDetail) = ctlBackOfficeId.SubUserDetail
+                                UserSettings.ApplyvalueToAll(Constants.General.OrdSettingParamsCode.RetainClient, "1", Constants.General.OrdSettingParamsCode.SubUserDetail, ctlBackOfficeId.SubUserDetail)
                             End If
                         End If
                     End If
@@ -173,17 +174,17 @@ Partial Public Class BuySellCashControl
                     ' Without retention, a client (non-PRO) order clears the retained code so the
                     ' next order does not inherit this client's code.
                     If Not (cboProClient.Text = PRO) Then
-                        mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCPCodeRetain) = ""
+                        mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail) = ""
                         If Not lstrGStrOrdSetting Is Nothing AndAlso lstrGStrOrdSetting.Length > 1 Then
-                            lstrGStrOrdSetting(OrderWindowPreferences.enmCPCodeRetain) = ""
+                            lstrGStrOrdSetting(Constants.General.OrdSettingParamsCode.SubUserDetail) = ""
                         End If
                     End If
                 End If
             End If
             ' First stage passed: the inputs are locked, details are shown if enabled, and a
             ' caption hint tells the user how to confirm.
-            If lblnResult AndAlso mobjOrderEntry.OrderEntryState = OrderEntryState.SecondClickPending AndAlso Not mobjOrderEntry.UsedForBulkOrders Then
-                If mobjOrderEntry.Mode = OrderEntryMode.BulkOrder Then
+            If lblnResult AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation AndAlso Not mobjOrderEntry.UsedForBulkOrders Then
+                If mobjOrderEntry.UsedForBulkOrders Then
                     EnableDisableEditableControls(False)
                 Else
                     EnableDisableControls(False)
@@ -192,17 +193,17 @@ Partial Public Class BuySellCashControl
                     ShowOrderDetails(mobjOrderEntry.Mode)
                 End If
                 Dim blnDoubleKeyConfirmation As Boolean = False
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmDoubleKeyConfirmation).Trim()) Then
-                    blnDoubleKeyConfirmation = CBool(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmDoubleKeyConfirmation).Trim())
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.CustomOrdKeys).Trim()) Then
+                    blnDoubleKeyConfirmation = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.CustomOrdKeys).Trim())
                 End If
                 Dim strOrderConfirmKeyParam As String = ""
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmOrderConfirmationKeyParam).Trim()) Then
-                    strOrderConfirmKeyParam = mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmOrderConfirmationKeyParam).Trim()
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim()) Then
+                    strOrderConfirmKeyParam = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim()
                 End If
 
                 Dim lblnDefaultOrderConfirmation As Boolean = False
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashDefaultConfirmation).Trim()) Then
-                    lblnDefaultOrderConfirmation = CBool(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashDefaultConfirmation).Trim())
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim()) Then
+                    lblnDefaultOrderConfirmation = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim())
                 End If
 
                 If blnDoubleKeyConfirmation AndAlso Not strOrderConfirmKeyParam = "" Then
@@ -213,9 +214,9 @@ Partial Public Class BuySellCashControl
                     Parent.Parent.Text = Parent.Parent.Text + " - Press Ctrl To Confirm"
                 End If
                 Me.Focus()
-            ElseIf Not lblnResult AndAlso mobjOrderEntry.OrderEntryState = OrderEntryState.FirstClickPending Then
+            ElseIf Not lblnResult AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired Then
 
-                If mobjOrderEntry.Mode = OrderEntryMode.BulkOrder Then
+                If mobjOrderEntry.UsedForBulkOrders Then
                     EnableDisableEditableControls(True)
                 Else
                     If lblnResult Then
@@ -250,7 +251,7 @@ Partial Public Class BuySellCashControl
 
             ' In bulk use the values are handed back through the event instead of being submitted.
             ' The control hides and returns False whatever the save result was.
-            If mobjOrderEntry.UsedForBulkOrders AndAlso mobjOrderEntry.OrderEntryState = OrderEntryState.SecondClickPending Then
+            If mobjOrderEntry.UsedForBulkOrders AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation Then
                 RaiseEvent ReturnOrderValues(mobjOrderEntry.GetValues)
 
                 If Not glbSymDisableInOrdEntry Then
@@ -261,10 +262,10 @@ Partial Public Class BuySellCashControl
             End If
             ' With close on submit off, a new order resets to FirstClickPending and clears volume
             ' and prices, so the window can take another order. Otherwise it hides.
-            If mobjOrderEntry.OrderEntryState = OrderEntryState.EnterState Then
-                If gblnCloseOnSubmit = False AndAlso mobjOrderEntry.Mode = OrderEntryMode.NewOrderMode Then
+            If mobjOrderEntry.OrderEntryState = CashOrderEntry.ORDER_ENTRY_STATE.OrderEntered Then
+                If gblnCloseOnSubmit = False AndAlso mobjOrderEntry.Mode = MODES.Add Then
                     mlbnOrderEntered = False
-                    mobjOrderEntry.OrderEntryState = OrderEntryState.FirstClickPending
+                    mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired
                     If Not glbSymDisableInOrdEntry Then
                         SendOpenMessage(False)
                     End If
@@ -297,7 +298,7 @@ Partial Public Class BuySellCashControl
                     'Focus moved to the code where OE was opened instead of focusing to the Order window directly from here as we have a scenario in which clicking
                     'on the window should also give an option to open the OE window.
                     'Bug 41506 - Focus was not defaulting to market watch on saving orders from oe window.
-                    If mobjOrderEntry.Mode <> OrderEntryMode.BulkOrder Then
+                    If Not mobjOrderEntry.UsedForBulkOrders Then
                         'Bug 440828 - Avoid setfocus of Ordermessagge window when other popup window is opened in background by making order through quickOe and bringing msg window on top by shortcut key
                         If gfrmPopupWinColl IsNot Nothing Then
                             ' A visible active popup window takes focus first, and returning here
@@ -349,28 +350,28 @@ Partial Public Class BuySellCashControl
         Dim lstrClientCode As String = ""
         Dim lstrbackOfficeID As String = ""
 
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashRetainClientCode).Trim()) Then
-            lblnClientCodeinOrd = CBool(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashRetainClientCode).Trim())
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.RetainClient).Trim()) Then
+            lblnClientCodeinOrd = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.RetainClient).Trim())
         End If
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCPCodeRetain).Trim()) Then
-            lstrCPCode = mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCPCodeRetain).Trim()
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail).Trim()) Then
+            lstrCPCode = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail).Trim()
         End If
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashRetainBackOfficeIdVal).Trim()) Then
-            lstrbackOfficeID = mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashRetainBackOfficeIdVal).Trim()
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.DefClientId).Trim()) Then
+            lstrbackOfficeID = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.DefClientId).Trim()
         End If
         Dim lstrOrderValue As String = ""
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmOrderConfirmationKeyParam).Trim()) Then
-            lstrOrderValue = mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmOrderConfirmationKeyParam).Trim()
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim()) Then
+            lstrOrderValue = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim()
         End If
 
         Dim lblnBlockDealConfirmation As Boolean = False
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmDoubleKeyConfirmation).Trim()) Then
-            lblnBlockDealConfirmation = CBool(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmDoubleKeyConfirmation).Trim())
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.CustomOrdKeys).Trim()) Then
+            lblnBlockDealConfirmation = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.CustomOrdKeys).Trim())
         End If
 
         Dim blnDefaultOrderConfirm As Boolean = False
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashDefaultConfirmation).Trim()) Then
-            blnDefaultOrderConfirm = CBool(mobjOrderEntry.OrderPrefSettings(OrderWindowPreferences.enmCashDefaultConfirmation).Trim())
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim()) Then
+            blnDefaultOrderConfirm = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim())
         End If
         If lblnBlockDealConfirmation AndAlso Not lstrOrderValue = "" Then
             Dim strConfirm As String = ""
@@ -414,7 +415,7 @@ Partial Public Class BuySellCashControl
         SetOrderDetailNamesForDisplay()
         SetOrderDetailValuesForDisplay(mobjOrderEntry)
 
-        If pintAddOrder = OrderEntryMode.NewOrderMode Then
+        If pintAddOrder = MODES.Add Then
             mobjOrderDetails = New frmOrderDetails(mobjParameterNames, mobjParameterValues, Nothing)
         Else
             ' In modify mode the changed-field indices come from mobjOldOrderEntry, which must be
@@ -531,7 +532,7 @@ Partial Public Class BuySellCashControl
     Public Function ValidateArbitrageOrder() As Boolean
         ' An order waiting for its second click has already been validated, so validation is not
         ' repeated.
-        If mobjOrderEntry.OrderEntryState = OrderEntryState.SecondClickPending Then
+        If mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation Then
             Return True
         Else
             Return ValidateOrder()
@@ -643,7 +644,7 @@ Partial Public Class BuySellCashControl
     ''' <param name="e">The <see cref="System.EventArgs" /> instance containing the event data.</param>
     Private Sub btnSaveOrder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveOrder.Click
 
-        If mobjOrderEntry.Mode = OrderEntryMode.ArbitrageOrderMode Then
+        If mobjOrderEntry.Mode = MODES.Arbitrage Then
             ' Arbitrage orders are not saved here. The event lets the owner save both legs, and no
             ' lock is taken on this path.
             RaiseEvent SaveArbitrageOrder(Keys.Return)

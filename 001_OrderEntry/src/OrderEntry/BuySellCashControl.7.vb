@@ -17,12 +17,6 @@ Partial Public Class BuySellCashControl
 
 #Region "Private Data Members"
 
-    ''' <summary>
-    ''' Win32 SetFocus, used to move focus to another window by handle.
-    ''' </summary>
-    <DllImport("user32", EntryPoint:="SetFocus", SetLastError:=True, CharSet:=CharSet.Ansi, ExactSpelling:=True)> _
-    Private Shared Function Putfocus(ByVal hwnd As IntPtr) As IntPtr
-    End Function
 #End Region
 
 
@@ -142,7 +136,7 @@ Partial Public Class BuySellCashControl
 
                 ' When modifying, the token is not repopulated, so the existing order keeps its
                 ' instrument.
-                If mobjOrderEntry.Mode <> EnumMode.Modify Then
+                If mobjOrderEntry.Mode <> MODES.Edit Then
                     PopulateCurrentToken()
                 End If
             End If
@@ -197,14 +191,14 @@ Partial Public Class BuySellCashControl
 
                 ' The setting text is converted to Boolean implicitly: "True"/"False" convert, any
                 ' other text throws.
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPrefsIndex.iSendMarketProtection).Trim) Then lblnSendMarketProtection = mobjOrderEntry.OrderPrefSettings(OrderPrefsIndex.iSendMarketProtection).Trim
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim) Then lblnSendMarketProtection = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim
 
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPrefsIndex.iDoNotSendMarketProtection).Trim) Then lblnDoNotSendMarketProtection = mobjOrderEntry.OrderPrefSettings(OrderPrefsIndex.iDoNotSendMarketProtection).Trim
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.CustomOrdKeys).Trim) Then lblnDoNotSendMarketProtection = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.CustomOrdKeys).Trim
 
                 ' By default, Enter places the order in OrdConf state. Ctrl places it in SaveConf
                 ' state only when SendMarketProtection is on.
                 If lblnDoNotSendMarketProtection = False Then
-                    If (e.KeyCode = Keys.Enter AndAlso mobjOrderEntry.OrderEntryState = EnumOrderState.OrdConf) OrElse (e.KeyCode = Keys.ControlKey AndAlso mobjOrderEntry.OrderEntryState = EnumOrderState.SaveConf AndAlso lblnSendMarketProtection = True) Then
+                    If (e.KeyCode = Keys.Enter AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired) OrElse (e.KeyCode = Keys.ControlKey AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation AndAlso lblnSendMarketProtection = True) Then
                         Logger.WriteLog(mobjLastOrderTimeStamp.ElapsedMilliseconds)
                         ' Strictly greater. With a delay of 500, a second press after 400 ms is
                         ' skipped and logged, and it does not restart the clock.
@@ -213,7 +207,7 @@ Partial Public Class BuySellCashControl
                             ' key press, not from the end of SaveOrder.
                             mobjLastOrderTimeStamp.Reset()
                             mobjLastOrderTimeStamp.Restart()
-                            If mobjOrderEntry.Mode = EnumMode.ArbitrageMode Then
+                            If mobjOrderEntry.Mode = MODES.Arbitrage Then
                                 Logger.WriteLog("Arbitrage Order placed from ControlKeyDown Current key " & e.KeyCode & " at " & Now & ":" & Now.Millisecond)
                                 ' In arbitrage mode the key code goes to the listener of
                                 ' SaveArbitrageOrder instead of saving here.
@@ -235,18 +229,18 @@ Partial Public Class BuySellCashControl
                     Dim lstrKeyToDoNotSendMarketProtection As String = ""
 
                     ' Both configured keys must be set, or no key places an order on this path.
-                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPrefsIndex.iDoNotSendMarketProtectionKey).Trim) Then lstrKeyToDoNotSendMarketProtection = mobjOrderEntry.OrderPrefSettings(OrderPrefsIndex.iDoNotSendMarketProtectionKey).Trim
-                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPrefsIndex.iSendMarketProtectionKey).Trim) Then lstrKeyToSendMarketProtection = mobjOrderEntry.OrderPrefSettings(OrderPrefsIndex.iSendMarketProtectionKey).Trim
+                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim) Then lstrKeyToDoNotSendMarketProtection = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim
+                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey1).Trim) Then lstrKeyToSendMarketProtection = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey1).Trim
 
                     If lstrKeyToSendMarketProtection.Trim.Length > 0 AndAlso lstrKeyToDoNotSendMarketProtection.Trim.Length > 0 Then
                         ' Configured keys are compared with the Keys name, e.g. "F12", so the
                         ' setting must match that spelling exactly.
-                        If (e.KeyCode.ToString = lstrKeyToSendMarketProtection AndAlso mobjOrderEntry.OrderEntryState = EnumOrderState.OrdConf) OrElse (e.KeyCode.ToString = lstrKeyToDoNotSendMarketProtection AndAlso mobjOrderEntry.OrderEntryState = EnumOrderState.SaveConf) Then
+                        If (e.KeyCode.ToString = lstrKeyToSendMarketProtection AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired) OrElse (e.KeyCode.ToString = lstrKeyToDoNotSendMarketProtection AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation) Then
                             Logger.WriteLog(mobjLastOrderTimeStamp.ElapsedMilliseconds)
                             If mobjLastOrderTimeStamp.ElapsedMilliseconds > gintOrderDelayTime Then
                                 mobjLastOrderTimeStamp.Reset()
                                 mobjLastOrderTimeStamp.Restart()
-                                If mobjOrderEntry.Mode = EnumMode.ArbitrageMode Then
+                                If mobjOrderEntry.Mode = MODES.Arbitrage Then
                                     Logger.WriteLog("Arbitrage Order placed from ControlKeyDown Current key " & e.KeyCode & " at " & Now & ":" & Now.Millisecond)
                                     RaiseEvent SaveArbitrageOrder(e.KeyCode)
                                 Else
@@ -317,14 +311,14 @@ Partial Public Class BuySellCashControl
                         ' reset.
                         Me.Parent.Parent.Text = "Order Entry"
                         mobjOrderEntry.BuySellIndicator = BUY.ToUpper
-                        mobjOrderEntry.OrderEntryState = EnumOrderState.Add
+                        mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired
                         Me.AddOrder(Me.mobjOrderEntry, "", False)
                         setPriceNQty(mobjOrderEntry)
                         setFocusOnControl()
                     ElseIf e.KeyData = Keys.Subtract Or e.KeyData = Keys.F2 Then
                         Me.Parent.Parent.Text = "Order Entry"
                         mobjOrderEntry.BuySellIndicator = SELL.ToUpper
-                        mobjOrderEntry.OrderEntryState = EnumOrderState.Add
+                        mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired
                         Me.AddOrder(Me.mobjOrderEntry, "", False)
                         setPriceNQty(mobjOrderEntry)
                         setFocusOnControl()
@@ -351,7 +345,7 @@ Partial Public Class BuySellCashControl
 
         cboBookType.Items.Clear()
         'Added below If Condition for Handling blank LastTradedOrderType
-        If lstrOrdertype.Trim = "" AndAlso (mobjOrderEntry.Mode = EnumMode.Add OrElse mobjOrderEntry.Mode = EnumMode.ArbitrageMode) Then
+        If lstrOrdertype.Trim = "" AndAlso (mobjOrderEntry.Mode = MODES.Add OrElse mobjOrderEntry.Mode = MODES.Arbitrage) Then
             With cboBookType
                 .Items.Add(ORDER_TYPE_LIMIT)
                 .Items.Add(ORDER_TYPE_MKT)
@@ -362,7 +356,7 @@ Partial Public Class BuySellCashControl
                     .Items.Add(ORDER_TYPE_BLOCKDEAL)
                 End If
             End With
-        ElseIf mobjOrderEntry.Mode = EnumMode.Modify Then
+        ElseIf mobjOrderEntry.Mode = MODES.Edit Then
             ' On ZALVITRO a modify offers only types reachable from the existing one. An unrecognised
             ' type leaves the list empty.
             If cboExchange.Text.ToUpper = EX_ZALVITRO.ToUpper Then

@@ -67,7 +67,7 @@ Partial Public Class BuySellCashControl
                         txtProtPercent.Enabled = True
                     End If
 
-                    If mobjOrderEntry.Mode = enuOrderMode.NewOrder Then
+                    If mobjOrderEntry.Mode = MODES.Add Then
 
                         ' In new mode with a zero price, the security's default protection
                         ' percentage wins if it is numeric, nonzero and IsDefaultOrdSettings is
@@ -98,7 +98,7 @@ Partial Public Class BuySellCashControl
                         ' new and modify mode and disabled below.
                         txtTriggerPrice.Text = ""
 
-                    ElseIf mobjOrderEntry.Mode = enuOrderMode.ModifyOrder Then
+                    ElseIf mobjOrderEntry.Mode = MODES.Edit Then
                         txtTriggerPrice.Text = ""
                     End If
 
@@ -108,7 +108,7 @@ Partial Public Class BuySellCashControl
                     ' price (only with IsDefaultOrdSettings), then the best opposite-side quote,
                     ' then the entry's existing Price, then "0.00". For example, a buy with ask
                     ' 101.5 and no security default gets "101.5".
-                    If mobjOrderEntry.Mode = enuOrderMode.NewOrder Then
+                    If mobjOrderEntry.Mode = MODES.Add Then
                         If cboBookType.Text.Trim.ToUpper = Constants.General.ORDER_TYPE_LIMIT.ToUpper Then
                             Dim dblOtherSidePrice As Double
 
@@ -196,7 +196,7 @@ Partial Public Class BuySellCashControl
 
                         ' For OCO the price default is applied before the protection check below.
                         ' A nonzero filled price therefore leaves protection percentage disabled.
-                        If mobjOrderEntry.Mode = enuOrderMode.NewOrder Then
+                        If mobjOrderEntry.Mode = MODES.Add Then
 
                             If mobjOrderEntry.BuySellIndicator = Constants.General.BUY.ToUpper Then
                                 If modMDI.gfrmMDIMain.GetAskPriceFromHash(mobjOrderEntry.Token, mobjOrderEntry.ExchangeID, mobjOrderEntry.MarketID) > 0 Then
@@ -273,7 +273,7 @@ Partial Public Class BuySellCashControl
 
                             dblOtherSidePrice = 0
 
-                            If mobjOrderEntry.Mode = enuOrderMode.NewOrder Then
+                            If mobjOrderEntry.Mode = MODES.Add Then
 
                                 If mobjOrderEntry.BuySellIndicator = Constants.General.BUY.ToUpper Then
 
@@ -331,7 +331,7 @@ Partial Public Class BuySellCashControl
                     ' Every type outside LIMIT/MKT/BLOCKDEAL uses a trigger price. It resets to
                     ' 0.00 except when modifying, so an existing order keeps its trigger.
                     txtTriggerPrice.Enabled = True
-                    If mobjOrderEntry.Mode <> enuOrderMode.ModifyOrder Then
+                    If mobjOrderEntry.Mode <> MODES.Edit Then
                         txtTriggerPrice.Text = "0.00"
                     End If
 

@@ -10,9 +10,6 @@ Partial Public Class BuySellCashControl
 
 #Region "Variable Declaration"
 
-    Public Event BackOfficeIdChanged As OrderEntry.IBuySellControl.BackOfficeIdChangedEventHandler Implements OrderEntry.IBuySellControl.BackOfficeIdChanged
-
-    Public Event QuantityChanged As OrderEntry.IBuySellControl.QuantityChangedEventHandler Implements OrderEntry.IBuySellControl.QuantityChanged
 
 #End Region
 
@@ -258,7 +255,7 @@ Partial Public Class BuySellCashControl
         ' update below. Only the CP code list is rebuilt, so setting the account in code does not
         ' echo to other panels.
         If objStackTrace.ToString().IndexOf("SetAccount") = -1 Then
-            If mobjOrderEntry.Mode = GeneralMode.LastsaleQuantity Then
+            If mobjOrderEntry.Mode = MODES.Arbitrage Then
                 ' The flag is held only while the event is raised, so ReceiveBackOfficeIdChange
                 ' ignores the id echoed back during that call.
                 mblnBackOfficeIDChanged = True
@@ -352,7 +349,7 @@ Partial Public Class BuySellCashControl
 
     Private Sub txtVolume_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtVolume.TextChanged
         ' Quantity is shared with other panels only in LastsaleQuantity mode.
-        If mobjOrderEntry.Mode = GeneralMode.LastsaleQuantity Then
+        If mobjOrderEntry.Mode = MODES.Arbitrage Then
             RaiseEvent QuantityChanged(Me, Me.txtVolume.Text)
         End If
     End Sub
@@ -383,7 +380,7 @@ Partial Public Class BuySellCashControl
                 ctlBackOfficeId.SetTxtBackOfficeId = ""
             End If
             ' Frozen orders keep the account locked.
-            If mobjOrderEntry.Mode <> GeneralMode.FrozenOrder Then
+            If mobjOrderEntry.Mode <> MODES.Edit Then
                 If Me.ctlBackOfficeId.Enabled = False Then Me.ctlBackOfficeId.Enabled = True
 
             End If

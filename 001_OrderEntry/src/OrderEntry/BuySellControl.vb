@@ -562,7 +562,7 @@ Partial Public Class BuySellControl
                 If lintControlCounter > 1 Then
                     Logger.WriteLog("Mode Set to Arbitrage in BuySellControl OnControlAdded , meaning there are more than one Order Entry Panel in our form. " & System.DateTime.Now.ToString & "." & System.DateTime.Now.Millisecond.ToString)
                     AddHandler DirectCast(lobjControl, BuySellCashControl).SaveArbitrageOrder, New BuySellCashControl.SaveArbitrageOrderEventHandler(AddressOf Me.SaveArbitrageOrder)
-                    DirectCast(lobjControl, BuySellCashControl).OrderInfo.Mode = ORDER_MODE.SAVE
+                    DirectCast(lobjControl, BuySellCashControl).OrderInfo.Mode = BuySellCashControl.MODES.Arbitrage
                 End If
             ElseIf lobjControl.GetType Is GetType(BuySellFuturesControl) Then
                 DirectCast(lobjControl, BuySellFuturesControl).BusinessLogic = mobjBusinessLogic
@@ -570,7 +570,7 @@ Partial Public Class BuySellControl
                 If lintControlCounter > 1 Then
                     Logger.WriteLog("Mode Set to Arbitrage in BuySellControl OnControlAdded , meaning there are more than one Order Entry Panel in our form. " & System.DateTime.Now.ToString & "." & System.DateTime.Now.Millisecond.ToString)
                     AddHandler DirectCast(lobjControl, BuySellFuturesControl).SaveArbitrageOrder, New BuySellFuturesControl.SaveArbitrageOrderEventHandler(AddressOf Me.SaveArbitrageOrder)
-                    DirectCast(lobjControl, BuySellFuturesControl).OrderInfo.Mode = ORDER_MODE.SAVE
+                    DirectCast(lobjControl, BuySellFuturesControl).OrderInfo.Mode = BuySellCashControl.MODES.Arbitrage
                 End If
             End If
 
@@ -772,10 +772,10 @@ Partial Public Class BuySellControl
             ' SaveArbitrageOrder.
             If lintControlCount = 2 Then
                 If lobjControl.GetType Is GetType(BuySellCashControl) Then
-                    DirectCast(lobjControl, BuySellCashControl).OrderInfo.Mode = ORDER_MODE.NEW_ORDER
+                    DirectCast(lobjControl, BuySellCashControl).OrderInfo.Mode = BuySellCashControl.MODES.Add
                     RemoveHandler DirectCast(lobjControl, BuySellCashControl).SaveArbitrageOrder, New BuySellCashControl.SaveArbitrageOrderEventHandler(AddressOf Me.SaveArbitrageOrder)
                 ElseIf lobjControl.GetType Is GetType(BuySellFuturesControl) Then
-                    DirectCast(lobjControl, BuySellFuturesControl).OrderInfo.Mode = ORDER_MODE.NEW_ORDER
+                    DirectCast(lobjControl, BuySellFuturesControl).OrderInfo.Mode = BuySellCashControl.MODES.Add
                     RemoveHandler DirectCast(lobjControl, BuySellFuturesControl).SaveArbitrageOrder, New BuySellFuturesControl.SaveArbitrageOrderEventHandler(AddressOf Me.SaveArbitrageOrder)
                 End If
             End If

@@ -2,17 +2,17 @@ Namespace OrderEntry
 Public Class BuySellControlBase
     Inherits GUI.cmpUserControl
     ''' <summary>
-    ''' Carries a TypeOfControl value naming the row kind to add.
+    ''' Carries an IBuySellControl.ControlType value naming the row kind to add.
     ''' </summary>
     Public Event AddBuySellControl(ByVal pintControlType As Integer)
     Public Event RemoveBuySellControl(ByRef pobjControl As Control)
 
     Private Sub mntAddCashOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntAddCashOrder.Click
-        RaiseEvent AddBuySellControl(TypeOfControl.CashControl)
+        RaiseEvent AddBuySellControl(IBuySellControl.ControlType.CashControl)
     End Sub
 
     Private Sub mntAddDerivativeOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntAddDerivativeOrder.Click
-        RaiseEvent AddBuySellControl(TypeOfControl.DerivativeControl)
+        RaiseEvent AddBuySellControl(IBuySellControl.ControlType.FuturesControl)
     End Sub
 
     Private Sub mntRemoveOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntRemoveOrder.Click

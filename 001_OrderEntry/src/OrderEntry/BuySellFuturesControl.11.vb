@@ -92,7 +92,7 @@ Partial Public Class BuySellFuturesControl : Inherits BuySellControlBase : Imple
             ' Markets are reloaded before the market handler and the saved-market restore below,
             ' which read cboMarket.
             Me.PopulateMarkets("")
-            If mobjOrderEntry.Mode <> OrderEntry.FormMode.AmendOrder Then
+            If mobjOrderEntry.Mode <> MODES.Edit Then
                 ' Outside amend mode the market handler is run by hand only when the market has
                 ' text and its combo is disabled.
                 If Not (cboMarket.Text.Trim = "" OrElse cboMarket.Enabled = True) Then
@@ -117,7 +117,7 @@ Partial Public Class BuySellFuturesControl : Inherits BuySellControlBase : Imple
         End If
         Me.FillValidityCombo(Me.cboExchange.Text.Trim, mobjOrderEntry.Market)
         ' Amend mode keeps the order's own validity and contract.
-        If lbInitialiseControls = True AndAlso mobjOrderEntry.Mode <> OrderEntry.FormMode.AmendOrder Then
+        If lbInitialiseControls = True AndAlso mobjOrderEntry.Mode <> MODES.Edit Then
             cboRetensionStatus.SelectedIndex = 0
             ctlContractSelector.SelectFirstInstrumentName()
         End If
@@ -151,13 +151,13 @@ Partial Public Class BuySellFuturesControl : Inherits BuySellControlBase : Imple
         If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(28).Trim) Then lstrOrdType = mobjOrderEntry.OrderPrefSettings(28).Trim()
         Try
             ' A new order takes the saved preferred type, or Limit when none is saved.
-            If mobjOrderEntry.Mode = OrderEntry.FormMode.EnterOrder Then
+            If mobjOrderEntry.Mode = MODES.Add Then
                 If lstrOrdType.Trim <> "" Then
                     lstrBookType = lstrOrdType
                 Else
                     lstrBookType = ORDER_TYPE_LIMIT
                 End If
-            ElseIf mobjOrderEntry.Mode = OrderEntry.FormMode.AmendOrder Then
+            ElseIf mobjOrderEntry.Mode = MODES.Edit Then
                 ' In amend mode for NSE, NCDEX and MCX, a nonzero trigger price means SL,
                 ' otherwise Limit. A trigger price that is not numeric makes CDbl throw, and the
                 ' Finally block then falls back to Limit.

@@ -298,10 +298,10 @@ Namespace OrderEntry
         End Sub
 
         Private Sub mnuOrderEntry_Popup(ByVal sender As Object, ByVal e As System.EventArgs)
-            If mobjOrderEntry.Mode = OrderMode.Add_Modify Then
+            If mobjOrderEntry.Mode = MODES.Edit Then
                 Exit Sub
             End If
-            If mobjOrderEntry.Mode = OrderMode.Display Then
+            If mobjOrderEntry.Mode = MODES.None Then
             End If
         End Sub
         Private Sub cboDMABrokers_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDMABrokers.LostFocus

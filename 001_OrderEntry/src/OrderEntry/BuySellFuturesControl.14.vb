@@ -21,7 +21,7 @@ Partial Public Class BuySellFuturesControl
     ''' changes nothing.
     ''' </summary>
     Private Sub ctlContractSelector_SymValueChanged()
-        If mobjOrderEntry.Mode = DerivativesOrderEntry.OrderMode.View Then
+        If mobjOrderEntry.Mode = MODES.None Then
             'Its a view do nothing
             Exit Sub
         End If
@@ -121,7 +121,7 @@ Partial Public Class BuySellFuturesControl
             intLotDetailID = 1
         End If
         ' Only Normal mode applies quantity and price defaults.
-        If mobjOrderEntry.Mode = DerivativesOrderEntry.OrderMode.Normal Then
+        If mobjOrderEntry.Mode = MODES.Add Then
             If glbOrderQtyBlnkOnOpen Then
                 txtVolume.Text = ""
             Else
@@ -253,7 +253,7 @@ Partial Public Class BuySellFuturesControl
 
         ' The flag is True only while BackOfficeIdChanged handlers run. RaiseEvent is synchronous,
         ' so it is cleared as soon as they return.
-        If mobjOrderEntry.Mode = DerivativesOrderEntry.OrderMode.Rollover Then
+        If mobjOrderEntry.Mode = MODES.Arbitrage Then
             mblnBackOfficeIDChanged = True
             RaiseEvent BackOfficeIdChanged(Me, ctlBackOfficeId.SubUserBackOfficeId)
             mblnBackOfficeIDChanged = False
@@ -279,7 +279,7 @@ Partial Public Class BuySellFuturesControl
                 End If
 
                 ' In View mode the combo's Enabled state is left untouched.
-                If mobjOrderEntry.Mode <> DerivativesOrderEntry.OrderMode.View Then
+                If mobjOrderEntry.Mode <> MODES.None Then
                     If ((gblnInstitutionalOrders = True AndAlso mobjOrderEntry.ExchangeID = EX_ZALVITRO_VALUE) OrElse (mobjOrderEntry.ExchangeID <> EX_ZALVITRO_VALUE)) Then
                         cboCPCode.Enabled = True
                     Else

@@ -51,7 +51,7 @@ Partial Public Class BuySellFuturesControl
         Dim dDisclosedPercentage As Double
         Dim lMultiplesLot As Integer
         Dim lDisclosedQty As Integer
-        If (mobjOrderEntry.Mode = EnumControlsMode.ACCESSORIES) Then
+        If (mobjOrderEntry.Mode = MODES.Arbitrage) Then
             ' In accessories mode the raw text is relayed before any checks, even when it is
             ' empty.
             RaiseEvent QuantityChanged(Me, txtVolume.Text)
@@ -173,7 +173,7 @@ Partial Public Class BuySellFuturesControl
         Me.DoubleBuffered = True
 
         ' Modify mode and programmatic clearing leave these fields alone.
-        If mobjOrderEntry.Mode <> EnumControlsMode.MODIFY Then
+        If mobjOrderEntry.Mode <> MODES.Edit Then
             If Not mblnClearingControls Then
                 If cboProClient.Text = Constants.General.PRO Then
                     ' Saves the previous client's back-office id so that switching back from PRO

@@ -183,7 +183,7 @@ Partial Public Class BuySellFuturesControl
     Private Sub ctlBackOfficeId_BackOfficeLostFocus() Handles ctlBackOfficeId.BackOfficeLostFocus
         ' Not applied in modify mode. An id in the institution list sets Institution, and any
         ' other id except the broker's sets Client. The broker id leaves the value unchanged.
-        If Not mobjOrderEntry.Mode = ePageMode.Modify Then
+        If Not mobjOrderEntry.Mode = MODES.Edit Then
             If Not ctlBackOfficeId.SubUserBackOfficeId = "" Then
                 If LoginBackOfficeIdControl.User.mobjInstClient.Contains(ctlBackOfficeId.SubUserBackOfficeId) = True Then
                     Me.cboProClient.Text = Constants.General.INSTITUTION
@@ -268,7 +268,7 @@ Partial Public Class BuySellFuturesControl
                 ' On Enter the quantity is overwritten with price times board lot, so 3 with a lot
                 ' of 100 gives 300. A price that cannot be read as a number raises an error, which
                 ' is shown in a message box.
-                If Not Me.txtPrice.Text.Trim = "-" AndAlso Math.Abs(Me.txtPrice.Text.Trim) >= 0 Then
+                If Not Me.txtPrice.Text.Trim = "-" AndAlso Math.Abs(CDbl(Me.txtPrice.Text.Trim)) >= 0 Then
                     Me.txtQtyMCX.Text = CStr(CInt(CDbl(Me.txtPrice.Text.Trim) * mobjOrderEntry.ContractInfo.BoardLotQuantity))
                 End If
             End If
@@ -358,7 +358,7 @@ Partial Public Class BuySellFuturesControl
 
         ' In modify mode the existing retention and instrument are kept, and they are reset only
         ' while initialising.
-        If lbInitialiseControls = True AndAlso cboRetensionStatus.Items.Count > 0 AndAlso mobjOrderEntry.Mode <> ePageMode.Modify Then
+        If lbInitialiseControls = True AndAlso cboRetensionStatus.Items.Count > 0 AndAlso mobjOrderEntry.Mode <> MODES.Edit Then
             cboRetensionStatus.SelectedIndex = 0
             ctlContractSelector.SelectFirstInstrumentName()
         End If

@@ -232,26 +232,26 @@ Partial Public Class BuySellFuturesControl
         Dim mListOfExchngBackOfficeForEachExchWithSmclId As String = ""
         ' A blank preference keeps the default. A non-blank one is converted implicitly, so a
         ' value such as "True" works and text that is not a Boolean throws InvalidCastException.
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.CheckForBackOfficeId).Trim) Then
-            mCheckForBackOfficeId = mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.CheckForBackOfficeId).Trim
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.RetainClient).Trim) Then
+            mCheckForBackOfficeId = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.RetainClient).Trim
         End If
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.UserDefaultBackOfficeId).Trim) Then
-            mBackOfficeId = mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.UserDefaultBackOfficeId).Trim
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.DefClientId).Trim) Then
+            mBackOfficeId = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.DefClientId).Trim
         End If
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.ExchngBackOffice).Trim) Then
-            mListOfExchngBackOffice = mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.ExchngBackOffice).Trim
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail).Trim) Then
+            mListOfExchngBackOffice = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail).Trim
         End If
         Dim mstrCtrlSubmitOrderNBookType As String = ""
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.CtrlSubmitOrderNBookType).Trim) Then
-            mstrCtrlSubmitOrderNBookType = mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.CtrlSubmitOrderNBookType).Trim
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrderType).Trim) Then
+            mstrCtrlSubmitOrderNBookType = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrderType).Trim
         End If
         Dim mblnCtrlSubmitOrderNBookTypeSettings As Boolean = False
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.CtrlSubmitOrderNBookTypeSettings).Trim) Then
-            mblnCtrlSubmitOrderNBookTypeSettings = mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.CtrlSubmitOrderNBookTypeSettings).Trim
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim) Then
+            mblnCtrlSubmitOrderNBookTypeSettings = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim
         End If
         Dim mblnOrderConfirmation As Boolean = False
-        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.OrderConfirmationSettings).Trim) Then
-            mblnOrderConfirmation = mobjOrderEntry.OrderPrefSettings(OrderPreferenceIndices.OrderConfirmationSettings).Trim
+        If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ShowOrderDetails).Trim) Then
+            mblnOrderConfirmation = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ShowOrderDetails).Trim
         End If
         ' The Ctrl-plus-book-type hint takes precedence over the plain Ctrl confirmation hint.
         ' Only one suffix is looked for and removed from the title of the window two levels up, so

@@ -48,7 +48,7 @@ Namespace OrderEntry
 
 #Region "Set Mode to Edit"
         Public Sub ForcefullySetOrderModeToEdit()
-            mobjOrderEntry.Mode = EMSOrderMode.Edit
+            mobjOrderEntry.Mode = MODES.Edit
         End Sub
 #End Region
 
@@ -104,7 +104,7 @@ Namespace OrderEntry
                 End If
                 ' Edit mode keeps the order's own volume. Otherwise the blank-on-open setting wins
                 ' over preference 17.
-                If mobjOrderEntry.Mode = EMSOrderMode.Edit Then
+                If mobjOrderEntry.Mode = MODES.Edit Then
                     txtVolume.Text = mobjOrderEntry.Volume
                 ElseIf glbOrderQtyBlnkOnOpen = True Then
                     txtVolume.Text = ""

@@ -75,7 +75,7 @@ Partial Public Class BuySellFuturesControl
 
             ' Exchange and market combos are refilled only when the market changed or an order is
             ' being modified.
-            If mlbnIsSameMkt = False OrElse (mobjOrderEntry.Mode = gObjModeType.Modification) Then
+            If mlbnIsSameMkt = False OrElse (mobjOrderEntry.Mode = MODES.Edit) Then
                 PopulateExchange()
 
                 ' lbInitialiseControls stays False while the exchange and market combos are being
@@ -104,7 +104,7 @@ Partial Public Class BuySellFuturesControl
                 End If
             End If
 
-            If mlbnIsSameMkt = False OrElse (mobjOrderEntry.Mode = gObjModeType.Modification) Then
+            If mlbnIsSameMkt = False OrElse (mobjOrderEntry.Mode = MODES.Edit) Then
                 ' On a market change, book types are refilled only when the combo holds a single
                 ' item or the contract is a spread. Within the same market they are always
                 ' refilled.
@@ -148,7 +148,7 @@ Partial Public Class BuySellFuturesControl
 
             ' In modification mode the CP code field keeps its current state. For new orders it is
             ' enabled on any exchange other than ZALVITRO, and on ZALVITRO only for institutional orders.
-            If mobjOrderEntry.Mode <> gObjModeType.Modification Then
+            If mobjOrderEntry.Mode <> MODES.Edit Then
                 If (gblnInstitutionalOrders AndAlso mobjOrderEntry.ExchangeID = EX_ZALVITRO_VALUE) OrElse mobjOrderEntry.ExchangeID <> EX_ZALVITRO_VALUE Then
                     cboCPCode.Enabled = True
                 Else
@@ -195,14 +195,14 @@ Partial Public Class BuySellFuturesControl
             End If
 
             SetValuesToControl(pblnAddOrderEntery)
-            If mobjOrderEntry.Mode = gObjModeType.Add OrElse mobjOrderEntry.Mode = gObjModeType.Query Then
+            If mobjOrderEntry.Mode = MODES.Add OrElse mobjOrderEntry.Mode = MODES.None Then
                 If cboBookType.Items.Count > 0 Then
                 End If
             End If
 
             ' When modifying, book type becomes editable again for NSE derivatives, NSE currency
             ' and SL or OCO orders. Other cases keep their current state.
-            If mobjOrderEntry.Mode = gObjModeType.Modification Then
+            If mobjOrderEntry.Mode = MODES.Edit Then
                 If gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange) = EX_NSE_VALUE AndAlso gobjUtilityEMS.GetMarketId(mobjOrderEntry.Market) = MKT_DERIVATIVE_VALUE Then
                     cboBookType.Enabled = True
                 ElseIf cboBookType.Text.ToUpper = ORDER_TYPE_SL.ToUpper OrElse cboBookType.Text.ToUpper = ORDER_TYPE_OCO.ToUpper Then
@@ -222,7 +222,7 @@ Partial Public Class BuySellFuturesControl
             ' enable disable for CTCL users
             If LoginBackOfficeIdControl.BackOffice.IS_DMA Then
                 cboProClient.Enabled = False
-                If mobjOrderEntry.Mode = gObjModeType.Modification Then
+                If mobjOrderEntry.Mode = MODES.Edit Then
                     cboDMABrokers.Enabled = False
                 Else
                     cboDMABrokers.Enabled = True

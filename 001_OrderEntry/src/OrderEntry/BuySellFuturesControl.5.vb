@@ -70,11 +70,11 @@ Namespace OrderEntry
                 End If
                 mobjParameterValues(11) = pobjOrderEntry.TriggerPrice
                 mobjParameterValues(12) = ctlBackOfficeId.SubUserDetail
-                If pobjOrderEntry.OrderType = UtilitiesEnum.Orders.RegualarLot Then
+                If pobjOrderEntry.OrderType = Constants.General.ORDER_TYPE_RL Then
                     mobjParameterValues(13) = "Regular Lot"
-                ElseIf pobjOrderEntry.OrderType = UtilitiesEnum.Orders.StopLoss Then
+                ElseIf pobjOrderEntry.OrderType = Constants.General.ORDER_TYPE_SL Then
                     mobjParameterValues(13) = "StopLoss"
-                ElseIf pobjOrderEntry.OrderType = UtilitiesEnum.Orders.OCO Then
+                ElseIf pobjOrderEntry.OrderType = Constants.General.ORDER_TYPE_OCO Then
                     mobjParameterValues(13) = Constants.General.ORDER_TYPE_OCO
                 End If
                 mobjParameterValues(14) = pobjOrderEntry.ClientType
@@ -162,7 +162,7 @@ Namespace OrderEntry
             ClearControls()
             ' Insert and duplicate modes load script info before filling controls with the insert
             ' flag. All other modes fill without it.
-            If mobjOrderEntry.Mode = UtilitiesEnum.RecordMode.InsertMode OrElse mobjOrderEntry.Mode = UtilitiesEnum.RecordMode.DuplicateMode Then
+            If mobjOrderEntry.Mode = MODES.Add OrElse mobjOrderEntry.Mode = MODES.Add Then
                 mobjOrderEntry.SetScriptInfoDetails()
                 SetValuesToControl(True)
             Else
@@ -202,7 +202,7 @@ Namespace OrderEntry
         Public Function AddArbitrageOrder(ByVal pobjDerivativesOrderInfo As DerivativesOrderInfo, ByRef pstrErrorMessage As String) As Boolean
             Try
                 If Not pobjDerivativesOrderInfo Is Nothing Then
-                    pobjDerivativesOrderInfo.Mode = UtilitiesEnum.RecordMode.DuplicateMode
+                    pobjDerivativesOrderInfo.Mode = MODES.Add
                     mlbnOrderEntered = False
                     ClearControls()
                     'set business object
@@ -230,6 +230,77 @@ Namespace OrderEntry
 
             Return False
         End Function
+
+        ''' <summary>
+        ''' Opens a new order with the contract, side and any quantity and prices it comes with;
+        ''' with pblnPrcNQty the fields on the screen stay and only price and quantity are renewed.
+        ''' </summary>
+        Public Function AddOrder(ByVal pobjDerivativesOrderInfo As DerivativesOrderInfo, ByRef pstrErrorMessage As String, Optional ByVal pblnPrcNQty As Boolean = False) As Boolean
+            Try
+                If pobjDerivativesOrderInfo Is Nothing Then Return False
+                pobjDerivativesOrderInfo.Mode = MODES.Add
+                LoadOrder(pobjDerivativesOrderInfo, pblnPrcNQty)
+                PopulateControls(True, pblnPrcNQty)
+                Return True
+            Catch ex As Exception
+                pstrErrorMessage = ex.Message
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' Opens an order of the book for modification: its values are shown, the contract cannot
+        ''' be changed and the values it had are kept to show what the user changes.
+        ''' </summary>
+        Public Function EditOrder(ByVal pobjDerivativesOrderInfo As DerivativesOrderInfo, ByRef pstrErrorMessage As String) As Boolean
+            Try
+                If pobjDerivativesOrderInfo Is Nothing Then Return False
+                pobjDerivativesOrderInfo.Mode = MODES.Edit
+                LoadOrder(pobjDerivativesOrderInfo, False)
+                mobjOldOrderEntry = New ChangedOrderDetails(mobjOrderEntry)
+                PopulateControls(False, False)
+                DisabledScripChangingControls()
+                Return True
+            Catch ex As Exception
+                pstrErrorMessage = ex.Message
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>Takes the order and the order settings of its exchange, market and side.</summary>
+        Private Sub LoadOrder(ByVal pobjDerivativesOrderInfo As DerivativesOrderInfo, ByVal pblnPrcNQty As Boolean)
+            mlbnOrderEntered = False
+            mobjOrderEntry = New DerivativesOrderEntry(pobjDerivativesOrderInfo)
+            mobjOrderEntry.BusinessLogic = mobjBusinessLogic
+            Dim lstrKey As String = CStr(pobjDerivativesOrderInfo.ExchangeID) & "|" & CStr(pobjDerivativesOrderInfo.MarketID) & "|" & SideValue(pobjDerivativesOrderInfo.BuySellIndicator)
+            If gstrOrdSettings IsNot Nothing AndAlso gstrOrdSettings.ContainsKey(lstrKey) Then mobjOrderEntry.OrderPrefSettings.Copy(gstrOrdSettings(lstrKey), mobjOrderEntry.OrderPrefSettings, 31)
+            RemoveHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
+            AddHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
+            If Not pblnPrcNQty Then ClearControls()
+            EnableDisableControls(True)
+        End Sub
+
+        ''' <summary>
+        ''' Shows the order on the screen: its contract, quantities and prices, and for a
+        ''' modification also its book type, validity and account.
+        ''' </summary>
+        Private Sub SetValuesToControl(ByVal pblnAddOrderEntry As Boolean)
+            ctlContractSelector.InstrumentName = mobjOrderEntry.InstrumentName
+            ctlContractSelector.Symbol = mobjOrderEntry.Symbol
+            ctlContractSelector.ExpiryDate = mobjOrderEntry.ExpiryDate
+            ctlContractSelector.DisplayStrikePrice = mobjOrderEntry.StrikePrice
+            ctlContractSelector.OptionType = mobjOrderEntry.OptionType
+            txtVolume.Text = mobjOrderEntry.Volume
+            txtPrice.Text = mobjOrderEntry.Price
+            txtTriggerPrice.Text = mobjOrderEntry.TriggerPrice
+            txtDisclosedVolume.Text = mobjOrderEntry.DisclosedVolume
+            SetBuySellIndicatorColor()
+            If Not pblnAddOrderEntry Then
+                If mobjOrderEntry.BookType <> "" Then cboBookType.Text = mobjOrderEntry.BookType
+                If mobjOrderEntry.GoodTillCancel <> "" Then cboRetensionStatus.Text = mobjOrderEntry.GoodTillCancel
+                ctlBackOfficeId.SetTxtBackOfficeId = mobjOrderEntry.BackOfficeId
+            End If
+        End Sub
 
         Private Sub DisabledScripChangingControls()
             cboExchange.Enabled = False
@@ -284,7 +355,7 @@ Namespace OrderEntry
             'Lets Ctrl+Q work on this form
             ctlContractSelector.SetContractSelectorOwner = True
 
-            If mobjOrderEntry.Mode = UtilitiesEnum.RecordMode.InsertMode Then
+            If mobjOrderEntry.Mode = MODES.Add Then
                 ' In insert mode, good-till-date entry is disabled for NMCE, ZALVITRO and USE.
                 If gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_NMCE_VALUE OrElse gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE OrElse gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange) = gobjUtilityEMS.GetExchangeId(Constants.General.EX_USE) Then
                     txtGTD.Enabled = False
@@ -298,7 +369,7 @@ Namespace OrderEntry
             MapControlToProperties()
             '============================================================
 
-            If Me.mobjOrderEntry.Mode <> UtilitiesEnum.RecordMode.UpdateMode Then
+            If Me.mobjOrderEntry.Mode <> MODES.Edit Then
                 ' In update mode the pro/client combo keeps its current enabled state.
                 cboProClient.Enabled = PRO_CLIENT_INDICATOR
             End If

@@ -13,7 +13,6 @@ Partial Public Class BuySellFuturesControl
 
     'For Order Timestamping
 
-    Private Declare Function Putfocus Lib "user32" Alias "SetFocus" (ByVal hwnd As IntPtr) As IntPtr
 
     Private Sub cboGoodTillCancel_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRetensionStatus.SelectedValueChanged        'JIRA BOW-174
         Try
@@ -41,7 +40,7 @@ Partial Public Class BuySellFuturesControl
                 dtpGoodTillDate.Enabled = True
                 ' In GTD order entry, the earliest date depends on whether the retention is being
                 ' changed.
-                If mobjOrderEntry.Mode = enumOrderEntryStates.GTDOrderEntry Then
+                If mobjOrderEntry.Mode = MODES.Edit Then
 
                     If Not mobjOrderEntry.GoodTillCancel.Trim.ToUpper = cboRetensionStatus.Text.Trim.ToUpper Then
                         ' 864000000000 ticks is one day, so the earliest GTD date is tomorrow when
@@ -84,7 +83,7 @@ Partial Public Class BuySellFuturesControl
                 End If
                 ' End NCDEX issue fix DMP-28T
 
-                If mobjOrderEntry.Mode = enumOrderEntryStates.GTDOrderEntry Then
+                If mobjOrderEntry.Mode = MODES.Edit Then
 
                     Dim strWeEndDate As String = "1980-01-01"
 
@@ -160,7 +159,7 @@ Partial Public Class BuySellFuturesControl
     End Sub
     Private Sub btnSaveOrder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveOrder.Click     'JIRA BOW-174
         'Keeps the order entry object used for save order management when used for sq,ro,bo
-        If mobjOrderEntry.Mode = enumOrderEntryStates.Controls Then
+        If mobjOrderEntry.Mode = MODES.Arbitrage Then
             ' In Controls mode the order is handed to the SaveArbitrageOrder handler as if Enter
             ' had been pressed.
             RaiseEvent SaveArbitrageOrder(Keys.Enter)
@@ -220,19 +219,19 @@ Partial Public Class BuySellFuturesControl
 
                 ' Empty settings leave the flag False. A non-empty setting must be text that CBool
                 ' accepts, such as "True" or "False".
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPrefEnums.EnterSaveModify).Trim()) Then
-                    blnEnterModifysave = CBool(mobjOrderEntry.OrderPrefSettings(OrderPrefEnums.EnterSaveModify).Trim())
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim()) Then
+                    blnEnterModifysave = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ControlOnOrderEntry).Trim())
                 End If
 
 
-                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPrefEnums.CheckSaveAndModifyEnter).Trim()) Then
-                    blnChkSaveModifyEnter = CBool(mobjOrderEntry.OrderPrefSettings(OrderPrefEnums.CheckSaveAndModifyEnter).Trim())
+                If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.CustomOrdKeys).Trim()) Then
+                    blnChkSaveModifyEnter = CBool(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.CustomOrdKeys).Trim())
                 End If
 
                 ' When CheckSaveAndModifyEnter is off, Enter saves a new order. The Ctrl key saves
                 ' a modify, but only when EnterSaveModify is on.
                 If blnChkSaveModifyEnter = False Then
-                    If (e.KeyCode = Keys.Enter AndAlso mobjOrderEntry.OrderEntryState = enumOrderEntryState.Save) OrElse (e.KeyCode = Keys.ControlKey AndAlso mobjOrderEntry.OrderEntryState = enumOrderEntryState.Modify AndAlso blnEnterModifysave) Then
+                    If (e.KeyCode = Keys.Enter AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired) OrElse (e.KeyCode = Keys.ControlKey AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation AndAlso blnEnterModifysave) Then
                         Logger.WriteLog(mobjLastOrderTimeStamp.ElapsedMilliseconds)
                         ' Repeat guard. With gintOrderDelayTime at 500, a second press 300 ms
                         ' after an accepted order is skipped. The timer restarts only on an
@@ -242,7 +241,7 @@ Partial Public Class BuySellFuturesControl
                             mobjLastOrderTimeStamp.Reset()
                             mobjLastOrderTimeStamp.Restart()
 
-                            If mobjOrderEntry.Mode = enumOrderEntryStates.Controls Then
+                            If mobjOrderEntry.Mode = MODES.Arbitrage Then
                                 RaiseEvent SaveArbitrageOrder(e.KeyCode)
                             Else
                                 Logger.WriteLog("Order placed from ControlKeyDown CTrl+Enter Current key " & CType(e.KeyData, Integer) & " at " & DateTime.Now & ":" & DateTime.Now.Millisecond)
@@ -261,12 +260,12 @@ Partial Public Class BuySellFuturesControl
                     Dim strSaveEvent As String = ""
 
                     'Case Space and Control Key or Shift and Key Etc
-                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPrefEnums.SaveAndModifyKeyBinding).Trim()) Then
-                        strSaveEvent = mobjOrderEntry.OrderPrefSettings(OrderPrefEnums.SaveAndModifyKeyBinding).Trim()
+                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim()) Then
+                        strSaveEvent = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey2).Trim()
                     End If
 
-                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(OrderPrefEnums.ModifyKeyBinding).Trim()) Then
-                        strModifyEvent = mobjOrderEntry.OrderPrefSettings(OrderPrefEnums.ModifyKeyBinding).Trim()
+                    If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey1).Trim()) Then
+                        strModifyEvent = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.OrdKey1).Trim()
                     End If
 
                     ' Both bindings must be set, or no configured key places an order. Bindings
@@ -275,12 +274,12 @@ Partial Public Class BuySellFuturesControl
                     ' acts in Modify state.
                     If (strModifyEvent.Trim().Length > 0 AndAlso strSaveEvent.Trim().Length > 0) Then
 
-                        If ((e.KeyCode.ToString() = strModifyEvent AndAlso mobjOrderEntry.OrderEntryState = enumOrderEntryState.Save) OrElse (e.KeyCode.ToString() = strSaveEvent AndAlso mobjOrderEntry.OrderEntryState = enumOrderEntryState.Modify)) Then
+                        If ((e.KeyCode.ToString() = strModifyEvent AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired) OrElse (e.KeyCode.ToString() = strSaveEvent AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation)) Then
                             Logger.WriteLog(mobjLastOrderTimeStamp.ElapsedMilliseconds)
                             If mobjLastOrderTimeStamp.ElapsedMilliseconds > gintOrderDelayTime Then
                                 mobjLastOrderTimeStamp.Reset()
                                 mobjLastOrderTimeStamp.Restart()
-                                If mobjOrderEntry.Mode = enumOrderEntryStates.Controls Then
+                                If mobjOrderEntry.Mode = MODES.Arbitrage Then
                                     RaiseEvent SaveArbitrageOrder(e.KeyCode)
                                 Else
                                     SaveOrder()
@@ -359,7 +358,7 @@ Partial Public Class BuySellFuturesControl
                     ' remarks box has focus, so the characters can still be typed there.
                     If e.KeyData = Keys.Add Or e.KeyData = Keys.F1 Then
                         mobjOrderEntry.BuySellIndicator = BUY.ToUpper()
-                        mobjOrderEntry.OrderEntryState = enumOrderEntryState.Save
+                        mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired
                         ' This assumes the control sits two levels inside a container whose Text
                         ' is the window caption.
                         Me.Parent.Parent.Text = "Order Entry"
@@ -368,7 +367,7 @@ Partial Public Class BuySellFuturesControl
                         setFocusOnControl()
                     ElseIf e.KeyData = Keys.Subtract Or e.KeyData = Keys.F2 Then
                         mobjOrderEntry.BuySellIndicator = SELL.ToUpper()
-                        mobjOrderEntry.OrderEntryState = enumOrderEntryState.Save
+                        mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired
                         Me.Parent.Parent.Text = "Order Entry"
                         mobjOrderEntry.Price = 0
                         AddOrder(mobjOrderEntry, "", False)

@@ -178,9 +178,9 @@ Namespace OrderEntry
             Dim lstrBroadCastMessage As New StringBuilder()
 
             ' NeworderModify gets the same text as a new order, not the modification text.
-            If (Mode = CInt(enumOrderMode.NewOrder) OrElse Mode = CInt(enumOrderMode.NeworderModify)) Then
+            If (Mode = BuySellCashControl.MODES.Add OrElse Mode = BuySellCashControl.MODES.Arbitrage) Then
                 lstrBroadCastMessage.Append(" Order Submitted")
-            ElseIf Mode = CInt(enumOrderMode.Modify) Then
+            ElseIf Mode = BuySellCashControl.MODES.Edit Then
                 lstrBroadCastMessage.Append(" Order Submitted For Modification ")
             End If
 

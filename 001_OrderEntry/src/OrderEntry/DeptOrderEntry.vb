@@ -1,6 +1,13 @@
 Imports Utilities
 
 Namespace OrderEntry
+''' <summary>The settlement of a debt order, as its SettlementType holds it: 1 for T+1, 2 for T+2.</summary>
+Public Enum SettlementType
+    NoneSelected = -1
+    T1 = 1
+    T2 = 2
+End Enum
+
 Public Class DeptOrderEntry
     Inherits OrderInfo
 

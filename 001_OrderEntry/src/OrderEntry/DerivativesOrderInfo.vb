@@ -275,9 +275,9 @@ Public Class DerivativesOrderInfo
 
         ' COPY produces the same text as ADD. Any mode other than ADD, COPY or MODIFY returns only
         ' the exchange and " : ".
-        If Mode = eMode.ADD OrElse Mode = eMode.COPY Then
+        If Mode = BuySellFuturesControl.MODES.Add OrElse Mode = BuySellFuturesControl.MODES.Arbitrage Then
             mobjStringBuilder.Append(" Order Submitted ")
-        ElseIf Mode = eMode.MODIFY Then
+        ElseIf Mode = BuySellFuturesControl.MODES.Edit Then
             mobjStringBuilder.Append(" Order Submitted For Modification ")
 
         End If

@@ -131,7 +131,7 @@ Namespace OrderEntry
                 SyncLock lobjAddLock
                     Dim lstrMessage As String = ""
 
-                    mintMode = e_Mode.ADD
+                    mintMode = CashOrderEntry.MODES.Add
                     mstrBuyOrSell = pstrParameters(CInt(ADDOrder_Positions.BuyOrSell)).ToUpper()
                     mstrExchange = pstrParameters(CInt(ADDOrder_Positions.Exchange))
                     mintExchangeId = CInt(gobjUtilityEMS.GetExchangeId(mstrExchange))
@@ -268,7 +268,7 @@ Namespace OrderEntry
                 ' logged and no event is raised.
                 If lobjOrderImage.getField(0, 0) = SUCCESS_FLAG Then
 
-                    mintMode = e_Mode.MODIFY
+                    mintMode = CashOrderEntry.MODES.Edit
                     ' IOC is always off on a modify, whatever the original order had.
                     mlbnIsIOC = False
                     mstrBuyOrSell = lobjOrderImage.getFieldByName(ROW_DATA_START, OrderBean.f_BuySellIndicator)
@@ -420,7 +420,7 @@ Namespace OrderEntry
                 End If
 
             Catch ex As Exception
-                CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, "ExcelOrderEntry", CommonDialog.CustomDialogIcons.Information + CommonDialog.CustomDialogIcons.Error)
+                CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, "ExcelOrderEntry", CType(CommonDialog.CustomDialogIcons.Information + CommonDialog.CustomDialogIcons.Error, CommonDialog.CustomDialogIcons))
             End Try
 
             Return lstrOrdeImage
@@ -495,10 +495,10 @@ Namespace OrderEntry
                             CType(lobjOrderInfo, CashOrderInfo).Price = mstrPrice
                             lobjCashOrderEntry = New CashOrderEntry(CType(lobjOrderInfo, CashOrderInfo))
                             ' MODIFY_IN_ADD is sent as a new order.
-                            If mintMode = e_Mode.ADD OrElse mintMode = e_Mode.MODIFY_IN_ADD Then
-                                lobjCashOrderEntry.Mode = e_Mode.ADD
-                            ElseIf mintMode = e_Mode.MODIFY Then
-                                lobjCashOrderEntry.Mode = e_Mode.MODIFY
+                            If mintMode = CashOrderEntry.MODES.Add OrElse mintMode = CashOrderEntry.MODES.Add Then
+                                lobjCashOrderEntry.Mode = CashOrderEntry.MODES.Add
+                            ElseIf mintMode = CashOrderEntry.MODES.Edit Then
+                                lobjCashOrderEntry.Mode = CashOrderEntry.MODES.Edit
                             End If
                             lobjCashOrderEntry.BusinessLogic = gobjBusinessLogic
                             lobjCashOrderEntry.BuySellIndicator = lobjOrderInfo.BuySellIndicator
@@ -524,10 +524,10 @@ Namespace OrderEntry
                             CType(lobjOrderInfo, DerivativesOrderInfo).Volume = mstrQty
                             CType(lobjOrderInfo, DerivativesOrderInfo).Price = mstrPrice
                             lobjDerivativeOrderEntry = New DerivativesOrderEntry(CType(lobjOrderInfo, DerivativesOrderInfo))
-                            If mintMode = e_Mode.ADD OrElse mintMode = e_Mode.MODIFY_IN_ADD Then
-                                lobjDerivativeOrderEntry.Mode = e_Mode.ADD
-                            ElseIf mintMode = e_Mode.MODIFY Then
-                                lobjDerivativeOrderEntry.Mode = e_Mode.MODIFY
+                            If mintMode = CashOrderEntry.MODES.Add OrElse mintMode = CashOrderEntry.MODES.Add Then
+                                lobjDerivativeOrderEntry.Mode = CashOrderEntry.MODES.Add
+                            ElseIf mintMode = CashOrderEntry.MODES.Edit Then
+                                lobjDerivativeOrderEntry.Mode = CashOrderEntry.MODES.Edit
                             End If
                             lobjDerivativeOrderEntry.BusinessLogic = gobjBusinessLogic
                             lobjDerivativeOrderEntry.BuySellIndicator = lobjOrderInfo.BuySellIndicator
@@ -684,7 +684,7 @@ Namespace OrderEntry
             Else
                 ' The dialog is modal and blocks this thread while every shared lock taken so far
                 ' is still held.
-                CommonDialog.MyMessage.Show("Scrip Not found.", gstrMyTitle, "ExcelOrderEntry", CommonDialog.CustomDialogIcons.Information + CommonDialog.CustomDialogIcons.Error)
+                CommonDialog.MyMessage.Show("Scrip Not found.", gstrMyTitle, "ExcelOrderEntry", CType(CommonDialog.CustomDialogIcons.Information + CommonDialog.CustomDialogIcons.Error, CommonDialog.CustomDialogIcons))
             End If
             Return lcolOrderInfo
         End Function
@@ -735,7 +735,7 @@ Namespace OrderEntry
             pobjCashOrderEntry.ProClientIndicator = mblnIsProClient
             ' A modify is sent with transaction code "2040" and the row state, order id and order
             ' number taken from the order image.
-            If pobjCashOrderEntry.Mode = e_Mode.MODIFY Then
+            If pobjCashOrderEntry.Mode = CashOrderEntry.MODES.Edit Then
                 pobjCashOrderEntry.TransactionCode = "2040"
 
                 pobjCashOrderEntry.RowState = mstrRowState
@@ -797,7 +797,7 @@ Namespace OrderEntry
 
             pobjDerivativeOrderEntry.UserRemarks = ""
             pobjDerivativeOrderEntry.ParticipantCode = ""
-            If pobjDerivativeOrderEntry.Mode = e_Mode.MODIFY Then
+            If pobjDerivativeOrderEntry.Mode = CashOrderEntry.MODES.Edit Then
                 pobjDerivativeOrderEntry.TransactionCode = "2040"
                 pobjDerivativeOrderEntry.RowState = mstrRowState
                 pobjDerivativeOrderEntry.OrderId = mstrOrderId

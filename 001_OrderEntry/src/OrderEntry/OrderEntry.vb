@@ -135,9 +135,9 @@ Namespace OrderEntry
                 ' The code values are compared after trimming and mapped to the display values.
                 ' Anything else is stored trimmed, so a display value can be passed straight
                 ' through.
-                If Value.Trim = Constants.General.BUY_VALUE Then
+                If Value.Trim = CStr(Constants.General.BUY_VALUE) Then
                     mstrBuySellIndicator = Constants.General.BUY
-                ElseIf Value.Trim = Constants.General.SELL_VALUE Then
+                ElseIf Value.Trim = CStr(Constants.General.SELL_VALUE) Then
                     mstrBuySellIndicator = Constants.General.SELL
                 Else
                     mstrBuySellIndicator = Value.Trim
@@ -333,11 +333,11 @@ Namespace OrderEntry
                 If (Value Is Nothing) Then Value = ""
                 ' Unlike BuySellIndicator, the incoming value is compared untrimmed, so a padded
                 ' code is not mapped and is stored in its trimmed form.
-                If Value = Constants.General.EOSESS_VALUE Then
+                If Value = CStr(Constants.General.EOSESS_VALUE) Then
                     mstrOrderRetentionStatus = Constants.General.RETEN_EOSSES
-                ElseIf Value = Constants.General.EOTODY_VALUE Then
+                ElseIf Value = CStr(Constants.General.EOTODY_VALUE) Then
                     mstrOrderRetentionStatus = Constants.General.GOOD_FOR_DAY
-                ElseIf Value = Constants.General.RETEN_IOC_VALUE Then
+                ElseIf Value = CStr(Constants.General.RETEN_IOC_VALUE) Then
                     mstrOrderRetentionStatus = Constants.General.RETEN_IOC
                 Else
                     mstrOrderRetentionStatus = Value.Trim
@@ -470,11 +470,11 @@ Namespace OrderEntry
                 ' unchanged, unlike in the string setters that trim.
                 If (MarketID = Constants.General.MKT_OFS_VALUE) Then
                     mstrBookType = Value
-                ElseIf Value = Constants.General.ORDER_TYPE_RL_VALUE Then
+                ElseIf Value = CStr(Constants.General.ORDER_TYPE_RL_VALUE) Then
                     mstrBookType = Constants.General.ORDER_TYPE_LIMIT
-                ElseIf Value = Constants.General.ORDER_TYPE_SL_VALUE Then
+                ElseIf Value = CStr(Constants.General.ORDER_TYPE_SL_VALUE) Then
                     mstrBookType = Constants.General.ORDER_TYPE_SL
-                ElseIf Value = Constants.General.ORDER_TYPE_OCO_VALUE Then
+                ElseIf Value = CStr(Constants.General.ORDER_TYPE_OCO_VALUE) Then
                     mstrBookType = Constants.General.ORDER_TYPE_OCO
                 Else
                     mstrBookType = Value

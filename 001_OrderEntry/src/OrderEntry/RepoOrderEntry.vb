@@ -8,8 +8,35 @@ Imports RecordSplitter.RecordHelper
 Imports Constants.OrderConstants
 Imports Constants.General
 Namespace OrderEntry
+''' <summary>The modes and states of an order entry screen, as the order's Mode and OrderEntryState hold them.</summary>
+Public Class OrderEntryParameters
+    ''' <summary>A new order (from the market watch or explorer) is mode 1; an edit from the order book is mode 2.</summary>
+    Public Enum enumMode
+        EXPLORER_Mode = 1
+        BOOK_Mode = 2
+    End Enum
+
+    Public Enum enumOrderEntryState
+        OrderSent = 3
+    End Enum
+End Class
+
 Public Class RepoOrderEntry
     Inherits OrderInfo
+
+    ''' <summary>
+    ''' The fields a validation names by its property id (Constants.UserBean.Keys), so that the
+    ''' screen can focus the control of each.
+    ''' </summary>
+    Public Enum FieldPosition
+        ContractSelector = Constants.UserBean.Keys.f_Symbol
+        SubUserId = Constants.UserBean.Keys.f_BackOfficeId
+        Price = Constants.UserBean.Keys.f_Price
+        Quantity = Constants.UserBean.Keys.f_Volume
+        CustodianCode
+        ClientType
+        OrderType
+    End Enum
 
 #Region "Private Attributes"
     Private mobjRepoContract As Utilities.BSEREPOContract

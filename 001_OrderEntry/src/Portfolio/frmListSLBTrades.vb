@@ -7,13 +7,11 @@ Imports Utilities.Utility
 Imports RecordSplitter
 Imports Infrastructure
 
-Namespace Portfolio
 Partial Public Class frmListSLBTrades
     Inherits GUI.cmpForm
     Implements IBaseForm
 #Region " Inheritance Variables "
     Public Delegate Sub del_SetTotalBuySellQty()
-    Private Delegate Sub del_EnabledDisableButton(ByVal pblnEnabled As Boolean)
     Public Delegate Sub EditOrderEventEventHandler(ByVal plngOrderId As Long)
     Public Delegate Sub del_FindTrades(ByVal pblnGetValuesFromControl As Boolean, ByVal pblnSetPrefix As Boolean, ByVal pstrTrdNum As String, ByVal pstrUsId As String, ByVal pstrExch As String, ByVal pstrToken As String, ByVal pstrTrdOrdNum As String, ByRef pobjRecordHelper As RecordHelper)
     Private Delegate Sub del_RefreshForm(ByVal pstrResult As String)
@@ -23,10 +21,6 @@ Partial Public Class frmListSLBTrades
 #End Region
 
 #Region " Private Variables "
-    ''' <summary>
-    ''' Holds the search panel state that F5 toggles and then reads to decide where focus goes.
-    ''' </summary>
-    Private mblnDockpnlstate As Boolean
 
     ''' <summary>
     ''' Members take implicit values from Exchange = 0 to SIZE = 21, so SIZE equals the number of
@@ -61,16 +55,6 @@ Partial Public Class frmListSLBTrades
 
 #Region " Controls "
 
-    Friend WithEvents ctlSearchControl As SearchControl.SearchControl
-    Friend WithEvents ctlInheritedList As InheritedList.InheritedVirtualListfast
-    Private WithEvents sbpValue As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents sbpVWAP As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents sbarTotalBuy As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents sbarTotalBuyValue As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents sbpBuyAvgPrc As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents sbarTotalSell As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents sbarTotalSellValue As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents sbpSellAvgPrc As System.Windows.Forms.ToolStripStatusLabel
 #End Region
 
     Private Sub frmListSLBTrades_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -134,10 +118,38 @@ Partial Public Class frmListSLBTrades
         Me.ctlSearchControl.ShowUserTypeSelection = False
     End Sub
 
+    ''' <summary>
+    ''' Opens the early recall/repay window for the selected trade: a lent trade is recalled, a
+    ''' borrowed one repaid. pblnIsRollOver opens it as a roll-over to the near or far contract.
+    ''' </summary>
+    Private Sub EditOrder(ByVal pblnIsRollOver As Boolean, ByVal pblnCalledFromOrderEntryForm As Boolean)
+        If ctlInheritedList.SelectedIndices.Count = 0 OrElse mintTrIdIndx = -999 Then
+            MyMessage.Show("Please Select a trade", gstrMyTitle, Text, CustomDialogIcons.Exclamation)
+            Exit Sub
+        End If
+        Dim lstrBorrowLend As String = ctlInheritedList.GetSelectedValue("Borrow/Lend").Trim.ToUpper
+        If lobjEarlyRecallReturm IsNot Nothing AndAlso Not lobjEarlyRecallReturm.IsDisposed Then lobjEarlyRecallReturm.Close()
+        lobjEarlyRecallReturm = New frmEarlyRecallReturn
+        lobjEarlyRecallReturm.MdiParent = Me.MdiParent
+        If lobjEarlyRecallReturm.EditTradeAndPlaceNewOrder(ctlInheritedList.GetSelectedValue("Exch"), ctlInheritedList.GetSelectedValue("Market"), _
+                CLng(ctlInheritedList.GetSelectedValue("TRID")), lstrBorrowLend = "LEND" OrElse lstrBorrowLend = "SELL", ctlInheritedList.GetSelectedValue("Token"), _
+                ctlInheritedList.GetSelectedValue("Ord. No"), ctlInheritedList.GetSelectedValue("ClientId"), CInt(ctlInheritedList.GetSelectedValue("Qty")), pblnIsRollOver) Then
+            lobjEarlyRecallReturm.Show()
+        Else
+            lobjEarlyRecallReturm.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs after the form's closing is cancelled: brings the search panel back from auto-hide.
+    ''' </summary>
+    Private Sub ClosepanelSearch()
+        ShowHideSearchPnl(Me.dockmanger, mblnDockpnlstate)
+    End Sub
+
     Private Sub btnRollOver_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRollOver.Click
 
         Me.EditOrder(True, False)
     End Sub
 
 End Class
-End Namespace

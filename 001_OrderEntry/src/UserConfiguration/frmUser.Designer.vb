@@ -1,4 +1,3 @@
-Namespace UserConfiguration
 Partial Public Class frmUser
     Inherits GUI.cmpForm
 
@@ -521,4 +520,3 @@ Partial Public Class frmUser
     End Sub
 
 End Class
-End Namespace

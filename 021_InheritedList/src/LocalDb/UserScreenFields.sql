@@ -15,3 +15,17 @@ CREATE TABLE FormMaster (Id INTEGER PRIMARY KEY, Name TEXT, Description TEXT);
 CREATE TABLE UserSettings (UStKey TEXT, UStValue TEXT);
 CREATE TABLE OrderSettings (
     OSExchFlag TEXT, OSExchSegTransKey TEXT, OSMaxOrderQuantity TEXT, OSMinOrderQuantity TEXT, OSMaxOrderValue TEXT, OSPriceAlert TEXT, OSTrigPriceAlert TEXT, OSShowOrderDetails TEXT, OSControlOnOrderEntry TEXT, OSPromptUserForTGroup TEXT, OSCustomOrdKeys TEXT, OSOrdKey1 TEXT, OSOrdKey2 TEXT, OSFresh TEXT, OSModify TEXT, OSCancel TEXT, OSMarket TEXT, OSQtyPickUpFrom TEXT, OSDefaultQty TEXT, OSDQPercentage TEXT, OSFocusOnFrac TEXT, OSDefaultProtectionPrice TEXT, OSOrdAccPrefix TEXT, OSRetainClient TEXT, OSSubUserDetail TEXT, OSDefClientId TEXT, OSProCli TEXT, OSProductType TEXT, OSOrderType TEXT, OSOrdRetentionStatus TEXT, OSOrderEntryControls TEXT);
+-- The user's market watches (ZALRORO.LocalMarketWatch: MarketWatch, MarketWatchField, MarketWatchToken),
+-- columns named by Constants.MarketWatchBean, MarketWatchFieldBean and MarketWatchTokenBean.
+CREATE TABLE MarketWatch (
+    MWID INTEGER PRIMARY KEY, MWUSID INTEGER, MWName TEXT, MWSegmentId INTEGER, MWFormat INTEGER, MWNoOfLegs INTEGER,
+    MWSortType INTEGER, MWSortFrequency INTEGER, MWCreatedBy INTEGER, MWCreatedAt TEXT, MWLastUpdatedBy INTEGER, MWLastUpdatedAt TEXT,
+    MWFIELD1 INTEGER, MWFIELD2 TEXT, MWFIELD3 TEXT, MWFIELD4 TEXT, MWROWSTATE INTEGER, MWType TEXT, MWAdmin TEXT);
+CREATE TABLE MarketWatchFields (
+    MWFID INTEGER PRIMARY KEY, MWFMWID INTEGER, MWFFieldId INTEGER, MWFLegId INTEGER, MWFFMId INTEGER, MWFSortSequence INTEGER,
+    MWFSortOrder INTEGER, MWFPosition INTEGER, MWFCreatedBy INTEGER, MWFCreatedAt TEXT, MWFLastUpdatedBy INTEGER, MWFLastUpdatedAt TEXT,
+    MWFFIELD1 INTEGER, MWFFIELD2 TEXT, MWFFIELD3 TEXT, MWFFIELD4 TEXT, MWFROWSTATE INTEGER);
+CREATE TABLE MarketWatchTokens (
+    MWTID INTEGER PRIMARY KEY, MWTMWID INTEGER, MWTRowNo INTEGER, MWTLegId INTEGER, MWTEXID INTEGER, MWTSegmentId INTEGER,
+    MWTToken INTEGER, MWNSEToken INTEGER, MWBSEToken INTEGER, MWTCreatedBy INTEGER, MWTCreatedAt TEXT, MWTLastUpdatedBy INTEGER,
+    MWTLastUpdatedAt TEXT, MWTFIELD1 INTEGER, MWTFIELD2 TEXT, MWTFIELD3 TEXT, MWTFIELD4 TEXT, MWTROWSTATE INTEGER);

@@ -1,4 +1,3 @@
-Namespace GUI.Windows.GroupWatch
 
     ''' <summary>
     ''' One entry per watch group; Id and GName are fixed at construction.
@@ -29,4 +28,3 @@ Namespace GUI.Windows.GroupWatch
        End Sub
 
    End Class
-End Namespace

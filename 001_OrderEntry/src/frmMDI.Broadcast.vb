@@ -1,0 +1,118 @@
+Imports System.Threading
+Imports Constants
+Imports Infrastructure
+Imports SocketConnection
+
+''' <summary>
+''' The direct broadcast: after the login the terminal starts its receiver (DirectController),
+''' connects to the receiver's client address, queues each message it sends and hands them, on
+''' this window's thread, to the screens that show the message's code.
+''' </summary>
+Partial Class frmMDI
+
+    Private Const DIRECT_BROADCAST_CONFIG As String = "DirectController.exe.config"
+    Private Const DIRECT_BROADCAST_CONNECT_TRIES As Integer = 30
+    Private Const MESSAGE_TIME As String = "63"
+    Private Const MESSAGE_INDEX As String = "72"
+
+    Private WithEvents tmrDirectBroadcast As New System.Windows.Forms.Timer With {.Interval = 50}
+
+    Private Sub StartDirectBroadcast()
+        If Not gblnDirectBroadcastConfigured Then Exit Sub
+        Try
+            CheckAndStartDirectBcastProcess()
+            ReadDirectBroadcastAddress()
+            ConnectDirectBroadcast()
+        Catch ex As Exception
+            Logger.WriteLog("frmMDI StartDirectBroadcast : " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The address the receiver serves its clients on, as frmMulticastSettings keeps it.
+    ''' </summary>
+    Private Sub ReadDirectBroadcastAddress()
+        Dim lobjConfig As New System.Configuration.ConfigXmlDocument
+        lobjConfig.Load(IO.Path.Combine(Application.StartupPath, DIRECT_BROADCAST_CONFIG))
+        For Each lobjNode As Xml.XmlNode In lobjConfig.SelectSingleNode("configuration/appSettings").ChildNodes
+            If lobjNode.Attributes Is Nothing OrElse lobjNode.Attributes("key") Is Nothing Then Continue For
+            Select Case lobjNode.Attributes("key").Value.Trim().ToUpper()
+                Case "CLIENTLISTENIP" : gstrDirectBroadcastIP = lobjNode.Attributes("value").Value
+                Case "CLIENTLISTENPORT" : gstrDirectBroadcastPort = lobjNode.Attributes("value").Value
+            End Select
+        Next
+    End Sub
+
+    Private Sub ConnectDirectBroadcast()
+        If gobjReceiveDirectBroadcastSocket IsNot Nothing Then gobjReceiveDirectBroadcastSocket.Disconnect()
+        gobjReceiveDirectBroadcastSocket = New SocketHelper
+        AddHandler gobjReceiveDirectBroadcastSocket.MessageReceived, AddressOf DirectBroadcastReceived
+        gobjDirectBroadcastReceiveThread = New Thread(AddressOf ConnectDirectBroadcastSocket)
+        gobjDirectBroadcastReceiveThread.IsBackground = True
+        gobjDirectBroadcastReceiveThread.Start(gobjReceiveDirectBroadcastSocket)
+        tmrDirectBroadcast.Start()
+    End Sub
+
+    ''' <summary>
+    ''' The receiver has just been started: tries each second until it listens, then names the
+    ''' session to it.
+    ''' </summary>
+    Private Sub ConnectDirectBroadcastSocket(ByVal pobjSocket As Object)
+        Dim lobjSocket As SocketHelper = CType(pobjSocket, SocketHelper)
+        For lintTry As Integer = 1 To DIRECT_BROADCAST_CONNECT_TRIES
+            If gblnMDIClosing Then Exit Sub
+            Try
+                lobjSocket.Connect(gstrDirectBroadcastIP, CInt(gstrDirectBroadcastPort))
+                lobjSocket.send("CONNECT|" & gobjUtilityLoginDetails.UserId & "|" & gobjUtilityConnParameters.LoginKeyValue, False)
+                Exit Sub
+            Catch ex As Exception
+                Logger.WriteLog("frmMDI ConnectDirectBroadcastSocket : " & ex.Message)
+                Thread.Sleep(1000)
+            End Try
+        Next
+    End Sub
+
+    Private Sub DirectBroadcastReceived(ByVal pstrMessage As String)
+        mobjSync_DirectBCastQueue.Enqueue(pstrMessage)
+    End Sub
+
+    Private Sub tmrDirectBroadcast_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrDirectBroadcast.Tick
+        For lintMessage As Integer = mobjSync_DirectBCastQueue.Count To 1 Step -1
+            RouteDirectBroadcastMessage(CStr(mobjSync_DirectBCastQueue.Dequeue()))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Hands a broadcast message to the screens of its code: 60 the depth, 61 and 62 the market
+    ''' watches and the offer for sale, 61 the option aid too, 63 the exchange clock, 72 the indices.
+    ''' </summary>
+    Private Sub RouteDirectBroadcastMessage(ByVal pstrMessage As String)
+        Try
+            Dim lstrCode As String = pstrMessage.Split("|"c)(0)
+            Select Case lstrCode
+                Case MessageIdentifiers.MESSAGE_MARKET_BY_PRICE_TEXT
+                    If gfrmMarketByPrice IsNot Nothing Then gfrmMarketByPrice.MessageArrived(pstrMessage)
+                Case MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT, MessageIdentifiers.MESSAGE_OPEN_INTEREST_TEXT
+                    If gfrmMarketWatch IsNot Nothing Then
+                        For Each lobjWatch As frmMultiLegMW In gfrmMarketWatch.ToArray()
+                            lobjWatch.MessageArrived(pstrMessage)
+                        Next
+                    End If
+                    For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                        If TypeOf lobjForm Is frmOFS Then
+                            CType(lobjForm, frmOFS).MessageArrived(pstrMessage)
+                        ElseIf TypeOf lobjForm Is frmOptionAid AndAlso lstrCode = MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT Then
+                            CType(lobjForm, frmOptionAid).MessageArrived(pstrMessage)
+                        End If
+                    Next
+                Case MESSAGE_TIME
+                    If gfrmExchangeTime IsNot Nothing Then gfrmExchangeTime.MessageArrived(pstrMessage)
+                Case MESSAGE_INDEX
+                    If gobjfrmIndices IsNot Nothing AndAlso gobjfrmIndices.Visible Then gobjfrmIndices.MessageArrived(pstrMessage)
+            End Select
+        Catch ex As Exception
+            Logger.WriteLog("frmMDI RouteDirectBroadcastMessage : " & ex.Message)
+        End Try
+    End Sub
+
+End Class
