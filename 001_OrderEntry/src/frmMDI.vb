@@ -49,7 +49,9 @@ Public Class frmMDI
     ''' event (MYMenuItem.Name): a key runs the handler of that event, mnu_ and the name.
     ''' </summary>
     Private mobjShortCuts As New Dictionary(Of Keys, String)
-    Private WithEvents ctlMenu As WPFMyMenuUserControl.UserControl1
+    ' The menu is held late-bound: a field of its WPF type would stop this window from loading
+    ' where WPF is missing (Mono).
+    Private ctlMenu As Object
     Private WithEvents tmrLock As New Timer
     Private mobjLogin As frmLogin
 #End Region
@@ -83,8 +85,16 @@ Public Class frmMDI
     ''' ElementHost1 is the panel that holds the host, so that the window loads without WPF.
     ''' </summary>
     Private Sub CreateMenu()
-        ctlMenu = New WPFMyMenuUserControl.UserControl1
-        ElementHost1.Controls.Add(New System.Windows.Forms.Integration.ElementHost With {.Dock = DockStyle.Fill, .Child = ctlMenu})
+        Dim lobjMenu As New WPFMyMenuUserControl.UserControl1
+        ElementHost1.Controls.Add(New System.Windows.Forms.Integration.ElementHost With {.Dock = DockStyle.Fill, .Child = lobjMenu})
+        ' Each menu event runs the handler of its name, the same handler a mapped key runs.
+        For Each lobjEvent As Reflection.EventInfo In lobjMenu.GetType.GetEvents()
+            Dim lobjHandler As Reflection.MethodInfo = GetType(frmMDI).GetMethod("mnu_" & lobjEvent.Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            If lobjHandler IsNot Nothing Then
+                lobjEvent.AddEventHandler(lobjMenu, [Delegate].CreateDelegate(lobjEvent.EventHandlerType, Me, lobjHandler))
+            End If
+        Next
+        ctlMenu = lobjMenu
     End Sub
 
     Private Sub ShowLogin()
@@ -626,983 +636,983 @@ Public Class frmMDI
 #End Region
 
 #Region "Menu events"
-    Private Sub mnu_ProductHelp_Clicked() Handles ctlMenu.ProductHelp_Clicked
+    Private Sub mnu_ProductHelp_Clicked()
         OpenScreen("frmDownloadProductHelp")
     End Sub
 
-    Private Sub mnu_DealerTerminalHelp_Clicked() Handles ctlMenu.DealerTerminalHelp_Clicked
+    Private Sub mnu_DealerTerminalHelp_Clicked()
         OpenScreen("frmDownloadProductHelp")
     End Sub
 
-    Private Sub mnu_SIP_Clicked() Handles ctlMenu.SIP_Clicked
+    Private Sub mnu_SIP_Clicked()
         OpenScreen("frmMFSIP")
     End Sub
 
-    Private Sub mnu_ExchangeReport_Clicked() Handles ctlMenu.ExchangeReport_Clicked
+    Private Sub mnu_ExchangeReport_Clicked()
         OpenScreen("frmExchangeAdminReport")
     End Sub
 
-    Private Sub mnu_ExchangeLimit_Clicked() Handles ctlMenu.ExchangeLimit_Clicked
+    Private Sub mnu_ExchangeLimit_Clicked()
         OpenScreen("frmExchangeLimit")
     End Sub
 
-    Private Sub mnu_ContactUs_Clicked() Handles ctlMenu.ContactUs_Clicked
+    Private Sub mnu_ContactUs_Clicked()
         OpenScreen("frmContactUs")
     End Sub
 
-    Private Sub mnu_DP_Clicked() Handles ctlMenu.DP_Clicked
+    Private Sub mnu_DP_Clicked()
         OpenScreen("frmDPAccount")
     End Sub
 
-    Private Sub mnu_SpreadHelp_Clicked() Handles ctlMenu.SpreadHelp_Clicked
+    Private Sub mnu_SpreadHelp_Clicked()
         OpenScreen("frmDownloadProductHelp")
     End Sub
 
-    Private Sub mnu_DownloadClientMasters_Clicked() Handles ctlMenu.DownloadClientMasters_Clicked
+    Private Sub mnu_DownloadClientMasters_Clicked()
         OpenScreen("frmDownloadClientMaster")
     End Sub
 
-    Private Sub mnu_SyncToServer_Clicked() Handles ctlMenu.SyncToServer_Clicked
+    Private Sub mnu_SyncToServer_Clicked()
         SaveSettings()
     End Sub
 
-    Private Sub mnu_MTMUser_Clicked() Handles ctlMenu.MTMUser_Clicked
+    Private Sub mnu_MTMUser_Clicked()
         OpenScreen("FrmMTMBlockedUser")
     End Sub
 
-    Private Sub mnu_MyMarketWatch_Clicked() Handles ctlMenu.MyMarketWatch_Clicked
+    Private Sub mnu_MyMarketWatch_Clicked()
         OpenScreen("frmListMarketWatch")
     End Sub
 
-    Private Sub mnu_MyMarketWatchDef_Clicked() Handles ctlMenu.MyMarketWatchDef_Clicked
+    Private Sub mnu_MyMarketWatchDef_Clicked()
         OpenScreen("frmListMarketWatch")
     End Sub
 
-    Private Sub mnu_NewMarketWatch_Clicked() Handles ctlMenu.NewMarketWatch_Clicked
+    Private Sub mnu_NewMarketWatch_Clicked()
         OpenNewMarketWatch()
     End Sub
 
-    Private Sub mnu_MultipleMarketWatch_Clicked() Handles ctlMenu.MultipleMarketWatch_Clicked
+    Private Sub mnu_MultipleMarketWatch_Clicked()
         OpenScreen("frmMultipleMW")
     End Sub
 
-    Private Sub mnu_Myhome_Clicked() Handles ctlMenu.Myhome_Clicked
+    Private Sub mnu_Myhome_Clicked()
         OpenScreen("frmListMarketWatch")
     End Sub
 
-    Private Sub mnu_ManualQuoteEntry_Clicked() Handles ctlMenu.ManualQuoteEntry_Clicked
+    Private Sub mnu_ManualQuoteEntry_Clicked()
         OpenScreen("frmQuoteOrderEntry")
     End Sub
 
-    Private Sub mnu_AutoQuoteEntry_Clicked() Handles ctlMenu.AutoQuoteEntry_Clicked
+    Private Sub mnu_AutoQuoteEntry_Clicked()
         OpenScreen("frmQuoteStrategies")
     End Sub
 
-    Private Sub mnu_AutoOrderSlicing_Clicked() Handles ctlMenu.AutoOrderSlicing_Clicked
+    Private Sub mnu_AutoOrderSlicing_Clicked()
         OpenScreen("frmOrderSlicing")
     End Sub
 
-    Private Sub mnu_Buy_Clicked() Handles ctlMenu.Buy_Clicked
+    Private Sub mnu_Buy_Clicked()
         CMBuyOrder(Nothing)
     End Sub
 
-    Private Sub mnu_Sell_Clicked() Handles ctlMenu.Sell_Clicked
+    Private Sub mnu_Sell_Clicked()
         CMSellOrder(Nothing)
     End Sub
 
-    Private Sub mnu_Buy_FNOClicked() Handles ctlMenu.Buy_FNOClicked
+    Private Sub mnu_Buy_FNOClicked()
         FNOBuyOrder(Nothing)
     End Sub
 
-    Private Sub mnu_Sell_FNOClicked() Handles ctlMenu.Sell_FNOClicked
+    Private Sub mnu_Sell_FNOClicked()
         FNOSellOrder(Nothing)
     End Sub
 
-    Private Sub mnu_Buy_FastClicked() Handles ctlMenu.Buy_FastClicked
+    Private Sub mnu_Buy_FastClicked()
         CMBuyOrder(Nothing)
     End Sub
 
-    Private Sub mnu_Sell_FastClicked() Handles ctlMenu.Sell_FastClicked
+    Private Sub mnu_Sell_FastClicked()
         CMSellOrder(Nothing)
     End Sub
 
-    Private Sub mnu_Createbasket_Clicked() Handles ctlMenu.Createbasket_Clicked
+    Private Sub mnu_Createbasket_Clicked()
         OpenScreen("frmAddBasketOrders")
     End Sub
 
-    Private Sub mnu_PlaceBasketOrder_Clicked() Handles ctlMenu.PlaceBasketOrder_Clicked
+    Private Sub mnu_PlaceBasketOrder_Clicked()
         OpenScreen("frmListBasket")
     End Sub
 
-    Private Sub mnu_OddLots_Clicked() Handles ctlMenu.OddLots_Clicked
+    Private Sub mnu_OddLots_Clicked()
         OpenScreen("FrmOddLot")
     End Sub
 
-    Private Sub mnu_Add6A7A_Clicked() Handles ctlMenu.Add6A7A_Clicked
+    Private Sub mnu_Add6A7A_Clicked()
         OpenScreen("frmModifyTrade")
     End Sub
 
-    Private Sub mnu_Exercise_Clicked() Handles ctlMenu.Exercise_Clicked
+    Private Sub mnu_Exercise_Clicked()
         OpenScreen("frmExercise")
     End Sub
 
-    Private Sub mnu_ExerciseDeliveryNCDEX_Clicked() Handles ctlMenu.ExerciseDeliveryNCDEX_Clicked
+    Private Sub mnu_ExerciseDeliveryNCDEX_Clicked()
         OpenScreen("frmExerciseNCDEX")
     End Sub
 
-    Private Sub mnu_LatestReports_Clicked() Handles ctlMenu.LatestReports_Clicked
+    Private Sub mnu_LatestReports_Clicked()
         OpenScreen("frmReportsClient")
     End Sub
 
-    Private Sub mnu_AddScript_Clicked() Handles ctlMenu.AddScript_Clicked
+    Private Sub mnu_AddScript_Clicked()
         OpenScreen("frmScripAdd")
     End Sub
 
-    Private Sub mnu_AddContract_Clicked() Handles ctlMenu.AddContract_Clicked
+    Private Sub mnu_AddContract_Clicked()
         OpenScreen("frmScripAdd")
     End Sub
 
-    Private Sub mnu_AddZALVITROCurrencyContract_Clicked() Handles ctlMenu.AddZALVITROCurrencyContract_Clicked
+    Private Sub mnu_AddZALVITROCurrencyContract_Clicked()
         OpenScreen("frmScripAdd")
     End Sub
 
-    Private Sub mnu_AddNSECurrencyContract_Clicked() Handles ctlMenu.AddNSECurrencyContract_Clicked
+    Private Sub mnu_AddNSECurrencyContract_Clicked()
         OpenScreen("frmScripAdd")
     End Sub
 
-    Private Sub mnu_AddNCDEXContract_Clicked() Handles ctlMenu.AddNCDEXContract_Clicked
+    Private Sub mnu_AddNCDEXContract_Clicked()
         OpenScreen("frmScripAdd")
     End Sub
 
-    Private Sub mnu_AddNMCEContract_Clicked() Handles ctlMenu.AddNMCEContract_Clicked
+    Private Sub mnu_AddNMCEContract_Clicked()
         OpenScreen("frmScripAdd")
     End Sub
 
-    Private Sub mnu_AddMCXContract_Clicked() Handles ctlMenu.AddMCXContract_Clicked
+    Private Sub mnu_AddMCXContract_Clicked()
         OpenScreen("frmScripAdd")
     End Sub
 
-    Private Sub mnu_AddGBOTContracts_Clicked() Handles ctlMenu.AddGBOTContracts_Clicked
+    Private Sub mnu_AddGBOTContracts_Clicked()
         OpenScreen("frmScripAdd")
     End Sub
 
-    Private Sub mnu_DeleteScrip_Clicked() Handles ctlMenu.DeleteScrip_Clicked
+    Private Sub mnu_DeleteScrip_Clicked()
         DeleteScripFromMarketWatch()
     End Sub
 
-    Private Sub mnu_Minimize_Clicked() Handles ctlMenu.Minimize_Clicked
+    Private Sub mnu_Minimize_Clicked()
         Me.WindowState = FormWindowState.Minimized
     End Sub
 
-    Private Sub mnu_NewAlert_Clicked() Handles ctlMenu.NewAlert_Clicked
+    Private Sub mnu_NewAlert_Clicked()
         OpenScreen("frmUserAlerts")
     End Sub
 
-    Private Sub mnu_Close_Clicked() Handles ctlMenu.Close_Clicked
+    Private Sub mnu_Close_Clicked()
         CloseActiveWindow()
     End Sub
 
-    Private Sub mnu_OpenAdminMessages_Clicked() Handles ctlMenu.OpenAdminMessages_Clicked
+    Private Sub mnu_OpenAdminMessages_Clicked()
         OpenScreen("frmAdminMessages")
     End Sub
 
-    Private Sub mnu_OpenAlertMessages_Clicked() Handles ctlMenu.OpenAlertMessages_Clicked
+    Private Sub mnu_OpenAlertMessages_Clicked()
         OpenScreen("frmUserAlertMessages")
     End Sub
 
-    Private Sub mnu_OpenBroadcastMessages_Clicked() Handles ctlMenu.OpenBroadcastMessages_Clicked
+    Private Sub mnu_OpenBroadcastMessages_Clicked()
         OpenScreen("frmClientMessages")
     End Sub
 
-    Private Sub mnu_ReConnect_Clicked() Handles ctlMenu.ReConnect_Clicked
+    Private Sub mnu_ReConnect_Clicked()
         ReconnectToServer()
     End Sub
 
-    Private Sub mnu_LogOut_Clicked() Handles ctlMenu.LogOut_Clicked
+    Private Sub mnu_LogOut_Clicked()
         LogOut(LogOutType.LogOutShowLogin, "", True)
     End Sub
 
-    Private Sub mnu_Exit_Clicked() Handles ctlMenu.Exit_Clicked
+    Private Sub mnu_Exit_Clicked()
         Me.Close()
     End Sub
 
-    Private Sub mnu_BuyOrderCM_Clicked() Handles ctlMenu.BuyOrderCM_Clicked
+    Private Sub mnu_BuyOrderCM_Clicked()
         CMBuyOrder(Nothing)
     End Sub
 
-    Private Sub mnu_SellOrderCM_Clicked() Handles ctlMenu.SellOrderCM_Clicked
+    Private Sub mnu_SellOrderCM_Clicked()
         CMSellOrder(Nothing)
     End Sub
 
-    Private Sub mnu_BuyOrderFNO_Clicked() Handles ctlMenu.BuyOrderFNO_Clicked
+    Private Sub mnu_BuyOrderFNO_Clicked()
         FNOBuyOrder(Nothing)
     End Sub
 
-    Private Sub mnu_SellOrderFNO_Clicked() Handles ctlMenu.SellOrderFNO_Clicked
+    Private Sub mnu_SellOrderFNO_Clicked()
         FNOSellOrder(Nothing)
     End Sub
 
-    Private Sub mnu_BuyOrderNMCE_Clicked() Handles ctlMenu.BuyOrderNMCE_Clicked
+    Private Sub mnu_BuyOrderNMCE_Clicked()
         CommoditiesBuyOrder(Nothing)
     End Sub
 
-    Private Sub mnu_SellOrderNMCE_Clicked() Handles ctlMenu.SellOrderNMCE_Clicked
+    Private Sub mnu_SellOrderNMCE_Clicked()
         CommoditiesSellOrder(Nothing)
     End Sub
 
-    Private Sub mnu_BuyOrderMCX_Clicked() Handles ctlMenu.BuyOrderMCX_Clicked
+    Private Sub mnu_BuyOrderMCX_Clicked()
         CommoditiesBuyOrder(Nothing)
     End Sub
 
-    Private Sub mnu_SellOrderMCX_Clicked() Handles ctlMenu.SellOrderMCX_Clicked
+    Private Sub mnu_SellOrderMCX_Clicked()
         CommoditiesSellOrder(Nothing)
     End Sub
 
-    Private Sub mnu_SpreadOrder_Clicked() Handles ctlMenu.SpreadOrder_Clicked
+    Private Sub mnu_SpreadOrder_Clicked()
         OpenMultiLegOrder(2, "", Nothing)
     End Sub
 
-    Private Sub mnu_TwoLeggedOrder_Clicked() Handles ctlMenu.TwoLeggedOrder_Clicked
+    Private Sub mnu_TwoLeggedOrder_Clicked()
         OpenMultiLegOrder(2, "", Nothing)
     End Sub
 
-    Private Sub mnu_ThreeLeggedOrder_Clicked() Handles ctlMenu.ThreeLeggedOrder_Clicked
+    Private Sub mnu_ThreeLeggedOrder_Clicked()
         OpenMultiLegOrder(3, "", Nothing)
     End Sub
 
-    Private Sub mnu_ButterflyOrder_Clicked() Handles ctlMenu.ButterflyOrder_Clicked
+    Private Sub mnu_ButterflyOrder_Clicked()
         OpenMultiLegOrder(3, "", Nothing)
     End Sub
 
-    Private Sub mnu_MyMargins_Clicked() Handles ctlMenu.MyMargins_Clicked
+    Private Sub mnu_MyMargins_Clicked()
         OpenScreen("frmUserMarginDetail")
     End Sub
 
-    Private Sub mnu_MyOrderBook_Clicked() Handles ctlMenu.MyOrderBook_Clicked
+    Private Sub mnu_MyOrderBook_Clicked()
         OpenOrderList(Nothing)
     End Sub
 
-    Private Sub mnu_MyTradeBook_Clicked() Handles ctlMenu.MyTradeBook_Clicked
+    Private Sub mnu_MyTradeBook_Clicked()
         OpenTradeBook(Nothing)
     End Sub
 
-    Private Sub mnu_MyNetPosition_Clicked() Handles ctlMenu.MyNetPosition_Clicked
+    Private Sub mnu_MyNetPosition_Clicked()
         OpenNetPosition(Nothing)
     End Sub
 
-    Private Sub mnu_MyTradeNetPosition_Clicked() Handles ctlMenu.MyTradeNetPosition_Clicked
+    Private Sub mnu_MyTradeNetPosition_Clicked()
         OpenScreen("frmListNetPosition_TradeWise")
     End Sub
 
-    Private Sub mnu_MyInstitutionalTrades_Clicked() Handles ctlMenu.MyInstitutionalTrades_Clicked
+    Private Sub mnu_MyInstitutionalTrades_Clicked()
         OpenScreen("frmInstitutionalClients")
     End Sub
 
-    Private Sub mnu_MySLBTrades_Clicked() Handles ctlMenu.MySLBTrades_Clicked
+    Private Sub mnu_MySLBTrades_Clicked()
         OpenScreen("frmListSLBTrades")
     End Sub
 
-    Private Sub mnu_MySLBOI_Clicked() Handles ctlMenu.MySLBOI_Clicked
+    Private Sub mnu_MySLBOI_Clicked()
         OpenScreen("frmListSLBOI")
     End Sub
 
-    Private Sub mnu_MySLBMktData_Clicked() Handles ctlMenu.MySLBMktData_Clicked
+    Private Sub mnu_MySLBMktData_Clicked()
         OpenScreen("frmSLBMarketData")
     End Sub
 
-    Private Sub mnu_MySLBOIData_Clicked() Handles ctlMenu.MySLBOIData_Clicked
+    Private Sub mnu_MySLBOIData_Clicked()
         OpenScreen("frmListSLBOI")
     End Sub
 
-    Private Sub mnu_MySLBNEWTRADEDWD_Clicked() Handles ctlMenu.MySLBNEWTRADEDWD_Clicked
+    Private Sub mnu_MySLBNEWTRADEDWD_Clicked()
         OpenScreen("frmEarlyRecallReturn")
     End Sub
 
-    Private Sub mnu_MyDP_Clicked() Handles ctlMenu.MyDP_Clicked
+    Private Sub mnu_MyDP_Clicked()
         OpenScreen("frmDPAccount")
     End Sub
 
-    Private Sub mnu_DPTransfer_Clicked() Handles ctlMenu.DPTransfer_Clicked
+    Private Sub mnu_DPTransfer_Clicked()
         OpenScreen("frmDPTransfer")
     End Sub
 
-    Private Sub mnu_ZALVITROAuctions_Clicked() Handles ctlMenu.ZALVITROAuctions_Clicked
+    Private Sub mnu_ZALVITROAuctions_Clicked()
         OpenScreen("frmAuctionMBP")
     End Sub
 
-    Private Sub mnu_NSEAuctions_Clicked() Handles ctlMenu.NSEAuctions_Clicked
+    Private Sub mnu_NSEAuctions_Clicked()
         OpenScreen("frmNSEAuctionMarketWatch")
     End Sub
 
-    Private Sub mnu_BSEEGRAuctions_Clicked() Handles ctlMenu.BSEEGRAuctions_Clicked
+    Private Sub mnu_BSEEGRAuctions_Clicked()
         OpenScreen("frmListBSEEGRAuction")
     End Sub
 
-    Private Sub mnu_ListExercise_Clicked() Handles ctlMenu.ListExercise_Clicked
+    Private Sub mnu_ListExercise_Clicked()
         OpenScreen("frmListExercise")
     End Sub
 
-    Private Sub mnu_BroadcastMessages_Clicked() Handles ctlMenu.BroadcastMessages_Clicked
+    Private Sub mnu_BroadcastMessages_Clicked()
         OpenScreen("frmClientMessages")
     End Sub
 
-    Private Sub mnu_AdminMessages_Clicked() Handles ctlMenu.AdminMessages_Clicked
+    Private Sub mnu_AdminMessages_Clicked()
         OpenScreen("frmAdminMessages")
     End Sub
 
-    Private Sub mnu_SecurityDetails_Clicked() Handles ctlMenu.SecurityDetails_Clicked
+    Private Sub mnu_SecurityDetails_Clicked()
         OpenScreen("frmCorporateInfo")
     End Sub
 
-    Private Sub mnu_ActivityLog_Clicked() Handles ctlMenu.ActivityLog_Clicked
+    Private Sub mnu_ActivityLog_Clicked()
         OpenScreen("frmListActivityLog")
     End Sub
 
-    Private Sub mnu_MessageLog_Clicked() Handles ctlMenu.MessageLog_Clicked
+    Private Sub mnu_MessageLog_Clicked()
         OpenScreen("frmListOrderTradeMessages")
     End Sub
 
-    Private Sub mnu_BhavCopy_Clicked() Handles ctlMenu.BhavCopy_Clicked
+    Private Sub mnu_BhavCopy_Clicked()
         OpenScreen("frmBhavCopy")
     End Sub
 
-    Private Sub mnu_DetailsSecurityContract_Clicked() Handles ctlMenu.DetailsSecurityContract_Clicked
+    Private Sub mnu_DetailsSecurityContract_Clicked()
         OpenScreen("frmCorporateInfo")
     End Sub
 
-    Private Sub mnu_Top20_Clicked() Handles ctlMenu.Top20_Clicked
+    Private Sub mnu_Top20_Clicked()
         OpenScreen("frmListTopGainers")
     End Sub
 
-    Private Sub mnu_MostActiveByVolume_Clicked() Handles ctlMenu.MostActiveByVolume_Clicked
+    Private Sub mnu_MostActiveByVolume_Clicked()
         OpenScreen("frmListMostActiveByVolume")
     End Sub
 
-    Private Sub mnu_MostActiveByValue_Clicked() Handles ctlMenu.MostActiveByValue_Clicked
+    Private Sub mnu_MostActiveByValue_Clicked()
         OpenScreen("frmListMostActiveByValue")
     End Sub
 
-    Private Sub mnu_TopGainers_Clicked() Handles ctlMenu.TopGainers_Clicked
+    Private Sub mnu_TopGainers_Clicked()
         OpenScreen("frmListTopGainers")
     End Sub
 
-    Private Sub mnu_TopLosers_Clicked() Handles ctlMenu.TopLosers_Clicked
+    Private Sub mnu_TopLosers_Clicked()
         OpenScreen("frmListTopLosers")
     End Sub
 
-    Private Sub mnu_MarketMovement_Clicked() Handles ctlMenu.MarketMovement_Clicked
+    Private Sub mnu_MarketMovement_Clicked()
         ShowMarketMovement(Nothing)
     End Sub
 
-    Private Sub mnu_IndicesByQuarter_Clicked() Handles ctlMenu.IndicesByQuarter_Clicked
+    Private Sub mnu_IndicesByQuarter_Clicked()
         OpenScreen("frmListIndicesByQuarter")
     End Sub
 
-    Private Sub mnu_MarketDepth_Clicked() Handles ctlMenu.MarketDepth_Clicked
+    Private Sub mnu_MarketDepth_Clicked()
         ShowMarketByPrice(Nothing)
     End Sub
 
-    Private Sub mnu_DownloadTouchLineScripts_Clicked() Handles ctlMenu.DownloadTouchLineScripts_Clicked
+    Private Sub mnu_DownloadTouchLineScripts_Clicked()
         OpenScreen("frmDownloadTouchLineScripts")
     End Sub
 
-    Private Sub mnu_AllOrdersandTradeMessages_Clicked() Handles ctlMenu.AllOrdersandTradeMessages_Clicked
+    Private Sub mnu_AllOrdersandTradeMessages_Clicked()
         OpenScreen("frmListOrderTradeMessages")
     End Sub
 
-    Private Sub mnu_NCDEXWarehouseDetails_Clicked() Handles ctlMenu.NCDEXWarehouseDetails_Clicked
+    Private Sub mnu_NCDEXWarehouseDetails_Clicked()
         OpenScreen("frmWareHouseNCDEX")
     End Sub
 
-    Private Sub mnu_NMCEWarehouseDetails_Clicked() Handles ctlMenu.NMCEWarehouseDetails_Clicked
+    Private Sub mnu_NMCEWarehouseDetails_Clicked()
         OpenScreen("frmWareHouseNCDEX")
     End Sub
 
-    Private Sub mnu_OptionsCalculator_Clicked() Handles ctlMenu.OptionsCalculator_Clicked
+    Private Sub mnu_OptionsCalculator_Clicked()
         OpenScreen("frmOptionAid")
     End Sub
 
-    Private Sub mnu_ClientReport_Clicked() Handles ctlMenu.ClientReport_Clicked
+    Private Sub mnu_ClientReport_Clicked()
         OpenScreen("frmReportsClient")
     End Sub
 
-    Private Sub mnu_ShowTradeTicker_Clicked() Handles ctlMenu.ShowTradeTicker_Clicked
+    Private Sub mnu_ShowTradeTicker_Clicked()
         sbarTradeTicker.Visible = Not sbarTradeTicker.Visible
     End Sub
 
-    Private Sub mnu_FixedDepositReport_Clicked() Handles ctlMenu.FixedDepositReport_Clicked
+    Private Sub mnu_FixedDepositReport_Clicked()
         OpenScreen("frmReportOtherServices")
     End Sub
 
-    Private Sub mnu_InsuranceReport_Clicked() Handles ctlMenu.InsuranceReport_Clicked
+    Private Sub mnu_InsuranceReport_Clicked()
         OpenScreen("frmReportOtherServices")
     End Sub
 
-    Private Sub mnu_ListFormula_Clicked() Handles ctlMenu.ListFormula_Clicked
+    Private Sub mnu_ListFormula_Clicked()
         OpenScreen("frmListFormula")
     End Sub
 
-    Private Sub mnu_ArbitragePortfolio_Clicked() Handles ctlMenu.ArbitragePortfolio_Clicked
+    Private Sub mnu_ArbitragePortfolio_Clicked()
         OpenScreen("frmMaintainArbritrageMarketWatch")
     End Sub
 
-    Private Sub mnu_Portfolio_Clicked() Handles ctlMenu.Portfolio_Clicked
+    Private Sub mnu_Portfolio_Clicked()
         OpenScreen("frmMypf")
     End Sub
 
-    Private Sub mnu_PortfolioMapping_Clicked() Handles ctlMenu.PortfolioMapping_Clicked
+    Private Sub mnu_PortfolioMapping_Clicked()
         OpenScreen("frmMypf")
     End Sub
 
-    Private Sub mnu_UploadBulkOrder_Clicked() Handles ctlMenu.UploadBulkOrder_Clicked
+    Private Sub mnu_UploadBulkOrder_Clicked()
         OpenUploadBulkOrders(Nothing)
     End Sub
 
-    Private Sub mnu_SpotPrice_Clicked() Handles ctlMenu.SpotPrice_Clicked
+    Private Sub mnu_SpotPrice_Clicked()
         OpenScreen("frmListSpotPrice")
     End Sub
 
-    Private Sub mnu_SpanMargin_Clicked() Handles ctlMenu.SpanMargin_Clicked
+    Private Sub mnu_SpanMargin_Clicked()
         OpenScreen("frmSpanMarginReport")
     End Sub
 
-    Private Sub mnu_Users_Clicked() Handles ctlMenu.Users_Clicked
+    Private Sub mnu_Users_Clicked()
         OpenScreen("frmUser")
     End Sub
 
-    Private Sub mnu_ZALVITROSurveillance_Clicked() Handles ctlMenu.ZALVITROSurveillance_Clicked
+    Private Sub mnu_ZALVITROSurveillance_Clicked()
         OpenScreen("frmExchangeAdminReportUSE")
     End Sub
 
-    Private Sub mnu_Securities_Clicked() Handles ctlMenu.Securities_Clicked
+    Private Sub mnu_Securities_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_Contracts_Clicked() Handles ctlMenu.Contracts_Clicked
+    Private Sub mnu_Contracts_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_ZALVITROContracts_Clicked() Handles ctlMenu.ZALVITROContracts_Clicked
+    Private Sub mnu_ZALVITROContracts_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_ZALVITROCurrencyContracts_Clicked() Handles ctlMenu.ZALVITROCurrencyContracts_Clicked
+    Private Sub mnu_ZALVITROCurrencyContracts_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_NseCurrencyContracts_Clicked() Handles ctlMenu.NseCurrencyContracts_Clicked
+    Private Sub mnu_NseCurrencyContracts_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_NCDEXContracts_Clicked() Handles ctlMenu.NCDEXContracts_Clicked
+    Private Sub mnu_NCDEXContracts_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_NMCEContracts_Clicked() Handles ctlMenu.NMCEContracts_Clicked
+    Private Sub mnu_NMCEContracts_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_MCXContracts_Clicked() Handles ctlMenu.MCXContracts_Clicked
+    Private Sub mnu_MCXContracts_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_GBOTContracts_Clicked() Handles ctlMenu.GBOTContracts_Clicked
+    Private Sub mnu_GBOTContracts_Clicked()
         OpenScreen("frmMasters")
     End Sub
 
-    Private Sub mnu_Messages_Clicked() Handles ctlMenu.Messages_Clicked
+    Private Sub mnu_Messages_Clicked()
         OpenScreen("frmClientMessages")
     End Sub
 
-    Private Sub mnu_Trades_Clicked() Handles ctlMenu.Trades_Clicked
+    Private Sub mnu_Trades_Clicked()
         OpenTradeBook(Nothing)
     End Sub
 
-    Private Sub mnu_Orders_Clicked() Handles ctlMenu.Orders_Clicked
+    Private Sub mnu_Orders_Clicked()
         OpenOrderList(Nothing)
     End Sub
 
-    Private Sub mnu_Logins_Clicked() Handles ctlMenu.Logins_Clicked
+    Private Sub mnu_Logins_Clicked()
         OpenScreen("frmListLoginInfo")
     End Sub
 
-    Private Sub mnu_Branch_Clicked() Handles ctlMenu.Branch_Clicked
+    Private Sub mnu_Branch_Clicked()
         OpenScreen("frmListBrokers")
     End Sub
 
-    Private Sub mnu_IPAddress_Clicked() Handles ctlMenu.IPAddress_Clicked
+    Private Sub mnu_IPAddress_Clicked()
         OpenScreen("frmListIPAddress")
     End Sub
 
-    Private Sub mnu_Limits_Clicked() Handles ctlMenu.Limits_Clicked
+    Private Sub mnu_Limits_Clicked()
         OpenRightLimits(Nothing, "")
     End Sub
 
-    Private Sub mnu_Margins_Clicked() Handles ctlMenu.Margins_Clicked
+    Private Sub mnu_Margins_Clicked()
         OpenScreen("frmUserMarginDetail")
     End Sub
 
-    Private Sub mnu_UserDeposit_Clicked() Handles ctlMenu.UserDeposit_Clicked
+    Private Sub mnu_UserDeposit_Clicked()
         OpenScreen("frmListUserDeposit")
     End Sub
 
-    Private Sub mnu_NewUserDeposit_Clicked() Handles ctlMenu.NewUserDeposit_Clicked
+    Private Sub mnu_NewUserDeposit_Clicked()
         OpenScreen("frmNewListUserDeposit")
     End Sub
 
-    Private Sub mnu_AddLimits_Clicked() Handles ctlMenu.AddLimits_Clicked
+    Private Sub mnu_AddLimits_Clicked()
         OpenScreen("frmRightsLimits")
     End Sub
 
-    Private Sub mnu_UserLevel_Clicked() Handles ctlMenu.UserLevel_Clicked
+    Private Sub mnu_UserLevel_Clicked()
         OpenScreen("frmUser")
     End Sub
 
-    Private Sub mnu_UserGroupLevel_Clicked() Handles ctlMenu.UserGroupLevel_Clicked
+    Private Sub mnu_UserGroupLevel_Clicked()
         OpenScreen("frmGroupUsers")
     End Sub
 
-    Private Sub mnu_SecurityLevel_Clicked() Handles ctlMenu.SecurityLevel_Clicked
+    Private Sub mnu_SecurityLevel_Clicked()
         OpenScreen("frmSearchGroups")
     End Sub
 
-    Private Sub mnu_TradingRights_Clicked() Handles ctlMenu.TradingRights_Clicked
+    Private Sub mnu_TradingRights_Clicked()
         OpenScreen("frmListTradingRights")
     End Sub
 
-    Private Sub mnu_MarketWatchTest_Clicked() Handles ctlMenu.MarketWatchTest_Clicked
+    Private Sub mnu_MarketWatchTest_Clicked()
         OpenScreen("frmListMarketWatch")
     End Sub
 
-    Private Sub mnu_ListLoginInfo_Clicked() Handles ctlMenu.ListLoginInfo_Clicked
+    Private Sub mnu_ListLoginInfo_Clicked()
         OpenScreen("frmListLoginInfo")
     End Sub
 
-    Private Sub mnu_UserPrefExch_Clicked() Handles ctlMenu.UserPrefExch_Clicked
+    Private Sub mnu_UserPrefExch_Clicked()
         OpenScreen("frmUserPrefExch")
     End Sub
 
-    Private Sub mnu_SendMessages_Clicked() Handles ctlMenu.SendMessages_Clicked
+    Private Sub mnu_SendMessages_Clicked()
         OpenScreen("frmAdminMessages")
     End Sub
 
-    Private Sub mnu_MarginSummary_Clicked() Handles ctlMenu.MarginSummary_Clicked
+    Private Sub mnu_MarginSummary_Clicked()
         OpenScreen("frmAdminMarginSummary")
     End Sub
 
-    Private Sub mnu_TurnOverSummary_Clicked() Handles ctlMenu.TurnOverSummary_Clicked
+    Private Sub mnu_TurnOverSummary_Clicked()
         OpenScreen("frmAdminTurnoverSummary")
     End Sub
 
-    Private Sub mnu_LimitsSummary_Clicked() Handles ctlMenu.LimitsSummary_Clicked
+    Private Sub mnu_LimitsSummary_Clicked()
         OpenScreen("frmLimitsSummary")
     End Sub
 
-    Private Sub mnu_UserExchangeIdentifier_Clicked() Handles ctlMenu.UserExchangeIdentifier_Clicked
+    Private Sub mnu_UserExchangeIdentifier_Clicked()
         OpenScreen("frmUserExchangeIdentifier")
     End Sub
 
-    Private Sub mnu_EmployeeUsers_Clicked() Handles ctlMenu.EmployeeUsers_Clicked
+    Private Sub mnu_EmployeeUsers_Clicked()
         OpenScreen("frmEmployeeUsers")
     End Sub
 
-    Private Sub mnu_RolesAndActions_Clicked() Handles ctlMenu.RolesAndActions_Clicked
+    Private Sub mnu_RolesAndActions_Clicked()
         OpenScreen("frmUserRoles")
     End Sub
 
-    Private Sub mnu_RolesAndUsers_Clicked() Handles ctlMenu.RolesAndUsers_Clicked
+    Private Sub mnu_RolesAndUsers_Clicked()
         OpenScreen("frmRoleUsers")
     End Sub
 
-    Private Sub mnu_DownloadBankTransaction_Clicked() Handles ctlMenu.DownloadBankTransaction_Clicked
+    Private Sub mnu_DownloadBankTransaction_Clicked()
         OpenScreen("frmDownloadBankTransaction")
     End Sub
 
-    Private Sub mnu_Profiles_Clicked() Handles ctlMenu.Profiles_Clicked
+    Private Sub mnu_Profiles_Clicked()
         OpenScreen("frmProfile")
     End Sub
 
-    Private Sub mnu_MarkToMarket_Clicked() Handles ctlMenu.MarkToMarket_Clicked
+    Private Sub mnu_MarkToMarket_Clicked()
         OpenScreen("frmMarkToMarket")
     End Sub
 
-    Private Sub mnu_DownloadDepositTransactions_Clicked() Handles ctlMenu.DownloadDepositTransactions_Clicked
+    Private Sub mnu_DownloadDepositTransactions_Clicked()
         OpenScreen("frmDownloadDepositTransaction")
     End Sub
 
-    Private Sub mnu_DownloadUserPayoutTransaction_Clicked() Handles ctlMenu.DownloadUserPayoutTransaction_Clicked
+    Private Sub mnu_DownloadUserPayoutTransaction_Clicked()
         OpenScreen("frmDownloadUserPayoutTransaction")
     End Sub
 
-    Private Sub mnu_AddDMATAccountNumber_Clicked() Handles ctlMenu.AddDMATAccountNumber_Clicked
+    Private Sub mnu_AddDMATAccountNumber_Clicked()
         OpenScreen("frmAddDMatAccountNumber")
     End Sub
 
-    Private Sub mnu_AddUserBankDetails_Clicked() Handles ctlMenu.AddUserBankDetails_Clicked
+    Private Sub mnu_AddUserBankDetails_Clicked()
         OpenScreen("frmUserBankDetails")
     End Sub
 
-    Private Sub mnu_CancelUnsentOrders_Clicked() Handles ctlMenu.CancelUnsentOrders_Clicked
+    Private Sub mnu_CancelUnsentOrders_Clicked()
         OpenOrderList(Nothing)
     End Sub
 
-    Private Sub mnu_SecurityGroupDetails_Clicked() Handles ctlMenu.SecurityGroupDetails_Clicked
+    Private Sub mnu_SecurityGroupDetails_Clicked()
         OpenScreen("frmSearchGroups")
     End Sub
 
-    Private Sub mnu_UserAlertDetails_Clicked() Handles ctlMenu.UserAlertDetails_Clicked
+    Private Sub mnu_UserAlertDetails_Clicked()
         OpenScreen("frmListUserAlerts")
     End Sub
 
-    Private Sub mnu_Status_Clicked() Handles ctlMenu.Status_Clicked
+    Private Sub mnu_Status_Clicked()
         OpenScreen("frmStatus")
     End Sub
 
-    Private Sub mnu_AdminReport_Clicked() Handles ctlMenu.AdminReport_Clicked
+    Private Sub mnu_AdminReport_Clicked()
         OpenScreen("frmReportsAdmin")
     End Sub
 
-    Private Sub mnu_UserConfigurations_Clicked() Handles ctlMenu.UserConfigurations_Clicked
+    Private Sub mnu_UserConfigurations_Clicked()
         OpenScreen("frmListUserConfiguration")
     End Sub
 
-    Private Sub mnu_ViewClientMasters_Clicked() Handles ctlMenu.ViewClientMasters_Clicked
+    Private Sub mnu_ViewClientMasters_Clicked()
         OpenScreen("frmClientMasters")
     End Sub
 
-    Private Sub mnu_ErrorRectification_Clicked() Handles ctlMenu.ErrorRectification_Clicked
+    Private Sub mnu_ErrorRectification_Clicked()
         OpenScreen("frmErrorRectification")
     End Sub
 
-    Private Sub mnu_MaintainBankAccount_Clicked() Handles ctlMenu.MaintainBankAccount_Clicked
+    Private Sub mnu_MaintainBankAccount_Clicked()
         OpenScreen("frmBankAccount")
     End Sub
 
-    Private Sub mnu_MaintainDPAccount_Clicked() Handles ctlMenu.MaintainDPAccount_Clicked
+    Private Sub mnu_MaintainDPAccount_Clicked()
         OpenScreen("frmDPAccount")
     End Sub
 
-    Private Sub mnu_DownloadDPRelease_Clicked() Handles ctlMenu.DownloadDPRelease_Clicked
+    Private Sub mnu_DownloadDPRelease_Clicked()
         OpenScreen("frmDownloadDPRelease")
     End Sub
 
-    Private Sub mnu_DownloadPaymentRelease_Clicked() Handles ctlMenu.DownloadPaymentRelease_Clicked
+    Private Sub mnu_DownloadPaymentRelease_Clicked()
         OpenScreen("frmDownloadPaymentRelease")
     End Sub
 
-    Private Sub mnu_Employee_Clicked() Handles ctlMenu.Employee_Clicked
+    Private Sub mnu_Employee_Clicked()
         OpenScreen("frmEmployeeUsers")
     End Sub
 
-    Private Sub mnu_TransferFunds_Clicked() Handles ctlMenu.TransferFunds_Clicked
+    Private Sub mnu_TransferFunds_Clicked()
         OpenScreen("frmTransferDeposit")
     End Sub
 
-    Private Sub mnu_FontColorSetting_Clicked() Handles ctlMenu.FontColorSetting_Clicked
+    Private Sub mnu_FontColorSetting_Clicked()
         OpenUserSettings(Nothing, False)
     End Sub
 
-    Private Sub mnu_Charts_Clicked() Handles ctlMenu.Charts_Clicked
+    Private Sub mnu_Charts_Clicked()
         OpenChartWindow()
     End Sub
 
-    Private Sub mnu_NewsPlus_Clicked() Handles ctlMenu.NewsPlus_Clicked
+    Private Sub mnu_NewsPlus_Clicked()
         OpenNewsWindow()
     End Sub
 
-    Private Sub mnu_SetParameters_Clicked() Handles ctlMenu.SetParameters_Clicked
+    Private Sub mnu_SetParameters_Clicked()
         OpenUserSettings(Nothing, False)
     End Sub
 
-    Private Sub mnu_OpenKeyMap_Clicked() Handles ctlMenu.OpenKeyMap_Clicked
+    Private Sub mnu_OpenKeyMap_Clicked()
         OpenKeyMappings(Nothing)
     End Sub
 
-    Private Sub mnu_ChangeTransactionPassword_Clicked() Handles ctlMenu.ChangeTransactionPassword_Clicked
+    Private Sub mnu_ChangeTransactionPassword_Clicked()
         OpenScreen("frmChangeTransPwd")
     End Sub
 
-    Private Sub mnu_ContractMarginFile_Clicked() Handles ctlMenu.ContractMarginFile_Clicked
+    Private Sub mnu_ContractMarginFile_Clicked()
         OpenScreen("frmListContractMargin")
     End Sub
 
-    Private Sub mnu_Settings_Clicked() Handles ctlMenu.Settings_Clicked
+    Private Sub mnu_Settings_Clicked()
         OpenUserSettings(Nothing, False)
     End Sub
 
-    Private Sub mnu_DefaultExchange_Clicked() Handles ctlMenu.DefaultExchange_Clicked
+    Private Sub mnu_DefaultExchange_Clicked()
         OpenUserSettings(Nothing, False)
     End Sub
 
-    Private Sub mnu_MyHistory_Clicked() Handles ctlMenu.MyHistory_Clicked
+    Private Sub mnu_MyHistory_Clicked()
         OpenScreen("frmReportsClient")
     End Sub
 
-    Private Sub mnu_MyPortFolio_Clicked() Handles ctlMenu.MyPortFolio_Clicked
+    Private Sub mnu_MyPortFolio_Clicked()
         OpenScreen("frmReportPortFolio")
     End Sub
 
-    Private Sub mnu_MyPayOut_Clicked() Handles ctlMenu.MyPayOut_Clicked
+    Private Sub mnu_MyPayOut_Clicked()
         OpenScreen("frmReportPayOut")
     End Sub
 
-    Private Sub mnu_ELRANIXFunds_Clicked() Handles ctlMenu.ELRANIXFunds_Clicked
+    Private Sub mnu_ELRANIXFunds_Clicked()
         OpenScreen("frmELRANIXFunds")
     End Sub
 
-    Private Sub mnu_ELRANIXStocks_Clicked() Handles ctlMenu.ELRANIXStocks_Clicked
+    Private Sub mnu_ELRANIXStocks_Clicked()
         OpenScreen("frmELRANIXStocks")
     End Sub
 
-    Private Sub mnu_DownloadOrders_Clicked() Handles ctlMenu.DownloadOrders_Clicked
+    Private Sub mnu_DownloadOrders_Clicked()
         OpenOrderList(Nothing)
     End Sub
 
-    Private Sub mnu_DownloadTrades_Clicked() Handles ctlMenu.DownloadTrades_Clicked
+    Private Sub mnu_DownloadTrades_Clicked()
         OpenTradeBook(Nothing)
     End Sub
 
-    Private Sub mnu_ChangePassword_Clicked() Handles ctlMenu.ChangePassword_Clicked
+    Private Sub mnu_ChangePassword_Clicked()
         OpenScreen("frmChangePwd")
     End Sub
 
-    Private Sub mnu_ChangeAuthenticationImage_Clicked() Handles ctlMenu.ChangeAuthenticationImage_Clicked
+    Private Sub mnu_ChangeAuthenticationImage_Clicked()
         OpenScreen("frmChangeAuthenticationImage")
     End Sub
 
-    Private Sub mnu_LockTerminal_Clicked() Handles ctlMenu.LockTerminal_Clicked
+    Private Sub mnu_LockTerminal_Clicked()
         LockTerminal()
     End Sub
 
-    Private Sub mnu_UserSettings_Clicked() Handles ctlMenu.UserSettings_Clicked
+    Private Sub mnu_UserSettings_Clicked()
         OpenUserSettings(Nothing, False)
     End Sub
 
-    Private Sub mnu_ExchangeStatus_Clicked() Handles ctlMenu.ExchangeStatus_Clicked
+    Private Sub mnu_ExchangeStatus_Clicked()
         OpenScreen("frmExchangeErrorMessages")
     End Sub
 
-    Private Sub mnu_ZALROROSummary_Clicked() Handles ctlMenu.ZALROROSummary_Clicked
+    Private Sub mnu_ZALROROSummary_Clicked()
         ShowOwnedScreen(New ZALRORO.frmZALROROSummary())
     End Sub
 
-    Private Sub mnu_OtherServices_Clicked() Handles ctlMenu.OtherServices_Clicked
+    Private Sub mnu_OtherServices_Clicked()
         OpenScreen("frmReportOtherServices")
     End Sub
 
-    Private Sub mnu_DownloadMasters_Clicked() Handles ctlMenu.DownloadMasters_Clicked
+    Private Sub mnu_DownloadMasters_Clicked()
         OpenScreen("frmZALRORODeltaDownloadStatus")
     End Sub
 
-    Private Sub mnu_DownloadUpdates_Clicked() Handles ctlMenu.DownloadUpdates_Clicked
+    Private Sub mnu_DownloadUpdates_Clicked()
         Shell(DOWNLOAD_APP_EXE_NAME, AppWinStyle.NormalFocus)
     End Sub
 
-    Private Sub mnu_KeyMapping_Clicked() Handles ctlMenu.KeyMapping_Clicked
+    Private Sub mnu_KeyMapping_Clicked()
         OpenKeyMappings(Nothing)
     End Sub
 
-    Private Sub mnu_UsefullLinks_Clicked() Handles ctlMenu.UsefullLinks_Clicked
+    Private Sub mnu_UsefullLinks_Clicked()
         OpenScreen("frmUseFullLinks")
     End Sub
 
-    Private Sub mnu_CorporateInformation_Clicked() Handles ctlMenu.CorporateInformation_Clicked
+    Private Sub mnu_CorporateInformation_Clicked()
         OpenScreen("frmCorporateInfo")
     End Sub
 
-    Private Sub mnu_AddNewLink_Clicked() Handles ctlMenu.AddNewLink_Clicked
+    Private Sub mnu_AddNewLink_Clicked()
         OpenScreen("frmAddingUsefullLink")
     End Sub
 
-    Private Sub mnu_RemoveSelectedLink_Clicked(ByVal lstrStringBuilder As String) Handles ctlMenu.RemoveSelectedLink_Clicked
+    Private Sub mnu_RemoveSelectedLink_Clicked(ByVal lstrStringBuilder As String)
         OpenScreen("frmUseFullLinks")
     End Sub
 
-    Private Sub mnu_TileHorizontal_Clicked() Handles ctlMenu.TileHorizontal_Clicked
+    Private Sub mnu_TileHorizontal_Clicked()
         Me.LayoutMdi(MdiLayout.TileHorizontal)
     End Sub
 
-    Private Sub mnu_TileVertical_Clicked() Handles ctlMenu.TileVertical_Clicked
+    Private Sub mnu_TileVertical_Clicked()
         Me.LayoutMdi(MdiLayout.TileVertical)
     End Sub
 
-    Private Sub mnu_Cascade_Clicked() Handles ctlMenu.Cascade_Clicked
+    Private Sub mnu_Cascade_Clicked()
         Me.LayoutMdi(MdiLayout.Cascade)
     End Sub
 
-    Private Sub mnu_SaveLayout_Clicked() Handles ctlMenu.SaveLayout_Clicked
+    Private Sub mnu_SaveLayout_Clicked()
         SaveSettings()
     End Sub
 
-    Private Sub mnu_Help_Clicked() Handles ctlMenu.Help_Clicked
+    Private Sub mnu_Help_Clicked()
         OpenScreen("frmDownloadProductHelp")
     End Sub
 
-    Private Sub mnu_About_Clicked() Handles ctlMenu.About_Clicked
+    Private Sub mnu_About_Clicked()
         OpenScreen("frmContactUs")
     End Sub
 
-    Private Sub mnu_NewReleaseChanges_Clicked() Handles ctlMenu.NewReleaseChanges_Clicked
+    Private Sub mnu_NewReleaseChanges_Clicked()
         OpenScreen("frmNewReleaseChanges")
     End Sub
 
-    Private Sub mnu_Feedback_Clicked() Handles ctlMenu.Feedback_Clicked
+    Private Sub mnu_Feedback_Clicked()
         OpenScreen("frmFeedBack")
     End Sub
 
-    Private Sub mnu_TellAFriend_Clicked() Handles ctlMenu.TellAFriend_Clicked
+    Private Sub mnu_TellAFriend_Clicked()
         OpenScreen("frmTellAFriend")
     End Sub
 
-    Private Sub mnu_ReleaseNote_Clicked() Handles ctlMenu.ReleaseNote_Clicked
+    Private Sub mnu_ReleaseNote_Clicked()
         OpenScreen("frmNewReleaseChanges")
     End Sub
 
-    Private Sub mnu_OrderTradeSummary_Clicked() Handles ctlMenu.OrderTradeSummary_Clicked
+    Private Sub mnu_OrderTradeSummary_Clicked()
         OpenScreen("frmOrdTrdSummary")
     End Sub
 
-    Private Sub mnu_OrderExecutionSummary_Clicked() Handles ctlMenu.OrderExecutionSummary_Clicked
+    Private Sub mnu_OrderExecutionSummary_Clicked()
         OpenScreen("frmOrdTrdSummary")
     End Sub
 
-    Private Sub mnu_OFSOrderBulkModificationBook_Clicked() Handles ctlMenu.OFSOrderBulkModificationBook_Clicked
+    Private Sub mnu_OFSOrderBulkModificationBook_Clicked()
         OpenScreen("frmOFSBulkOrderModificationBook")
     End Sub
 
-    Private Sub mnu_MyPaymentsBook_Clicked() Handles ctlMenu.MyPaymentsBook_Clicked
+    Private Sub mnu_MyPaymentsBook_Clicked()
         OpenScreen("frmListBankTransactions")
     End Sub
 
-    Private Sub mnu_UserRiskPreferences_Clicked() Handles ctlMenu.UserRiskPreferences_Clicked
+    Private Sub mnu_UserRiskPreferences_Clicked()
         OpenScreen("frmListRiskPreferences")
     End Sub
 
-    Private Sub mnu_HandleUsefullMenuClicks(ByVal lstrLinkName As String, ByVal lstrUrlToOpen As String) Handles ctlMenu.HandleUsefullMenuClicks
+    Private Sub mnu_HandleUsefullMenuClicks(ByVal lstrLinkName As String, ByVal lstrUrlToOpen As String)
         OpenWebReport(lstrUrlToOpen, lstrLinkName)
     End Sub
 
-    Private Sub mnu_HandleWindowActivate(ByVal lstrWindowName As String, ByVal lstrHeader As String) Handles ctlMenu.HandleWindowActivate
+    Private Sub mnu_HandleWindowActivate(ByVal lstrWindowName As String, ByVal lstrHeader As String)
         ActivateWindow(lstrWindowName, lstrHeader)
     End Sub
 
-    Private Sub mnu_HideMenu_Click(ByVal Height As Integer) Handles ctlMenu.HideMenu_Click
+    Private Sub mnu_HideMenu_Click(ByVal Height As Integer)
         ElementHost1.Height = Height
     End Sub
 
-    Private Sub mnu_MutualFund_Clicked() Handles ctlMenu.MutualFund_Clicked
+    Private Sub mnu_MutualFund_Clicked()
         OpenScreen("frmMutualFundPlatform")
     End Sub
 
-    Private Sub mnu_OFS_Clicked() Handles ctlMenu.OFS_Clicked
+    Private Sub mnu_OFS_Clicked()
         OpenScreen("frmOFS")
     End Sub
 
-    Private Sub mnu_ExchangeTime_Clicked() Handles ctlMenu.ExchangeTime_Clicked
+    Private Sub mnu_ExchangeTime_Clicked()
         OpenScreen("frmExchangeTime")
     End Sub
 
-    Private Sub mnu_SingleSingOn_Clicked() Handles ctlMenu.SingleSingOn_Clicked
+    Private Sub mnu_SingleSingOn_Clicked()
         OpenScreen("frmSingleSignOn")
     End Sub
 
-    Private Sub mnu_ExportToExcel_Clicked() Handles ctlMenu.ExportToExcel_Clicked
+    Private Sub mnu_ExportToExcel_Clicked()
         OpenScreen("frmListOrders")
     End Sub
 
-    Private Sub mnu_DisConnect_Clicked() Handles ctlMenu.DisConnect_Clicked
+    Private Sub mnu_DisConnect_Clicked()
         DisconnectFromServer()
     End Sub
 
-    Private Sub mnu_ZALVITROCharts_Clicked() Handles ctlMenu.ZALVITROCharts_Clicked
+    Private Sub mnu_ZALVITROCharts_Clicked()
         OpenScreen("frmZALVITROCharts")
     End Sub
 
-    Private Sub mnu_WelcomeLetter_Clicked() Handles ctlMenu.WelcomeLetter_Clicked
+    Private Sub mnu_WelcomeLetter_Clicked()
         OpenScreen("frmReportsClient")
     End Sub
 
-    Private Sub mnu_IndicesBoard_Clicked() Handles ctlMenu.IndicesBoard_Clicked
+    Private Sub mnu_IndicesBoard_Clicked()
         OpenScreen("frmIndices")
     End Sub
 
-    Private Sub mnu_AuctionMbp_Clicked() Handles ctlMenu.AuctionMbp_Clicked
+    Private Sub mnu_AuctionMbp_Clicked()
         OpenScreen("frmAuctionMBP")
     End Sub
 
-    Private Sub mnu_ActionWatch_Clicked() Handles ctlMenu.ActionWatch_Clicked
+    Private Sub mnu_ActionWatch_Clicked()
         OpenScreen("frmListMostActiveByVolume")
     End Sub
 
-    Private Sub mnu_CorporateInfoAnalysis_Clicked() Handles ctlMenu.CorporateInfoAnalysis_Clicked
+    Private Sub mnu_CorporateInfoAnalysis_Clicked()
         OpenScreen("frmCorporateAnalysis")
     End Sub
 
-    Private Sub mnu_GappingUpToday_Clicked() Handles ctlMenu.GappingUpToday_Clicked
+    Private Sub mnu_GappingUpToday_Clicked()
         OpenScreen("frmListGappingUpToday")
     End Sub
 
-    Private Sub mnu_GappingDownToday_Clicked() Handles ctlMenu.GappingDownToday_Clicked
+    Private Sub mnu_GappingDownToday_Clicked()
         OpenScreen("frmListGappingUpToday")
     End Sub
 
-    Private Sub mnu_BullishBarReversal_Clicked() Handles ctlMenu.BullishBarReversal_Clicked
+    Private Sub mnu_BullishBarReversal_Clicked()
         OpenScreen("frmBullish")
     End Sub
 
-    Private Sub mnu_BearishBarReversal_Clicked() Handles ctlMenu.BearishBarReversal_Clicked
+    Private Sub mnu_BearishBarReversal_Clicked()
         OpenScreen("frmBearish")
     End Sub
 
-    Private Sub mnu_MarketStatistics_Clicked() Handles ctlMenu.MarketStatistics_Clicked
+    Private Sub mnu_MarketStatistics_Clicked()
         OpenScreen("frmListTopGainers")
     End Sub
 
-    Private Sub mnu_New52WeekHighLow_Clicked() Handles ctlMenu.New52WeekHighLow_Clicked
+    Private Sub mnu_New52WeekHighLow_Clicked()
         OpenScreen("frmNew52HidhlowReport")
     End Sub
 
-    Private Sub mnu_StockLoosingMomentum_Clicked() Handles ctlMenu.StockLoosingMomentum_Clicked
+    Private Sub mnu_StockLoosingMomentum_Clicked()
         OpenScreen("frmListStocksLoosingMomentum")
     End Sub
 
-    Private Sub mnu_StockGainingMomentum_Clicked() Handles ctlMenu.StockGainingMomentum_Clicked
+    Private Sub mnu_StockGainingMomentum_Clicked()
         OpenScreen("frmListStocksGainingMomentum")
     End Sub
 
-    Private Sub mnu_ApplyTheme_Clicked(ByVal lstrString As String) Handles ctlMenu.ApplyTheme_Clicked
+    Private Sub mnu_ApplyTheme_Clicked(ByVal lstrString As String)
         ApplyTheme(lstrString)
     End Sub
 
-    Private Sub mnu_MultiLegOrder_Clicked() Handles ctlMenu.MultiLegOrder_Clicked
+    Private Sub mnu_MultiLegOrder_Clicked()
         OpenMultiLegOrder(2, "", Nothing)
     End Sub
 
-    Private Sub mnu_ZALVITROStarMF_Clicked() Handles ctlMenu.ZALVITROStarMF_Clicked
+    Private Sub mnu_ZALVITROStarMF_Clicked()
         OpenScreen("frmStarMF")
     End Sub
 
-    Private Sub mnu_NSE_Clicked() Handles ctlMenu.NSE_Clicked
+    Private Sub mnu_NSE_Clicked()
         SetDefaultExchange(Constants.General.EX_NSE)
     End Sub
 
-    Private Sub mnu_ZALVITRO_Clicked() Handles ctlMenu.ZALVITRO_Clicked
+    Private Sub mnu_ZALVITRO_Clicked()
         SetDefaultExchange(Constants.General.EX_ZALVITRO)
     End Sub
 
-    Private Sub mnu_NCDEX_Clicked() Handles ctlMenu.NCDEX_Clicked
+    Private Sub mnu_NCDEX_Clicked()
         SetDefaultExchange(Constants.General.EX_NCDEX)
     End Sub
 
-    Private Sub mnu_NMCE_Clicked() Handles ctlMenu.NMCE_Clicked
+    Private Sub mnu_NMCE_Clicked()
         SetDefaultExchange(Constants.General.EX_NMCE)
     End Sub
 
-    Private Sub mnu_MCX_Clicked() Handles ctlMenu.MCX_Clicked
+    Private Sub mnu_MCX_Clicked()
         SetDefaultExchange(Constants.General.EX_MCX)
     End Sub
 
-    Private Sub mnu_GBOT_Clicked() Handles ctlMenu.GBOT_Clicked
+    Private Sub mnu_GBOT_Clicked()
         SetDefaultExchange("GBOT")
     End Sub
 
