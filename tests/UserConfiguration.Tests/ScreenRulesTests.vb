@@ -1,0 +1,178 @@
+Imports System.Reflection
+Imports Finisar.SQLite
+Imports UserConfiguration
+Imports Utilities.UtilitiesHelper
+Imports Xunit
+
+' Windows Forms under Mono draws through one native toolkit that is not safe across threads.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The checks the administration screens make before they send a record to the server. Each
+''' refusal is a modal MyMessage dialog, answered here from a timer as a user would.
+''' </summary>
+Public Class ScreenRulesTests
+
+    Shared Sub New()
+        ' Picking an exchange reads its contracts' expiry dates from the masters database.
+        UtilityScript.MastersConnection = New SQLiteConnection("Data Source=" & IO.Path.Combine(IO.Path.GetTempPath(), "ConfigMasters" & Guid.NewGuid.ToString("N") & ".db") & ";New=True")
+        UtilityScript.MastersConnection.Open()
+        Using lobjCommand As IDbCommand = UtilityScript.MastersConnection.CreateCommand()
+            lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Masters.sql"))
+            lobjCommand.ExecuteNonQuery()
+        End Using
+        ' The views the search makes when the terminal's masters database exists.
+        Dim lobjViews As Object = Activator.CreateInstance(GetType(Utilities.ContractSearchController))
+        For Each lstrView As String In {"CreateViewMyContracts", "CreateViewMyExpiryDates", "CreateViewMySymbols"}
+            GetType(Utilities.ContractSearchController).GetMethod(lstrView, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lobjViews, Nothing)
+        Next
+        ' NSE (2) trades Equity (1) and Derivative (2) with its Futures (2).
+        Dim lintExchanges(7) As Integer, lintMarkets(7, 9) As Integer, lintSegments(7, 9, 6) As Integer
+        lintExchanges(2) = 2
+        lintMarkets(2, 1) = 1
+        lintMarkets(2, 2) = 2
+        lintSegments(2, 2, 2) = 2
+        ' Securities (1) are traded on both of NSE's markets.
+        Dim lintCategories(7, 9, 3) As Integer
+        lintCategories(2, 1, 1) = 1
+        lintCategories(2, 2, 1) = 1
+        UtilityEMS.GetInstance.InitializeEMS(lintExchanges, lintMarkets, lintSegments, 9, 6, lintCategories)
+    End Sub
+
+    ''' <summary>Hosts the screen on a form, as its list screen does, and shows it.</summary>
+    Private Shared Function Open(Of T As Control)(ByVal pobjScreen As T) As T
+        Dim lobjForm As New Form With {.Text = "Admin"}
+        lobjForm.Controls.Add(pobjScreen)
+        CallByName(pobjScreen, "GetParentForm", CallType.Set, lobjForm)
+        lobjForm.Show()
+        Application.DoEvents()
+        Return pobjScreen
+    End Function
+
+    Private Shared Function Part(Of T As Control)(ByVal pobjScreen As Control, ByVal pstrName As String) As T
+        Return CType(pobjScreen.Controls.Find(pstrName, True)(0), T)
+    End Function
+
+    Private Shared Function Texts(ByVal pobjControl As Control) As IEnumerable(Of String)
+        Return {pobjControl.Text}.Concat(pobjControl.Controls.Cast(Of Control).SelectMany(Function(c) Texts(c)))
+    End Function
+
+    ''' <summary>Runs pobjAction, pressing OK on every dialog it shows; returns their texts.</summary>
+    Private Shared Function Messages(ByVal pobjAction As Action) As List(Of String)
+        Dim lobjShown As New List(Of String)
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                       If lobjDialog Is Nothing Then Exit Sub
+                                       lobjShown.Add(String.Join(" ", Texts(lobjDialog)))
+                                       CType(lobjDialog.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                   End Sub
+        lobjTimer.Start()
+        Try
+            pobjAction()
+        Finally
+            lobjTimer.Stop()
+        End Try
+        Return lobjShown
+    End Function
+
+    ''' <summary>Presses the button as the user does; the answer is every dialog it raised.</summary>
+    Private Shared Function Press(ByVal pobjScreen As Control, ByVal pstrButton As String) As String
+        Dim lobjButton As Button = Part(Of Button)(pobjScreen, pstrButton)
+        Return String.Join(" / ", Messages(Sub() GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lobjButton, {EventArgs.Empty})))
+    End Function
+
+    <Fact>
+    Public Sub MarkToMarket_NeedsItsSelections_ACutOffForAutoSquareOff_AndRisingWarningLevels()
+        Dim lobjScreen As MarkToMarket = Open(New MarkToMarket)
+        Dim lblnValid As Boolean
+        Dim Validate As Func(Of String) = Function() String.Join(" / ", Messages(Sub() lblnValid = lobjScreen.ValidateInputValues()))
+
+        Assert.Contains("Please Select Category", Validate())
+        Assert.False(lblnValid)
+
+        Part(Of ComboBox)(lobjScreen, "cboCategory").SelectedIndex = 0
+        Part(Of ComboBox)(lobjScreen, "cboExchange").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboMarket").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboWarningCategory").SelectedIndex = 0
+        Part(Of ComboBox)(lobjScreen, "cboWarningType").SelectedIndex = 1
+        ' A market of its own needs a category of its own, not ALL.
+        Assert.Contains("Please select any specific Category value for Market Selected", Validate())
+        ' A category refills the exchanges and markets it trades on.
+        Part(Of ComboBox)(lobjScreen, "cboCategory").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboExchange").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboMarket").SelectedIndex = 1
+
+        Part(Of CheckBox)(lobjScreen, "chkAutoSquareoff").Checked = True
+        Assert.Contains("CutOff Level value cannot be blank for AutoSquareOff Selected", Validate())
+        Part(Of TextBox)(lobjScreen, "txtCutOffPercentage").Text = "12"
+
+        Assert.Contains("Warning Levels should not be Blank !!!", Validate())
+        Part(Of TextBox)(lobjScreen, "txtWarningLevel1").Text = "30"
+        Part(Of TextBox)(lobjScreen, "txtWarningLevel2").Text = "20"
+        Assert.Contains("Warning Levels should be higher with levels", Validate())
+        Assert.False(lblnValid)
+
+        ' Levels are compared as whole numbers, so 1.2 then 1.4 is no fall and passes.
+        Part(Of TextBox)(lobjScreen, "txtWarningLevel1").Text = "1.2"
+        Part(Of TextBox)(lobjScreen, "txtWarningLevel2").Text = "1.4"
+        Assert.Equal("", Validate())
+        Assert.True(lblnValid)
+        lobjScreen.ParentForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TradingRights_NeedALoginACategoryAnExchange_AndAMarketForASegment()
+        Dim lobjScreen As TradingRights = Open(New TradingRights)
+        Assert.Contains("Please enter login id.", Press(lobjScreen, "btnSave"))
+
+        Part(Of TextBox)(lobjScreen, "txtUSLOGINID").Text = "DEALER1"
+        Part(Of ComboBox)(lobjScreen, "cboTRGCategory").SelectedIndex = -1
+        Assert.Contains("Category value can not be blank for Trading Rights", Press(lobjScreen, "btnSave"))
+
+        Part(Of ComboBox)(lobjScreen, "cboTRGCategory").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboTRGExchange").SelectedIndex = 0
+        Assert.Contains("Exchange value can not be blank or All for Trading Rights", Press(lobjScreen, "btnSave"))
+        lobjScreen.ParentForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ContractMargin_NeedsAUserAnExchangeAMarket_AndAValueWithItsType()
+        Dim lobjScreen As ContractMargin = Open(New ContractMargin)
+        Part(Of ComboBox)(lobjScreen, "cboUserProfilelevel").SelectedIndex = 0
+        Assert.Contains("Enter User details", Press(lobjScreen, "btnSave"))
+
+        ' A profile's record needs no user.
+        Part(Of ComboBox)(lobjScreen, "cboUserProfileLevel").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboCMEXID").SelectedIndex = -1
+        Assert.Contains("Exchange value can not be blank or All for Contract Margin", Press(lobjScreen, "btnSave"))
+
+        Part(Of ComboBox)(lobjScreen, "cboCMEXID").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboCMMarketId").SelectedIndex = -1
+        Assert.Contains("Market value can not be blank or All for Contract Margin", Press(lobjScreen, "btnSave"))
+
+        Part(Of ComboBox)(lobjScreen, "cboCMMarketId").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboCMMarginType").SelectedIndex = -1
+        Part(Of ComboBox)(lobjScreen, "cboCMFIELD3").SelectedIndex = -1
+        Part(Of TextBox)(lobjScreen, "txtCMValue").Text = ""
+        Part(Of TextBox)(lobjScreen, "txtCMFIELD1").Text = ""
+        Assert.Contains("Value/Cash Carry Value can not be blank for selected Margins", Press(lobjScreen, "btnSave"))
+
+        Part(Of TextBox)(lobjScreen, "txtCMValue").Text = "5"
+        Assert.Contains("Value can not be blank for selected Intraday Margin", Press(lobjScreen, "btnSave"))
+        lobjScreen.ParentForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RightsLimits_NeedAUserAndACategory()
+        Dim lobjScreen As RightsLimits = Open(New RightsLimits)
+        Part(Of ComboBox)(lobjScreen, "cboUserProfileLevel").SelectedIndex = 0
+        Assert.Contains("Enter User details", Press(lobjScreen, "btnSubmit"))
+
+        ' A profile's record needs no user.
+        Part(Of ComboBox)(lobjScreen, "cboUserProfileLevel").SelectedIndex = 1
+        Part(Of ComboBox)(lobjScreen, "cboRLCategory").SelectedIndex = 0
+        Assert.Contains("Category value can not be Blank", Press(lobjScreen, "btnSubmit"))
+        lobjScreen.ParentForm.Close()
+    End Sub
+End Class
