@@ -31,6 +31,7 @@ Public Class frmMarketByPrice
 
     Private mstrTokenString As String = ""
     Private mstrKey As String = ""
+    ' Read through its Hashtable: the collection's own Values casts that table's values to its type.
     Private mobjFields As New MBPFieldDataCollection(0, 0)
 
     Public Sub New()
@@ -74,7 +75,7 @@ Public Class frmMarketByPrice
         End If
         mstrTokenString = pstrTokenString
         mstrKey = GetTEMKeyFormatKeyFrom_MBP_Key(pstrTokenString.Split(CChar("~"))(0))
-        For Each lobjField As MBPFieldData In mobjFields.Values
+        For Each lobjField As MBPFieldData In CType(mobjFields, Hashtable).Values
             lobjField.ResetValueToDefault()
         Next
         For Each lobjRow As ListViewItem In lvwDepth.Items
@@ -114,7 +115,7 @@ Public Class frmMarketByPrice
             Dim lstrFields() As String = pstrMessage.Split(CChar(Constants.StockConstants.COLUMNSEPARATOR))
             If lstrFields.Length <= FIRST_LEVEL_POSITION - 1 OrElse lstrFields(0) <> "60" Then Exit Sub
             If lstrFields(4) & "^" & lstrFields(2) & "^" & lstrFields(3) <> mstrKey Then Exit Sub
-            For Each lobjField As MBPFieldData In mobjFields.Values
+            For Each lobjField As MBPFieldData In CType(mobjFields, Hashtable).Values
                 lobjField.DisplayValue = lstrFields(lobjField.BroadcastPosition)
             Next
             Dim lintLevels As Integer = Math.Min(MAX_DEPTH_LEVELS, (lstrFields.Length - FIRST_LEVEL_POSITION) \ FIELDS_PER_LEVEL)

@@ -1,0 +1,96 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' Administration screens: what an add form refuses before it sends, and the permission value a
+''' user's record carries to the server.
+''' </summary>
+Public Class AdminTests
+
+    ''' <summary>
+    ''' Runs pobjAction and gives the texts of the message it showed, closing it as the user does;
+    ''' after five seconds the last open window is closed, so that no test waits on a dialog.
+    ''' </summary>
+    Friend Shared Function MessageOf(ByVal pobjAction As System.Action) As String
+        Dim lstrText As String = Nothing
+        Dim ldteGiveUp As Date = Now.AddSeconds(5)
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal OrElse Now > ldteGiveUp)
+                                       If lobjDialog Is Nothing Then Exit Sub
+                                       lobjTimer.Stop()
+                                       lstrText = String.Join("|", Texts(lobjDialog))
+                                       lobjDialog.Close()
+                                   End Sub
+        lobjTimer.Start()
+        pobjAction()
+        lobjTimer.Stop()
+        Return lstrText
+    End Function
+
+    Private Shared Iterator Function Texts(ByVal pobjControl As Control) As IEnumerable(Of String)
+        Yield pobjControl.Text
+        For Each lobjChild As Control In pobjControl.Controls
+            For Each lstrText As String In Texts(lobjChild)
+                Yield lstrText
+            Next
+        Next
+    End Function
+
+    Private Shared Function Invoke(ByVal pobjForm As Object, ByVal pstrMethod As String, ByVal ParamArray parrArguments() As Object) As Object
+        Return pobjForm.GetType().GetMethod(pstrMethod, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic).Invoke(pobjForm, parrArguments)
+    End Function
+
+    <Fact>
+    Public Sub ABrokerWithARequiredFieldLeftEmptyGetsTheFormsMessageAndIsNotSent()
+        LoginTests.LogIn()
+        Using lobjBroker As New frmBroker
+            lobjBroker.Id = Constants.General.ADD_MODE
+            lobjBroker.Show()
+            lobjBroker.Controls("txtBRBrokerId").Text = "B01"
+            lobjBroker.Controls("txtBRBranchId").Text = "BR1"
+            lobjBroker.Controls("txtBRTraderId").Text = "T01"
+            Dim lstrMessage As String = MessageOf(Sub() Invoke(lobjBroker, "btnSave_Click", Nothing, EventArgs.Empty))
+            Assert.Contains("Please enter  Broker name", lstrMessage)
+            Assert.True(lobjBroker.Visible)
+
+            lobjBroker.Controls("txtBRNAME").Text = "Alpha"
+            lobjBroker.Controls("txtBRTraderId").Text = ""
+            Assert.Equal("Please enter Trader id", CStr(Invoke(lobjBroker, "ValidateValues")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Each permission box stands for one bit of the user's permission value: web login is bit 0
+    ''' and view-only bit 38; the value read back checks the same boxes.
+    ''' </summary>
+    <Fact>
+    Public Sub AUsersPermissionsTravelAsOneBitPerBoxAndComeBackTheSame()
+        LoginTests.LogIn()
+        Using lobjUser As New frmUser
+            Invoke(lobjUser, "SetPermissionsTagValues")
+            Dim lobjFlags As Control = lobjUser.Controls.Find("grpUSFlags", True)(0)
+            Dim lobjWeb As CheckBox = CType(lobjFlags.Controls("chkLoginWeb"), CheckBox)
+            Dim lobjViewOnly As CheckBox = CType(lobjFlags.Controls("chkViewOnlyUser"), CheckBox)
+            Dim lobjMobile As CheckBox = CType(lobjFlags.Controls("chkLoginMobile"), CheckBox)
+            For Each lobjBox As CheckBox In lobjFlags.Controls.OfType(Of CheckBox)()
+                lobjBox.Checked = False
+            Next
+            Dim llngNone As Long = CLng(Invoke(lobjUser, "GetPermissionFromControls", lobjFlags.Controls))
+            lobjWeb.Checked = True
+            lobjViewOnly.Checked = True
+            Dim lstrPermission As String = CStr(Invoke(lobjUser, "GetPermissionFromControls", lobjFlags.Controls))
+            Assert.Equal(1L + (1L << 38), CLng(lstrPermission) - llngNone)
+
+            lobjWeb.Checked = False
+            lobjViewOnly.Checked = False
+            lobjMobile.Checked = True
+            Invoke(lobjUser, "SetPermissionsControls", lobjFlags.Controls, lstrPermission)
+            Assert.True(lobjWeb.Checked)
+            Assert.True(lobjViewOnly.Checked)
+            Assert.False(lobjMobile.Checked)
+        End Using
+    End Sub
+
+End Class

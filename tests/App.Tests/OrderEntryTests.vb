@@ -1,0 +1,167 @@
+Imports Xunit
+
+''' <summary>
+''' Order entry: the checks a cash or derivatives order passes before it is sent (lot, tick, price
+''' band, order type and validity), the message it becomes, and the two-step send.
+''' </summary>
+Public Class OrderEntryTests
+
+    ''' <summary>A scrip made as the terminal makes it, by the name of its class.</summary>
+    Private Shared Function Scrip(ByVal pstrClass As String, ByVal pintToken As Integer, ByVal pintLot As Integer, ByVal pintTick As Integer) As Object
+        Dim lobjScrip As Object = Utilities.IScripFactory.CreateInstance(pstrClass)
+        lobjScrip.Token = pintToken
+        lobjScrip.BoardLotQuantity = pintLot
+        lobjScrip.TickSize = pintTick
+        Return lobjScrip
+    End Function
+
+    ''' <summary>A buy of ALPHA on exchange 1, cash market: lot 1, tick 5 paise, last price 2450.</summary>
+    Private Shared Function CashOrder(ByVal pstrVolume As String, ByVal pstrPrice As String) As OrderEntry.CashOrderEntry
+        LoginTests.LogIn()
+        Dim lobjOrder As New OrderEntry.CashOrderEntry With {.Exchange = "1", .Market = "1", .Symbol = "ALPHA", .Series = "EQ",
+            .SecurityInfo = Scrip("NSESecurity", 500325, 1, 5),
+            .BuySellIndicator = Constants.General.BUY, .Volume = pstrVolume, .Price = pstrPrice, .LTP = "2450",
+            .BookType = Constants.General.ORDER_TYPE_LIMIT, .OrderRetentionStatus = Constants.General.EOSESS, .BackOfficeId = "CLIENT1", .Mode = 1}
+        lobjOrder.Token = 500325
+        Return lobjOrder
+    End Function
+
+    ''' <summary>A sell of a future of lot 50 and tick 5 paise.</summary>
+    Private Shared Function FutureOrder(ByVal pstrVolume As String, ByVal pstrPrice As String) As OrderEntry.DerivativesOrderEntry
+        LoginTests.LogIn()
+        Dim lobjOrder As New OrderEntry.DerivativesOrderEntry With {.Exchange = "1", .Market = "2", .Symbol = "ALPHA", .InstrumentName = "FUTSTK",
+            .ContractInfo = Scrip("NSEContract", 800001, 50, 5),
+            .BuySellIndicator = Constants.General.SELL, .Volume = pstrVolume, .Price = pstrPrice,
+            .BookType = Constants.General.ORDER_TYPE_LIMIT, .BackOfficeId = "CLIENT1", .Mode = 1}
+        lobjOrder.Token = 800001
+        Return lobjOrder
+    End Function
+
+    Private Shared Function Check(ByVal pobjOrder As OrderEntry.CashOrderEntry, ByRef pintField As Integer) As String
+        Dim lstrMessage As String = ""
+        pobjOrder.ValidateOrder(lstrMessage, pintField)
+        Return lstrMessage
+    End Function
+
+    <Fact>
+    Public Sub AValidCashOrderPassesAndAWrongQuantityOrPriceIsRefusedAtItsField()
+        Dim lintField As Integer
+        Assert.Equal("", Check(CashOrder("10", "2450.05"), lintField))
+        Assert.Equal("Please enter a valid Quantity", Check(CashOrder("0", "2450"), lintField))
+        Assert.Equal(OrderEntry.enumOrderEntryControls.Volume, CType(lintField, OrderEntry.enumOrderEntryControls))
+        Assert.Contains("multiples of tick size 0.05", Check(CashOrder("10", "2450.03"), lintField))
+        Assert.Equal(OrderEntry.enumOrderEntryControls.Price, CType(lintField, OrderEntry.enumOrderEntryControls))
+        Assert.Equal("Price should be greater than zero", Check(CashOrder("10", "0"), lintField))
+    End Sub
+
+    <Fact>
+    Public Sub AFutureMustBeInLotsAndAMarketOrderTakesNoPrice()
+        Dim lstrMessage As String = ""
+        Assert.False(FutureOrder("75", "100").ValidateOrder(lstrMessage, 0))
+        Assert.Equal("Quantity should be in multiples of lot size 50", lstrMessage)
+        Dim lobjMarket As OrderEntry.DerivativesOrderEntry = FutureOrder("100", "")
+        lobjMarket.BookType = Constants.General.ORDER_TYPE_MKT
+        Assert.True(lobjMarket.ValidateOrder(lstrMessage, 0))
+    End Sub
+
+    <Fact>
+    Public Sub AStopLossNeedsATriggerOnTheRightSideOfItsPrice()
+        Dim lintField As Integer
+        Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
+        lobjOrder.BookType = Constants.General.ORDER_TYPE_SL
+        Assert.Equal("Please enter a valid Trigger Price", Check(lobjOrder, lintField))
+        lobjOrder.TriggerPrice = "2460"
+        Assert.Contains("less than or equal to Price for a Buy", Check(lobjOrder, lintField))
+        lobjOrder.TriggerPrice = "2440"
+        Assert.Equal("", Check(lobjOrder, lintField))
+    End Sub
+
+    <Fact>
+    Public Sub APriceOutsideTheProtectionBandAsksAndTheSettingsBoundTheQuantity()
+        Dim lintField As Integer
+        Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2700")
+        lobjOrder.ProtectionPercentage = "5"
+        Assert.Contains("PROT %", Check(lobjOrder, lintField))
+        Assert.Equal(OrderEntry.OrderEntryRules.PROTECTION_ERROR, lintField)
+        Dim lstrMessage As String = ""
+        Assert.True(lobjOrder.ValidateOrder(lstrMessage, lintField, False, False, False))
+        lobjOrder.OrderPrefSettings(Constants.General.OrdSettingParamsCode.MaxOrderQuantity) = "5"
+        Assert.Contains("MAX", Check(lobjOrder, lintField))
+        Assert.Equal(OrderEntry.OrderEntryRules.MAX_MIN_QUANTITY_ERROR, lintField)
+        Assert.True(lobjOrder.ValidateOrder(lstrMessage, lintField, True, False, False))
+    End Sub
+
+    <Fact>
+    Public Sub TheDisclosedQuantityLiesBetweenATenthAndTheWholeQuantity()
+        Assert.Equal("", OrderEntry.CashOrderEntry.ValidateDQ(100, 10))
+        Assert.Equal("Disclosed Quantity should be at least 10% of Quantity", OrderEntry.CashOrderEntry.ValidateDQ(100, 9))
+        Assert.Equal("Disclosed Quantity cannot be more than Quantity", OrderEntry.CashOrderEntry.ValidateDQ(100, 101))
+    End Sub
+
+    <Fact>
+    Public Sub OrderTypesAndValiditiesTravelAsTheirIds()
+        Assert.Equal("12", OrderEntry.CashOrderEntry.GetRetentionTypeId("eosess"))
+        Assert.Equal("IOC", OrderEntry.CashOrderEntry.GetRetentionTypeString("11"))
+        Assert.Equal("5", OrderEntry.CashOrderEntry.GetBookTypeId(Constants.General.ORDER_TYPE_RL))
+        Assert.Equal(Constants.General.ORDER_TYPE_SL, OrderEntry.CashOrderEntry.GetBookTypeString("3"))
+    End Sub
+
+    <Fact>
+    Public Sub AnOrderBecomesTheFieldsTheServerTakes()
+        Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
+        lobjOrder.ProClientIndicator = True
+        Dim lstrNames() As String = lobjOrder.GetNames, lstrValues() As String = lobjOrder.GetValues
+        Dim lobjMessage As New Dictionary(Of String, String)
+        For i As Integer = 0 To lstrNames.Length - 1
+            If Not String.IsNullOrEmpty(lstrNames(i)) Then lobjMessage(lstrNames(i)) = lstrValues(i)
+        Next
+        Assert.Equal("500325", lobjMessage("OEToken"))
+        Assert.Equal("1", lobjMessage("OEDestination"))
+        Assert.Equal("1", lobjMessage("OEBuySellIndicator"))
+        Assert.Equal("10", lobjMessage("OEVolume"))
+        Assert.Equal("2450", lobjMessage("OEPrice"))
+        Assert.Equal("12", lobjMessage(Constants.OrderConstants.PARAMORDERGTC))
+        Assert.Equal("2", lobjMessage("OEProClientIndicator"))
+        Assert.Equal("BROKER", lobjMessage("USBackOfficeId"))
+        Assert.False(lobjMessage.ContainsKey("OEID"))
+        lobjOrder.Mode = Constants.General.ModifyOrderEntry
+        lobjOrder.OrderId = "7"
+        Assert.Equal("7", lobjOrder.GetValues()(Array.IndexOf(lobjOrder.GetNames, "OEID")))
+    End Sub
+
+    <Fact>
+    Public Sub WithControlOnOrderEntryTheFirstSaveOnlyValidatesAndARefusedOrderStaysToBeValidated()
+        Dim lstrMessage As String = ""
+        Dim lintCode As Integer
+        Dim lobjWrong As OrderEntry.CashOrderEntry = CashOrder("0", "2450")
+        Assert.False(lobjWrong.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
+        Assert.Equal("Please enter a valid Quantity", lstrMessage)
+        Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.ValidationRequired, CType(lobjWrong.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
+        OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = True
+        Try
+            Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
+            Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
+            Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
+        Finally
+            OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ABasketBecomesItsFirstOrderWithOneScripLineForEachFurtherOrder()
+        Dim lobjBasket As New Dictionary(Of String, BasketOrderInfo)
+        For Each lobjLine As Object() In {New Object() {"ALPHA", "Alpha Ltd", 7, 500325, 10}, New Object() {"BETA", "Beta Ltd", 8, 500326, 25}}
+            Dim lobjScrip As Object = Scrip("NSESecurity", lobjLine(3), 1, 5)
+            lobjScrip.Id = lobjLine(2) : lobjScrip.Symbol = lobjLine(0) : lobjScrip.Series = "EQ" : lobjScrip.Name = lobjLine(1) : lobjScrip.ExchangeId = 1 : lobjScrip.MarketId = 1
+            lobjBasket(lobjLine(0)) = New BasketOrderInfo With {.lintQty = lobjLine(4), .lobjIScript = lobjScrip}
+        Next
+        Using lobjForm As New frmAddBasketOrders
+            Dim lstrValues() As String = lobjForm.GetValuesContract(lobjBasket, 1)
+            Assert.Equal("7", lstrValues(frmAddBasketOrders.FNOBuySellParameters.Token))
+            Assert.Equal("10", lstrValues(frmAddBasketOrders.FNOBuySellParameters.Volume))
+            Assert.Equal(CStr(Constants.General.SELL_VALUE), lstrValues(frmAddBasketOrders.FNOBuySellParameters.BuySellIndicator))
+            Assert.Equal("BETA|EQ|25| |0|Beta Ltd|", lstrValues(frmAddBasketOrders.FNOBuySellParameters.BasketName + 1))
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,100 @@
+Imports System.IO
+Imports System.Reflection
+Imports Constants
+Imports Finisar.SQLite
+Imports Xunit
+
+''' <summary>
+''' Alerts, settings and reports: a price alert checked against the depth broadcast, the user's
+''' settings written to and read back from the SQLite settings database, and an exchange report
+''' listing the rows of a server answer.
+''' </summary>
+Public Class ReportsAlertsSettingsTests
+
+    Private Const KEY As String = "60^1^1^500112"
+
+    ''' <summary>A depth message of ZALVITRO equity token 500112 whose last price is pstrLastPrice.</summary>
+    Private Shared Function Depth(ByVal pstrLastPrice As String) As String
+        Return MessageIdentifiers.MESSAGE_MARKET_BY_PRICE_TEXT & "|10:15:00|1|1|500112|||10|" & pstrLastPrice
+    End Function
+
+    ''' <summary>
+    ''' Checks each price in turn, pintSecondsApart seconds after the last hit, and gives the prices at
+    ''' which the alert fired; the alert waits 60 seconds after a hit.
+    ''' </summary>
+    Private Shared Function Hits(ByVal pintType As Integer, ByVal pdecValue As Decimal, ByVal pintCount As Integer, ByVal pintSecondsApart As Integer, ByVal ParamArray parrPrices() As String) As List(Of String)
+        Dim lobjAlert As New UserAlert With {.ExchangeId = 1, .MarketId = 1, .Token = 500112, .Count = pintCount, .Interval = 60, .Symbol = "ACME"}
+        lobjAlert.UserAlertDetails.Add(New UserAlertDetails With {.AlertID = 1, .PriceType = UserAlertDetailBean.PRICETYPE_LTP_VALUE, .Type = pintType, .Value = CLng(pdecValue * 10000)})
+        Dim lobjThread As New UserAlertThread(lobjAlert)
+        Dim lobjHits As New List(Of String)
+        Dim lstrPrice As String = ""
+        AddHandler lobjThread.AlertHit, Sub(pstrAlertId, pstrPriceType, pstrType, pstrValueType, pstrValue, pstrValueHit, pstrTotalCount, pstrNoOfTimesHit, pstrLastHitAs, pstrRemarks, pstrKey, pstrSymbol) lobjHits.Add(lstrPrice)
+        For Each lstrPrice In parrPrices
+            Dim lobjDetail As UserAlertDetails = lobjAlert.UserAlertDetails(0)
+            If lobjDetail.NoOfTimesHit > 0 Then lobjDetail.LastHitAt = Now.AddSeconds(-pintSecondsApart)
+            lobjThread.CheckValues(KEY, Depth(lstrPrice))
+        Next
+        Return lobjHits
+    End Function
+
+    <Fact>
+    Public Sub APriceAlertFiresOnceWhenTheLastPriceCrossesIt()
+        Assert.Equal({"250.00"}, Hits(UserAlertDetailBean.TYPE_GREATER_EQUAL_VALUE, 250D, 1, 61, "249.95", "250.00", "251.50"))
+    End Sub
+
+    <Fact>
+    Public Sub EachConditionComparesTheLastPriceItsOwnWayAfterEachIntervalUntilTheCountIsReached()
+        Assert.Equal({"99.50", "98.00"}, Hits(UserAlertDetailBean.TYPE_LESS_EQUAL_VALUE, 100D, 2, 61, "100.05", "99.50", "98.00", "97.00"))
+        Assert.Equal({"101.25"}, Hits(UserAlertDetailBean.TYPE_EQUAL_VALUE, 101.25D, 3, 61, "101.20", "101.25", "101.30"))
+        ' Within the interval after a hit, a price that meets the condition again does not fire.
+        Assert.Equal({"99.50"}, Hits(UserAlertDetailBean.TYPE_LESS_EQUAL_VALUE, 100D, 2, 30, "99.50", "98.00"))
+        ' A message of another scrip's depth is not compared.
+        Dim lobjAlert As New UserAlert With {.ExchangeId = 1, .MarketId = 1, .Token = 500113, .Count = 1}
+        lobjAlert.UserAlertDetails.Add(New UserAlertDetails With {.PriceType = UserAlertDetailBean.PRICETYPE_LTP_VALUE, .Type = UserAlertDetailBean.TYPE_GREATER_EQUAL_VALUE, .Value = 1})
+        Dim lobjThread As New UserAlertThread(lobjAlert)
+        lobjThread.CheckValues(KEY, Depth("300.00"))
+        Assert.Equal(0, lobjAlert.UserAlertDetails(0).NoOfTimesHit)
+    End Sub
+
+    ''' <summary>
+    ''' The shipped settings database: a value written under a key is read back after the
+    ''' connection is closed and opened again, a second write replaces it, and a key never written
+    ''' reads as its default.
+    ''' </summary>
+    <Fact>
+    Public Sub SettingsSavedAreReadBackAfterTheDatabaseIsOpenedAgain()
+        Dim lstrFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, General.DATABASE_USER_SCREEN_FIELDS & ".db"), lstrFile)
+        Dim lstrConnection As String = "Data Source=" & lstrFile & ";New=False;Compress=True;Synchronous=False"
+        Try
+            Using lobjConnection As New SQLiteConnection(lstrConnection)
+                lobjConnection.Open()
+                Assert.True(UserSettings.SetValueForKey(lobjConnection, 7, UserSettings.DefaultMarket, "NSE"))
+                Assert.True(UserSettings.SetValueForKey(lobjConnection, 7, UserSettings.DefaultMarket, "ZALVITRO"))
+                Assert.True(UserSettings.SetValueForKey(lobjConnection, 7, UserSettings.DelayInUserSearch, "1500"))
+            End Using
+            Using lobjConnection As New SQLiteConnection(lstrConnection)
+                lobjConnection.Open()
+                Assert.Equal("ZALVITRO", UserSettings.GetValueFromKey(lobjConnection, UserSettings.DefaultMarket, "NSE"))
+                Assert.Equal("1500", UserSettings.GetValueFromKey(lobjConnection, UserSettings.DelayInUserSearch, "1000"))
+                Assert.Equal("1000", UserSettings.GetValueFromKey(lobjConnection, UserSettings.DelayInScripSearchInMW, "1000"))
+            End Using
+        Finally
+            File.Delete(lstrFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnExchangeReportListsTheRowsOfTheServersAnswer()
+        Dim lstrAnswer As String = "0||2|3|~OEOrderNumber|OESymbol|OEVolume~S|S|N~8|4|3~1|2|3~1001|ACME|100~1002|BETA|250"
+        ' The list reads its columns' screen fields from the databases beside the running program.
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjReport As New frmExchangeAdminReportUSE
+            Dim lobjRefresh As MethodInfo = GetType(frmExchangeAdminReportUSE).GetMethod("RefreshForm", BindingFlags.Instance Or BindingFlags.NonPublic)
+            lobjRefresh.Invoke(lobjReport, {lstrAnswer})
+            Dim lobjOrders = CType(lobjReport.Controls.Find("ctlInheritedListOrder", True)(0), InheritedList.InheritedVirtualListfast)
+            Assert.Equal(2, lobjOrders.GetItemCount())
+            Assert.True(lobjReport.Controls.Find("btnFind", True)(0).Enabled)
+        End Using
+    End Sub
+
+End Class
