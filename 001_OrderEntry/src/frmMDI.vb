@@ -54,6 +54,7 @@ Public Class frmMDI
     Private ctlMenu As Object
     Private WithEvents tmrLock As New Timer
     Private mobjLogin As frmLogin
+    Private mobjTabForms As New Dictionary(Of TabPage, Form)
 #End Region
 
 #Region "Start, login and logout"
@@ -103,6 +104,8 @@ Public Class frmMDI
         gblnMDIClosing = False
         mobjLogin = New frmLogin
         mobjLogin.ShowDialog(Me)
+        ' The login ends by hiding; Mono enables the forms that a dialog disabled only when it closes.
+        Me.Enabled = True
         If gobjUtilityLoginDetails Is Nothing OrElse Not gobjUtilityLoginDetails.LoginDone Then Exit Sub
         Me.Text = gstrMyTitle & " - " & gobjUtilityLoginDetails.UserLoginId
         AssignShortCuts()
@@ -229,6 +232,31 @@ Public Class frmMDI
         If lobjForm.MdiParent Is Nothing AndAlso lobjForm.Owner Is Nothing Then lobjForm.MdiParent = Me
         lobjForm.Show()
         lobjForm.Activate()
+    End Sub
+
+    ''' <summary>
+    ''' cmpForm.ShowTab calls this by name for a screen that opens in a tab: the screen gets a page
+    ''' of TabMenu (Tag "1", which Ctrl+Shift+Tab looks for), selecting the page activates the
+    ''' screen, and the page goes when the screen closes.
+    ''' </summary>
+    Private Sub AddTabPage(ByVal sender As Object, ByVal pblShow As Boolean)
+        Dim lobjForm As Form = CType(sender, Form)
+        Dim lobjPage As New TabPage(lobjForm.Text) With {.Tag = "1"}
+        mobjTabForms(lobjPage) = lobjForm
+        TabMenu.TabPages.Add(lobjPage)
+        TabMenu.Visible = True
+        AddHandler lobjForm.TextChanged, Sub() lobjPage.Text = lobjForm.Text
+        AddHandler lobjForm.Activated, Sub() TabMenu.SelectedTab = lobjPage
+        AddHandler lobjForm.FormClosed, Sub()
+                                            mobjTabForms.Remove(lobjPage)
+                                            TabMenu.TabPages.Remove(lobjPage)
+                                            TabMenu.Visible = TabMenu.TabCount > 0
+                                        End Sub
+    End Sub
+
+    Private Sub TabMenu_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TabMenu.SelectedIndexChanged
+        Dim lobjForm As Form = Nothing
+        If TabMenu.SelectedTab IsNot Nothing AndAlso mobjTabForms.TryGetValue(TabMenu.SelectedTab, lobjForm) Then lobjForm.Activate()
     End Sub
 
     Private Sub ShowOwnedScreen(ByVal pobjForm As Form)
