@@ -2,6 +2,7 @@ Imports Constants
 Imports Utilities
 Imports GUI
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmListBankTransactions
     Inherits GUI.cmpForm
 

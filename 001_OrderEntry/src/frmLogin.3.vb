@@ -612,6 +612,19 @@ ErrHandler:
     End Sub
 
     ''' <summary>
+    ''' The masters download of the connection settings. The masters database is closed while the
+    ''' download replaces it and connected again once the dialog closes.
+    ''' </summary>
+    Private Sub DownloadMasters()
+        Dim lobjDownloader As New Downloads.Downloader
+        lobjDownloader.SetDownloadParameters(gstrFtpMastersFileName, gstrFtpScreensFileName, gstrFtpServer, gstrFtpPath, gstrFtpUserName, gstrFtpPassword, _
+            gstrHttpScriptFileLocation, gobjUtilityConnParameters.PROXYPASSWORD, gobjUtilityConnParameters.PROXYUSER)
+        DisConnectSQLLiteMasters()
+        lobjDownloader.DownloadScripts(gobjGetDataForStocks)
+        ConnectToSQLLiteMasters()
+    End Sub
+
+    ''' <summary>
     ''' Posts the login id, passwords, version and the masters' sequence ids to the server. A
     ''' failed answer shows the server's message and leaves the form open; a good one fills the
     ''' login details, asks for a new password when the server wants one, and hides the form.
@@ -648,7 +661,11 @@ ErrHandler:
 
         gobjUtilityLoginDetails.UserLoginId = txtUserId.Text.Trim
         saveLastLoggedUser()
+        ' The Script Master box fetches the masters afresh after the login.
+        If chkbscriptmaster.Checked Then DownloadMasters()
         ShowDealerCertExpiryMessage()
+        ' The splash that the form's Load shows behind it ends with the login.
+        BOWSplashScreen.Close()
         HideLoginForm()
     End Sub
 
@@ -691,10 +708,35 @@ ErrHandler:
         gblnInstitutionalOrders = gobjUtilityLoginDetails.InstitutionalClient
         BROKER_ID = lstrFields(LOGIN_DETAILS_RECD.BrokerId)
         gstrCatExMkt = lstrFields(LOGIN_DETAILS_RECD.CategoryExchgMkt)
+        InitializeEMS(gstrCatExMkt)
         gstrDealCerExp = lstrFields(LOGIN_DETAILS_RECD.DealerCertExpiry)
+        ' The scrips of the session's exchanges come from the masters database.
+        ConnectToSQLLiteMasters()
         gobjUtilityLoginDetails.LoginDone = True
         Return ""
     End Function
+
+    ''' <summary>
+    ''' gstrCatExMkt holds comma-separated entries of "category^exchange^market^segment" ids, the
+    ''' combinations the user trades; each id marks its own position in the EMS tables.
+    ''' </summary>
+    Private Shared Sub InitializeEMS(ByVal pstrCatExMkt As String)
+        Dim lintExchanges(gobjUtilityEMS.EXCHANGES.Length - 1) As Integer
+        Dim lintMarkets(lintExchanges.Length - 1, gobjUtilityEMS.MARKETS.Length - 1) As Integer
+        Dim lintSegments(lintExchanges.Length - 1, gobjUtilityEMS.MARKETS.Length - 1, gobjUtilityEMS.SEGMENTS.Length - 1) As Integer
+        Dim lintExMktCat(lintExchanges.Length - 1, gobjUtilityEMS.MARKETS.Length - 1, General.CTGRY_COMMODITIES_VALUE) As Integer
+        For Each lstrEntry As String In pstrCatExMkt.Split(","c)
+            Dim larrIds() As String = lstrEntry.Split("^"c)
+            If larrIds.Length > 3 Then
+                Dim lintExchange As Integer = CInt(larrIds(1)), lintMarket As Integer = CInt(larrIds(2)), lintSegment As Integer = CInt(larrIds(3))
+                lintExchanges(lintExchange) = lintExchange
+                lintMarkets(lintExchange, lintMarket) = lintMarket
+                lintSegments(lintExchange, lintMarket, lintSegment) = lintSegment
+                lintExMktCat(lintExchange, lintMarket, CInt(larrIds(0))) = 1
+            End If
+        Next
+        gobjUtilityEMS.InitializeEMS(lintExchanges, lintMarkets, lintSegments, gobjUtilityEMS.MARKETS.Length - 1, gobjUtilityEMS.SEGMENTS.Length - 1, lintExMktCat)
+    End Sub
 
     ''' <summary>
     ''' Record 0 is the answer's header and records 1 to 4 describe the fields.

@@ -92,6 +92,8 @@ Partial Class frmMDI
             Select Case lstrCode
                 Case MessageIdentifiers.MESSAGE_MARKET_BY_PRICE_TEXT
                     If gfrmMarketByPrice IsNot Nothing Then gfrmMarketByPrice.MessageArrived(pstrMessage)
+                    ' An open chart subscribed to the scrip's depth takes its bars from the same message.
+                    If Is_ChartsOpen() Then SendDataToChart(pstrMessage)
                 Case MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT, MessageIdentifiers.MESSAGE_OPEN_INTEREST_TEXT
                     If gfrmMarketWatch IsNot Nothing Then
                         For Each lobjWatch As frmMultiLegMW In gfrmMarketWatch.ToArray()

@@ -252,7 +252,7 @@ Partial Module modMDI
                     KillDirectBcastProcess()
 
                     SaveMulticastSettings()
-                    Dim startInfo As ProcessStartInfo = New ProcessStartInfo(System.Windows.Forms.Application.StartupPath + "\" + "DirectController")
+                    Dim startInfo As ProcessStartInfo = New ProcessStartInfo(IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "DirectController.exe"))
                     startInfo.WindowStyle = ProcessWindowStyle.Hidden
                     Process.Start(startInfo)
                 Catch expCode As Exception

@@ -11,13 +11,10 @@ Public Class LoginTests
 
     ''' <summary>
     ''' The terminal's state after a good login of user 7, an administrator (type 3), in a session
-    ''' whose exchanges are ZALVITRO (1) alone.
+    ''' whose exchanges are ZALVITRO (1) alone: securities (1) on its equity market and segment (1).
     ''' </summary>
     Friend Shared Function LogIn() As String
-        Dim lintExchanges(7) As Integer
-        lintExchanges(1) = 1
-        Utilities.UtilitiesHelper.UtilityEMS.GetInstance.InitializeEMS(lintExchanges, New Integer(7, 9) {}, New Integer(7, 9, 6) {}, 9, 6, New Integer(7, 9, 3) {})
-        Return frmLogin.ApplyLoginDetails(New RecordHelper("0|Login successful|1|18~" & FIELDS & "~S~1~1~7|abc123|Admin|One|BROKER|3|1|0|1|0|1|1|1|1|0|1||"))
+        Return frmLogin.ApplyLoginDetails(New RecordHelper("0|Login successful|1|18~" & FIELDS & "~S~1~1~7|abc123|Admin|One|BROKER|3|1|0|1|0|1|1|1|1|0|1|1^1^1^1|"))
     End Function
 
     <Fact>
@@ -33,6 +30,9 @@ Public Class LoginTests
         Assert.True(modMDI.gblnZALROROSelf)
         Assert.False(modMDI.gblnZALROROAll)
         Assert.Equal("abc123", Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.LoginKeyValue)
+        ' The session's exchanges come with the answer: ZALVITRO is one of them, NSE (2) is not.
+        Assert.Equal("ZALVITRO", Utilities.UtilitiesHelper.UtilityEMS.GetInstance.GetExchangeString("1"))
+        Assert.Equal("", Utilities.UtilitiesHelper.UtilityEMS.GetInstance.GetExchangeString("2"))
     End Sub
 
     <Fact>
@@ -56,6 +56,27 @@ Public Class LoginTests
             Assert.True(lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F3)))
             Assert.True(lobjMDI.IsFormAlreadyOpen(GetType(frmListOrders), False, True, False))
             modMDI.gfrmMDIMain = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The login connects the masters database beside the program: its scrips are found through
+    ''' the business logic that the screens and the chart share.
+    ''' </summary>
+    <Fact>
+    Public Sub TheLoginConnectsTheMasters()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & _
+                        "INSERT INTO Securities VALUES (10, 'ACC', 'EQ', 'ACC LIMITED', 'INE012A01025', 500410, 22, 1, 1, 5, 5, 'ACC', 'ACC LTD', 'A', 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            LogIn()
+            Assert.Equal(22L, CType(modMDI.gobjBusinessLogic.ScriptDetails.GetScript(2, 1, "ACC", "EQ"), Utilities.SecurityBase).Token)
+            modMDI.DisConnectSQLLiteMasters()
         End Using
     End Sub
 
