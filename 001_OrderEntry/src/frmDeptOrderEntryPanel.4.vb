@@ -411,8 +411,8 @@ Partial Public Class frmDeptOrderEntryPanel
     End Function
 
     Private Sub frmDeptOrderEntryPanel_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Locks the window at the stored size, so any resize is undone.
-        Size = mobjSize
+        ' Locks the window at the size Load stored, so any later resize is undone.
+        If Not mobjSize.IsEmpty Then Size = mobjSize
     End Sub
 
     Private Sub chkNegotiate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNegotiate.CheckedChanged

@@ -150,7 +150,6 @@ Partial Class frmDeptOrderEntryPanel
 
         Me.Controls.Add(Me.pnlBottom)
         Me.Controls.Add(Me.pnlTop)
-        Me.MinimumSize = New System.Drawing.Size(1010, 80)
         Me.ClientSize = New System.Drawing.Size(1010, 80)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.KeyPreview = True

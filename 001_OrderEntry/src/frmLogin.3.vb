@@ -660,6 +660,8 @@ ErrHandler:
         End If
 
         gobjUtilityLoginDetails.UserLoginId = txtUserId.Text.Trim
+        ' The lock screen (frmLockTerminal) unlocks with this password.
+        gstrPassword = txtPassword.Text.Trim
         saveLastLoggedUser()
         ' The Script Master box fetches the masters afresh after the login.
         If chkbscriptmaster.Checked Then DownloadMasters()

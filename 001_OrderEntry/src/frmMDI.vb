@@ -109,6 +109,8 @@ Public Class frmMDI
         If gobjUtilityLoginDetails Is Nothing OrElse Not gobjUtilityLoginDetails.LoginDone Then Exit Sub
         Me.Text = gstrMyTitle & " - " & gobjUtilityLoginDetails.UserLoginId
         AssignShortCuts()
+        ' The session's own market watches: the market watch screens add the ones saved at the server.
+        gobjMarketWatchColl = New ZALRORO.LocalMarketWatch.MarketWatchCollection
         SetLockTerminal()
         StartDirectBroadcast()
     End Sub
@@ -331,39 +333,76 @@ Public Class frmMDI
     End Sub
 
     Public Sub CMBuyOrder(ByVal e As KeyEventArgs)
-        OpenOrderEntry()
+        OpenOrderWindow(BUY_VALUE, MKT_EQUITY_VALUE, MKT_EGR_VALUE, MKT_DEBT_VALUE)
     End Sub
 
     Public Sub CMSellOrder(ByVal e As KeyEventArgs)
-        OpenOrderEntry()
+        OpenOrderWindow(SELL_VALUE, MKT_EQUITY_VALUE, MKT_EGR_VALUE, MKT_DEBT_VALUE)
     End Sub
 
     Public Sub FNOBuyOrder(ByVal e As KeyEventArgs)
-        OpenOrderEntry()
+        OpenOrderWindow(BUY_VALUE, MKT_DERIVATIVE_VALUE)
     End Sub
 
     Public Sub FNOSellOrder(ByVal e As KeyEventArgs)
-        OpenOrderEntry()
+        OpenOrderWindow(SELL_VALUE, MKT_DERIVATIVE_VALUE)
     End Sub
 
     Public Sub CommoditiesBuyOrder(ByVal e As KeyEventArgs)
-        OpenOrderEntry()
+        OpenOrderWindow(BUY_VALUE, MKT_COMMODITIES_VALUE)
     End Sub
 
     Public Sub CommoditiesSellOrder(ByVal e As KeyEventArgs)
-        OpenOrderEntry()
+        OpenOrderWindow(SELL_VALUE, MKT_COMMODITIES_VALUE)
     End Sub
 
     Public Sub CurrencyBuyOrder(ByVal e As KeyEventArgs)
-        OpenOrderEntry()
+        OpenOrderWindow(BUY_VALUE, MKT_CURRENCY_VALUE)
     End Sub
 
     Public Sub CurrencySellOrder(ByVal e As KeyEventArgs)
-        OpenOrderEntry()
+        OpenOrderWindow(SELL_VALUE, MKT_CURRENCY_VALUE)
     End Sub
 
     ''' <summary>
-    ''' The order entry window (frmDeptOrderEntryPanel), one for the session.
+    ''' Opens an order on the side given (1 buy, 2 sell) for the scrip selected in the active market
+    ''' watch when it is of one of the markets given: a debt scrip in the debt panel, the others in
+    ''' the floating order window, as My Stocks opens its orders. Otherwise an empty order of the
+    ''' first market given, cash for equity and derivatives for the rest.
+    ''' </summary>
+    Private Sub OpenOrderWindow(ByVal pintBuySell As Integer, ByVal ParamArray pintMarkets() As Integer)
+        Dim lstrKey As String = ""
+        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(If(lstrKey, ""), pintBuySell, 0)
+        If lobjOrders.Count = 0 OrElse Array.IndexOf(pintMarkets, CType(lobjOrders(0), OrderEntry.OrderInfo).MarketID) < 0 Then
+            Dim lobjOrder As OrderEntry.OrderInfo
+            If pintMarkets(0) = MKT_EQUITY_VALUE Then
+                lobjOrder = New OrderEntry.CashOrderInfo With {.Exchange = gstrCMExchange}
+            Else
+                lobjOrder = New OrderEntry.DerivativesOrderInfo With {.Exchange = gstrFNOExchange}
+            End If
+            lobjOrder.Market = CStr(pintMarkets(0))
+            lobjOrder.BuySellIndicator = If(pintBuySell = SELL_VALUE, SELL, BUY)
+            lobjOrder.BackOfficeId = gobjUtilityLoginDetails.UserBackOfficeId
+            lobjOrders = New ArrayList From {lobjOrder}
+        ElseIf CType(lobjOrders(0), OrderEntry.OrderInfo).MarketID = MKT_DEBT_VALUE Then
+            Dim lobjScrip As OrderEntry.DerivativesOrderInfo = CType(lobjOrders(0), OrderEntry.DerivativesOrderInfo)
+            OpenOrderEntry()
+            gfrmDeptOrderEntry.AddOrder(New OrderEntry.DeptOrderEntry With {.DeptContract = TryCast(lobjScrip.ContractInfo, Utilities.BOND), .Exchange = lobjScrip.Exchange,
+                                        .Market = lobjScrip.Market, .Token = lobjScrip.Token, .BuySellIndicator = lobjScrip.BuySellIndicator, .BackOfficeId = lobjScrip.BackOfficeId})
+            Exit Sub
+        End If
+        If gfrmFloatingOrder Is Nothing OrElse gfrmFloatingOrder.IsDisposed Then
+            gfrmFloatingOrder = New frmFloatingOrder()
+            Me.AddOwnedForm(gfrmFloatingOrder)
+            gfrmFloatingOrder.Show()
+        End If
+        gfrmFloatingOrder.Addorder(lobjOrders)
+        gfrmFloatingOrder.Activate()
+    End Sub
+
+    ''' <summary>
+    ''' The debt order entry window (frmDeptOrderEntryPanel), one for the session.
     ''' </summary>
     Private Sub OpenOrderEntry()
         If gfrmDeptOrderEntry Is Nothing OrElse gfrmDeptOrderEntry.IsDisposed Then

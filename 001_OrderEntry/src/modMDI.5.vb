@@ -120,18 +120,31 @@ Partial Module modMDI
     Function Putfocus(ByVal hwnd As IntPtr) As IntPtr
         ' A zero handle falls back to the visible active MDI child, and then to the main window.
         If hwnd <> IntPtr.Zero Then
-            Putfocus_Main(hwnd)
+            SetFocusOrFocusControl(hwnd)
         Else
             If gfrmMDIMain.ActiveMdiChild IsNot Nothing AndAlso _
                gfrmMDIMain.ActiveMdiChild.Visible = True AndAlso _
                gfrmMDIMain.ActiveMdiChild.Handle <> IntPtr.Zero Then
 
-                Putfocus_Main(gfrmMDIMain.ActiveMdiChild.Handle)
+                SetFocusOrFocusControl(gfrmMDIMain.ActiveMdiChild.Handle)
             Else
-                Putfocus_Main(gfrmMDIMain.Handle)
+                SetFocusOrFocusControl(gfrmMDIMain.Handle)
             End If
         End If
     End Function
+
+    ''' <summary>
+    ''' user32's SetFocus; where user32 has none (Mono), the form or control of that handle takes
+    ''' the focus.
+    ''' </summary>
+    Private Sub SetFocusOrFocusControl(ByVal hwnd As IntPtr)
+        Try
+            Putfocus_Main(hwnd)
+        Catch ex As EntryPointNotFoundException
+            Dim lobjControl As Control = Control.FromHandle(hwnd)
+            If lobjControl IsNot Nothing Then lobjControl.Focus()
+        End Try
+    End Sub
 
     Public Sub activateFormOnALTTAB()
         Try
