@@ -12,7 +12,7 @@ namespace BrokerServer
 {
     public partial class Servlets
     {
-        const string ADMINISTRATOR = "A";
+        const string ADMINISTRATOR = "3";
         const string PENDING = "Pending", TRADED = "Traded", CANCELLED = "Cancelled";
         static readonly CultureInfo INVARIANT = CultureInfo.InvariantCulture;
         static readonly string[] LOGIN_DETAILS = { "UserId", "LoginKeyValue", "UserFirstName", "UserLastName", "UserBackOfficeId", "UserType", "AllowDownload", "ZALROROAll", "ZALROROSelf", "Speculative", "ProOrders", "BrokerId", "InstitutionalOrders", "DownloadScripts", "TransactionPassword", "MTMADMIN", "CategoryExchgMkt", "DealerCertExpiry" };
@@ -61,6 +61,13 @@ namespace BrokerServer
                     case "getlistofcashandfutureprice": return CashAndFuturePrices(pobjParameters["SecurityKeys"]);
                     case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);
                     case "dataforfinchart": return FinChart(pobjParameters);
+                    case "preaddarbitragemarketwatch": return PreAddMarketWatch(lobjUser);
+                    case "preeditarbitragemarketwatch": return PreEditMarketWatch(lobjUser, pobjParameters);
+                    case "addarbitragemarketwatch": return SaveMarketWatch(lobjUser, pobjParameters, true);
+                    case "editarbitragemarketwatch": return SaveMarketWatch(lobjUser, pobjParameters, false);
+                    case "deletemarketwatch": return DeleteMarketWatch(lobjUser, pobjParameters);
+                    case "listarbitragemarketwatch": return ListMarketWatch(lobjUser, pobjParameters);
+                    case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
                 }
                 if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase) || (pstrServlet.StartsWith("List", StringComparison.OrdinalIgnoreCase) && (pstrServlet.IndexOf("Contract", StringComparison.OrdinalIgnoreCase) >= 0 || pstrServlet.IndexOf("Securit", StringComparison.OrdinalIgnoreCase) >= 0)))
                     return ContractSearch(pstrServlet, pobjParameters, lstrKey);
@@ -440,7 +447,8 @@ namespace BrokerServer
         /// <summary>
         /// PreAdd/PreEdit/Add/Edit/Delete/List/View/Get + table name ("EditRoles" and
         /// "GetRoleDetails" name the table Role). Writes to the administration tables are for
-        /// administrators. A row's id is its first field ending in "ID".
+        /// administrators. A row's id is its first field ending in "ID" (capitals first, so that
+        /// "userbackofficeid" posted before FMID is not taken for it).
         /// </summary>
         string Generic(string pstrServlet, Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters, string pstrKey)
         {
@@ -454,7 +462,8 @@ namespace BrokerServer
             Dictionary<string, string> lobjPosted = Store.NewRow();
             foreach (string lstrName in pobjParameters.AllKeys.Take(pobjParameters.Count - 1))
                 if (!string.IsNullOrEmpty(lstrName) && pobjParameters[lstrName] != pstrKey) lobjPosted[lstrName] = pobjParameters[lstrName];
-            string lstrId = lobjRows.SelectMany(r => r.Keys).Concat(lobjPosted.Keys).FirstOrDefault(n => n.EndsWith("ID", StringComparison.OrdinalIgnoreCase)) ?? "ID";
+            List<string> lobjNames = lobjRows.SelectMany(r => r.Keys).Concat(lobjPosted.Keys).ToList();
+            string lstrId = lobjNames.FirstOrDefault(n => n.EndsWith("ID", StringComparison.Ordinal)) ?? lobjNames.FirstOrDefault(n => n.EndsWith("ID", StringComparison.OrdinalIgnoreCase)) ?? "ID";
             bool lblnWrite = lstrOperation == "Add" || lstrOperation == "Edit" || lstrOperation == "Delete";
             if (lblnWrite && !pblnAdmin && ADMIN_TABLES.Contains(lstrTable)) return BrokerServer.Answer.Failure("Only an administrator may change " + lstrTable);
             switch (lstrOperation)
