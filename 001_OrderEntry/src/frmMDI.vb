@@ -104,11 +104,21 @@ Public Class frmMDI
         gblnMDIClosing = False
         mobjLogin = New frmLogin
         mobjLogin.ShowDialog(Me)
-        ' The login ends by hiding; Mono enables the forms that a dialog disabled only when it closes.
+        ' The login ends by hiding; Mono enables the forms that a dialog disabled (the screens left
+        ' open by a logout too) only when it closes.
         Me.Enabled = True
+        For Each lobjChild As Form In Me.MdiChildren
+            lobjChild.Enabled = True
+        Next
         If gobjUtilityLoginDetails Is Nothing OrElse Not gobjUtilityLoginDetails.LoginDone Then Exit Sub
         Me.Text = gstrMyTitle & " - " & gobjUtilityLoginDetails.UserLoginId
         AssignShortCuts()
+        ' The user's settings, order settings among them, from the store the login names.
+        If gblnZALROROAll OrElse gblnZALROROSelf Then
+            GetUserSettingsSQL()
+        Else
+            GetUserSettings()
+        End If
         ' The session's own market watches: the market watch screens add the ones saved at the server.
         gobjMarketWatchColl = New ZALRORO.LocalMarketWatch.MarketWatchCollection
         SetLockTerminal()
@@ -196,6 +206,9 @@ Public Class frmMDI
     End Sub
 
     Private Sub frmMDI_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        ' The books cancel their own close to be reused (a child's cancel comes here as e.Cancel);
+        ' the program still ends.
+        e.Cancel = False
         gblnMDIClosing = True
         EndSession()
     End Sub
@@ -381,6 +394,9 @@ Public Class frmMDI
             Else
                 lobjOrder = New OrderEntry.DerivativesOrderInfo With {.Exchange = gstrFNOExchange}
             End If
+            ' The current exchange when the login has it in that market, else the login's first one there.
+            Dim lstrExchanges() As String = gobjUtilityEMS.GetValidExchanges(pintMarkets(0))
+            If lstrExchanges IsNot Nothing AndAlso lstrExchanges.Length > 0 AndAlso Array.IndexOf(lstrExchanges, lobjOrder.Exchange) < 0 Then lobjOrder.Exchange = lstrExchanges(0)
             lobjOrder.Market = CStr(pintMarkets(0))
             lobjOrder.BuySellIndicator = If(pintBuySell = SELL_VALUE, SELL, BUY)
             lobjOrder.BackOfficeId = gobjUtilityLoginDetails.UserBackOfficeId
