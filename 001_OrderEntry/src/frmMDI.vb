@@ -394,9 +394,6 @@ Public Class frmMDI
             Else
                 lobjOrder = New OrderEntry.DerivativesOrderInfo With {.Exchange = gstrFNOExchange}
             End If
-            ' The current exchange when the login has it in that market, else the login's first one there.
-            Dim lstrExchanges() As String = gobjUtilityEMS.GetValidExchanges(pintMarkets(0))
-            If lstrExchanges IsNot Nothing AndAlso lstrExchanges.Length > 0 AndAlso Array.IndexOf(lstrExchanges, lobjOrder.Exchange) < 0 Then lobjOrder.Exchange = lstrExchanges(0)
             lobjOrder.Market = CStr(pintMarkets(0))
             lobjOrder.BuySellIndicator = If(pintBuySell = SELL_VALUE, SELL, BUY)
             lobjOrder.BackOfficeId = gobjUtilityLoginDetails.UserBackOfficeId
