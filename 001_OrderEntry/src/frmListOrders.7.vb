@@ -65,18 +65,18 @@ Partial Public Class frmListOrders
                 Dim strMessageAfterHeader As String = strMessageData_New.Substring(intindexTo + 1, strMessageData_New.Length - (intindexTo + 1))
                 Dim OrderMsgKeyFTNHouse As String = strHeaderData + strMessageAfterHeader
                 Dim objRcHelper As New RecordHelper(OrderMsgKeyFTNHouse)
-                Dim strClientId As String = objRcHelper.getFieldByName(1, "Client Id")
-                Dim strInternalRefNo As String = objRcHelper.getFieldByName(1, "Internal Ref. No.")
+                Dim strClientId As String = objRcHelper.getFieldByName(1, "Client Id", 0)
+                Dim strInternalRefNo As String = objRcHelper.getFieldByName(1, "Internal Ref. No.", 0)
                 ' Inner key is "ClientId^InternalRefNo". FetchDataFromMemoryHash cuts the client
                 ' id at the first "^", so the separator must stay.
                 Dim strOrderKeyFTNHouse As String = strClientId.Trim() + "^" + strInternalRefNo.Trim()
-                Dim strOenToken As String = objRcHelper.getFieldByName(1, "OENToken")
+                Dim strOenToken As String = objRcHelper.getFieldByName(1, "OENToken", 0)
 
-                Dim strOEToken As String = objRcHelper.getFieldByName(1, "OEToken")
-                Dim strMarket As String = objRcHelper.getFieldByName(1, "Market")
+                Dim strOEToken As String = objRcHelper.getFieldByName(1, "OEToken", 0)
+                Dim strMarket As String = objRcHelper.getFieldByName(1, "Market", 0)
 
-                Dim strExch As String = objRcHelper.getFieldByName(1, "Exch")
-                Dim strPendingQtyFTNHouse As String = objRcHelper.getFieldByName(1, "Pending Qty")
+                Dim strExch As String = objRcHelper.getFieldByName(1, "Exch", 0)
+                Dim strPendingQtyFTNHouse As String = objRcHelper.getFieldByName(1, "Pending Qty", 0)
                 ' Outer key is "OEToken^ExchangeId^MarketId", the same form the trade branch and
                 ' FetchDataFromMemoryHash build.
                 Dim StrtokenForOrderMapFTNHouse As String = strOEToken + "^" + gobjUtilityEMS.GetExchangeId(strExch) + "^" + gobjUtilityEMS.GetMarketId(strMarket)
@@ -205,7 +205,7 @@ Partial Public Class frmListOrders
                             Dim sActKey As String = objlist.Item(intloop)
                             Dim strOrderDetailsToupdate As String = strHeadKey + sActKey
                             Dim objTradeRcHelper As RecordHelper = New RecordHelper(strOrderDetailsToupdate)
-                            Dim strPrQty As String = objTradeRcHelper.getFieldByName(1, "Pending Qty")
+                            Dim strPrQty As String = objTradeRcHelper.getFieldByName(1, "Pending Qty", 0)
                             Dim sQty As String
                             Dim strPending As String
                             sQty = lobjTradeRecordHelper.getField(0, CInt(mobjTradeNameLocationMap("QTY")))
@@ -354,7 +354,7 @@ Partial Public Class frmListOrders
                                         Dim strActualuserData As String = lstUserData.Item(NewLoopCount)
                                         Dim strFinalUserData As String = strHeaderColumns + "~" + strActualuserData
                                         Dim objrcHelper As New RecordHelper(strFinalUserData)
-                                        Dim strRole As String = objrcHelper.getFieldByName(1, "User/Admin")
+                                        Dim strRole As String = objrcHelper.getFieldByName(1, "User/Admin", 0)
                                         ' With gbLtdMsgSend off, the own filter hides rows whose
                                         ' User/Admin is not the login id. With it on, the filter
                                         ' applies only to normal users on the admin menu.
@@ -433,7 +433,7 @@ Partial Public Class frmListOrders
                                         Dim stractualUserData As String = lstUserData.Item(NwLpCnt)
                                         Dim stractualUserData_New As String = strHeaderColumns + "~" + stractualUserData
                                         Dim objNewRecHelper As RecordHelper = New RecordHelper(stractualUserData_New)
-                                        Dim sRole As String = objNewRecHelper.getFieldByName(1, "User/Admin")
+                                        Dim sRole As String = objNewRecHelper.getFieldByName(1, "User/Admin", 0)
                                         If Not gbLtdMsgSend Then
                                             If IsOwnFiltered AndAlso sRole.ToUpper() <> gobjUtilityLoginDetails.UserLoginId.ToUpper() Then
                                                 Continue For

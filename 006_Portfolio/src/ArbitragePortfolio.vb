@@ -38,7 +38,7 @@ Public Class ArbitragePortfolio
     ''' </summary>
     Public Function Add() As Boolean
         Dim lobjAnswer As RecordHelper = Request("AddArbitragePortfolio", New String() {"APID", "APName", "APFutureLeg"}, New String() {"0", mstrName, mintFutureLeg.ToString})
-        mintID = CInt(lobjAnswer.getFieldByName(5, "APID"))
+        mintID = CInt(lobjAnswer.getFieldByName(5, "APID", 1))
         Return True
     End Function
 
@@ -64,8 +64,8 @@ Public Class ArbitragePortfolio
         pobjCombo.Items.Clear()
         pobjCombo.DisplayMember = "Name"
         For lintRecord As Integer = 5 To lobjAnswer.numberOfRecords - 1
-            Dim lobjPortfolio As New ArbitragePortfolio(lobjAnswer.getFieldByName(lintRecord, "APName"), CInt(lobjAnswer.getFieldByName(lintRecord, "APFutureLeg")))
-            lobjPortfolio.mintID = CInt(lobjAnswer.getFieldByName(lintRecord, "APID"))
+            Dim lobjPortfolio As New ArbitragePortfolio(lobjAnswer.getFieldByName(lintRecord, "APName", 1), CInt(lobjAnswer.getFieldByName(lintRecord, "APFutureLeg", 1)))
+            lobjPortfolio.mintID = CInt(lobjAnswer.getFieldByName(lintRecord, "APID", 1))
             pobjCombo.Items.Add(lobjPortfolio)
             lobjPortfolios(lobjPortfolio.mintID) = lobjPortfolio
         Next

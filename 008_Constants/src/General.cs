@@ -250,15 +250,17 @@ namespace Constants
         public const string SmallerThen = "<";
         public const string SmallerThenEqualTo = "<=";
 
-        // Server answers: the first field of the header record is "0" on success, and the data
-        // records start at ROW_DATA_START (RecordSplitter.RecordHelper).
+        // Server answers: the first field of the header record is "0" on success. A record answer
+        // (PreEdit, GetUserDetails, a search with its names inserted, an add template) holds
+        // its field names in record ROW_COLUMN_NAME and its data from ROW_DATA_START; a list
+        // answer holds its names in record 1 and its data from record 5 (RecordSplitter.RecordHelper).
         public const string SUCCESS_FLAG = "0";
         /// <summary>Separators of a server answer: records by "~", fields by "|", and the status from its message by "|".</summary>
         public const string RECORD_SEPERATOR = "~";
         public const string COL_SEPERATOR = "|";
         public const string MESSAGE_SEPERATOR = "|";
-        public const int ROW_COLUMN_NAME = 1;
-        public const int ROW_DATA_START = 5;
+        public const int ROW_COLUMN_NAME = 2;
+        public const int ROW_DATA_START = 3;
         public const string COMMA = ",";
         public const string YESNO_Y = "Y";
         public const string YESNO_N = "N";

@@ -21,7 +21,9 @@ End Enum
 ''' "0||1|2~Id|Name~...~7|ABC" gives record 0 = {"0", "", "1", "2"}. An answer of the list servlets
 ''' is: record 0 the header (status code, message, number of data records, number of fields and an
 ''' optional totals row), record 1 the field names, 2 the types, 3 the lengths, 4 the positions,
-''' and the data records from 5 on. Every piece is kept, empty ones too.
+''' and the data records from 5 on. A record answer ("0||~1|~names~values") holds its field names
+''' in record General.ROW_COLUMN_NAME (2) and its data from General.ROW_DATA_START (3). Every
+''' piece is kept, empty ones too.
 ''' </summary>
 Public Class RecordHelper
 
@@ -87,14 +89,15 @@ Public Class RecordHelper
     End Sub
 
     ''' <summary>
-    ''' The field whose name stands at the same place in the names record (record 1 unless given),
-    ''' or Nothing when no field has that name. Names match exactly.
+    ''' The field whose name stands at the same place in the names record (that of a record
+    ''' answer, General.ROW_COLUMN_NAME, unless given), or Nothing when no field has that name.
+    ''' Names match exactly.
     ''' </summary>
-    Public Function getFieldByName(ByVal pintRecord As Integer, ByVal pstrFieldName As String, Optional ByVal pintNameRecord As Integer = 1) As String
+    Public Function getFieldByName(ByVal pintRecord As Integer, ByVal pstrFieldName As String, Optional ByVal pintNameRecord As Integer = General.ROW_COLUMN_NAME) As String
         Return getField(pintRecord, FieldIndex(pstrFieldName, pintNameRecord))
     End Function
 
-    Public Sub setFieldByName(ByVal pintRecord As Integer, ByVal pstrFieldName As String, ByVal pstrValue As String, Optional ByVal pintNameRecord As Integer = 1)
+    Public Sub setFieldByName(ByVal pintRecord As Integer, ByVal pstrFieldName As String, ByVal pstrValue As String, Optional ByVal pintNameRecord As Integer = General.ROW_COLUMN_NAME)
         setField(pintRecord, FieldIndex(pstrFieldName, pintNameRecord), pstrValue)
     End Sub
 

@@ -1,6 +1,7 @@
 // Stand-in for the broker's server (not part of the product): the servlets that read the contracts
-// and users without changing them. Contract searches and lists answer the masters rows (the column
-// names of Masters.sql, as the terminal's contract beans name them); the arbitrage screens get a
+// and users without changing them. Contract lists answer the masters rows (the column names of
+// Masters.sql, as the terminal's contract beans name them), searches the same rows bare, in the
+// order of the names the screens insert; the arbitrage screens get a
 // portfolio's lines priced from the contracts; the pin mailer gets the users' address records.
 using System;
 using System.Collections.Generic;
@@ -14,6 +15,16 @@ namespace BrokerServer
     {
         static readonly string[] ARBITRAGE_FIELDS = { "Symbol", "Series", "Cash Price", "Weightage", "Future Price", "Calculated Amount", "Lot Size", "Calculated Lots", "Actual Lots", "Calculated Quantity", "Actual Amount", "Flag", "SecurityKey" };
         static readonly string[] USER_STATUS = { "", "Active", "Inactive", "Suspended" };
+        /// <summary>
+        /// The fields of a search answer's rows, in the order of the names that the search screens
+        /// insert after the header (a security's NSE and ZALVITRO ids are both its own id here).
+        /// </summary>
+        static readonly Dictionary<string, string[]> SEARCH_FIELDS = new Dictionary<string, string[]>
+        {
+            { "Securities", new[] { "SCID", "SCSymbol", "SCCompanyName", "SCSeries", "BSCID", "BSCID" } },
+            { "Contracts", new[] { "NCNID", "NCNToken", "NCNInstrumentName", "NCNSymbol", "NCNExpiryDate", "NCNStrikePrice", "NCNOptionType" } },
+            { "ZALVITROContracts", new[] { "BCNID", "BCNToken", "BCNInstrumentType", "BCNSeriesCode", "BCNExpiryDate", "BCNStrikePrice", "BCNCallPut" } },
+        };
 
         /// <summary>
         /// The masters table that the servlet's name points at (NSE contracts when it names none),
@@ -35,6 +46,8 @@ namespace BrokerServer
                 lobjRows.Add(lobjRow);
             }
             if (lstrTable == "Securities") lobjColumns.Add("BSCID");
+            if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase))
+                return BrokerServer.Answer.Rows(SEARCH_FIELDS.ContainsKey(lstrTable) ? SEARCH_FIELDS[lstrTable] : lobjColumns.ToArray(), Filter(lobjRows, pobjParameters, pstrKey));
             return BrokerServer.Answer.Table("", lobjColumns, Filter(lobjRows, pobjParameters, pstrKey));
         }
 

@@ -20,6 +20,10 @@ namespace BrokerServer
         static readonly string[] TRADE_FIELDS = { "TRID", "TRNumber", "TROrderNumber", "TRUSID", "TRUSBackOfficeId", "TRSource", "TRMarket", "TRToken", "TRSymbol", "TRSeries", "TRBuySellIndicator", "TRVolume", "TRPrice", "TRTradeTime" };
         static readonly string[] POSITION_FIELDS = { "SELECT", "USERID", "Dealer Id", "Client", "EXCH", "MKT", "Token", "Symbol", "Series", "B. Qty", "B. Val", "S. Qty.", "S. Val", "B/F Qty", "C/F Qty", "C/F Av Pr", "CMP", "P/L", "M2M", "Intra/CNC", "Intra/CNC Flag", "Unique Identifier", "CMP Identifier" };
         static readonly string[] OPERATIONS = { "PreAdd", "PreEdit", "Add", "Edit", "Delete", "List", "View", "Get" };
+        /// <summary>The Get...Details servlets whose screens read the record layout.</summary>
+        static readonly HashSet<string> RECORD_DETAILS = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "GetUserDetails", "GetProfileDetails" };
+        /// <summary>The tables whose screens read a saved row's id and row state from records 1 and 2.</summary>
+        static readonly HashSet<string> RECORD_SAVES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Address", "Security", "IPAddress" };
         static readonly HashSet<string> ADMIN_TABLES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Role", "UserRole", "RoleAction", "Action", "UserAction", "RightLimit", "TradingRight", "UserDeposit", "Broker", "Profile", "SecurityGroup", "BroadcastMessage" };
 
         readonly Store mobjStore;
@@ -47,8 +51,10 @@ namespace BrokerServer
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
                     case "editorder": return EditOrder(lobjUser, lblnAdmin, pobjParameters);
                     case "deleteorder": case "admindeleteorder": case "cancelunsentorders": return DeleteOrders(lobjUser, lblnAdmin, pobjParameters);
-                    case "listorder": case "preeditorder": case "vieworder":
+                    case "listorder": case "vieworder":
                         return BrokerServer.Answer.Table("", ORDER_FIELDS, Filter(Own(mobjStore.Table("Order"), "OEUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
+                    case "preeditorder":
+                        return BrokerServer.Answer.Record("", ORDER_FIELDS, Filter(Own(mobjStore.Table("Order"), "OEUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
                     case "listtrade": case "tradelistservlet": case "viewtrade":
                         return BrokerServer.Answer.Table("", TRADE_FIELDS, Filter(Own(mobjStore.Table("Trade"), "TRUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
                     case "listnetposition": return BrokerServer.Answer.Table("", POSITION_FIELDS, Positions(lobjUser, lblnAdmin, pobjParameters));
@@ -68,6 +74,7 @@ namespace BrokerServer
                     case "deletemarketwatch": return DeleteMarketWatch(lobjUser, pobjParameters);
                     case "listarbitragemarketwatch": return ListMarketWatch(lobjUser, pobjParameters);
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
+                    case "usersearch": return UserSearch(pobjParameters);
                 }
                 if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase) || (pstrServlet.StartsWith("List", StringComparison.OrdinalIgnoreCase) && (pstrServlet.IndexOf("Contract", StringComparison.OrdinalIgnoreCase) >= 0 || pstrServlet.IndexOf("Securit", StringComparison.OrdinalIgnoreCase) >= 0)))
                     return ContractSearch(pstrServlet, pobjParameters, lstrKey);
@@ -446,7 +453,8 @@ namespace BrokerServer
         #region Tables by name
         /// <summary>
         /// PreAdd/PreEdit/Add/Edit/Delete/List/View/Get + table name ("EditRoles" and
-        /// "GetRoleDetails" name the table Role). Writes to the administration tables are for
+        /// "GetRoleDetails" name the table Role). PreEdit and the RECORD_DETAILS answer in the
+        /// record layout, the rest as lists. Writes to the administration tables are for
         /// administrators. A row's id is its first field ending in "ID" (capitals first, so that
         /// "userbackofficeid" posted before FMID is not taken for it).
         /// </summary>
@@ -476,12 +484,14 @@ namespace BrokerServer
                     lobjNew[lstrId] = mobjStore.NextId(lstrTable, lstrId).ToString();
                     lobjRows.Add(lobjNew);
                     mobjStore.Save();
+                    if (RECORD_SAVES.Contains(lstrTable)) return BrokerServer.Answer.Saved(lstrTable + " added", lobjNew[lstrId], RowState(lobjNew));
                     return BrokerServer.Answer.Table(lstrTable + " added", Columns(lobjRows, lobjPosted), new[] { lobjNew });
                 case "Edit":
                     Dictionary<string, string> lobjRow = lobjRows.FirstOrDefault(r => Field(r, lstrId) == Field(lobjPosted, lstrId) && Field(lobjPosted, lstrId).Length > 0);
                     if (lobjRow == null) return BrokerServer.Answer.Failure(lstrTable + " " + Field(lobjPosted, lstrId) + " not found");
                     foreach (KeyValuePair<string, string> lobjField in lobjPosted) lobjRow[lobjField.Key] = lobjField.Value;
                     mobjStore.Save();
+                    if (RECORD_SAVES.Contains(lstrTable)) return BrokerServer.Answer.Saved(lstrTable + " saved", lobjRow[lstrId], RowState(lobjRow));
                     return BrokerServer.Answer.Table(lstrTable + " saved", Columns(lobjRows, lobjPosted), new[] { lobjRow });
                 case "Delete":
                     HashSet<string> lobjIds = new HashSet<string>(Field(lobjPosted, lstrId).Split(',').Select(s => s.Trim()).Where(s => s.Length > 0));
@@ -489,8 +499,20 @@ namespace BrokerServer
                     if (lintRemoved == 0) return BrokerServer.Answer.Failure(lstrTable + " " + Field(lobjPosted, lstrId) + " not found");
                     mobjStore.Save();
                     return BrokerServer.Answer.Success(lintRemoved + " " + lstrTable + " deleted");
+                case "PreEdit":
+                    return BrokerServer.Answer.Record("", Columns(lobjRows, Store.NewRow()), Filter(lobjRows, pobjParameters, pstrKey));
             }
+            if (RECORD_DETAILS.Contains(pstrServlet))
+                return BrokerServer.Answer.Record("", Columns(lobjRows, Store.NewRow()), Filter(lobjRows, pobjParameters, pstrKey));
             return Rows(lobjRows, pobjParameters, pstrKey);
+        }
+
+        /// <summary>
+        /// The row's own row state (its field ending in "RowState"), or "".
+        /// </summary>
+        static string RowState(Dictionary<string, string> pobjRow)
+        {
+            return pobjRow.Where(f => f.Key.EndsWith("RowState", StringComparison.OrdinalIgnoreCase)).Select(f => f.Value).FirstOrDefault() ?? "";
         }
 
         /// <summary>

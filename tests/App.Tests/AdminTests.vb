@@ -93,4 +93,36 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The user search lists the users of the server's answer, read by the names that the screen
+    ''' inserts after the header: a user added by the administrator lists back.
+    ''' </summary>
+    <Fact>
+    Public Sub TheUserSearchListsTheUsersOfTheServersAnswer()
+        LoginTests.LogIn()
+        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lobjPort.Start()
+        Dim lintPort As Integer = CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
+        lobjPort.Stop()
+        Dim lstrPosted As String = Nothing
+        Using lobjServer As New Net.HttpListener, lobjUser As New frmUser
+            lobjServer.Prefixes.Add("http://127.0.0.1:" & lintPort & "/")
+            lobjServer.Start()
+            lobjServer.BeginGetContext(Sub(r)
+                                           Dim lobjContext As Net.HttpListenerContext = lobjServer.EndGetContext(r)
+                                           lstrPosted = lobjContext.Request.Url.AbsolutePath & "?" & New IO.StreamReader(lobjContext.Request.InputStream).ReadToEnd()
+                                           Dim lbytAnswer() As Byte = Text.Encoding.UTF8.GetBytes("0||~3|Newton|User|newuser1|NEW1|Active|||||0")
+                                           lobjContext.Response.OutputStream.Write(lbytAnswer, 0, lbytAnswer.Length)
+                                           lobjContext.Response.Close()
+                                       End Sub, Nothing)
+            Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER = "127.0.0.1:" & lintPort
+            lobjUser.Show()
+            Invoke(lobjUser, "btnFind_Click", Nothing, EventArgs.Empty)
+            Assert.StartsWith("/UserSearch?", lstrPosted)
+            Dim lobjList As ListView = CType(lobjUser.Controls.Find("lstUsers", True)(0), ListView)
+            Assert.Equal(1, lobjList.Items.Count)
+            Assert.Equal({"3", "newuser1"}, {lobjList.Items(0).Text, lobjList.Items(0).SubItems(1).Text})
+        End Using
+    End Sub
+
 End Class

@@ -14,8 +14,8 @@ Public Class RecordHelperTests
         Assert.Equal("0", lobjHelper.getField(enumFieldPosition.HEADER, enumHeaderFields.STATUS_CODE))
         Assert.Equal("2", lobjHelper.getField(0, 2))
         Assert.Equal(3, lobjHelper.numberOfFields(1))
-        Assert.Equal("ABC", lobjHelper.getFieldByName(RecordHelper.enmTokenMode.ORDER_BOOK, "Symbol"))
-        Assert.Equal("", lobjHelper.getFieldByName(6, "Symbol"))
+        Assert.Equal("ABC", lobjHelper.getFieldByName(RecordHelper.enmTokenMode.ORDER_BOOK, "Symbol", 1))
+        Assert.Equal("", lobjHelper.getFieldByName(6, "Symbol", 1))
         Assert.Equal("250", lobjHelper.records(6)(2))
     End Sub
 
@@ -34,9 +34,9 @@ Public Class RecordHelperTests
         Assert.Null(lobjHelper.getField(0, 9))
         Assert.Null(lobjHelper.getField(-1, 0))
         Assert.Null(lobjHelper.getRecord(7))
-        Assert.Null(lobjHelper.getFieldByName(5, "Price"))
+        Assert.Null(lobjHelper.getFieldByName(5, "Price", 1))
         lobjHelper.setField(7, 0, "x")
-        lobjHelper.setFieldByName(5, "Price", "x")
+        lobjHelper.setFieldByName(5, "Price", "x", 1)
         Assert.Equal(LIST_ANSWER, lobjHelper.GetActualData())
     End Sub
 
@@ -44,9 +44,18 @@ Public Class RecordHelperTests
     Public Sub EditedFieldsAreInTheDataBuiltBack()
         Dim lobjHelper As New RecordHelper(LIST_ANSWER)
         lobjHelper.setField(0, 1, "done")
-        lobjHelper.setFieldByName(6, "Symbol", "XYZ")
+        lobjHelper.setFieldByName(6, "Symbol", "XYZ", 1)
         Assert.Equal("0|done|2|3~Id|Symbol|Qty~N|S|N~10|20|10~1|2|3~7|ABC|100~8|XYZ|250", lobjHelper.GetActualData())
         Assert.Equal(lobjHelper.GetActualData(), lobjHelper.ToString())
+    End Sub
+
+    <Fact>
+    Public Sub ARecordAnswerIsReadByTheNamesOfItsColumnNameRecord()
+        ' An add template as frmBroker builds it: names in record 2, the blank values in record 3.
+        Dim lobjHelper As New RecordHelper("0||~1|~BRNAME|BREXID|~||")
+        lobjHelper.setFieldByName(Constants.General.ROW_DATA_START, "BREXID", "2")
+        Assert.Equal("2", lobjHelper.getFieldByName(Constants.General.ROW_DATA_START, "BREXID"))
+        Assert.Equal("0||~1|~BRNAME|BREXID|~|2|", lobjHelper.GetActualData())
     End Sub
 
     <Fact>

@@ -175,4 +175,44 @@ Public Class ScreenRulesTests
         Assert.Contains("Category value can not be Blank", Press(lobjScreen, "btnSubmit"))
         lobjScreen.ParentForm.Close()
     End Sub
+
+    ''' <summary>
+    ''' A new user's rights and limits go to the server under the names of the add template's
+    ''' column-name record, with the screen's values from its data record.
+    ''' </summary>
+    <Fact>
+    Public Sub RightsLimits_AddSendsTheUsersLimitsUnderTheTemplatesNames()
+        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lobjPort.Start()
+        Dim lintPort As Integer = CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
+        lobjPort.Stop()
+        Dim lstrPosted As String = Nothing
+        Using lobjServer As New Net.HttpListener
+            lobjServer.Prefixes.Add("http://127.0.0.1:" & lintPort & "/")
+            lobjServer.Start()
+            lobjServer.BeginGetContext(Sub(r)
+                                           Dim lobjContext As Net.HttpListenerContext = lobjServer.EndGetContext(r)
+                                           lstrPosted = lobjContext.Request.Url.AbsolutePath & "?" & New IO.StreamReader(lobjContext.Request.InputStream).ReadToEnd()
+                                           Dim lbytAnswer() As Byte = Text.Encoding.UTF8.GetBytes("0|RightLimit added|0")
+                                           lobjContext.Response.OutputStream.Write(lbytAnswer, 0, lbytAnswer.Length)
+                                           lobjContext.Response.Close()
+                                       End Sub, Nothing)
+            Dim lobjConnection As UtilityConnParameters = UtilityConnParameters.GetInstance
+            lobjConnection.SERVER = "127.0.0.1:" & lintPort
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(lobjConnection, Nothing)
+
+            Dim lobjScreen As RightsLimits = Open(New RightsLimits)
+            lobjScreen.Id = Constants.General.ADD_MODE
+            lobjScreen.CheckMode()
+            Part(Of ComboBox)(lobjScreen, "cboUserProfileLevel").SelectedIndex = 0
+            Part(Of TextBox)(lobjScreen, "txtUSLOGINID").Text = "newuser1"
+            Part(Of TextBox)(lobjScreen, "txtUSBackOfficeId").Text = "NEW1"
+            Part(Of TextBox)(lobjScreen, "txtRLUSID").Text = "3"
+            Part(Of ComboBox)(lobjScreen, "cboRLCategory").SelectedIndex = 1
+            Assert.Contains("Successfully Added", Press(lobjScreen, "btnSubmit"))
+            Assert.StartsWith("/AddRightLimit?", lstrPosted)
+            Assert.Contains("RLUSID=3&", lstrPosted)
+            lobjScreen.ParentForm.Close()
+        End Using
+    End Sub
 End Class
