@@ -1,8 +1,9 @@
 // Stand-in for the broker's server (not part of the product): the masters it hands out, made from
 // its Contract table. Equities (market 1) of ZALVITRO (exchange 1) and NSE (2) become Securities
 // rows, one per symbol and series; NSE derivatives (2, 2) Contracts rows; ZALVITRO derivatives
-// (1, 2) ZALVITROContracts rows. Ids and sequence ids are the rows' positions; prices and ticks are
-// in paise, expiries seconds from 1 Jan 1970 (UTC) with the display form "dd MMM yyyy". Masters.zip
+// (1, 2) ZALVITROContracts rows. Ids are the tokens (the terminal keys a scrip by its id), sequence
+// ids the rows' positions; prices and ticks are in paise, expiries seconds from 1 Jan 1970 (UTC) with
+// the display form "dd MMM yyyy". Masters.zip
 // holds these rows in a Masters.db of the schema 022_Utilities/src/Masters.sql; DeltaDownload
 // answers the rows past the sequence ids posted, comma separated in the column order below.
 using System;
@@ -54,7 +55,7 @@ namespace BrokerServer
                 if (larrRow == null)
                 {
                     string lstrId = (lobjSecurities.Count + 1).ToString();
-                    larrRow = new[] { lstrId, Field(lobjEquity, "Symbol"), Field(lobjEquity, "Series"), Field(lobjEquity, "Symbol"), "0", "0", "0", "0", "0", "0", "", "", "", lstrId };
+                    larrRow = new[] { Field(lobjEquity, "Token"), Field(lobjEquity, "Symbol"), Field(lobjEquity, "Series"), Field(lobjEquity, "Symbol"), "0", "0", "0", "0", "0", "0", "", "", "", lstrId };
                     lobjSecurities.Add(larrRow);
                 }
                 bool lblnZalvitro = Field(lobjEquity, "Exchange") == "1";
@@ -74,14 +75,14 @@ namespace BrokerServer
                     List<string[]> lobjRows = lobjTables["Contracts"];
                     string lstrId = (lobjRows.Count + 1).ToString();
                     string[] larrSecurity = lobjSecurities.FirstOrDefault(r => r[1] == lstrSymbol);
-                    lobjRows.Add(new[] { lstrId, Field(lobjContract, "Token"), Field(lobjContract, "InstrumentName"), lstrSymbol, lstrExpiry, lstrDisplay, Paise(Field(lobjContract, "StrikePrice")), lstrOption, Field(lobjContract, "LotSize"), Paise(Field(lobjContract, "TickSize")), lstrSymbol, "0", "0", larrSecurity == null ? "0" : larrSecurity[0], lstrId });
+                    lobjRows.Add(new[] { Field(lobjContract, "Token"), Field(lobjContract, "Token"), Field(lobjContract, "InstrumentName"), lstrSymbol, lstrExpiry, lstrDisplay, Paise(Field(lobjContract, "StrikePrice")), lstrOption, Field(lobjContract, "LotSize"), Paise(Field(lobjContract, "TickSize")), lstrSymbol, "0", "0", larrSecurity == null ? "0" : larrSecurity[0], lstrId });
                 }
                 else if (Field(lobjContract, "Exchange") == "1")
                 {
                     List<string[]> lobjRows = lobjTables["ZALVITROContracts"];
                     string lstrId = (lobjRows.Count + 1).ToString();
                     string lstrMonth = ldtExpiry.ToString("MMM", INVARIANT).ToUpperInvariant();
-                    lobjRows.Add(new[] { lstrId, Field(lobjContract, "Token"), Field(lobjContract, "InstrumentName"), Field(lobjContract, "ProductType"), lstrSymbol, lstrExpiry, lstrDisplay, lstrMonth, Paise(Field(lobjContract, "StrikePrice")), lstrOption, lstrOption, "0", Field(lobjContract, "LotSize"), "0", lstrSymbol + ldtExpiry.ToString("yy", INVARIANT) + lstrMonth + Field(lobjContract, "Series"), Field(lobjContract, "Token"), "1", "1", Paise(Field(lobjContract, "TickSize")), lstrId });
+                    lobjRows.Add(new[] { Field(lobjContract, "Token"), Field(lobjContract, "Token"), Field(lobjContract, "InstrumentName"), Field(lobjContract, "ProductType"), lstrSymbol, lstrExpiry, lstrDisplay, lstrMonth, Paise(Field(lobjContract, "StrikePrice")), lstrOption, lstrOption, "0", Field(lobjContract, "LotSize"), "0", lstrSymbol + ldtExpiry.ToString("yy", INVARIANT) + lstrMonth + Field(lobjContract, "Series"), Field(lobjContract, "Token"), "1", "1", Paise(Field(lobjContract, "TickSize")), lstrId });
                 }
             }
             return lobjTables;

@@ -104,7 +104,9 @@ Namespace UtilitiesHelper
             If pblnUseCache AndAlso mobjScripts IsNot Nothing AndAlso mobjScripts.GetScript(lstrKey) IsNot Nothing Then
                 Return mobjScripts.GetScript(lstrKey)
             End If
-            Dim lobjScript As IScript = FirstScript(Query("SELECT * FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND Token = @p2", pintExchangeId, pintMarketId, plngToken))
+            ' Equities stand in the Securities table, contracts in MYCONTRACTS.
+            Dim lstrSource As String = If(pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE, SecuritiesOf(pintExchangeId, pintMarketId), "MYCONTRACTS")
+            Dim lobjScript As IScript = FirstScript(Query("SELECT * FROM " & lstrSource & " WHERE Exchange = @p0 AND Market = @p1 AND Token = @p2", pintExchangeId, pintMarketId, plngToken))
             If lobjScript IsNot Nothing AndAlso mobjScripts IsNot Nothing Then mobjScripts.AddScript(lstrKey, lobjScript)
             Return lobjScript
         End Function
@@ -120,6 +122,7 @@ Namespace UtilitiesHelper
         ''' <summary>Symbols of an exchange and market, optionally of one instrument, sorted.</summary>
         Public Function GetScriptSymbols(ByVal Exchange As Integer, Optional ByVal Market As Integer = -1, Optional ByVal pstrInstrumentName As String = "", Optional ByVal pstrSeries As String = "", Optional ByVal pblnShowName As Boolean = False, Optional ByVal pblnAll As Boolean = False, Optional ByVal pstrExpiryDate As String = "", Optional ByVal pstrOptionType As String = "") As String()
             Dim lstrSql As String = "SELECT DISTINCT Symbol FROM MYCONTRACTS WHERE Exchange = @p0 AND (@p1 <= 0 OR Market = @p1) AND (@p2 = '' OR UPPER(InstrumentName) = @p2) ORDER BY Symbol"
+            If Market = MKT_EQUITY_VALUE OrElse Market = MKT_EGR_VALUE Then lstrSql = "SELECT DISTINCT Symbol FROM " & SecuritiesOf(Exchange, Market) & " ORDER BY Symbol"
             Return Column(Query(lstrSql, Exchange, Market, Upper(pstrInstrumentName)))
         End Function
 
