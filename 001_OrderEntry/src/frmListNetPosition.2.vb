@@ -215,9 +215,10 @@ Partial Public Class frmListNetPosition : Inherits cmpForm : Implements IBaseFor
             gfrmSwitchPopupWinColl.Remove(Me)
 
             mblnDockpnlstate = False
-            ' Closing is cancelled, so this instance stays alive for reuse. Everything below
-            ' resets its state instead of disposing it.
+            ' Closing is cancelled and the form hidden, so this instance stays alive for reuse.
+            ' Everything below resets its state instead of disposing it.
             e.Cancel = True
+            Me.Hide()
 
             ' BeginInvoke queues the pipe change, so it runs after this handler finishes and
             ' releases the lock.

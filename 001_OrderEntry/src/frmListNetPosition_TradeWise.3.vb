@@ -103,9 +103,10 @@ Partial Public Class frmListNetPosition_TradeWise
         End If
         gfrmSwitchPopupWinColl.Remove(Me)
         mblnDockpnlstate = False
-        ' Cancelling the close keeps this form instance alive so it can be shown again. The popup
-        ' switch runs now and once more, through BeginInvoke, after the close event returns.
+        ' Cancelling the close and hiding keeps this form instance alive so it can be shown again. The
+        ' popup switch runs now and once more, through BeginInvoke, after the close event returns.
         e.Cancel = True
+        Me.Hide()
         Me.BeginInvoke(New MethodInvoker(AddressOf ShiftBetweenPopupWindowsOnEscape))
         ShiftBetweenPopupWindowsOnEscape()
         ctlInheritedList.ResetColumnFiltering()

@@ -514,15 +514,16 @@ Partial Public Class frmListTrades
     End Sub
 
     ''' <summary>
-    ''' Closing is always cancelled, so the form instance is kept and reused. It leaves the popup
-    ''' window collection, and the switch to another popup runs once now and once more after pending
-    ''' messages are processed.
+    ''' Closing is always cancelled and the form hidden, so the instance is kept and reused. It leaves
+    ''' the popup window collection, and the switch to another popup runs once now and once more after
+    ''' pending messages are processed.
     ''' </summary>
     Private Sub frmListTrades_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         SyncLock ctlInheritedList
             gfrmSwitchPopupWinColl.Remove(Me)
             mblnDockpnlstate = False
             e.Cancel = True
+            Me.Hide()
             ctlInheritedList.ResetColumnFiltering()
             ctlInheritedList.BeginInvoke(New MethodInvoker(Sub() ShiftBetweenPopupWindowsOnEscape(True)))
             ShiftBetweenPopupWindowsOnEscape(True)

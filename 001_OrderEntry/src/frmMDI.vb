@@ -110,6 +110,9 @@ Public Class frmMDI
         For Each lobjChild As Form In Me.MdiChildren
             lobjChild.Enabled = True
         Next
+        ' Nor does it give the keys back to this window: after a logout they would still go to the
+        ' logout's closed question.
+        Me.Activate()
         If gobjUtilityLoginDetails Is Nothing OrElse Not gobjUtilityLoginDetails.LoginDone Then Exit Sub
         Me.Text = gstrMyTitle & " - " & gobjUtilityLoginDetails.UserLoginId
         AssignShortCuts()
@@ -190,7 +193,9 @@ Public Class frmMDI
         Else
             gblnMDIClosing = True
             If mobjLogin IsNot Nothing Then mobjLogin.Close()
-            Me.Close()
+            ' Once the dialog that asked (the login, the lock) has ended: Mono ends a dialog through
+            ' its owner's window.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Close))
         End If
     End Sub
 
@@ -210,6 +215,12 @@ Public Class frmMDI
         ' the program still ends.
         e.Cancel = False
         gblnMDIClosing = True
+        ' The alerts' broadcast pump and the net positions' MTM threads are foreground threads:
+        ' each runs until told to stop.
+        If gobjUserAlertController IsNot Nothing Then gobjUserAlertController.StopBroadcastPump = True
+        For Each lobjNetPosition As frmListNetPosition In Application.OpenForms.OfType(Of frmListNetPosition)()
+            lobjNetPosition.IsStopAutoupdateThread = True
+        Next
         EndSession()
     End Sub
 

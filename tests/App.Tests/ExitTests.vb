@@ -1,0 +1,50 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The terminal's end and its books' close: closing the main window stops the threads that would
+''' keep the program alive, and a closed book is hidden and kept, to be shown again.
+''' </summary>
+Public Class ExitTests
+
+    Private Shared Function ThreadOf(ByVal pobjOwner As Object, ByVal pstrField As String) As Threading.Thread
+        Return CType(pobjOwner.GetType.GetField(pstrField, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(pobjOwner), Threading.Thread)
+    End Function
+
+    <Fact>
+    Public Sub ClosingTheMainWindowStopsTheForegroundThreads()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("UserAlerts.db"), lobjMDI As New frmMDI, lobjNetPosition As New frmListNetPosition
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjUserAlertController = New UserAlertsController()
+            lobjNetPosition.Show()
+            Dim lobjPump As Threading.Thread = ThreadOf(modMDI.gobjUserAlertController, "mstrBroadcastWinProcThread")
+            Dim lobjMTM As Threading.Thread = ThreadOf(lobjNetPosition, "mobjCMPThread")
+            Assert.True(lobjPump.IsAlive AndAlso lobjMTM.IsAlive)
+            ' The session is not told: no server here.
+            Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance.LoginDone = False
+            GetType(frmMDI).GetMethod("frmMDI_FormClosing", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {lobjMDI, New FormClosingEventArgs(CloseReason.UserClosing, False)})
+            Assert.True(lobjPump.Join(2000))
+            Assert.True(lobjMTM.Join(2000))
+            modMDI.gobjUserAlertController = Nothing
+            modMDI.gfrmMDIMain = Nothing
+            modMDI.gblnMDIClosing = False
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheTradeBookHidesItAndKeepsIt()
+        LoginTests.LogIn()
+        Using lobjMDI As New frmMDI, lobjBook As New frmListTrades
+            ' The close hands the focus on through the main window.
+            modMDI.gfrmMDIMain = lobjMDI
+            lobjBook.Show()
+            lobjBook.Close()
+            Assert.False(lobjBook.IsDisposed)
+            Assert.False(lobjBook.Visible)
+            modMDI.gfrmMDIMain = Nothing
+        End Using
+    End Sub
+
+End Class
