@@ -11,22 +11,24 @@ Public Class frmMarketByPrice
     Public Shared HideGridLines As Boolean
 
     Private Const MAX_DEPTH_LEVELS As Integer = 5
-    Private Const FIRST_LEVEL_POSITION As Integer = 19
-    Private Const FIELDS_PER_LEVEL As Integer = 6
+    ' Five buy levels from 15, five sell levels from 30, each quantity, price, orders.
+    Private Const FIRST_BUY_POSITION As Integer = 15
+    Private Const FIRST_SELL_POSITION As Integer = 30
+    Private Const FIELDS_PER_LEVEL As Integer = 3
 
     ''' <summary>Positions of the depth message (code 60) that the summary shows.</summary>
     Public Enum MBPField
-        LastTradePrice = 7
-        LastTradeQuantity = 8
-        LastTradeTime = 9
-        Volume = 10
-        AverageTradePrice = 11
-        OpenPrice = 12
-        HighPrice = 13
-        LowPrice = 14
-        ClosePrice = 15
-        TotalBuyQuantity = 16
-        TotalSellQuantity = 17
+        Volume = 7
+        LastTradePrice = 8
+        LastTradeQuantity = 12
+        LastTradeTime = 13
+        AverageTradePrice = 14
+        TotalBuyQuantity = 45
+        TotalSellQuantity = 46
+        OpenPrice = 47
+        HighPrice = 48
+        LowPrice = 49
+        ClosePrice = 50
     End Enum
 
     Private mstrTokenString As String = ""
@@ -113,15 +115,18 @@ Public Class frmMarketByPrice
     Public Sub MessageArrived(ByVal pstrMessage As String)
         Try
             Dim lstrFields() As String = pstrMessage.Split(CChar(Constants.StockConstants.COLUMNSEPARATOR))
-            If lstrFields.Length <= FIRST_LEVEL_POSITION - 1 OrElse lstrFields(0) <> "60" Then Exit Sub
+            If lstrFields.Length <= MBPField.ClosePrice OrElse lstrFields(0) <> "60" Then Exit Sub
             If lstrFields(4) & "^" & lstrFields(2) & "^" & lstrFields(3) <> mstrKey Then Exit Sub
             For Each lobjField As MBPFieldData In CType(mobjFields, Hashtable).Values
                 lobjField.DisplayValue = lstrFields(lobjField.BroadcastPosition)
             Next
-            Dim lintLevels As Integer = Math.Min(MAX_DEPTH_LEVELS, (lstrFields.Length - FIRST_LEVEL_POSITION) \ FIELDS_PER_LEVEL)
-            For lintLevel As Integer = 0 To lintLevels - 1
-                For lintColumn As Integer = 0 To FIELDS_PER_LEVEL - 1
-                    lvwDepth.Items(lintLevel).SubItems(lintColumn).Text = lstrFields(FIRST_LEVEL_POSITION + lintLevel * FIELDS_PER_LEVEL + lintColumn)
+            For lintLevel As Integer = 0 To MAX_DEPTH_LEVELS - 1
+                Dim lintBuy As Integer = FIRST_BUY_POSITION + lintLevel * FIELDS_PER_LEVEL
+                Dim lintSell As Integer = FIRST_SELL_POSITION + lintLevel * FIELDS_PER_LEVEL
+                ' Columns: buy orders, quantity, price; sell price, quantity, orders.
+                Dim lintPositions() As Integer = {lintBuy + 2, lintBuy, lintBuy + 1, lintSell + 1, lintSell, lintSell + 2}
+                For lintColumn As Integer = 0 To lintPositions.Length - 1
+                    lvwDepth.Items(lintLevel).SubItems(lintColumn).Text = lstrFields(lintPositions(lintColumn))
                 Next
             Next
         Catch ex As Exception

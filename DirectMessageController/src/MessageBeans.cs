@@ -5,9 +5,13 @@ using DirectMessageController.Common;
 namespace DirectMessageController
 {
     /// <summary>
-    /// Market depth (60) of one parsed market picture record: the head of the market watch line
-    /// (code, time, exchange, market, token, NSE token, exchange token), the trade summary, then
-    /// per level buy orders, buy quantity, buy price, sell price, sell quantity, sell orders.
+    /// Market depth (60) of one parsed market picture record, at the positions its readers take
+    /// (the chart, order slicing, the alerts): the head of the market watch line (code, time,
+    /// exchange, market, token, NSE token, exchange token), 7 volume, 8 last price, 9-11 net
+    /// change's sign, amount and percentage, 12 last quantity, 13 last time, 14 average price;
+    /// 15-29 five buy levels and 30-44 five sell levels, each quantity, price, orders; 45-46 total
+    /// buy and sell quantity, 47-50 open, high, low, close, 52 trades, 53 value, 55-56 upper and
+    /// lower circuit.
     /// </summary>
     public class MarketPictureMessageBean
     {
@@ -30,19 +34,34 @@ namespace DirectMessageController
             return (int)mobjRecord.LTP_Hour + ":" + (int)mobjRecord.LTP_Miniute + ":" + (int)mobjRecord.LTP_Second;
         }
 
+        protected long NetChange()
+        {
+            return mobjRecord.CloseRate == 0 ? 0 : mobjRecord.LTP - mobjRecord.CloseRate;
+        }
+
+        protected string NetChangeFields()
+        {
+            long llngNetChange = NetChange();
+            string lstrPercentage = mobjRecord.CloseRate == 0 ? "0.00" : (llngNetChange * 100m / mobjRecord.CloseRate).ToString("0.00", System.Globalization.CultureInfo.InvariantCulture);
+            return MessageFormat.Join(llngNetChange < 0 ? "-" : "+", MessageFormat.Price(Math.Abs(llngNetChange)), lstrPercentage);
+        }
+
         public virtual string GetMessage()
         {
             StringBuilder lobjMessage = new StringBuilder(Head(MessageFormat.MarketByPrice));
-            lobjMessage.Append(MessageFormat.FieldSeparator).Append(MessageFormat.Join(MessageFormat.Price(mobjRecord.LTP), mobjRecord.LastTradeQty, LastTradeTime(), mobjRecord.Volume,
-                MessageFormat.Price(mobjRecord.WeightedAverage), MessageFormat.Price(mobjRecord.OpenRate), MessageFormat.Price(mobjRecord.HighRate), MessageFormat.Price(mobjRecord.LowRate),
-                MessageFormat.Price(mobjRecord.CloseRate), mobjRecord.TotalBidQty, mobjRecord.TotalOfferQty, mobjRecord.NoOfPricePoints));
-            for (int i = 0; i < mobjRecord.NoOfPricePoints; i++)
+            lobjMessage.Append(MessageFormat.FieldSeparator).Append(MessageFormat.Join(mobjRecord.Volume, MessageFormat.Price(mobjRecord.LTP), NetChangeFields(),
+                mobjRecord.LastTradeQty, LastTradeTime(), MessageFormat.Price(mobjRecord.WeightedAverage)));
+            foreach (DirectMarketPictureBCastBase.PricePoint[] larrSide in new[] { mobjRecord.BuyPricePoints, mobjRecord.SellPricePoints })
             {
-                DirectMarketPictureBCastBase.PricePoint lobjBuy = mobjRecord.BuyPricePoints[i] ?? new DirectMarketPictureBCastBase.PricePoint();
-                DirectMarketPictureBCastBase.PricePoint lobjSell = mobjRecord.SellPricePoints[i] ?? new DirectMarketPictureBCastBase.PricePoint();
-                lobjMessage.Append(MessageFormat.FieldSeparator).Append(MessageFormat.Join(lobjBuy.NoOfBid, lobjBuy.TotalBidQty, MessageFormat.Price(lobjBuy.BestBidRate),
-                    MessageFormat.Price(lobjSell.BestBidRate), lobjSell.TotalBidQty, lobjSell.NoOfBid));
+                for (int i = 0; i < 5; i++)
+                {
+                    DirectMarketPictureBCastBase.PricePoint lobjLevel = (i < larrSide.Length ? larrSide[i] : null) ?? new DirectMarketPictureBCastBase.PricePoint();
+                    lobjMessage.Append(MessageFormat.FieldSeparator).Append(MessageFormat.Join(lobjLevel.TotalBidQty, MessageFormat.Price(lobjLevel.BestBidRate), lobjLevel.NoOfBid));
+                }
             }
+            lobjMessage.Append(MessageFormat.FieldSeparator).Append(MessageFormat.Join(mobjRecord.TotalBidQty, mobjRecord.TotalOfferQty, MessageFormat.Price(mobjRecord.OpenRate),
+                MessageFormat.Price(mobjRecord.HighRate), MessageFormat.Price(mobjRecord.LowRate), MessageFormat.Price(mobjRecord.CloseRate), "", mobjRecord.NoofTrades,
+                mobjRecord.Value, "", MessageFormat.Price(mobjRecord.UpperCircuitLimit), MessageFormat.Price(mobjRecord.LowerCircuitLimit)));
             return lobjMessage.ToString();
         }
     }
@@ -56,10 +75,8 @@ namespace DirectMessageController
         {
             DirectMarketPictureBCastBase.PricePoint lobjBuy = mobjRecord.NoOfPricePoints > 0 && mobjRecord.BuyPricePoints[0] != null ? mobjRecord.BuyPricePoints[0] : new DirectMarketPictureBCastBase.PricePoint();
             DirectMarketPictureBCastBase.PricePoint lobjSell = mobjRecord.NoOfPricePoints > 0 && mobjRecord.SellPricePoints[0] != null ? mobjRecord.SellPricePoints[0] : new DirectMarketPictureBCastBase.PricePoint();
-            long llngNetChange = mobjRecord.CloseRate == 0 ? 0 : mobjRecord.LTP - mobjRecord.CloseRate;
-            string lstrPercentage = mobjRecord.CloseRate == 0 ? "0.00" : (llngNetChange * 100m / mobjRecord.CloseRate).ToString("0.00", System.Globalization.CultureInfo.InvariantCulture);
             return Head(MessageFormat.MarketWatch) + MessageFormat.FieldSeparator + MessageFormat.Join(mobjRecord.Volume, MessageFormat.Price(mobjRecord.LTP),
-                llngNetChange < 0 ? "-" : "+", MessageFormat.Price(Math.Abs(llngNetChange)), lstrPercentage, mobjRecord.LastTradeQty, LastTradeTime(),
+                NetChangeFields(), mobjRecord.LastTradeQty, LastTradeTime(),
                 MessageFormat.Price(mobjRecord.WeightedAverage), lobjBuy.TotalBidQty, MessageFormat.Price(lobjBuy.BestBidRate), mobjRecord.TotalBidQty,
                 lobjSell.TotalBidQty, MessageFormat.Price(lobjSell.BestBidRate), mobjRecord.TotalOfferQty, MessageFormat.Price(mobjRecord.CloseRate),
                 MessageFormat.Price(mobjRecord.OpenRate), MessageFormat.Price(mobjRecord.HighRate), MessageFormat.Price(mobjRecord.LowRate), "", "",

@@ -14,10 +14,14 @@ Public Class MarketDataTests
         LoginTests.LogIn()
         Using lobjMBP As New frmMarketByPrice
             lobjMBP.UpdateMBPUsingTokenString("1||500112||ZALVITRO", False, False, False)
-            Dim lstrMessage As String = "60|10:15:00|1|1|500112||500112|251.50|10|10:14:59|12000|250.75|249.00|252.00|248.50|249.50|5000|6000|5"
+            Dim lstrMessage As String = "60|10:15:00|1|1|500112||500112|12000|251.50|+|2.00|0.80|10|10:14:59|250.75"
             For lintLevel As Integer = 1 To 5
-                lstrMessage &= "|" & lintLevel & "|" & (100 * lintLevel) & "|" & (251.5 - lintLevel).ToString("0.00") & "|" & (251.5 + lintLevel).ToString("0.00") & "|" & (200 * lintLevel) & "|" & (lintLevel + 1)
+                lstrMessage &= "|" & (100 * lintLevel) & "|" & (251.5 - lintLevel).ToString("0.00") & "|" & lintLevel
             Next
+            For lintLevel As Integer = 1 To 5
+                lstrMessage &= "|" & (200 * lintLevel) & "|" & (251.5 + lintLevel).ToString("0.00") & "|" & (lintLevel + 1)
+            Next
+            lstrMessage &= "|5000|6000|249.00|252.00|248.50|249.50||40|3018000.00||275.00|225.00"
             lobjMBP.MessageArrived(lstrMessage)
             ' Another scrip's depth is not shown.
             lobjMBP.MessageArrived(lstrMessage.Replace("|500112|", "|500113|").Replace("251.50", "999.00"))

@@ -60,6 +60,11 @@ namespace DirectController.Tests
             string[] larrFields = lobjBean.GetMessage().Split('|');
             Assert.Equal(36, larrFields.Length);
             Assert.Equal(new[] { "61", "1", "1", "11", "500325", "2450.75", "+", "0.75" }, new[] { larrFields[0], larrFields[2], larrFields[3], larrFields[4], larrFields[6], larrFields[8], larrFields[9], larrFields[10] });
+            // The depth line keeps the watch line's head and summary, then buy levels from 15 and sell levels from 30.
+            MarketPictureMessageBean lobjDepth = new MarketPictureMessageBean();
+            lobjDepth.FillMessage(lobjRecord, typeof(ZALVITRODirectController.DirectMarketPictureBCast));
+            larrFields = lobjDepth.GetMessage().Split('|');
+            Assert.Equal(new[] { "60", "2450.75", "2450.70", "2450.80", "2440.75" }, new[] { larrFields[0], larrFields[8], larrFields[16], larrFields[31], larrFields[47] });
         }
 
         [Fact]
