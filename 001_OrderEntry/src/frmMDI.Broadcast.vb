@@ -72,6 +72,14 @@ Partial Class frmMDI
         Next
     End Sub
 
+    ''' <summary>
+    ''' Scrips added to the active market watch join its broadcast: the watch names all its scrips
+    ''' to the receiver again.
+    ''' </summary>
+    Private Sub MarketWatchScripsAdded(ByVal pstrKeys As String)
+        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then gfrmActiveMarketWatch.SendOpenBroadcastMsg()
+    End Sub
+
     Private Sub DirectBroadcastReceived(ByVal pstrMessage As String)
         mobjSync_DirectBCastQueue.Enqueue(pstrMessage)
     End Sub

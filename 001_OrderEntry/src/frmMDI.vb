@@ -65,6 +65,7 @@ Public Class frmMDI
         ReadSettingsInGlobalVars()
         ReadPortsInGlobalVar()
         HostMenu()
+        AddHandler frmMultiLegMW.OnScriptsAdded, AddressOf MarketWatchScripsAdded
         Me.Show()
         ShowLogin()
     End Sub
@@ -122,10 +123,25 @@ Public Class frmMDI
         Else
             GetUserSettings()
         End If
-        ' The session's own market watches: the market watch screens add the ones saved at the server.
-        gobjMarketWatchColl = New ZALRORO.LocalMarketWatch.MarketWatchCollection
+        ListMarketWatches()
         SetLockTerminal()
         StartDirectBroadcast()
+    End Sub
+
+    ''' <summary>
+    ''' The user's market watches saved at the server, which the market watch screens list and
+    ''' count; the screens add the ones made in the session.
+    ''' </summary>
+    Private Sub ListMarketWatches()
+        gobjMarketWatchColl = New ZALRORO.LocalMarketWatch.MarketWatchCollection
+        Dim lobjWatches As New RecordSplitter.RecordHelper(GetDataFromServer(Constants.MarketwatchConstants.URL_LIST_MARKET_WATCH, {Constants.MarketWatchBean.f_UsId, "", ""}, {CStr(gobjUtilityLoginDetails.UserId), "", ""}, False, Nothing, False, ""))
+        If lobjWatches.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
+            For lintRecord As Integer = 5 To lobjWatches.numberOfRecords - 1
+                gobjMarketWatchColl.Add(New ZALRORO.LocalMarketWatch.MarketWatch With {.Id = CInt(lobjWatches.getFieldByName(lintRecord, Constants.MarketWatchBean.f_Id, 1)),
+                    .Name = lobjWatches.getFieldByName(lintRecord, Constants.MarketWatchBean.f_Name, 1), .Type = CInt(Val(lobjWatches.getFieldByName(lintRecord, Constants.MarketWatchBean.f_Type, 1)))})
+            Next
+        End If
+        gintNumberOfMarketWatch = gobjMarketWatchColl.Count
     End Sub
 
     Private Sub AssignShortCuts()
@@ -332,12 +348,28 @@ Public Class frmMDI
         ShowOwnedScreen(New KeyMaps.frmListShortCutKeys(gobjUtilityLoginDetails.UserId))
     End Sub
 
+    ''' <summary>
+    ''' The depth of the scrip selected in the active market watch.
+    ''' </summary>
     Public Sub ShowMarketByPrice(ByVal e As KeyEventArgs)
-        OpenScreen("frmMarketByPrice")
+        Dim lstrKey As String = ""
+        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        ShowMarketByPriceWindow(If(If(lstrKey, "").Split("^"c).Length < 3, "", GetMBPFormatKeyFrom_TEM_Key(lstrKey)))
     End Sub
 
     Public Sub ShowMarketByPrice(ByVal pintExchangeId As Integer, ByVal pstrMarket As String, ByVal pstrToken As String)
-        OpenScreen("frmMarketByPrice")
+        ShowMarketByPriceWindow(GetMBPFormatKey(CStr(pintExchangeId), pstrMarket, pstrToken))
+    End Sub
+
+    ''' <summary>
+    ''' The session's depth window (gfrmMarketByPrice, which the depth messages reach), showing
+    ''' the scrip of an MBP key.
+    ''' </summary>
+    Private Sub ShowMarketByPriceWindow(ByVal pstrMBPKey As String)
+        If gfrmMarketByPrice Is Nothing OrElse gfrmMarketByPrice.IsDisposed Then gfrmMarketByPrice = New frmMarketByPrice With {.MdiParent = Me}
+        gfrmMarketByPrice.UpdateMBPUsingTokenString(pstrMBPKey, False, False, False)
+        gfrmMarketByPrice.Show()
+        gfrmMarketByPrice.Activate()
     End Sub
 
     Public Sub ShowBSEEGRAuctionMarketByPrice(ByVal e As KeyEventArgs)
@@ -352,8 +384,17 @@ Public Class frmMDI
         OpenScreen("frmMultilegOrderEntryPanel")
     End Sub
 
+    ''' <summary>
+    ''' A new market watch is made in the maintain screen, as frmListMarketWatch's New does; its
+    ''' save offers to open the watch (frmListMarketWatch.OpenMarketWatch).
+    ''' </summary>
     Private Sub OpenNewMarketWatch()
-        OpenScreen("frmMultiLegMW")
+        If gintNumberOfMarketWatch >= gintMaxNoOfMWsCreatable Then
+            CommonDialog.MyMessage.Show("User cannot create more than " & gintMaxNoOfMWsCreatable & " MarketWatchs", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
+        Else
+            Dim lobjMaintainMarketWatch As New frmMaintainArbritrageMarketWatch
+            lobjMaintainMarketWatch.ShowDialog()
+        End If
     End Sub
 
     Public Sub CMBuyOrder(ByVal e As KeyEventArgs)

@@ -67,6 +67,7 @@ namespace BrokerServer
                     case "getlistofcashandfutureprice": return CashAndFuturePrices(pobjParameters["SecurityKeys"]);
                     case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);
                     case "dataforfinchart": return FinChart(pobjParameters);
+                    case "listtopgainer": return TopGainers(pobjParameters);
                     case "preaddarbitragemarketwatch": return PreAddMarketWatch(lobjUser);
                     case "preeditarbitragemarketwatch": return PreEditMarketWatch(lobjUser, pobjParameters);
                     case "addarbitragemarketwatch": return SaveMarketWatch(lobjUser, pobjParameters, true);

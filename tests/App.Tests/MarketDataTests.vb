@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports Utilities.UtilitiesHelper
 Imports Xunit
 
@@ -33,6 +34,78 @@ Public Class MarketDataTests
             Dim lobjDepth As ListView = CType(lobjMBP.Controls("lvwDepth"), ListView)
             Assert.Equal({"1", "100", "250.50", "252.50", "200", "2"}, lobjDepth.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray)
             Assert.Equal({"5", "500", "246.50", "256.50", "1000", "6"}, lobjDepth.Items(4).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A watch as the server lists it (one column, the last price at 8, and the scrip ALPHA,
+    ''' 500325^1^1) names its scrip to the receiver with the scrip's feed token, the receiver's
+    ''' market watch line then moves its price, and the depth window opens on its scrip.
+    ''' </summary>
+    <Fact>
+    Public Sub AWatchsScripIsOpenedAtTheReceiverAndItsPriceMovesWithTheLines()
+        Dim lstrWatch As String = String.Join("~", "0||19", "5|7|MW5|1|3|7||7||||||^0^0||1|N|1||", "0||1|14", "43|8|0|0|Last Trade Price|||2|0|2|8|||",
+            "0||1|77", "61||1|1|500325||||2450" & New String("|"c, 69), "0||1|6", "8|1|1|500325|1|")
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & _
+                        "INSERT INTO Securities VALUES (1, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', '', 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            LoginTests.LogIn()
+            Dim lobjListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            lobjListener.Start()
+            modMDI.gstrDirectBroadcastIP = "127.0.0.1"
+            modMDI.gstrDirectBroadcastPort = CStr(CType(lobjListener.LocalEndpoint, Net.IPEndPoint).Port)
+            modMDI.gblnDirectBroadcastConfigured = True
+            Try
+                Using lobjMDI As New frmMDI, lobjWatch As New frmMultiLegMW
+                    GetType(frmMDI).GetMethod("ConnectDirectBroadcast", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                    Using lobjReceiver As Net.Sockets.TcpClient = lobjListener.AcceptTcpClient(), lobjLines As New IO.StreamReader(lobjReceiver.GetStream())
+                        lobjReceiver.ReceiveTimeout = 5000
+                        Assert.Equal("CONNECT|7|abc123", lobjLines.ReadLine())
+                        lobjWatch.MarketWatchId = 5
+                        lobjWatch.Show()
+                        lobjWatch.SetMessage(lstrWatch)
+                        lobjWatch.SendOpenBroadcastMsg()
+                        Assert.Equal("OPEN|7|abc123|5|500325^1^1^500325", lobjLines.ReadLine())
+
+                        modMDI.gfrmMarketWatch.Add(lobjWatch)
+                        Dim lbytLine() As Byte = Text.Encoding.ASCII.GetBytes("61||1|1|500325||||2460.5" & New String("|"c, 69) & vbLf)
+                        lobjReceiver.GetStream().Write(lbytLine, 0, lbytLine.Length)
+                        Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                        While lobjWatch.ctlMarketWatchControl.GetCellData(0, 0) <> "2460.5" AndAlso Now < ldteGiveUp
+                            Application.DoEvents()
+                        End While
+                        Assert.Equal("2460.5", lobjWatch.ctlMarketWatchControl.GetCellData(0, 0))
+
+                        ' F5 shows the depth of the watch's selected scrip.
+                        modMDI.gfrmActiveMarketWatch = lobjWatch
+                        lobjMDI.ShowMarketByPrice(New KeyEventArgs(Keys.F5))
+                        Assert.True(modMDI.gfrmMarketByPrice.Is_ScripPresent(1, 1, 500325))
+                        modMDI.gfrmMarketByPrice.Close()
+                    End Using
+                End Using
+            Finally
+                modMDI.gfrmMarketWatch.Clear()
+                modMDI.gblnDirectBroadcastConfigured = False
+                If modMDI.gobjReceiveDirectBroadcastSocket IsNot Nothing Then modMDI.gobjReceiveDirectBroadcastSocket.Disconnect()
+                lobjListener.Stop()
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TopGainersListTheScripsOfTheServersAnswer()
+        Dim lstrAnswer As String = "0||2|3~TGSymbol|TGLastTradePrice|TGPercentageChangeInPrice~S|N|N~5|7|4~1|2|3~ALPHA|2450|2.08~GAMMA|3980.75|2.07"
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjGainers As New frmListTopGainers
+            GetType(frmListTopGainers).GetMethod("DisplayData", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjGainers, {lstrAnswer})
+            Assert.Equal(2, CType(lobjGainers.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast).GetItemCount())
         End Using
     End Sub
 

@@ -92,6 +92,18 @@ Namespace UtilitiesHelper
             mobjExpiryDates.AddLongExpiryList(lstrLong, pintExchangeId, pintMarketId)
             mobjExpiryDates.AddStringExpiryList(lstrDisplay, pintExchangeId, pintMarketId)
             mobjExpiryDates.AddExpiryList(lstrLong, lstrDisplay, pintExchangeId, pintMarketId)
+            ' The symbol lists of the contract selectors: table "exchange|market|" (Symbol,
+            ' SCCompanyName, Token, Series) and the table "Series".
+            If DTEXMKTINSTNMwise Is Nothing OrElse DTEXMKTINSTNMwise.Tables.Contains(pintExchangeId & "|" & pintMarketId & "|") Then Exit Sub
+            Dim lstrSource As String = If(pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE, "SELECT Symbol, CompanyName AS SCCompanyName, Token, Series FROM " & SecuritiesOf(pintExchangeId, pintMarketId), "SELECT Symbol, Name AS SCCompanyName, Token, SERIES AS Series FROM MYCONTRACTS")
+            Dim lobjSymbols As DataTable = Query(lstrSource & " WHERE Exchange = @p0 AND Market = @p1 ORDER BY Symbol", pintExchangeId, pintMarketId)
+            lobjSymbols.TableName = pintExchangeId & "|" & pintMarketId & "|"
+            DTEXMKTINSTNMwise.Tables.Add(lobjSymbols)
+            If Not DTEXMKTINSTNMwise.Tables.Contains("Series") Then
+                Dim lobjSeries As DataTable = Query("SELECT DISTINCT SCSeries AS Series FROM Securities ORDER BY 1")
+                lobjSeries.TableName = "Series"
+                DTEXMKTINSTNMwise.Tables.Add(lobjSeries)
+            End If
         End Sub
 
         ''' <summary>The script of an exchange, market and token.</summary>
@@ -140,9 +152,9 @@ Namespace UtilitiesHelper
             Return mobjExpiryDates.GetStringExpiryDate(plngExpiryDate, pintExchangeId, pstrMarketId)
         End Function
 
-        Public Function GetLongExpiryDateForScript(ByVal pintExchangeId As Integer, ByVal pstrExpiryDate As String, Optional ByVal pstrMarketId As String = "-1") As Long
+        Public Function GetLongExpiryDateForScript(ByVal pintExchangeId As Integer, ByVal pstrExpiryDate As String, Optional ByVal pstrMarketId As String = "-1") As String
             FetchScriptExpiryDates(pintExchangeId, pstrMarketId)
-            Return CLng(mobjExpiryDates.GetLongExpiryDate(pstrExpiryDate, pintExchangeId, pstrMarketId))
+            Return CStr(CLng(mobjExpiryDates.GetLongExpiryDate(pstrExpiryDate, pintExchangeId, pstrMarketId)))
         End Function
 
         ''' <summary>
