@@ -55,7 +55,7 @@ Partial Class frmMDI
 
     ''' <summary>
     ''' The receiver has just been started: tries each second until it listens, then names the
-    ''' session to it.
+    ''' session to it and asks for the alerts' scrips.
     ''' </summary>
     Private Sub ConnectDirectBroadcastSocket(ByVal pobjSocket As Object)
         Dim lobjSocket As SocketHelper = CType(pobjSocket, SocketHelper)
@@ -64,6 +64,8 @@ Partial Class frmMDI
             Try
                 lobjSocket.Connect(gstrDirectBroadcastIP, CInt(gstrDirectBroadcastPort))
                 lobjSocket.send("CONNECT|" & gobjUtilityLoginDetails.UserId & "|" & gobjUtilityConnParameters.LoginKeyValue, False)
+                ' The depth of the scrips that the user's saved alerts watch.
+                If gobjUserAlertController IsNot Nothing Then gobjUserAlertController.SendOpenMBPMessage(True)
                 Exit Sub
             Catch ex As Exception
                 Logger.WriteLog("frmMDI ConnectDirectBroadcastSocket : " & ex.Message)
@@ -97,6 +99,8 @@ Partial Class frmMDI
     Private Sub RouteDirectBroadcastMessage(ByVal pstrMessage As String)
         Try
             Dim lstrCode As String = pstrMessage.Split("|"c)(0)
+            ' A depth or concise index message of a scrip that has an alert goes to the alerts' pump.
+            If gobjUserAlertController IsNot Nothing AndAlso gobjUserAlertController.IS_AlertAddedForScrip(pstrMessage) Then gobjUserAlertController.AddBroadcast(pstrMessage)
             Select Case lstrCode
                 Case MessageIdentifiers.MESSAGE_MARKET_BY_PRICE_TEXT
                     If gfrmMarketByPrice IsNot Nothing Then gfrmMarketByPrice.MessageArrived(pstrMessage)

@@ -274,6 +274,9 @@ Public Class frmMDI
         If lobjForm.MdiParent Is Nothing AndAlso lobjForm.Owner Is Nothing Then lobjForm.MdiParent = Me
         lobjForm.Show()
         lobjForm.Activate()
+        ' A web screen (a report, a site) goes to its address once it has loaded.
+        Dim lobjOpenReport As Reflection.MethodInfo = lobjForm.GetType.GetMethod("OpenReport", Type.EmptyTypes)
+        If lobjOpenReport IsNot Nothing Then lobjOpenReport.Invoke(lobjForm, Nothing)
     End Sub
 
     ''' <summary>
@@ -937,7 +940,9 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_NewAlert_Clicked()
-        OpenScreen("frmUserAlerts")
+        ' The alert window adds a new alert only in ADD_MODE; any other id loads that stored alert.
+        Dim lobjAlert As New frmUserAlerts With {.UserAlertId = Constants.General.ADD_MODE, .MdiParent = Me}
+        lobjAlert.Show()
     End Sub
 
     Private Sub mnu_Close_Clicked()

@@ -33,6 +33,8 @@ Module modMDI
             ' Must run before any GetValueFromKey call, since every read below goes through this
             ' user's table on the same connection.
             UserSettings.OpenTable(gobjSQLLiteUserScreenFieldsCon, gobjUtilityLoginDetails.UserId)
+            ' The user's market watch colours, kept in the user's own folder beside the program.
+            gstruserMWColorFile = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\MWColors.txt"
 
             UpdateOrderSettings()
             gobjUtilityLoginDetails.DefaultMWID = UserSettings.GetValueFromKey(gobjSQLLiteUserScreenFieldsCon, UserSettings.DefaultMarketWatch, "")

@@ -41,6 +41,8 @@ Partial Module modMDI
             ' The table is opened for the signed-in user before any key is read through
             ' gobjUserScreenFieldsConn.
             Call UserSettingsSQL.OpenTable(gobjUserScreenFieldsConn, gobjUtilityLoginDetails.UserId)
+            ' The user's market watch colours, kept in the user's own folder beside the program.
+            gstruserMWColorFile = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\MWColors.txt"
             gobjUtilityLoginDetails.DefaultMWID = UserSettingsSQL.GetValueFromKey(gobjUserScreenFieldsConn, UserSettingsSQL.DefaultMarketWatch, "")
             ' Both delays are in milliseconds, defaulting to 300 for scrip search and 1000 for
             ' user search.

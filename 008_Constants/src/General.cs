@@ -349,17 +349,18 @@ namespace Constants
         public const string CUSTOM_DATE_FORMAT = "dd/MM/yyyy";
         public const int DOCK_POSITION_RIGHT = 2;
 
-        // Defaults of the user's settings
+        // Defaults of the user's settings; colours as the ARGB numbers the settings window keeps
+        // (blue, red, white).
         public const string INDICES_FONT = "Microsoft Sans Serif, 8.25pt";
         public const string INTERACTIVE_FONT = "Microsoft Sans Serif, 8.25pt";
-        public const string BUYConfirmMsgColor = "Blue";
-        public const string SELLConfirmMsgColor = "Red";
-        public const string BUYTradeMsgColor = "Blue";
-        public const string SELLTradeMsgColor = "Red";
-        public const string MBPBUYColor = "Blue";
-        public const string MBPSELLColor = "Red";
-        public const string MBPBUYBackGroundColor = "White";
-        public const string MBPSELLBackGroundColor = "White";
+        public const string BUYConfirmMsgColor = "-16776961";
+        public const string SELLConfirmMsgColor = "-65536";
+        public const string BUYTradeMsgColor = "-16776961";
+        public const string SELLTradeMsgColor = "-65536";
+        public const string MBPBUYColor = "-16776961";
+        public const string MBPSELLColor = "-65536";
+        public const string MBPBUYBackGroundColor = "-1";
+        public const string MBPSELLBackGroundColor = "-1";
 
         // Order settings: where the quantity is taken from, and the OrderSettings columns in
         // table order (OrdSettingParamsCode gives each column's position).

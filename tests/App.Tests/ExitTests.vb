@@ -28,6 +28,8 @@ Public Class ExitTests
             Assert.True(lobjPump.Join(2000))
             Assert.True(lobjMTM.Join(2000))
             modMDI.gobjUserAlertController = Nothing
+            modMDI.gobjUserAlertConnection.Close()
+            modMDI.gobjUserAlertConnection = Nothing
             modMDI.gfrmMDIMain = Nothing
             modMDI.gblnMDIClosing = False
         End Using

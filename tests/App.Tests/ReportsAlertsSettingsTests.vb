@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Windows.Forms
 Imports Constants
 Imports Finisar.SQLite
 Imports Xunit
@@ -57,6 +58,50 @@ Public Class ReportsAlertsSettingsTests
     End Sub
 
     ''' <summary>
+    ''' A saved alert is cached when the alerts start, and the depth message that the main window
+    ''' routes from the broadcast reaches its thread through the alerts' pump: the crossing counts
+    ''' as a hit, and a message of another scrip does not.
+    ''' </summary>
+    <Fact>
+    Public Sub ADepthMessageRoutedByTheMainWindowFiresTheSavedAlertOfItsScrip()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder(General.DATABASE_USER_ALERTS & ".db"), lobjMDI As New frmMDI
+            Try
+                Assert.True(Utilities.LocalDbUtility.OpenUserSpecificDatabase(modMDI.gobjUserAlertConnection, 7, General.DATABASE_USER_ALERTS, False))
+                Using lobjCommand As SQLiteCommand = modMDI.gobjUserAlertConnection.CreateCommand()
+                    lobjCommand.CommandText = "INSERT INTO UserAlerts (UAID, UAUSID, UAEXID, UASegmentId, UAToken, UANSEToken, UABSEToken, UASymbol, UACount, UAValidUpto, UAActive, UAInterval, UAROWSTATE) VALUES (1, 7, 1, 1, 500112, -1, -1, 'ACME', 1, @ValidUpto, 1, 60, 1);" &
+                        "INSERT INTO UserAlertDetail (UADID, UADUAID, UADPriceType, UADType, UADValueType, UADValue, UADCount, UADROWSTATE) VALUES (1, 1, @PriceType, @Type, 1, 2500000, 0, 1)"
+                    For Each lobjValue As KeyValuePair(Of String, Object) In New Dictionary(Of String, Object) From {{"@ValidUpto", Now.AddDays(1).ToString("yyyy-MM-dd") & " 23:30:00"}, {"@PriceType", UserAlertDetailBean.PRICETYPE_LTP_VALUE}, {"@Type", UserAlertDetailBean.TYPE_GREATER_EQUAL_VALUE}}
+                        Dim lobjParameter As Data.Common.DbParameter = lobjCommand.CreateParameter()
+                        lobjParameter.ParameterName = lobjValue.Key
+                        lobjParameter.Value = lobjValue.Value
+                        lobjCommand.Parameters.Add(lobjParameter)
+                    Next
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+                modMDI.gobjUserAlertController = New UserAlertsController()
+                modMDI.gobjUserAlertsHit = New ObjectModel.ObservableCollection(Of UserAlertHitNotification)
+                Dim lobjRoute As MethodInfo = GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic)
+                lobjRoute.Invoke(lobjMDI, {Depth("251.00").Replace("500112", "500113")})
+                lobjRoute.Invoke(lobjMDI, {Depth("250.05")})
+                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                While modMDI.gobjUserAlertsHit.Count = 0 AndAlso Now < ldteGiveUp
+                    Threading.Thread.Sleep(50)
+                End While
+                Threading.Thread.Sleep(300)
+                Assert.Equal(1, modMDI.gobjUserAlertsHit.Count)
+                Assert.Equal("1", CStr(modMDI.gobjUserAlertsHit(0).AlertID))
+            Finally
+                If modMDI.gobjUserAlertController IsNot Nothing Then modMDI.gobjUserAlertController.StopBroadcastPump = True
+                modMDI.gobjUserAlertController = Nothing
+                modMDI.gobjUserAlertsHit = Nothing
+                If modMDI.gobjUserAlertConnection IsNot Nothing Then modMDI.gobjUserAlertConnection.Close()
+                modMDI.gobjUserAlertConnection = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The shipped settings database: a value written under a key is read back after the
     ''' connection is closed and opened again, a second write replaces it, and a key never written
     ''' reads as its default.
@@ -82,6 +127,36 @@ Public Class ReportsAlertsSettingsTests
         Finally
             File.Delete(lstrFile)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The settings that a user saved are read at the next start and shown by the settings window
+    ''' of that user, whose database comes fresh from the shipped template: the window loads whole
+    ''' and stays open.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSettingsWindowShowsTheSettingsSavedForTheUser()
+        LoginTests.LogIn()
+        ' A user of the local settings store, not of the back office's SQL Server.
+        modMDI.gblnZALROROSelf = False
+        Using lobjFolder As New RunnerFolder(General.DATABASE_USER_SCREEN_FIELDS & ".db")
+            Try
+                Assert.True(Utilities.LocalDbUtility.OpenUserSpecificDatabase(modMDI.gobjSQLLiteUserScreenFieldsCon, 7, General.DATABASE_USER_SCREEN_FIELDS, False))
+                UserSettings.OpenTable(modMDI.gobjSQLLiteUserScreenFieldsCon, 7)
+                Assert.True(UserSettings.SetValueForKey(modMDI.gobjSQLLiteUserScreenFieldsCon, 7, UserSettings.AlwaysOpenAllInOrdEntry, "True"))
+                modMDI.GetUserSettings()
+                Using lobjSettings As New frmUserSettings
+                    lobjSettings.Show()
+                    Assert.False(lobjSettings.IsDisposed)
+                    Assert.True(CType(lobjSettings.Controls.Find("chkAlwaysOpenAllInOrdEntry", True)(0), CheckBox).Checked)
+                End Using
+            Finally
+                If modMDI.gobjUserAlertController IsNot Nothing Then modMDI.gobjUserAlertController.StopBroadcastPump = True
+                modMDI.gobjUserAlertController = Nothing
+                modMDI.gobjSQLLiteUserScreenFieldsCon.Close()
+                modMDI.gobjSQLLiteUserScreenFieldsCon = Nothing
+            End Try
+        End Using
     End Sub
 
     <Fact>

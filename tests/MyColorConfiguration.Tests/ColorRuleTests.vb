@@ -90,13 +90,11 @@ Public Class ColorRuleTests
 
     <Fact>
     Public Sub Controller_GivesAScreenOnlyTheRulesOfItsForm()
-        Dim objCommand As SQLiteCommand = mobjConnection.CreateCommand()
-        objCommand.CommandText = "INSERT INTO FormMaster (Id, Name, Description) VALUES (3, 'frmListOrders', 'Order Book'), (4, 'frmListTrades', 'Trade Book')"
-        objCommand.ExecuteNonQuery()
+        ' The shipped FormMaster lists the books: 1 frmListOrders, 2 frmListTrades.
         Dim colAdded As New ColorInfoCollection
-        ColorInfo.AddInfo(mobjConnection, Rule(3, "Qty", "=", "5", 1), colAdded)
-        ColorInfo.AddInfo(mobjConnection, Rule(4, "Rate", "=", "7", 1), colAdded)
-        ColorInfo.AddInfo(mobjConnection, Rule(3, "Side", "=", "BUY", 2), colAdded)
+        ColorInfo.AddInfo(mobjConnection, Rule(1, "Qty", "=", "5", 1), colAdded)
+        ColorInfo.AddInfo(mobjConnection, Rule(2, "Rate", "=", "7", 1), colAdded)
+        ColorInfo.AddInfo(mobjConnection, Rule(1, "Side", "=", "BUY", 2), colAdded)
 
         Dim objController As New ColorController(0)
         objController.ColorInfoCollection = ColorInfo.GetColorInfo(mobjConnection)
@@ -104,8 +102,8 @@ Public Class ColorRuleTests
 
         Dim colOrders As ColorInfoCollection = objController.GetInfo("frmListOrders")
         Assert.Equal(2, colOrders.Count)
-        Assert.All(colOrders.Cast(Of ColorInfo), Sub(r) Assert.Equal(3, r.FormId))
-        Assert.Equal(4, objController.GetFormID_FromFormName("frmListTrades"))
+        Assert.All(colOrders.Cast(Of ColorInfo), Sub(r) Assert.Equal(1, r.FormId))
+        Assert.Equal(2, objController.GetFormID_FromFormName("frmListTrades"))
         Assert.Equal("Trade Book", objController.FormMasterCollection.Item("frmListTrades").ToString())
         Assert.Null(objController.GetInfo("frmUnknown"))
         Assert.Equal(0, objController.GetFormID_FromFormName("frmUnknown"))

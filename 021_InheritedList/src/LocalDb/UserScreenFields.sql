@@ -10,6 +10,10 @@ CREATE TABLE ColorInfo (
     CompareCondition TEXT, BackColor INTEGER, ForeColor INTEGER, Font TEXT, ControlName TEXT,
     Priority INTEGER, ColumnId TEXT, ShowInfo TEXT, IsListView TEXT);
 CREATE TABLE FormMaster (Id INTEGER PRIMARY KEY, Name TEXT, Description TEXT);
+-- The books whose lists take colour rules (the settings window lists these).
+INSERT INTO FormMaster VALUES (1, 'frmListOrders', 'Order Book');
+INSERT INTO FormMaster VALUES (2, 'frmListTrades', 'Trade Book');
+INSERT INTO FormMaster VALUES (3, 'frmListNetPosition', 'Net Position');
 -- The user's settings (UserSettings: one value per key) and order-entry settings (OrderSettings:
 -- one row per exchange, segment and transaction key, columns in Constants.General.OrdSettingParams order).
 CREATE TABLE UserSettings (UStKey TEXT, UStValue TEXT);
