@@ -481,8 +481,13 @@ Public Class frmMDI
         gfrmDeptOrderEntry.Activate()
     End Sub
 
+    ''' <summary>
+    ''' The order book opens a cash or derivatives order for modification in the fast order panel:
+    ''' the panel becomes the order window in use, as the cached cash and derivatives windows do
+    ''' for the book's other edits.
+    ''' </summary>
     Public Sub EditFromListOrderForFastOrdEntry()
-        OpenOrderEntry()
+        gfrmFloatingOrder = gobjFastOrderPanel
     End Sub
 
     Public Sub setFocusToOrdFormParent()

@@ -391,7 +391,7 @@ Partial Module modMDI
         objErrorStringBuilder.AppendLine("UnHandledException : ")
         objErrorStringBuilder.AppendLine("Source : " + e.Exception.Source)
         objErrorStringBuilder.AppendLine("Message : " + e.Exception.Message)
-        objErrorStringBuilder.AppendLine("TargetSite.Name : " + e.Exception.TargetSite.Name)
+        objErrorStringBuilder.AppendLine("TargetSite.Name : " + e.Exception.TargetSite?.Name)
         objErrorStringBuilder.AppendLine("StackTrace : " + e.Exception.StackTrace)
         objErrorStringBuilder.AppendLine("**************************************")
         objErrorStringBuilder.AppendLine("")

@@ -48,6 +48,9 @@ namespace BrokerServer
                     case "logout": mobjSessions.Remove(lstrKey); return BrokerServer.Answer.Success("Logged out");
                     case "changepassword": return ChangePassword(lobjUser, "USPassword", pobjParameters);
                     case "changetransactionpassword": return ChangePassword(lobjUser, "USTransactionPassword", pobjParameters);
+                    case "validatetransactionpassword": return ValidateTransactionPassword(lobjUser, pobjParameters);
+                    case "listbasket": case "listbasketdetails": case "addeditbasketdetails": case "deletebasket": case "listbasketorderdetail": case "addbasketorder":
+                        return Basket(pstrServlet, lobjUser, pobjParameters);
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
                     case "editorder": return EditOrder(lobjUser, lblnAdmin, pobjParameters);
                     case "deleteorder": case "admindeleteorder": case "cancelunsentorders": return DeleteOrders(lobjUser, lblnAdmin, pobjParameters);

@@ -7,7 +7,7 @@ Imports Xunit
 
 Public Class LoginTests
 
-    Private Const FIELDS As String = "UserId|LoginKeyValue|UserFirstName|UserLastName|UserBackOfficeId|UserType|AllowDownload|ZALROROAll|ZALROROSelf|Speculative|ProOrders|BrokerId|InstitutionalOrders|DownloadScripts|TransactionPassword|MTMADMIN|CategoryExchgMkt|DealerCertExpiry"
+    Friend Const FIELDS As String = "UserId|LoginKeyValue|UserFirstName|UserLastName|UserBackOfficeId|UserType|AllowDownload|ZALROROAll|ZALROROSelf|Speculative|ProOrders|BrokerId|InstitutionalOrders|DownloadScripts|TransactionPassword|MTMADMIN|CategoryExchgMkt|DealerCertExpiry"
 
     ''' <summary>
     ''' The terminal's state after a good login of user 7, an administrator (type 3), in a session

@@ -2,7 +2,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Order entry: the checks a cash or derivatives order passes before it is sent (lot, tick, price
-''' band, order type and validity), the message it becomes, and the two-step send.
+''' band, order type and validity), the message it becomes, the two-step send, and the order window
+''' that finds the scrip or contract the user types or picks.
 ''' </summary>
 Public Class OrderEntryTests
 
@@ -161,6 +162,86 @@ Public Class OrderEntryTests
             Assert.Equal("10", lstrValues(frmAddBasketOrders.FNOBuySellParameters.Volume))
             Assert.Equal(CStr(Constants.General.SELL_VALUE), lstrValues(frmAddBasketOrders.FNOBuySellParameters.BuySellIndicator))
             Assert.Equal("BETA|EQ|25| |0|Beta Ltd|", lstrValues(frmAddBasketOrders.FNOBuySellParameters.BasketName + 1))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The order window of a trader whose session has the exchanges and markets given
+    ''' (CategoryExchgMkt), on a masters database of the rows given, with the symbol boxes open
+    ''' for typing (the user setting) and the order settings loaded, as after the login.
+    ''' </summary>
+    Private Shared Function OrderWindow(ByVal pstrCategories As String, ByVal pstrMasters As String, ByVal pobjOrder As Func(Of OrderEntry.OrderInfo)) As frmFloatingOrder
+        Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
+            lobjConnection.Open()
+            Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & pstrMasters
+                lobjCommand.ExecuteNonQuery()
+            End Using
+        End Using
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|" & pstrCategories & "|"))
+        modMDI.UpdateOrderSettings()
+        modMDI.glbSymDisableInOrdEntry = False
+        Dim lobjForm As New frmFloatingOrder
+        lobjForm.Show()
+        Dim lobjOrder As OrderEntry.OrderInfo = pobjOrder()
+        lobjOrder.BuySellIndicator = Constants.General.BUY
+        lobjForm.Addorder(New ArrayList From {lobjOrder})
+        Return lobjForm
+    End Function
+
+    Private Shared Function Find(Of T As Windows.Forms.Control)(ByVal pobjForm As Windows.Forms.Control, ByVal pstrName As String) As T
+        Return CType(pobjForm.Controls.Find(pstrName, True)(0), T)
+    End Function
+
+    Private Shared Function OrderOf(ByVal pobjForm As frmFloatingOrder) As OrderEntry.OrderInfo
+        Return Find(Of OrderEntry.BuySellControl)(pobjForm, "ctlBuySellControl").GetOrdersInfo().Item(0)
+    End Function
+
+    <Fact>
+    Public Sub ASymbolTypedInTheCashOrderWindowFindsItsScripFromTheExchangesSymbolList()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1", "INSERT INTO Securities VALUES (1, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', 'A', 1);" &
+                        "INSERT INTO Securities VALUES (2, 'BETA', 'EQ', 'BETA LTD', '', 500112, 0, 1, 0, 5, 0, '500112', 'BETA', 'A', 2);",
+                        Function() New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .BackOfficeId = "CLIENT1"})
+                    Dim lobjSymbol As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "txtSymbol")
+                    Assert.Equal({"ALPHA", "BETA"}, CType(lobjSymbol.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                    lobjSymbol.Text = "BETA"
+                    Assert.Equal("500112", Find(Of Windows.Forms.TextBox)(lobjForm, "txtScripCode").Text)
+                    Assert.Equal(500112L, OrderOf(lobjForm).Token)
+                    ' The scrip code box, a basket and an order of the book find an equity by its token.
+                    Assert.Equal("BETA", modMDI.gobjUtilityScript.GetScriptByToken(1, 500112, 1, False).Symbol)
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A future has no strike: the masters keep -1 there, as the contract selector asks for it.</summary>
+    <Fact>
+    Public Sub AFutureChosenInTheDerivativesOrderWindowGivesTheOrderItsContract()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", "INSERT INTO Contracts VALUES (1, 500325, 'FUTSTK', 'ALPHA', 1830124800, '30 Dec 2027', -1, 'XX', 250, 5, 'ALPHA', 0, 0, 1, 1);",
+                        Function() New OrderEntry.DerivativesOrderInfo With {.Exchange = "2", .Market = "2", .BackOfficeId = "CLIENT1"})
+                    Dim lobjInstrument As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "cmbInstrumentName")
+                    lobjInstrument.SelectedIndex = lobjInstrument.Items.IndexOf("FUTSTK")
+                    Windows.Forms.Application.DoEvents()
+                    Dim lobjSymbol As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "txtSymbol")
+                    lobjSymbol.SelectedIndex = lobjSymbol.FindStringExact("ALPHA")
+                    Dim lobjOrder As OrderEntry.DerivativesOrderEntry = CType(OrderOf(lobjForm), OrderEntry.DerivativesOrderEntry)
+                    Assert.Equal("30 Dec 2027", lobjOrder.ExpiryDate)
+                    Assert.Equal(500325L, lobjOrder.Token)
+                    Assert.Equal("500325", lobjOrder.GetValues()(Array.IndexOf(lobjOrder.GetNames(), "OEToken")))
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
         End Using
     End Sub
 

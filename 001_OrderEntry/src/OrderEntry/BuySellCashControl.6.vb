@@ -565,9 +565,9 @@ Partial Public Class BuySellCashControl
                 If lstrSymbolMKTSGMNTMW = MKT_EQUITY_VALUE Then
                     ' Symbol tables are named exchange id + "|" + market value + "|". IndexOf
                     ' gives -1 when no table matches, and the current list is then left as it is.
-                    intSymbolIndex = gobjUtilityScript.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId + "|" + MKT_EQUITY_VALUE + "|")
+                    intSymbolIndex = gobjUtilityScript.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId & "|" & MKT_EQUITY_VALUE & "|")
                 Else
-                    intSymbolIndex = gobjUtilityScript.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId + "|" + MKT_EGR_VALUE + "|")
+                    intSymbolIndex = gobjUtilityScript.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId & "|" & MKT_EGR_VALUE & "|")
                 End If
                 ' For the EGR market the enabled state of both symbol boxes is left unchanged.
                 If mobjOrderEntry.MarketID <> MKT_EGR_VALUE Then
@@ -596,9 +596,9 @@ Partial Public Class BuySellCashControl
             'Execute to search in DTEXMKINSTNMwise table
             If Not glbSymDisableInOrdEntry OrElse mobjOrderEntry.UsedForBulkOrders OrElse mobjOrderEntry.DPOrder Then
                 If lstrSymbolMKTSGMNTMW = MKT_EQUITY_VALUE Then
-                    intSymbolIndex = gobjUtilityScript.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId + "|" + MKT_EQUITY_VALUE + "|")
+                    intSymbolIndex = gobjUtilityScript.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId & "|" & MKT_EQUITY_VALUE & "|")
                 ElseIf lstrSymbolMKTSGMNTMW = MKT_EGR_VALUE Then
-                    intSymbolIndex = gobjUtilityScript.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId + "|" + MKT_EGR_VALUE + "|")
+                    intSymbolIndex = gobjUtilityScript.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId & "|" & MKT_EGR_VALUE & "|")
                 End If
                 If mobjOrderEntry.MarketID <> MKT_EGR_VALUE Then
                     txtSymbol.Enabled = True

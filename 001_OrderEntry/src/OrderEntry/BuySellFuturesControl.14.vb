@@ -20,7 +20,7 @@ Partial Public Class BuySellFuturesControl
     ''' Fills quantity, price and trigger price for a newly selected contract. In View mode it
     ''' changes nothing.
     ''' </summary>
-    Private Sub ctlContractSelector_SymValueChanged()
+    Private Sub ctlContractSelector_SymValueChanged() Handles ctlContractSelector.SymbolValueChanged
         If mobjOrderEntry.Mode = MODES.None Then
             'Its a view do nothing
             Exit Sub

@@ -95,6 +95,7 @@ Namespace UtilitiesHelper
             ' The symbol lists of the contract selectors: table "exchange|market|" (Symbol,
             ' SCCompanyName, Token, Series) and the table "Series".
             If DTEXMKTINSTNMwise Is Nothing OrElse DTEXMKTINSTNMwise.Tables.Contains(pintExchangeId & "|" & pintMarketId & "|") Then Exit Sub
+            If pintMarketId <> MKT_EQUITY_VALUE Then AddSymbolTables(pintExchangeId, pintMarketId)
             Dim lstrSource As String = If(pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE, "SELECT Symbol, CompanyName AS SCCompanyName, Token, Series FROM " & SecuritiesOf(pintExchangeId, pintMarketId), "SELECT Symbol, Name AS SCCompanyName, Token, SERIES AS Series FROM MYCONTRACTS")
             Dim lobjSymbols As DataTable = Query(lstrSource & " WHERE Exchange = @p0 AND Market = @p1 ORDER BY Symbol", pintExchangeId, pintMarketId)
             lobjSymbols.TableName = pintExchangeId & "|" & pintMarketId & "|"
@@ -104,6 +105,23 @@ Namespace UtilitiesHelper
                 lobjSeries.TableName = "Series"
                 DTEXMKTINSTNMwise.Tables.Add(lobjSeries)
             End If
+        End Sub
+
+        ''' <summary>
+        ''' The symbol lists of the derivatives order window, in DTEXMKTINSTNMwise: one for each
+        ''' instrument of a market ("2|2|FUTSTK"), a Symbol column with a blank row first.
+        ''' </summary>
+        Private Sub AddSymbolTables(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer)
+            If DTEXMKTINSTNMwise Is Nothing Then Exit Sub
+            For Each lstrInstrument As String In FetchInstrumentNames(pintExchangeId, pintMarketId)
+                Dim lstrName As String = pintExchangeId & "|" & pintMarketId & "|" & Upper(lstrInstrument)
+                If DTEXMKTINSTNMwise.Tables.Contains(lstrName) Then Continue For
+                Dim lobjTable As DataTable = DTEXMKTINSTNMwise.Tables.Add(lstrName)
+                lobjTable.Columns.Add("Symbol", GetType(String))
+                For Each lstrSymbol As String In WithBlank(GetScriptSymbols(pintExchangeId, pintMarketId, lstrInstrument), True)
+                    lobjTable.Rows.Add(lstrSymbol)
+                Next
+            Next
         End Sub
 
         ''' <summary>The script of an exchange, market and token.</summary>

@@ -1,0 +1,134 @@
+// Stand-in for the broker's server (not part of the product): the servlets of the order screens
+// beside the orders themselves. ValidateTransactionPassword checks the transaction password that
+// the terminal asks for before its first order of a session against the user's own. The baskets
+// (Basket rows, their scrips and weights in BasketScrip rows) are listed, saved and deleted, turned
+// into quantities for an amount at the scrips' last prices, and placed as one order a scrip.
+using System;
+using System.Collections.Generic;
+using System.Collections.Specialized;
+using System.Globalization;
+using System.Linq;
+using System.Text;
+
+namespace BrokerServer
+{
+    public partial class Servlets
+    {
+        const string BASKET = "Basket", BASKET_SCRIP = "BasketScrip";
+        static readonly string[] BASKET_SCRIP_FIELDS = { "ScripCode", "Symbol", "Weightage" };
+        static readonly string[] BASKET_ORDER_FIELDS = { "ScripCode", "Symbol", "Weightage", "Price", "Qty" };
+
+        string ValidateTransactionPassword(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            string lstrPassword = Field(pobjUser, "USTransactionPassword");
+            if (lstrPassword.Length == 0 || lstrPassword != (pobjParameters["usertransactionpassword"] ?? "")) return BrokerServer.Answer.Failure("Invalid Transaction Password");
+            return BrokerServer.Answer.Success("Transaction password valid");
+        }
+
+        string Basket(string pstrServlet, Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjBasket = mobjStore.Table(BASKET).FirstOrDefault(r => r["BskID"] == (pobjParameters["BasketId"] ?? "") && (Field(r, "USID") == pobjUser["USID"] || Field(r, "IsDefault") == "0"));
+            switch (pstrServlet.ToLowerInvariant())
+            {
+                case "listbasket": return ListBasket(pobjUser);
+                case "addeditbasketdetails": return SaveBasket(pobjUser, lobjBasket, pobjParameters);
+                case "addbasketorder": return PlaceBasket(pobjUser, pobjParameters);
+            }
+            if (lobjBasket == null) return BrokerServer.Answer.Failure("Basket " + pobjParameters["BasketId"] + " not found");
+            List<Dictionary<string, string>> lobjScrips = mobjStore.Table(BASKET_SCRIP).Where(r => r["BskID"] == lobjBasket["BskID"]).Select(r => new Dictionary<string, string>(r)).ToList();
+            switch (pstrServlet.ToLowerInvariant())
+            {
+                case "deletebasket":
+                    if (Field(lobjBasket, "USID") != pobjUser["USID"]) return BrokerServer.Answer.Failure("Only its owner may delete basket " + lobjBasket["BskName"]);
+                    mobjStore.Table(BASKET).Remove(lobjBasket);
+                    mobjStore.Table(BASKET_SCRIP).RemoveAll(r => r["BskID"] == lobjBasket["BskID"]);
+                    mobjStore.Save();
+                    return BrokerServer.Answer.Success("Basket " + lobjBasket["BskName"] + " deleted");
+                case "listbasketorderdetail":
+                    // Each scrip gets its weight's share of the amount in whole shares at its last price.
+                    decimal ldecAmount = Number(pobjParameters["BasketAmount"]);
+                    foreach (Dictionary<string, string> lobjScrip in lobjScrips)
+                    {
+                        Dictionary<string, string> lobjContract = Contract(lobjScrip["ScripCode"], Field(lobjBasket, "Exchange"));
+                        decimal ldecPrice = lobjContract == null ? 0 : Number(lobjContract["LastPrice"]);
+                        lobjScrip["Price"] = Text(ldecPrice);
+                        lobjScrip["Qty"] = Text(ldecPrice > 0 ? Math.Floor(ldecAmount * Number(lobjScrip["Weightage"]) / 100 / ldecPrice) : 0);
+                    }
+                    return BrokerServer.Answer.Table("", BASKET_ORDER_FIELDS, lobjScrips);
+                default:
+                    return BrokerServer.Answer.Table("", BASKET_SCRIP_FIELDS, lobjScrips);
+            }
+        }
+
+        /// <summary>
+        /// The baskets a user may use, his own (IsDefault 1) and the broker's (0), as the basket
+        /// screens read them: the four records after the header left empty, then BskID|BskName|IsDefault.
+        /// </summary>
+        string ListBasket(Dictionary<string, string> pobjUser)
+        {
+            List<Dictionary<string, string>> lobjBaskets = mobjStore.Table(BASKET).Where(r => Field(r, "USID") == pobjUser["USID"] || Field(r, "IsDefault") == "0").ToList();
+            StringBuilder lobjText = new StringBuilder("0||" + lobjBaskets.Count + "|3~~~~");
+            foreach (Dictionary<string, string> lobjBasket in lobjBaskets)
+                lobjText.Append('~').Append(string.Join("|", new[] { lobjBasket["BskID"], lobjBasket["BskName"], lobjBasket["IsDefault"] }.Select(v => v.Replace("~", " ").Replace("|", " "))));
+            return lobjText.ToString();
+        }
+
+        /// <summary>A new basket of the user (no BasketId) or his basket's scrips replaced: ScriptCode0, ScriptName0, Weightage0 and on.</summary>
+        string SaveBasket(Dictionary<string, string> pobjUser, Dictionary<string, string> pobjBasket, NameValueCollection pobjParameters)
+        {
+            string lstrName = (pobjParameters["BasketName"] ?? "").Trim();
+            if (!string.IsNullOrEmpty(pobjParameters["BasketId"]) && (pobjBasket == null || Field(pobjBasket, "USID") != pobjUser["USID"])) return BrokerServer.Answer.Failure("Basket " + pobjParameters["BasketId"] + " not found");
+            if (pobjBasket == null)
+            {
+                if (lstrName.Length == 0) return BrokerServer.Answer.Failure("Basket name is missing");
+                if (mobjStore.Table(BASKET).Any(r => Field(r, "USID") == pobjUser["USID"] && string.Equals(r["BskName"], lstrName, StringComparison.OrdinalIgnoreCase))) return BrokerServer.Answer.Failure("Basket " + lstrName + " already exists");
+                pobjBasket = Store.NewRow();
+                pobjBasket["BskID"] = mobjStore.NextId(BASKET, "BskID").ToString(CultureInfo.InvariantCulture);
+                pobjBasket["BskName"] = lstrName;
+                pobjBasket["IsDefault"] = "1";
+                pobjBasket["USID"] = pobjUser["USID"];
+                pobjBasket["Exchange"] = pobjParameters["ExchangeId"] ?? "1";
+                mobjStore.Table(BASKET).Add(pobjBasket);
+            }
+            mobjStore.Table(BASKET_SCRIP).RemoveAll(r => r["BskID"] == pobjBasket["BskID"]);
+            for (int i = 0; i < (int)Number(pobjParameters["rowcount"]); i++)
+            {
+                Dictionary<string, string> lobjScrip = Store.NewRow();
+                lobjScrip["BskID"] = pobjBasket["BskID"];
+                lobjScrip["ScripCode"] = pobjParameters["ScriptCode" + i] ?? "";
+                lobjScrip["Symbol"] = pobjParameters["ScriptName" + i] ?? "";
+                lobjScrip["Weightage"] = pobjParameters["Weightage" + i] ?? "0";
+                mobjStore.Table(BASKET_SCRIP).Add(lobjScrip);
+            }
+            mobjStore.Save();
+            return BrokerServer.Answer.Success("Basket " + pobjBasket["BskName"] + " saved");
+        }
+
+        /// <summary>
+        /// The first scrip comes in the order's own fields, each further one as ScriptInfoN,
+        /// Symbol|Series|Qty| |0|Name|; every scrip becomes an order of the same side and client.
+        /// </summary>
+        string PlaceBasket(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            List<string> lobjRefused = new List<string>();
+            List<NameValueCollection> lobjOrders = new List<NameValueCollection> { pobjParameters };
+            foreach (string lstrName in pobjParameters.AllKeys.Where(n => n != null && n.StartsWith("ScriptInfo", StringComparison.OrdinalIgnoreCase)))
+            {
+                string[] larrLine = (pobjParameters[lstrName] ?? "").Split('|');
+                Dictionary<string, string> lobjContract = mobjStore.Table("Contract").FirstOrDefault(r => r["Symbol"] == larrLine[0] && larrLine.Length > 2 && r["Series"] == larrLine[1] && r["Exchange"] == pobjParameters["OEDestination"]);
+                if (lobjContract == null) { lobjRefused.Add(larrLine[0] + ": not found"); continue; }
+                NameValueCollection lobjLine = new NameValueCollection(pobjParameters);
+                lobjLine["OEToken"] = lobjContract["Token"];
+                lobjLine["OEVolume"] = larrLine[2];
+                lobjOrders.Add(lobjLine);
+            }
+            foreach (NameValueCollection lobjOrder in lobjOrders)
+            {
+                string lstrAnswer = AddOrder(pobjUser, lobjOrder);
+                if (!lstrAnswer.StartsWith("0|", StringComparison.Ordinal)) lobjRefused.Add(lstrAnswer.Split('|')[1]);
+            }
+            if (lobjRefused.Count > 0) return BrokerServer.Answer.Failure(string.Join("; ", lobjRefused));
+            return BrokerServer.Answer.Success(lobjOrders.Count + " basket orders placed");
+        }
+    }
+}
