@@ -424,10 +424,9 @@ Partial Public Class frmListNetPosition
                                         LVColumn = New LV_COLUMN
                                         LVColumn.mask = LVCF_ORDER
                                         LVColumn.iOrder = CInt(strItems(1))
-                                        ' LVCF_ORDER in the mask makes LVM_SETCOLUMN change only
-                                        ' the display position, so ColumnHeader.Index and SubItem
-                                        ' positions stay as they were.
-                                        Colhead = SendMessage(ctlInheritedList.Handle, LVM_SETCOLUMN, objColHeader.Index, LVColumn)
+                                        ' Only the display position changes, so ColumnHeader.Index
+                                        ' and SubItem positions stay as they were.
+                                        objColHeader.DisplayIndex = LVColumn.iOrder
                                         If Not mobjHideColList.Contains(objColHeader.Text) Then
                                             objColHeader.Width = CInt(strItems(2))
                                         Else

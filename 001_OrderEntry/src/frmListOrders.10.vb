@@ -650,11 +650,11 @@ Partial Public Class frmListOrders
         End If
     End Sub
 
-    Private Sub CancelAllOrders(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CancelAllOrders(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
         CancelAllOrderNew()
     End Sub
 
-    Private Sub EditOrder(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditOrder(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditorder.Click
         Me.EditOrder(False)
     End Sub
 

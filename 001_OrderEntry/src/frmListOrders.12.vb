@@ -182,7 +182,7 @@ Partial Public Class frmListOrders
         End Try
     End Function
 
-    Private Sub frmListOrders_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub frmListOrders_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Dim mHandle As IntPtr
         ' Escape and Delete both clear the active flag and are marked handled, but only Escape,
         ' and only when no multi-form owner is set, closes the book or moves focus.
@@ -253,7 +253,7 @@ Partial Public Class frmListOrders
         End If
     End Sub
 
-    Private Sub frmListOrders_Closing(ByVal sender As Object, ByVal e As CancelEventArgs)
+    Private Sub frmListOrders_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
         ' Locking the list makes this reset wait for, and exclude, any other code that locks the
         ' same list object.
         SyncLock ctlInheritedList

@@ -350,7 +350,7 @@ Partial Public Class frmListOrders
 
 #End Region
 
-    Private Sub btnRelease_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRelease_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRelease.Click
 
         Dim arrStrParam(5) As String
         Dim arrStrValue(5) As String
@@ -487,7 +487,7 @@ Partial Public Class frmListOrders
         End If
     End Sub
 
-    Private Sub btnReleaseAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReleaseAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReleaseAll.Click
 
         Dim arrStrParam(5) As String
         Dim arrStrValue(5) As String

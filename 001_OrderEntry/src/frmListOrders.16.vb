@@ -95,7 +95,7 @@ Partial Public Class frmListOrders : Inherits GUI.cmpForm
 
 
 
-    Private Sub frmListOrders_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmListOrders_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         gstrActivePopupWin = "frmListOrders"
         If gblnSetBlankBankOfficeId = True Then ctlSearchControl.SelectedAccount = ""
         ctlInheritedList.Focus()
@@ -304,18 +304,18 @@ Partial Public Class frmListOrders : Inherits GUI.cmpForm
 
 #Region " Control Events "
 
-    Private Sub ctlInheritedList_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ctlInheritedList_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlInheritedList.LostFocus
         ' mblnFocusOnOrdList tracks whether the list itself holds the keyboard focus.
         mblnFocusOnOrdList = False
 
     End Sub
 
-    Private Sub ctlInheritedList_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ctlInheritedList_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlInheritedList.GotFocus
         mblnFocusOnOrdList = True
 
     End Sub
 
-    Private Sub frmListOrders_GotFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmListOrders_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Me.GotFocus
         ctlInheritedList.Focus()
         If ctlInheritedList.GetItemCount > 0 AndAlso ctlInheritedList.SelectedItems.Count = 0 Then
             ctlInheritedList.SetFocusNSelection(0, True)

@@ -89,7 +89,7 @@ Partial Public Class frmListOrders
         Return False
     End Function
 
-    Private Sub chkShowCombinedBook_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkShowCombinedBook_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkShowCombinedBook.CheckedChanged
 
         ShowBookPanels(Me.chkShowCombinedBook.Checked)
     End Sub

@@ -34,7 +34,7 @@ Partial Public Class frmListOrders
 
     '18912
     Dim messagesLock As Object
-    Dim strHeaderKey As String
+    Dim strHeaderKey As String = "OrderHeader"
     ''' <summary>
     ''' Shared, so the totals are the same for every open instance of the form and outlive any one
     ''' instance.
@@ -131,6 +131,7 @@ Partial Public Class frmListOrders
                         If FullOrderDownload = False Then
                             Logger.WriteLog("start Set msg", True)
                             ctlInheritedList.SetMessageForOrderBook(objRHelper, glstRemarksColl, mstrInternalRemarks)
+                            InitializeColumnIndexes()
                             Logger.WriteLog("End Set msg", True)
                         End If
 

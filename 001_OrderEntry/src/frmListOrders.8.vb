@@ -348,7 +348,7 @@ Partial Public Class frmListOrders
 
 #Region " Subs "
 
-    Private Sub CancelSelectedOrder(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CancelSelectedOrder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         CancelOrderNew(False)
     End Sub
 

@@ -252,6 +252,37 @@ Partial Public Class frmListOrders
         sbarStatusStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {sbpTradesTotal, sbpQty, sbpPendingQty, sbpValue, sbpTradedValue})
         Me.ctlSearchControl.ShowUserTypeSelection = False
     End Sub
+
+    ''' <summary>
+    ''' Sets up the filters, the request names and the column maps, then lists the whole book.
+    ''' </summary>
+    Private Sub frmListOrders_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        IntializeComponent_Custom()
+        mStrBookType = {{"-1", "All"}, {"1", "Normal"}, {"7", "Auction"}}
+        mStrStatus = {{"-1", "All"}, {"1", "Pending"}, {"2", "Traded"}, {"3", "Cancelled"}}
+        For lintRow As Integer = 0 To mStrBookType.GetUpperBound(0)
+            cboBookType.Items.Add(mStrBookType(lintRow, 1))
+        Next
+        For lintRow As Integer = 0 To mStrStatus.GetUpperBound(0)
+            cboStatus.Items.Add(mStrStatus(lintRow, 1))
+        Next
+        cboBookType.SelectedIndex = 0
+        cboStatus.SelectedIndex = 0
+        ReDim mstrNameParameters(25), mstrValueParameters(25), mstrTradeNameParameters(18), mstrTradeValueParameters(18)
+        ReDim mstrUnsentOrdersNameParameters(1), mstrUnsentOrdersValueParameters(1), mstrFilterParam(8)
+        mobjEarlyTrades = New Dictionary(Of String, RecordHelper)
+        messagesLock = New Object
+        SetNameParameters()
+        PopulateOrderNameLocationMapColl()
+        PopulateTradeNameLocationMapColl()
+        ctlSearchControl.LoginDetails = gobjUtilityLoginDetails
+        Me.AcceptButton = cmdFind
+        ShowBookPanels(chkShowCombinedBook.Checked)
+        ShowDockableMsgPnl(Me, pnlSearch, "OrderBook Search.", 3, pnlSearchResult, dockmanger)
+        mblnLoadComplete = True
+        mobjbFromLoad = True
+        ListOrders(False, False, "", "", "", "", "", "", Nothing)
+    End Sub
 #End Region
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
@@ -263,7 +294,7 @@ Partial Public Class frmListOrders
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
-    Private Sub cmdFind_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdFind_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFind.Click
 
         'Please make your changes in ListOrder method
 

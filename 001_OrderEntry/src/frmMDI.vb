@@ -117,6 +117,9 @@ Public Class frmMDI
         If gobjUtilityLoginDetails Is Nothing OrElse Not gobjUtilityLoginDetails.LoginDone Then Exit Sub
         Me.Text = gstrMyTitle & " - " & gobjUtilityLoginDetails.UserLoginId
         AssignShortCuts()
+        ' The user's key map: the screens find their columns of common names (totals) through it.
+        gobjKeyMapController = New KeyMaps.KeyMapController(gobjUtilityLoginDetails.UserId, gstrMyTitle)
+        GUI.cmpForm.FormColumnHash = gobjKeyMapController.FormColumnHash
         ' The user's settings, order settings among them, from the store the login names.
         If gblnZALROROAll OrElse gblnZALROROSelf Then
             GetUserSettingsSQL()

@@ -356,9 +356,9 @@ Partial Module modMDI
     ''' A Hashtable tolerates many readers alongside one writer; two threads writing at once need a
     ''' lock or Hashtable.Synchronized.
     ''' </summary>
-    Public gOrderMap As System.Collections.Hashtable
+    Public gOrderMap As New System.Collections.Hashtable
     Public gTradeMap As System.Collections.Hashtable
-    Public gNetPosMap As System.Collections.Hashtable
+    Public gNetPosMap As New System.Collections.Hashtable
     Public glnAvgPrcDec As Integer
     Public glintFilterTimeout As Integer
     Public changefontstring As String

@@ -1,11 +1,13 @@
 // Stand-in for the broker's server (not part of the product): builds the plain-text answers that
 // RecordSplitter.RecordHelper reads. Records are split on "~" and fields on "|"; record 0 is the
 // header (status "0" success or "1" failure, message, number of data records, number of fields).
-// A list answer (Table) has records 1..4 the field names, types, lengths and positions, and the
+// A list answer (Table) has records 1..4 the field names, types, lengths (the lists' column widths
+// in pixels: 8 a character of the longest value or name and 16 more) and positions, and the
 // data records follow from 5. A record answer (Record: PreEdit, GetUserDetails) has record 1
 // the number of rows, 2 the field names and the data from 3. A search answer (Rows) has the data
 // right after the header, in the order of the names that the terminal inserts after it; a saved
 // row (Saved) gives its id in record 1 and its row state in record 2.
+using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.Text;
@@ -46,7 +48,7 @@ namespace BrokerServer
                     if (lstrValue.Length > lintLength) lintLength = lstrValue.Length;
                 }
                 larrTypes[lintField] = lblnNumber && !lblnText ? "N" : "S";
-                larrLengths[lintField] = lintLength.ToString();
+                larrLengths[lintField] = (8 * Math.Max(lintLength, pobjFields[lintField].Length) + 16).ToString();
                 larrPositions[lintField] = (lintField + 1).ToString();
             }
             AppendRecord(lobjText, pobjFields);

@@ -52,16 +52,19 @@ namespace BrokerServer
                     case "listbasket": case "listbasketdetails": case "addeditbasketdetails": case "deletebasket": case "listbasketorderdetail": case "addbasketorder":
                         return Basket(pstrServlet, lobjUser, pobjParameters);
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
-                    case "editorder": return EditOrder(lobjUser, lblnAdmin, pobjParameters);
+                    case "editorder": return EditOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "deleteorder": case "admindeleteorder": case "cancelunsentorders": return DeleteOrders(lobjUser, lblnAdmin, pobjParameters);
-                    case "listorder": case "vieworder":
+                    case "listorder": return OrderBook(lobjUser, lblnAdmin, pobjParameters);
+                    case "listtrade": case "tradelistservlet": return TradeBook(lobjUser, lblnAdmin, pobjParameters);
+                    case "vieworder":
                         return BrokerServer.Answer.Table("", ORDER_FIELDS, Filter(Own(mobjStore.Table("Order"), "OEUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
                     case "preeditorder":
                         return BrokerServer.Answer.Record("", ORDER_FIELDS, Filter(Own(mobjStore.Table("Order"), "OEUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
-                    case "listtrade": case "tradelistservlet": case "viewtrade":
+                    case "viewtrade":
                         return BrokerServer.Answer.Table("", TRADE_FIELDS, Filter(Own(mobjStore.Table("Trade"), "TRUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
-                    case "listnetposition": return BrokerServer.Answer.Table("", POSITION_FIELDS, Positions(lobjUser, lblnAdmin, pobjParameters));
-                    case "squareoff": case "adminsquareoff": return SquareOff(lobjUser, lblnAdmin, pobjParameters);
+                    case "listnetposition": return BrokerServer.Answer.Table("", POSITION_FIELDS, WithTotals(Positions(lobjUser, lblnAdmin, pobjParameters).ToList(), "B. Qty", "B. Val", "S. Qty.", "S. Val", "P/L", "M2M"));
+                    case "squareoff": case "partialsquareoff": return SquareOffRows(lobjUser, lblnAdmin, pobjParameters);
+                    case "adminsquareoff": return SquareOff(lobjUser, lblnAdmin, pobjParameters);
                     case "getmarketbyprice": return MarketByPrice(pobjParameters);
                     case "marginsummary": case "margindetails": case "drarinexlimitssummary": return Limits(lobjUser, lblnAdmin);
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
@@ -346,7 +349,7 @@ namespace BrokerServer
                 decimal ldecLast = Number(Contract(lobjFirst["TRToken"], lobjFirst["TRSource"])["LastPrice"]);
                 decimal ldecAverage = ldecNet > 0 ? ldecBuyValue / ldecBuyQty : ldecNet < 0 ? ldecSellValue / ldecSellQty : 0;
                 Dictionary<string, string> lobjRow = Store.NewRow();
-                lobjRow["SELECT"] = "0";
+                lobjRow["SELECT"] = lobjFirst["TRToken"];
                 lobjRow["USERID"] = lobjFirst["TRUSID"];
                 lobjRow["Dealer Id"] = Field(mobjStore.Table("User").FirstOrDefault(u => u["USID"] == lobjFirst["TRUSID"]) ?? Store.NewRow(), "USLoginId");
                 lobjRow["Client"] = lobjFirst["TRUSBackOfficeId"];

@@ -34,6 +34,11 @@ namespace FasTradeListview
             FullRowSelect = true;
         }
 
+        // An owner-drawn list is drawn by the list itself, the plain way here.
+        protected override void OnDrawColumnHeader(DrawListViewColumnHeaderEventArgs e) { e.DrawDefault = true; base.OnDrawColumnHeader(e); }
+        protected override void OnDrawItem(DrawListViewItemEventArgs e) { e.DrawDefault = true; base.OnDrawItem(e); }
+        protected override void OnDrawSubItem(DrawListViewSubItemEventArgs e) { e.DrawDefault = true; base.OnDrawSubItem(e); }
+
         public ColumnSelectBehaviour SelectColumnsOnRightClickBehaviour { get; set; }
         public bool ShowCommandMenuOnRightClick { get; set; }
         /// <summary>Display settings of the row under the mouse; the stand-in draws rows plainly.</summary>

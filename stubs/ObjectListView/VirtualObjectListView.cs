@@ -88,6 +88,17 @@ namespace FasTradeListview
 
         public void ClearObjects() { SetObjects(null); }
 
+        /// <summary>The rows; clearing them empties the list, where a virtual ListView's own collection refuses.</summary>
+        public new ListViewItemCollection Items { get { return mItems ?? (mItems = new VirtualItemCollection(this)); } }
+        private ListViewItemCollection mItems;
+
+        private class VirtualItemCollection : ListViewItemCollection
+        {
+            private readonly VirtualObjectListView mOwner;
+            public VirtualItemCollection(VirtualObjectListView owner) : base(owner) { mOwner = owner; }
+            public override void Clear() { mOwner.ClearObjects(); }
+        }
+
         /// <summary>Empties the list and drops its columns; a virtual list has no items of its own to clear.</summary>
         public new void Clear() { ClearObjects(); Columns.Clear(); }
 
@@ -156,7 +167,9 @@ namespace FasTradeListview
             }
             mShown = shown.ToList();
             ClearCache();
-            VirtualListSize = mShown.Count;
+            // Mono cannot size a column to the rest of an empty virtual list (width -2): an empty list is a plain one.
+            if (mShown.Count == 0) { VirtualListSize = 0; VirtualMode = false; }
+            else { VirtualMode = true; VirtualListSize = mShown.Count; }
             Invalidate();
             if (oldCount != mShown.Count) OnItemsChanged(new ItemsChangedEventArgs(oldCount, mShown.Count));
         }
