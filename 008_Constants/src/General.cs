@@ -216,9 +216,9 @@ namespace Constants
         public const string MARGIN_TYPE_PERCENTAGE = "Percentage";
         public const string MARGIN_TYPE_BOARDLOTAMT = "Board Lot Amount";
         public const string MARGIN_TYPE_SINGLESECURITY = "Single Security";
-        public const int MARGIN_TYPE_PERCENTAGE_VALUE = 1;
-        public const int MARGIN_TYPE_BOARDLOTAMT_VALUE = 2;
-        public const int MARGIN_TYPE_SINGLESECURITY_VALUE = 3;
+        public const string MARGIN_TYPE_PERCENTAGE_VALUE = "1";
+        public const string MARGIN_TYPE_BOARDLOTAMT_VALUE = "2";
+        public const string MARGIN_TYPE_SINGLESECURITY_VALUE = "3";
 
         // Market status
         public const string STATUS_PREOPEN = "Pre-Open";

@@ -124,8 +124,7 @@ namespace BrokerServer
         string UserPinDetails(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
             string lstrLoginId = pobjParameters["userloginid"] ?? "", lstrOwner = pobjParameters["userownerid"] ?? "";
-            int lintStatus;
-            string lstrStatus = int.TryParse(pobjParameters["UserStatus"], out lintStatus) && lintStatus > 0 && lintStatus < USER_STATUS.Length ? USER_STATUS[lintStatus] : "";
+            string lstrStatus = pobjParameters["UserStatus"] ?? "";
             DateTime ldtFrom, ldtTo, ldtCreated;
             bool lblnFrom = DateTime.TryParseExact(pobjParameters["FROMCREATEDAT"] ?? "", "MMM dd yyyy", INVARIANT, DateTimeStyles.None, out ldtFrom);
             bool lblnTo = DateTime.TryParseExact(pobjParameters["TOCREATEDAT"] ?? "", "MMM dd yyyy", INVARIANT, DateTimeStyles.None, out ldtTo);
@@ -133,7 +132,7 @@ namespace BrokerServer
             foreach (Dictionary<string, string> lobjUser in mobjStore.Table("User").Where(u => pblnAdmin || u["USID"] == pobjUser["USID"]))
             {
                 if (lstrLoginId.Length > 0 && !string.Equals(Field(lobjUser, "USLoginId"), lstrLoginId, StringComparison.OrdinalIgnoreCase)) continue;
-                if (lstrStatus.Length > 0 && !string.Equals(Field(lobjUser, "USStatus"), lstrStatus, StringComparison.OrdinalIgnoreCase)) continue;
+                if (lstrStatus.Length > 0 && Field(lobjUser, "USStatus") != lstrStatus) continue;
                 if (lstrOwner.Length > 0 && !string.Equals(Field(lobjUser, "USOwnerLoginId"), lstrOwner, StringComparison.OrdinalIgnoreCase)) continue;
                 if (DateTime.TryParse(Field(lobjUser, "USCreatedAt"), INVARIANT, DateTimeStyles.None, out ldtCreated) && ((lblnFrom && ldtCreated.Date < ldtFrom) || (lblnTo && ldtCreated.Date > ldtTo))) continue;
                 lobjRecords.Add(string.Join("|", new[] { (Field(lobjUser, "USFirstName") + " " + Field(lobjUser, "USLastName")).Trim(), Field(lobjUser, "USLoginId"), Field(lobjUser, "USPassword"), Field(lobjUser, "USTransactionPassword"), Field(lobjUser, "USEmail"),

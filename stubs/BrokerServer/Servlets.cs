@@ -21,7 +21,7 @@ namespace BrokerServer
         static readonly string[] POSITION_FIELDS = { "SELECT", "USERID", "Dealer Id", "Client", "EXCH", "MKT", "Token", "Symbol", "Series", "B. Qty", "B. Val", "S. Qty.", "S. Val", "B/F Qty", "C/F Qty", "C/F Av Pr", "CMP", "P/L", "M2M", "Intra/CNC", "Intra/CNC Flag", "Unique Identifier", "CMP Identifier" };
         static readonly string[] OPERATIONS = { "PreAdd", "PreEdit", "Add", "Edit", "Delete", "List", "View", "Get" };
         /// <summary>The Get...Details servlets whose screens read the record layout.</summary>
-        static readonly HashSet<string> RECORD_DETAILS = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "GetUserDetails", "GetProfileDetails" };
+        static readonly HashSet<string> RECORD_DETAILS = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "GetProfileDetails" };
         /// <summary>The tables whose screens read a saved row's id and row state from records 1 and 2.</summary>
         static readonly HashSet<string> RECORD_SAVES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Address", "Security", "IPAddress" };
         static readonly HashSet<string> ADMIN_TABLES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Role", "UserRole", "RoleAction", "Action", "UserAction", "RightLimit", "TradingRight", "UserDeposit", "Broker", "Profile", "SecurityGroup", "BroadcastMessage" };
@@ -83,6 +83,8 @@ namespace BrokerServer
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
                 }
+                string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
+                if (lstrAnswer != null) return lstrAnswer;
                 if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase) || (pstrServlet.StartsWith("List", StringComparison.OrdinalIgnoreCase) && (pstrServlet.IndexOf("Contract", StringComparison.OrdinalIgnoreCase) >= 0 || pstrServlet.IndexOf("Securit", StringComparison.OrdinalIgnoreCase) >= 0)))
                     return ContractSearch(pstrServlet, pobjParameters, lstrKey);
                 return Generic(pstrServlet, lobjUser, lblnAdmin, pobjParameters, lstrKey);
@@ -98,7 +100,8 @@ namespace BrokerServer
             Dictionary<string, string> lobjUser = mobjStore.Table("User").FirstOrDefault(r => string.Equals(r["USLoginId"], lstrLoginId, StringComparison.OrdinalIgnoreCase));
             if (lobjUser == null || lobjUser["USPassword"] != lstrPassword) return BrokerServer.Answer.Failure("Invalid Login Id or Password");
             if (!string.IsNullOrEmpty(lstrTransPassword) && Field(lobjUser, "USTransactionPassword") != lstrTransPassword) return BrokerServer.Answer.Failure("Invalid Transaction Password");
-            if (Field(lobjUser, "USStatus") != "Active") return BrokerServer.Answer.Failure("User " + lstrLoginId + " is " + Field(lobjUser, "USStatus"));
+            int lintStatus;
+            if (Field(lobjUser, "USStatus") != "1") return BrokerServer.Answer.Failure("User " + lstrLoginId + " is " + (int.TryParse(Field(lobjUser, "USStatus"), out lintStatus) && lintStatus > 0 && lintStatus < USER_STATUS.Length ? USER_STATUS[lintStatus] : "not active"));
             string lstrKey = Guid.NewGuid().ToString("N");
             mobjSessions[lstrKey] = lobjUser;
             Dictionary<string, string> lobjDetails = Store.NewRow();

@@ -215,4 +215,39 @@ Public Class ScreenRulesTests
             lobjScreen.ParentForm.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The right limits under a user ask for the user's back office id as the account, and the
+    ''' rows of the answer list with their blank criteria (columns 5 to 9) shown as ALL.
+    ''' </summary>
+    <Fact>
+    Public Sub ListRightLimits_AskForTheUsersAccountAndShowBlankCriteriaAsAll()
+        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lobjPort.Start()
+        Dim lintPort As Integer = CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
+        lobjPort.Stop()
+        Dim lstrPosted As String = Nothing
+        Using lobjServer As New Net.HttpListener
+            lobjServer.Prefixes.Add("http://127.0.0.1:" & lintPort & "/")
+            lobjServer.Start()
+            lobjServer.BeginGetContext(Sub(r)
+                                           Dim lobjContext As Net.HttpListenerContext = lobjServer.EndGetContext(r)
+                                           lstrPosted = lobjContext.Request.Url.AbsolutePath & "?" & New IO.StreamReader(lobjContext.Request.InputStream).ReadToEnd()
+                                           Dim lbytAnswer() As Byte = Text.Encoding.UTF8.GetBytes("0||1|11~RLID|USLOGINID|USBackOfficeId|RLType|RLUserLevel|RLExchange|RLMarket|RLSegment|RLSymbol|RLSeries|RLLimit~SRNO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SRNO~80|80|80|80|80|80|80|80|80|80|80~1|2|3|4|5|6|7|8|9|10|11~1|trader1|CLIENT1|0||2||||EQ|1000000")
+                                           lobjContext.Response.OutputStream.Write(lbytAnswer, 0, lbytAnswer.Length)
+                                           lobjContext.Response.Close()
+                                       End Sub, Nothing)
+            Dim lobjConnection As UtilityConnParameters = UtilityConnParameters.GetInstance
+            lobjConnection.SERVER = "127.0.0.1:" & lintPort
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(lobjConnection, Nothing)
+
+            Dim lobjScreen As ListRightLimits = Open(New ListRightLimits)
+            lobjScreen.BackofficeId = "CLIENT1"
+            Assert.StartsWith("/ListRightLimit?", lstrPosted)
+            Assert.Contains("account=CLIENT1&", lstrPosted)
+            Dim lobjRow As ListViewItem = Part(Of ListView)(lobjScreen, "ctlInheritedList").Items(0)
+            Assert.Equal({"1", "2", "ALL", "ALL", "EQ", "1000000"}, {0, 5, 6, 8, 9, 10}.Select(Function(i) lobjRow.SubItems(i).Text))
+            lobjScreen.ParentForm.Close()
+        End Using
+    End Sub
 End Class
