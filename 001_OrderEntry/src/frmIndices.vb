@@ -238,18 +238,18 @@ Public Class frmIndices
             'Initialize Record Splitter object
             lobjParser = New RecordHelper(pstrMsg)
 
-            'Get number of columns
-            lintColumns = lobjParser.numberOfFields(Constants.General.ROW_COLUMN_NAME)
+            'Get the last column
+            lintColumns = lobjParser.numberOfFields(Constants.General.ROW_COLUMN_NAME) - 1
 
-            'Get number of rows
-            lintRows = CInt(lobjParser.getField(1, 1))
+            'Get the last row
+            lintRows = CInt(lobjParser.getField(1, 1)) - 1
 
             '**************************
             'Initializtion of Arrays
             'used by MW Control
             ReDim larrMWData(lintRows)
-            ' ReDim takes the upper bound, so each array holds lintRows + 1 or lintColumns + 1
-            ' entries and both loops run inclusive. With 3 rows, data is read from records 5 to 8.
+            ' ReDim takes the upper bound and both loops run inclusive. With 3 rows, data is read
+            ' from records 5 to 7.
             ReDim larrColType(lintColumns)
             ReDim larrRowProp(lintRows)
 

@@ -122,6 +122,10 @@ Partial Class frmMDI
                 Case MESSAGE_TIME
                     If gfrmExchangeTime IsNot Nothing Then gfrmExchangeTime.MessageArrived(pstrMessage)
                 Case MESSAGE_INDEX
+                    ' The index's value and change, which its chart samples, keep current in the table.
+                    Dim larrFields() As String = pstrMessage.Split("|"c)
+                    Dim lobjIndex As Utilities.UtilitiesHelper.Indices = CType(gobjUtilityScript.gobjIndicesByName(larrFields(4).Trim.ToUpper), Utilities.UtilitiesHelper.Indices)
+                    If lobjIndex IsNot Nothing Then lobjIndex.Value = larrFields(5) : lobjIndex.ChangeValue = larrFields(10)
                     If gobjfrmIndices IsNot Nothing AndAlso gobjfrmIndices.Visible Then gobjfrmIndices.MessageArrived(pstrMessage)
             End Select
         Catch ex As Exception

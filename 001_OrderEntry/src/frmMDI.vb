@@ -127,6 +127,7 @@ Public Class frmMDI
             GetUserSettings()
         End If
         ListMarketWatches()
+        ListIndices()
         SetLockTerminal()
         StartDirectBroadcast()
     End Sub
@@ -145,6 +146,31 @@ Public Class frmMDI
             Next
         End If
         gintNumberOfMarketWatch = gobjMarketWatchColl.Count
+    End Sub
+
+    ''' <summary>
+    ''' The indices of every exchange (source and segment 0) as the server lists them for the indices
+    ''' window, by name and by id, for the index screens, alerts and charts.
+    ''' </summary>
+    Private Sub ListIndices()
+        FillIndices(GetDataFromServer(Constants.MarketConstants.URL_LIST_INDICES, {Constants.MarketConstants.PARAMINDEXSEGMENT, Constants.MarketConstants.PARAMINDEXSOURCE}, {"0", "0"}, False, Nothing, False, ""))
+    End Sub
+
+    ''' <summary>
+    ''' The list: record 0 the status and count, 1 the column names, the indices from 4.
+    ''' </summary>
+    Private Sub FillIndices(ByVal pstrAnswer As String)
+        Dim lobjList As New RecordSplitter.RecordHelper(pstrAnswer)
+        If lobjList.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then Exit Sub
+        gobjUtilityScript.gobjIndicesByName = New Hashtable
+        gobjUtilityScript.gobjIndicesById = New Hashtable
+        For lintRecord As Integer = 4 To lobjList.numberOfRecords - 1
+            Dim lobjIndex As New Utilities.UtilitiesHelper.Indices With {.Id = lobjList.getFieldByName(lintRecord, "Id", 1), .Source = lobjList.getFieldByName(lintRecord, "Source", 1),
+                .Segment = lobjList.getFieldByName(lintRecord, "Segment", 1), .Name = lobjList.getFieldByName(lintRecord, "Name", 1), .Label = lobjList.getFieldByName(lintRecord, "Label", 1),
+                .Value = lobjList.getFieldByName(lintRecord, "Value", 1), .ChangeValue = lobjList.getFieldByName(lintRecord, "Change", 1)}
+            gobjUtilityScript.gobjIndicesByName(lobjIndex.Name.Trim.ToUpper) = lobjIndex
+            gobjUtilityScript.gobjIndicesById(lobjIndex.Id) = lobjIndex
+        Next
     End Sub
 
     Private Sub AssignShortCuts()
@@ -1679,6 +1705,8 @@ Public Class frmMDI
 
     Private Sub mnu_IndicesBoard_Clicked()
         OpenScreen("frmIndices")
+        ' The board is the indices window that the index broadcast and its chart menu look for.
+        gobjfrmIndices = CType(GetFormFromString("frmIndices"), frmIndices)
     End Sub
 
     Private Sub mnu_AuctionMbp_Clicked()

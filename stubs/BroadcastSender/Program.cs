@@ -118,8 +118,8 @@ namespace BroadcastSender
             BinaryWriter lobjWriter = Header(lobjStream, 2011);
             Short(lobjWriter, 0); Short(lobjWriter, 3); Short(lobjWriter, 1);
             Long(lobjWriter, 1); Long(lobjWriter, pintValue + 40000); Long(lobjWriter, pintValue - 40000); Long(lobjWriter, 7240000); Long(lobjWriter, 7230000); Long(lobjWriter, pintValue);
-            lobjWriter.Write(System.Text.Encoding.ASCII.GetBytes("SENSEX "));
-            lobjWriter.Write(new byte[5]); Short(lobjWriter, 0); Short(lobjWriter, 0);
+            lobjWriter.Write(System.Text.Encoding.ASCII.GetBytes("SENSEX"));
+            lobjWriter.Write(new byte[6]); Short(lobjWriter, 0); Short(lobjWriter, 0);
             return lobjStream.ToArray();
         }
 

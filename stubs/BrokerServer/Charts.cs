@@ -2,10 +2,10 @@
 // (DataForFinChart). Token is "token^exchange^market" (for history followed by "|" and the missing
 // dates, dd/MM/yyyy, and "~"); ChartType "I" asks for today's ticks after MaxID, "H" for one bar a
 // missing date. Ticks are today's trades of the contract, volumes summed as they go, or the
-// contract's last price when it has none today; a day's bar is that day's trades. The answer:
-// record 0 the status, record 1 the number of rows, then one row a record (ID|INTRATOKEN|INTRADATE|
-// INTRAVOLUME|INTRALTP or ID|HISTTOKEN|HISTDATE|HISTOPEN|HISTHIGH|HISTLOW|HISTCLOSE|HISTVOLUME),
-// and a closing "~".
+// contract's last price (an index's value, for an index's name in market 0) when it has none
+// today; a day's bar is that day's trades. The answer: record 0 the status, record 1 the number
+// of rows, then one row a record (ID|INTRATOKEN|INTRADATE|INTRAVOLUME|INTRALTP or
+// ID|HISTTOKEN|HISTDATE|HISTOPEN|HISTHIGH|HISTLOW|HISTCLOSE|HISTVOLUME), and a closing "~".
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -46,8 +46,9 @@ namespace BrokerServer
                 if (lobjToday.Count == 0)
                 {
                     Dictionary<string, string> lobjContract = Contract(larrKey[0], larrKey[1]);
-                    if (lobjContract != null && llngMaxId < 1)
-                        lobjRows.Add(string.Join("|", "1", lstrKey, DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss", INVARIANT), "0", Text(Number(lobjContract["LastPrice"]))));
+                    string lstrLast = lobjContract != null ? lobjContract["LastPrice"] : IndexValue(larrKey[0]);
+                    if (lstrLast != null && llngMaxId < 1)
+                        lobjRows.Add(string.Join("|", "1", lstrKey, DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss", INVARIANT), "0", Text(Number(lstrLast))));
                 }
                 decimal ldecVolume = 0;
                 for (int lintTrade = 0; lintTrade < lobjToday.Count; lintTrade++)

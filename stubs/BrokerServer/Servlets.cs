@@ -74,6 +74,7 @@ namespace BrokerServer
                     case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);
                     case "dataforfinchart": return FinChart(pobjParameters);
                     case "listtopgainer": return TopGainers(pobjParameters);
+                    case "listindices": return ListIndices(pobjParameters);
                     case "preaddarbitragemarketwatch": return PreAddMarketWatch(lobjUser);
                     case "preeditarbitragemarketwatch": return PreEditMarketWatch(lobjUser, pobjParameters);
                     case "addarbitragemarketwatch": return SaveMarketWatch(lobjUser, pobjParameters, true);

@@ -137,8 +137,11 @@ Public Class ReportsAlertsSettingsTests
     <Fact>
     Public Sub TheSettingsWindowShowsTheSettingsSavedForTheUser()
         LoginTests.LogIn()
-        ' A user of the local settings store, not of the back office's SQL Server.
+        ' A user of the local settings store, not of the back office's SQL Server, whose database
+        ' is opened afresh (another test's login may have left its own open).
         modMDI.gblnZALROROSelf = False
+        If modMDI.gobjSQLLiteUserScreenFieldsCon IsNot Nothing Then modMDI.gobjSQLLiteUserScreenFieldsCon.Close()
+        modMDI.gobjSQLLiteUserScreenFieldsCon = Nothing
         Using lobjFolder As New RunnerFolder(General.DATABASE_USER_SCREEN_FIELDS & ".db")
             Try
                 Assert.True(Utilities.LocalDbUtility.OpenUserSpecificDatabase(modMDI.gobjSQLLiteUserScreenFieldsCon, 7, General.DATABASE_USER_SCREEN_FIELDS, False))

@@ -71,8 +71,10 @@ Namespace UtilitiesHelper
             mobjScripts = New GlobalCollection
             mobjScripts.InitializeCollection()
             mobjExpiryDates = New MyExpiryDatesHash
-            gobjIndicesByName = New Hashtable
-            gobjIndicesById = New Hashtable
+            ' The indices, listed by the server after the login, stay through a masters reconnect and
+            ' into the charts program, which reads this object and then calls this.
+            If gobjIndicesByName Is Nothing Then gobjIndicesByName = New Hashtable
+            If gobjIndicesById Is Nothing Then gobjIndicesById = New Hashtable
             gobjSpreadScripIDTokenMap = New Hashtable
         End Sub
 

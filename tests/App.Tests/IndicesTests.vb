@@ -1,0 +1,49 @@
+Imports System.Reflection
+Imports Utilities.UtilitiesHelper
+Imports Xunit
+
+''' <summary>
+''' The indices: the server's index list fills the tables by name and by id that the index
+''' screens, alerts and charts look in, and the indices window; the index broadcast moves both.
+''' </summary>
+Public Class IndicesTests
+
+    Private Const LIST As String = "0|2~Name|Value|High|Low|Open|Close|Change|% Change|52W High|52W Low|Id|Source|Segment|Label" & _
+        "~String|Decimal|Decimal|Decimal|Decimal|Decimal|Decimal|Decimal|Decimal|Decimal|String|String|String|String~160|70|70|70|70|70|70|70|70|70|0|0|0|0" & _
+        "~S&P ZALVITRO SENSEX|72500|72900|72100|72400|72300|200|0.28|72900|72100|1|1|1|SENSEX~S&P ZALVITRO 100|23150|23210|23020|23100|23080|70|0.30|23210|23020|2|1|1|"
+
+    Private Shared Sub Invoke(ByVal pobjForm As Object, ByVal pstrMethod As String, ByVal ParamArray parrArguments() As Object)
+        pobjForm.GetType().GetMethod(pstrMethod, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pobjForm, parrArguments)
+    End Sub
+
+    <Fact>
+    Public Sub TheServersIndexListFillsTheTablesAndTheIndicesWindowAndTheBroadcastMovesThem()
+        LoginTests.LogIn()
+        Using lobjMDI As New frmMDI, lobjIndices As New frmIndices
+            Invoke(lobjMDI, "FillIndices", LIST)
+            Dim lobjSensex As Indices = CType(modMDI.gobjUtilityScript.gobjIndicesById("1"), Indices)
+            Assert.Same(lobjSensex, modMDI.gobjUtilityScript.gobjIndicesByName("S&P ZALVITRO SENSEX"))
+            Assert.Equal({"1", "1", "SENSEX", "200"}, {lobjSensex.Source, lobjSensex.Segment, lobjSensex.Label, lobjSensex.ChangeValue})
+            ' A blank label shows the name.
+            Assert.Equal("S&P ZALVITRO 100", CType(modMDI.gobjUtilityScript.gobjIndicesById("2"), Indices).Label)
+            ' A reconnect of the masters, as the charts program's start, keeps them.
+            modMDI.InitializeUtilityScrip()
+            Assert.Same(lobjSensex, modMDI.gobjUtilityScript.gobjIndicesById("1"))
+
+            ' The indices window shows the list's rows and its ten columns up to 52W Low, then the
+            ' hidden ones.
+            Invoke(lobjIndices, "RefreshBook", LIST)
+            Assert.Equal(2, lobjIndices.ctlIndices.MaxRow)
+            Assert.Equal(14, lobjIndices.ctlIndices.MW_Columns_Array.Length)
+            Assert.Equal("S&P ZALVITRO 100", lobjIndices.ctlIndices.GetCellData(1, 0))
+
+            Dim lstrLine As String = "72|9:15:0.0|1|1|S&P ZALVITRO SENSEX|72612.50|72912.50|72100.00|72400.00|72300.00|312.50|0.43||"
+            Invoke(lobjMDI, "RouteDirectBroadcastMessage", lstrLine)
+            lobjIndices.MessageArrived(lstrLine)
+            Assert.Equal({"72612.50", "312.50"}, {lobjSensex.Value, lobjSensex.ChangeValue})
+            Assert.Equal("72612.50", lobjIndices.ctlIndices.GetCellData(0, 1))
+            Assert.Equal("23150", lobjIndices.ctlIndices.GetCellData(1, 1))
+        End Using
+    End Sub
+
+End Class
