@@ -5,9 +5,11 @@ set -uo pipefail
 cd "$(dirname "$0")/.."
 dotnet build Trading.sln -nologo -v q -clp:NoSummary || exit 1
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
-runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 export MONO_IOMAP=all
 out=$(mktemp -d)
+# The terminal's tests write beside the runner (Application.StartupPath): a copy of it per run.
+mkdir "$out/runner" && cp "$packages"/xunit.runner.console/2.9.3/tools/net472/xunit.* "$out/runner"
+runner="$out/runner/xunit.console.exe"
 # One X display for the whole run: the forms' tests share it.
 xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
   status=0

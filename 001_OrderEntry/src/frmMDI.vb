@@ -173,7 +173,7 @@ Public Class frmMDI
         Next
     End Sub
 
-    Private Sub AssignShortCuts()
+    Private Sub AssignShortCuts(Optional ByVal pblnIsFirstAttempt As Boolean = True)
         mobjShortCuts.Clear()
         Try
             Dim lobjMenuData As New MenuDataAccess(gobjUtilityLoginDetails.UserId)
@@ -183,7 +183,7 @@ Public Class frmMDI
                 Dim lobjKey As Keys = ParseKeyCode(CStr(lobjEntry.Value))
                 If lobjKey <> Keys.None AndAlso lobjMenuNames.ContainsKey(lobjEntry.Key) AndAlso Not mobjShortCuts.ContainsKey(lobjKey) Then mobjShortCuts.Add(lobjKey, CStr(lobjMenuNames(lobjEntry.Key)))
             Next
-            If ctlMenu IsNot Nothing Then ctlMenu.AssignShortCut(lobjMenuColl, True)
+            If ctlMenu IsNot Nothing Then ctlMenu.AssignShortCut(lobjMenuColl, pblnIsFirstAttempt)
         Catch ex As Exception
             Logger.WriteLog("frmMDI AssignShortCuts : " & ex.Message)
         End Try
@@ -376,8 +376,14 @@ Public Class frmMDI
         OpenScreen("frmListRightLimits")
     End Sub
 
+    ''' <summary>
+    ''' The key mapping screen saves each key as it is assigned; the keys are read again when it
+    ''' closes.
+    ''' </summary>
     Public Sub OpenKeyMappings(ByVal e As KeyEventArgs)
-        ShowOwnedScreen(New KeyMaps.frmListShortCutKeys(gobjUtilityLoginDetails.UserId))
+        Dim lobjForm As New KeyMaps.frmFormMaster(gobjUtilityLoginDetails.UserId, gstrMyTitle, gobjKeyMapController)
+        AddHandler lobjForm.FormClosed, Sub() AssignShortCuts(False)
+        ShowOwnedScreen(lobjForm)
     End Sub
 
     ''' <summary>
@@ -1496,7 +1502,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_OpenKeyMap_Clicked()
-        OpenKeyMappings(Nothing)
+        ShowOwnedScreen(New KeyMaps.frmListShortCutKeys(gobjUtilityLoginDetails.UserId))
     End Sub
 
     Private Sub mnu_ChangeTransactionPassword_Clicked()

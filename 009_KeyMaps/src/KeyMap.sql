@@ -531,3 +531,4 @@ UPDATE FormKeyMappings SET KeyCode = 'F3', KeyData = 114 WHERE MenuID = 68;
 UPDATE FormKeyMappings SET KeyCode = 'F5', KeyData = 116 WHERE MenuID = 98;
 UPDATE FormKeyMappings SET KeyCode = 'F6', KeyData = 117 WHERE MenuID = 70;
 UPDATE FormKeyMappings SET KeyCode = 'F8', KeyData = 119 WHERE MenuID = 69;
+UPDATE FormKeyMappings SET KeyCode = 'F12', KeyData = 123 WHERE MenuID = 209;

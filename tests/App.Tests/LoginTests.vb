@@ -51,10 +51,44 @@ Public Class LoginTests
         Using lobjFolder As New RunnerFolder("KeyMap2.db"), lobjMDI As New frmMDI
             ' As the window's Load does, before the login.
             modMDI.gfrmMDIMain = lobjMDI
-            GetType(frmMDI).GetMethod("AssignShortCuts", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
-            Assert.False(lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F12)))
+            GetType(frmMDI).GetMethod("AssignShortCuts", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, {True})
+            Assert.False(lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F11)))
             Assert.True(lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F3)))
             Assert.True(lobjMDI.IsFormAlreadyOpen(GetType(frmListOrders), False, True, False))
+            modMDI.gfrmMDIMain = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' F12 of the shipped key map opens the key mapping screen; a key assigned there to the order
+    ''' book opens the order book once the screen is closed.
+    ''' </summary>
+    <Fact>
+    Public Sub AKeyAssignedInTheKeyMappingScreenRunsItsMenuItem()
+        LogIn()
+        Using lobjFolder As New RunnerFolder("KeyMap2.db"), lobjMDI As New frmMDI
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GetType(frmMDI).GetMethod("AssignShortCuts", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, {True})
+            Assert.True(lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F12)))
+            Dim lobjScreen As Form = lobjMDI.OwnedForms.Single(Function(f) TypeOf f Is KeyMaps.frmFormMaster)
+            ' As the user picks the main window and its order book action, presses Ctrl+B and assigns it.
+            Dim lobjForms As ListBox = CType(lobjScreen.Controls.Find("lstFormMaster", True)(0), ListBox)
+            lobjForms.SelectedItem = lobjForms.Items.Cast(Of KeyMaps.FormMaster).Single(Function(f) f.Name = "frmMDI")
+            Dim lobjActions As ListBox = CType(lobjScreen.Controls.Find("lstFormKeyMapping", True)(0), ListBox)
+            lobjActions.SelectedItem = lobjActions.Items.Cast(Of KeyMaps.FormKeyMapping).Single(Function(m) m.MenuID = 68)
+            Dim lobjNewKey As Control = lobjScreen.Controls.Find("txtNewShortcutKey", True)(0)
+            lobjNewKey.Text = "Control ,B"
+            lobjNewKey.Tag = Keys.Control Or Keys.B
+            Dim lobjAssign As Button = CType(lobjScreen.Controls.Find("btnAssign", True)(0), Button)
+            lobjAssign.Enabled = True
+            lobjAssign.PerformClick()
+            lobjScreen.Close()
+            Assert.False(lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F3)))
+            Assert.True(lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.Control Or Keys.B)))
+            Assert.True(lobjMDI.IsFormAlreadyOpen(GetType(frmListOrders), False, True, False))
+            modMDI.gobjKeyMapController.CloseAllDatabases()
+            modMDI.gobjKeyMapController = Nothing
             modMDI.gfrmMDIMain = Nothing
         End Using
     End Sub
