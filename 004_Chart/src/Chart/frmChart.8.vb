@@ -389,7 +389,7 @@ Partial Public Class frmChart
         Try
             ' The snapshot is written to the startup folder under the chart title, attached, and
             ' deleted once Send returns.
-            Dim filename As String = System.Windows.Forms.Application.StartupPath & "\" & mstrTitle & ".bmp"
+            Dim filename As String = IO.Path.Combine(System.Windows.Forms.Application.StartupPath, mstrTitle & ".bmp")
 
             mPrintBitMap.Save(filename)
 
