@@ -97,6 +97,11 @@ Public Class frmMDI
             End If
         Next
         ctlMenu = lobjMenu
+        ' The user's stored links become the menu's link items.
+        For Each lstrLink As String In If(ReadUsefullLinks(UsefullLinksFile), New ArrayList)
+            Dim larrLink() As String = lstrLink.Split("|"c)
+            If larrLink.Length > 1 Then lobjMenu.AddUsefullLinks(larrLink(0), larrLink(1))
+        Next
     End Sub
 
     Private Sub ShowLogin()
@@ -1589,8 +1594,17 @@ Public Class frmMDI
         OpenKeyMappings(Nothing)
     End Sub
 
+    ''' <summary>
+    ''' A link window is made for its address and title (OpenWebReport): the user's stored links
+    ''' open as the menu's link items open them.
+    ''' </summary>
     Private Sub mnu_UsefullLinks_Clicked()
-        OpenScreen("frmUseFullLinks")
+        Dim lobjLinks As ArrayList = ReadUsefullLinks(UsefullLinksFile)
+        If lobjLinks Is Nothing Then Exit Sub
+        For Each lstrLink As String In lobjLinks
+            Dim larrLink() As String = lstrLink.Split("|"c)
+            If larrLink.Length > 1 Then mnu_HandleUsefullMenuClicks(larrLink(0), larrLink(1))
+        Next
     End Sub
 
     Private Sub mnu_CorporateInformation_Clicked()
@@ -1598,11 +1612,16 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_AddNewLink_Clicked()
-        OpenScreen("frmAddingUsefullLink")
+        Dim lobjForm As New frmAddingUsefullLink With {.MdiParent = Me}
+        AddHandler lobjForm.LinkAdded, Sub(pstrLinkName, pstrLinkURL) If ctlMenu IsNot Nothing Then ctlMenu.AddUsefullLinks(pstrLinkName, pstrLinkURL)
+        lobjForm.Show()
     End Sub
 
+    ''' <summary>
+    ''' The menu hands on the links that remain, one "name|address" a line: they replace the file.
+    ''' </summary>
     Private Sub mnu_RemoveSelectedLink_Clicked(ByVal lstrStringBuilder As String)
-        OpenScreen("frmUseFullLinks")
+        WriteLinkToFile(UsefullLinksFile, lstrStringBuilder, False)
     End Sub
 
     Private Sub mnu_TileHorizontal_Clicked()

@@ -83,7 +83,9 @@ namespace BrokerServer
                     case "listarbitragemarketwatch": return ListMarketWatch(lobjUser, pobjParameters);
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
+                    case "feedback": return Feedback(lobjUser, pobjParameters);
                 }
+                if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
                 if (lstrAnswer != null) return lstrAnswer;
                 if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase) || (pstrServlet.StartsWith("List", StringComparison.OrdinalIgnoreCase) && (pstrServlet.IndexOf("Contract", StringComparison.OrdinalIgnoreCase) >= 0 || pstrServlet.IndexOf("Securit", StringComparison.OrdinalIgnoreCase) >= 0)))

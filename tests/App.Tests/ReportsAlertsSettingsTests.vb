@@ -175,4 +175,36 @@ Public Class ReportsAlertsSettingsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Cancel All of the client report names every listed order by its OEID column, whatever its
+    ''' place, joined by commas.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelAllOfTheClientReportNamesEveryListedOrderById()
+        Dim lstrAnswer As String = "0||3|3|~OEOrderNumber|OEID|OEStatus~S|N|S~80|40|60~1|2|3~1001|11|Pending~1002|12|Traded~1003|13|Pending"
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjReport As New frmExchangeAdminReportUSE
+            GetType(frmExchangeAdminReportUSE).GetMethod("RefreshForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjReport, {lstrAnswer})
+            Dim lobjSelected As MethodInfo = GetType(frmExchangeAdminReportUSE).GetMethod("SelectedNodes", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Assert.Equal("11,12,13", lobjSelected.Invoke(lobjReport, {True, False}))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The links that the menu keeps after a removal replace the stored ones, and Useful Links opens
+    ''' each stored link in its own window, titled with its name.
+    ''' </summary>
+    <Fact>
+    Public Sub UsefulLinksOpenTheLinksThatRemainAfterARemoval()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder(), lobjMDI As New frmMDI
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.WriteLinkToFile(modMDI.UsefullLinksFile, "Old|http://127.0.0.1:1/old")
+            GetType(frmMDI).GetMethod("mnu_RemoveSelectedLink_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"Quotes|http://127.0.0.1:1/quotes" & vbCrLf & "News|http://127.0.0.1:1/news" & vbCrLf})
+            GetType(frmMDI).GetMethod("mnu_UsefullLinks_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+            Dim lobjLinks = lobjMDI.MdiChildren.OfType(Of frmUseFullLinks)().ToList()
+            Assert.Equal({"Quotes", "News"}, lobjLinks.Select(Function(f) f.Text).ToArray())
+            modMDI.gfrmMDIMain = Nothing
+        End Using
+    End Sub
+
 End Class
