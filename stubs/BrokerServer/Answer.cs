@@ -47,7 +47,7 @@ namespace BrokerServer
                     else if (lstrValue.Length > 0) lblnText = true;
                     if (lstrValue.Length > lintLength) lintLength = lstrValue.Length;
                 }
-                larrTypes[lintField] = lblnNumber && !lblnText ? "N" : "S";
+                larrTypes[lintField] = lblnNumber && !lblnText ? "SRN" : "SLA"; // shown, aligned, number or text (021 ColumnDetail.SetType)
                 larrLengths[lintField] = (8 * Math.Max(lintLength, pobjFields[lintField].Length) + 16).ToString();
                 larrPositions[lintField] = (lintField + 1).ToString();
             }
