@@ -73,7 +73,9 @@ namespace BrokerServer
                     case "getlistofcashandfutureprice": return CashAndFuturePrices(pobjParameters["SecurityKeys"]);
                     case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);
                     case "dataforfinchart": return FinChart(pobjParameters);
-                    case "listtopgainer": return TopGainers(pobjParameters);
+                    case "listtopgainer": case "listtoploser": case "listmostactivebyvolume": case "listmostactivebyvalue": case "listgappingupdowntoday":
+                    case "liststocksgainingloosingmomentum": case "listbarreversal": case "listnew_52_week_highlow":
+                        return Statistics(pstrServlet.ToLowerInvariant(), pobjParameters);
                     case "listindices": return ListIndices(pobjParameters);
                     case "preaddarbitragemarketwatch": return PreAddMarketWatch(lobjUser);
                     case "preeditarbitragemarketwatch": return PreEditMarketWatch(lobjUser, pobjParameters);

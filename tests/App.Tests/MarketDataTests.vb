@@ -110,6 +110,23 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
+    ''' The 52 week screen puts each answer in its own list, and a failure's message in the note of
+    ''' that list.
+    ''' </summary>
+    <Fact>
+    Public Sub New52WeekHighsAndLowsGoToTheirOwnListsAndFailuresToTheirNotes()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjReport As New frmNew52HidhlowReport
+            Dim lenmFlags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            GetType(frmNew52HidhlowReport).GetMethod("DisplayDataHigh", lenmFlags).Invoke(lobjReport, {"0||1|2~HLSymbol|HLLastTradePrice~S|N~5|7~1|2~ALPHA|2450"})
+            GetType(frmNew52HidhlowReport).GetMethod("DisplayDataLow", lenmFlags).Invoke(lobjReport, {"1|No new lows|0"})
+            Assert.Equal(1, CType(lobjReport.Controls.Find("ctlInheritedListViewHigh", True)(0), InheritedList.InheritedVirtualListfast).GetItemCount())
+            Assert.Equal(0, CType(lobjReport.Controls.Find("ctlInheritedListViewLow", True)(0), InheritedList.InheritedVirtualListfast).GetItemCount())
+            Assert.Equal("No new lows", lobjReport.Controls.Find("lblNoteLow", True)(0).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' S = K = 100, r = 5 %, no dividend, volatility 20 %, 365 days: d1 = 0.35, d2 = 0.15,
     ''' call = 100 N(0.35) - 100 e^-0.05 N(0.15) = 10.45, put = 95.12 N(-0.15) - 100 N(-0.35) = 5.57.
     ''' </summary>
