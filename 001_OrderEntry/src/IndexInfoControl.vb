@@ -61,6 +61,10 @@ Public Class IndexInfoControl
             OpenIndiceFormByName(lblIndexName.Tag.ToString())
         End If
     End Sub
+    Private Sub lblIndexName_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles lblIndexName.MouseClick
+        ' A left click on the name offers the other indices to show in this tile.
+        If e.Button = MouseButtons.Left Then ShowIndexPopUp(lblIndexName, e.Location, IndiceNameTag)
+    End Sub
     Private Sub lblIndexValue_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblIndexValue.MouseHover
         Me.Cursor = Cursors.Hand
     End Sub

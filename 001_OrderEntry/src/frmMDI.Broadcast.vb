@@ -126,6 +126,10 @@ Partial Class frmMDI
                     Dim larrFields() As String = pstrMessage.Split("|"c)
                     Dim lobjIndex As Utilities.UtilitiesHelper.Indices = CType(gobjUtilityScript.gobjIndicesByName(larrFields(4).Trim.ToUpper), Utilities.UtilitiesHelper.Indices)
                     If lobjIndex IsNot Nothing Then lobjIndex.Value = larrFields(5) : lobjIndex.ChangeValue = larrFields(10)
+                    ' The tiles of the indices panel show only their own index.
+                    For Each lobjControl As IndexInfoControl In pnlIndicesContainer.Controls.OfType(Of IndexInfoControl)()
+                        lobjControl.UpdateIndexControl(lobjIndex)
+                    Next
                     If gobjfrmIndices IsNot Nothing AndAlso gobjfrmIndices.Visible Then gobjfrmIndices.MessageArrived(pstrMessage)
             End Select
         Catch ex As Exception

@@ -133,6 +133,7 @@ Public Class frmMDI
         End If
         ListMarketWatches()
         ListIndices()
+        FillIndicesPanel()
         SetLockTerminal()
         StartDirectBroadcast()
     End Sub
@@ -143,6 +144,8 @@ Public Class frmMDI
     ''' </summary>
     Private Sub ListMarketWatches()
         gobjMarketWatchColl = New ZALRORO.LocalMarketWatch.MarketWatchCollection
+        ' The index market watches, which an index tile's menu and the indices board look in: none are listed.
+        gobjIndexMarketWatchColl = New ZALRORO.LocalMarketWatch.MarketWatchCollection
         Dim lobjWatches As New RecordSplitter.RecordHelper(GetDataFromServer(Constants.MarketwatchConstants.URL_LIST_MARKET_WATCH, {Constants.MarketWatchBean.f_UsId, "", ""}, {CStr(gobjUtilityLoginDetails.UserId), "", ""}, False, Nothing, False, ""))
         If lobjWatches.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
             For lintRecord As Integer = 5 To lobjWatches.numberOfRecords - 1
@@ -620,9 +623,7 @@ Public Class frmMDI
     Public WriteOnly Property SetIndicesFont() As Font
         Set(ByVal value As Font)
             pnlIndicesContainer.Font = value
-            For Each lobjControl As Control In pnlIndicesContainer.Controls
-                lobjControl.Font = value
-            Next
+            IndexInfoControl.IndicesFont = value
         End Set
     End Property
 
@@ -801,6 +802,22 @@ Public Class frmMDI
         If gobjUtilityScript.gobjIndicesByName Is Nothing Then Exit Sub
         gobjSortedIndicesByName.AddRange(gobjUtilityScript.gobjIndicesByName.Keys)
         gobjSortedIndicesByName.Sort()
+    End Sub
+
+    ''' <summary>
+    ''' Fills the indices panel with a tile of each index that the user's default indices name
+    ''' (as GetIndicesByTag saves them), or of every index that the server lists while none are saved.
+    ''' </summary>
+    Public Sub FillIndicesPanel()
+        pnlIndicesContainer.Controls.Clear()
+        RefreshIndicesCollection()
+        For Each lstrName As String In If(String.IsNullOrEmpty(gstrDefaultIndices), gobjSortedIndicesByName.ToArray, gstrDefaultIndices.Split("~"c))
+            If gobjUtilityScript.gobjIndicesByName Is Nothing OrElse Not gobjUtilityScript.gobjIndicesByName.ContainsKey(lstrName.Trim.ToUpper) Then Continue For
+            Dim lobjControl As New IndexInfoControl With {.IndiceNameTag = lstrName}
+            pnlIndicesContainer.Controls.Add(lobjControl)
+            lobjControl.UpdateIndexControl(Nothing)
+        Next
+        ShowFloatingIndicesPnl(False, False)
     End Sub
 
     ''' <summary>

@@ -46,4 +46,28 @@ Public Class IndicesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheSavedDefaultIndicesFillTheIndicesBarTheBroadcastMovesItAndTheMenuChangesATile()
+        LoginTests.LogIn()
+        Using lobjMDI As New frmMDI
+            Invoke(lobjMDI, "FillIndices", LIST)
+            ' An index that the server no longer lists gets no tile.
+            modMDI.gstrDefaultIndices = "S&P ZALVITRO SENSEX~GONE"
+            lobjMDI.FillIndicesPanel()
+            Assert.Equal("S&P ZALVITRO SENSEX", lobjMDI.GetIndicesByTag())
+            Dim lobjTile As IndexInfoControl = CType(lobjMDI.pnlIndicesContainer.Controls(0), IndexInfoControl)
+            Assert.Equal("SENSEX", lobjTile.IndiceNameText)
+            Invoke(lobjMDI, "RouteDirectBroadcastMessage", "72|9:15:0.0|1|1|S&P ZALVITRO SENSEX|72612.50|72912.50|72100.00|72400.00|72300.00|312.50|0.43||")
+            Assert.StartsWith("72612.50 (312.50) [0.43%]", lobjTile.IndiceNameValue)
+            ' The tile's menu shows another index in it, which the settings then save.
+            lobjTile.IndiceMenuItemClick(New IndexInfoControl.IndiceContextMenuItem(CType(modMDI.gobjUtilityScript.gobjIndicesById("2"), Indices), lobjTile.lblIndexName), EventArgs.Empty)
+            Assert.StartsWith("23150 (70)", lobjTile.IndiceNameValue)
+            Assert.Equal("S&P ZALVITRO 100", lobjMDI.GetIndicesByTag())
+            ' With none saved, every index that the server lists.
+            modMDI.gstrDefaultIndices = ""
+            lobjMDI.FillIndicesPanel()
+            Assert.Equal("S&P ZALVITRO 100~S&P ZALVITRO SENSEX", lobjMDI.GetIndicesByTag())
+        End Using
+    End Sub
+
 End Class
