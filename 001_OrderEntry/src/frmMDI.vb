@@ -766,12 +766,15 @@ Public Class frmMDI
     End Function
 
     ''' <summary>
-    ''' The subscription message of each index in the indices panel, as frmIndices builds it.
+    ''' The concise subscription message of each index in the indices panel, in the layout the
+    ''' panel's own close sends (IndexInfoControl): id^source^segment^name.
     ''' </summary>
     Public Function GetConcizeIndexMessageString(ByVal pblnOpen As Boolean) As String()
         Dim lobjMessages As New List(Of String)
         For Each lobjControl As Control In pnlIndicesContainer.Controls
-            If TypeOf lobjControl Is IndexInfoControl Then lobjMessages.Add(If(pblnOpen, "OPENINDEX|", "CLOSEINDEX|") & gobjUtilityLoginDetails.UserId & "|" & gobjUtilityConnParameters.LoginKeyValue & "|" & CType(lobjControl, IndexInfoControl).IndiceNameTag)
+            If Not TypeOf lobjControl Is IndexInfoControl Then Continue For
+            Dim lobjIndex As Utilities.UtilitiesHelper.Indices = CType(gobjUtilityScript.gobjIndicesByName(CType(lobjControl, IndexInfoControl).IndiceNameTag.Trim.ToUpper), Utilities.UtilitiesHelper.Indices)
+            If lobjIndex IsNot Nothing Then lobjMessages.Add(If(pblnOpen, "OPENCONCISEINDEX|", "CLOSECONCISEINDEX|") & gobjUtilityLoginDetails.UserId & "|" & gobjUtilityLoginDetails.LoginKeyValue & "|" & lobjIndex.Id & "^" & lobjIndex.Source & "^" & lobjIndex.Segment & "^" & lobjIndex.Name)
         Next
         Return lobjMessages.ToArray()
     End Function
