@@ -426,8 +426,25 @@ Public Class frmMDI
         OpenScreen("frmListMostActiveByVolume")
     End Sub
 
+    ''' <summary>
+    ''' The multi-leg order window, one for the session, with the four leg controls that
+    ''' SetDefaultScript fills (leg one at pnlBase.Controls(4), leg four at (1)), opened on the scrip
+    ''' selected in the active market watch.
+    ''' </summary>
     Public Sub OpenMultiLegOrder(ByVal pintNoOfLegs As Integer, ByVal pstrKey As String, ByVal e As KeyEventArgs)
-        OpenScreen("frmMultilegOrderEntryPanel")
+        If gobjfrmmultilegorderEntry Is Nothing OrElse gobjfrmmultilegorderEntry.IsDisposed Then
+            gobjfrmmultilegorderEntry = New frmMultilegOrderEntryPanel
+            Me.AddOwnedForm(gobjfrmmultilegorderEntry)
+            lobjMultiLegOrderEntryControl3 = New MultiLegOrderEntryControl
+            lobjMultiLegOrderEntryControl2 = New MultiLegOrderEntryControl
+            lobjMultiLegOrderEntryControl1 = New MultiLegOrderEntryControl
+            lobjMultiLegOrderEntryControl = New MultiLegOrderEntryControl
+            gobjfrmmultilegorderEntry.pnlBase.Controls.AddRange({lobjMultiLegOrderEntryControl3, lobjMultiLegOrderEntryControl2, lobjMultiLegOrderEntryControl1, lobjMultiLegOrderEntryControl})
+        End If
+        If pstrKey = "" AndAlso gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then pstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        gobjfrmmultilegorderEntry.Show()
+        gobjfrmmultilegorderEntry.SetDefaultScript(GetCurrentlySelectedScript(If(pstrKey, ""), BUY_VALUE, 0))
+        gobjfrmmultilegorderEntry.Activate()
     End Sub
 
     ''' <summary>
@@ -678,7 +695,7 @@ Public Class frmMDI
         End If
         If lobjScript Is Nothing Then Return lobjOrders
         Dim lobjOrder As OrderEntry.OrderInfo
-        If TypeOf lobjScript Is Utilities.SecurityBase Then
+        If Not TypeOf lobjScript Is Utilities.ContractBase Then
             lobjOrder = New OrderEntry.CashOrderInfo With {.SecurityInfo = lobjScript, .Symbol = lobjScript.Symbol, .Series = lobjScript.Series}
         Else
             Dim lobjContract As Utilities.ContractBase = DirectCast(lobjScript, Utilities.ContractBase)
@@ -937,11 +954,11 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_Createbasket_Clicked()
-        OpenScreen("frmAddBasketOrders")
+        OpenScreen("frmListBasket")
     End Sub
 
     Private Sub mnu_PlaceBasketOrder_Clicked()
-        OpenScreen("frmListBasket")
+        OpenScreen("frmAddBasketOrders")
     End Sub
 
     Private Sub mnu_OddLots_Clicked()

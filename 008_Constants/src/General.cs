@@ -135,8 +135,8 @@ namespace Constants
         public const string INSTRUMENT_TYPE_WDM = "WDM";
 
         // Buy and sell
-        public const string BUY = "Buy";
-        public const string SELL = "Sell";
+        public const string BUY = "BUY";
+        public const string SELL = "SELL";
         public const int BUY_VALUE = 1;
         public const int SELL_VALUE = 2;
 

@@ -148,7 +148,7 @@ namespace BrokerServer
             lobjRow["Market"] = lintMarket > 0 && lintMarket < MARKET_NAMES.Length ? MARKET_NAMES[lintMarket] : pobjRow[pstrPrefix + "Market"];
             lobjRow["Segment"] = lintMarket == 1 ? "Equity" : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "Options" : "Futures";
             lobjRow["Symbol"] = pobjRow[pstrPrefix + "Symbol"];
-            lobjRow["Buy/Sell"] = pobjRow[pstrPrefix + "BuySellIndicator"] == "1" ? "Buy" : "Sell";
+            lobjRow["Buy/Sell"] = pobjRow[pstrPrefix + "BuySellIndicator"] == "1" ? "BUY" : "SELL";
             return lobjRow;
         }
 

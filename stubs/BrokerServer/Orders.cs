@@ -2,7 +2,8 @@
 // beside the orders themselves. ValidateTransactionPassword checks the transaction password that
 // the terminal asks for before its first order of a session against the user's own. The baskets
 // (Basket rows, their scrips and weights in BasketScrip rows) are listed, saved and deleted, turned
-// into quantities for an amount at the scrips' last prices, and placed as one order a scrip.
+// into quantities for an amount at the scrips' last prices, and placed as one order a scrip. A spread
+// or multi-leg order is placed, and modified, as one order a leg.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -129,6 +130,64 @@ namespace BrokerServer
             }
             if (lobjRefused.Count > 0) return BrokerServer.Answer.Failure(string.Join("; ", lobjRefused));
             return BrokerServer.Answer.Success(lobjOrders.Count + " basket orders placed");
+        }
+
+        /// <summary>
+        /// A spread or 2L/3L/4L order (AddMultiLegOrder): the first leg in the order's own fields,
+        /// leg n (2 to 4) in the same names with n appended. Every leg becomes an order of the one
+        /// client; the later legs keep the first leg's OEID as OESpreadId.
+        /// </summary>
+        string AddMultiLegOrder(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            List<string> lobjPlaced = new List<string>(), lobjRefused = new List<string>();
+            string lstrFirstId = null;
+            foreach (NameValueCollection lobjLeg in Legs(pobjParameters))
+            {
+                string lstrAnswer = AddOrder(pobjUser, lobjLeg);
+                if (!lstrAnswer.StartsWith("0|", StringComparison.Ordinal)) { lobjRefused.Add(lstrAnswer.Split('|')[1]); continue; }
+                Dictionary<string, string> lobjOrder = mobjStore.Table("Order").Last();
+                if (lstrFirstId == null) lstrFirstId = lobjOrder["OEID"]; else lobjOrder["OESpreadId"] = lstrFirstId;
+                lobjPlaced.Add(lobjOrder["OEOrderNumber"]);
+            }
+            mobjStore.Save();
+            if (lobjRefused.Count > 0) return BrokerServer.Answer.Failure((lobjPlaced.Count > 0 ? "Placed " + string.Join(",", lobjPlaced) + "; " : "") + string.Join("; ", lobjRefused));
+            return BrokerServer.Answer.Success("Spread order " + string.Join(",", lobjPlaced) + " placed");
+        }
+
+        /// <summary>
+        /// EditSpreadOrder: the first leg's order (OEID) takes the order's own volume and price, the
+        /// legs placed with it, in their order, those of leg 2 on.
+        /// </summary>
+        string EditSpreadOrder(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            List<Dictionary<string, string>> lobjOrders = mobjStore.Table("Order").Where(r => r["OEID"] == pobjParameters["OEID"] || Field(r, "OESpreadId") == pobjParameters["OEID"]).ToList();
+            List<NameValueCollection> lobjLegs = Legs(pobjParameters);
+            List<string> lobjDone = new List<string>();
+            for (int i = 0; i < Math.Min(lobjOrders.Count, lobjLegs.Count); i++)
+            {
+                lobjLegs[i]["OEID"] = lobjOrders[i]["OEID"];
+                string lstrAnswer = EditOrder(pobjUser, pblnAdmin, lobjLegs[i]);
+                if (!lstrAnswer.StartsWith("0|", StringComparison.Ordinal)) return BrokerServer.Answer.Failure((lobjDone.Count > 0 ? string.Join("; ", lobjDone) + "; " : "") + lstrAnswer.Split('|')[1]);
+                lobjDone.Add(lstrAnswer.Split('|')[1]);
+            }
+            if (lobjDone.Count == 0) return BrokerServer.Answer.Failure("Order not found");
+            return BrokerServer.Answer.Success(string.Join("; ", lobjDone));
+        }
+
+        /// <summary>The legs of a multi-leg order, each with its own fields under the order's names.</summary>
+        static List<NameValueCollection> Legs(NameValueCollection pobjParameters)
+        {
+            List<NameValueCollection> lobjLegs = new List<NameValueCollection> { pobjParameters };
+            for (int lintLeg = 2; lintLeg <= 4; lintLeg++)
+            {
+                string lstrSuffix = lintLeg.ToString(CultureInfo.InvariantCulture);
+                if (string.IsNullOrEmpty(pobjParameters["OEToken" + lstrSuffix])) continue;
+                NameValueCollection lobjLeg = new NameValueCollection(pobjParameters);
+                foreach (string lstrName in pobjParameters.AllKeys.Where(n => n != null && n.EndsWith(lstrSuffix, StringComparison.Ordinal) && pobjParameters[n.Substring(0, n.Length - 1)] != null))
+                    lobjLeg[lstrName.Substring(0, lstrName.Length - 1)] = pobjParameters[lstrName];
+                lobjLegs.Add(lobjLeg);
+            }
+            return lobjLegs;
         }
     }
 }

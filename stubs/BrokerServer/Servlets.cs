@@ -53,6 +53,8 @@ namespace BrokerServer
                         return Basket(pstrServlet, lobjUser, pobjParameters);
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
                     case "editorder": return EditOrders(lobjUser, lblnAdmin, pobjParameters);
+                    case "addmultilegorder": return AddMultiLegOrder(lobjUser, pobjParameters);
+                    case "editspreadorder": return EditSpreadOrder(lobjUser, lblnAdmin, pobjParameters);
                     case "deleteorder": case "admindeleteorder": case "cancelunsentorders": return DeleteOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "listorder": return OrderBook(lobjUser, lblnAdmin, pobjParameters);
                     case "listtrade": case "tradelistservlet": return TradeBook(lobjUser, lblnAdmin, pobjParameters);

@@ -162,6 +162,9 @@ Public Class OrderEntryTests
             Assert.Equal("10", lstrValues(frmAddBasketOrders.FNOBuySellParameters.Volume))
             Assert.Equal(CStr(Constants.General.SELL_VALUE), lstrValues(frmAddBasketOrders.FNOBuySellParameters.BuySellIndicator))
             Assert.Equal("BETA|EQ|25| |0|Beta Ltd|", lstrValues(frmAddBasketOrders.FNOBuySellParameters.BasketName + 1))
+            ' BUY as the side list of the window spells it.
+            Find(Of Windows.Forms.ComboBox)(lobjForm, "cboBuySell").Text = "BUY"
+            Assert.Equal(CStr(Constants.General.BUY_VALUE), lobjForm.GetValuesContract(lobjBasket, 1)(frmAddBasketOrders.FNOBuySellParameters.BuySellIndicator))
         End Using
     End Sub
 
@@ -242,6 +245,80 @@ Public Class OrderEntryTests
                 modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
                 modMDI.DisConnectSQLLiteMasters()
             End Try
+        End Using
+    End Sub
+
+    Private Const FUTURES As String = "INSERT INTO Contracts VALUES (1, 500325, 'FUTSTK', 'ALPHA', 1830124800, '30 Dec 2027', -1, 'XX', 250, 5, 'ALPHA', 0, 0, 1, 1);" &
+        "INSERT INTO Contracts VALUES (2, 500112, 'FUTSTK', 'BETA', 1830124800, '30 Dec 2027', -1, 'XX', 1500, 5, 'BETA', 0, 0, 2, 2);"
+
+    ''' <summary>A buy of the future of the token on exchange 2, as a market watch row hands it on.</summary>
+    Private Shared Function Future(ByVal plngToken As Long) As OrderEntry.DerivativesOrderInfo
+        Dim lobjContract As Utilities.ContractBase = CType(modMDI.gobjUtilityScript.GetScriptByToken(2, plngToken, 2, False), Utilities.ContractBase)
+        Return New OrderEntry.DerivativesOrderInfo With {.Exchange = "2", .Market = "2", .ContractInfo = lobjContract, .Symbol = lobjContract.Symbol, .InstrumentName = lobjContract.InstrumentName,
+            .ExpiryDate = lobjContract.DisplayExpiryDate, .StrikePrice = lobjContract.StrikePrice, .OptionType = lobjContract.OptionType, .Token = plngToken,
+            .BuySellIndicator = Constants.General.BUY, .BackOfficeId = "CLIENT1"}
+    End Function
+
+    ''' <summary>
+    ''' Modify in the order book hands the order to the order window: it shows the order's own
+    ''' price, which naming its contract would otherwise reset to 0.
+    ''' </summary>
+    <Fact>
+    Public Sub AnOrderOfTheBookOpensForModificationAtItsOwnPrice()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES, Function() Future(500325))
+                    Dim lobjOrder As OrderEntry.DerivativesOrderInfo = Future(500112)
+                    lobjOrder.Volume = "1500"
+                    lobjOrder.Price = "2390.00"
+                    lobjForm.EditOrder(lobjOrder)
+                    Assert.Equal("2390.00", Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text)
+                    Assert.Equal("2390.00", OrderOf(lobjForm).Price)
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A spread picked in the market watch (key id^exchange^200) opens the multi-leg window on its
+    ''' two futures: the request carries the later future as the first leg in the order's own
+    ''' fields, the nearer one under the same names ending in 2, and the spread as OESpreadToken.
+    ''' </summary>
+    <Fact>
+    Public Sub ASpreadOpensOnItsTwoFuturesAndSendsTheSecondLegUnderNamesEndingIn2()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
+                        "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);" &
+                        "INSERT INTO ZALVITROContracts VALUES (600003, 600003, 'FUTSTK', '', 'ALPHA', 1832544000, '27 Jan 2028', 'JAN', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA28JANFUT', '600003', 1, 1, 5, 2);" &
+                        "INSERT INTO ZALVITROContracts VALUES (60000001, 60000001, 'FUTSTK', 'S', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECSPD', '60000001', 1, 1, 5, 3);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1,1^1^2^2|"))
+            Using lobjMDI As New frmMDI
+                Try
+                    modMDI.gfrmMDIMain = lobjMDI
+                    lobjMDI.OpenMultiLegOrder(2, "60000001^1^200", Nothing)
+                    modMDI.lobjMultiLegOrderEntryControl1.Qty = "250"
+                    modMDI.lobjMultiLegOrderEntryControl1.Rate = "10"
+                    Dim larrNames() As String = modMDI.gobjfrmmultilegorderEntry.GetNamesContract()
+                    Dim larrValues() As String = modMDI.gobjfrmmultilegorderEntry.GetValuesContract()
+                    Dim lobjValue As Func(Of String, String) = Function(n) larrValues(Array.IndexOf(larrNames, n))
+                    Assert.Equal({"60000001", "600003", "1", "250", "10"}, {lobjValue("OESpreadToken"), lobjValue("OEToken"), lobjValue("OEBuySellIndicator"), lobjValue("OEVolume"), lobjValue("OEPrice")})
+                    Assert.Equal({"600001", "2", "250", "10"}, {lobjValue("OEToken2"), lobjValue("OEBuySellIndicator2"), lobjValue("OEVolume2"), lobjValue("OEPrice2")})
+                Finally
+                    modMDI.gobjfrmmultilegorderEntry.Dispose()
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
         End Using
     End Sub
 

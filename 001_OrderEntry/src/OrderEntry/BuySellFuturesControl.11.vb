@@ -130,9 +130,9 @@ Partial Public Class BuySellFuturesControl : Inherits BuySellControlBase : Imple
         If lintExchangeID > 0 AndAlso lintMarketID > 0 Then
             lstrKey = lintExchangeID & "|" & lintMarketID & "|"
             If mobjOrderEntry.BuySellIndicator = Constants.General.BUY Then
-                lstrKey += Constants.General.BUY_VALUE
+                lstrKey &= Constants.General.BUY_VALUE
             Else
-                lstrKey += Constants.General.SELL_VALUE
+                lstrKey &= Constants.General.SELL_VALUE
             End If
         End If
         If lstrKey.Trim <> "" Then

@@ -285,11 +285,16 @@ Namespace OrderEntry
         ''' modification also its book type, validity and account.
         ''' </summary>
         Private Sub SetValuesToControl(ByVal pblnAddOrderEntry As Boolean)
+            ' Naming the contract runs ctlContractSelector_SymValueChanged, which starts a newly
+            ' chosen contract at price 0: the order's own prices are kept across it.
+            Dim lstrPrice As String = mobjOrderEntry.Price, lstrTriggerPrice As String = mobjOrderEntry.TriggerPrice
             ctlContractSelector.InstrumentName = mobjOrderEntry.InstrumentName
             ctlContractSelector.Symbol = mobjOrderEntry.Symbol
             ctlContractSelector.ExpiryDate = mobjOrderEntry.ExpiryDate
             ctlContractSelector.DisplayStrikePrice = mobjOrderEntry.StrikePrice
             ctlContractSelector.OptionType = mobjOrderEntry.OptionType
+            mobjOrderEntry.Price = lstrPrice
+            mobjOrderEntry.TriggerPrice = lstrTriggerPrice
             txtVolume.Text = mobjOrderEntry.Volume
             txtPrice.Text = mobjOrderEntry.Price
             txtTriggerPrice.Text = mobjOrderEntry.TriggerPrice
