@@ -4,7 +4,9 @@
 // (-1 all, 1 pending, 2 traded, 3 cancelled), exchange, market and token (0 or empty for all), and
 // followed by one totals record, which the books cut off before they list the rest. A modification
 // may name several orders (OEID comma separated); each is modified as EditOrder does it alone. The
-// net position's square-off names its rows by number.
+// net position's square-off names its rows by number. A position conversion moves quantity of the
+// user's trades between intraday and CNC (TRCNCVolume, the CNC part of a trade), up to the open
+// position of the product it leaves: a posted side and quantity, or in bulk each row's whole position.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -103,7 +105,8 @@ namespace BrokerServer
             {
                 string lstrRow = lintRow.ToString(), lstrUser = pblnAdmin ? pobjParameters["OEUSID" + lstrRow] : pobjUser["USID"];
                 Dictionary<string, string> lobjPosition = PositionRows(lstrUser).FirstOrDefault(r => r["Token"] == pobjParameters["OEToken" + lstrRow]
-                    && (string.IsNullOrEmpty(pobjParameters["OEDestination" + lstrRow]) || r["EXCH"] == pobjParameters["OEDestination" + lstrRow]));
+                    && (string.IsNullOrEmpty(pobjParameters["OEDestination" + lstrRow]) || r["EXCH"] == pobjParameters["OEDestination" + lstrRow])
+                    && (string.IsNullOrEmpty(pobjParameters["INTRADELV" + lstrRow]) || r["Intra/CNC Flag"] == pobjParameters["INTRADELV" + lstrRow]));
                 decimal ldecNet = lobjPosition == null ? 0 : Number(lobjPosition["C/F Qty"]);
                 if (ldecNet == 0) continue;
                 decimal ldecQty = pobjParameters["OEQTY" + lstrRow] != null ? Math.Min(Number(pobjParameters["OEQTY" + lstrRow]), Math.Abs(ldecNet)) : Math.Abs(ldecNet);
@@ -115,9 +118,94 @@ namespace BrokerServer
                 lobjOrder["OEPrice"] = "0";
                 lobjOrder["USBackOfficeId"] = lobjPosition["Client"];
                 string lstrAnswer = AddOrder(mobjStore.Table("User").First(u => u["USID"] == lobjPosition["USERID"]), lobjOrder);
+                SquaredOffAs(lobjPosition, lstrAnswer);
                 lobjDone.Add(lobjPosition["Symbol"] + (lstrAnswer.StartsWith("0|") ? " squared off " + Text(ldecQty) : ": " + lstrAnswer.Split('|')[1]));
             }
             return lobjDone.Count == 0 ? BrokerServer.Answer.Failure("No open position") : BrokerServer.Answer.Success(string.Join("; ", lobjDone));
+        }
+
+        /// <summary>
+        /// The quantities a position conversion may move, as one record after the header:
+        /// intraday long, intraday short, CNC long, CNC short of the posted user's token.
+        /// </summary>
+        string PreEditConversion(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            return "0|~" + string.Join("|", Convertible(ConversionUser(pobjUser, pblnAdmin, pobjParameters), pobjParameters).Select(Text));
+        }
+
+        /// <summary>
+        /// Moves Qty of the posted side (BuySellIndicator) from intraday to CNC (MarginToDelivery 2,
+        /// the value the screen sends when the target is CNC) or back (1), oldest trades first.
+        /// </summary>
+        string ConvertPosition(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            string lstrUser = ConversionUser(pobjUser, pblnAdmin, pobjParameters), lstrSide = Side(pobjParameters["BuySellIndicator"]);
+            bool lblnToCnc = pobjParameters["MarginToDelivery"] == "2";
+            decimal ldecQty = Number(pobjParameters["Qty"]), ldecAvailable = Convertible(lstrUser, pobjParameters)[(lblnToCnc ? 0 : 2) + (lstrSide == "1" ? 0 : 1)];
+            if (ldecQty <= 0 || ldecQty > ldecAvailable) return BrokerServer.Answer.Failure("Quantity must be between 1 and " + Text(ldecAvailable));
+            MoveProduct(lstrUser, pobjParameters, lstrSide, lblnToCnc, ldecQty);
+            return BrokerServer.Answer.Success(Text(ldecQty) + " converted to " + (lblnToCnc ? "CNC" : "intraday"));
+        }
+
+        /// <summary>
+        /// The net position's bulk conversion: NUMBEROFRECORDS rows (OEToken{i}, OEDestination{i},
+        /// OEMarket{i}, USID{i}), each open position wholly from intraday to CNC (MarginToDelivery 1)
+        /// or back (2).
+        /// </summary>
+        string ConvertPositions(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            bool lblnToCnc = pobjParameters["MarginToDelivery"] == "1";
+            List<string> lobjDone = new List<string>();
+            for (int lintRow = 0; lintRow < (int)Number(pobjParameters["NUMBEROFRECORDS"]); lintRow++)
+            {
+                NameValueCollection lobjRow = new NameValueCollection();
+                foreach (string lstrName in new[] { "OEToken", "OEDestination", "OEMarket", "USID" }) lobjRow[lstrName] = pobjParameters[lstrName + lintRow];
+                string lstrUser = ConversionUser(pobjUser, pblnAdmin, lobjRow);
+                decimal[] larrOpen = Convertible(lstrUser, lobjRow);
+                for (int lintSide = 0; lintSide < 2; lintSide++)
+                    if (larrOpen[(lblnToCnc ? 0 : 2) + lintSide] > 0) MoveProduct(lstrUser, lobjRow, lintSide == 0 ? "1" : "2", lblnToCnc, larrOpen[(lblnToCnc ? 0 : 2) + lintSide]);
+                lobjDone.Add(lobjRow["OEToken"]);
+            }
+            return BrokerServer.Answer.Success(lobjDone.Count + " positions converted to " + (lblnToCnc ? "CNC" : "intraday"));
+        }
+
+        void MoveProduct(string pstrUserId, NameValueCollection pobjParameters, string pstrSide, bool pblnToCnc, decimal pdecQty)
+        {
+            foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => t["TRUSID"] == pstrUserId && t["TRToken"] == pobjParameters["OEToken"]
+                && t["TRSource"] == pobjParameters["OEDestination"] && t["TRMarket"] == pobjParameters["OEMarket"] && t["TRBuySellIndicator"] == pstrSide))
+            {
+                decimal ldecCnc = Number(Field(lobjTrade, "TRCNCVolume")), ldecMove = Math.Min(pdecQty, pblnToCnc ? Number(lobjTrade["TRVolume"]) - ldecCnc : ldecCnc);
+                lobjTrade["TRCNCVolume"] = Text(ldecCnc + (pblnToCnc ? ldecMove : -ldecMove));
+                pdecQty -= ldecMove;
+            }
+            mobjStore.Save();
+        }
+
+        /// <summary>
+        /// The trades of the order just placed (answered pstrAnswer) to close a CNC position count as CNC.
+        /// </summary>
+        void SquaredOffAs(Dictionary<string, string> pobjPosition, string pstrAnswer)
+        {
+            if (pobjPosition["Intra/CNC Flag"] != "Y" || !pstrAnswer.StartsWith("0|")) return;
+            string lstrNumber = mobjStore.Table("Order").Last()["OEOrderNumber"];
+            foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => t["TROrderNumber"] == lstrNumber)) lobjTrade["TRCNCVolume"] = lobjTrade["TRVolume"];
+            mobjStore.Save();
+        }
+
+        string ConversionUser(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            return pblnAdmin && !string.IsNullOrEmpty(pobjParameters["USID"]) ? pobjParameters["USID"] : pobjUser["USID"];
+        }
+
+        decimal[] Convertible(string pstrUserId, NameValueCollection pobjParameters)
+        {
+            decimal[] larrQty = new decimal[4];
+            foreach (Dictionary<string, string> lobjRow in PositionRows(pstrUserId).Where(r => r["Token"] == pobjParameters["OEToken"] && r["EXCH"] == pobjParameters["OEDestination"] && r["MKT"] == pobjParameters["OEMarket"]))
+            {
+                decimal ldecNet = Number(lobjRow["C/F Qty"]);
+                larrQty[(lobjRow["Intra/CNC Flag"] == "Y" ? 2 : 0) + (ldecNet > 0 ? 0 : 1)] += Math.Abs(ldecNet);
+            }
+            return larrQty;
         }
 
         /// <summary>

@@ -66,6 +66,9 @@ namespace BrokerServer
                         return BrokerServer.Answer.Table("", TRADE_FIELDS, Filter(Own(mobjStore.Table("Trade"), "TRUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
                     case "listnetposition": return BrokerServer.Answer.Table("", POSITION_FIELDS, WithTotals(Positions(lobjUser, lblnAdmin, pobjParameters).ToList(), "B. Qty", "B. Val", "S. Qty.", "S. Val", "P/L", "M2M"));
                     case "squareoff": case "partialsquareoff": return SquareOffRows(lobjUser, lblnAdmin, pobjParameters);
+                    case "preeditchangemarginfordelivery": return PreEditConversion(lobjUser, lblnAdmin, pobjParameters);
+                    case "changemarginfordelivery": return ConvertPosition(lobjUser, lblnAdmin, pobjParameters);
+                    case "changemarginfordeliverybulk": return ConvertPositions(lobjUser, lblnAdmin, pobjParameters);
                     case "adminsquareoff": return SquareOff(lobjUser, lblnAdmin, pobjParameters);
                     case "getmarketbyprice": return MarketByPrice(pobjParameters);
                     case "marginsummary": case "margindetails": case "drarinexlimitssummary": return Limits(lobjUser, lblnAdmin);
@@ -221,6 +224,7 @@ namespace BrokerServer
                 if (lobjOrder["OEStatus"] == PENDING && (pblnAdmin || lobjOrder["OEUSID"] == pobjUser["USID"]))
                 {
                     lobjOrder["OEStatus"] = CANCELLED;
+                    lobjOrder["OEVolumeRemaining"] = "0";
                     lobjOrder["OELastModifiedDateTime"] = Now();
                     lobjDone.Add(lobjOrder["OEOrderNumber"]);
                 }
@@ -341,23 +345,37 @@ namespace BrokerServer
             return PositionRows(string.IsNullOrEmpty(lstrUser) ? null : lstrUser);
         }
 
+        /// <summary>
+        /// One row per user, client, exchange, market, token and product: the part of each trade
+        /// that a conversion made CNC (TRCNCVolume) counts in the CNC row, the rest in the intraday
+        /// row. C/F Av Pr is the break-even price (B. Val - S. Val) / C/F Qty, as the screens work it
+        /// out; P/L is booked on the closed quantity, M2M is the rest of the value at the last price.
+        /// </summary>
         List<Dictionary<string, string>> PositionRows(string pstrUserId)
         {
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
-            foreach (IGrouping<string, Dictionary<string, string>> lobjGroup in mobjStore.Table("Trade").Where(t => pstrUserId == null || t["TRUSID"] == pstrUserId)
-                .GroupBy(t => t["TRUSID"] + "^" + t["TRUSBackOfficeId"] + "^" + t["TRSource"] + "^" + t["TRMarket"] + "^" + t["TRToken"]))
+            var lobjParts = mobjStore.Table("Trade").Where(t => pstrUserId == null || t["TRUSID"] == pstrUserId)
+                .SelectMany(t => new[] { "N", "Y" }.Select(f => new { Trade = t, Cnc = f, Qty = f == "Y" ? Number(Field(t, "TRCNCVolume")) : Number(t["TRVolume"]) - Number(Field(t, "TRCNCVolume")) }))
+                .Where(p => p.Qty != 0);
+            foreach (var lobjGroup in lobjParts.GroupBy(p => p.Trade["TRUSID"] + "^" + p.Trade["TRUSBackOfficeId"] + "^" + p.Trade["TRSource"] + "^" + p.Trade["TRMarket"] + "^" + p.Trade["TRToken"] + "^" + p.Cnc))
             {
-                Dictionary<string, string> lobjFirst = lobjGroup.First();
+                Dictionary<string, string> lobjFirst = lobjGroup.First().Trade;
+                bool lblnCnc = lobjGroup.First().Cnc == "Y";
                 decimal ldecBuyQty = 0, ldecBuyValue = 0, ldecSellQty = 0, ldecSellValue = 0;
-                foreach (Dictionary<string, string> lobjTrade in lobjGroup)
+                foreach (var lobjPart in lobjGroup)
                 {
-                    decimal ldecQty = Number(lobjTrade["TRVolume"]), ldecValue = ldecQty * Number(lobjTrade["TRPrice"]);
-                    if (lobjTrade["TRBuySellIndicator"] == "1") { ldecBuyQty += ldecQty; ldecBuyValue += ldecValue; }
+                    decimal ldecQty = lobjPart.Qty, ldecValue = ldecQty * Number(lobjPart.Trade["TRPrice"]);
+                    if (lobjPart.Trade["TRBuySellIndicator"] == "1") { ldecBuyQty += ldecQty; ldecBuyValue += ldecValue; }
                     else { ldecSellQty += ldecQty; ldecSellValue += ldecValue; }
                 }
                 decimal ldecNet = ldecBuyQty - ldecSellQty;
-                decimal ldecLast = Number(Contract(lobjFirst["TRToken"], lobjFirst["TRSource"])["LastPrice"]);
-                decimal ldecAverage = ldecNet > 0 ? ldecBuyValue / ldecBuyQty : ldecNet < 0 ? ldecSellValue / ldecSellQty : 0;
+                Dictionary<string, string> lobjContract = Contract(lobjFirst["TRToken"], lobjFirst["TRSource"]);
+                decimal ldecLast = Number(lobjContract["LastPrice"]);
+                decimal ldecClosed = Math.Min(ldecBuyQty, ldecSellQty);
+                decimal ldecBooked = ldecClosed == 0 ? 0 : ldecClosed * (ldecSellValue / ldecSellQty - ldecBuyValue / ldecBuyQty);
+                decimal ldecTotal = ldecSellValue - ldecBuyValue + ldecNet * ldecLast;
+                int lintSegment = lobjFirst["TRMarket"] == "1" ? 1 : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? 3 : 2;
+                if (lblnCnc && lintSegment > 1) lintSegment += 5;
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["SELECT"] = lobjFirst["TRToken"];
                 lobjRow["USERID"] = lobjFirst["TRUSID"];
@@ -374,13 +392,14 @@ namespace BrokerServer
                 lobjRow["S. Val"] = Text(ldecSellValue);
                 lobjRow["B/F Qty"] = "0";
                 lobjRow["C/F Qty"] = Text(ldecNet);
-                lobjRow["C/F Av Pr"] = Text(Math.Round(ldecAverage, 2));
+                lobjRow["C/F Av Pr"] = Text(ldecNet == 0 ? 0 : Math.Round((ldecBuyValue - ldecSellValue) / ldecNet, 2));
                 lobjRow["CMP"] = Text(ldecLast);
-                lobjRow["P/L"] = lobjRow["M2M"] = Text(ldecSellValue - ldecBuyValue + ldecNet * ldecLast);
-                lobjRow["Intra/CNC"] = "Intraday";
-                lobjRow["Intra/CNC Flag"] = "0";
-                lobjRow["Unique Identifier"] = lobjGroup.Key;
-                lobjRow["CMP Identifier"] = lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"] + "^" + lobjFirst["TRToken"];
+                lobjRow["P/L"] = Text(Math.Round(ldecBooked, 2));
+                lobjRow["M2M"] = Text(Math.Round(ldecTotal - ldecBooked, 2));
+                lobjRow["Intra/CNC"] = lblnCnc ? "CNC" : "INTRA";
+                lobjRow["Intra/CNC Flag"] = lblnCnc ? "Y" : "N";
+                lobjRow["Unique Identifier"] = lobjFirst["TRToken"] + "^" + lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"] + "^" + lintSegment + "^" + lobjFirst["TRUSBackOfficeId"] + "^" + (lblnCnc ? "Y" : "N") + "^" + lobjFirst["TRUSID"];
+                lobjRow["CMP Identifier"] = lobjFirst["TRToken"] + "^" + lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"];
                 lobjRows.Add(lobjRow);
             }
             return lobjRows;
@@ -407,6 +426,7 @@ namespace BrokerServer
                 lobjOrder["OEPrice"] = "0";
                 lobjOrder["USBackOfficeId"] = lobjPosition["Client"];
                 string lstrAnswer = AddOrder(lobjOwner, lobjOrder);
+                SquaredOffAs(lobjPosition, lstrAnswer);
                 lobjDone.Add(lobjPosition["Symbol"] + (lstrAnswer.StartsWith("0|") ? " squared off" : ": " + lstrAnswer.Split('|')[1]));
             }
             return lobjDone.Count == 0 ? BrokerServer.Answer.Failure("No open position") : BrokerServer.Answer.Success(string.Join("; ", lobjDone));

@@ -106,6 +106,16 @@ namespace FasTradeListview
         public void UncheckObject(object model) { mChecked.Remove(model); RedrawModel(model); }
         public void ToggleCheckObject(object model) { if (mChecked.Contains(model)) UncheckObject(model); else CheckObject(model); }
 
+        /// <summary>The shown indices of the checked rows; a virtual ListView keeps no checked items of its own.</summary>
+        public new List<int> CheckedIndices { get { return mChecked.Select(m => mShown.IndexOf(m)).Where(i => i >= 0).ToList(); } }
+
+        /// <summary>A click on a row's check box checks or unchecks its model.</summary>
+        protected override void OnItemCheck(ItemCheckEventArgs ice)
+        {
+            base.OnItemCheck(ice);
+            if (ice.NewValue == CheckState.Checked) CheckObject(GetModelObject(ice.Index)); else UncheckObject(GetModelObject(ice.Index));
+        }
+
         private void RedrawModel(object model)
         {
             int index = mShown.IndexOf(model);

@@ -4,7 +4,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Books and positions: the partial square-off of a net position hands on the quantity the user
-''' chose, never more than the carried quantity, and a cancel as -1.
+''' chose, never more than the carried quantity, and a cancel as -1; a position conversion offers
+''' the open quantity of the row's product and no more.
 ''' </summary>
 Public Class BooksTests
 
@@ -52,6 +53,83 @@ Public Class BooksTests
             Assert.Equal("1", larrValues(Array.IndexOf(larrNames, "OEStatus")))
             modMDI.gobjKeyMapController = Nothing
             GUI.cmpForm.FormColumnHash = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The position conversion of an intraday row offers what the server counts open in that
+    ''' product (record 1: intraday long and short, CNC long and short), to CNC, and refuses to
+    ''' convert more than is open.
+    ''' </summary>
+    <Fact>
+    Public Sub PositionConversionOffersTheOpenQuantityAndRefusesMore()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & _
+                        "INSERT INTO Securities VALUES (1, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', '', 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            LoginTests.LogIn()
+            Try
+                Using lobjForm As New frmPositionConversion("500325", "1", "1", "7", "500325^1^1^1^CLIENT1^N^7", False)
+                    GetType(frmPositionConversion).GetMethod("PreEditChangeMarginResponse", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {"0|~3|0|0|0"})
+                    Assert.Equal("3", lobjForm.Controls.Find("lblBuyQtyVal", True)(0).Text)
+                    Assert.Equal("Intraday", lobjForm.Controls.Find("lblBuyPositionValue", True)(0).Text)
+                    Assert.False(lobjForm.Controls.Find("txtSellQty", True)(0).Enabled)
+                    lobjForm.Controls.Find("txtBuyQty", True)(0).Text = "5"
+                    ' The refusal is a message, and the request that would disable Submit is not sent.
+                    Assert.NotNull(AdminTests.MessageOf(Sub() GetType(frmPositionConversion).GetMethod("btnSubmit_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})))
+                    Assert.True(lobjForm.Controls.Find("btnSubmit", True)(0).Enabled)
+                End Using
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' One checked row of the net position, as the server lists it, opens the position conversion
+    ''' of that row.
+    ''' </summary>
+    <Fact>
+    Public Sub ACheckedNetPositionRowOpensItsConversion()
+        Const POSITIONS As String = "0||2|23~SELECT|USERID|Dealer Id|Client|EXCH|MKT|Token|Symbol|Series|B. Qty|B. Val|S. Qty.|S. Val|B/F Qty|C/F Qty|C/F Av Pr|CMP|P/L|M2M|Intra/CNC|Intra/CNC Flag|Unique Identifier|CMP Identifier" &
+            "~N|N|S|S|N|N|N|S|S|N|N|N|N|N|N|N|N|N|N|S|S|S|S~64|64|88|72|48|40|64|64|64|64|64|72|64|72|72|88|56|56|56|88|128|208|128~1|2|3|4|5|6|7|8|9|10|11|12|13|14|15|16|17|18|19|20|21|22|23" &
+            "~500325|7|admin|CLIENT1|1|1|500325|ALPHA|EQ|3|7350|0|0|0|3|2450|2460|0|30|INTRA|N|500325^1^1^1^CLIENT1^N^7|500325^1^1~|||||||||3|7350|0|0|||||0|30||||"
+        LoginTests.LogIn()
+        ' Positions from the server, not from the local store.
+        modMDI.gblnZALROROSelf = False
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                lobjPositions.Show()
+                Assert.Null(AdminTests.MessageOf(Sub() lobjPositions.RefreshForm(POSITIONS, "")))
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjPositions.Controls.Find("ctlInheritedList_NetPosition", True)(0), InheritedList.InheritedVirtualListfast)
+                lobjList.CheckObject(lobjList.GetModelObject(0))
+                ' The dialog that opens is the conversion of the checked row; it and the message of
+                ' its request to the absent server are closed as they come.
+                Dim lblnOpened As Boolean = False
+                Dim lobjTimer As New Timer With {.Interval = 50}
+                AddHandler lobjTimer.Tick, Sub()
+                                               For Each lobjDialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).Reverse.ToList
+                                                   lblnOpened = lblnOpened OrElse TypeOf lobjDialog Is frmPositionConversion
+                                                   lobjDialog.Close()
+                                               Next
+                                           End Sub
+                lobjTimer.Start()
+                GetType(frmListNetPosition).GetMethod("MarkForDeliveryOrIntradayNew", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjPositions, {Nothing, EventArgs.Empty})
+                lobjTimer.Stop()
+                Assert.True(lblnOpened)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
         End Using
     End Sub
 
