@@ -143,6 +143,10 @@ Public Class OrderEntryTests
             Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
             Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
             Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
+            ' An entry already sent, as a slice's, is validated again for its next send.
+            lobjOrder.OrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderSaved
+            Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
+            Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
         Finally
             OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = False
         End Try
@@ -320,6 +324,39 @@ Public Class OrderEntryTests
                 End Try
             End Using
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The order slicing window's slices, each as CreateSlices takes it: 5% of the resting quantity
+    ''' on the other side, cut down to whole board lots and to the maximum slice, the whole
+    ''' remainder once the share covers it, and one board lot when the other side is empty.
+    ''' </summary>
+    <Fact>
+    Public Sub AnOrderIsSlicedByAShareOfTheOtherSideInWholeLots()
+        Dim lobjFlags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic
+        Dim lobjPrices As Object = Activator.CreateInstance(GetType(frmOrderSlicing).GetNestedType("PriceTypePrices", lobjFlags))
+        lobjPrices.TOTAL_SELL_QTY = 12345
+        Dim lobjBook As IDictionary = CType(GetType(frmOrderSlicing).GetProperty("DynamicMBPDataCollection", lobjFlags).GetValue(Nothing), IDictionary)
+        lobjBook("500325^1^1") = lobjPrices
+        Try
+            Using lobjForm As New frmOrderSlicing
+                Dim lobjSlices As Func(Of String, Long, Long, Long()) =
+                    Function(pstrSide, plngQuantity, plngMaxSlice)
+                        For Each lobjField As Object() In {New Object() {"mlngToken", 500325L}, New Object() {"mintExchangeId", 1}, New Object() {"mintMarketId", 1}, New Object() {"mintBoardLotQty", 100},
+                                                          New Object() {"mstrBuySellString", pstrSide}, New Object() {"mlngQuantityToSlice", plngQuantity}, New Object() {"mlngMaxSliceQty", plngMaxSlice}}
+                            GetType(frmOrderSlicing).GetField(CStr(lobjField(0)), lobjFlags).SetValue(lobjForm, lobjField(1))
+                        Next
+                        Return Enumerable.Range(0, 4).Select(Function(i) CLng(GetType(frmOrderSlicing).GetMethod("GetSlicedQuantityFromMarket", lobjFlags).Invoke(lobjForm, Nothing))).ToArray()
+                    End Function
+                ' 5% of 12345 is 617, in lots of 100 600: 1500 goes as 600, 600 and the 300 left.
+                Assert.Equal({600L, 600L, 300L, 0L}, lobjSlices(Constants.General.BUY, 1500, 0))
+                Assert.Equal({500L, 500L, 500L, 0L}, lobjSlices(Constants.General.BUY, 1500, 500))
+                ' No resting buys: a sell goes one lot at a time.
+                Assert.Equal({100L, 100L, 100L, 0L}, lobjSlices(Constants.General.SELL, 300, 0))
+            End Using
+        Finally
+            lobjBook.Remove("500325^1^1")
+        End Try
     End Sub
 
 End Class

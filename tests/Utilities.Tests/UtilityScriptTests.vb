@@ -62,6 +62,8 @@ Public Class UtilityScriptTests
         Assert.Equal(10L, GetSecurityWithISIN_No(1, "ine012a01025", "").Id)
         Assert.Equal({"", "A"}, GetDistinctGroup(1, 1, True))
         Assert.Null(GetScript(2, 1, "ACC", "BE"))
+        ' The screens' full form of the look-up finds the security on an equity market.
+        Assert.Equal(500410L, CType(GetScript(1, 1, "ACC", "", "", "", "", "EQ"), SecurityBase).Token)
         ' A key's token and the symbol lists of the equity market reach the securities too.
         Assert.Equal("ACC LTD", GetScript(1, 500410L, 1).Name)
         Assert.Equal({"ACC"}, GetScriptSymbols(2, 1))

@@ -143,8 +143,9 @@ Namespace UtilitiesHelper
             Return lobjScript
         End Function
 
-        ''' <summary>The contract of a symbol and instrument with its expiry (long form), strike (actual form) and option type.</summary>
+        ''' <summary>The contract of a symbol and instrument with its expiry (long form), strike (actual form) and option type; on an equity market the security of the symbol and series.</summary>
         Public Function GetScript(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrInstrumentName As String, ByVal pstrExpiryDate As String, ByVal pstrStrikePrice As String, ByVal pstrOptionType As String, Optional ByVal pstrSeries As String = "") As IScript
+            If pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE Then Return GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrSeries)
             Dim lstrSql As String = "SELECT * FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND UPPER(Symbol) = @p2 AND UPPER(InstrumentName) = @p3 AND ExpiryDate = @p4"
             If IsNumeric(pstrStrikePrice) Then lstrSql &= " AND StrikePrice = " & "@p5"
             If Not String.IsNullOrEmpty(pstrOptionType) Then lstrSql &= " AND UPPER(OptionType) = @p6"
@@ -224,9 +225,9 @@ Namespace UtilitiesHelper
             Return Column(Query("SELECT DISTINCT CompanyName FROM " & SecuritiesOf(pintExchangeId, pintMarketId) & " WHERE UPPER(CompanyName) LIKE @p0 || '%' ORDER BY CompanyName", Upper(pstrStartsWith)))
         End Function
 
-        ''' <summary>The NSE equity series, after a blank entry when asked for one.</summary>
+        ''' <summary>The equity series of every exchange, after a blank entry when asked for one.</summary>
         Public Function GetDistinctSeries(ByVal pblnAddBlank As Boolean) As String()
-            Return WithBlank(Column(Query("SELECT DISTINCT Series FROM " & SecuritiesOf(EX_NSE_VALUE) & " ORDER BY Series")), pblnAddBlank)
+            Return WithBlank(Column(Query("SELECT DISTINCT SCSeries FROM Securities ORDER BY SCSeries")), pblnAddBlank)
         End Function
 
         ''' <summary>The ZALVITRO equity groups, after a blank entry when asked for one.</summary>
