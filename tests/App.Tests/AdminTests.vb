@@ -100,25 +100,11 @@ Public Class AdminTests
     <Fact>
     Public Sub TheUserSearchListsTheUsersOfTheServersAnswer()
         LoginTests.LogIn()
-        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        lobjPort.Start()
-        Dim lintPort As Integer = CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
-        lobjPort.Stop()
-        Dim lstrPosted As String = Nothing
-        Using lobjServer As New Net.HttpListener, lobjUser As New frmUser
-            lobjServer.Prefixes.Add("http://127.0.0.1:" & lintPort & "/")
-            lobjServer.Start()
-            lobjServer.BeginGetContext(Sub(r)
-                                           Dim lobjContext As Net.HttpListenerContext = lobjServer.EndGetContext(r)
-                                           lstrPosted = lobjContext.Request.Url.AbsolutePath & "?" & New IO.StreamReader(lobjContext.Request.InputStream).ReadToEnd()
-                                           Dim lbytAnswer() As Byte = Text.Encoding.UTF8.GetBytes("0||~3|Newton|User|newuser1|NEW1|Active|||||0")
-                                           lobjContext.Response.OutputStream.Write(lbytAnswer, 0, lbytAnswer.Length)
-                                           lobjContext.Response.Close()
-                                       End Sub, Nothing)
-            Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER = "127.0.0.1:" & lintPort
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||~3|Newton|User|newuser1|NEW1|Active|||||0"), lobjUser As New frmUser
             lobjUser.Show()
             Invoke(lobjUser, "btnFind_Click", Nothing, EventArgs.Empty)
-            Assert.StartsWith("/UserSearch?", lstrPosted)
+            Assert.StartsWith("/UserSearch?", lobjRequests.Single())
             Dim lobjList As ListView = CType(lobjUser.Controls.Find("lstUsers", True)(0), ListView)
             Assert.Equal(1, lobjList.Items.Count)
             Assert.Equal({"3", "newuser1"}, {lobjList.Items(0).Text, lobjList.Items(0).SubItems(1).Text})
@@ -133,48 +119,18 @@ Public Class AdminTests
     <Fact>
     Public Sub GettingAUserFillsTheUserAndBothAddressTabs()
         LoginTests.LogIn()
-        Dim lobjPaths As New List(Of String)
-        Using lobjServer As Net.HttpListener = Serve(lobjPaths, "0||1~1|Trader|One|trader1|CLIENT1|1|||||0",
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1~1|Trader|One|trader1|CLIENT1|1|||||0",
                 "0|~1|~USID|USLOGINID|USFirstName|USStatus|USType|USMarginProductPref|USDeliveryProductPref~1|trader1|Trader|1|1|3|3~ADID|ADType|ADEntityId|ADEntityType|ADLine1~5|Residence|1|User|12 Main Road~6|Office|1|User|4 Park Street"),
               lobjUser As New frmUser
             lobjUser.Show()
             Invoke(lobjUser, "btnFind_Click", Nothing, EventArgs.Empty)
             CType(lobjUser.Controls.Find("lstUsers", True)(0), ListView).Items(0).Selected = True
             Invoke(lobjUser, "btnGetSelectedUser_Click", Nothing, EventArgs.Empty)
-            Assert.Equal({"/UserSearch", "/GetUserDetails"}, lobjPaths)
+            Assert.Equal({"/UserSearch", "/GetUserDetails"}, lobjRequests.Select(Function(r) r.Split("?"c)(0)))
             Assert.Equal({"Active", "12 Main Road", "Residence", "4 Park Street", "Office"},
                          {"cboUSStatus", "txtADLine1", "cboADType", "txtADLine11", "cboADType1"}.Select(Function(n) lobjUser.Controls.Find(n, True)(0).Text))
         End Using
     End Sub
-
-    ''' <summary>
-    ''' A server on a free port of this machine, the terminal's from now on, that answers the
-    ''' requests in turn with parrAnswers and notes each request's path in pobjPaths.
-    ''' </summary>
-    Private Shared Function Serve(ByVal pobjPaths As List(Of String), ByVal ParamArray parrAnswers() As String) As Net.HttpListener
-        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        lobjPort.Start()
-        Dim lintPort As Integer = CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
-        lobjPort.Stop()
-        Dim lobjServer As New Net.HttpListener
-        lobjServer.Prefixes.Add("http://127.0.0.1:" & lintPort & "/")
-        lobjServer.Start()
-        Dim lobjAnswer As AsyncCallback = Nothing
-        lobjAnswer = Sub(r)
-                         Try
-                             Dim lobjContext As Net.HttpListenerContext = lobjServer.EndGetContext(r)
-                             Dim lbytAnswer() As Byte = Text.Encoding.UTF8.GetBytes(parrAnswers(Math.Min(pobjPaths.Count, parrAnswers.Length - 1)))
-                             pobjPaths.Add(lobjContext.Request.Url.AbsolutePath)
-                             lobjContext.Response.OutputStream.Write(lbytAnswer, 0, lbytAnswer.Length)
-                             lobjContext.Response.Close()
-                             lobjServer.BeginGetContext(lobjAnswer, Nothing)
-                         Catch ex As ObjectDisposedException
-                         Catch ex As Net.HttpListenerException
-                         End Try
-                     End Sub
-        lobjServer.BeginGetContext(lobjAnswer, Nothing)
-        Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER = "127.0.0.1:" & lintPort
-        Return lobjServer
-    End Function
 
 End Class

@@ -182,24 +182,9 @@ Public Class ScreenRulesTests
     ''' </summary>
     <Fact>
     Public Sub RightsLimits_AddSendsTheUsersLimitsUnderTheTemplatesNames()
-        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        lobjPort.Start()
-        Dim lintPort As Integer = CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
-        lobjPort.Stop()
-        Dim lstrPosted As String = Nothing
-        Using lobjServer As New Net.HttpListener
-            lobjServer.Prefixes.Add("http://127.0.0.1:" & lintPort & "/")
-            lobjServer.Start()
-            lobjServer.BeginGetContext(Sub(r)
-                                           Dim lobjContext As Net.HttpListenerContext = lobjServer.EndGetContext(r)
-                                           lstrPosted = lobjContext.Request.Url.AbsolutePath & "?" & New IO.StreamReader(lobjContext.Request.InputStream).ReadToEnd()
-                                           Dim lbytAnswer() As Byte = Text.Encoding.UTF8.GetBytes("0|RightLimit added|0")
-                                           lobjContext.Response.OutputStream.Write(lbytAnswer, 0, lbytAnswer.Length)
-                                           lobjContext.Response.Close()
-                                       End Sub, Nothing)
-            Dim lobjConnection As UtilityConnParameters = UtilityConnParameters.GetInstance
-            lobjConnection.SERVER = "127.0.0.1:" & lintPort
-            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(lobjConnection, Nothing)
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|RightLimit added|0")
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(UtilityConnParameters.GetInstance, Nothing)
 
             Dim lobjScreen As RightsLimits = Open(New RightsLimits)
             lobjScreen.Id = Constants.General.ADD_MODE
@@ -210,8 +195,8 @@ Public Class ScreenRulesTests
             Part(Of TextBox)(lobjScreen, "txtRLUSID").Text = "3"
             Part(Of ComboBox)(lobjScreen, "cboRLCategory").SelectedIndex = 1
             Assert.Contains("Successfully Added", Press(lobjScreen, "btnSubmit"))
-            Assert.StartsWith("/AddRightLimit?", lstrPosted)
-            Assert.Contains("RLUSID=3&", lstrPosted)
+            Assert.StartsWith("/AddRightLimit?", lobjRequests.Single())
+            Assert.Contains("RLUSID=3&", lobjRequests.Single())
             lobjScreen.ParentForm.Close()
         End Using
     End Sub
@@ -222,29 +207,14 @@ Public Class ScreenRulesTests
     ''' </summary>
     <Fact>
     Public Sub ListRightLimits_AskForTheUsersAccountAndShowBlankCriteriaAsAll()
-        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        lobjPort.Start()
-        Dim lintPort As Integer = CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
-        lobjPort.Stop()
-        Dim lstrPosted As String = Nothing
-        Using lobjServer As New Net.HttpListener
-            lobjServer.Prefixes.Add("http://127.0.0.1:" & lintPort & "/")
-            lobjServer.Start()
-            lobjServer.BeginGetContext(Sub(r)
-                                           Dim lobjContext As Net.HttpListenerContext = lobjServer.EndGetContext(r)
-                                           lstrPosted = lobjContext.Request.Url.AbsolutePath & "?" & New IO.StreamReader(lobjContext.Request.InputStream).ReadToEnd()
-                                           Dim lbytAnswer() As Byte = Text.Encoding.UTF8.GetBytes("0||1|11~RLID|USLOGINID|USBackOfficeId|RLType|RLUserLevel|RLExchange|RLMarket|RLSegment|RLSymbol|RLSeries|RLLimit~SRNO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SRNO~80|80|80|80|80|80|80|80|80|80|80~1|2|3|4|5|6|7|8|9|10|11~1|trader1|CLIENT1|0||2||||EQ|1000000")
-                                           lobjContext.Response.OutputStream.Write(lbytAnswer, 0, lbytAnswer.Length)
-                                           lobjContext.Response.Close()
-                                       End Sub, Nothing)
-            Dim lobjConnection As UtilityConnParameters = UtilityConnParameters.GetInstance
-            lobjConnection.SERVER = "127.0.0.1:" & lintPort
-            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(lobjConnection, Nothing)
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1|11~RLID|USLOGINID|USBackOfficeId|RLType|RLUserLevel|RLExchange|RLMarket|RLSegment|RLSymbol|RLSeries|RLLimit~SRNO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SLAO|SRNO~80|80|80|80|80|80|80|80|80|80|80~1|2|3|4|5|6|7|8|9|10|11~1|trader1|CLIENT1|0||2||||EQ|1000000")
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(UtilityConnParameters.GetInstance, Nothing)
 
             Dim lobjScreen As ListRightLimits = Open(New ListRightLimits)
             lobjScreen.BackofficeId = "CLIENT1"
-            Assert.StartsWith("/ListRightLimit?", lstrPosted)
-            Assert.Contains("account=CLIENT1&", lstrPosted)
+            Assert.StartsWith("/ListRightLimit?", lobjRequests.Single())
+            Assert.Contains("account=CLIENT1&", lobjRequests.Single())
             Dim lobjRow As ListViewItem = Part(Of ListView)(lobjScreen, "ctlInheritedList").Items(0)
             Assert.Equal({"1", "2", "ALL", "ALL", "EQ", "1000000"}, {0, 5, 6, 8, 9, 10}.Select(Function(i) lobjRow.SubItems(i).Text))
             lobjScreen.ParentForm.Close()

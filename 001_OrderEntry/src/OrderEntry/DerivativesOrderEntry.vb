@@ -67,7 +67,7 @@ Namespace OrderEntry
         Public Sub SetScriptInfoDetails()
             Dim lobjScript As Utilities.IScript = Nothing
             If ExchangeID > 0 AndAlso Symbol.Trim <> "" Then
-                lobjScript = modMDI.gobjUtilityScript.GetScript(ExchangeID, MarketID, Symbol, InstrumentName, CStr(modMDI.gobjUtilityScript.GetLongExpiryDateForScript(ExchangeID, ExpiryDate, CStr(MarketID))), StrikePrice, OptionType)
+                lobjScript = modMDI.gobjUtilityScript.GetScript(ExchangeID, MarketID, Symbol, InstrumentName, modMDI.gobjUtilityScript.GetLongExpiryDateForScript(ExchangeID, ExpiryDate, CStr(MarketID)), StrikePrice, OptionType)
             End If
             If TypeOf lobjScript Is Utilities.ContractBase Then ContractInfo = DirectCast(lobjScript, Utilities.ContractBase)
             If ContractInfo IsNot Nothing Then Token = ContractInfo.Token
