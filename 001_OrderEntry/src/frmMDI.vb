@@ -1749,8 +1749,30 @@ Public Class frmMDI
         OpenScreen("frmSingleSignOn")
     End Sub
 
+    ''' <summary>
+    ''' Exports the active window's shown lists through the export screen: one list as its second,
+    ''' which the screen then takes first; of two, the screen puts the one of ControlIndex 1 first.
+    ''' </summary>
     Private Sub mnu_ExportToExcel_Clicked()
-        OpenScreen("frmListOrders")
+        If Me.ActiveMdiChild Is Nothing Then Exit Sub
+        Dim lobjLists As New List(Of Control)
+        FindShownLists(Me.ActiveMdiChild, lobjLists)
+        If lobjLists.Count = 0 Then Exit Sub
+        ExportData.frmExport.ListViewCtl2 = lobjLists(0)
+        ExportData.frmExport.ListViewCtl1 = If(lobjLists.Count > 1, lobjLists(1), Nothing)
+        ExportData.frmExport.UserName = gobjUtilityLoginDetails.UserLoginId
+        ExportData.frmExport.FormName = Me.ActiveMdiChild.Text
+        ShowOwnedScreen(New ExportData.frmExport)
+    End Sub
+
+    Private Shared Sub FindShownLists(ByVal pobjParent As Control, ByVal pobjLists As List(Of Control))
+        For Each lobjControl As Control In pobjParent.Controls
+            If TypeOf lobjControl Is InheritedList.InheritedList OrElse TypeOf lobjControl Is InheritedList.InheritedVirtualListfast Then
+                If lobjControl.Visible Then pobjLists.Add(lobjControl)
+            Else
+                FindShownLists(lobjControl, pobjLists)
+            End If
+        Next
     End Sub
 
     Private Sub mnu_DisConnect_Clicked()

@@ -59,7 +59,7 @@ Public Class frmExport
             ' set before the form loads, and if neither is set the export fails and reports an
             ' error.
             If ((Not (ListViewCtl1 Is Nothing)) AndAlso _
-                (DirectCast(ListViewCtl1, InheritedList.InheritedList).ControlIndex = 1)) Then
+                (CObj(ListViewCtl1).ControlIndex = 1)) Then
                 ' Selection for Child table rows
                 mlobjLvw1 = ListViewCtl1
                 mlobjLvw2 = ListViewCtl2
@@ -69,7 +69,7 @@ Public Class frmExport
                 mlobjLvw2 = ListViewCtl1  ' We will have one listview
             End If
             If ((Not (mlobjLvw1 Is Nothing))) Then
-                mstrLvw1Title = DirectCast(mlobjLvw1, InheritedList.InheritedList).Title
+                mstrLvw1Title = CObj(mlobjLvw1).Title
                 ' A Nothing title throws here, and the rest of the load is skipped and only
                 ' logged.
                 If (mstrLvw1Title.Trim = "") Then
@@ -77,7 +77,7 @@ Public Class frmExport
                 End If
             End If
             If ((Not (mlobjLvw2 Is Nothing))) Then
-                mstrLvw2Title = DirectCast(mlobjLvw2, InheritedList.InheritedList).Title
+                mstrLvw2Title = CObj(mlobjLvw2).Title
                 If (mstrLvw2Title.Trim = "") Then
                     mstrLvw2Title = FormName
                 End If
@@ -216,9 +216,12 @@ Public Class frmExport
 
                 ' The following code frees the resources used by the objects,
                 ' but leaves the Excel Workbook open.
-                Runtime.InteropServices.Marshal.ReleaseComObject(objExcelApp)
-                Runtime.InteropServices.Marshal.ReleaseComObject(objWB)
-                Runtime.InteropServices.Marshal.ReleaseComObject(objWS)
+                ' Excel's stand-in here is no COM object and has nothing to release.
+                If Runtime.InteropServices.Marshal.IsComObject(objExcelApp) Then
+                    Runtime.InteropServices.Marshal.ReleaseComObject(objExcelApp)
+                    Runtime.InteropServices.Marshal.ReleaseComObject(objWB)
+                    Runtime.InteropServices.Marshal.ReleaseComObject(objWS)
+                End If
                 mlobjLvw1 = Nothing
                 objExcelApp = Nothing
                 objWS = Nothing
@@ -241,7 +244,7 @@ Public Class frmExport
                                      ByVal pintRowStartIndx As Short, _
                                      ByRef pintRowIndxForNextLvw As Short)
         Try
-            Dim objLvw As InheritedList.InheritedList = DirectCast(pobjLvwCtl, InheritedList.InheritedList)
+            Dim objLvw As ListView = DirectCast(pobjLvwCtl, ListView)
 
             ' Counts are held in Short, so a list with more than 32,767 rows or columns overflows
             ' and the export fails.
@@ -273,7 +276,7 @@ Public Class frmExport
                                     ByVal pobjLvwCtl As Control, _
                                     ByVal pintRowStartIndx As Short)
         Try
-            Dim lobjLvw As InheritedList.InheritedList = DirectCast(pobjLvwCtl, InheritedList.InheritedList)
+            Dim lobjLvw As ListView = DirectCast(pobjLvwCtl, ListView)
 
             Dim intExcelSheetRows As Short = lobjLvw.Items.Count
             Dim intExcelSheetCol As Short = lobjLvw.Columns.Count
@@ -368,9 +371,11 @@ Public Class frmExport
                 objWDApp.Visible = True
                 objWDApp.Activate()
 
-                Runtime.InteropServices.Marshal.ReleaseComObject(objWDSelection)
-                Runtime.InteropServices.Marshal.ReleaseComObject(objWDApp)
-                Runtime.InteropServices.Marshal.ReleaseComObject(objWDDoc)
+                If Runtime.InteropServices.Marshal.IsComObject(objWDApp) Then
+                    Runtime.InteropServices.Marshal.ReleaseComObject(objWDSelection)
+                    Runtime.InteropServices.Marshal.ReleaseComObject(objWDApp)
+                    Runtime.InteropServices.Marshal.ReleaseComObject(objWDDoc)
+                End If
                 mlobjLvw1 = Nothing
                 objWDSelection = Nothing
                 objWDApp = Nothing
@@ -417,9 +422,9 @@ Public Class frmExport
             Dim lintTmp1, lintTmp2 As Integer
             Dim lintCount As Short
             lintTmp1 = 0
-            lintTmp1 = DirectCast(pobjLvwCtl, InheritedList.InheritedList).Columns.Count
+            lintTmp1 = DirectCast(pobjLvwCtl, ListView).Columns.Count
             lintTmp2 = 0
-            lintTmp2 = DirectCast(pobjLvwCtl, InheritedList.InheritedList).Items.Count
+            lintTmp2 = DirectCast(pobjLvwCtl, ListView).Items.Count
             Dim EmptyColList As New ArrayList
             Dim tmpRge, MyCell As Object
             tmpRge = _
@@ -435,7 +440,7 @@ Public Class frmExport
             ' progress bar setup
             Invoke(mEvtInitPbar, CStr(lintTmp2 + 1))
             For iLoop As Short = 1 To lintTmp1
-                With DirectCast(pobjLvwCtl, InheritedList.InheritedList)
+                With DirectCast(pobjLvwCtl, ListView)
                     If .Columns(iLoop - 1).Width > 0 Then
                         ' Add both table header and Rows in one function
                         MyCell.Cell(1, iLoop).Range.Text = .Columns.Item(iLoop - 1).Text
@@ -460,7 +465,7 @@ Public Class frmExport
                       .Font _
                       .Size = 8
                 For lintTest2 As Short = 0 To lintTmp1 - 1
-                    With DirectCast(pobjLvwCtl, InheritedList.InheritedList)
+                    With DirectCast(pobjLvwCtl, ListView)
                         ' If the first column of listview is hidden and second column start with first.Index then following code will break
                         ' Keep list view columns always visible or extend this code 
                         If (.Columns(lintTest2).Width > 0 _
@@ -503,8 +508,11 @@ Public Class frmExport
                  .Range _
                  .Font _
                  .Size = 8
-            Runtime.InteropServices.Marshal.ReleaseComObject(tmpRge)
-            Runtime.InteropServices.Marshal.ReleaseComObject(MyCell)
+            ' Word's stand-in here is no COM object and has nothing to release.
+            If Runtime.InteropServices.Marshal.IsComObject(MyCell) Then
+                Runtime.InteropServices.Marshal.ReleaseComObject(tmpRge)
+                Runtime.InteropServices.Marshal.ReleaseComObject(MyCell)
+            End If
             EmptyColList.Clear()
             EmptyColList = Nothing
         Catch ex As Exception

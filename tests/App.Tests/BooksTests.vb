@@ -57,6 +57,50 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' Export To Excel exports the active window's list: the order book's two orders reach both
+    ''' the Excel and the Word stand-ins' files under its caption, header first.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportToExcelWritesTheActiveBooksOrdersToExcelAndWord()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListOrders
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Dim lstrFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "Export_" & Guid.NewGuid.ToString("N"))
+            Try
+                ' The main window is shown, for its active window, without its start (the login).
+                GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
+                lobjMDI.Show()
+                lobjBook.MdiParent = lobjMDI
+                lobjBook.Show()
+                lobjBook.RefreshForm(ORDERS, "")
+                lobjBook.Text = IO.Path.GetFileName(lstrFile)
+                For Each lstrTarget As String In {"rbExcel", "rbWord"}
+                    GetType(frmMDI).GetMethod("mnu_ExportToExcel_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                    Dim lobjExport As Form = lobjMDI.OwnedForms.Single(Function(f) TypeOf f Is ExportData.frmExport)
+                    CType(lobjExport.Controls.Find(lstrTarget, True)(0), RadioButton).Checked = True
+                    CType(lobjExport.Controls.Find("btnExport", True)(0), Button).PerformClick()
+                    Dim ldtmEnd As Date = Date.Now.AddSeconds(20)
+                    While Not lobjExport.IsDisposed AndAlso Date.Now < ldtmEnd
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(10)
+                    End While
+                Next
+                Dim larrSheet() As String = IO.File.ReadAllLines(lstrFile & ".csv")
+                Assert.Equal({"OEID,Exch,Market,Symbol,Buy/Sell,Qty,Pending Qty,Price,Value,Status", "1,ZALVITRO,Equity,ALPHA,Buy,10,10,2400,24000,Pending", "2,ZALVITRO,Equity,BETA,Sell,2,0,800,1600,Traded"}, larrSheet.Skip(1).Select(Function(l) l.TrimEnd(","c)).ToArray)
+                Dim larrDocument() As String = IO.File.ReadAllLines(lstrFile & ".txt")
+                Assert.Equal({"OEID", "1", "2"}, larrDocument.Skip(2).Select(Function(l) l.Split(ControlChars.Tab)(0)).ToArray)
+                Assert.Equal("BETA", larrDocument(4).Split(ControlChars.Tab)(3))
+            Finally
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                IO.File.Delete(lstrFile & ".csv")
+                IO.File.Delete(lstrFile & ".txt")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The position conversion of an intraday row offers what the server counts open in that
     ''' product (record 1: intraday long and short, CNC long and short), to CNC, and refuses to
     ''' convert more than is open.
