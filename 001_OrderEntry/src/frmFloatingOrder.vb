@@ -336,12 +336,15 @@ Public Class frmFloatingOrder
             ' Layout is suspended while lines are added. Errors from AddOrder are swallowed so
             ' layout is always resumed and focus is still set.
             ctlBuySellControl.SuspendLayout()
+            ' A row of the other kind is replaced, and its removal shrinks the form to the rows left.
+            Dim lobjSize As System.Drawing.Size = Me.Size
             Try
                 ctlBuySellControl.Visible = True
                 ctlBuySellControl.AddOrder(pobjOrdersDetails)
 
             Catch
             End Try
+            Me.Size = lobjSize
             ctlBuySellControl.ResumeLayout()
             ctlBuySellControl.SetFocusOnControl()
 

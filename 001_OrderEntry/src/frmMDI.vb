@@ -496,7 +496,8 @@ Public Class frmMDI
     ''' Opens an order on the side given (1 buy, 2 sell) for the scrip selected in the active market
     ''' watch when it is of one of the markets given: a debt scrip in the debt panel, the others in
     ''' the floating order window, as My Stocks opens its orders. Otherwise an empty order of the
-    ''' first market given, cash for equity and derivatives for the rest.
+    ''' first market given, cash for equity and derivatives for the rest, on the default exchange
+    ''' chosen in the menu, else the segment's own.
     ''' </summary>
     Private Sub OpenOrderWindow(ByVal pintBuySell As Integer, ByVal ParamArray pintMarkets() As Integer)
         Dim lstrKey As String = ""
@@ -505,9 +506,9 @@ Public Class frmMDI
         If lobjOrders.Count = 0 OrElse Array.IndexOf(pintMarkets, CType(lobjOrders(0), OrderEntry.OrderInfo).MarketID) < 0 Then
             Dim lobjOrder As OrderEntry.OrderInfo
             If pintMarkets(0) = MKT_EQUITY_VALUE Then
-                lobjOrder = New OrderEntry.CashOrderInfo With {.Exchange = gstrCMExchange}
+                lobjOrder = New OrderEntry.CashOrderInfo With {.Exchange = If(gstrDefaultExchange <> "", gstrDefaultExchange, gstrCMExchange)}
             Else
-                lobjOrder = New OrderEntry.DerivativesOrderInfo With {.Exchange = gstrFNOExchange}
+                lobjOrder = New OrderEntry.DerivativesOrderInfo With {.Exchange = If(gstrDefaultExchange <> "", gstrDefaultExchange, gstrFNOExchange)}
             End If
             lobjOrder.Market = CStr(pintMarkets(0))
             lobjOrder.BuySellIndicator = If(pintBuySell = SELL_VALUE, SELL, BUY)
@@ -930,11 +931,11 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_Buy_Clicked()
-        CMBuyOrder(Nothing)
+        OpenOrderWindow(BUY_VALUE, MKT_EQUITY_VALUE, MKT_EGR_VALUE, MKT_DEBT_VALUE, MKT_DERIVATIVE_VALUE, MKT_COMMODITIES_VALUE, MKT_CURRENCY_VALUE)
     End Sub
 
     Private Sub mnu_Sell_Clicked()
-        CMSellOrder(Nothing)
+        OpenOrderWindow(SELL_VALUE, MKT_EQUITY_VALUE, MKT_EGR_VALUE, MKT_DEBT_VALUE, MKT_DERIVATIVE_VALUE, MKT_COMMODITIES_VALUE, MKT_CURRENCY_VALUE)
     End Sub
 
     Private Sub mnu_Buy_FNOClicked()

@@ -138,6 +138,9 @@ Public Class OrderEntryTests
         Assert.False(lobjWrong.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
         Assert.Equal("Please enter a valid Quantity", lstrMessage)
         Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.ValidationRequired, CType(lobjWrong.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
+        ' An empty price is refused at its field, not asked about as a price outside the band.
+        Assert.False(CashOrder("10", "").SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
+        Assert.Equal(OrderEntry.enumOrderEntryControls.Price, CType(lintCode, OrderEntry.enumOrderEntryControls))
         OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = True
         Try
             Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
@@ -279,6 +282,31 @@ Public Class OrderEntryTests
                     lobjForm.EditOrder(lobjOrder)
                     Assert.Equal("2390.00", Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text)
                     Assert.Equal("2390.00", OrderOf(lobjForm).Price)
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The open order window takes the next scrip it is opened for: another future on the other
+    ''' side, then an equity, which keeps the window at its size.
+    ''' </summary>
+    <Fact>
+    Public Sub TheOpenOrderWindowTakesTheContractAndSideItIsOpenedForNext()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES, Function() Future(500325))
+                    Dim lobjSell As OrderEntry.DerivativesOrderInfo = Future(500112)
+                    lobjSell.BuySellIndicator = Constants.General.SELL
+                    lobjForm.Addorder(New ArrayList From {lobjSell})
+                    Assert.Equal({"500112", "BETA", Constants.General.SELL}, {CStr(OrderOf(lobjForm).Token), CType(OrderOf(lobjForm), OrderEntry.DerivativesOrderEntry).Symbol, OrderOf(lobjForm).BuySellIndicator})
+                    Dim lintHeight As Integer = lobjForm.Height
+                    lobjForm.Addorder(New ArrayList From {New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .BackOfficeId = "CLIENT1", .BuySellIndicator = Constants.General.BUY}})
+                    Assert.Equal(lintHeight, lobjForm.Height)
                 End Using
             Finally
                 modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled

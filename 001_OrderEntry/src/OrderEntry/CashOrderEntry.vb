@@ -44,9 +44,9 @@ Namespace OrderEntry
     ''' </summary>
     Public Module OrderEntryRules
 
-        ''' <summary>Error code of a quantity below the minimum or above the maximum of the settings.</summary>
+        ''' <summary>Error code of a quantity below the minimum or above the maximum of the settings (the Volume slot, told apart by its message).</summary>
         Public Const MAX_MIN_QUANTITY_ERROR As Integer = 9
-        ''' <summary>Error code of a price outside the protection band around the last price.</summary>
+        ''' <summary>Error code of a price outside the protection band around the last price (the Price slot, told apart by its "PROT %" message).</summary>
         Public Const PROTECTION_ERROR As Integer = 10
         ''' <summary>Error code of an order worth more than the maximum order value.</summary>
         Public Const MAX_VALUE_ERROR As Integer = 90
@@ -392,7 +392,7 @@ Namespace OrderEntry
             Dim lblnSaved As Boolean = Send(Me, lintState, Function() ValidateOrder(lstrMessage, lintCode, pblnAllowQtyAboveMaxQty, pblnAllowValueAboveMaxValue, True),
                                             CONTROL_ON_ORDER_ENTRY OrElse BuySellControl.CONTROL_ON_ORDER_ENTRY, AddressOf GetNames, AddressOf GetValues, mobjReplyDelegate, AddressOf RaiseOrderSent)
             OrderEntryState = lintState
-            If lintCode = PROTECTION_ERROR Then
+            If lintCode = PROTECTION_ERROR AndAlso lstrMessage.Contains("PROT %") Then
                 lintCode = ErrorCodes.enuValidateSaveError.ConfirmOrder
                 lstrMessage &= ". Do you want to continue?"
             End If
