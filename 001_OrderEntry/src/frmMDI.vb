@@ -429,7 +429,7 @@ Public Class frmMDI
     ''' <summary>
     ''' The multi-leg order window, one for the session, with the four leg controls that
     ''' SetDefaultScript fills (leg one at pnlBase.Controls(4), leg four at (1)), opened on the scrip
-    ''' selected in the active market watch.
+    ''' selected in the active market watch with the legs asked for (1 a spread).
     ''' </summary>
     Public Sub OpenMultiLegOrder(ByVal pintNoOfLegs As Integer, ByVal pstrKey As String, ByVal e As KeyEventArgs)
         If gobjfrmmultilegorderEntry Is Nothing OrElse gobjfrmmultilegorderEntry.IsDisposed Then
@@ -443,6 +443,8 @@ Public Class frmMDI
         End If
         If pstrKey = "" AndAlso gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then pstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
         gobjfrmmultilegorderEntry.Show()
+        ' The leg type list: 1 a spread, 2 to 4 that many legs.
+        gobjfrmmultilegorderEntry.cboLegType.SelectedIndex = pintNoOfLegs
         gobjfrmmultilegorderEntry.SetDefaultScript(GetCurrentlySelectedScript(If(pstrKey, ""), BUY_VALUE, 0))
         gobjfrmmultilegorderEntry.Activate()
     End Sub
@@ -963,7 +965,10 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_OddLots_Clicked()
-        OpenScreen("FrmOddLot")
+        Dim lobjOddLot As New FrmOddLot With {.MdiParent = Me}
+        lobjOddLot.InitializeData()
+        lobjOddLot.Show()
+        lobjOddLot.Activate()
     End Sub
 
     Private Sub mnu_Add6A7A_Clicked()
@@ -1089,7 +1094,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_SpreadOrder_Clicked()
-        OpenMultiLegOrder(2, "", Nothing)
+        OpenMultiLegOrder(1, "", Nothing)
     End Sub
 
     Private Sub mnu_TwoLeggedOrder_Clicked()

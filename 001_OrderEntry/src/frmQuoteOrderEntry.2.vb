@@ -494,7 +494,7 @@ Partial Public Class frmQuoteOrderEntry
         pobjStrategyDetails.Option_type = mstrOptionType
         pobjStrategyDetails.Buy_Price_lmt = CDbl(txtBuyPrice.Text.Trim)
         pobjStrategyDetails.Sell_Price_lmt = CDbl(txtSellPrice.Text)
-        pobjStrategyDetails.Price_diff = CDbl(txtSellPriceDiff.Text)
+        pobjStrategyDetails.Price_diff = Val(txtSellPriceDiff.Text)
         pobjStrategyDetails.Duration_In_Min = CDbl(txtDuration.Text.Trim)
         pobjStrategyDetails.Qty = CLng(txtQuantity.Text.Trim)
         pobjStrategyDetails.Frequency = GetFrequecyId(cboFrequency.Text.Trim)

@@ -22,7 +22,7 @@ namespace BrokerServer
         string ValidateTransactionPassword(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
         {
             string lstrPassword = Field(pobjUser, "USTransactionPassword");
-            if (lstrPassword.Length == 0 || lstrPassword != (pobjParameters["usertransactionpassword"] ?? "")) return BrokerServer.Answer.Failure("Invalid Transaction Password");
+            if (lstrPassword.Length == 0 || lstrPassword != (pobjParameters["usertransactionpassword"] ?? "")) return "1|Invalid Transaction Password"; // the lock screen shows all after "1|"
             return BrokerServer.Answer.Success("Transaction password valid");
         }
 

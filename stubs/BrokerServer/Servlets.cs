@@ -52,6 +52,7 @@ namespace BrokerServer
                     case "listbasket": case "listbasketdetails": case "addeditbasketdetails": case "deletebasket": case "listbasketorderdetail": case "addbasketorder":
                         return Basket(pstrServlet, lobjUser, pobjParameters);
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
+                    case "uploadbulkorders": return UploadBulkOrders(lobjUser, pobjParameters);
                     case "editorder": return EditOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "addmultilegorder": return AddMultiLegOrder(lobjUser, pobjParameters);
                     case "editspreadorder": return EditSpreadOrder(lobjUser, lblnAdmin, pobjParameters);

@@ -146,10 +146,14 @@ Public Class OrderEntryTests
             Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
             Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
             Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
-            ' An entry already sent, as a slice's, is validated again for its next send.
+            ' An entry already sent, as a slice's, is validated again and sent at once for its next slice.
             lobjOrder.OrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderSaved
-            Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
-            Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
+            modMDI.gstrTransactionPwd = "trader1trans"
+            Dim lobjRequests As New List(Of String)
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+                Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
+            End Using
+            Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderSaved, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
         Finally
             OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = False
         End Try

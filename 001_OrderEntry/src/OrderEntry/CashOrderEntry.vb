@@ -188,16 +188,17 @@ Namespace OrderEntry
         ''' <summary>
         ''' Sends an order: 1 validates it (a validation-only pass stops in state 2 when orders are
         ''' confirmed, by an order key, control on order entry or bulk use), 2 posts it to the add or
-        ''' edit servlet and moves to 3, from which the next save starts again at 1, as a slice or a
-        ''' strategy's next pass sends the same entry again.
+        ''' edit servlet and moves to 3, from which the next save validates and sends again without
+        ''' a new confirmation, as a slice or a strategy's next pass sends the same entry again.
         ''' </summary>
         Friend Function Send(ByVal pobjOrder As OrderInfo, ByRef pintState As Integer, ByVal pobjValidate As Func(Of Boolean), ByVal pblnConfirmFirst As Boolean,
                              ByVal pobjNames As Func(Of String()), ByVal pobjValues As Func(Of String()), ByVal pobjReply As HTTPRequestHelper.HTTPHelper.ResponseReturned,
                              ByVal pobjSent As Action(Of String, String)) As Boolean
             If pintState = 1 OrElse pintState = 3 Then
+                Dim lblnSentBefore As Boolean = pintState = 3
                 If Not pobjValidate() Then Return False
                 pintState = 2
-                If pblnConfirmFirst OrElse modMDI.gstrOrderKey2 <> "" OrElse pobjOrder.UsedForBulkOrders Then Return True
+                If Not lblnSentBefore AndAlso (pblnConfirmFirst OrElse modMDI.gstrOrderKey2 <> "" OrElse pobjOrder.UsedForBulkOrders) Then Return True
             End If
             If pintState <> 2 Then Return False
             If Not pobjOrder.ValidateTransactionPwd() Then Return False
