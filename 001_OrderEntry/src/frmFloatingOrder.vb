@@ -400,6 +400,8 @@ Public Class frmFloatingOrder
 
     Private Sub fnSetVisibility()
         Me.Visible = False
+        ' The layout suspended as the window closed, or the next order's row is never laid out.
+        Me.ResumeLayout()
     End Sub
 
     ''' <summary>

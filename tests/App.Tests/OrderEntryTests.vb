@@ -311,6 +311,10 @@ Public Class OrderEntryTests
                     Dim lintHeight As Integer = lobjForm.Height
                     lobjForm.Addorder(New ArrayList From {New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .BackOfficeId = "CLIENT1", .BuySellIndicator = Constants.General.BUY}})
                     Assert.Equal(lintHeight, lobjForm.Height)
+                    lobjForm.Hide()
+                    lobjForm.Addorder(New ArrayList From {New OrderEntry.DerivativesOrderInfo With {.Exchange = "2", .Market = "2", .BackOfficeId = "CLIENT1", .BuySellIndicator = Constants.General.SELL}})
+                    Dim lobjRow As Windows.Forms.Control = Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0)
+                    Assert.True(lobjRow.Visible AndAlso TypeOf lobjRow Is OrderEntry.BuySellFuturesControl, lobjRow.GetType.Name & " " & lobjRow.Visible)
                 End Using
             Finally
                 modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
