@@ -44,9 +44,9 @@ Namespace OrderEntry
     ''' </summary>
     Public Module OrderEntryRules
 
-        ''' <summary>Error code of a quantity below the minimum or above the maximum of the settings.</summary>
+        ''' <summary>Error code of a quantity below the minimum or above the maximum of the settings (the Volume slot, told apart by its message).</summary>
         Public Const MAX_MIN_QUANTITY_ERROR As Integer = 9
-        ''' <summary>Error code of a price outside the protection band around the last price.</summary>
+        ''' <summary>Error code of a price outside the protection band around the last price (the Price slot, told apart by its "PROT %" message).</summary>
         Public Const PROTECTION_ERROR As Integer = 10
         ''' <summary>Error code of an order worth more than the maximum order value.</summary>
         Public Const MAX_VALUE_ERROR As Integer = 90
@@ -188,16 +188,17 @@ Namespace OrderEntry
         ''' <summary>
         ''' Sends an order: 1 validates it (a validation-only pass stops in state 2 when orders are
         ''' confirmed, by an order key, control on order entry or bulk use), 2 posts it to the add or
-        ''' edit servlet and moves to 3, from which the next save starts again at 1, as a slice or a
-        ''' strategy's next pass sends the same entry again.
+        ''' edit servlet and moves to 3, from which the next save validates and sends again without
+        ''' a new confirmation, as a slice or a strategy's next pass sends the same entry again.
         ''' </summary>
         Friend Function Send(ByVal pobjOrder As OrderInfo, ByRef pintState As Integer, ByVal pobjValidate As Func(Of Boolean), ByVal pblnConfirmFirst As Boolean,
                              ByVal pobjNames As Func(Of String()), ByVal pobjValues As Func(Of String()), ByVal pobjReply As HTTPRequestHelper.HTTPHelper.ResponseReturned,
                              ByVal pobjSent As Action(Of String, String)) As Boolean
             If pintState = 1 OrElse pintState = 3 Then
+                Dim lblnSentBefore As Boolean = pintState = 3
                 If Not pobjValidate() Then Return False
                 pintState = 2
-                If pblnConfirmFirst OrElse modMDI.gstrOrderKey2 <> "" OrElse pobjOrder.UsedForBulkOrders Then Return True
+                If Not lblnSentBefore AndAlso (pblnConfirmFirst OrElse modMDI.gstrOrderKey2 <> "" OrElse pobjOrder.UsedForBulkOrders) Then Return True
             End If
             If pintState <> 2 Then Return False
             If Not pobjOrder.ValidateTransactionPwd() Then Return False
@@ -392,7 +393,7 @@ Namespace OrderEntry
             Dim lblnSaved As Boolean = Send(Me, lintState, Function() ValidateOrder(lstrMessage, lintCode, pblnAllowQtyAboveMaxQty, pblnAllowValueAboveMaxValue, True),
                                             CONTROL_ON_ORDER_ENTRY OrElse BuySellControl.CONTROL_ON_ORDER_ENTRY, AddressOf GetNames, AddressOf GetValues, mobjReplyDelegate, AddressOf RaiseOrderSent)
             OrderEntryState = lintState
-            If lintCode = PROTECTION_ERROR Then
+            If lintCode = PROTECTION_ERROR AndAlso lstrMessage.Contains("PROT %") Then
                 lintCode = ErrorCodes.enuValidateSaveError.ConfirmOrder
                 lstrMessage &= ". Do you want to continue?"
             End If
