@@ -19,9 +19,9 @@ Public Class UserAlertThread
 
     Public Sub New(ByRef pobjUserAlert As UserAlert)
         ' Prices are compared as whole numbers scaled by this factor, so a field of 123.45 becomes
-        ' 1234500. The threshold in Value is kept at the same scale, and AlertHit divides it back
-        ' down.
-        mintMultiplyingFactor = 10000
+        ' 12345: the alert screen saves the threshold in Value at the same scale, and AlertHit
+        ' divides it back down.
+        mintMultiplyingFactor = General.AMOUNT_FACTOR
         mobjUserAlert = pobjUserAlert
     End Sub
 

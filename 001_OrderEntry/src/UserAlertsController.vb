@@ -17,8 +17,8 @@ Imports Infrastructure
 Public Class UserAlertsController
 
     ''' <summary>
-    ''' Keyed by the alert's ToString(), the same key as mobjAlerts, with one UserAlertThread per
-    ''' alert.
+    ''' Keyed by the alert's id, the same key as mobjAlerts, with one UserAlertThread per alert, so
+    ''' several alerts on one scrip are each checked.
     ''' </summary>
     Private mobjAlertThreads As Hashtable = New Hashtable
     Private mobjAlerts As Hashtable = New Hashtable
@@ -125,10 +125,7 @@ Public Class UserAlertsController
                         lobjAlert.ValidUpTo = r("UAValidUpto")
                         lobjAlert.Remarks = LocalDbUtility.GetStringValue(r("UAREMARKS"))
 
-                        ' If two alerts produce the same key, only the first is kept in the table.
-                        If Not mobjAlerts.Contains(lobjAlert.ToString()) Then
-                            mobjAlerts.Add(lobjAlert.ToString(), lobjAlert)
-                        End If
+                        mobjAlerts.Add(lobjAlert.AlertId, lobjAlert)
                     End If
 
                     Dim lobjUserAlertDetail As UserAlertDetails = New UserAlertDetails
@@ -354,13 +351,11 @@ Public Class UserAlertsController
 
 
             lstrKey = GetKey(pstrMsg)
-            ' Hashtable.Item returns Nothing for a missing key, so broadcasts for instruments
-            ' without alerts fall through.
-            lobjUserAlertThread = mobjAlertThreads.Item(lstrKey)
-            If lobjUserAlertThread IsNot Nothing Then
-                lobjUserAlertThread.CheckValues(lstrKey, pstrMsg)
-
-            End If
+            ' Every alert on the broadcast's instrument checks it.
+            For Each lobjAlert As UserAlert In New ArrayList(mobjAlerts.Values)
+                lobjUserAlertThread = mobjAlertThreads.Item(lobjAlert.AlertId)
+                If lobjUserAlertThread IsNot Nothing AndAlso lobjAlert.ToString() = lstrKey Then lobjUserAlertThread.CheckValues(lstrKey, pstrMsg)
+            Next
             lobjUserAlertThread = mobjArbitrageCollection.Item(lstrKey)
             If lobjUserAlertThread IsNot Nothing Then
                 lobjUserAlertThread.CheckValues(lstrKey, pstrMsg)
@@ -414,7 +409,7 @@ Public Class UserAlertsController
         Dim lblnAlertApplied As Boolean
         Dim lstrKey As String = ""
         lstrKey = GetKey(pstrMBPOrIndexMessage)
-        If (mobjAlerts(lstrKey) IsNot Nothing) Then
+        If GetAlertID_FromKey(lstrKey) <> -1 Then
             lblnAlertApplied = True
         End If
         If Not lblnAlertApplied AndAlso mobjArbitrageCollection IsNot Nothing AndAlso mobjArbitrageCollection(lstrKey) IsNot Nothing Then
@@ -424,11 +419,11 @@ Public Class UserAlertsController
     End Function
 
     ''' <summary>
-    ''' Returns -1 when no cached alert has this key.
+    ''' Returns the first cached alert with this key, or -1 when no cached alert has it.
     ''' </summary>
     Function GetAlertID_FromKey(ByVal pstrKey As String) As Integer
         Dim lintAlertID As Integer = -1
-        Dim lobjAlert As UserAlert = mobjAlerts(pstrKey)
+        Dim lobjAlert As UserAlert = New ArrayList(mobjAlerts.Values).Cast(Of UserAlert).FirstOrDefault(Function(a) a.ToString() = pstrKey)
         If lobjAlert IsNot Nothing Then
             lintAlertID = lobjAlert.AlertId
         End If
@@ -710,14 +705,7 @@ Public Class UserAlertsController
                         lobjAlert.ValidUpTo = r("UAValidUpto")
                         lobjAlert.Remarks = LocalDbUtility.GetStringValue(r("UAREMARKS"))
 
-                        ' Unlike CacheAlerts, a second add with the same key replaces the cached
-                        ' alert.
-                        If Not mobjAlerts.Contains(lobjAlert.ToString()) Then
-                            mobjAlerts.Add(lobjAlert.ToString(), lobjAlert)
-                        Else
-
-                            mobjAlerts.Item(lobjAlert.ToString()) = lobjAlert
-                        End If
+                        mobjAlerts.Item(lobjAlert.AlertId) = lobjAlert
                     End If
 
                     lobjUserAlertDetail = New UserAlertDetails
@@ -740,11 +728,7 @@ Public Class UserAlertsController
                     AddHandler lobjAlertThread.AlertHit, AddressOf HandleAlertHit
 
 
-                    If Not mobjAlertThreads.Contains(lobjAlert.ToString()) Then
-                        mobjAlertThreads.Add(lobjAlert.ToString(), lobjAlertThread)
-                    Else
-                        mobjAlertThreads.Item(lobjAlert.ToString()) = lobjAlertThread
-                    End If
+                    mobjAlertThreads.Item(lobjAlert.AlertId) = lobjAlertThread
                     If lobjAlert.Is_Arbitrage AndAlso lobjAlert.MarketId = Constants.General.MKT_EQUITY_VALUE Then
                         Dim lstrBuilder As New StringBuilder()
 
@@ -847,8 +831,8 @@ Public Class UserAlertsController
 
                         ' Only alerts already cached under the same key are updated. A changed
                         ' instrument key leaves the loop on the first row, so nothing is replaced.
-                        If mobjAlerts.Contains(lobjAlert.ToString()) Then
-                            mobjAlerts.Item(lobjAlert.ToString()) = lobjAlert
+                        If mobjAlerts.Contains(lobjAlert.AlertId) AndAlso mobjAlerts(lobjAlert.AlertId).ToString() = lobjAlert.ToString() Then
+                            mobjAlerts.Item(lobjAlert.AlertId) = lobjAlert
 
                         Else
                             ' Leaving here on the first row keeps lobjUserAlertDetail Nothing,
@@ -879,8 +863,8 @@ Public Class UserAlertsController
 
 
                     ' The new thread is stored only where a thread for this key already exists.
-                    If mobjAlertThreads.Contains(lobjAlert.ToString()) Then
-                        mobjAlertThreads.Item(lobjAlert.ToString()) = lobjAlertThread
+                    If mobjAlertThreads.Contains(lobjAlert.AlertId) Then
+                        mobjAlertThreads.Item(lobjAlert.AlertId) = lobjAlertThread
                     End If
 
                     If lobjAlert.Is_Arbitrage AndAlso lobjAlert.MarketId = Constants.General.MKT_EQUITY_VALUE Then
@@ -944,8 +928,9 @@ Public Class UserAlertsController
                 If lobjAlert IsNot Nothing Then
                     If lobjAlert.AlertId = plngAlertId Then
                         ' The feeds are closed while the alert is still in hand, because its keys
-                        ' come from the alert object.
-                        SendCloseMBPMessage(False, lobjAlert.MBPMessageKey)
+                        ' come from the alert object; the scrip's feed stays open for its other alerts.
+                        Dim lintAlertId As Integer = lobjAlert.AlertId, lstrAlertKey As String = lobjAlert.ToString()
+                        If Not New ArrayList(mobjAlerts.Values).Cast(Of UserAlert).Any(Function(a) a.AlertId <> lintAlertId AndAlso a.ToString() = lstrAlertKey) Then SendCloseMBPMessage(False, lobjAlert.MBPMessageKey)
 
                         ' The arbitrage feed is closed only for non-index alerts, matching how it
                         ' was opened.
@@ -953,10 +938,10 @@ Public Class UserAlertsController
                             SendCloseMBPMessage(False, lobjAlert.ArbitrageMBPKey)
                         End If
 
-                        mobjAlertThreads.Remove(lobjAlert.ToString())
+                        mobjAlertThreads.Remove(lobjAlert.AlertId)
 
 
-                        mobjAlerts.Remove(lobjAlert.ToString())
+                        mobjAlerts.Remove(lobjAlert.AlertId)
 
                         ' Leaving at once is required. Removing from mobjAlerts invalidates the
                         ' For Each enumerator over its Values, and the next step would throw

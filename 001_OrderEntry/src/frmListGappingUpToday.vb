@@ -30,6 +30,8 @@ Partial Public Class frmListGappingUpToday
     Private mobjTempMW As TemporaryMW
     Private mobjSearchEventArg As SearchEventArgs
     Private mobjScripColl As ScriptCollection
+    ' The side of the shared ListGappingUpDownToday request: "UP" or "DOWN" (Gapping Down Today).
+    Public GapAction As String = "UP"
 
 #End Region
 
@@ -59,8 +61,7 @@ Partial Public Class frmListGappingUpToday
         lstrName(2) = "MarketID" : lstrValue(2) = gobjUtilityEMS.GetMarketId(cboMarket)
         lstrName(3) = "Group" : lstrValue(3) = cboGroupSeries.Text
         lstrName(4) = "Top" : lstrValue(4) = CboTop.Text
-        ' "UP" picks the gapping-up side of the shared ListGappingUpDownToday request.
-        lstrName(5) = "Action" : lstrValue(5) = "UP"
+        lstrName(5) = "Action" : lstrValue(5) = GapAction
 
 
         Dim objDelegate As [Delegate]
@@ -99,7 +100,7 @@ Partial Public Class frmListGappingUpToday
         Me.lblGroupSeries.Visible = False
         Me.cboGroupSeries.Visible = False
         Me.CboTop.SelectedIndex = Me.CboTop.FindString("20")
-        ShowDockableMsgPnl(Me, Me.pnlSearch, "Gapping Up Today", 3, ctlInheritedList, dockmanger)
+        ShowDockableMsgPnl(Me, Me.pnlSearch, Me.MyText, 3, ctlInheritedList, dockmanger)
         Me.cboGroupSeries.SelectedValue = 0
     End Sub
 

@@ -1784,11 +1784,21 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_GappingUpToday_Clicked()
-        OpenScreen("frmListGappingUpToday")
+        OpenGappingList("UP", "Gapping Up Today")
     End Sub
 
     Private Sub mnu_GappingDownToday_Clicked()
-        OpenScreen("frmListGappingUpToday")
+        OpenGappingList("DOWN", "Gapping Down Today")
+    End Sub
+
+    ''' <summary>
+    ''' The gapping up and down lists are one screen that posts its side: each side keeps its own window.
+    ''' </summary>
+    Private Sub OpenGappingList(ByVal pstrAction As String, ByVal pstrTitle As String)
+        Dim lfrmList As frmListGappingUpToday = MdiChildren.OfType(Of frmListGappingUpToday).FirstOrDefault(Function(f) f.GapAction = pstrAction)
+        If lfrmList Is Nothing Then lfrmList = New frmListGappingUpToday With {.GapAction = pstrAction, .MyText = pstrTitle, .MdiParent = Me}
+        lfrmList.Show()
+        lfrmList.Activate()
     End Sub
 
     Private Sub mnu_BullishBarReversal_Clicked()

@@ -25,7 +25,7 @@ Public Class ReportsAlertsSettingsTests
     ''' </summary>
     Private Shared Function Hits(ByVal pintType As Integer, ByVal pdecValue As Decimal, ByVal pintCount As Integer, ByVal pintSecondsApart As Integer, ByVal ParamArray parrPrices() As String) As List(Of String)
         Dim lobjAlert As New UserAlert With {.ExchangeId = 1, .MarketId = 1, .Token = 500112, .Count = pintCount, .Interval = 60, .Symbol = "ACME"}
-        lobjAlert.UserAlertDetails.Add(New UserAlertDetails With {.AlertID = 1, .PriceType = UserAlertDetailBean.PRICETYPE_LTP_VALUE, .Type = pintType, .Value = CLng(pdecValue * 10000)})
+        lobjAlert.UserAlertDetails.Add(New UserAlertDetails With {.AlertID = 1, .PriceType = UserAlertDetailBean.PRICETYPE_LTP_VALUE, .Type = pintType, .Value = CLng(pdecValue * General.AMOUNT_FACTOR)})
         Dim lobjThread As New UserAlertThread(lobjAlert)
         Dim lobjHits As New List(Of String)
         Dim lstrPrice As String = ""
@@ -58,9 +58,10 @@ Public Class ReportsAlertsSettingsTests
     End Sub
 
     ''' <summary>
-    ''' A saved alert is cached when the alerts start, and the depth message that the main window
-    ''' routes from the broadcast reaches its thread through the alerts' pump: the crossing counts
-    ''' as a hit, and a message of another scrip does not.
+    ''' Saved alerts are cached when the alerts start, two on one scrip each with its thread, and the
+    ''' depth message that the main window routes from the broadcast reaches them through the alerts'
+    ''' pump: the crossing of 250 (saved at the screen's scale) counts as a hit, "LTP >= 5000" and a
+    ''' message of another scrip do not.
     ''' </summary>
     <Fact>
     Public Sub ADepthMessageRoutedByTheMainWindowFiresTheSavedAlertOfItsScrip()
@@ -69,8 +70,8 @@ Public Class ReportsAlertsSettingsTests
             Try
                 Assert.True(Utilities.LocalDbUtility.OpenUserSpecificDatabase(modMDI.gobjUserAlertConnection, 7, General.DATABASE_USER_ALERTS, False))
                 Using lobjCommand As SQLiteCommand = modMDI.gobjUserAlertConnection.CreateCommand()
-                    lobjCommand.CommandText = "INSERT INTO UserAlerts (UAID, UAUSID, UAEXID, UASegmentId, UAToken, UANSEToken, UABSEToken, UASymbol, UACount, UAValidUpto, UAActive, UAInterval, UAROWSTATE) VALUES (1, 7, 1, 1, 500112, -1, -1, 'ACME', 1, @ValidUpto, 1, 60, 1);" &
-                        "INSERT INTO UserAlertDetail (UADID, UADUAID, UADPriceType, UADType, UADValueType, UADValue, UADCount, UADROWSTATE) VALUES (1, 1, @PriceType, @Type, 1, 2500000, 0, 1)"
+                    lobjCommand.CommandText = "INSERT INTO UserAlerts (UAID, UAUSID, UAEXID, UASegmentId, UAToken, UANSEToken, UABSEToken, UASymbol, UACount, UAValidUpto, UAActive, UAInterval, UAROWSTATE) VALUES (1, 7, 1, 1, 500112, -1, -1, 'ACME', 1, @ValidUpto, 1, 60, 1), (2, 7, 1, 1, 500112, -1, -1, 'ACME', 1, @ValidUpto, 1, 60, 1);" &
+                        "INSERT INTO UserAlertDetail (UADID, UADUAID, UADPriceType, UADType, UADValueType, UADValue, UADCount, UADROWSTATE) VALUES (1, 1, @PriceType, @Type, 1, 500000, 0, 1), (2, 2, @PriceType, @Type, 1, 25000, 0, 1)"
                     For Each lobjValue As KeyValuePair(Of String, Object) In New Dictionary(Of String, Object) From {{"@ValidUpto", Now.AddDays(1).ToString("yyyy-MM-dd") & " 23:30:00"}, {"@PriceType", UserAlertDetailBean.PRICETYPE_LTP_VALUE}, {"@Type", UserAlertDetailBean.TYPE_GREATER_EQUAL_VALUE}}
                         Dim lobjParameter As Data.Common.DbParameter = lobjCommand.CreateParameter()
                         lobjParameter.ParameterName = lobjValue.Key
@@ -90,7 +91,7 @@ Public Class ReportsAlertsSettingsTests
                 End While
                 Threading.Thread.Sleep(300)
                 Assert.Equal(1, modMDI.gobjUserAlertsHit.Count)
-                Assert.Equal("1", CStr(modMDI.gobjUserAlertsHit(0).AlertID))
+                Assert.Equal("2", CStr(modMDI.gobjUserAlertsHit(0).AlertID))
             Finally
                 If modMDI.gobjUserAlertController IsNot Nothing Then modMDI.gobjUserAlertController.StopBroadcastPump = True
                 modMDI.gobjUserAlertController = Nothing
