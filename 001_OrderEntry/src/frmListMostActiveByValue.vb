@@ -390,7 +390,7 @@ Public Class frmListMostActiveByValue
         ' matching the combo disabled in chkhistory_CheckedChanged.
         If chkhistory.Checked = True Then
             lobjSelectedCriterias(0) = "Action"
-            lobjSelectedValues(0) = "MOST_ACTIVE_BY_VOLUME"
+            lobjSelectedValues(0) = "MOST_ACTIVE_BY_VALUE"
             lobjSelectedCriterias(1) = "PeriodName"
             If radioWeekly.Checked Then
                 lobjSelectedValues(1) = "WEEKLY"

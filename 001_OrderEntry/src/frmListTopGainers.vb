@@ -406,7 +406,7 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
         If chkhistory.Checked Then
 
             strCol(0) = "Action"
-            strVal(0) = "MOST_ACTIVE_BY_VOLUME"
+            strVal(0) = "TOPGAINERS"
 
             strCol(1) = "PeriodName"
             If radioWeekly.Checked Then

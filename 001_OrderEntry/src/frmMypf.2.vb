@@ -86,8 +86,10 @@ Partial Public Class frmMypf
         ' The value array needs at least eight slots. Otherwise the two trailing slots that
         ' GetDataFromServer overwrites would land on these six values, and with seven slots the
         ' market code in slot 5 would be replaced by the login key.
-        mstrValueParameters(0) = cmbExchange.SelectedIndex + 1
-        mstrValueParameters(1) = cmbPFType.SelectedIndex + 1
+        mstrNameParameters(0) = "exchange" : mstrValueParameters(0) = cmbExchange.SelectedIndex + 1
+        mstrNameParameters(1) = UserConstants.PARAMPORTFOLIOTYPE1 : mstrValueParameters(1) = cmbPFType.SelectedIndex + 1
+        mstrNameParameters(2) = "USBackOfficeId" : mstrNameParameters(3) = UserConstants.PARAMFROMDATE1
+        mstrNameParameters(4) = UserConstants.PARAMTODATE1 : mstrNameParameters(5) = "Market"
         mstrValueParameters(2) = ctlBackOffice.SubUserBackOfficeId
         mstrValueParameters(3) = frmdate.Text
         mstrValueParameters(4) = todate.Text

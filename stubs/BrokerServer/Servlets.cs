@@ -39,6 +39,7 @@ namespace BrokerServer
             lock (mobjStore)
             {
                 if (pstrServlet.Equals("LoginServlet", StringComparison.OrdinalIgnoreCase)) return Login(pobjParameters);
+                if (pstrServlet.Equals("ForgotPassword", StringComparison.OrdinalIgnoreCase)) return ForgotPassword(pobjParameters);
                 string lstrKey;
                 Dictionary<string, string> lobjUser = SessionUser(pobjParameters, out lstrKey);
                 if (lobjUser == null) return BrokerServer.Answer.Failure("Session expired. Please login again.");
@@ -91,6 +92,14 @@ namespace BrokerServer
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
                     case "feedback": return Feedback(lobjUser, pobjParameters);
+                    case "adduseralertmessage": return AddUserAlertMessage(lobjUser, pobjParameters);
+                    case "listuseralertmessage": return ListUserAlertMessage(lobjUser, lblnAdmin, pobjParameters);
+                    case "listportfolio": return ListPortfolio(lobjUser, pobjParameters);
+                    case "resetuserkeymap": return ResetUserKeyMap(lobjUser, lblnAdmin, pobjParameters);
+                    case "tellafriend": return TellAFriend(lobjUser, pobjParameters);
+                    case "listnewrelease": return ListNewRelease();
+                    case "editstatus": return EditStatus(lblnAdmin, pobjParameters);
+                    case "marketatglanceperiodical": return MarketAtGlancePeriodical(pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);

@@ -459,6 +459,11 @@ Partial Friend Module modMDI
             ' unchanged.
             gblnDirectBroadcastConfigured = objConnSettings.Multicast
 
+            ' The report and web addresses (GUI.Constants.WEB_*) are the App.config keys of their names.
+            For Each lobjAddress As Reflection.PropertyInfo In GetType(GUI.Constants).GetProperties().Where(Function(p) p.Name.StartsWith("WEB_"))
+                If Configuration.ConfigurationManager.AppSettings(lobjAddress.Name) IsNot Nothing Then lobjAddress.SetValue(Nothing, Configuration.ConfigurationManager.AppSettings(lobjAddress.Name))
+            Next
+
         Catch exp As Exception
             Infrastructure.Logger.WriteLog("Error in ReadSettingsInGlobalVars : " & exp.Message)
         Finally
