@@ -9,7 +9,7 @@ namespace AxSHDocVw
 {
     public class AxWebBrowser : Panel, ISupportInitialize
     {
-        private readonly LinkLabel address = new LinkLabel { Dock = DockStyle.Top, AutoSize = false, Height = 24 };
+        private readonly LinkLabel address = new LinkLabel { Dock = DockStyle.Top, AutoSize = false, Height = 24, UseMnemonic = false };
 
         public AxWebBrowser()
         {
