@@ -10,9 +10,8 @@ Imports System.Web
 ''' (application/x-www-form-urlencoded, UTF-8) and returns the body of the answer as text.
 ''' send waits for the answer; sendThread sends on a background thread and hands the answer, or
 ''' "1|message|0" when the send fails, to OnHTTPResponseCompleted, or to
-''' OnHTTPOrderResponseCompleted with OrderNumberForCancel when isOrderBook is set, on the
-''' caller's thread when that thread runs a message loop (a screen's lists are filled there;
-''' Mono draws no control changed from another thread).
+''' OnHTTPOrderResponseCompleted with OrderNumberForCancel when isOrderBook is set, on that
+''' thread (screens may wait on their own thread for the answer).
 ''' Every request and answer of the session is kept in Request and Response.
 ''' </summary>
 Public Class HTTPHelper
@@ -103,10 +102,7 @@ Public Class HTTPHelper
         Return ReadAnswer(lobjWebRequest, lobjRequest)
     End Function
 
-    Private mobjCallerContext As SynchronizationContext
-
     Public Sub sendThread()
-        mobjCallerContext = SynchronizationContext.Current
         Dim lobjThread As New Thread(AddressOf SendAndRaise)
         lobjThread.IsBackground = True
         lobjThread.Start()
@@ -180,18 +176,10 @@ Public Class HTTPHelper
         Catch ex As Exception
             lstrResult = "1|" & ex.Message & "|0"
         End Try
-        If mobjCallerContext IsNot Nothing Then
-            mobjCallerContext.Post(Sub(o) Raise(lstrResult), Nothing)
-        Else
-            Raise(lstrResult)
-        End If
-    End Sub
-
-    Private Sub Raise(ByVal pstrResult As String)
         If isOrderBook Then
-            RaiseEvent OnHTTPOrderResponseCompleted(pstrResult, OrderNumberForCancel)
+            RaiseEvent OnHTTPOrderResponseCompleted(lstrResult, OrderNumberForCancel)
         Else
-            RaiseEvent OnHTTPResponseCompleted(pstrResult)
+            RaiseEvent OnHTTPResponseCompleted(lstrResult)
         End If
     End Sub
 

@@ -34,6 +34,15 @@ namespace FasTradeListview
             FullRowSelect = true;
         }
 
+        /// <summary>Mono draws the rows in a child window that it makes when the first rows are shown; made on another
+        /// thread (a server's answer fills the list there) that window is never painted, so it is made here, on the list's thread.</summary>
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            var rows = typeof(ListView).GetField("item_control", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance);
+            if (rows != null && rows.GetValue(this) is Control rowWindow && !rowWindow.IsHandleCreated) _ = rowWindow.Handle;
+        }
+
         // An owner-drawn list is drawn by the list itself, the plain way here.
         protected override void OnDrawColumnHeader(DrawListViewColumnHeaderEventArgs e) { e.DrawDefault = true; base.OnDrawColumnHeader(e); }
         protected override void OnDrawItem(DrawListViewItemEventArgs e) { e.DrawDefault = true; base.OnDrawItem(e); }

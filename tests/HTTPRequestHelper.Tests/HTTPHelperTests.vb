@@ -49,4 +49,32 @@ Public Class HTTPHelperTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A screen's thread that waits for the answer without running the work posted to it.
+    ''' </summary>
+    Private Class WaitingScreenContext
+        Inherits SynchronizationContext
+        Public Overrides Sub Post(ByVal d As SendOrPostCallback, ByVal state As Object)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub AnAnswerReachesItsHandlerWhileTheScreenThatAskedWaits()
+        Dim lobjHelper As New HTTPHelper With {.Server = "127.0.0.1:1", .Servlet = "/ListActivityLog", .TimeOut = 5000}
+        Dim lobjAnswered As New ManualResetEvent(False), lstrAnswer As String = Nothing
+        AddHandler lobjHelper.OnHTTPResponseCompleted, Sub(pstrResult As String)
+                                                           lstrAnswer = pstrResult
+                                                           lobjAnswered.Set()
+                                                       End Sub
+        Dim lobjScreenContext As SynchronizationContext = SynchronizationContext.Current
+        SynchronizationContext.SetSynchronizationContext(New WaitingScreenContext)
+        Try
+            lobjHelper.sendThread()
+            Assert.True(lobjAnswered.WaitOne(10000))
+            Assert.StartsWith("1|", lstrAnswer)
+        Finally
+            SynchronizationContext.SetSynchronizationContext(lobjScreenContext)
+        End Try
+    End Sub
+
 End Class
