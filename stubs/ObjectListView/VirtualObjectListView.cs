@@ -75,7 +75,8 @@ namespace FasTradeListview
             BuildList(false);
         }
 
-        public void AddObject(object model) { mObjects.Add(model); }
+        /// <summary>Adds the model as the first row, shown as the others are (filter, sort, count).</summary>
+        public void AddObject(object model) { mObjects.Insert(0, model); BuildList(true); }
 
         public void RemoveObjectAt(int index)
         {
@@ -236,7 +237,7 @@ namespace FasTradeListview
             OLVListItem item = null;
             int slot = e.ItemIndex - IndexOfFirstCachedItem;
             lock (myListViewItemHash)
-                if (slot >= 0 && slot < myListViewItemHash.Count) item = myListViewItemHash[slot];
+                if (slot >= 0 && slot < myListViewItemHash.Count && myListViewItemHash[slot].RowObject == GetModelObject(e.ItemIndex)) item = myListViewItemHash[slot];
             e.Item = item ?? MakeListViewItem(e.ItemIndex);
             lastRetrieveVirtualItemIndex = e.ItemIndex;
             lastRetrieveVirtualItem = (OLVListItem)e.Item;

@@ -1,0 +1,18 @@
+Imports Xunit
+
+''' <summary>
+''' Parts that many screens share: the lists that screens fill row by row.
+''' </summary>
+Public Class SharedPartsTests
+
+    <Fact>
+    Public Sub AScripAddedToABasketListShowsFirstBesideTheLoadedOnes()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lstBasket As New InheritedList.InheritedVirtualListfast
+            lstBasket.SetMessage("0||1|3|~ScripCode|Symbol|Weightage~SLA|SLA|SRN~100|100|100~1|2|3~500325|ALPHA|60")
+            lstBasket.insertItem(New RecordSplitter.RecordHelper("0||1|3|~ScripCode|Symbol|Weightage~SLA|SLA|SRN~100|100|100~1|2|3~532540|GAMMA|40"), 5, Nothing)
+            Assert.Equal(2, lstBasket.Items.Count)
+            Assert.Equal({"GAMMA", "ALPHA"}, {lstBasket.GetItemAt(0, 1), lstBasket.GetItemAt(1, 1)})
+        End Using
+    End Sub
+
+End Class
