@@ -63,6 +63,7 @@ Public Class frmDownloadClientMaster
 
     Private Sub frmDownloadClientMaster_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         btnFetch.Focus()
+        InitializeSchema()
 
         gobjScriptMasterBW = New BackgroundWorker
         AddHandler gobjScriptMasterBW.DoWork, AddressOf gobjScriptMasterBW_dowork

@@ -19,7 +19,9 @@ Public Class frmDownloadTouchLineScripts
 
             ' The file is created, or emptied if it exists, before the server call, so a failed
             ' request still leaves an empty file there.
-            mobjFile = New StreamWriter("C:\Downloads\" & "TouchLineScripts" & ".txt")
+            Dim strDownloadPath As String = Application.StartupPath & "\Downloads"
+            If Not Directory.Exists(strDownloadPath) Then Directory.CreateDirectory(strDownloadPath)
+            mobjFile = New StreamWriter(strDownloadPath & "\" & "TouchLineScripts" & ".txt")
 
             mstrListTradeParameters(0) = MarketwatchConstants.PARAMMARKETWATCHID
 

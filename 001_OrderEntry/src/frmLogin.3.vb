@@ -625,6 +625,18 @@ ErrHandler:
     End Sub
 
     ''' <summary>
+    ''' The client master download (the users of the user's Users.txt), as the Download Client
+    ''' Masters menu item opens it.
+    ''' </summary>
+    Private Sub DownloadClientMasters()
+        ' The users are written into the user's folder, which the user's first login has not made yet.
+        IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, CStr(gobjUtilityLoginDetails.UserId)))
+        Using lobjDownload As New frmDownloadClientMaster
+            lobjDownload.ShowDialog(Me)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Posts the login id, passwords, version and the masters' sequence ids to the server. A
     ''' failed answer shows the server's message and leaves the form open; a good one fills the
     ''' login details, asks for a new password when the server wants one, and hides the form.
@@ -665,6 +677,7 @@ ErrHandler:
         saveLastLoggedUser()
         ' The Script Master box fetches the masters afresh after the login.
         If chkbscriptmaster.Checked Then DownloadMasters()
+        If CmpCheckboxClientmasterfull.Checked Then DownloadClientMasters()
         ShowDealerCertExpiryMessage()
         ' The splash that the form's Load shows behind it ends with the login.
         BOWSplashScreen.Close()

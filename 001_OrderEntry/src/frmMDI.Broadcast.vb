@@ -20,8 +20,8 @@ Partial Class frmMDI
     Private Sub StartDirectBroadcast()
         If Not gblnDirectBroadcastConfigured Then Exit Sub
         Try
-            CheckAndStartDirectBcastProcess()
             ReadDirectBroadcastAddress()
+            CheckAndStartDirectBcastProcess()
             ConnectDirectBroadcast()
         Catch ex As Exception
             Logger.WriteLog("frmMDI StartDirectBroadcast : " & ex.Message)
@@ -66,12 +66,35 @@ Partial Class frmMDI
                 lobjSocket.send("CONNECT|" & gobjUtilityLoginDetails.UserId & "|" & gobjUtilityConnParameters.LoginKeyValue, False)
                 ' The depth of the scrips that the user's saved alerts watch.
                 If gobjUserAlertController IsNot Nothing Then gobjUserAlertController.SendOpenMBPMessage(True)
+                ' The scrips of the watches already open (a reconnect) join the new connection.
+                Me.BeginInvoke(New MethodInvoker(AddressOf SendOpenMarketWatches))
                 Exit Sub
             Catch ex As Exception
                 Logger.WriteLog("frmMDI ConnectDirectBroadcastSocket : " & ex.Message)
                 Thread.Sleep(1000)
             End Try
         Next
+    End Sub
+
+    Private Sub SendOpenMarketWatches()
+        If gfrmMarketWatch Is Nothing Then Exit Sub
+        For Each lobjWatch As frmMultiLegMW In gfrmMarketWatch.ToArray()
+            lobjWatch.SendOpenBroadcastMsg()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Connects again to the receiver's client address (Reconnect): after the receiver has been
+    ''' restarted the old socket is dead.
+    ''' </summary>
+    Private Sub ReconnectDirectBroadcast()
+        If Not gblnDirectBroadcastConfigured Then Exit Sub
+        Try
+            ReadDirectBroadcastAddress()
+            ConnectDirectBroadcast()
+        Catch ex As Exception
+            Logger.WriteLog("frmMDI ReconnectDirectBroadcast : " & ex.Message)
+        End Try
     End Sub
 
     ''' <summary>

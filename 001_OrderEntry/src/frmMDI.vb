@@ -275,6 +275,7 @@ Public Class frmMDI
             lobjNetPosition.IsStopAutoupdateThread = True
         Next
         EndSession()
+        EndStartedDirectBcastProcess()
     End Sub
 
     ''' <summary>
@@ -581,6 +582,7 @@ Public Class frmMDI
 
     Private Sub ReconnectToServer()
         ReadSettingsInGlobalVars()
+        ReconnectDirectBroadcast()
     End Sub
 
     Private Sub DisconnectFromServer()
@@ -1619,12 +1621,28 @@ Public Class frmMDI
         OpenScreen("frmReportOtherServices")
     End Sub
 
+    ''' <summary>
+    ''' The delta download of the masters (the rows past the local sequence ids), its banner at the
+    ''' foot of this window while the server is asked. The download starts its own task from a task
+    ''' of this window's scheduler, so it runs on this window's thread, where its questions show;
+    ''' the banner closes after it has started.
+    ''' </summary>
     Private Sub mnu_DownloadMasters_Clicked()
-        OpenScreen("frmZALRORODeltaDownloadStatus")
+        gfrmZALRORODeltaStatus = New frmZALRORODeltaDownloadStatus
+        gfrmZALRORODeltaStatus.Location = PointToScreen(New Point(0, ClientSize.Height - gfrmZALRORODeltaStatus.Height))
+        gfrmZALRORODeltaStatus.Show(Me)
+        gfrmZALRORODeltaStatus.Refresh()
+        Dim lobjDownloader As New Downloads.Downloader
+        lobjDownloader.SetDownloadParameters(gstrFtpMastersFileName, gstrFtpScreensFileName, gstrFtpServer, gstrFtpPath, gstrFtpUserName, gstrFtpPassword,
+            gstrHttpScriptFileLocation, gobjUtilityConnParameters.PROXYPASSWORD, gobjUtilityConnParameters.PROXYUSER)
+        Dim lobjThisThread As Threading.Tasks.TaskScheduler = Threading.Tasks.TaskScheduler.FromCurrentSynchronizationContext()
+        Threading.Tasks.Task.Factory.StartNew(Sub() lobjDownloader.DownloadScripts(gobjGetDataForStocks, True, False, Downloads.Downloader.DOWNLOAD_TYPE.Partial),
+            Threading.CancellationToken.None, Threading.Tasks.TaskCreationOptions.None, lobjThisThread) _
+            .ContinueWith(Sub(t) gfrmZALRORODeltaStatus.Dispose(), lobjThisThread)
     End Sub
 
     Private Sub mnu_DownloadUpdates_Clicked()
-        Shell(DOWNLOAD_APP_EXE_NAME, AppWinStyle.NormalFocus)
+        Shell(IO.Path.Combine(Application.StartupPath, DOWNLOAD_APP_EXE_NAME), AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub mnu_KeyMapping_Clicked()

@@ -241,6 +241,9 @@ Partial Module modMDI
         End Try
     End Sub
 
+    ''' <summary>The receiver that CheckAndStartDirectBcastProcess started, or Nothing.</summary>
+    Public gobjDirectBcastProcess As Process
+
     ''' <summary>
     ''' Order matters. The running receiver is stopped first, the config is rewritten, and a new
     ''' instance is started so that it reads the new address.
@@ -252,9 +255,12 @@ Partial Module modMDI
                     KillDirectBcastProcess()
 
                     SaveMulticastSettings()
+                    ' A receiver that this terminal did not start (run on its own) already serves
+                    ' the client port: it is used, and no second copy takes the broadcast from it.
+                    If IsDirectBcastPortListening() Then Exit Sub
                     Dim startInfo As ProcessStartInfo = New ProcessStartInfo(IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "DirectController.exe"))
                     startInfo.WindowStyle = ProcessWindowStyle.Hidden
-                    Process.Start(startInfo)
+                    gobjDirectBcastProcess = Process.Start(startInfo)
                 Catch expCode As Exception
                     WriteLog("Error While Start Process : " + expCode.Message)
                 End Try
@@ -275,7 +281,40 @@ Partial Module modMDI
                 WriteLog("Error While Kill Process : " + expObj.Message)
             End Try
         Next
+        EndStartedDirectBcastProcess()
     End Sub
+
+    ''' <summary>
+    ''' Ends the receiver that this terminal started (under Mono every process is named "mono", so
+    ''' the name finds none): before the next login starts another, and when the terminal exits.
+    ''' </summary>
+    Public Sub EndStartedDirectBcastProcess()
+        If gobjDirectBcastProcess Is Nothing Then Exit Sub
+        Try
+            If Not gobjDirectBcastProcess.HasExited Then
+                gobjDirectBcastProcess.Kill()
+                gobjDirectBcastProcess.WaitForExit(5000)
+            End If
+        Catch expObj As Exception
+            WriteLog("Error While Kill Process : " + expObj.Message)
+        End Try
+        gobjDirectBcastProcess = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Whether a receiver listens on the client address of DirectController.exe.config: it takes
+    ''' a connection there.
+    ''' </summary>
+    Private Function IsDirectBcastPortListening() As Boolean
+        Try
+            Using lobjClient As New Sockets.TcpClient
+                lobjClient.Connect(gstrDirectBroadcastIP, CInt(gstrDirectBroadcastPort))
+            End Using
+            Return True
+        Catch expObj As Exception
+            Return False
+        End Try
+    End Function
 
     Private Function GetDefaultKeymappingBasedOnTitle() As String
         Dim strDefaultKayMappingFromAPI As String = ""

@@ -292,10 +292,10 @@ Friend Class DownloadScript
     Public Sub New(ByVal pobjGetDataForStocks As DataForStocks.GetDataForStocks)
         Dim lstrLocation As String = APPLICATION_STARTUP_PATH
         Dim lstrPathParts As String()
-        lstrPathParts = lstrLocation.Split("\"c)
+        lstrPathParts = lstrLocation.Split(IO.Path.DirectorySeparatorChar)
         ' This strips the file name from the assembly location. For example, C:\App\Bin\Tool.dll
         ' becomes C:\App\Bin.
-        APPLICATION_STARTUP_PATH = APPLICATION_STARTUP_PATH.Replace("\" & lstrPathParts(lstrPathParts.Length - 1), "")
+        APPLICATION_STARTUP_PATH = APPLICATION_STARTUP_PATH.Replace(IO.Path.DirectorySeparatorChar & lstrPathParts(lstrPathParts.Length - 1), "")
         Logger.WriteLog("Location = " & APPLICATION_STARTUP_PATH)
         ' A Nothing argument leaves mobjGetDataForStocks unset, and it can be supplied later
         ' through the GetDataForStocks property.

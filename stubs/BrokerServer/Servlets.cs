@@ -89,7 +89,10 @@ namespace BrokerServer
                     case "deletemarketwatch": return DeleteMarketWatch(lobjUser, pobjParameters);
                     case "listarbitragemarketwatch": return ListMarketWatch(lobjUser, pobjParameters);
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
+                    case "usersearch" when pobjParameters["MAXUSID"] != null: return ClientMasters(pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
+                    case "downloadcpmaster": return CPMaster();
+                    case "downloadtouchline": return TouchLine(lobjUser, pobjParameters);
                     case "feedback": return Feedback(lobjUser, pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);

@@ -414,6 +414,8 @@ Partial Friend Module modMDI
             gstrFtpMastersFileName = objConnSettings.FtpMastersFileName
             gstrFtpScreensFileName = objConnSettings.FtpScreensFileName
             gstrFtpCommoditiesFileName = objConnSettings.FtpCommoditiesFileName
+            ' The masters' HTTP download (Masters.zip) is served at the application server's address.
+            gstrHttpScriptFileLocation = If(objConnSettings.UseSecureHTTP, "https://", "http://") & objConnSettings.Server
             'Lock Interval
             glngLockInterval = objConnSettings.LockInterval
 

@@ -1,0 +1,49 @@
+// Stand-in for the broker's server (not part of the product): the downloads of the terminal's
+// Downloads menu. The client master (UserSearch with MAXUSID: the users past that id, of the
+// posted status, in the columns of the client's Users.txt) with the counterparty codes
+// (DownloadCPMaster, from a CPCode table), and the touch line of a market watch's scrips
+// (DownloadTouchLine).
+using System;
+using System.Collections.Generic;
+using System.Collections.Specialized;
+using System.Linq;
+
+namespace BrokerServer
+{
+    public partial class Servlets
+    {
+        static readonly string[] CLIENT_MASTER_FIELDS = { "USID", "USFirstName", "USLastName", "USLOGINID", "USBackOfficeId", "USStatus", "USType", "USCreatedAt", "IS_InstitutionClient", "ParticipantCode", "OFSCategory", "OFSCPCode", "OFSCustodianCode" };
+        static readonly string[] CP_CODE_FIELDS = { "CPCode", "CPCodeEX", "CPCodeMKT", "CPCodeMappedUser", "CPCodeSetDefault" };
+        static readonly string[] TOUCH_LINE_FIELDS = { "Exchange", "Market", "Token", "Symbol", "Series", "InstrumentName", "ExpiryDate", "StrikePrice", "OptionType", "LastPrice", "OpenPrice", "HighPrice", "LowPrice", "ClosePrice" };
+
+        /// <summary>
+        /// The header the download screen reads: status, "0", and the count from its fifth
+        /// character up to the first "~"; then one user a record.
+        /// </summary>
+        string ClientMasters(NameValueCollection pobjParameters)
+        {
+            List<Dictionary<string, string>> lobjUsers = mobjStore.Table("User").Where(u => Number(u["USID"]) > Number(pobjParameters["MAXUSID"])
+                && (string.IsNullOrEmpty(pobjParameters["userstatus"]) || Field(u, "USStatus") == pobjParameters["userstatus"])).ToList();
+            return "0|0|" + lobjUsers.Count + string.Concat(lobjUsers.Select(u => "~" + Join(CLIENT_MASTER_FIELDS.Select(f => Field(u, f)).ToArray())));
+        }
+
+        /// <summary>
+        /// The counterparty codes after a bare header, one record each.
+        /// </summary>
+        string CPMaster()
+        {
+            return "0|" + string.Concat(mobjStore.Table("CPCode").Select(c => "~" + Join(CP_CODE_FIELDS.Select(f => Field(c, f)).ToArray())));
+        }
+
+        /// <summary>
+        /// The prices of the scrips of one of the user's market watches, a list of one contract a row.
+        /// </summary>
+        string TouchLine(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjWatch = Watch(pobjUser, pobjParameters["marketwatchid"]);
+            if (lobjWatch == null) return BrokerServer.Answer.Failure("MarketWatch " + pobjParameters["marketwatchid"] + " not found");
+            HashSet<string> lobjKeys = new HashSet<string>(mobjStore.Table(MARKET_WATCH_TOKEN).Where(t => t["MWTMWID"] == lobjWatch["MWID"]).Select(t => t["MWTToken"] + "^" + t["MWTEXID"] + "^" + t["MWTSegmentId"]));
+            return BrokerServer.Answer.Table("", TOUCH_LINE_FIELDS, mobjStore.Table("Contract").Where(c => lobjKeys.Contains(c["Token"] + "^" + c["Exchange"] + "^" + c["Market"])));
+        }
+    }
+}
