@@ -91,7 +91,10 @@ namespace BrokerServer
                     case "deletemarketwatch": return DeleteMarketWatch(lobjUser, pobjParameters);
                     case "listarbitragemarketwatch": return ListMarketWatch(lobjUser, pobjParameters);
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
+                    case "usersearch" when pobjParameters["MAXUSID"] != null: return ClientMasters(pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
+                    case "downloadcpmaster": return CPMaster();
+                    case "downloadtouchline": return TouchLine(lobjUser, pobjParameters);
                     case "feedback": return Feedback(lobjUser, pobjParameters);
                     case "adduseralertmessage": return AddUserAlertMessage(lobjUser, pobjParameters);
                     case "listuseralertmessage": return ListUserAlertMessage(lobjUser, lblnAdmin, pobjParameters);
