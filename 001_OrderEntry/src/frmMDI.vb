@@ -558,8 +558,23 @@ Public Class frmMDI
         If Me.ActiveMdiChild IsNot Nothing Then Me.ActiveMdiChild.Close()
     End Sub
 
+    ''' <summary>
+    ''' Deletes the scrip selected in the active market watch, as the watch's Delete key does.
+    ''' </summary>
     Private Sub DeleteScripFromMarketWatch()
-        If gfrmActiveMarketWatch IsNot Nothing Then gfrmActiveMarketWatch.Activate()
+        If gfrmActiveMarketWatch Is Nothing OrElse gfrmActiveMarketWatch.IsDisposed Then Exit Sub
+        gfrmActiveMarketWatch.Activate()
+        gfrmActiveMarketWatch.DeleteScrip()
+        gfrmActiveMarketWatch.ctlMarketWatchControl.mlbnDeleteMultiple = False
+    End Sub
+
+    ''' <summary>
+    ''' The scrip add bar of the active market watch, as the watch's Add Scrips opens it.
+    ''' </summary>
+    Private Sub AddScripToMarketWatch()
+        If gfrmActiveMarketWatch Is Nothing OrElse gfrmActiveMarketWatch.IsDisposed Then Exit Sub
+        gfrmActiveMarketWatch.Activate()
+        gfrmActiveMarketWatch.ShowAddScrip(True)
     End Sub
 
     Private Sub ActivateWindow(ByVal pstrWindowName As String, ByVal pstrHeader As String)
@@ -982,35 +997,35 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_AddScript_Clicked()
-        OpenScreen("frmScripAdd")
+        AddScripToMarketWatch()
     End Sub
 
     Private Sub mnu_AddContract_Clicked()
-        OpenScreen("frmScripAdd")
+        AddScripToMarketWatch()
     End Sub
 
     Private Sub mnu_AddZALVITROCurrencyContract_Clicked()
-        OpenScreen("frmScripAdd")
+        AddScripToMarketWatch()
     End Sub
 
     Private Sub mnu_AddNSECurrencyContract_Clicked()
-        OpenScreen("frmScripAdd")
+        AddScripToMarketWatch()
     End Sub
 
     Private Sub mnu_AddNCDEXContract_Clicked()
-        OpenScreen("frmScripAdd")
+        AddScripToMarketWatch()
     End Sub
 
     Private Sub mnu_AddNMCEContract_Clicked()
-        OpenScreen("frmScripAdd")
+        AddScripToMarketWatch()
     End Sub
 
     Private Sub mnu_AddMCXContract_Clicked()
-        OpenScreen("frmScripAdd")
+        AddScripToMarketWatch()
     End Sub
 
     Private Sub mnu_AddGBOTContracts_Clicked()
-        OpenScreen("frmScripAdd")
+        AddScripToMarketWatch()
     End Sub
 
     Private Sub mnu_DeleteScrip_Clicked()
@@ -1757,8 +1772,21 @@ Public Class frmMDI
         DisconnectFromServer()
     End Sub
 
+    ''' <summary>
+    ''' The exchange's chart of the scrip selected in the active market watch, as the watch's own
+    ''' chart item opens it.
+    ''' </summary>
     Private Sub mnu_ZALVITROCharts_Clicked()
-        OpenScreen("frmZALVITROCharts")
+        Dim lobjCharts As New frmZALVITROCharts With {.MdiParent = Me}
+        Dim lstrKey As String = ""
+        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        Dim larrKey() As String = If(lstrKey, "").Split("^"c)
+        If larrKey.Length >= 3 Then
+            Dim lobjSecurity As Utilities.SecurityBase = TryCast(gobjUtilityScript.GetScript(larrKey(1), larrKey(0), larrKey(2)), Utilities.SecurityBase)
+            If lobjSecurity IsNot Nothing Then lobjCharts.Symbol = lobjSecurity.Symbol : lobjCharts.ScripCode = CStr(lobjSecurity.Token)
+        End If
+        lobjCharts.Show()
+        lobjCharts.OpenReport()
     End Sub
 
     Private Sub mnu_WelcomeLetter_Clicked()
