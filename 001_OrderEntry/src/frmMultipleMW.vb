@@ -28,7 +28,7 @@ Public Class frmMultipleMW
     Private mstrMWinPnl3 As String = ""
     Private mstrMWinPnl4 As String = ""
     ''' <summary>
-    ''' Win32 SetParent from user32, used to place a list window inside a pane panel.
+    ''' Win32 SetParent from user32.
     ''' </summary>
     Public Declare Auto Function SetParent Lib "user32" _
        (ByVal hWndChild As IntPtr, _
@@ -377,11 +377,10 @@ Public Class frmMultipleMW
             For pintIndex As Integer = 0 To gfrmMarketWatch.Count - 1
                 If Not gfrmMarketWatch(pintIndex) Is Nothing Then
                     If gfrmMarketWatch(pintIndex).MarketWatchId = pintMWId Then
-                        gfrmMarketWatch(pintIndex).CloseMW()
-                        If Not gfrmMarketWatch(pintIndex) Is Nothing Then
-                            gfrmMarketWatch(pintIndex) = Nothing
-                        End If
-                        gfrmMarketWatch.RemoveAt(pintIndex)
+                        Dim lobjWatch As frmMultiLegMW = gfrmMarketWatch(pintIndex)
+                        lobjWatch.CloseMW()
+                        ' The watch's Closed handler takes a loaded watch off the list itself.
+                        gfrmMarketWatch.Remove(lobjWatch)
                         pintMWId = 0
                         pblnRetval = True
                         Exit For
@@ -411,11 +410,10 @@ Public Class frmMultipleMW
                 If Not gfrmMarketWatch(pintIndex) Is Nothing Then
                     If Not gfrmMarketWatch(pintIndex).IsDisposed Then
                         If gfrmMarketWatch(pintIndex).MarketWatchId = pintNewMarketwatchId Then
-                            gfrmMarketWatch(pintIndex).CloseMW()
-                            If Not gfrmMarketWatch(pintIndex) Is Nothing Then
-                                gfrmMarketWatch(pintIndex) = Nothing
-                            End If
-                            gfrmMarketWatch.RemoveAt(pintIndex)
+                            Dim lobjWatch As frmMultiLegMW = gfrmMarketWatch(pintIndex)
+                            lobjWatch.CloseMW()
+                            ' The watch's Closed handler takes a loaded watch off the list itself.
+                            gfrmMarketWatch.Remove(lobjWatch)
                             pblnRetVal = True
                             Exit For
                         End If
@@ -438,10 +436,11 @@ Public Class frmMultipleMW
                 pobjname = New frmMultiLegMW
                 pobjname.MarketWatchId = pintNewMarketwatchId
                 pobjname.Text = pstrNewMarketName
-                ' Embeds the form's window in the panel through the Win32 call. Reading Handle
-                ' creates the window, and this happens before Show so the form first appears
-                ' inside the pane.
-                SetParent(pobjname.Handle, pobjPnl.Handle)
+                ' Embeds the form in the panel as a child control filling it, before Show so the
+                ' form first appears inside the pane.
+                pobjname.TopLevel = False
+                pobjPnl.Controls.Add(pobjname)
+                pobjname.Dock = DockStyle.Fill
                 AddHandler pobjname.KeyDown, AddressOf frmMultipleMW_KeyDown
                 pobjname.Location = New System.Drawing.Point(0, 0)
                 pobjname.WindowState = FormWindowState.Maximized
