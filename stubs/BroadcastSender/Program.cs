@@ -1,11 +1,16 @@
 // Stand-in for the exchanges' binary broadcast feed (not part of the product): sends, once a second,
-// time, market picture, open interest and index packets in the layouts that the parsers of
-// 002/003/011/020 read (big-endian, prices in paise, market picture prices as deltas), with prices
-// that move, to each segment's interface address and port of DirectController.exe.config.
+// time, market picture, open interest and index packets of the server stand-in's contracts in the
+// layouts that the parsers of 002/003/011/020 read (big-endian, prices in paise, market picture
+// prices as deltas), with prices that move, to each segment's interface address and port of
+// DirectController.exe.config.
 using System;
+using System.Collections;
 using System.Collections.Generic;
+using System.Globalization;
 using System.IO;
+using System.Linq;
 using System.Net.Sockets;
+using System.Web.Script.Serialization;
 using System.Xml;
 
 namespace BroadcastSender
@@ -23,35 +28,55 @@ namespace BroadcastSender
             foreach (XmlElement lobjAdd in lobjConfig.SelectNodes("configuration/appSettings/add"))
                 lobjSettings[lobjAdd.GetAttribute("key")] = lobjAdd.GetAttribute("value");
 
-            string[] larrSegments = { "BSEEQ", "ZALVITRODerivative", "ZALVITROCurrency", "ZALVITROCommodity" };
-            Dictionary<int, int> lobjPrices = new Dictionary<int, int> { { 500325, 245000 }, { 500112, 81050 }, { 532540, 398075 } };
+            Dictionary<string, Dictionary<int, int>> lobjPrices = Contracts(args.Length > 1 ? Path.Combine(args[1], "state.json") : null);
             int lintIndex = 7250000;
             using (UdpClient lobjClient = new UdpClient())
             {
                 while (true)
                 {
-                    foreach (int lintCode in new List<int>(lobjPrices.Keys))
-                        lobjPrices[lintCode] += mobjRandom.Next(-50, 51) * 5;
                     lintIndex += mobjRandom.Next(-2000, 2001);
-                    foreach (string lstrSegment in larrSegments)
+                    foreach (KeyValuePair<string, Dictionary<int, int>> lobjSegment in lobjPrices)
                     {
-                        string lstrHost = lobjSettings[lstrSegment + "MultiCastInterfaceIP"];
-                        int lintPort = int.Parse(lobjSettings[lstrSegment + "MultiCastPort"]);
+                        string lstrHost = lobjSettings[lobjSegment.Key + "MultiCastInterfaceIP"];
+                        int lintPort = int.Parse(lobjSettings[lobjSegment.Key + "MultiCastPort"]);
                         List<byte[]> lobjPackets = new List<byte[]> { Time() };
-                        foreach (KeyValuePair<int, int> lobjPrice in lobjPrices)
+                        foreach (int lintCode in new List<int>(lobjSegment.Value.Keys))
                         {
-                            lobjPackets.Add(OpenInterest(lobjPrice.Key, 1000 + lobjPrice.Value % 977));
-                            lobjPackets.Add(MarketPicture(lobjPrice.Key, lobjPrice.Value));
+                            int lintPrice = lobjSegment.Value[lintCode] += mobjRandom.Next(-50, 51) * 5;
+                            lobjPackets.Add(OpenInterest(lintCode, 1000 + lintPrice % 977));
+                            lobjPackets.Add(MarketPicture(lintCode, lintPrice));
                         }
-                        if (lstrSegment == "BSEEQ")
+                        if (lobjSegment.Key == "BSEEQ")
                             lobjPackets.Add(Index(lintIndex));
                         foreach (byte[] larrPacket in lobjPackets)
                             lobjClient.Send(larrPacket, larrPacket.Length, lstrHost, lintPort);
                     }
-                    Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") + " sent, 500325 at " + lobjPrices[500325]);
+                    Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") + " sent " + string.Join(", ", lobjPrices.Select(s => s.Key + ": " + s.Value.Count)));
                     System.Threading.Thread.Sleep(1000);
                 }
             }
+        }
+
+        /// <summary>
+        /// The contracts of the server's Contract table (state.json of its data folder when given,
+        /// else its seed.json) that the exchange's feed carries (exchange 1), with their last prices
+        /// in paise, by the segment of their market: 1 equity, 2 derivatives, 3 commodities, 4
+        /// currency.
+        /// </summary>
+        static Dictionary<string, Dictionary<int, int>> Contracts(string pstrState)
+        {
+            string lstrFile = pstrState != null && File.Exists(pstrState) ? pstrState : Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "seed.json");
+            Dictionary<string, object> lobjTables = (Dictionary<string, object>)new JavaScriptSerializer { MaxJsonLength = int.MaxValue }.DeserializeObject(File.ReadAllText(lstrFile));
+            string[] larrSegments = { "", "BSEEQ", "ZALVITRODerivative", "ZALVITROCommodity", "ZALVITROCurrency" };
+            Dictionary<string, Dictionary<int, int>> lobjPrices = new Dictionary<string, Dictionary<int, int>> { { "BSEEQ", new Dictionary<int, int>() } };
+            foreach (Dictionary<string, object> lobjContract in ((IEnumerable)lobjTables["Contract"]).Cast<Dictionary<string, object>>())
+            {
+                int lintMarket;
+                if (Convert.ToString(lobjContract["Exchange"]) != "1" || !int.TryParse(Convert.ToString(lobjContract["Market"]), out lintMarket) || lintMarket < 1 || lintMarket >= larrSegments.Length) continue;
+                if (!lobjPrices.ContainsKey(larrSegments[lintMarket])) lobjPrices[larrSegments[lintMarket]] = new Dictionary<int, int>();
+                lobjPrices[larrSegments[lintMarket]][int.Parse(Convert.ToString(lobjContract["Token"]))] = (int)(decimal.Parse(Convert.ToString(lobjContract["LastPrice"]), CultureInfo.InvariantCulture) * 100);
+            }
+            return lobjPrices;
         }
 
         /// <summary>
