@@ -259,10 +259,10 @@ Partial Public Class frmListOrders
         SyncLock ctlInheritedList
             gfrmSwitchPopupWinColl.Remove(Me)
             mblnDockpnlstate = False
-            ' Cancelling the close keeps this form alive so it can be shown again later; the
-            ' window is only taken out of the popup switch list and hidden from focus, never
-            ' disposed here.
+            ' Cancelling the close and hiding keeps this form alive so it can be shown again
+            ' later; the window is taken out of the popup switch list, never disposed here.
             e.Cancel = True
+            Me.Hide()
             ctlInheritedList.ResetColumnFiltering()
             ' The column filter is reset once now and once more through BeginInvoke, which runs
             ' after the current close message has been handled.

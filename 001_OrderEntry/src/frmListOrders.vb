@@ -259,7 +259,7 @@ Partial Public Class frmListOrders
     Private Sub frmListOrders_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         IntializeComponent_Custom()
         mStrBookType = {{"-1", "All"}, {"1", "Normal"}, {"7", "Auction"}}
-        mStrStatus = {{"-1", "All"}, {"1", "Pending"}, {"2", "Traded"}, {"3", "Cancelled"}}
+        mStrStatus = {{"-1", "All"}, {"1", "Pending"}, {"2", "Traded"}, {"3", "Cancelled"}, {"6", "Unsent Orders"}}
         For lintRow As Integer = 0 To mStrBookType.GetUpperBound(0)
             cboBookType.Items.Add(mStrBookType(lintRow, 1))
         Next
@@ -268,8 +268,10 @@ Partial Public Class frmListOrders
         Next
         cboBookType.SelectedIndex = 0
         cboStatus.SelectedIndex = 0
-        ReDim mstrNameParameters(25), mstrValueParameters(25), mstrTradeNameParameters(18), mstrTradeValueParameters(18)
-        ReDim mstrUnsentOrdersNameParameters(1), mstrUnsentOrdersValueParameters(1), mstrFilterParam(8)
+        ' Two slots more than the names set: GetDataFromServer writes the login key and the thick
+        ' client flag into the last two.
+        ReDim mstrNameParameters(27), mstrValueParameters(27), mstrTradeNameParameters(20), mstrTradeValueParameters(20)
+        ReDim mstrUnsentOrdersNameParameters(3), mstrUnsentOrdersValueParameters(3), mstrFilterParam(8)
         mobjEarlyTrades = New Dictionary(Of String, RecordHelper)
         messagesLock = New Object
         SetNameParameters()
@@ -322,6 +324,13 @@ Partial Public Class frmListOrders
         Me.cmdFind.Focus()
     End Sub
 
+
+    ''' <summary>
+    ''' A pressed Refresh takes the focus, as Windows gives it, so that its click lists the server's rows.
+    ''' </summary>
+    Private Sub cmdFind_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles cmdFind.MouseDown
+        cmdFind.Focus()
+    End Sub
 
     Public Sub SetPrefix(Optional ByVal pblnSetPrefix As Boolean = True)
         If pblnSetPrefix Then

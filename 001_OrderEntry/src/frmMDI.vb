@@ -1471,8 +1471,15 @@ Public Class frmMDI
         OpenScreen("frmUserBankDetails")
     End Sub
 
+    ''' <summary>
+    ''' The order book with its status at "Unsent Orders", listed from the server; its Cancel
+    ''' then cancels the chosen unsent orders.
+    ''' </summary>
     Private Sub mnu_CancelUnsentOrders_Clicked()
         OpenOrderList(Nothing)
+        Dim lobjBook As frmListOrders = CType(GetFormFromString("frmListOrders"), frmListOrders)
+        lobjBook.cboStatus.Text = "Unsent Orders"
+        lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
     End Sub
 
     Private Sub mnu_SecurityGroupDetails_Clicked()

@@ -1,7 +1,7 @@
 // Stand-in for the broker's server (not part of the product): the order and trade books as the
 // terminal's books read them. The orders and trades go out under the column names of the books'
 // lists (exchange, market and segment by name, Buy/Sell), filtered by the posted status code
-// (-1 all, 1 pending, 2 traded, 3 cancelled), exchange, market and token (0 or empty for all), and
+// (-1 all, 1 pending, 2 traded, 3 cancelled), exchange, market, token and side (0, -1 or empty for all), and
 // followed by one totals record, which the books cut off before they list the rest. A modification
 // may name several orders (OEID comma separated); each is modified as EditOrder does it alone. The
 // net position's square-off names its rows by number. A position conversion moves quantity of the
@@ -209,14 +209,14 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// The orders (prefix OE) or trades (TR) of the posted exchange, market and token.
+        /// The orders (prefix OE) or trades (TR) of the posted exchange, market, token and side (1 buy, 2 sell).
         /// </summary>
         static IEnumerable<Dictionary<string, string>> BookRows(IEnumerable<Dictionary<string, string>> pobjRows, string pstrPrefix, NameValueCollection pobjParameters)
         {
-            foreach (KeyValuePair<string, string> lobjFilter in new Dictionary<string, string> { { "exchange", "Source" }, { "market", "Market" }, { "token", "Token" } })
+            foreach (KeyValuePair<string, string> lobjFilter in new Dictionary<string, string> { { "exchange", "Source" }, { "market", "Market" }, { "token", "Token" }, { "buysellindicator", "BuySellIndicator" } })
             {
                 string lstrValue = (pobjParameters[lobjFilter.Key] ?? "").Trim(), lstrField = pstrPrefix + lobjFilter.Value;
-                if (lstrValue.Length > 0 && lstrValue != "0") pobjRows = pobjRows.Where(r => r[lstrField] == lstrValue);
+                if (lstrValue.Length > 0 && lstrValue != "0" && lstrValue != "-1") pobjRows = pobjRows.Where(r => r[lstrField] == lstrValue);
             }
             return pobjRows;
         }

@@ -64,14 +64,16 @@ namespace BrokerServer
                         return BrokerServer.Answer.Record("", ORDER_FIELDS, Filter(Own(mobjStore.Table("Order"), "OEUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
                     case "viewtrade":
                         return BrokerServer.Answer.Table("", TRADE_FIELDS, Filter(Own(mobjStore.Table("Trade"), "TRUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
-                    case "listnetposition": return BrokerServer.Answer.Table("", POSITION_FIELDS, WithTotals(Positions(lobjUser, lblnAdmin, pobjParameters).ToList(), "B. Qty", "B. Val", "S. Qty.", "S. Val", "P/L", "M2M"));
+                    case "listnetposition": return NetPositionBook(lobjUser, lblnAdmin, pobjParameters);
                     case "squareoff": case "partialsquareoff": return SquareOffRows(lobjUser, lblnAdmin, pobjParameters);
                     case "preeditchangemarginfordelivery": return PreEditConversion(lobjUser, lblnAdmin, pobjParameters);
                     case "changemarginfordelivery": return ConvertPosition(lobjUser, lblnAdmin, pobjParameters);
                     case "changemarginfordeliverybulk": return ConvertPositions(lobjUser, lblnAdmin, pobjParameters);
                     case "adminsquareoff": return SquareOff(lobjUser, lblnAdmin, pobjParameters);
                     case "getmarketbyprice": return MarketByPrice(pobjParameters);
-                    case "marginsummary": case "margindetails": case "drarinexlimitssummary": return Limits(lobjUser, lblnAdmin);
+                    case "marginsummary": case "margindetails": return Limits(lobjUser, lblnAdmin);
+                    case "drarinexlimitssummary": return LimitsSummary(lobjUser, lblnAdmin, pobjParameters);
+                    case "manageunsentorders": return UnsentOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
                     case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
                     case "listarbitragetransaction": return ArbitrageTransactions(pobjParameters["APID"]);

@@ -45,7 +45,7 @@ Public Class BooksTests
             Assert.Equal("Traded", lobjList.GetValueOfObjectAt(lobjList.GetModelObject(1), lobjList.GetColumnIndex("Status")))
             Assert.Equal(12, CInt(lobjBook.GetValue(KeyMaps.KeyMapConstants.TOTALQTY)))
             Dim lobjStatus As ComboBox = CType(lobjBook.Controls.Find("cboStatus", True)(0), ComboBox)
-            Assert.Equal({"All", "Pending", "Traded", "Cancelled"}, lobjStatus.Items.Cast(Of String).ToArray)
+            Assert.Equal({"All", "Pending", "Traded", "Cancelled", "Unsent Orders"}, lobjStatus.Items.Cast(Of String).ToArray)
             lobjStatus.SelectedIndex = 1
             GetType(frmListOrders).GetMethod("SetValueParametersFromControl", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjBook, {"", "", "", "", ""})
             Dim larrNames() As String = CType(GetType(frmListOrders).GetField("mstrNameParameters", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), String())
@@ -53,6 +53,43 @@ Public Class BooksTests
             Assert.Equal("1", larrValues(Array.IndexOf(larrNames, "OEStatus")))
             modMDI.gobjKeyMapController = Nothing
             GUI.cmpForm.FormColumnHash = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The book's unsent orders are asked of the server, and its Cancel hands the chosen order's id
+    ''' to the server as an unsent order's cancel.
+    ''' </summary>
+    <Fact>
+    Public Sub TheUnsentOrdersAreListedAndTheChosenOneCancelled()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        ' No message pane: the main window is not loaded; no order settings of the user's.
+        modMDI.gblnShowOrderSent = False
+        modMDI.gstrOrdSettings = New Hashtable From {{"1|1|1", Enumerable.Repeat(" ", 31).ToArray}, {"1|1|2", Enumerable.Repeat(" ", 31).ToArray}}
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, ORDERS, ORDERS, "0|Cancelled 1000000001|0", ORDERS), lobjMDI As New frmMDI, lobjBook As New frmListOrders
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                lobjBook.Show()
+                ' As Cancel Unsent Orders of the main window leaves it.
+                lobjBook.cboStatus.Text = "Unsent Orders"
+                lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                While (lobjList.GetItemCount < 2 OrElse Not lobjRequests.Any(Function(r) r.StartsWith("/ManageUnSentOrders?") AndAlso r.Contains("whattodo=listunsent"))) AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                lobjList.SetFocusNSelection(0, True)
+                AdminTests.MessageOf(Sub() lobjBook.CancelOrderNew(False))
+                Assert.Contains("oeid=1&whattodo=cancelunsent", lobjRequests.Last)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
         End Using
     End Sub
 

@@ -35,10 +35,12 @@ Public Class ExitTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub ClosingTheTradeBookHidesItAndKeepsIt()
+    <Theory>
+    <InlineData(GetType(frmListTrades))>
+    <InlineData(GetType(frmListOrders))>
+    Public Sub ClosingABookHidesItAndKeepsIt(ByVal pobjBook As Type)
         LoginTests.LogIn()
-        Using lobjMDI As New frmMDI, lobjBook As New frmListTrades
+        Using lobjMDI As New frmMDI, lobjBook As Form = CType(Activator.CreateInstance(pobjBook), Form)
             ' The close hands the focus on through the main window.
             modMDI.gfrmMDIMain = lobjMDI
             lobjBook.Show()
