@@ -36,6 +36,13 @@ Public Class frmListUserConfiguration
         ctlListUserConfiguration.GetDataFromServer = gobjGetDataForStocks
         ctlListUserConfiguration.BusinessLayer = gobjBusinessLogic
         ctlListUserConfiguration.LoginDetails = gobjUtilityLoginDetails
+        ' Add and Edit open the details form of 015; closing this list closes it for good.
+        Dim lobjDetails As New frmUserConfigurationDetails
+        lobjDetails.ListUserConfiguration = ctlListUserConfiguration
+        ctlListUserConfiguration.CalledForm = lobjDetails
+        ctlListUserConfiguration.UserConfiguration = lobjDetails.ctlUserConfigurationDetails
+        AddHandler FormClosing1, AddressOf ctlListUserConfiguration.MainFormIsActuallyClosed
+        AddHandler FormClosing2, AddressOf lobjDetails.ParentFormClosing
     End Sub
 
 End Class

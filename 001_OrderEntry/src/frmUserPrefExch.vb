@@ -249,23 +249,23 @@ Partial Public Class frmUserPrefExch
         Dim strMarketExchange As String = ""
         If Me.cboEquityExch.Enabled = True Then
             If Me.cboEquityExch.Text = EX_ZALVITRO Then
-                strMarketExchange = strMarketExchange + MKT_EQUITY_VALUE + "|" + EX_ZALVITRO_VALUE + "~"
+                strMarketExchange = strMarketExchange & MKT_EQUITY_VALUE & "|" & EX_ZALVITRO_VALUE & "~"
             ElseIf Me.cboEquityExch.Text = EX_NSE Then
-                strMarketExchange = strMarketExchange + MKT_EQUITY_VALUE + "|" + EX_NSE_VALUE + "~"
+                strMarketExchange = strMarketExchange & MKT_EQUITY_VALUE & "|" & EX_NSE_VALUE & "~"
             End If
         End If
         If Me.cboDervExch.Enabled = True Then
             If Me.cboDervExch.Text = EX_ZALVITRO Then
-                strMarketExchange = strMarketExchange + MKT_DERIVATIVE_VALUE + "|" + EX_ZALVITRO_VALUE + "~"
+                strMarketExchange = strMarketExchange & MKT_DERIVATIVE_VALUE & "|" & EX_ZALVITRO_VALUE & "~"
             ElseIf Me.cboDervExch.Text = EX_NSE Then
-                strMarketExchange = strMarketExchange + MKT_DERIVATIVE_VALUE + "|" + EX_NSE_VALUE + "~"
+                strMarketExchange = strMarketExchange & MKT_DERIVATIVE_VALUE & "|" & EX_NSE_VALUE & "~"
             End If
         End If
         If Me.cboCurrencyExch.Enabled = True Then
             If Me.cboCurrencyExch.Text = EX_ZALVITRO Then
-                strMarketExchange = strMarketExchange + MKT_CURRENCY_VALUE + "|" + EX_ZALVITRO_VALUE
+                strMarketExchange = strMarketExchange & MKT_CURRENCY_VALUE & "|" & EX_ZALVITRO_VALUE
             ElseIf Me.cboCurrencyExch.Text = EX_NSE Then
-                strMarketExchange = strMarketExchange + MKT_CURRENCY_VALUE + "|" + EX_NSE_VALUE
+                strMarketExchange = strMarketExchange & MKT_CURRENCY_VALUE & "|" & EX_NSE_VALUE
             End If
         End If
         mstrPrefExchEditValues(PREFEXCHEDIT_PARAMS.MKTEXCH) = strMarketExchange

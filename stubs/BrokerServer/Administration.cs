@@ -102,7 +102,7 @@ namespace BrokerServer
             if (lobjUsers.Count != 1) return BrokerServer.Answer.Failure("User not found");
             List<Dictionary<string, string>> lobjAddresses = mobjStore.Table("Address").Where(a => Field(a, "ADEntityId") == lobjUsers[0]["USID"]).Take(2).ToList();
             while (lobjAddresses.Count < 2) lobjAddresses.Add(Store.NewRow());
-            return BrokerServer.Answer.Record("", Columns(mobjStore.Table("User"), Store.NewRow()), lobjUsers) + "~" + string.Join("|", ADDRESS_FIELDS)
+            return BrokerServer.Answer.Record("", UserColumns(), lobjUsers) + "~" + string.Join("|", ADDRESS_FIELDS)
                 + string.Concat(lobjAddresses.Select(a => "~" + string.Join("|", ADDRESS_FIELDS.Select(f => Field(a, f).Replace("|", " ").Replace("~", " ")))));
         }
 

@@ -91,6 +91,9 @@ namespace BrokerServer
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
                     case "feedback": return Feedback(lobjUser, pobjParameters);
+                    case "addaddress": case "editaddress": case "listgroups": case "addgroup": case "savegroupusers": case "listgroupusers": case "currentlyloggedinuser": case "listinteropprefexchange": case "editinteropprefexchange": case "profilesearch":
+                    case "downloadnetpayfile": case "downloadpayout": case "downloaduserdeposittransactions": case "paymentreleasefile": case "downloaddprelease": case "getdmatdetails": case "listuserbank": case "edituserbank": case "edituserconfiguration": case "preedituserconfiguration": case "listuserconfigurations": case "addprofile": case "editprofile":
+                        return AdminScreens(pstrServlet.ToLowerInvariant(), lobjUser, lblnAdmin, pobjParameters, lstrKey);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
@@ -114,6 +117,7 @@ namespace BrokerServer
             if (Field(lobjUser, "USStatus") != "1") return BrokerServer.Answer.Failure("User " + lstrLoginId + " is " + (int.TryParse(Field(lobjUser, "USStatus"), out lintStatus) && lintStatus > 0 && lintStatus < USER_STATUS.Length ? USER_STATUS[lintStatus] : "not active"));
             string lstrKey = Guid.NewGuid().ToString("N");
             mobjSessions[lstrKey] = lobjUser;
+            mobjLoginTimes[lstrKey] = Now();
             Dictionary<string, string> lobjDetails = Store.NewRow();
             foreach (string lstrName in LOGIN_DETAILS) lobjDetails[lstrName] = Field(lobjUser, lstrName);
             lobjDetails["UserId"] = lobjUser["USID"];
