@@ -67,7 +67,7 @@ Partial Class frmMDI
                 ' The depth of the scrips that the user's saved alerts watch.
                 If gobjUserAlertController IsNot Nothing Then gobjUserAlertController.SendOpenMBPMessage(True)
                 ' The scrips of the watches already open (a reconnect) join the new connection.
-                Me.BeginInvoke(New MethodInvoker(AddressOf SendOpenMarketWatches))
+                If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf SendOpenMarketWatches))
                 Exit Sub
             Catch ex As Exception
                 Logger.WriteLog("frmMDI ConnectDirectBroadcastSocket : " & ex.Message)
