@@ -1623,22 +1623,22 @@ Public Class frmMDI
 
     ''' <summary>
     ''' The delta download of the masters (the rows past the local sequence ids), its banner at the
-    ''' foot of this window while the server is asked. The download starts its own task from a task
-    ''' of this window's scheduler, so it runs on this window's thread, where its questions show;
-    ''' the banner closes after it has started.
+    ''' foot of this window until the server has answered. The download starts its own task from a
+    ''' task of this window's scheduler, so it runs on this window's thread, where its questions show.
     ''' </summary>
     Private Sub mnu_DownloadMasters_Clicked()
-        gfrmZALRORODeltaStatus = New frmZALRORODeltaDownloadStatus
-        gfrmZALRORODeltaStatus.Location = PointToScreen(New Point(0, ClientSize.Height - gfrmZALRORODeltaStatus.Height))
-        gfrmZALRORODeltaStatus.Show(Me)
-        gfrmZALRORODeltaStatus.Refresh()
+        Dim lobjBanner As New frmZALRORODeltaDownloadStatus
+        gfrmZALRORODeltaStatus = lobjBanner
+        lobjBanner.Location = PointToScreen(New Point(0, ClientSize.Height - lobjBanner.Height))
+        lobjBanner.Show(Me)
+        lobjBanner.Refresh()
         Dim lobjDownloader As New Downloads.Downloader
         lobjDownloader.SetDownloadParameters(gstrFtpMastersFileName, gstrFtpScreensFileName, gstrFtpServer, gstrFtpPath, gstrFtpUserName, gstrFtpPassword,
             gstrHttpScriptFileLocation, gobjUtilityConnParameters.PROXYPASSWORD, gobjUtilityConnParameters.PROXYUSER)
         Dim lobjThisThread As Threading.Tasks.TaskScheduler = Threading.Tasks.TaskScheduler.FromCurrentSynchronizationContext()
         Threading.Tasks.Task.Factory.StartNew(Sub() lobjDownloader.DownloadScripts(gobjGetDataForStocks, True, False, Downloads.Downloader.DOWNLOAD_TYPE.Partial),
             Threading.CancellationToken.None, Threading.Tasks.TaskCreationOptions.None, lobjThisThread) _
-            .ContinueWith(Sub(t) gfrmZALRORODeltaStatus.Dispose(), lobjThisThread)
+            .ContinueWith(Sub(t) lobjBanner.Dispose(), lobjThisThread)
     End Sub
 
     Private Sub mnu_DownloadUpdates_Clicked()
