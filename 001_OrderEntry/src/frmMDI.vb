@@ -1530,8 +1530,12 @@ Public Class frmMDI
         OpenScreen("frmEmployeeUsers")
     End Sub
 
+    ''' <summary>
+    ''' A transfer (not a payout) from the user's deposit, as the deposit details open it.
+    ''' </summary>
     Private Sub mnu_TransferFunds_Clicked()
-        OpenScreen("frmTransferDeposit")
+        Dim lobjTransfer As New frmTransferDeposit With {.TransactionType = Constants.UserConstants.TRANSACTION_TYPE_TRANSFER}
+        lobjTransfer.ShowDialog(Me)
     End Sub
 
     Private Sub mnu_FontColorSetting_Clicked()

@@ -1,7 +1,12 @@
 // Stand-in for the broker's server (not part of the product): the net position's totals, the
 // unsent orders, the limits summary and the margin screens, computed from the stand-in's orders,
 // trades, limits and deposits. Orders that the stand-in has not yet filled (pending) are the
-// unsent ones.
+// unsent ones. A trade modification moves trades to another client (back office id) and
+// participant code; it is for users whose USFlags hold bit 0x20000000, as the terminal checks.
+// Deposits (UserDeposit rows) are per exchange and market; what a deposit has in use is the
+// value of the user's pending buy orders and open long positions on its exchange and market, the
+// rest is free to transfer or pay out. The stand-in's SPAN margin is 10% of an open derivative
+// position's value at the last price and its exposure margin 5%.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -81,6 +86,273 @@ namespace BrokerServer
                 larrTraded[0] + larrTraded[2], larrTraded[1] + larrTraded[3], larrPending[0] + larrPending[2], larrPending[1] + larrPending[3],
                 ldecRealised, ldecUnrealised, ldecLimit, ldecLimit - ldecUsed, ldecRealised + ldecUnrealised };
             return "0||1|" + string.Join("|", larrFigures.Select(f => Text(Math.Round(f, 2))));
+        }
+        const long TRADE_MODIFICATION = 0x20000000;
+        static readonly string[] TRADE_EDIT_FIELDS = { "TRID", "TRSource", "TRSymbol", "TRInstrumentType", "TRExpiryDate", "TRStrikePrice", "TROptionType", "TRTradeTime", "TRPrice", "TRVolume", "TRNumber", "TRUSBackOfficeId", "TRParticipantCode" };
+
+        /// <summary>
+        /// The user's own trades of the posted tradeid (comma separated), all of them for an
+        /// administrator.
+        /// </summary>
+        List<Dictionary<string, string>> TradesOf(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            HashSet<string> lobjIds = new HashSet<string>((pobjParameters["tradeid"] ?? "").Split(',').Select(s => s.Trim()));
+            return Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin).Where(t => lobjIds.Contains(t["TRID"])).ToList();
+        }
+
+        /// <summary>
+        /// PreEditTrade: the trade in the record layout, with its contract's instrument, expiry,
+        /// strike and option type.
+        /// </summary>
+        string PreEditTrade(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            List<Dictionary<string, string>> lobjTrades = TradesOf(pobjUser, pblnAdmin, pobjParameters);
+            if (lobjTrades.Count != 1) return BrokerServer.Answer.Failure("Trade " + pobjParameters["tradeid"] + " not found");
+            Dictionary<string, string> lobjRow = new Dictionary<string, string>(lobjTrades[0]), lobjContract = Contract(lobjRow["TRToken"], lobjRow["TRSource"]) ?? Store.NewRow();
+            lobjRow["TRInstrumentType"] = Field(lobjContract, "InstrumentName");
+            lobjRow["TRExpiryDate"] = Field(lobjContract, "ExpiryDate");
+            lobjRow["TRStrikePrice"] = Field(lobjContract, "StrikePrice");
+            lobjRow["TROptionType"] = Field(lobjContract, "OptionType");
+            return BrokerServer.Answer.Record("", TRADE_EDIT_FIELDS, new[] { lobjRow });
+        }
+
+        /// <summary>
+        /// EditTrade: the posted trades go to the posted back office id and participant code.
+        /// </summary>
+        string EditTrade(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            long llngFlags;
+            if (!long.TryParse(Field(pobjUser, "USFlags"), out llngFlags) || (llngFlags & TRADE_MODIFICATION) == 0) return BrokerServer.Answer.Failure("You are not authorized to Modify Trades");
+            List<Dictionary<string, string>> lobjTrades = TradesOf(pobjUser, pblnAdmin, pobjParameters);
+            string lstrClient = (pobjParameters["TRUSBackOfficeId"] ?? "").Trim();
+            if (lobjTrades.Count == 0) return BrokerServer.Answer.Failure("Trade " + pobjParameters["tradeid"] + " not found");
+            if (lstrClient.Length == 0) return BrokerServer.Answer.Failure("Please enter the new Backoffice Id");
+            foreach (Dictionary<string, string> lobjTrade in lobjTrades)
+            {
+                lobjTrade["TRUSBackOfficeId"] = lstrClient;
+                lobjTrade["TRParticipantCode"] = pobjParameters["TRParticipantCode"] ?? "";
+            }
+            mobjStore.Save();
+            return BrokerServer.Answer.Success(lobjTrades.Count + " trade(s) moved to " + lstrClient);
+        }
+        const decimal SPAN_RATE = 0.10m, EXPOSURE_RATE = 0.05m;
+
+        /// <summary>
+        /// The value of the user's pending buy orders and open long positions on the exchange and
+        /// market (any, when null).
+        /// </summary>
+        decimal UsedOn(string pstrUserId, string pstrExchange, string pstrMarket)
+        {
+            decimal ldecUsed = 0;
+            foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order").Where(o => o["OEUSID"] == pstrUserId && o["OEStatus"] == PENDING && o["OEBuySellIndicator"] == "1"
+                && (pstrExchange == null || o["OESource"] == pstrExchange) && (pstrMarket == null || o["OEMarket"] == pstrMarket)))
+            {
+                decimal ldecPrice = Number(lobjOrder["OEPrice"]);
+                ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * (ldecPrice > 0 ? ldecPrice : Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]));
+            }
+            foreach (Dictionary<string, string> lobjPosition in PositionRows(pstrUserId).Where(p => (pstrExchange == null || p["EXCH"] == pstrExchange) && (pstrMarket == null || p["MKT"] == pstrMarket)))
+                if (Number(lobjPosition["C/F Qty"]) > 0) ldecUsed += Number(lobjPosition["C/F Qty"]) * Number(lobjPosition["C/F Av Pr"]);
+            return ldecUsed;
+        }
+
+        decimal FreeBalance(Dictionary<string, string> pobjDeposit)
+        {
+            return Math.Max(0, Number(Field(pobjDeposit, "UDDeposit")) - UsedOn(Field(pobjDeposit, "UDUSID"), Field(pobjDeposit, "UDExchange"), Field(pobjDeposit, "UDMarket")));
+        }
+
+        /// <summary>
+        /// The user of the posted back office id (the caller's own for a trader), or null.
+        /// </summary>
+        Dictionary<string, string> ClientUser(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            string lstrClient = (Parameter(pobjParameters, n => n.EndsWith("BackOfficeId", StringComparison.OrdinalIgnoreCase)) ?? "").Trim();
+            if (!pblnAdmin || lstrClient.Length == 0) return lstrClient.Length == 0 || string.Equals(lstrClient, Field(pobjUser, "USBackOfficeId"), StringComparison.OrdinalIgnoreCase) ? pobjUser : null;
+            return mobjStore.Table("User").FirstOrDefault(u => string.Equals(Field(u, "USBackOfficeId"), lstrClient, StringComparison.OrdinalIgnoreCase));
+        }
+
+        /// <summary>
+        /// ListTradeNetPosition: each of the user's trades as a position of its own, valued at the
+        /// last price, and a closing totals record labelled Total in field 3.
+        /// </summary>
+        string TradeNetPosition(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            string[] larrFields = { "Token", "Exchange", "Mkt", "Client", "Symbol", "Intra/CNC", "Trd No.", "B. Qty", "Av B. Pr", "Buy Value", "S. Qty.", "Av S. Pr", "Sell Value", "Day Net Qty", "Day Net Av Pr", "Day Net Value", "C/F Qty", "C/F Av Pr", "C/F Val", "CMP", "Day M2M", "M2M", "UserId", "Dealer Id", "CMP Identifier", "Unique Identifier" };
+            List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            foreach (Dictionary<string, string> lobjTrade in BookRows(Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin), "TR", pobjParameters))
+            {
+                decimal ldecQty = Number(lobjTrade["TRVolume"]), ldecPrice = Number(lobjTrade["TRPrice"]), ldecLast = Number(Contract(lobjTrade["TRToken"], lobjTrade["TRSource"])["LastPrice"]);
+                bool lblnBuy = lobjTrade["TRBuySellIndicator"] == "1", lblnCnc = Number(Field(lobjTrade, "TRCNCVolume")) > 0;
+                decimal ldecNet = lblnBuy ? ldecQty : -ldecQty, ldecM2M = Math.Round(ldecNet * (ldecLast - ldecPrice), 2);
+                Dictionary<string, string> lobjRow = Store.NewRow();
+                lobjRow["Token"] = lobjTrade["TRToken"];
+                lobjRow["Exchange"] = lobjTrade["TRSource"];
+                lobjRow["Mkt"] = lobjTrade["TRMarket"];
+                lobjRow["Client"] = lobjTrade["TRUSBackOfficeId"];
+                lobjRow["Symbol"] = lobjTrade["TRSymbol"];
+                lobjRow["Intra/CNC"] = lblnCnc ? "CNC" : "INTRA";
+                lobjRow["Trd No."] = lobjTrade["TRNumber"];
+                lobjRow[lblnBuy ? "B. Qty" : "S. Qty."] = Text(ldecQty);
+                lobjRow[lblnBuy ? "Av B. Pr" : "Av S. Pr"] = Text(ldecPrice);
+                lobjRow[lblnBuy ? "Buy Value" : "Sell Value"] = Text(ldecQty * ldecPrice);
+                lobjRow[lblnBuy ? "S. Qty." : "B. Qty"] = lobjRow[lblnBuy ? "Sell Value" : "Buy Value"] = "0";
+                lobjRow["Day Net Qty"] = lobjRow["C/F Qty"] = Text(ldecNet);
+                lobjRow["Day Net Av Pr"] = lobjRow["C/F Av Pr"] = Text(ldecPrice);
+                lobjRow["Day Net Value"] = lobjRow["C/F Val"] = Text(ldecNet * ldecPrice);
+                lobjRow["CMP"] = Text(ldecLast);
+                lobjRow["Day M2M"] = lobjRow["M2M"] = Text(ldecM2M);
+                lobjRow["UserId"] = lobjTrade["TRUSID"];
+                lobjRow["Dealer Id"] = Field(mobjStore.Table("User").FirstOrDefault(u => u["USID"] == lobjTrade["TRUSID"]) ?? Store.NewRow(), "USLoginId");
+                lobjRow["CMP Identifier"] = lobjTrade["TRToken"] + "^" + lobjTrade["TRSource"] + "^" + lobjTrade["TRMarket"];
+                lobjRow["Unique Identifier"] = lobjTrade["TRID"];
+                lobjRows.Add(lobjRow);
+            }
+            lobjRows = WithTotals(lobjRows, "B. Qty", "Buy Value", "S. Qty.", "Sell Value", "Day Net Value", "Day M2M", "M2M");
+            lobjRows[lobjRows.Count - 1]["Client"] = "Total";
+            return BrokerServer.Answer.Table("", larrFields, lobjRows);
+        }
+
+        /// <summary>
+        /// ListMarginPositionNew: the client's deposits (header with their count, names, types,
+        /// lengths, positions, a row each: key flags "YY" and key "back office id^login id" in
+        /// fields 1 and 2), then the margin list in the same layout, one row per open position
+        /// keyed "back office id^login id^" (the screen drops the last character of the key).
+        /// </summary>
+        string MarginPositions(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjClient = ClientUser(pobjUser, pblnAdmin, pobjParameters);
+            if (lobjClient == null) return BrokerServer.Answer.Failure("Client not found");
+            string lstrKey = Field(lobjClient, "USBackOfficeId") + "^" + Field(lobjClient, "USLoginId");
+            List<Dictionary<string, string>> lobjDeposits = new List<Dictionary<string, string>>(), lobjMargins = new List<Dictionary<string, string>>();
+            foreach (Dictionary<string, string> lobjDeposit in mobjStore.Table("UserDeposit").Where(d => Field(d, "UDUSID") == lobjClient["USID"]))
+            {
+                decimal ldecUsed = UsedOn(lobjClient["USID"], Field(lobjDeposit, "UDExchange"), Field(lobjDeposit, "UDMarket"));
+                Dictionary<string, string> lobjRow = Store.NewRow();
+                lobjRow["Account"] = Field(lobjClient, "USBackOfficeId");
+                lobjRow["Identifier"] = "YY";
+                lobjRow["Key"] = lstrKey;
+                lobjRow["Exchange"] = Field(lobjDeposit, "UDExchange");
+                lobjRow["Market"] = Field(lobjDeposit, "UDMarket");
+                lobjRow["Deposit"] = Field(lobjDeposit, "UDDeposit");
+                lobjRow["Margin Used"] = Text(ldecUsed);
+                lobjRow["Free Balance"] = Text(FreeBalance(lobjDeposit));
+                lobjDeposits.Add(lobjRow);
+            }
+            foreach (Dictionary<string, string> lobjPosition in PositionRows(lobjClient["USID"]).Where(p => Number(p["C/F Qty"]) != 0))
+            {
+                Dictionary<string, string> lobjRow = Store.NewRow();
+                lobjRow["Key"] = lstrKey + "^";
+                foreach (string lstrField in new[] { "EXCH", "MKT", "Symbol", "Series", "C/F Qty", "C/F Av Pr", "CMP", "M2M" }) lobjRow[lstrField] = lobjPosition[lstrField];
+                lobjRow["Margin"] = Text(Math.Abs(Number(lobjPosition["C/F Qty"])) * Number(lobjPosition["C/F Av Pr"]));
+                lobjMargins.Add(lobjRow);
+            }
+            return BrokerServer.Answer.Table("", new[] { "Account", "Identifier", "Key", "Exchange", "Market", "Deposit", "Margin Used", "Free Balance" }, lobjDeposits)
+                + "~" + BrokerServer.Answer.Table("", new[] { "Key", "EXCH", "MKT", "Symbol", "Series", "C/F Qty", "C/F Av Pr", "CMP", "M2M", "Margin" }, lobjMargins);
+        }
+
+        /// <summary>
+        /// SpanMargin: the user's open positions of the posted market (1 futures and options, 2
+        /// currency), each with a lot's value at the last price, the SPAN and exposure margin of a
+        /// lot (the screen shows them per lot) and the total margin of the position.
+        /// </summary>
+        string SpanMargin(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            string lstrMarket = pobjParameters["market"] == "2" ? "4" : "2";
+            List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            foreach (Dictionary<string, string> lobjPosition in Positions(pobjUser, pblnAdmin, pobjParameters).Where(p => p["MKT"] == lstrMarket && Number(p["C/F Qty"]) != 0))
+            {
+                Dictionary<string, string> lobjContract = Contract(lobjPosition["Token"], lobjPosition["EXCH"]);
+                decimal ldecLot = Math.Max(1, Number(Field(lobjContract, "LotSize"))), ldecLotValue = ldecLot * Number(lobjPosition["CMP"]);
+                Dictionary<string, string> lobjRow = Store.NewRow();
+                foreach (string lstrField in new[] { "Client", "Symbol", "C/F Qty", "CMP" }) lobjRow[lstrField] = lobjPosition[lstrField];
+                lobjRow["Instrument"] = Field(lobjContract, "InstrumentName");
+                lobjRow["Expiry"] = Field(lobjContract, "ExpiryDate");
+                lobjRow["Lots"] = Text(Math.Abs(Number(lobjPosition["C/F Qty"])) / ldecLot);
+                lobjRow["Lot Value"] = Text(ldecLotValue);
+                lobjRow["Span Margin"] = Text(Math.Round(ldecLotValue * SPAN_RATE, 2));
+                lobjRow["Exposure Margin"] = Text(Math.Round(ldecLotValue * EXPOSURE_RATE, 2));
+                lobjRow["Total Margin"] = Text(Math.Round(Math.Abs(Number(lobjPosition["C/F Qty"])) / ldecLot * ldecLotValue * (SPAN_RATE + EXPOSURE_RATE), 2));
+                lobjRows.Add(lobjRow);
+            }
+            return BrokerServer.Answer.Table("", new[] { "Client", "Instrument", "Symbol", "Expiry", "C/F Qty", "Lots", "CMP", "Lot Value", "Span Margin", "Exposure Margin", "Total Margin" }, lobjRows);
+        }
+
+        /// <summary>
+        /// RptColateral: a row per user with a limit, as a trading member (its back office id in
+        /// field 2, its limit in field 5), with what it uses and has free.
+        /// </summary>
+        string ExchangeLimits(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            foreach (Dictionary<string, string> lobjLimit in mobjStore.Table("RightLimit").Where(r => pblnAdmin || Field(r, "RLUSID") == pobjUser["USID"]))
+            {
+                Dictionary<string, string> lobjMember = mobjStore.Table("User").FirstOrDefault(u => u["USID"] == Field(lobjLimit, "RLUSID")) ?? Store.NewRow();
+                decimal ldecUsed = UsedOn(Field(lobjLimit, "RLUSID"), null, null);
+                Dictionary<string, string> lobjRow = Store.NewRow();
+                lobjRow["Member Type"] = pobjParameters["membertype"] ?? "T";
+                lobjRow["Group"] = pobjParameters["groupcode"] ?? "";
+                lobjRow["Trading Member"] = Field(lobjMember, "USBackOfficeId");
+                lobjRow["Name"] = (Field(lobjMember, "USFirstName") + " " + Field(lobjMember, "USLastName")).Trim();
+                lobjRow["Collateral"] = Text(mobjStore.Table("UserDeposit").Where(d => Field(d, "UDUSID") == Field(lobjLimit, "RLUSID")).Sum(d => Number(Field(d, "UDDeposit"))));
+                lobjRow["Limit"] = Field(lobjLimit, "RLLimit");
+                lobjRow["Used"] = Text(ldecUsed);
+                lobjRow["Available"] = Text(Number(Field(lobjLimit, "RLLimit")) - ldecUsed);
+                lobjRows.Add(lobjRow);
+            }
+            return BrokerServer.Answer.Table("", new[] { "Member Type", "Group", "Trading Member", "Name", "Collateral", "Limit", "Used", "Available" }, lobjRows);
+        }
+
+        /// <summary>
+        /// The user's deposit of the posted UDID, else the first.
+        /// </summary>
+        Dictionary<string, string> Deposit(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            IEnumerable<Dictionary<string, string>> lobjDeposits = mobjStore.Table("UserDeposit").Where(d => pblnAdmin || Field(d, "UDUSID") == pobjUser["USID"]);
+            string lstrId = pobjParameters["UDID"] ?? "";
+            return lstrId.Length > 0 ? lobjDeposits.FirstOrDefault(d => Field(d, "UDID") == lstrId) : lobjDeposits.FirstOrDefault(d => Field(d, "UDUSID") == pobjUser["USID"]);
+        }
+
+        /// <summary>
+        /// PreTransferUserDeposit: the deposit's free balance in record 1, then the user's other
+        /// deposits it may go to: category, exchange, market, segment and a name.
+        /// </summary>
+        string PreTransferDeposit(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjDeposit = Deposit(pobjUser, pblnAdmin, pobjParameters);
+            if (lobjDeposit == null) return BrokerServer.Answer.Failure("No deposit found");
+            IEnumerable<string> lobjTargets = mobjStore.Table("UserDeposit").Where(d => Field(d, "UDUSID") == Field(lobjDeposit, "UDUSID") && d != lobjDeposit)
+                .Select(d => string.Join("|", Field(d, "UDCategory"), Field(d, "UDExchange"), Field(d, "UDMarket"), Field(d, "UDSEGMENT"), DepositName(d)));
+            return "0|~" + Text(FreeBalance(lobjDeposit)) + string.Concat(lobjTargets.Select(t => "~" + t));
+        }
+
+        string DepositName(Dictionary<string, string> pobjDeposit)
+        {
+            int lintExchange, lintMarket;
+            int.TryParse(Field(pobjDeposit, "UDExchange"), out lintExchange);
+            int.TryParse(Field(pobjDeposit, "UDMarket"), out lintMarket);
+            return (lintExchange > 0 && lintExchange < EXCHANGE_NAMES.Length ? EXCHANGE_NAMES[lintExchange] : "All") + " " + (lintMarket > 0 && lintMarket < MARKET_NAMES.Length ? MARKET_NAMES[lintMarket] : "All");
+        }
+
+        /// <summary>
+        /// TransferUserDeposit: moves the amount from the deposit to the user's deposit of the
+        /// posted category, exchange, market and segment, or pays it out; never more than is free.
+        /// </summary>
+        string TransferDeposit(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjDeposit = Deposit(pobjUser, pblnAdmin, pobjParameters);
+            decimal ldecAmount = Number(pobjParameters["userdeposittransferamount"]);
+            if (lobjDeposit == null) return BrokerServer.Answer.Failure("No deposit found");
+            if (ldecAmount <= 0 || ldecAmount > FreeBalance(lobjDeposit)) return BrokerServer.Answer.Failure("Amount must be between 0 and the free balance " + Text(FreeBalance(lobjDeposit)));
+            Dictionary<string, string> lobjTarget = null;
+            if (pobjParameters["transactiontype"] != "Payout")
+            {
+                lobjTarget = mobjStore.Table("UserDeposit").FirstOrDefault(d => Field(d, "UDUSID") == Field(lobjDeposit, "UDUSID") && d != lobjDeposit && Field(d, "UDExchange") == pobjParameters["userdeposittoexchange"]
+                    && Field(d, "UDMarket") == pobjParameters["userdeposittomarket"] && Field(d, "UDSEGMENT") == (pobjParameters["userdeposittosegment"] ?? "") && Field(d, "UDCategory") == (pobjParameters["userdeposittocategory"] ?? ""));
+                if (lobjTarget == null) return BrokerServer.Answer.Failure("Transfer to missing");
+                lobjTarget["UDDeposit"] = Text(Number(Field(lobjTarget, "UDDeposit")) + ldecAmount);
+            }
+            lobjDeposit["UDDeposit"] = Text(Number(Field(lobjDeposit, "UDDeposit")) - ldecAmount);
+            mobjStore.Save();
+            return BrokerServer.Answer.Success(Text(ldecAmount) + (lobjTarget == null ? " paid out" : " transferred to " + DepositName(lobjTarget)));
         }
     }
 }

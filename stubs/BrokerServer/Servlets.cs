@@ -74,6 +74,15 @@ namespace BrokerServer
                     case "marginsummary": case "margindetails": return Limits(lobjUser, lblnAdmin);
                     case "drarinexlimitssummary": return LimitsSummary(lobjUser, lblnAdmin, pobjParameters);
                     case "manageunsentorders": return UnsentOrders(lobjUser, lblnAdmin, pobjParameters);
+                    case "preedittrade": return PreEditTrade(lobjUser, lblnAdmin, pobjParameters);
+                    case "edittrade": return EditTrade(lobjUser, lblnAdmin, pobjParameters);
+                    case "listtradenetposition": return TradeNetPosition(lobjUser, lblnAdmin, pobjParameters);
+                    case "listmarginpositionnew": return MarginPositions(lobjUser, lblnAdmin, pobjParameters);
+                    case "spanmargin": return SpanMargin(lobjUser, lblnAdmin, pobjParameters);
+                    case "rptcolateral": return ExchangeLimits(lobjUser, lblnAdmin, pobjParameters);
+                    case "pretransferuserdeposit": return PreTransferDeposit(lobjUser, lblnAdmin, pobjParameters);
+                    case "transferuserdeposit": return TransferDeposit(lobjUser, lblnAdmin, pobjParameters);
+                    case "editdp": if (lblnAdmin || ClientUser(lobjUser, false, pobjParameters) == lobjUser) return SaveAccount("UserDP", "UDPDPId", pobjParameters); break;
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
                     case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
                     case "listarbitragetransaction": return ArbitrageTransactions(pobjParameters["APID"]);
