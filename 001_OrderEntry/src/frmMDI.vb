@@ -1451,8 +1451,17 @@ Public Class frmMDI
         OpenScreen("frmProfile")
     End Sub
 
+    ''' <summary>
+    ''' The screen hands its control a list of mark to market settings, which it needs on Load.
+    ''' </summary>
     Private Sub mnu_MarkToMarket_Clicked()
-        OpenScreen("frmMarkToMarket")
+        Dim lobjForm As frmMarkToMarket = CType(GetFormFromString("frmMarkToMarket"), frmMarkToMarket)
+        If lobjForm.MdiParent Is Nothing Then
+            lobjForm.ListMarkToMarket = New UserConfiguration.ListMarkToMarket
+            lobjForm.MdiParent = Me
+        End If
+        lobjForm.Show()
+        lobjForm.Activate()
     End Sub
 
     Private Sub mnu_DownloadDepositTransactions_Clicked()

@@ -606,8 +606,11 @@ Public Class MarkToMarket
                 Dim objSelectedUser As SearchedUser
                 ' Collection is 1-based, and only the first selected user is used.
                 objSelectedUser = CType(objUsers.Item(1), SearchedUser)
+                ' While set, each id box's change handler leaves the other box as it is.
+                mblnFillingFromSearch = True
                 txtBackOfficeID.Text = objSelectedUser.BackOfficeId
                 txtLoginID.Text = objSelectedUser.LoginId
+                mblnFillingFromSearch = False
                 mintSearchedID = objSelectedUser.Id
                 mstrSearchedBackOfficeID = objSelectedUser.BackOfficeId
                 mstrSearchedLoginId = objSelectedUser.LoginId

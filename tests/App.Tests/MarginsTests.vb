@@ -59,4 +59,21 @@ Public Class MarginsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Mark to market opens with the list its control needs, and the user picked in its search fills
+    ''' both the back office id and the login id.
+    ''' </summary>
+    <Fact>
+    Public Sub MarkToMarketTakesTheUserPickedInItsSearch()
+        LoginTests.LogIn()
+        Using lobjForm As New frmMarkToMarket With {.ListMarkToMarket = New UserConfiguration.ListMarkToMarket}
+            lobjForm.Show()
+            Dim lobjUsers As New Collection
+            lobjUsers.Add(New Search.SearchedUser With {.Id = 3, .LoginId = "dealer1", .BackOfficeId = "CLIENT3"}, "dealer1")
+            GetType(UserConfiguration.MarkToMarket).GetMethod("ReceiveSelectedUser", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm.MarkToMarket, {Nothing, New Search.UserSearchEventArgs(lobjUsers)})
+            Assert.Equal("CLIENT3", lobjForm.MarkToMarket.Controls.Find("txtBackOfficeID", True)(0).Text)
+            Assert.Equal("dealer1", lobjForm.MarkToMarket.Controls.Find("txtLoginID", True)(0).Text)
+        End Using
+    End Sub
+
 End Class
