@@ -1474,8 +1474,17 @@ Public Class frmMDI
         OpenScreen("frmProfile")
     End Sub
 
+    ''' <summary>
+    ''' The screen hands its control a list of mark to market settings, which it needs on Load.
+    ''' </summary>
     Private Sub mnu_MarkToMarket_Clicked()
-        OpenScreen("frmMarkToMarket")
+        Dim lobjForm As frmMarkToMarket = CType(GetFormFromString("frmMarkToMarket"), frmMarkToMarket)
+        If lobjForm.MdiParent Is Nothing Then
+            lobjForm.ListMarkToMarket = New UserConfiguration.ListMarkToMarket
+            lobjForm.MdiParent = Me
+        End If
+        lobjForm.Show()
+        lobjForm.Activate()
     End Sub
 
     Private Sub mnu_DownloadDepositTransactions_Clicked()
@@ -1553,8 +1562,12 @@ Public Class frmMDI
         OpenScreen("frmEmployeeUsers")
     End Sub
 
+    ''' <summary>
+    ''' A transfer (not a payout) from the user's deposit, as the deposit details open it.
+    ''' </summary>
     Private Sub mnu_TransferFunds_Clicked()
-        OpenScreen("frmTransferDeposit")
+        Dim lobjTransfer As New frmTransferDeposit With {.TransactionType = Constants.UserConstants.TRANSACTION_TYPE_TRANSFER}
+        lobjTransfer.ShowDialog(Me)
     End Sub
 
     Private Sub mnu_FontColorSetting_Clicked()
