@@ -147,7 +147,7 @@ Partial Public Class frmListBankTransactions
 
     End Function
 
-    Private Sub cmdFind_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdFind_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFind.Click
         ListPaymnts(True, False)
     End Sub
 

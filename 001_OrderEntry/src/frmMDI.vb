@@ -1452,16 +1452,19 @@ Public Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' The screen hands its control a list of mark to market settings, which it needs on Load.
+    ''' The list of mark to market settings, whose Add and Edit open the mark to market screen: the
+    ''' list and the screen are handed each other, and the list is refreshed when the screen saves.
     ''' </summary>
     Private Sub mnu_MarkToMarket_Clicked()
-        Dim lobjForm As frmMarkToMarket = CType(GetFormFromString("frmMarkToMarket"), frmMarkToMarket)
-        If lobjForm.MdiParent Is Nothing Then
-            lobjForm.ListMarkToMarket = New UserConfiguration.ListMarkToMarket
-            lobjForm.MdiParent = Me
+        Dim lobjList As frmListMTM = CType(GetFormFromString("frmListMTM"), frmListMTM)
+        If lobjList.MdiParent Is Nothing Then
+            Dim lobjEditor As New frmMarkToMarket With {.ListMarkToMarket = lobjList.ctlListMarkToMarket}
+            lobjList.ctlListMarkToMarket.CalledForm = lobjEditor
+            lobjList.ctlListMarkToMarket.MarkToMarket = lobjEditor.MarkToMarket
+            lobjList.MdiParent = Me
         End If
-        lobjForm.Show()
-        lobjForm.Activate()
+        lobjList.Show()
+        lobjList.Activate()
     End Sub
 
     Private Sub mnu_DownloadDepositTransactions_Clicked()

@@ -354,5 +354,50 @@ namespace BrokerServer
             mobjStore.Save();
             return BrokerServer.Answer.Success(Text(ldecAmount) + (lobjTarget == null ? " paid out" : " transferred to " + DepositName(lobjTarget)));
         }
+        /// <summary>
+        /// ViewMTMPercentage: the saved mark to market settings (MTMPercentage rows, of the posted
+        /// back office id when one is posted) as its list reads them by position: id, client,
+        /// exchange, market, segment, cut-off percent, warning percents (as saved, scaled by
+        /// 10000), trailing stop loss percent, then the rest.
+        /// </summary>
+        string MarkToMarketSettings(NameValueCollection pobjParameters)
+        {
+            string lstrClient = (pobjParameters["account"] ?? "").Trim();
+            List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            foreach (Dictionary<string, string> lobjSetting in mobjStore.Table("MTMPercentage").Where(m => lstrClient.Length == 0 || string.Equals(Field(m, "USBackOfficeId"), lstrClient, StringComparison.OrdinalIgnoreCase)))
+            {
+                Dictionary<string, string> lobjRow = new Dictionary<string, string>(lobjSetting, StringComparer.OrdinalIgnoreCase);
+                int lintExchange, lintMarket;
+                int.TryParse(Field(lobjSetting, "MTMPExchangeId"), out lintExchange);
+                int.TryParse(Field(lobjSetting, "MTMPMarketId"), out lintMarket);
+                lobjRow["MTMPExchangeId"] = lintExchange > 0 && lintExchange < EXCHANGE_NAMES.Length ? EXCHANGE_NAMES[lintExchange] : "";
+                lobjRow["MTMPMarketId"] = lintMarket > 0 && lintMarket < MARKET_NAMES.Length ? MARKET_NAMES[lintMarket] : "";
+                lobjRow["MTMPCutOffPercent"] = Text(Number(Field(lobjSetting, "MTMPCutOffPercent")) / 10000);
+                lobjRow["MTMPStopLossTrailPercent"] = Text(Number(Field(lobjSetting, "MTMPStopLossTrailPercent")));
+                lobjRows.Add(lobjRow);
+            }
+            string[] larrFirst = { "MTMPID", "USBackOfficeId", "MTMPExchangeId", "MTMPMarketId", "MTMPSegmentId", "MTMPCutOffPercent", "MTMPWarningPercents", "MTMPStopLossTrailPercent" };
+            return BrokerServer.Answer.Table("", larrFirst.Concat(Columns(lobjRows, Store.NewRow()).Where(c => !larrFirst.Contains(c, StringComparer.OrdinalIgnoreCase))).ToList(), lobjRows);
+        }
+        /// <summary>
+        /// AddMTMPercentage and EditMTMPercentage: the posted fields of a mark to market setting,
+        /// kept under its own id (MTMPID), which an add gives it.
+        /// </summary>
+        string SaveMarkToMarket(NameValueCollection pobjParameters, string pstrKey, bool pblnAdd)
+        {
+            List<Dictionary<string, string>> lobjRows = mobjStore.Table("MTMPercentage");
+            Dictionary<string, string> lobjRow = pblnAdd ? Store.NewRow() : lobjRows.FirstOrDefault(r => Field(r, "MTMPID") == (pobjParameters["MTMPID"] ?? ""));
+            if (lobjRow == null) return BrokerServer.Answer.Failure("Mark to market setting " + pobjParameters["MTMPID"] + " not found");
+            // The last pair the terminal posts is its thick-client flag.
+            foreach (string lstrName in pobjParameters.AllKeys.Take(pobjParameters.Count - 1))
+                if (!string.IsNullOrEmpty(lstrName) && pobjParameters[lstrName] != pstrKey) lobjRow[lstrName] = pobjParameters[lstrName];
+            if (pblnAdd)
+            {
+                lobjRow["MTMPID"] = mobjStore.NextId("MTMPercentage", "MTMPID").ToString();
+                lobjRows.Add(lobjRow);
+            }
+            mobjStore.Save();
+            return BrokerServer.Answer.Success("Mark to market setting " + lobjRow["MTMPID"] + (pblnAdd ? " added" : " saved"));
+        }
     }
 }

@@ -82,6 +82,8 @@ namespace BrokerServer
                     case "rptcolateral": return ExchangeLimits(lobjUser, lblnAdmin, pobjParameters);
                     case "pretransferuserdeposit": return PreTransferDeposit(lobjUser, lblnAdmin, pobjParameters);
                     case "transferuserdeposit": return TransferDeposit(lobjUser, lblnAdmin, pobjParameters);
+                    case "viewmtmpercentage": return MarkToMarketSettings(pobjParameters);
+                    case "addmtmpercentage": case "editmtmpercentage": return SaveMarkToMarket(pobjParameters, lstrKey, pstrServlet.StartsWith("Add", StringComparison.OrdinalIgnoreCase));
                     case "editdp": if (lblnAdmin || ClientUser(lobjUser, false, pobjParameters) == lobjUser) return SaveAccount("UserDP", "UDPDPId", pobjParameters); break;
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
                     case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
