@@ -3,7 +3,9 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' Margins and limits: the limits summary shows the server's one record of figures on its labels.
+''' Positions, margins and limits as the screens read the server's answers: the limits summary's
+''' record, the net positions' closing totals, my margins, deposit transfers, mark to market and the
+''' trade modification right.
 ''' </summary>
 Public Class MarginsTests
 
@@ -73,6 +75,93 @@ Public Class MarginsTests
             GetType(UserConfiguration.MarkToMarket).GetMethod("ReceiveSelectedUser", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm.MarkToMarket, {Nothing, New Search.UserSearchEventArgs(lobjUsers)})
             Assert.Equal("CLIENT3", lobjForm.MarkToMarket.Controls.Find("txtBackOfficeID", True)(0).Text)
             Assert.Equal("dealer1", lobjForm.MarkToMarket.Controls.Find("txtLoginID", True)(0).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The trade-wise net position lists a row a trade and takes its totals from the closing record,
+    ''' labelled Total in its fourth field.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTradeWiseNetPositionShowsTheTotalsOfTheServersClosingRecord()
+        Const TRADES As String = "0||3|26~Token|Exchange|Mkt|Client|Symbol|Intra/CNC|Trd No.|B. Qty|Av B. Pr|Buy Value|S. Qty.|Av S. Pr|Sell Value|Day Net Qty|Day Net Av Pr|Day Net Value|C/F Qty|C/F Av Pr|C/F Val|CMP|Day M2M|M2M|UserId|Dealer Id|CMP Identifier|Unique Identifier" &
+            "~S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S|S~64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64|64~1|2|3|4|5|6|7|8|9|10|11|12|13|14|15|16|17|18|19|20|21|22|23|24|25|26" &
+            "~500325|1|1|CLIENT1|ALPHA|INTRA|2000000001|10|2450|24500|0||0|10|2450|24500|10|2450|24500|2460|100|100|1|trader1|500325^1^1|1" &
+            "~500325|1|1|CLIENT1|ALPHA|INTRA|2000000002|0||0|4|2470|9880|-4|2470|-9880|-4|2470|-9880|2460|40|40|1|trader1|500325^1^1|2" &
+            "~|||Total||||10||24500|4||9880|||14620|||||140|140||||"
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition_TradeWise
+            modMDI.gfrmMDIMain = lobjMDI
+            Try
+                lobjPositions.Show()
+                GetType(frmListNetPosition_TradeWise).GetMethod("RefreshForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjPositions, {TRADES, ""})
+                Assert.Equal(2, CType(lobjPositions.Controls.Find("ctlInheritedList_TradeWise", True)(0), InheritedList.InheritedVirtualListfast).GetItemCount)
+                Assert.Equal("Sell Value =9,880.00", CType(GetType(frmListNetPosition_TradeWise).GetProperty("sbpSV", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(lobjPositions), ToolStripItem).Text)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' My margins splits the server's answer into the client's deposits and the margin rows, and a
+    ''' deposit's key picks the margin rows of its client.
+    ''' </summary>
+    <Fact>
+    Public Sub MyMarginsListsTheDepositsAndTheMarginsOfTheirClient()
+        Const MARGINS As String = "0||1|8~Account|Identifier|Key|Exchange|Market|Deposit|Margin Used|Free Balance~S|S|S|S|S|S|S|S~64|64|64|64|64|64|64|64~1|2|3|4|5|6|7|8" &
+            "~CLIENT1|YY|CLIENT1^trader1|1|1|600000|30910|569090" &
+            "~0||3|10~Key|EXCH|MKT|Symbol|Series|C/F Qty|C/F Av Pr|CMP|M2M|Margin~S|S|S|S|S|S|S|S|S|S~64|64|64|64|64|64|64|64|64|64~1|2|3|4|5|6|7|8|9|10" &
+            "~CLIENT1^trader1^|1|1|ALPHA|EQ|6|2450|2450|0|14700~CLIENT1^trader1^|1|1|BETA|EQ|20|810.5|810.5|0|16210~CLIENT3^dealer1^|2|2|ALPHA|FUT|250|2440|2450|2500|610000"
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjMargins As New frmUserMarginDetail
+            modMDI.gfrmMDIMain = lobjMDI
+            Try
+                lobjMargins.Show()
+                GetType(frmUserMarginDetail).GetMethod("RefreshForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMargins, {MARGINS})
+                Assert.Equal(1, CType(lobjMargins.Controls.Find("lvwDepositDetails", True)(0), ListView).Items.Count)
+                GetType(frmUserMarginDetail).GetMethod("FetchMarginDetails", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMargins, {"YY", "CLIENT1^trader1"})
+                Assert.Equal(2, CType(lobjMargins.Controls.Find("lvwMarginDetails", True)(0), ListView).Items.Count)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Transfer Funds shows the deposit's free balance and the deposits it may go to, and sends the
+    ''' amount with the chosen deposit's category, exchange, market and segment.
+    ''' </summary>
+    <Fact>
+    Public Sub TransferFundsSendsTheAmountToTheChosenDeposit()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|~549590~1|2|2|2|NSE Derivative", "0|100000 transferred to NSE Derivative|0"),
+              lobjForm As New frmTransferDeposit With {.TransactionType = Constants.UserConstants.TRANSACTION_TYPE_TRANSFER}
+            lobjForm.Show()
+            Assert.Equal("549590", lobjForm.Controls.Find("txtMaxAmount", True)(0).Text)
+            Dim lobjTo As ComboBox = CType(lobjForm.Controls.Find("cboTransferTo", True)(0), ComboBox)
+            Assert.Equal("NSE Derivative", lobjTo.Items(0))
+            lobjTo.SelectedIndex = 0
+            lobjForm.Controls.Find("txtTransferAmount", True)(0).Text = "100000"
+            AdminTests.MessageOf(Sub() Click(lobjForm, "btnTransfer_Click"))
+            Assert.Contains("userdeposittransferamount=100000&userdeposittocategory=1&userdeposittoexchange=2&userdeposittomarket=2&userdeposittosegment=2", lobjRequests.Last)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Trade modification is for a user whose USFlags (record 3 of the user's details) hold bit
+    ''' 0x20000000, and for no other.
+    ''' </summary>
+    <Fact>
+    Public Sub TradeModificationNeedsTheUsersRightBit()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|~1|~USID|USLOGINID|USFlags~3|dealer1|536870912", "0|~1|~USID|USLOGINID|USFlags~1|trader1|268435456"), lobjBook As New frmListTrades
+            Dim lobjCheck As MethodInfo = GetType(frmListTrades).GetMethod("CheckAuthorityOfUser", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Assert.True(CBool(lobjCheck.Invoke(lobjBook, Nothing)))
+            Assert.False(CBool(lobjCheck.Invoke(lobjBook, Nothing)))
         End Using
     End Sub
 
