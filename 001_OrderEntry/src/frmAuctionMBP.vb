@@ -94,6 +94,8 @@ Partial Public Class frmAuctionMBP
         Me.cboExchange.Text = gstrDefaultExchange 'ZALVITRO(2)
         txtSeries.CharacterCasing = CharacterCasing.Upper
         gobjUtilityEMS.FillMarketCombo(Me.cboMarket, False)
+        ' The market box stays hidden (pnlExMktGO): the auctions are of the equity market.
+        Me.cboMarket.Text = MKT_EQUITY
 
         If gobjUtilityScript.ZalvitroScriptCodes IsNot Nothing Then
             cboScripCode.Choices = gobjUtilityScript.ZalvitroScriptCodes
@@ -236,15 +238,11 @@ Partial Public Class frmAuctionMBP
 
                     Dim lobjEventHandler As New DataUpdate(AddressOf UpdateData)
 
-                    ' The worker thread blocks until the UI thread has applied this record.
-                    ' Records are therefore shown in arrival order, and lobjAL is cleared only
-                    ' after UpdateData has read it. This must not run on the UI thread: the queued
-                    ' call could never execute while the loop spins, so the wait would not end.
-                    Dim ar As IAsyncResult = Me.BeginInvoke(lobjEventHandler, New Object() {lobjAL})
-                    While ar.IsCompleted = False
-                        Call Threading.Thread.Sleep(5)
-                    End While
-                    Me.EndInvoke(ar)
+                    ' The caller blocks until the UI thread has applied this record, so records
+                    ' are shown in arrival order and lobjAL is cleared only after UpdateData has
+                    ' read it. The answer may arrive on the UI thread itself (HTTPHelper hands it
+                    ' to the caller's thread), where Invoke runs UpdateData at once.
+                    Me.Invoke(lobjEventHandler, New Object() {lobjAL})
                     lobjAL.Clear()
 
                 End SyncLock

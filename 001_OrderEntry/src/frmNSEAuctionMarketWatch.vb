@@ -60,6 +60,9 @@ Public Class frmNSEAuctionMarketWatch
         End If
 
         Try
+            ' The auctions are rows without scrip keys, drawn as the indices' rows are.
+            ctlNSEAuctionMarketWatch.IsActive = True
+            ctlNSEAuctionMarketWatch.UsedForIndices = True
             Cursor = Cursors.WaitCursor
             strResponse = GetDataFromServer(OrderConstants.URL_LIST_AUCTION, arrNames, arrValues, False, Nothing, False, "")
             objRecord = New RecordSplitter.RecordHelper(strResponse)

@@ -91,6 +91,8 @@ namespace BrokerServer
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
                     case "feedback": return Feedback(lobjUser, pobjParameters);
+                    case "listauctions": return ListAuctions(pobjParameters);
+                    case "getzalvitroauction": return AuctionDepth(pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);

@@ -40,4 +40,59 @@ Public Class MarketWatchMenuTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Auction depth: Find looks the typed equity up in the masters and asks the server for its
+    ''' auction; the offers and the last price of the answer fill the ladder.
+    ''' </summary>
+    <Fact>
+    Public Sub AuctionDepthFindsTheTypedEquityAndShowsItsOffers()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & _
+                        "INSERT INTO Securities VALUES (500325, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', '', 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            LoginTests.LogIn()
+            modMDI.gstrDefaultExchange = "ZALVITRO"
+            Dim lobjRequests As New List(Of String)
+            Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0||1~4141|1|1|500325|500325|500325|101|1|1|N101|500325|500|2695.00|2205.00|2460.00|300|2450.00|2460.00|100|2470.00|200|0|0|0|0|0|0|27"),
+                  lobjAuction As New frmAuctionMBP
+                Try
+                    lobjAuction.Show()
+                    lobjAuction.txtSymbol.Text = "ALPHA"
+                    lobjAuction.txtSeries.Text = "EQ"
+                    GetType(frmAuctionMBP).GetMethod("btnFind_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjAuction, {Nothing, Nothing})
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While lobjAuction.lblZALVITROQuantity6.Text = "" AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Contains("marketbypricetoken=500325", lobjRequests(0))
+                    Assert.Equal({"2460.00", "100", "2450.00", "300"}, {lobjAuction.lblZALVITROPrice6.Text, lobjAuction.lblZALVITROQuantity6.Text, lobjAuction.lblLtpDisp.Text, lobjAuction.lblAuctionQtyDisp.Text})
+                Finally
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' NSE auctions: the server's auctions (a header with the last row's and column's index,
+    ''' names, types, widths, positions, then the rows) fill the grid, one row an auction.
+    ''' </summary>
+    <Fact>
+    Public Sub NSEAuctionsListTheServersAuctions()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0||1|2~Exchange|Token|Symbol~Decimal|Decimal|String~90|90|90~1|2|3~2|500325|ALPHA~2|532540|GAMMA"),
+              lobjAuctions As New frmNSEAuctionMarketWatch
+            lobjAuctions.Show()
+            Assert.StartsWith("/ListAuctions?", lobjRequests(0))
+            Assert.Equal(2, lobjAuctions.ctlNSEAuctionMarketWatch.MaxRow)
+            Assert.Equal({"500325", "GAMMA"}, {lobjAuctions.ctlNSEAuctionMarketWatch.GetCellData(0, 1), lobjAuctions.ctlNSEAuctionMarketWatch.GetCellData(1, 2)})
+        End Using
+    End Sub
+
 End Class
