@@ -120,6 +120,8 @@ namespace BrokerServer
                     case "addaddress": case "editaddress": case "listgroups": case "addgroup": case "savegroupusers": case "listgroupusers": case "currentlyloggedinuser": case "listinteropprefexchange": case "editinteropprefexchange": case "profilesearch":
                     case "downloadnetpayfile": case "downloadpayout": case "downloaduserdeposittransactions": case "paymentreleasefile": case "downloaddprelease": case "getdmatdetails": case "listuserbank": case "edituserbank": case "edituserconfiguration": case "preedituserconfiguration": case "listuserconfigurations": case "addprofile": case "editprofile":
                         return AdminScreens(pstrServlet.ToLowerInvariant(), lobjUser, lblnAdmin, pobjParameters, lstrKey);
+                    case "listauctions": return ListAuctions(pobjParameters);
+                    case "getzalvitroauction": return AuctionDepth(pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
