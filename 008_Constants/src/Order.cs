@@ -1,13 +1,14 @@
 namespace Constants
 {
     /// <summary>
-    /// How an order entry window is used: the mode it was opened in and whether it only shows an order.
+    /// How an order entry window is used: the mode it was opened in (the order windows' own modes,
+    /// 1 a new order, 2 a modification) and whether it only shows an order.
     /// </summary>
     public class Order
     {
         public enum Mode
         {
-            Create,
+            Create = 1,
             Modify
         }
 

@@ -395,4 +395,47 @@ Public Class OrderEntryTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' An order sent from the window of a new order closes it (close on submit), and the window
+    ''' opened next sends its own order.
+    ''' </summary>
+    <Fact>
+    Public Sub AfterAnOrderIsSentTheWindowOpenedNextSendsItsOwnOrder()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry, lblnCloseOnSubmit As Boolean = modMDI.gblnCloseOnSubmit
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES, Function() Future(500325))
+                    modMDI.gstrTransactionPwd = "trader1trans"
+                    modMDI.gfrmMDIMain = New frmMDI
+                    modMDI.gblnCloseOnSubmit = True
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+                        For Each lobjOrder As OrderEntry.DerivativesOrderInfo In {Future(500325), Future(500112)}
+                            lobjForm.Addorder(New ArrayList From {lobjOrder})
+                            Find(Of Windows.Forms.Control)(lobjForm, "txtVolume").Text = "1500"
+                            Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "800"
+                            Try
+                                CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellFuturesControl).SaveOrder()
+                            Catch ex As EntryPointNotFoundException
+                                ' The focus moved back through user32 once the order is sent, missing under Mono.
+                            End Try
+                            Assert.False(lobjForm.Visible)
+                        Next
+                        For i As Integer = 1 To 50
+                            If lobjRequests.Count = 2 Then Exit For
+                            Threading.Thread.Sleep(100)
+                        Next
+                    End Using
+                    Assert.Equal(2, lobjRequests.Count)
+                    Assert.Equal({"500112", "500325"}, lobjRequests.Select(Function(r) r.Split("&"c)(0).Split("="c)(1)).OrderBy(Function(t) t).ToArray())
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.gblnCloseOnSubmit = lblnCloseOnSubmit
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -285,14 +285,17 @@ Namespace OrderEntry
         ''' modification also its book type, validity and account.
         ''' </summary>
         Private Sub SetValuesToControl(ByVal pblnAddOrderEntry As Boolean)
-            ' Naming the contract runs ctlContractSelector_SymValueChanged, which starts a newly
-            ' chosen contract at price 0: the order's own prices are kept across it.
+            ' Naming the contract runs ctlContractSelector_SymValueChanged, which takes the contract
+            ' the selector shows (the previous one, as the instrument is named) and starts it at
+            ' price 0: the order's own contract and prices are kept across it.
             Dim lstrPrice As String = mobjOrderEntry.Price, lstrTriggerPrice As String = mobjOrderEntry.TriggerPrice
+            Dim lstrSymbol As String = mobjOrderEntry.Symbol, lstrExpiryDate As String = mobjOrderEntry.ExpiryDate
+            Dim lstrStrikePrice As String = mobjOrderEntry.StrikePrice, lstrOptionType As String = mobjOrderEntry.OptionType
             ctlContractSelector.InstrumentName = mobjOrderEntry.InstrumentName
-            ctlContractSelector.Symbol = mobjOrderEntry.Symbol
-            ctlContractSelector.ExpiryDate = mobjOrderEntry.ExpiryDate
-            ctlContractSelector.DisplayStrikePrice = mobjOrderEntry.StrikePrice
-            ctlContractSelector.OptionType = mobjOrderEntry.OptionType
+            ctlContractSelector.Symbol = lstrSymbol
+            ctlContractSelector.ExpiryDate = lstrExpiryDate
+            ctlContractSelector.DisplayStrikePrice = lstrStrikePrice
+            ctlContractSelector.OptionType = lstrOptionType
             mobjOrderEntry.Price = lstrPrice
             mobjOrderEntry.TriggerPrice = lstrTriggerPrice
             txtVolume.Text = mobjOrderEntry.Volume
