@@ -302,17 +302,12 @@ Public Class frmFloatingOrder
                 End If
             Next
             ' A width of 0 means SetMaxScreenBounds was never set. Cash then defaults to 804,
-            ' giving a form width of 794. Derivatives default to 1030, used as is.
+            ' giving a form width of 794. Derivatives default to 1030, used as is. The default is
+            ' not kept, so the next order of the other kind gets its own width.
             If pobjOrdersDetails(0).GetType().Name = GetType(OrderEntry.CashOrderInfo).Name Then
-                If mintMaxScreenWidth = 0 Then
-                    mintMaxScreenWidth = 804
-                End If
-                intFormWidth = mintMaxScreenWidth - 10
+                intFormWidth = If(mintMaxScreenWidth = 0, 804, mintMaxScreenWidth) - 10
             Else
-                If mintMaxScreenWidth = 0 Then
-                    mintMaxScreenWidth = 1030
-                End If
-                intFormWidth = mintMaxScreenWidth
+                intFormWidth = If(mintMaxScreenWidth = 0, 1030, mintMaxScreenWidth)
             End If
             If pobjOrdersDetails.Count > 1 Then
                 ' 88 pixels per order line plus 35. For example, 3 orders give 88 * 3 + 35 = 299.

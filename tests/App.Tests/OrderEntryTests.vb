@@ -296,7 +296,7 @@ Public Class OrderEntryTests
 
     ''' <summary>
     ''' The open order window takes the next scrip it is opened for: another future on the other
-    ''' side, then an equity, which keeps the window at its size.
+    ''' side, then an equity, which keeps the window at its height and takes an equity's width.
     ''' </summary>
     <Fact>
     Public Sub TheOpenOrderWindowTakesTheContractAndSideItIsOpenedForNext()
@@ -310,7 +310,7 @@ Public Class OrderEntryTests
                     Assert.Equal({"500112", "BETA", Constants.General.SELL}, {CStr(OrderOf(lobjForm).Token), CType(OrderOf(lobjForm), OrderEntry.DerivativesOrderEntry).Symbol, OrderOf(lobjForm).BuySellIndicator})
                     Dim lintHeight As Integer = lobjForm.Height
                     lobjForm.Addorder(New ArrayList From {New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .BackOfficeId = "CLIENT1", .BuySellIndicator = Constants.General.BUY}})
-                    Assert.Equal(lintHeight, lobjForm.Height)
+                    Assert.Equal({lintHeight, 794}, {lobjForm.Height, lobjForm.Width})
                     lobjForm.Hide()
                     lobjForm.Addorder(New ArrayList From {New OrderEntry.DerivativesOrderInfo With {.Exchange = "2", .Market = "2", .BackOfficeId = "CLIENT1", .BuySellIndicator = Constants.General.SELL}})
                     Dim lobjRow As Windows.Forms.Control = Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0)
