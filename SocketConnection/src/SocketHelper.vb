@@ -81,12 +81,12 @@ Public Class SocketHelper
     ''' Raises MessageReceived for each line; a line cut between two reads waits for its end.
     ''' </summary>
     Private Sub ReceiveMessages(ByVal pobjClient As Object)
-        Dim lobjStream As NetworkStream = DirectCast(pobjClient, TcpClient).GetStream()
         Dim lobjDecoder As Decoder = Encoding.UTF8.GetDecoder()
         Dim lbytBuffer(8191) As Byte
         Dim lchrBuffer(8191) As Char
         Dim lobjPending As New StringBuilder
         Try
+            Dim lobjStream As NetworkStream = DirectCast(pobjClient, TcpClient).GetStream()
             Dim lintRead As Integer = lobjStream.Read(lbytBuffer, 0, lbytBuffer.Length)
             While lintRead > 0
                 lobjPending.Append(lchrBuffer, 0, lobjDecoder.GetChars(lbytBuffer, 0, lintRead, lchrBuffer, 0))
@@ -101,6 +101,8 @@ Public Class SocketHelper
         Catch ex As IOException
             ' The connection was closed.
         Catch ex As ObjectDisposedException
+        Catch ex As InvalidOperationException
+            ' Closed before its first read (a disconnect or reconnect at once).
         End Try
     End Sub
 
