@@ -163,9 +163,9 @@ Public Class frmAddEditUserBankDetails
         strFieldValues(UserBankDetails.BackOfficeId) = ctlBackOfficeId.SubUserBackOfficeId
 
         ' All the values Are trimmed , converted into uppercase and stored in the database .On displaying the screen  we normalize the values .
-        If cboAccountStatus.SelectedItem.Trim.ToUpper = Constants.General.USER_BANKDETAILS_STATUS_Active Then
+        If cboAccountStatus.SelectedItem.Trim.ToUpper = Constants.General.USER_BANKDETAILS_STATUS_Active.ToUpper Then
             strFieldValues(UserBankDetails.Status) = 1
-        ElseIf cboAccountStatus.SelectedItem.Trim.ToUpper = Constants.General.USER_BANKDETAILS_STATUS_InActive Then
+        ElseIf cboAccountStatus.SelectedItem.Trim.ToUpper = Constants.General.USER_BANKDETAILS_STATUS_InActive.ToUpper Then
             strFieldValues(UserBankDetails.Status) = 2
         Else
             strFieldValues(UserBankDetails.Status) = 3
@@ -216,7 +216,7 @@ Public Class frmAddEditUserBankDetails
         ctlBackOfficeId.SetTxtBackOfficeId = pstrBackOfficeId
         mstrRowState = pstrRowState
         mstrId = pstrId
-        cboAccountStatus.SelectedItem = pstrAccountStatus.Trim.ToUpper
+        cboAccountStatus.SelectedIndex = cboAccountStatus.FindStringExact(pstrAccountStatus.Trim)
         cboBankName.SelectedItem = pstrBankName
     End Sub
 

@@ -90,9 +90,9 @@ Public Class frmUserBankDetails
             If Not cmbStatus.SelectedItem Is Nothing Or Not cmbStatus.SelectedItem = "" Then
                 ' The selection is upper-cased before it is compared, so Active maps to 1 and
                 ' InActive to 2. Any other non-blank item maps to 3.
-                If CStr(cmbStatus.SelectedItem).Trim().ToUpper() = Constants.General.USER_BANKDETAILS_STATUS_Active Then
+                If CStr(cmbStatus.SelectedItem).Trim().ToUpper() = Constants.General.USER_BANKDETAILS_STATUS_Active.ToUpper() Then
                     mstrSearchParameterValues(1) = 1
-                ElseIf CStr(cmbStatus.SelectedItem).Trim().ToUpper() = Constants.General.USER_BANKDETAILS_STATUS_InActive Then
+                ElseIf CStr(cmbStatus.SelectedItem).Trim().ToUpper() = Constants.General.USER_BANKDETAILS_STATUS_InActive.ToUpper() Then
                     mstrSearchParameterValues(1) = 2
                 Else
                     mstrSearchParameterValues(1) = 3

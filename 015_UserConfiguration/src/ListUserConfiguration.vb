@@ -161,10 +161,11 @@ Public Class ListUserConfiguration : Inherits cmpUserControl
                         ' This branch needs the host form set through GetParentForm and itself an
                         ' MDI child, because its MdiParent is read here.
                         For Each frmOpen As Form In mobjGetControlParent.MdiParent.MdiChildren
-                            ' Forms are matched by window handle. A form that is already open is
-                            ' brought to the front and reloaded instead of being shown again.
+                            ' Forms are matched by window handle. A form that is already open (hidden
+                            ' after a save) is shown, brought to the front and reloaded.
                             If mobjCalledForm.Handle.GetHashCode = frmOpen.Handle.GetHashCode Then
 
+                                frmOpen.Show()
                                 frmOpen.Activate()
                                 mobjUserConfiguration.CallingForm = mobjGetControlParent
                                 ' The first column of the selected row holds the numeric
@@ -217,6 +218,7 @@ Public Class ListUserConfiguration : Inherits cmpUserControl
                     End If
                     If mobjCalledForm.Handle.GetHashCode = frmOpen.Handle.GetHashCode Then
 
+                        frmOpen.Show()
                         frmOpen.Activate()
                         mobjUserConfiguration.CallingForm = mobjGetControlParent
                         mobjUserConfiguration.Id = ADD_MODE

@@ -63,11 +63,12 @@ namespace BrokerServer
                 case "downloaduserdeposittransactions":
                     return File("DepositTransactions_" + DateTime.Now.ToString("yyyyMMdd", INVARIANT) + ".csv", Deposits("ALL", pobjParameters["deposittransferstartdate"], pobjParameters["deposittransferenddate"]));
                 case "paymentreleasefile":
-                    string lstrBank = Field(mobjStore.Table("Bank").FirstOrDefault(b => Field(b, "BKID") == pobjParameters["BANK"]) ?? Store.NewRow(), "BKName");
-                    return File("PaymentRelease_" + pobjParameters["BANK"] + "_" + pobjParameters["DATE"] + ".txt", Deposits("ALL", pobjParameters["DATE"], pobjParameters["DATE"]).Where(d => d[1] == lstrBank));
+                    // The screen lists the depositories (ListDps) as its banks: the deposits of the users with an account at the one posted.
+                    HashSet<string> lobjHolders = new HashSet<string>(mobjStore.Table("UserDP").Where(d => Field(d, "UDPDPId") == pobjParameters["BANK"]).Select(d => Field(d, "USBackOfficeId")), StringComparer.OrdinalIgnoreCase);
+                    return File("PaymentRelease_" + pobjParameters["BANK"] + "_" + pobjParameters["DATE"] + ".txt", Deposits("ALL", pobjParameters["DATE"], pobjParameters["DATE"]).Where(d => lobjHolders.Contains(d[0])));
                 case "downloaddprelease":
-                    return File("DPRelease_" + pobjParameters["DPId"] + "_" + pobjParameters["DATE"] + ".txt", mobjStore.Table("UserDP").Where(d => Field(d, "UDPDPId") == pobjParameters["DPId"])
-                        .Select(d => new[] { Field(d, "USBackOfficeId"), Field(mobjStore.Table("DP").FirstOrDefault(p => Field(p, "DPID") == Field(d, "UDPDPId")) ?? Store.NewRow(), "DPName"), Field(d, "UDPField4"), Field(d, "UDPField6"), pobjParameters["DP"] == "2" ? "NSDL" : "CDSL" }));
+                    return File("DPRelease_" + pobjParameters["DPId"] + "_" + pobjParameters["DATE"] + ".txt", mobjStore.Table("UserDP").Where(d => Field(d, "UDPDPId") == pobjParameters["DPId"] && (Field(d, "UDPField6") == "" || Field(d, "UDPField6") == pobjParameters["DP"]))
+                        .Select(d => new[] { Field(d, "USBackOfficeId"), Field(mobjStore.Table("DP").FirstOrDefault(p => Field(p, "DPID") == Field(d, "UDPDPId")) ?? Store.NewRow(), "DPName"), Field(d, "UDPField4"), pobjParameters["DP"] == "2" ? "NSDL" : "CDSL" }));
                 case "getdmatdetails": return Dmat(pobjParameters);
                 case "listuserbank":
                     return BrokerServer.Answer.Table("", USER_BANK_COLUMNS, mobjStore.Table("UserBank").Where(b => (pobjParameters["USBackOfficeId"] ?? "") == "" || string.Equals(Field(b, "USBackOfficeId"), pobjParameters["USBackOfficeId"], StringComparison.OrdinalIgnoreCase))

@@ -30,4 +30,92 @@ Public Class AdminScreensTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Groups come as a count, the names and then id|name rows from record 3: both are listed;
+    ''' a failure clears the list.
+    ''' </summary>
+    <Fact>
+    Public Sub TheGroupSearchListsTheGroupsOfTheAnswer()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|~2|~GRID|GRNAME~1|Traders~2|Tellers", "1|No groups found|0"), lobjForm As New frmGroupUsers
+            lobjForm.Show()
+            Dim lobjGroups As ListBox = CType(lobjForm.Controls.Find("lstGroups", True)(0), ListBox)
+            Invoke(lobjForm, "btnGroupFind_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"1 Traders", "2 Tellers"}, lobjGroups.Items.Cast(Of Object).Select(Function(g) CallByName(g, "Id", CallType.Get) & " " & CallByName(g, "GName", CallType.Get)))
+            AdminTests.MessageOf(Sub() Invoke(lobjForm, "btnGroupFind_Click", Nothing, EventArgs.Empty))
+            Assert.Equal(0, lobjGroups.Items.Count)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The profile search answers a count and then id|name|description rows: the profiles are
+    ''' listed; a count of 0 lists none.
+    ''' </summary>
+    <Fact>
+    Public Sub TheProfileSearchListsTheProfilesOfTheAnswer()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        ' The form stays undisposed: disposing its tabs selects them, which asks the server again.
+        Dim lobjForm As New frmProfile
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||2~1|Retail Basic|basic~2|Retail Plus|plus", "0||0")
+            lobjForm.Show()
+            Dim lobjProfiles As ListView = CType(lobjForm.Controls.Find("lstProfiles", True)(0), ListView)
+            Invoke(lobjForm, "btnFindProfiles_Click", Nothing, EventArgs.Empty)
+            Assert.StartsWith("/ProfileSearch?", lobjRequests(0))
+            Assert.Equal({"Retail Basic", "Retail Plus"}, lobjProfiles.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+            AdminTests.MessageOf(Sub() Invoke(lobjForm, "btnFindProfiles_Click", Nothing, EventArgs.Empty))
+            Assert.Equal(0, lobjProfiles.Items.Count)
+            lobjForm.Hide()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A bank account opened from the list keeps its status: Active saves as 1.
+    ''' </summary>
+    <Fact>
+    Public Sub AUserBankAccountSavesTheStatusChosen()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||2~1|First Bank~2|Second Bank", "0|Bank details saved|0"), lobjForm As New frmAddEditUserBankDetails
+            lobjForm.Show()
+            lobjForm.PopulateControls("87654321", "CITY", "CLIENT1", "Active", "Second Bank", "1", "2")
+            AdminTests.MessageOf(Sub() Invoke(lobjForm, "btnSave_Click", Nothing, EventArgs.Empty))
+            Dim lstrSave As String = Uri.UnescapeDataString(lobjRequests(1))
+            Assert.StartsWith("/EditUserBank?", lstrSave)
+            Assert.Contains("UBStatus=1&", lstrSave)
+            Assert.Contains("UBBnkId=2&", lstrSave)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Add and Edit of the user configurations open the details form of 015, which saves through
+    ''' EditUserConfiguration and is only hidden afterwards; the next Edit shows it again.
+    ''' </summary>
+    <Fact>
+    Public Sub UserConfigurationsAreAddedAndEditedInTheDetailsForm()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|No user configuration|0", "0|User configuration saved|0",
+                "0||1|3~UCId|UCServerURL|UCROWSTATE~SRN|SLA|SRN~40|80|40~1|2|3~1|10.1.1.1:80|1", "0|~1|~UCId|UCServerURL|UCROWSTATE~1|10.1.1.1:80|1"),
+              lobjMain As New Form With {.IsMdiContainer = True}, lobjForm As New frmListUserConfiguration With {.MdiParent = lobjMain}
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
+            lobjMain.Show()
+            lobjForm.Show()
+            Dim lobjList As Control = lobjForm.Controls.Find("ctlListUserConfiguration", True)(0)
+            Invoke(lobjList, "btnAdd_Click", Nothing, EventArgs.Empty)
+            Dim lobjDetails As Form = lobjMain.MdiChildren.Single(Function(f) TypeOf f Is frmUserConfigurationDetails)
+            Assert.True(lobjDetails.Visible)
+            lobjDetails.Controls.Find("txtUCServerURL", True)(0).Text = "10.1.1.1:80"
+            AdminTests.MessageOf(Sub() Invoke(lobjDetails.Controls.Find("ctlUserConfigurationDetails", True)(0), "btnSave_Click", Nothing, EventArgs.Empty))
+            Assert.Contains("UCServerURL=10.1.1.1:80", Uri.UnescapeDataString(lobjRequests(1)))
+            Assert.False(lobjDetails.Visible)
+            CType(lobjList.Controls.Find("ctlInheritedList", True)(0), ListView).Items(0).Selected = True
+            Assert.Null(AdminTests.MessageOf(Sub() Invoke(lobjList, "btnEdit_Click", Nothing, EventArgs.Empty)))
+            Assert.True(lobjDetails.Visible)
+            Assert.Equal("10.1.1.1:80", lobjDetails.Controls.Find("txtUCServerURL", True)(0).Text)
+        End Using
+    End Sub
+
 End Class
