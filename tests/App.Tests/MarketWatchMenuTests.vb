@@ -95,4 +95,38 @@ Public Class MarketWatchMenuTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' ZALVITRO Charts opens the exchange's chart of the active watch's selected scrip.
+    ''' </summary>
+    <Fact>
+    Public Sub ZALVITROChartsOpensTheChartOfTheActiveWatchsSelectedScrip()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & _
+                        "INSERT INTO Securities VALUES (500325, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', '', 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            LoginTests.LogIn()
+            Dim lobjRequests As New List(Of String)
+            Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, WATCH), lobjMDI As New frmMDI
+                modMDI.gfrmMDIMain = lobjMDI
+                Try
+                    Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI}
+                    lobjWatch.Show()
+                    lobjWatch.LoadMultiLegMW(5)
+                    modMDI.gfrmActiveMarketWatch = lobjWatch
+                    GetType(frmMDI).GetMethod("mnu_ZALVITROCharts_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                    Assert.Equal("Chart (ALPHA)", lobjMDI.MdiChildren.OfType(Of frmZALVITROCharts)().Single().Text)
+                Finally
+                    modMDI.gfrmMarketWatch.Clear()
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
 End Class
