@@ -21,6 +21,10 @@ Public Class MultiLegOrderEntryControl
         lblTouchLine.ForeColor = Color.White
         lblTouchLine.Font = New Font(lblTouchLine.Font.FontFamily.Name, 10, FontStyle.Bold)
         lblAssetValue.Font = New Font(lblAssetValue.Font.FontFamily.Name, 10, FontStyle.Bold)
+        ' The scrip lists of the ZALVITRO legs, which SetDefaultScript brings to the front.
+        PopulateBSEEQSymbols()
+        PopulateZALVITRODerSymbols()
+        PopulateZALVITROCurrSymbols()
     End Sub
     Public Property ScriptDetail() As Utilities.IScript
     Public Property Token() As Integer
@@ -782,6 +786,8 @@ Public Class MultiLegOrderEntryControl
             ' The designer leaves the box disabled, so events raised before it is enabled are
             ' ignored.
             If txtScriptID.Enabled = True Then
+                ' Both lists are copies of one table: the code of the scrip chosen stands at its index.
+                If txtscripCode.Items.Count = txtScriptID.Items.Count Then txtscripCode.SelectedIndex = txtScriptID.SelectedIndex
                 If Me.txtscripCode.Text = "" Then
                     Exit Sub
                 ElseIf Me.txtscripCode.Text <> "" Then

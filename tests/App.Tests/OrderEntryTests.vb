@@ -363,6 +363,41 @@ Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
+    ''' A two-leg order opened on a future of the watch lists the market's contracts by name in
+    ''' each leg, and another contract chosen there becomes the leg's.
+    ''' </summary>
+    <Fact>
+    Public Sub ALegOfAMultiLegOrderListsTheContractsAndTakesTheOneChosen()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
+                        "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);" &
+                        "INSERT INTO ZALVITROContracts VALUES (600002, 600002, 'FUTSTK', '', 'BETA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 1500, 0, 'BETA27DECFUT', '600002', 1, 1, 5, 2);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1,1^1^2^2|"))
+            Using lobjMDI As New frmMDI
+                Try
+                    modMDI.gfrmMDIMain = lobjMDI
+                    lobjMDI.OpenMultiLegOrder(2, "600001^1^2", Nothing)
+                    Dim lobjNames As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(modMDI.lobjMultiLegOrderEntryControl, "txtZALVITRODerScripId")
+                    Dim lobjT As DataTable = TryCast(lobjNames.DataSource, DataTable)
+                    Assert.Equal({"ALPHA27DECFUT", "BETA27DECFUT"}, lobjNames.Items.Cast(Of Object).Select(Function(i) lobjNames.GetItemText(i)).ToArray())
+                    lobjNames.SelectedIndex = 1
+                    Assert.Equal(600002L, modMDI.lobjMultiLegOrderEntryControl.ScriptDetail.Token)
+                Finally
+                    modMDI.gobjfrmmultilegorderEntry.Dispose()
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The order slicing window's slices, each as CreateSlices takes it: 5% of the resting quantity
     ''' on the other side, cut down to whole board lots and to the maximum slice, the whole
     ''' remainder once the share covers it, and one board lot when the other side is empty.

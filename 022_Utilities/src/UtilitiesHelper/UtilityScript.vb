@@ -95,10 +95,11 @@ Namespace UtilitiesHelper
             mobjExpiryDates.AddStringExpiryList(lstrDisplay, pintExchangeId, pintMarketId)
             mobjExpiryDates.AddExpiryList(lstrLong, lstrDisplay, pintExchangeId, pintMarketId)
             ' The symbol lists of the contract selectors: table "exchange|market|" (Symbol,
-            ' SCCompanyName, Token, Series) and the table "Series".
+            ' SCCompanyName, Token, Series; for contracts also their Name, which the multi-leg
+            ' order window lists) and the table "Series".
             If DTEXMKTINSTNMwise Is Nothing OrElse DTEXMKTINSTNMwise.Tables.Contains(pintExchangeId & "|" & pintMarketId & "|") Then Exit Sub
             If pintMarketId <> MKT_EQUITY_VALUE Then AddSymbolTables(pintExchangeId, pintMarketId)
-            Dim lstrSource As String = If(pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE, "SELECT Symbol, CompanyName AS SCCompanyName, Token, Series FROM " & SecuritiesOf(pintExchangeId, pintMarketId), "SELECT Symbol, Name AS SCCompanyName, Token, SERIES AS Series FROM MYCONTRACTS")
+            Dim lstrSource As String = If(pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE, "SELECT Symbol, CompanyName AS SCCompanyName, Token, Series FROM " & SecuritiesOf(pintExchangeId, pintMarketId), "SELECT Symbol, Name AS SCCompanyName, Token, SERIES AS Series, Name FROM MYCONTRACTS")
             Dim lobjSymbols As DataTable = Query(lstrSource & " WHERE Exchange = @p0 AND Market = @p1 ORDER BY Symbol", pintExchangeId, pintMarketId)
             lobjSymbols.TableName = pintExchangeId & "|" & pintMarketId & "|"
             DTEXMKTINSTNMwise.Tables.Add(lobjSymbols)
@@ -201,8 +202,9 @@ Namespace UtilitiesHelper
             Return "(SELECT SCID AS Id, BSCScripCode AS Token, SCSymbol AS Symbol, BSCScriptName AS Name, SCSeries AS Series, SCCompanyName AS CompanyName, SCISIN AS ISIN, BSCGroupName AS [Group], BSCBoardLot AS BoardLotQuantity, BSCTickSize AS TickSize, SCSequenceId AS SequenceId, " & EX_ZALVITRO_VALUE & " AS Exchange, " & pintMarketId & " AS Market FROM Securities WHERE BSCScripCode > 0)"
         End Function
 
-        ''' <summary>The equity script of a symbol and, when given, series.</summary>
+        ''' <summary>The equity script of a symbol and, when given, series; with the series "##" (the multi-leg lists) the contract of that name.</summary>
         Public Function GetScript(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrSymbol As String, ByVal pstrSeries As String) As IScript
+            If pstrSeries = "##" Then Return FirstScript(Query("SELECT * FROM MYCONTRACTS WHERE Exchange = @p0 AND Market = @p1 AND UPPER(Name) = @p2", pintExchangeId, pintMarketId, Upper(pstrSymbol)))
             Return FirstScript(Query("SELECT * FROM " & SecuritiesOf(pintExchangeId, pintMarketId) & " WHERE UPPER(Symbol) = @p0 AND (@p1 = '' OR UPPER(Series) = @p1)", Upper(pstrSymbol), Upper(pstrSeries)))
         End Function
 
