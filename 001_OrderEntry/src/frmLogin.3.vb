@@ -700,6 +700,8 @@ ErrHandler:
         gobjBusinessLogic.LoginDetails = gobjUtilityLoginDetails
         gobjBusinessLogic.ConnectionParameters = gobjUtilityConnParameters
         gobjBusinessLogic.EMS = gobjUtilityEMS
+        Search.frmSearchContracts.BusinessLogic = gobjBusinessLogic
+        Search.frmMarketStatistics.BusinessLogic = gobjBusinessLogic
         ZALRORO.PoplulateGlobal.LoginDetails = gobjUtilityLoginDetails
         ZALRORO.PoplulateGlobal.ConnectionParameters = gobjUtilityConnParameters
         ZALRORO.PoplulateGlobal.Ems = gobjUtilityEMS

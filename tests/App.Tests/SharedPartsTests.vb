@@ -1,7 +1,8 @@
+Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' Parts that many screens share: the lists that screens fill row by row.
+''' Parts that many screens share: the lists that screens fill row by row, the contract search.
 ''' </summary>
 Public Class SharedPartsTests
 
@@ -12,6 +13,15 @@ Public Class SharedPartsTests
             lstBasket.insertItem(New RecordSplitter.RecordHelper("0||1|3|~ScripCode|Symbol|Weightage~SLA|SLA|SRN~100|100|100~1|2|3~532540|GAMMA|40"), 5, Nothing)
             Assert.Equal(2, lstBasket.Items.Count)
             Assert.Equal({"GAMMA", "ALPHA"}, {lstBasket.GetItemAt(0, 1), lstBasket.GetItemAt(1, 1)})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AfterLoginTheContractSearchOpensOnTheSessionsExchanges()
+        LoginTests.LogIn()
+        Using lobjSearch As New Search.frmSearchContracts
+            lobjSearch.Show()
+            Assert.Contains("ZALVITRO", CType(GetType(Search.frmSearchContracts).GetProperty("cboExchange", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjSearch), ComboBox).Items.Cast(Of Object).Select(Function(i) i.ToString()))
         End Using
     End Sub
 
