@@ -64,6 +64,7 @@ Public Class frmMDI
         getCurrSettingsFile()
         ReadSettingsInGlobalVars()
         ReadPortsInGlobalVar()
+        ReadColorSettingsInGlobalVars()
         HostMenu()
         AddHandler frmMultiLegMW.OnScriptsAdded, AddressOf MarketWatchScripsAdded
         Me.Show()
@@ -1288,7 +1289,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_SpotPrice_Clicked()
-        OpenScreen("frmListSpotPrice")
+        OpenScreen("Portfolio.frmListSpotPrice")
     End Sub
 
     Private Sub mnu_SpanMargin_Clicked()

@@ -643,6 +643,9 @@ Partial Public Class cmpForm
         End If
     End Sub
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        ' A dialog ended by Hide (the searches) ends its ShowDialog as a close does: Mono enables the
+        ' forms that the dialog disabled only on that way out.
+        If Not Me.Visible AndAlso Me.Modal AndAlso Me.DialogResult = DialogResult.None Then Me.DialogResult = DialogResult.Cancel
         ' With AllowWinStateSave False (the default) this returns before
         ' MyBase.OnVisibleChanged. VisibleChanged handlers then never run for such forms, and
         ' nothing is saved or restored.

@@ -112,9 +112,9 @@ Public Class BooksTests
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjPositions.Controls.Find("ctlInheritedList_NetPosition", True)(0), InheritedList.InheritedVirtualListfast)
                 lobjList.CheckObject(lobjList.GetModelObject(0))
                 ' The dialog that opens is the conversion of the checked row; it and the message of
-                ' its request to the absent server are closed as they come.
+                ' its request to the absent server are closed once that answer has come.
                 Dim lblnOpened As Boolean = False
-                Dim lobjTimer As New Timer With {.Interval = 50}
+                Dim lobjTimer As New Timer With {.Interval = 1000}
                 AddHandler lobjTimer.Tick, Sub()
                                                For Each lobjDialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).Reverse.ToList
                                                    lblnOpened = lblnOpened OrElse TypeOf lobjDialog Is frmPositionConversion
