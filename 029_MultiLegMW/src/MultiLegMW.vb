@@ -916,13 +916,27 @@ Public Class MultiLegMW
         If e.Clicks = 2 Then
             RaiseEvent GridItemDoubleClicked(lintRowNo, lintColNo)
         ElseIf e.Button = MouseButtons.Left Then
-            ' A single left click starts a row drag. The payload is the row number, "|" and the
-            ' current cell's key, and MarketWatchControl_DragDrop reads the part before "|".
-            ' DoDragDrop does not return until the drag ends.
-            DoDragDrop(CStr(lintRowNo) + "|" + GetCurrentKey(), DragDropEffects.Move)
+            ' A single left click readies a row drag, which starts once the mouse moves with the
+            ' button held (MarketWatchControl_MouseMove), so a plain click only selects. The payload
+            ' is the row number, "|" and the current cell's key, and MarketWatchControl_DragDrop
+            ' reads the part before "|".
+            mstrDragRow = CStr(lintRowNo) + "|" + GetCurrentKey()
+            mpntDragStart = e.Location
         End If
 
 
+    End Sub
+
+    Private mstrDragRow As String
+    Private mpntDragStart As Point
+
+    Private Sub MarketWatchControl_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+        If e.Button = MouseButtons.Left AndAlso mstrDragRow IsNot Nothing AndAlso (Math.Abs(e.X - mpntDragStart.X) > SystemInformation.DragSize.Width OrElse Math.Abs(e.Y - mpntDragStart.Y) > SystemInformation.DragSize.Height) Then
+            Dim lstrDragRow As String = mstrDragRow
+            mstrDragRow = Nothing
+            ' DoDragDrop does not return until the drag ends.
+            DoDragDrop(lstrDragRow, DragDropEffects.Move)
+        End If
     End Sub
 
     ''To implement 'dragging of rows to other positions'
