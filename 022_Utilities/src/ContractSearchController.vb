@@ -89,7 +89,7 @@ Public Class ContractSearchController
             ' The series name fills both SERIES and Name for this table.
             sqlString.Append(" BCNSERIESNAME  AS SERIES,")
             sqlString.Append(" BCNDisplayExpiryDate AS DisplayExpiryDate,")
-            sqlString.Append(" 0 AS BoardLotQuantity,")
+            sqlString.Append(" BCNMarketLot AS BoardLotQuantity,")
             sqlString.Append(" BCNTickSize AS TickSize,")
             sqlString.Append(" BCNSeriesName AS Name,")
             sqlString.Append(" BCNPQFactor AS PQFactor,")

@@ -388,6 +388,11 @@ Public Class OrderEntryTests
                     Assert.Equal({"ALPHA27DECFUT", "BETA27DECFUT"}, lobjNames.Items.Cast(Of Object).Select(Function(i) lobjNames.GetItemText(i)).ToArray())
                     lobjNames.SelectedIndex = 1
                     Assert.Equal(600002L, modMDI.lobjMultiLegOrderEntryControl.ScriptDetail.Token)
+                    ' The legs' lots are the contracts' market lots: 1500 of each is whole lots of both.
+                    For Each lobjLeg As MultiLegOrderEntryControl In {modMDI.lobjMultiLegOrderEntryControl, modMDI.lobjMultiLegOrderEntryControl1}
+                        lobjLeg.Qty = "1500" : lobjLeg.Rate = "810"
+                    Next
+                    Assert.True(modMDI.gobjfrmmultilegorderEntry.ValidateOrderContract(""))
                 Finally
                     modMDI.gobjfrmmultilegorderEntry.Dispose()
                     modMDI.gfrmMDIMain = Nothing
