@@ -47,7 +47,8 @@ Public Class UtilityScriptTests
         Assert.Equal({"1200.5", "1250"}, GetStrikePrices(2, "ACC", "OPTSTK", 1356566400, 2, False))
         Assert.Equal({"CE", "PE"}, GetOptionTypes(2, "ACC", "OPTSTK", 0, 2, False))
         Assert.Null(GetScript(2, 2, "ACC", "OPTSTK", "1356566400", "125000", "PE"))
-        Assert.True(ValidateScript(2, 2, "OPTSTK", "1356566400", "1250", "CE", "ACC", ""))
+        ' Its callers convert the strike shown into the stored form first.
+        Assert.True(ValidateScript(2, 2, "OPTSTK", "1356566400", UtilityScript.GetActualStrikePrice("1250", 2), "CE", "ACC", ""))
         Assert.Equal("ACC", GetFOScriptfromEqSym(2, "ACC", 2).Symbol)
     End Sub
 

@@ -343,14 +343,14 @@ Namespace UtilitiesHelper
 
         ''' <summary>
         ''' True when the script exists: an equity by symbol and series (or ZALVITRO scrip code),
-        ''' a contract by all its fields (expiry in long form, strike as shown).
+        ''' a contract by all its fields (expiry in long form, strike as stored, as its callers convert it).
         ''' </summary>
         Public Function ValidateScript(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrInstrumentName As String, ByVal pstrExpiryDate As String, ByVal pstrStrikePrice As String, ByVal pstrOptionType As String, ByVal pstrSymbol As String, ByVal pstrSeries As String, Optional ByVal pstrScripCode As String = "") As Boolean
             If pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE Then
                 If Val(pstrScripCode) > 0 Then Return GetSecurityWithZalvitroScripCode(pstrScripCode) IsNot Nothing
                 Return GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrSeries) IsNot Nothing
             End If
-            Return GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrInstrumentName, pstrExpiryDate, GetActualStrikePrice(pstrStrikePrice, pintMarketId), pstrOptionType, pstrSeries) IsNot Nothing
+            Return GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrInstrumentName, pstrExpiryDate, pstrStrikePrice, pstrOptionType, pstrSeries) IsNot Nothing
         End Function
 
         ''' <summary>The strike as shown from the one stored: the inverse of GetActualStrikePrice.</summary>
