@@ -450,6 +450,9 @@ Public Class frmMultipleMW
                 pintCurrMWID = pintNewMarketwatchId
                 pobjname.FormBorderStyle = Windows.Forms.FormBorderStyle.None
                 pobjname.Show()
+                ' A form inside a panel is never activated here, and a watch draws its cells only
+                ' while active.
+                pobjname.ctlMarketWatchControl.IsActive = True
                 pobjname.LoadMultiLegMW(pintNewMarketwatchId)
                 pobjname.RefreshColorSettings()
 

@@ -33,6 +33,7 @@ Public Class MarketWatchMenuTests
                 Assert.Equal({lobjWatch}, modMDI.gfrmMarketWatch.ToArray())
                 Assert.Same(lobjPane, lobjWatch.Parent)
                 Assert.Equal(2, lobjWatch.ctlMarketWatchControl.MaxRow)
+                Assert.True(lobjWatch.ctlMarketWatchControl.IsActive)
             Finally
                 modMDI.gfrmMarketWatch.Clear()
                 modMDI.gfrmMDIMain = Nothing
