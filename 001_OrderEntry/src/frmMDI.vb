@@ -975,8 +975,15 @@ Public Class frmMDI
         OpenScreen("frmModifyTrade")
     End Sub
 
+    ''' <summary>The exercise of the option selected in the active market watch: its Token fills the screen, none refuses.</summary>
     Private Sub mnu_Exercise_Clicked()
-        OpenScreen("frmExercise")
+        Dim lstrKey As String = ""
+        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(If(lstrKey, ""), BUY_VALUE, 0)
+        Dim lobjExercise As New frmExercise With {.MdiParent = Me}
+        lobjExercise.Token = If(lobjOrders.Count = 0, 0, CType(lobjOrders(0), OrderEntry.OrderInfo).Token)
+        lobjExercise.Show()
+        lobjExercise.Activate()
     End Sub
 
     Private Sub mnu_ExerciseDeliveryNCDEX_Clicked()

@@ -1,0 +1,40 @@
+// Stand-in for the broker's server (not part of the product): option exercise requests. AddExercise
+// keeps the posted request (the EX fields of the exercise screen) in an Exercise table with its id and
+// user, when its token is an option contract and its quantity whole lots of it; EditExercise changes
+// the user's request of that id.
+using System;
+using System.Collections.Generic;
+using System.Collections.Specialized;
+
+namespace BrokerServer
+{
+    public partial class Servlets
+    {
+        string AddExercise(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters, bool pblnEdit)
+        {
+            Dictionary<string, string> lobjContract = Contract(pobjParameters["EXToken"], pobjParameters["EXDestination"]);
+            if (lobjContract == null || (lobjContract["OptionType"] != "CE" && lobjContract["OptionType"] != "PE")) return BrokerServer.Answer.Failure("Option contract " + pobjParameters["EXToken"] + " not found");
+            long llngQuantity, llngLot;
+            if (!long.TryParse(pobjParameters["EXQuantity"], out llngQuantity) || llngQuantity <= 0 || !long.TryParse(lobjContract["LotSize"], out llngLot) || llngQuantity % llngLot != 0)
+                return BrokerServer.Answer.Failure("Quantity should be in multiples of lot size " + lobjContract["LotSize"]);
+            Dictionary<string, string> lobjExercise;
+            if (pblnEdit)
+            {
+                lobjExercise = mobjStore.Table("Exercise").Find(r => r["EXID"] == pobjParameters["EXID"] && r["EXUSID"] == pobjUser["USID"]);
+                if (lobjExercise == null) return BrokerServer.Answer.Failure("Exercise request " + pobjParameters["EXID"] + " not found");
+            }
+            else
+            {
+                lobjExercise = Store.NewRow();
+                lobjExercise["EXID"] = mobjStore.NextId("Exercise", "EXID").ToString();
+                lobjExercise["EXUSID"] = pobjUser["USID"];
+                mobjStore.Table("Exercise").Add(lobjExercise);
+            }
+            foreach (string lstrName in pobjParameters.AllKeys)
+                if (lstrName != null && lstrName.StartsWith("EX", StringComparison.OrdinalIgnoreCase) && lstrName != "EXID" && lstrName != "EXUSID") lobjExercise[lstrName] = pobjParameters[lstrName];
+            lobjExercise["EXBackOfficeId"] = pobjParameters["USBackOfficeId"] ?? pobjUser["USBackOfficeId"];
+            mobjStore.Save();
+            return BrokerServer.Answer.Success("Exercise request " + lobjExercise["EXID"] + (pblnEdit ? " modified" : " placed"));
+        }
+    }
+}
