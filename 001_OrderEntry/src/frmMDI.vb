@@ -981,8 +981,9 @@ Public Class frmMDI
         If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
         Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(If(lstrKey, ""), BUY_VALUE, 0)
         Dim lobjExercise As New frmExercise With {.MdiParent = Me}
-        lobjExercise.Token = If(lobjOrders.Count = 0, 0, CType(lobjOrders(0), OrderEntry.OrderInfo).Token)
+        ' Shown first: under Mono a contract selector's lists take a selection only once shown.
         lobjExercise.Show()
+        lobjExercise.Token = If(lobjOrders.Count = 0, 0, CType(lobjOrders(0), OrderEntry.OrderInfo).Token)
         lobjExercise.Activate()
     End Sub
 
