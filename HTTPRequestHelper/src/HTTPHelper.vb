@@ -3,7 +3,6 @@ Imports System.Net
 Imports System.Security.Cryptography.X509Certificates
 Imports System.Text
 Imports System.Threading
-Imports System.Web
 
 ''' <summary>
 ''' Sends the parameters set by setValues to Protocol + Server + "/" + Servlet as a form post
@@ -192,7 +191,7 @@ Public Class HTTPHelper
         For lintIndex As Integer = 0 To mstrNames.Length - 1
             If mstrNames(lintIndex) IsNot Nothing Then
                 If lobjData.Length > 0 Then lobjData.Append("&")
-                lobjData.Append(HttpUtility.UrlEncode(mstrNames(lintIndex))).Append("=").Append(HttpUtility.UrlEncode(If(mstrValues(lintIndex), "")))
+                lobjData.Append(WebUtility.UrlEncode(mstrNames(lintIndex))).Append("=").Append(WebUtility.UrlEncode(If(mstrValues(lintIndex), "")))
             End If
         Next
         Return lobjData.ToString()

@@ -163,6 +163,21 @@ Public Class ReportsAlertsSettingsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The exchange report's page is the server's, with the parts of App.config each followed by the
+    ''' user's login key and login id.
+    ''' </summary>
+    <Fact>
+    Public Sub TheExchangeReportOpensTheServersPageWithTheUsersKeyAndLoginId()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjReport As New frmExchangeAdminReportUSE
+            Const FLAGS As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+            GetType(frmExchangeAdminReportUSE).GetMethod("GenerateUrl", FLAGS).Invoke(lobjReport, Nothing)
+            Assert.Equal("http://" & HTTPRequestHelper.HTTPHelper.ServerCurrent & "/ExchangeReport?LoginKey=abc123&LoginId=" & modMDI.gobjUtilityLoginDetails.UserLoginId,
+                         GetType(frmExchangeAdminReportUSE).GetField("mstrReportUrl", FLAGS).GetValue(lobjReport))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AnExchangeReportListsTheRowsOfTheServersAnswer()
         Dim lstrAnswer As String = "0||2|3|~OEOrderNumber|OESymbol|OEVolume~S|S|N~8|4|3~1|2|3~1001|ACME|100~1002|BETA|250"
