@@ -241,6 +241,7 @@ Partial Public Class frmUser
             USMarginProductPref = 1099511627775L
             USDeliveryProductPref = 1099511627775L
             txtDepositPrefValue.Text = CStr(1099511627775L)
+            ValDepositPreference = 1099511627775L
             ValDepositPreference_Del = 1099511627775L
             lblRemarkGrp.ForeColor = Color.Red
         Catch ex As Exception

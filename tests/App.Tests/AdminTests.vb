@@ -136,16 +136,17 @@ Public Class AdminTests
     ''' <summary>
     ''' The deposit preferences are two bit values of the user record, at 27 (IntraDay) and 28
     ''' (Delivery/CNC) of its names: an edit that shows Delivery/CNC and unticks its equity adhoc box
-    ''' (bit 1) saves 3 as 1 there and leaves the IntraDay value as it was.
+    ''' (bit 1) saves 3 as 1 there and leaves the IntraDay value as it was. A user added next starts
+    ''' with every IntraDay box ticked and is sent, whatever the product shown before.
     ''' </summary>
     <Fact>
-    Public Sub AnEditedUsersDeliveryDepositPreferenceIsSavedInItsPlace()
+    Public Sub AUsersDepositPreferencesAreSavedOnEditAndAdd()
         LoginTests.LogIn()
         Dim lobjRequests As New List(Of String)
         Dim lstrDetails As String = "0|~1|~USID|USLOGINID|USFirstName|USStatus|USType|USPassword|USMobilePassword|USTransactionPassword|USBackOfficeId|USFIELD4|" &
             String.Join("|", Enumerable.Range(10, 17).Select(Function(i) "F" & i)) & "|USMarginProductPref|USDeliveryProductPref~1|trader1|Trader|1|1|pass1|mob1|trans1|CLIENT1|ABCDE1234F" &
-            New String("|"c, 18) & "3|3~ADID~~"
-        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1~1|Trader|One|trader1|CLIENT1|1|||||0", lstrDetails, lstrDetails, "0|User saved~1~", lstrDetails),
+            New String("|"c, 18) & "1099511627775|3~ADID~~"
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1~1|Trader|One|trader1|CLIENT1|1|||||0", lstrDetails, lstrDetails, "0|User saved~1~", "0|User added~2~"),
               lobjUser As New frmUser
             lobjUser.Show()
             Invoke(lobjUser, "btnFind_Click", Nothing, EventArgs.Empty)
@@ -155,7 +156,15 @@ Public Class AdminTests
             CType(lobjUser.Controls.Find("cboProduct", True)(0), ComboBox).SelectedIndex = 1
             CType(lobjUser.Controls.Find("chkEQAdhoc_Del", True)(0), CheckBox).Checked = False
             Assert.Contains("User saved", MessageOf(Sub() Invoke(lobjUser, "btnSaveUser_Click", Nothing, EventArgs.Empty)))
-            Assert.Contains("&USMarginProductPref=3&USDeliveryProductPref=1", lobjRequests.Single(Function(r) r.StartsWith("/EditUser?")))
+            Assert.Contains("&USMarginProductPref=1099511627775&USDeliveryProductPref=1", lobjRequests.Single(Function(r) r.StartsWith("/EditUser?")))
+
+            Invoke(lobjUser, "btnAddUser_Click", Nothing, EventArgs.Empty)
+            For Each lstrField As String In {"txtUSLOGINID", "txtUSBackOfficeId", "txtUSPassword", "txtUSMobilePassword", "txtUSTransactionPassword", "txtUSFirstName"}
+                lobjUser.Controls.Find(lstrField, True)(0).Text = "newuser2"
+            Next
+            lobjUser.Controls.Find("txtUSFIELD4", True)(0).Text = "ABCDE1234F"
+            Assert.Contains("User added", MessageOf(Sub() Invoke(lobjUser, "btnSaveUser_Click", Nothing, EventArgs.Empty)))
+            Assert.Contains("USMarginProductPref=1099511627775&", lobjRequests.Single(Function(r) r.StartsWith("/AddUser?")))
         End Using
     End Sub
 
