@@ -137,6 +137,7 @@ Public Class frmMDI
         FillIndicesPanel()
         SetLockTerminal()
         StartDirectBroadcast()
+        StartTradeStream()
     End Sub
 
     ''' <summary>

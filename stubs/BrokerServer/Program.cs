@@ -30,6 +30,7 @@ namespace BrokerServer
                 return;
             }
             Servlets lobjServlets = new Servlets(mobjStore);
+            lobjServlets.StartTradeFeed(lintPort + 1);
             HttpListener lobjListener = new HttpListener();
             lobjListener.Prefixes.Add("http://127.0.0.1:" + lintPort + "/");
             lobjListener.Start();

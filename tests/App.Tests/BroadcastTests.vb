@@ -49,4 +49,47 @@ Public Class BroadcastTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A listener of the test stands for the broker's broadcast server: the terminal names its
+    ''' session with the heartbeat's message, and a trade stream line it sends shows on the ticker.
+    ''' </summary>
+    <Fact>
+    Public Sub ATradeOfTheBroadcastServerReachesTheTradeTicker()
+        LoginTests.LogIn()
+        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
+        lobjListener.Start()
+        modMDI.gstrBroadcastServerIP = "127.0.0.1:" & CType(lobjListener.LocalEndpoint, IPEndPoint).Port
+        Try
+            Using lobjMDI As New frmMDI
+                ' The window has a handle, as it has once shown, so a line can be handed to its thread.
+                Dim lptrHandle As IntPtr = lobjMDI.Handle
+                Dim lobjAccept As Threading.Tasks.Task(Of TcpClient) = lobjListener.AcceptTcpClientAsync()
+                GetType(frmMDI).GetMethod("StartTradeStream", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                Assert.True(lobjAccept.Wait(5000))
+                Using lobjServer As TcpClient = lobjAccept.Result
+                    lobjServer.ReceiveTimeout = 5000
+                    Assert.Equal("HeartBeat|7|abc123", New StreamReader(lobjServer.GetStream()).ReadLine())
+                    Dim larrTrade() As String = Enumerable.Repeat("", 42).ToArray()
+                    larrTrade(0) = "52" : larrTrade(1) = "2222" : larrTrade(3) = "1" : larrTrade(4) = "1" : larrTrade(5) = "500325"
+                    larrTrade(9) = "7" : larrTrade(11) = "7" : larrTrade(10) = "245025" : larrTrade(19) = "client1" : larrTrade(36) = "ALPHA" : larrTrade(41) = "1"
+                    ' A line of another message code does not reach the ticker.
+                    Dim lbytLines() As Byte = Encoding.ASCII.GetBytes("50|1|2" & vbLf & String.Join("|", larrTrade) & vbLf)
+                    lobjServer.GetStream().Write(lbytLines, 0, lbytLines.Length)
+
+                    Dim lobjTicker As StatusStrip = CType(lobjMDI.Controls("sbarTradeTicker"), StatusStrip)
+                    Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                    While lobjTicker.Items.Count = 0 AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal(1, lobjTicker.Items.Count)
+                    Assert.Equal("ZALVITRO:ALPHA 7@" & FormatNumber(2450.25, 2) & ":CLIENT1", lobjTicker.Items(0).Text)
+                End Using
+            End Using
+        Finally
+            If modMDI.gobjReceiveSocket IsNot Nothing Then modMDI.gobjReceiveSocket.Disconnect()
+            modMDI.gobjReceiveSocket = Nothing
+            lobjListener.Stop()
+        End Try
+    End Sub
+
 End Class

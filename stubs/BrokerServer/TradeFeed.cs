@@ -1,0 +1,101 @@
+// Stand-in for the broker's server (not part of the product): its TCP broadcast connection, on
+// 127.0.0.1 at the HTTP port + 1 (8081; the terminal's BROADCASTSERVERIP in ports.txt). A terminal
+// connects and names its session ("HeartBeat|<user id>|<login key>", a line); from then on each new
+// trade of that user goes to it as a trade stream message (52, transaction code 2222), one a line,
+// fields on "|" at the places the terminal's trade readers take them.
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Net.Sockets;
+using System.Text;
+using System.Threading;
+
+namespace BrokerServer
+{
+    public partial class Servlets
+    {
+        public void StartTradeFeed(int pintPort)
+        {
+            TcpListener lobjListener = new TcpListener(System.Net.IPAddress.Loopback, pintPort);
+            lobjListener.Start();
+            Console.WriteLine("Trade feed on 127.0.0.1:" + pintPort);
+            new Thread(() =>
+            {
+                while (true)
+                {
+                    TcpClient lobjClient = lobjListener.AcceptTcpClient();
+                    new Thread(() => FeedTrades(lobjClient)) { IsBackground = true }.Start();
+                }
+            }) { IsBackground = true }.Start();
+        }
+
+        void FeedTrades(TcpClient pobjClient)
+        {
+            try
+            {
+                NetworkStream lobjStream = pobjClient.GetStream();
+                StreamReader lobjReader = new StreamReader(lobjStream, Encoding.ASCII);
+                string[] larrHello = lobjReader.ReadLine().Split('|');
+                // What the terminal sends later (its market watches' requests) is read and dropped.
+                new Thread(() => { try { while (lobjReader.ReadLine() != null) { } } catch (IOException) { } catch (ObjectDisposedException) { } }) { IsBackground = true }.Start();
+                Dictionary<string, string> lobjUser;
+                long llngSent;
+                lock (mobjStore)
+                {
+                    if (larrHello.Length < 3 || !mobjSessions.TryGetValue(larrHello[2], out lobjUser)) return;
+                    llngSent = mobjStore.Table("Trade").Select(t => (long)Number(t["TRID"])).DefaultIfEmpty(0).Max();
+                }
+                while (pobjClient.Connected)
+                {
+                    List<string> lobjMessages = new List<string>();
+                    lock (mobjStore)
+                    {
+                        // The session has logged out.
+                        if (!mobjSessions.ContainsKey(larrHello[2])) return;
+                        foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => (long)Number(t["TRID"]) > llngSent).ToList())
+                        {
+                            llngSent = Math.Max(llngSent, (long)Number(lobjTrade["TRID"]));
+                            if (lobjTrade["TRUSID"] == lobjUser["USID"]) lobjMessages.Add(TradeMessage(lobjTrade));
+                        }
+                    }
+                    foreach (string lstrMessage in lobjMessages)
+                    {
+                        byte[] larrMessage = Encoding.ASCII.GetBytes(lstrMessage + "\n");
+                        lobjStream.Write(larrMessage, 0, larrMessage.Length);
+                    }
+                    Thread.Sleep(500);
+                }
+            }
+            catch (IOException) { }
+            catch (NullReferenceException) { }
+            catch (ObjectDisposedException) { }
+            finally { pobjClient.Close(); }
+        }
+
+        /// <summary>
+        /// 0 the code, 1 the transaction code, 2 the trade number, 3 exchange, 4 market, 5 token,
+        /// 9 and 11 the quantity, 10 the price in paise (currency, and commodities of exchanges 1 and
+        /// 2, in 1/10000), 19 and 32 the client code, 24 and 41 the side (1 buy, 2 sell), 31 the user
+        /// id, 36 the symbol.
+        /// </summary>
+        static string TradeMessage(Dictionary<string, string> pobjTrade)
+        {
+            string[] larrFields = Enumerable.Repeat("", 42).ToArray();
+            bool lblnFourDecimals = pobjTrade["TRMarket"] == "4" || (pobjTrade["TRMarket"] == "3" && (pobjTrade["TRSource"] == "1" || pobjTrade["TRSource"] == "2"));
+            larrFields[0] = "52";
+            larrFields[1] = "2222";
+            larrFields[2] = pobjTrade["TRNumber"];
+            larrFields[3] = pobjTrade["TRSource"];
+            larrFields[4] = pobjTrade["TRMarket"];
+            larrFields[5] = pobjTrade["TRToken"];
+            larrFields[9] = larrFields[11] = pobjTrade["TRVolume"];
+            larrFields[10] = Math.Round(Number(pobjTrade["TRPrice"]) * (lblnFourDecimals ? 10000 : 100)).ToString("0");
+            larrFields[19] = larrFields[32] = Field(pobjTrade, "TRUSBackOfficeId");
+            larrFields[24] = larrFields[41] = pobjTrade["TRBuySellIndicator"];
+            larrFields[31] = pobjTrade["TRUSID"];
+            larrFields[36] = pobjTrade["TRSymbol"];
+            return string.Join("|", larrFields);
+        }
+    }
+}
