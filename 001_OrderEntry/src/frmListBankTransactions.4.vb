@@ -744,7 +744,7 @@ Partial Public Class frmListBankTransactions
     ''' <param name="sender">Sender</param>
     ''' <param name="e">Event Arguments</param>
     ''' <remarks></remarks>
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Sends a synthetic Escape with no sender, so closing follows the same rules as pressing
         ' the key.
         frmListBankTransactions_KeyDown(Nothing, New KeyEventArgs(Keys.Escape))

@@ -112,6 +112,30 @@ Partial Public Class frmListBankTransactions
 
     End Sub
 
+    ''' <summary>
+    ''' Sets up the status filter and the request names, docks the search panel beside the list,
+    ''' then lists the payments.
+    ''' </summary>
+    Private Sub frmListBankTransactions_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        IntializeComponent_Custom()
+        mStrBookType = {{"-1", "All"}}
+        mStrStatus = {{"-1", "All"}, {"1", "Pending"}, {"2", "Success"}, {"3", "Failed"}}
+        For lintRow As Integer = 0 To mStrStatus.GetUpperBound(0)
+            cboStatus.Items.Add(mStrStatus(lintRow, 1))
+        Next
+        cboStatus.SelectedIndex = 0
+        ' Two slots more than the values set: GetDataFromServer writes the login key and the thick
+        ' client flag into the last two.
+        ReDim mstrNameParameters(22), mstrValueParameters(22), mstrTradeValueParameters(20), mstrFilterParam(8)
+        mobjEarlyTrades = New Dictionary(Of String, RecordSplitter.RecordHelper)
+        SetNameParameters()
+        ctlSearchControl.LoginDetails = gobjUtilityLoginDetails
+        Me.AcceptButton = cmdFind
+        ShowDockableMsgPnl(Me, pnlSearch, "PaymentBook Search.", 3, pnlSearchResult, dockmanger)
+        mblnLoadComplete = True
+        ListPaymnts(True, False)
+    End Sub
+
     Dim mintQtyColumnIndex As Short
     Dim mintPendingQtyColumnIndex As Short
     Dim mintValueColumnIndex As Short

@@ -510,7 +510,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
         Me.mblnDockpnlstate = False
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
 

@@ -202,6 +202,38 @@ Partial Public Class frmOFSBulkOrderModificationBook
 
     End Sub
 
+    ''' <summary>
+    ''' Sets up the filters, the request names and the column maps, docks the search panel beside
+    ''' the book, then lists it.
+    ''' </summary>
+    Private Sub frmOFSBulkOrderModificationBook_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        IntializeComponent_Custom()
+        mStrBookType = {{"-1", "All"}, {"1", "Normal"}, {"7", "Auction"}}
+        mStrStatus = {{"-1", "All"}, {"1", "Pending"}, {"2", "Traded"}, {"3", "Cancelled"}, {"6", "Unsent Orders"}}
+        For lintRow As Integer = 0 To mStrBookType.GetUpperBound(0)
+            cboBookType.Items.Add(mStrBookType(lintRow, 1))
+        Next
+        For lintRow As Integer = 0 To mStrStatus.GetUpperBound(0)
+            cboStatus.Items.Add(mStrStatus(lintRow, 1))
+        Next
+        cboBookType.SelectedIndex = 0
+        cboStatus.SelectedIndex = 0
+        ' Two slots more than the names set: GetDataFromServer writes the login key and the thick
+        ' client flag into the last two.
+        ReDim mstrNameParameters(22), mstrValueParameters(22), mstrTradeNameParameters(20), mstrTradeValueParameters(20)
+        ReDim mstrUnsentOrdersNameParameters(3), mstrUnsentOrdersValueParameters(3), mstrFilterParam(8)
+        mobjEarlyTrades = New Dictionary(Of String, RecordSplitter.RecordHelper)
+        SetNameParameters()
+        PopulateOrderNameLocationMapColl()
+        PopulateTradeNameLocationMapColl()
+        ctlSearchControl.LoginDetails = modMDI.gobjUtilityLoginDetails
+        Me.AcceptButton = cmdFind
+        ShowBookPanels(chkShowCombinedBook.Checked)
+        modMDI.ShowDockableMsgPnl(Me, pnlSearch, "OFS OrderBook Search.", 3, pnlSearchResult, dockmanger)
+        mblnLoadComplete = True
+        ListOrders(True, False, "", "", "", "", "", "", Nothing)
+    End Sub
+
 #End Region
 
 #Region "Textbox numeric keypress function"
@@ -240,7 +272,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
 
 #Region "Button click event"
 
-    Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
 
         ' Passes pblnSetPrefix False so a Find keeps the account the user typed instead of
         ' resetting it to the back-office prefix.

@@ -954,6 +954,20 @@ Partial Public Class RiskPreferences : Inherits cmpUserControl
         End Try
 
     End Sub
+    ''' <summary>
+    ''' The flags' box lies over the labels' panel. Under Mono the panel's window, made again
+    ''' whenever its host changes its border, is stacked over the box whatever the order of the
+    ''' controls, and hides the check boxes: once it is made, the box is stacked on top again, through
+    ''' a change of its place among the controls, which alone makes Mono stack them anew.
+    ''' </summary>
+    Private Sub pnlRiskPreferences_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlRiskPreferences.HandleCreated
+        BeginInvoke(New MethodInvoker(AddressOf StackFlagsOnTop))
+    End Sub
+
+    Private Sub StackFlagsOnTop()
+        grpRPFlags.SendToBack()
+        grpRPFlags.BringToFront()
+    End Sub
     Protected Overrides Sub OnParentChanged(ByVal e As System.EventArgs)
         If Not Me.ParentForm Is Nothing Then
 

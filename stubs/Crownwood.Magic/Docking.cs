@@ -262,13 +262,19 @@ namespace Crownwood.Magic.Docking
         public void ShowAllContents()
         {
             foreach (var c in Contents)
-                if (c.Window != null) Show(c.Window);
+                if (c.AutoHidePanel != null) new RestoreAutoHideState(c.State, c).PerformRestore(this);
+                else if (c.Window != null) Show(c.Window);
         }
 
+        /// <summary>Hides every content; a docked one leaves its tab on the container's side, which shows it again.</summary>
         public void HideAllContents()
         {
             foreach (var c in Contents)
-                if (c.Window != null) Hide(c.Window);
+            {
+                if (c.Window == null) continue;
+                if (c.Window.Parent == Container) AutoHide(c);
+                else Hide(c.Window);
+            }
         }
 
         public void BringAutoHideIntoView(Content c)
