@@ -118,4 +118,24 @@ Public Class AdminScreensTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The turnover summary hides its search panel once docked; the panel's tab shows it again, and
+    ''' its Refresh lists the server's summary.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTurnoverSummarysTabShowsItsSearchWhoseRefreshListsTheSummary()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1|2~Exch|Turnover~S|N~80|80~1|2~ZALVITRO|24000"), lobjForm As New frmAdminTurnoverSummary
+            lobjForm.Show()
+            Dim lobjRefresh As Button = CType(lobjForm.Controls.Find("btnFind", True)(0), Button)
+            Assert.False(lobjRefresh.Visible)
+            CType(lobjForm.Controls.Cast(Of Control).Single(Function(c) c.GetType.Name = "AutoHidePanel").Controls(0), Button).PerformClick()
+            Assert.True(lobjRefresh.Visible)
+            AdminTests.MessageOf(Sub() lobjRefresh.PerformClick())
+            Assert.StartsWith("/TurnoverSummary?", lobjRequests.Single)
+            Assert.Equal(1, CType(lobjForm.Controls.Find("ctlInheritedList", True)(0), ListView).Items.Count)
+        End Using
+    End Sub
+
 End Class

@@ -226,4 +226,39 @@ Public Class BooksTests
         Assert.Equal(-1, SquareOffWith(300, "50", "btnCancel"))
     End Sub
 
+    ''' <summary>
+    ''' The payments book and the OFS bulk modification book open with their status filters, ask the
+    ''' server for their rows at once, and dock their filter panel beside the list, clear of Refresh.
+    ''' </summary>
+    <Fact>
+    Public Sub ThePaymentsAndOFSBooksListOnOpeningWithTheirFiltersBesideRefresh()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, "0||0|0~~~~")
+            For Each lobjBook As Form In {New frmListBankTransactions, New frmOFSBulkOrderModificationBook}
+                Using lobjBook
+                    Dim lintAsked As Integer = lobjRequests.Count
+                    lobjBook.Show()
+                    Application.DoEvents()
+                    Dim lobjFilters As Control = lobjBook.Controls.Find("pnlSearch", True)(0), lobjRefresh As Control = lobjBook.Controls.Find("cmdFind", True)(0)
+                    Assert.False(lobjFilters.RectangleToScreen(lobjFilters.ClientRectangle).IntersectsWith(lobjRefresh.RectangleToScreen(lobjRefresh.ClientRectangle)))
+                    Assert.Equal("All", lobjBook.Controls.Find("cboStatus", True)(0).Text)
+                    ' The answer is shown on the book's own thread: the book stays open a while after it.
+                    Dim ldtmUntil As Date = Now.AddSeconds(10)
+                    While lobjRequests.Count = lintAsked AndAlso Now < ldtmUntil
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    End While
+                    For lintPass As Integer = 1 To 25
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    Next
+                End Using
+            Next
+            Assert.StartsWith("/ListBankTransactions?", lobjRequests(0))
+            Assert.StartsWith("/ListBulkOrders_OFS?", lobjRequests(1))
+        End Using
+    End Sub
+
 End Class

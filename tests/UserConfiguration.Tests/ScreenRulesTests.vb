@@ -220,4 +220,28 @@ Public Class ScreenRulesTests
             lobjScreen.ParentForm.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Add on the risk preferences list shows its editor with the MARGIN and MTM check boxes drawn,
+    ''' so a flag can be ticked: a box's place on the screen shows more than the panel behind it.
+    ''' </summary>
+    <Fact>
+    Public Sub ListRiskPreferences_AddShowsTheFlagsToTick()
+        Dim lobjScreen As ListRiskPreferences = Open(New ListRiskPreferences)
+        lobjScreen.ParentForm.ClientSize = New Drawing.Size(900, 500)
+        Press(lobjScreen, "btnAdd")
+        For lintPass As Integer = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Next
+        Dim lobjFlag As Control = Part(Of Control)(lobjScreen, "chkMargin1")
+        Dim lobjPlace As Drawing.Rectangle = lobjFlag.RectangleToScreen(lobjFlag.ClientRectangle)
+        Using lobjShot As New Drawing.Bitmap(lobjPlace.Width, lobjPlace.Height)
+            Using lobjGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(lobjShot)
+                lobjGraphics.CopyFromScreen(lobjPlace.Location, Drawing.Point.Empty, lobjPlace.Size)
+            End Using
+            Assert.True(Enumerable.Range(0, lobjShot.Width * lobjShot.Height).Select(Function(p) lobjShot.GetPixel(p Mod lobjShot.Width, p \ lobjShot.Width)).Distinct.Count > 1)
+        End Using
+        lobjScreen.ParentForm.Close()
+    End Sub
 End Class
