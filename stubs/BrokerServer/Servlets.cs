@@ -122,6 +122,8 @@ namespace BrokerServer
                         return AdminScreens(pstrServlet.ToLowerInvariant(), lobjUser, lblnAdmin, pobjParameters, lstrKey);
                     case "listauctions": return ListAuctions(pobjParameters);
                     case "getzalvitroauction": return AuctionDepth(pobjParameters);
+                    case "turnoversummary": return TurnoverSummary(lobjUser, lblnAdmin, pobjParameters);
+                    case "turnoverdetails": return TurnoverDetails(lobjUser, lblnAdmin, pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
