@@ -222,6 +222,9 @@ Public Class ContractSelector
                 strStrkPrcs = mobjUtilityScip.GetStrikePrices(CInt(mstrExchangeId), Me.txtSymbol.Text.Trim, cmbInstrumentName.Text.ToUpper, lngExpirydate, CInt(mstrMarketId), False)
                 Me.StrikePrices = strStrkPrcs
             End If
+            ' The list opens with a blank entry, as the symbol lists do: the strikes stand from
+            ' index 1, so a symbol of one option still enables the list.
+            Me.StrikePrices = New String() {" "}.Concat(Me.StrikePrices).ToArray()
             If Me.StrikePrices.Length > 1 Then
                 Me.cboStrikePrices.Enabled = True
             Else

@@ -478,4 +478,33 @@ Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The exercise screen opened on the watch's option (the masters' only strike of its symbol)
+    ''' sends that option and one lot.
+    ''' </summary>
+    <Fact>
+    Public Sub TheExerciseScreenOpenedOnAnOptionSendsThatOption()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjOrderForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES & "INSERT INTO Contracts VALUES (3, 500401, 'OPTSTK', 'ALPHA', 1830124800, '30 Dec 2027', 250000, 'CE', 250, 5, 'ALPHA', 0, 0, 1, 3);",
+                        Function() Future(500325))
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Exercise request added"), lobjForm As New frmExercise
+                        lobjForm.Show()
+                        lobjForm.Token = 500401
+                        Find(Of Windows.Forms.Button)(lobjForm, "btnSubmit").PerformClick()
+                    End Using
+                    Dim lstrRequest As String = lobjRequests.Single()
+                    For Each lstrField As String In {"EXNSEToken=500401&", "EXOptionType=CE&", "EXQuantity=250&"}
+                        Assert.Contains(lstrField, lstrRequest & "&")
+                    Next
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
 End Class
