@@ -404,7 +404,6 @@ Partial Public Class frmOrdTrdSummary
     End Function
     Private Sub RefreshForm(ByVal pstrResponse As String)
         Dim objInvokeResult As IAsyncResult
-        Dim objMessageResult As IAsyncResult
         Dim objRecordHelper As RecordSplitter.RecordHelper
         Dim objSetMessage As SetDelegatedMessage
         Dim objDelegate As System.Delegate
@@ -436,21 +435,13 @@ Partial Public Class frmOrdTrdSummary
                             objDelegate = System.Delegate.CreateDelegate(GetType(SetDelegatedMessage), Me, "ClearList")
                             If Not objDelegate Is Nothing Then
                                 objSetMessage = CType(objDelegate, SetDelegatedMessage)
-                                objMessageResult = Me.BeginInvoke(objSetMessage, New Object() {objRecordHelper})
-                                While Not objMessageResult.IsCompleted
-                                    System.Threading.Thread.Sleep(5)
-                                End While
-                                Me.EndInvoke(objMessageResult)
+                                Me.Invoke(objSetMessage, New Object() {objRecordHelper})
                             End If
                         Else
                             objDelegate = System.Delegate.CreateDelegate(GetType(SetDelegatedMessage), ctlInheritedList, "SetMessage")
                             If Not objDelegate Is Nothing Then
                                 objSetMessage = CType(objDelegate, SetDelegatedMessage)
-                                objMessageResult = ctlInheritedList.BeginInvoke(objSetMessage, New Object() {objRecordHelper})
-                                While Not objMessageResult.IsCompleted
-                                    System.Threading.Thread.Sleep(5)
-                                End While
-                                ctlInheritedList.EndInvoke(objMessageResult)
+                                ctlInheritedList.Invoke(objSetMessage, New Object() {objRecordHelper})
                             End If
                         End If
                         GetLablelNSetFocus()

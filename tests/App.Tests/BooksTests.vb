@@ -214,6 +214,36 @@ Public Class BooksTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The order trade summary's Refresh lists the server's answer, which comes on the answer's
+    ''' own thread, and counts its orders without the totals row.
+    ''' </summary>
+    <Fact>
+    Public Sub TheOrderTradeSummaryListsTheServersAnswerOnRefresh()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(New List(Of String), "0||2|4~Symbol|Buy/Sell|EXECUTED QTY|PENDING QTY~S|S|N|N~80|60|60|60~1|2|3|4~ALPHA|Buy|4|6~||4|6"), lobjMDI As New frmMDI, lobjSummary As New frmOrdTrdSummary
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                lobjSummary.Show()
+                lobjSummary.ListOrdTrdSummary(True, False)
+                Dim lobjList As InheritedList.InheritedList = CType(lobjSummary.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedList)
+                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                While lobjList.Items.Count < 2 AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Assert.Equal("ALPHA", lobjList.Items(0).SubItems(0).Text)
+                Assert.Equal("Tot. No. of Orders = 1", CType(GetType(GUI.cmpForm).GetProperty("sbarTotal", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjSummary), ToolStripStatusLabel).Text)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PartialSquareOffOfAShortPositionHandsOnTheChosenQuantity()
         ' A net position of -300 may be closed by up to 300; 300 itself is allowed.
