@@ -75,6 +75,30 @@ namespace BrokerServer
             return BrokerServer.Answer.Table("", TRADE_BOOK_FIELDS, WithTotals(lobjRows, "Qty", "Value"));
         }
 
+        static readonly string[] ORDER_TRADE_SUMMARY_FIELDS = { "Exch", "Market", "Segment", "Symbol", "Ser", "Buy/Sell", "Price", "ORDER QTY", "EXECUTED QTY", "PENDING QTY", "Status", "Order No" };
+
+        /// <summary>
+        /// The order trade summary: the user's orders, filtered as the books are, each with what is
+        /// executed (an order here trades whole) and what is pending; the totals last.
+        /// </summary>
+        string OrderTradeSummary(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        {
+            List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            foreach (Dictionary<string, string> lobjOrder in BookRows(Own(mobjStore.Table("Order"), "OEUSID", pobjUser, pblnAdmin), "OE", pobjParameters))
+            {
+                Dictionary<string, string> lobjRow = BookRow(lobjOrder, "OE");
+                lobjRow["Ser"] = lobjOrder["OESeries"];
+                lobjRow["Price"] = lobjOrder["OEPrice"];
+                lobjRow["ORDER QTY"] = lobjOrder["OEVolume"];
+                lobjRow["EXECUTED QTY"] = lobjOrder["OEStatus"] == TRADED ? lobjOrder["OEVolume"] : "0";
+                lobjRow["PENDING QTY"] = lobjOrder["OEVolumeRemaining"];
+                lobjRow["Status"] = lobjOrder["OEStatus"];
+                lobjRow["Order No"] = lobjOrder["OEOrderNumber"];
+                lobjRows.Add(lobjRow);
+            }
+            return BrokerServer.Answer.Table("", ORDER_TRADE_SUMMARY_FIELDS, WithTotals(lobjRows, "ORDER QTY", "EXECUTED QTY", "PENDING QTY"));
+        }
+
         string EditOrders(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
             string[] larrIds = (pobjParameters["OEID"] ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries);

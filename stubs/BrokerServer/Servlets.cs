@@ -59,6 +59,7 @@ namespace BrokerServer
                     case "editspreadorder": return EditSpreadOrder(lobjUser, lblnAdmin, pobjParameters);
                     case "deleteorder": case "admindeleteorder": case "cancelunsentorders": return DeleteOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "listorder": return OrderBook(lobjUser, lblnAdmin, pobjParameters);
+                    case "listordertradesummary": return OrderTradeSummary(lobjUser, lblnAdmin, pobjParameters);
                     case "listtrade": case "tradelistservlet": return TradeBook(lobjUser, lblnAdmin, pobjParameters);
                     case "vieworder":
                         return BrokerServer.Answer.Table("", ORDER_FIELDS, Filter(Own(mobjStore.Table("Order"), "OEUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
