@@ -461,8 +461,9 @@ Public Class OrderEntryTests
                             End Try
                             Assert.False(lobjForm.Visible)
                         Next
+                        ' Until both answers are handled: each writes a line on the main window's message board.
                         For i As Integer = 1 To 50
-                            If lobjRequests.Count = 2 Then Exit For
+                            If lobjRequests.Count = 2 AndAlso Find(Of Windows.Forms.Control)(modMDI.gfrmMDIMain, "txtBroadcast").Text.Split(ControlChars.Lf).Count(Function(l) l.Trim <> "") = 2 Then Exit For
                             Threading.Thread.Sleep(100)
                         Next
                     End Using
