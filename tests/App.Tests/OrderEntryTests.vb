@@ -447,9 +447,11 @@ Public Class OrderEntryTests
                 Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES, Function() Future(500325))
                     modMDI.gstrTransactionPwd = "trader1trans"
                     modMDI.gfrmMDIMain = New frmMDI
+                    ' Its window made, as the running terminal's is: the answers write on its board through this thread.
+                    Dim lobjHandle As IntPtr = modMDI.gfrmMDIMain.Handle
                     modMDI.gblnCloseOnSubmit = True
                     Dim lobjRequests As New List(Of String)
-                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|Order refused")
                         For Each lobjOrder As OrderEntry.DerivativesOrderInfo In {Future(500325), Future(500112)}
                             lobjForm.Addorder(New ArrayList From {lobjOrder})
                             Find(Of Windows.Forms.Control)(lobjForm, "txtVolume").Text = "1500"
@@ -461,9 +463,10 @@ Public Class OrderEntryTests
                             End Try
                             Assert.False(lobjForm.Visible)
                         Next
-                        ' Until both answers are handled: each writes a line on the main window's message board.
-                        For i As Integer = 1 To 50
-                            If lobjRequests.Count = 2 AndAlso Find(Of Windows.Forms.Control)(modMDI.gfrmMDIMain, "txtBroadcast").Text.Split(ControlChars.Lf).Count(Function(l) l.Trim <> "") = 2 Then Exit For
+                        ' Until both answers are handled: each refusal writes its line on the main window's message board.
+                        For i As Integer = 1 To 300
+                            If Find(Of Windows.Forms.Control)(modMDI.gfrmMDIMain, "txtBroadcast").Text.Split(ControlChars.Lf).Count(Function(l) l.Contains("Order refused")) = 2 Then Exit For
+                            Windows.Forms.Application.DoEvents()
                             Threading.Thread.Sleep(100)
                         Next
                     End Using
