@@ -1322,7 +1322,7 @@ Public Class frmOFS
             Return "Please enter a valid Price which is a multiple of " & mdecTickSize & " paise"
         End If
 
-        If CLng(UtilityValidateChar.ShiftDecimalInText(txtQuantity.Text, 2)) Mod mintLotSize <> 0 Then
+        If CLng(txtQuantity.Text) Mod mintLotSize <> 0 Then
             txtQuantity.Focus()
             Return "Please enter a valid Volume which is a multiple of " & mintLotSize & " "
         End If

@@ -396,7 +396,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub CancelSelectedOrder(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CancelSelectedOrder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         CancelOrderNew(False)
     End Sub
     ''' <summary>

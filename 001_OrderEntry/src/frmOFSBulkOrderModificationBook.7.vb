@@ -377,14 +377,14 @@ Partial Public Class frmOFSBulkOrderModificationBook
         End If
     End Sub
 
-    Private Sub CancelAllOrders(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CancelAllOrders(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
         Me.CancelAllOrderNew()
     End Sub
 
     ''' <summary>
     ''' This is wired to the edit button and guards the price before calling the bulk edit below.
     ''' </summary>
-    Private Sub EditOrder(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub EditOrder(ByVal sender As Object, ByVal e As EventArgs) Handles btnEditorder.Click
         ' This is the button handler. It stops on an empty price before the confirmation prompt
         ' can appear.
         If String.IsNullOrEmpty(txtPrice.Text) Then

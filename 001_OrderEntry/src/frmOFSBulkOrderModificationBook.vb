@@ -204,7 +204,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
 
     ''' <summary>
     ''' Sets up the filters, the request names and the column maps, docks the search panel beside
-    ''' the book, then lists it.
+    ''' the book, shows its check boxes, then lists it.
     ''' </summary>
     Private Sub frmOFSBulkOrderModificationBook_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         IntializeComponent_Custom()
@@ -229,6 +229,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
         ctlSearchControl.LoginDetails = modMDI.gobjUtilityLoginDetails
         Me.AcceptButton = cmdFind
         ShowBookPanels(chkShowCombinedBook.Checked)
+        ctlInheritedList.CheckBoxes = True
         modMDI.ShowDockableMsgPnl(Me, pnlSearch, "OFS OrderBook Search.", 3, pnlSearchResult, dockmanger)
         mblnLoadComplete = True
         ListOrders(True, False, "", "", "", "", "", "", Nothing)

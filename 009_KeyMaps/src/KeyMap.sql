@@ -9,9 +9,11 @@ CREATE TABLE FormColumnMap (FormId INTEGER, CommonColumnName VARCHAR(64), Actual
 CREATE TABLE MYMenuItem (Id INTEGER PRIMARY KEY, ParentId INTEGER, DisplayOrder INTEGER, Name VARCHAR(64));
 INSERT INTO FormMaster VALUES (1, 'frmMDI', 'Main Window');
 INSERT INTO FormMaster VALUES (2, 'frmListOrders', 'Order Book'), (3, 'frmListTrades', 'Trade Book'), (4, 'frmListNetPosition', 'Net Position');
+INSERT INTO FormMaster VALUES (5, 'frmOFSBulkOrderModificationBook', 'OFS Order Book');
 INSERT INTO FormColumnMap VALUES (2, 'TOTAL QUANTITY', 'Qty'), (2, 'TOTAL PENDING QTY', 'Pending Qty'), (2, 'TOTAL VALUE', 'Value'),
 (3, 'TOTAL QUANTITY', 'Qty'), (3, 'TOTAL VALUE', 'Value'),
 (4, 'TOKEN', 'Token'), (4, 'EXCHANGE', 'EXCH'), (4, 'MARKET', 'MKT'), (4, 'USERID', 'USERID'), (4, 'DELINTRA', 'Intra/CNC'), (4, 'BFQTY', 'B/F Qty'), (4, 'BFVAL', 'B/F Val'), (4, 'BFAVPR', 'B/F Av Pr'), (4, 'CFQTY', 'C/F Qty'), (4, 'CFVAL', 'C/F Val'), (4, 'CFAVPR', 'C/F Av Pr'), (4, 'CMP', 'CMP'), (4, 'LT Repo Rate', 'LT Repo Rate'), (4, 'BQTY', 'B. Qty'), (4, 'BVAL', 'B. Val'), (4, 'SQTY', 'S. Qty.'), (4, 'SVAL', 'S. Val'), (4, 'P/L', 'P/L'), (4, 'M2M', 'M2M');
+INSERT INTO FormColumnMap VALUES (5, 'TOTAL QUANTITY', 'Qty'), (5, 'TOTAL PENDING QTY', 'Pending Qty'), (5, 'TOTAL VALUE', 'Value');
 INSERT INTO MYMenuItem VALUES
 (1, 0, 1, 'ProductHelp_Clicked'),
 (2, 0, 2, 'DealerTerminalHelp_Clicked'),

@@ -32,6 +32,7 @@ namespace BrokerServer
             foreach (Dictionary<string, string> lobjOrder in lobjOrders)
             {
                 Dictionary<string, string> lobjRow = BookRow(lobjOrder, "OE");
+                if (lobjOrder["OEMarket"] == OFS_MARKET) { lobjRow["Market"] = "OFS"; lobjRow["Segment"] = "Equity"; }
                 lobjRow["OEID"] = lobjOrder["OEID"];
                 lobjRow["OEToken"] = lobjOrder["OEToken"];
                 lobjRow["Ser"] = lobjOrder["OESeries"];

@@ -52,12 +52,14 @@ namespace BrokerServer
                     case "validatetransactionpassword": return ValidateTransactionPassword(lobjUser, pobjParameters);
                     case "listbasket": case "listbasketdetails": case "addeditbasketdetails": case "deletebasket": case "listbasketorderdetail": case "addbasketorder":
                         return Basket(pstrServlet, lobjUser, pobjParameters);
+                    case "addorder" when pobjParameters["OEMarket"] == OFS_MARKET: return AddOFSBid(lobjUser, pobjParameters);
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
                     case "uploadbulkorders": return UploadBulkOrders(lobjUser, pobjParameters);
                     case "addexercise": case "editexercise": return AddExercise(lobjUser, pobjParameters, pstrServlet.Equals("EditExercise", StringComparison.OrdinalIgnoreCase));
                     case "editorder": return EditOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "addmultilegorder": return AddMultiLegOrder(lobjUser, pobjParameters);
                     case "editspreadorder": return EditSpreadOrder(lobjUser, lblnAdmin, pobjParameters);
+                    case "deleteorder" when pobjParameters["OEID0"] != null: return DeleteOrders(lobjUser, lblnAdmin, OrderIdBatches(pobjParameters));
                     case "deleteorder": case "admindeleteorder": case "cancelunsentorders": return DeleteOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "listorder": return OrderBook(lobjUser, lblnAdmin, pobjParameters);
                     case "listordertradesummary": return OrderTradeSummary(lobjUser, lblnAdmin, pobjParameters);
@@ -126,6 +128,8 @@ namespace BrokerServer
                     case "getzalvitroauction": return AuctionDepth(pobjParameters);
                     case "turnoversummary": return TurnoverSummary(lobjUser, lblnAdmin, pobjParameters);
                     case "turnoverdetails": return TurnoverDetails(lobjUser, lblnAdmin, pobjParameters);
+                    case "listbulkorders_ofs": return OrderBook(lobjUser, lblnAdmin, pobjParameters);
+                    case "editbulkofsorders": return EditBulkOFSOrders(lobjUser, lblnAdmin, pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
@@ -211,6 +215,7 @@ namespace BrokerServer
             lobjOrder["OEUSBackOfficeId"] = string.IsNullOrEmpty(lstrClient) ? Field(pobjUser, "USBackOfficeId") : lstrClient;
             lobjOrder["OESource"] = lobjContract["Exchange"];
             lobjOrder["OEMarket"] = lobjContract["Market"];
+            if (pobjParameters["OEMarket"] == OFS_MARKET) lobjOrder["OEMarket"] = OFS_MARKET;
             lobjOrder["OEToken"] = lobjContract["Token"];
             lobjOrder["OESymbol"] = lobjContract["Symbol"];
             lobjOrder["OESeries"] = lobjContract["Series"];
@@ -324,6 +329,7 @@ namespace BrokerServer
                 foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order"))
                 {
                     if (lobjOrder["OEStatus"] != PENDING || lobjOrder["OEToken"] != pobjContract["Token"] || lobjOrder["OESource"] != pobjContract["Exchange"]) continue;
+                    if (lobjOrder["OEMarket"] == OFS_MARKET) continue;
                     decimal ldecPrice = Number(lobjOrder["OEPrice"]);
                     bool lblnBuy = lobjOrder["OEBuySellIndicator"] == "1";
                     if (ldecPrice != 0 && (lblnBuy ? ldecPrice < ldecLast : ldecPrice > ldecLast)) continue;
