@@ -1809,8 +1809,14 @@ Public Class frmMDI
         OpenScreen("frmMutualFundPlatform")
     End Sub
 
+    ''' <summary>The offer for sale screen (gfrmOFS, one at a time), whose refused bids show on the message board.</summary>
     Private Sub mnu_OFS_Clicked()
-        OpenScreen("frmOFS")
+        If gfrmOFS Is Nothing Then
+            gfrmOFS = New frmOFS With {.MdiParent = Me}
+            AddHandler gfrmOFS.ForceFullOrderSent, AddressOf OrderSentShowBroadCastMsg
+        End If
+        gfrmOFS.Show()
+        gfrmOFS.Activate()
     End Sub
 
     Private Sub mnu_ExchangeTime_Clicked()
