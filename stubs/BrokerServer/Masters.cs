@@ -1,7 +1,8 @@
 // Stand-in for the broker's server (not part of the product): the masters it hands out, made from
 // its Contract table. Equities (market 1) of ZALVITRO (exchange 1) and NSE (2) become Securities
 // rows, one per symbol and series; NSE derivatives (2, 2) Contracts rows; ZALVITRO derivatives
-// (1, 2) ZALVITROContracts rows. Ids are the tokens (the terminal keys a scrip by its id), sequence
+// (1, 2) ZALVITROContracts rows; commodities (market 3) of NCDEX (3), NMCE (4) and MCX (5) the rows
+// of their tables. Ids are the tokens (the terminal keys a scrip by its id), sequence
 // ids the rows' positions; prices and ticks are in paise, expiries seconds from 1 Jan 1970 (UTC) with
 // the display form "dd MMM yyyy". Masters.zip
 // holds these rows in a Masters.db of the schema 022_Utilities/src/Masters.sql; DeltaDownload
@@ -30,9 +31,9 @@ namespace BrokerServer
         {
             new[] { "Securities", "sqlitesecuritiesid", "SCID", "SCSymbol", "SCSeries", "SCCompanyName", "BSCScripCode", "NSCToken", "BSCBoardLot", "NSCBoardLotQuantity", "BSCTickSize", "NSCTickSize", "BSCScriptId", "BSCScriptName", "BSCGroupName", "SCSequenceId" },
             new[] { "Contracts", "sqlitecontractsid", "NCNID", "NCNToken", "NCNInstrumentName", "NCNSymbol", "NCNExpiryDate", "DisplayExpiryDate", "NCNStrikePrice", "NCNOptionType", "NCNBoardLotQuantity", "NCNTickSize", "NCNName", "NCNExerciseStartDate", "NCNExerciseEndDate", "NCNSCID", "NCNSequenceId" },
-            new[] { "NCDEXContracts", "sqliteNCDEXcontractsid" },
-            new[] { "NMCEContracts", "sqliteNMCEcontractsid" },
-            new[] { "MCXContracts", "sqliteMCXcontractsid" },
+            new[] { "NCDEXContracts", "sqliteNCDEXcontractsid", "NCDID", "NCDToken", "NCDInstrumentName", "NCDSymbol", "NCDExpiryDate", "NCDDisplayExpiryDate", "NCDStrikePrice", "NCDOptionType", "NCDBoardLotQuantity", "NCDTickSize", "NCDName", "NCDSequenceId" },
+            new[] { "NMCEContracts", "sqliteNMCEcontractsid", "NMID", "NMToken", "NMInstrumentType", "NMAssetCode", "NMExpiryDate", "NMDisplayExpiryDate", "NMStrikePrice", "NMOptionStyle", "NMMarketLot", "NMTickSize", "NMSeriesCode", "NMSequenceId" },
+            new[] { "MCXContracts", "sqliteMCXcontractsid", "MCID", "MCToken", "MCInstrumentName", "MCContractCode", "MCExpiryDate", "MCDisplayExpiryDate", "MCStrikePrice", "MCOptionType", "MCBoardLot", "MCPriceTick", "MCContractDescription", "MCSequenceId" },
             new[] { "ZALVITROContracts", "sqliteBsecontractsid", "BCNID", "BCNToken", "BCNInstrumentType", "BCNProductType", "BCNAssetCode", "BCNExpiryDate", "BCNDisplayExpiryDate", "BCNContractMonth", "BCNStrikePrice", "BCNCallPut", "BCNOptionStyle", "BCNStartDate", "BCNMarketLot", "BCNCeilingDepth", "BCNSeriesName", "BCNSeriesCode", "BCNPQFactor", "BCNTradingUnit", "BCNTickSize", "BCNSequenceId" },
             new[] { "ZALVITROCurrencyContracts", "sqliteZalvitroCurrencyContractsid" },
             new[] { "NSECurrencyContracts", "sqliteNseCurrencyContractsid" },
@@ -84,6 +85,16 @@ namespace BrokerServer
                     string lstrMonth = ldtExpiry.ToString("MMM", INVARIANT).ToUpperInvariant();
                     lobjRows.Add(new[] { Field(lobjContract, "Token"), Field(lobjContract, "Token"), Field(lobjContract, "InstrumentName"), Field(lobjContract, "ProductType"), lstrSymbol, lstrExpiry, lstrDisplay, lstrMonth, Paise(Field(lobjContract, "StrikePrice")), lstrOption, lstrOption, "0", Field(lobjContract, "LotSize"), "0", lstrSymbol + ldtExpiry.ToString("yy", INVARIANT) + lstrMonth + Field(lobjContract, "Series"), Field(lobjContract, "Token"), "1", "1", Paise(Field(lobjContract, "TickSize")), lstrId });
                 }
+            }
+            // Commodities (market 3) of NCDEX (3), NMCE (4) and MCX (5): their tables share one column order.
+            foreach (Dictionary<string, string> lobjContract in lobjContracts.Where(c => Field(c, "Market") == "3"))
+            {
+                string lstrTable = Field(lobjContract, "Exchange") == "3" ? "NCDEXContracts" : Field(lobjContract, "Exchange") == "4" ? "NMCEContracts" : Field(lobjContract, "Exchange") == "5" ? "MCXContracts" : null;
+                if (lstrTable == null) continue;
+                DateTime ldtExpiry;
+                DateTime.TryParse(Field(lobjContract, "ExpiryDate"), INVARIANT, DateTimeStyles.AssumeUniversal | DateTimeStyles.AdjustToUniversal, out ldtExpiry);
+                List<string[]> lobjRows = lobjTables[lstrTable];
+                lobjRows.Add(new[] { Field(lobjContract, "Token"), Field(lobjContract, "Token"), Field(lobjContract, "InstrumentName"), Field(lobjContract, "Symbol"), ((long)(ldtExpiry - new DateTime(1970, 1, 1)).TotalSeconds).ToString(), ldtExpiry.ToString("dd MMM yyyy", INVARIANT), Paise(Field(lobjContract, "StrikePrice")), Field(lobjContract, "OptionType"), Field(lobjContract, "LotSize"), Paise(Field(lobjContract, "TickSize")), Field(lobjContract, "Symbol"), (lobjRows.Count + 1).ToString() });
             }
             return lobjTables;
         }

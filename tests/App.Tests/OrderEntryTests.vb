@@ -324,6 +324,32 @@ Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
+    ''' A commodity of the market watch (an NCDEX future of board lot 10, as the masters carry it)
+    ''' opens the order on its contract and exchange, and a quantity not in whole lots is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ACommodityOfTheWatchOpensTheOrderOnItsContractInWholeLots()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder(), lobjMDI As New frmMDI
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("2^3^3^5", "INSERT INTO NCDEXContracts (NCDID, NCDToken, NCDInstrumentName, NCDSymbol, NCDExpiryDate, NCDDisplayExpiryDate, NCDStrikePrice, NCDOptionType, NCDBoardLotQuantity, NCDTickSize, NCDName, NCDSequenceId) VALUES (410001, 410001, 'FUTCOM', 'SOYBEAN', 1829260800, '20 Dec 2027', 0, '', 10, 100, 'SOYBEAN', 1);",
+                        Function() CType(lobjMDI.GetCurrentlySelectedScript("410001^3^3", Constants.General.BUY_VALUE, 15)(0), OrderEntry.OrderInfo))
+                    Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "4500"
+                    Dim lobjOrder As OrderEntry.DerivativesOrderEntry = CType(OrderOf(lobjForm), OrderEntry.DerivativesOrderEntry)
+                    Dim larrNames() As String = lobjOrder.GetNames(), larrValues() As String = lobjOrder.GetValues()
+                    Assert.Equal({"410001", "3", "15"}, {larrValues(Array.IndexOf(larrNames, "OEToken")), larrValues(Array.IndexOf(larrNames, "OEDestination")), larrValues(Array.IndexOf(larrNames, "OEVolume"))})
+                    Dim lstrMessage As String = ""
+                    Assert.False(lobjOrder.ValidateOrder(lstrMessage, 0))
+                    Assert.Equal("Quantity should be in multiples of lot size 10", lstrMessage)
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A spread picked in the market watch (key id^exchange^200) opens the multi-leg window on its
     ''' two futures: the request carries the later future as the first leg in the order's own
     ''' fields, the nearer one under the same names ending in 2, and the spread as OESpreadToken.
