@@ -42,7 +42,7 @@ namespace BroadcastSender
                         List<byte[]> lobjPackets = new List<byte[]> { Time() };
                         foreach (int lintCode in new List<int>(lobjSegment.Value.Keys))
                         {
-                            int lintPrice = lobjSegment.Value[lintCode] += mobjRandom.Next(-50, 51) * 5;
+                            int lintPrice = lobjSegment.Value[lintCode] = Math.Max(5, lobjSegment.Value[lintCode] + mobjRandom.Next(-50, 51) * 5);
                             lobjPackets.Add(OpenInterest(lintCode, 1000 + lintPrice % 977));
                             lobjPackets.Add(MarketPicture(lintCode, lintPrice));
                         }

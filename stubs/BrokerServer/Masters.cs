@@ -1,7 +1,9 @@
 // Stand-in for the broker's server (not part of the product): the masters it hands out, made from
 // its Contract table. Equities (market 1) of ZALVITRO (exchange 1) and NSE (2) become Securities
 // rows, one per symbol and series; NSE derivatives (2, 2) Contracts rows; ZALVITRO derivatives
-// (1, 2) ZALVITROContracts rows. Ids are the tokens (the terminal keys a scrip by its id), sequence
+// (1, 2) ZALVITROContracts rows; currency contracts (market 4) ZALVITROCurrencyContracts and
+// NSECurrencyContracts rows, strikes times 10000 and ticks times 10^7, in the order of the delta records
+// (id and sequence id first). Ids are the tokens (the terminal keys a scrip by its id), sequence
 // ids the rows' positions; prices and ticks are in paise, expiries seconds from 1 Jan 1970 (UTC) with
 // the display form "dd MMM yyyy". Masters.zip
 // holds these rows in a Masters.db of the schema 022_Utilities/src/Masters.sql; DeltaDownload
@@ -34,8 +36,8 @@ namespace BrokerServer
             new[] { "NMCEContracts", "sqliteNMCEcontractsid" },
             new[] { "MCXContracts", "sqliteMCXcontractsid" },
             new[] { "ZALVITROContracts", "sqliteBsecontractsid", "BCNID", "BCNToken", "BCNInstrumentType", "BCNProductType", "BCNAssetCode", "BCNExpiryDate", "BCNDisplayExpiryDate", "BCNContractMonth", "BCNStrikePrice", "BCNCallPut", "BCNOptionStyle", "BCNStartDate", "BCNMarketLot", "BCNCeilingDepth", "BCNSeriesName", "BCNSeriesCode", "BCNPQFactor", "BCNTradingUnit", "BCNTickSize", "BCNSequenceId" },
-            new[] { "ZALVITROCurrencyContracts", "sqliteZalvitroCurrencyContractsid" },
-            new[] { "NSECurrencyContracts", "sqliteNseCurrencyContractsid" },
+            new[] { "ZALVITROCurrencyContracts", "sqliteZalvitroCurrencyContractsid", "BCCID", "BCCSequenceId", "BCCToken", "BCCInstrumentType", "BCCProductType", "BCCAssetCode", "BCCExpiryDate", "BCCDisplayExpiryDate", "BCCContractMonth", "BCCStrikePrice", "BCCCallPut", "BCCOptionStyle", "BCCStartDate", "BCCMarketLot", "BCCCeilingDepth", "BCCSeriesName", "BCCSeriesCode", "BCCPQFactor", "BCCExpirationTime", "BCCTickSize" },
+            new[] { "NSECurrencyContracts", "sqliteNseCurrencyContractsid", "NCCID", "NCCSequenceId", "NCCContractToken", "NCCInstrument", "NCCSymbol", "NCCExpiryDate", "NCCDisplayExpiryDate", "NCCStrikePrice", "NCCOptionType", "NCCBoardLotQty", "NCCTickSize", "NCCExerciseStartDate", "NCCExerciseEndDate" },
             new[] { "GBOTContracts", "sqliteGBOTContractsid" },
             new[] { "MCXCurrencyContracts", "sqliteMCXCurrencyContractsid" },
             new[] { "NTACurrencyContracts", "sqliteNTACurrencyContractsid" },
@@ -85,6 +87,20 @@ namespace BrokerServer
                     lobjRows.Add(new[] { Field(lobjContract, "Token"), Field(lobjContract, "Token"), Field(lobjContract, "InstrumentName"), Field(lobjContract, "ProductType"), lstrSymbol, lstrExpiry, lstrDisplay, lstrMonth, Paise(Field(lobjContract, "StrikePrice")), lstrOption, lstrOption, "0", Field(lobjContract, "LotSize"), "0", lstrSymbol + ldtExpiry.ToString("yy", INVARIANT) + lstrMonth + Field(lobjContract, "Series"), Field(lobjContract, "Token"), "1", "1", Paise(Field(lobjContract, "TickSize")), lstrId });
                 }
             }
+            foreach (Dictionary<string, string> lobjContract in lobjContracts.Where(c => Field(c, "Market") == "4"))
+            {
+                DateTime ldtExpiry;
+                DateTime.TryParse(Field(lobjContract, "ExpiryDate"), INVARIANT, DateTimeStyles.AssumeUniversal | DateTimeStyles.AdjustToUniversal, out ldtExpiry);
+                string lstrExpiry = ((long)(ldtExpiry - new DateTime(1970, 1, 1)).TotalSeconds).ToString(), lstrDisplay = ldtExpiry.ToString("dd MMM yyyy", INVARIANT);
+                string lstrSymbol = Field(lobjContract, "Symbol"), lstrOption = Field(lobjContract, "OptionType"), lstrToken = Field(lobjContract, "Token");
+                string lstrStrike = Scaled(Field(lobjContract, "StrikePrice"), 10000), lstrTick = Scaled(Field(lobjContract, "TickSize"), 10000000), lstrLot = Field(lobjContract, "LotSize");
+                bool lblnZalvitro = Field(lobjContract, "Exchange") == "1";
+                List<string[]> lobjRows = lobjTables[lblnZalvitro ? "ZALVITROCurrencyContracts" : "NSECurrencyContracts"];
+                string lstrId = (lobjRows.Count + 1).ToString(), lstrMonth = ldtExpiry.ToString("MMM", INVARIANT).ToUpperInvariant();
+                lobjRows.Add(lblnZalvitro
+                    ? new[] { lstrToken, lstrId, lstrToken, Field(lobjContract, "InstrumentName"), Field(lobjContract, "ProductType"), lstrSymbol, lstrExpiry, lstrDisplay, lstrMonth, lstrStrike, lstrOption, lstrOption, "0", lstrLot, "0", lstrSymbol + ldtExpiry.ToString("yy", INVARIANT) + lstrMonth + Field(lobjContract, "Series"), lstrToken, "1", lstrExpiry, lstrTick }
+                    : new[] { lstrToken, lstrId, lstrToken, Field(lobjContract, "InstrumentName"), lstrSymbol, lstrExpiry, lstrDisplay, lstrStrike, lstrOption, lstrLot, lstrTick, "0", "0" });
+            }
             return lobjTables;
         }
 
@@ -133,8 +149,8 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// "0|msg|n per table" and then, table after table, the rows whose sequence id (the last
-        /// field) is past the one posted for the table.
+        /// "0|msg|n per table" and then, table after table, the rows whose sequence id (its column
+        /// ending in SequenceId) is past the one posted for the table.
         /// </summary>
         public static string Delta(Store pobjStore, NameValueCollection pobjParameters)
         {
@@ -142,9 +158,10 @@ namespace BrokerServer
             List<string> lobjCounts = new List<string>(), lobjRecords = new List<string>();
             foreach (string[] larrTable in TABLES)
             {
+                int lintSequence = Array.FindIndex(larrTable, c => c.EndsWith("SequenceId")) - 2;
                 long llngPresent;
                 long.TryParse(pobjParameters[larrTable[1]], out llngPresent);
-                List<string[]> lobjNew = lobjTables[larrTable[0]].Where(r => long.Parse(r[r.Length - 1]) > llngPresent).ToList();
+                List<string[]> lobjNew = lobjTables[larrTable[0]].Where(r => long.Parse(r[lintSequence]) > llngPresent).ToList();
                 lobjCounts.Add(lobjNew.Count.ToString());
                 lobjRecords.AddRange(lobjNew.Select(r => string.Join(",", r.Select(v => v.Replace(",", " ").Replace("~", " ")))));
             }
@@ -153,8 +170,13 @@ namespace BrokerServer
 
         static string Paise(string pstrValue)
         {
+            return Scaled(pstrValue, 100);
+        }
+
+        static string Scaled(string pstrValue, decimal pdecFactor)
+        {
             decimal ldecValue;
-            return decimal.TryParse(pstrValue, NumberStyles.Float, INVARIANT, out ldecValue) ? Math.Round(ldecValue * 100).ToString(INVARIANT) : "0";
+            return decimal.TryParse(pstrValue, NumberStyles.Float, INVARIANT, out ldecValue) ? Math.Round(ldecValue * pdecFactor).ToString(INVARIANT) : "0";
         }
 
         static string Field(Dictionary<string, string> pobjRow, string pstrName)

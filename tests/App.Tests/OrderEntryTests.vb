@@ -511,4 +511,51 @@ Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A ZALVITRO currency future of the market watch (key token^1^4) opens in the order window, takes
+    ''' the quantity typed into it and is sent as its own contract, side, quantity and price.
+    ''' </summary>
+    <Fact>
+    Public Sub ACurrencyFutureOfTheWatchTakesItsTypedQuantityAndIsSentAsItsContract()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                modMDI.gfrmMDIMain = New frmMDI
+                Dim lobjHandle As IntPtr = modMDI.gfrmMDIMain.Handle
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^4^2", "INSERT INTO ZALVITROCurrencyContracts VALUES (420003, 420003, 'FUTCUR', '', 'USDINR', 1829952000, '29 Dec 2027', 'DEC', -100, 'XX', 'XX', 0, 1000, 0, 'USDINR27DECFUT', '420003', 1, 1829952000, 25000, 1);",
+                        Function() CType(modMDI.gfrmMDIMain.GetCurrentlySelectedScript("420003^1^4", Constants.General.BUY_VALUE, 0)(0), OrderEntry.OrderInfo))
+                    modMDI.gstrTransactionPwd = "trader1trans"
+                    Dim lobjRow As OrderEntry.BuySellFuturesControl = CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellFuturesControl)
+                    Dim lobjVolume As Windows.Forms.Control = Find(Of Windows.Forms.Control)(lobjForm, "txtVolume")
+                    lobjVolume.Text = "2000"
+                    ' The key typed last is let go in the quantity box.
+                    GetType(OrderEntry.BuySellFuturesControl).GetMethod("txtVolume_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjRow, {lobjVolume, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D0)})
+                    Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "83.25"
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|Order refused")
+                        Try
+                            lobjRow.SaveOrder()
+                        Catch ex As EntryPointNotFoundException
+                            ' The focus moved back through user32 once the order is sent, missing under Mono.
+                        End Try
+                        ' Until the answer is handled: the refusal is written on the main window's message board.
+                        For i As Integer = 1 To 300
+                            If Find(Of Windows.Forms.Control)(modMDI.gfrmMDIMain, "txtBroadcast").Text.Contains("Order refused") Then Exit For
+                            Windows.Forms.Application.DoEvents()
+                            Threading.Thread.Sleep(100)
+                        Next
+                    End Using
+                    Dim lstrRequest As String = lobjRequests.Single() & "&"
+                    For Each lstrField As String In {"OEToken=420003&", "OEBuySellIndicator=" & Constants.General.BUY_VALUE & "&", "OEVolume=2000&", "OEPrice=83.25&"}
+                        Assert.Contains(lstrField, lstrRequest)
+                    Next
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
 End Class

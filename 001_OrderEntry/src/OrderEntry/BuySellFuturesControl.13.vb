@@ -72,7 +72,7 @@ Namespace OrderEntry
                 If Not CType(sender, cmpTextbox).Name = "txtDisclosedVolume" Then
 
 
-                    If mobjOrderEntry.Exchange <> Constants.General.EX_NSE AndAlso mobjOrderEntry.Market <> Constants.General.MKT_DERIVATIVE_VALUE Then
+                    If mobjOrderEntry.Exchange <> Constants.General.EX_NSE AndAlso mobjOrderEntry.Market <> Constants.General.MKT_DERIVATIVE Then
                         Dim intTmpFrozen As Integer
                         intTmpFrozen = 1
 
@@ -176,7 +176,7 @@ Namespace OrderEntry
         ''' update it as well as arrow steps.
         ''' </summary>
         Private Sub txtVolume_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtVolume.KeyUp
-            If mobjOrderEntry.Exchange <> Constants.General.EX_NSE AndAlso mobjOrderEntry.Market <> Constants.General.MKT_DERIVATIVE_VALUE Then
+            If mobjOrderEntry.Exchange <> Constants.General.EX_NSE AndAlso mobjOrderEntry.Market <> Constants.General.MKT_DERIVATIVE Then
                 Dim intTmpFrozen As Integer
                 intTmpFrozen = 1
 
