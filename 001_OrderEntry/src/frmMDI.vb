@@ -1349,11 +1349,13 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_ZALVITROCurrencyContracts_Clicked()
-        OpenScreen("frmMasters")
+        Dim lobjForm As New Search.frmContractZALVITROCurrency With {.MdiParent = Me, .Exchange = EX_ZALVITRO, .Is_USECurrency = "1"}
+        lobjForm.Show()
     End Sub
 
     Private Sub mnu_NseCurrencyContracts_Clicked()
-        OpenScreen("frmMasters")
+        Dim lobjForm As New Search.frmContractNseCurrency With {.MdiParent = Me}
+        lobjForm.Show()
     End Sub
 
     Private Sub mnu_NCDEXContracts_Clicked()

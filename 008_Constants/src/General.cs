@@ -347,7 +347,8 @@ namespace Constants
         public const string TYPE_LIST_BOX = "System.Windows.Forms.ListBox";
         public const string TYPE_DATE_TIME_PICKER = "System.Windows.Forms.DateTimePicker";
         public const string CUSTOM_DATE_FORMAT = "dd/MM/yyyy";
-        public const int DOCK_POSITION_RIGHT = 2;
+        /// <summary>The docking manager's state of a panel docked on the right (Floating, DockTop, DockBottom, DockLeft, DockRight).</summary>
+        public const int DOCK_POSITION_RIGHT = 4;
 
         // Defaults of the user's settings; colours as the ARGB numbers the settings window keeps
         // (blue, red, white).

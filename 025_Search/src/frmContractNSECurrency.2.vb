@@ -19,7 +19,7 @@ Partial Public Class frmContractNseCurrency
         mobjUtilityScrip = UtilitiesHelper.UtilityScript.GetInstance()
 
         ctlExpiryDate.ExpiryDates = mobjUtilityScrip.FetchScriptExpiryDates(General.EX_NSE_VALUE, General.MKT_CURRENCY_VALUE)
-        txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(General.EX_NSE_VALUE, General.MKT_DERIVATIVE_VALUE)
+        txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(General.EX_NSE_VALUE, General.MKT_CURRENCY_VALUE)
         ' Detail fields start disabled, so they can only be filled from the server.
         EnableDisableControls(tapNSEContract.Controls, False)
         ShowDockableMsgPnl(Me, pnlFindContract, "NSECurrency Contract", General.DOCK_POSITION_RIGHT, pnlAllControls, dockmanger)
@@ -82,7 +82,7 @@ Partial Public Class frmContractNseCurrency
         ResetControls(tapNSEContract.Controls)
 
         txtSymbol.Text = ""
-        txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(General.EX_NSE_VALUE, General.MKT_DERIVATIVE_VALUE)
+        txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(General.EX_NSE_VALUE, General.MKT_CURRENCY_VALUE)
         txtInstrumentName.Text = ""
         txtOptionType.Text = ""
         txtToken.Text = ""
@@ -248,9 +248,9 @@ Partial Public Class frmContractNseCurrency
             If strReturned.Substring(0, 1) <> "1" And strReturned.Substring(2, 4).ToUpper() <> "NULL" Then
                 ' Splices a column-count and column-name row into the reply after its first "~" so
                 ' that RecordHelper can look up fields by name. For example, "0~a|b~..." becomes
-                ' "0~7|~NCCID|...|NCCOptionType~a|b~...". The count 7 must match the seven names
-                ' listed here.
-                strModifiedServerString = strReturned.Substring(0, strReturned.IndexOf("~")) & "~7|~NCCID|NCCToken|NCCInstrumentName|NCCSymbol|NCCExpiryDate|NCCStrikePrice|NCCOptionType" & strReturned.Substring(strReturned.IndexOf("~"))
+                ' "0~7|~NCNID|...|NCNOptionType~a|b~...", the names FillContractListBox reads. The count 7
+                ' must match the seven names listed here.
+                strModifiedServerString = strReturned.Substring(0, strReturned.IndexOf("~")) & "~7|~NCNID|NCNToken|NCNInstrumentName|NCNSymbol|NCNExpiryDate|NCNStrikePrice|NCNOptionType" & strReturned.Substring(strReturned.IndexOf("~"))
                 objModifyRecord = New RecordHelper(strModifiedServerString)
                 btnGetSelectedContract.Enabled = True
                 FillContractListBox(objModifyRecord)

@@ -1,6 +1,7 @@
 // Stand-in for the broker's server (not part of the product): the servlets that read the contracts
-// and users without changing them. Contract lists answer the masters rows (the column names of
-// Masters.sql, as the terminal's contract beans name them), searches the same rows bare, in the
+// and users without changing them. Contract lists answer the masters rows as a record answer (the column
+// names of Masters.sql, as the terminal's contract beans name them, in record 2, the rows from record 3,
+// where the contract screens read them), searches the same rows bare, in the
 // order of the names the screens insert; the arbitrage screens get a
 // portfolio's lines priced from the contracts; the pin mailer gets the users' address records.
 using System;
@@ -24,6 +25,8 @@ namespace BrokerServer
             { "Securities", new[] { "SCID", "SCSymbol", "SCCompanyName", "SCSeries", "BSCID", "BSCID" } },
             { "Contracts", new[] { "NCNID", "NCNToken", "NCNInstrumentName", "NCNSymbol", "NCNExpiryDate", "NCNStrikePrice", "NCNOptionType" } },
             { "ZALVITROContracts", new[] { "BCNID", "BCNToken", "BCNInstrumentType", "BCNSeriesCode", "BCNExpiryDate", "BCNStrikePrice", "BCNCallPut" } },
+            { "ZALVITROCurrencyContracts", new[] { "BCCID", "BCCToken", "BCCInstrumentType", "BCCSeriesCode", "BCCExpiryDate", "BCCStrikePrice", "BCCOptionStyle" } },
+            { "NSECurrencyContracts", new[] { "NCCID", "NCCContractToken", "NCCInstrument", "NCCSymbol", "NCCExpiryDate", "NCCStrikePrice", "NCCOptionType" } },
         };
 
         /// <summary>
@@ -48,7 +51,7 @@ namespace BrokerServer
             if (lstrTable == "Securities") lobjColumns.Add("BSCID");
             if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase))
                 return BrokerServer.Answer.Rows(SEARCH_FIELDS.ContainsKey(lstrTable) ? SEARCH_FIELDS[lstrTable] : lobjColumns.ToArray(), Filter(lobjRows, pobjParameters, pstrKey));
-            return BrokerServer.Answer.Table("", lobjColumns, Filter(lobjRows, pobjParameters, pstrKey));
+            return BrokerServer.Answer.Record("", lobjColumns, Filter(lobjRows, pobjParameters, pstrKey));
         }
 
         /// <summary>

@@ -50,4 +50,37 @@ Public Class SharedPartsTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' The NSE currency contracts screen lists each contract its search finds under its symbol and
+    ''' instrument.
+    ''' </summary>
+    <Fact>
+    Public Sub TheNSECurrencyContractsScreenListsTheContractsItsSearchFinds()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
+                        "INSERT INTO NSECurrencyContracts VALUES (420001, 1, 420001, 'FUTCUR', 'USDINR', 1830038400, '29 Dec 2027', -100, 'XX', 1000, 25000, 0, 0);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            LoginTests.LogIn()
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
+            Dim lobjRequests As New List(Of String)
+            Try
+                Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||~420001|420001|FUTCUR|USDINR|1830038400|-100|XX"), lobjForm As New Search.frmContractNseCurrency
+                    Dim lobjControl As Func(Of String, Control) = Function(n) CType(GetType(Search.frmContractNseCurrency).GetProperty(n, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjForm), Control)
+                    lobjForm.Show()
+                    lobjControl("txtSymbol").Text = "USDINR"
+                    CType(lobjControl("btnFind"), Button).PerformClick()
+                    Dim lobjItem As ListViewItem = CType(lobjControl("lstContract"), ListView).Items.Cast(Of ListViewItem).Single()
+                    Assert.Equal({"420001", "USDINR", "FUTCUR"}, {lobjItem.Text, lobjItem.SubItems(1).Text, lobjItem.SubItems(2).Text})
+                End Using
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
 End Class
