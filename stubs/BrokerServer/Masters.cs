@@ -3,7 +3,7 @@
 // rows, one per symbol and series; NSE derivatives (2, 2) Contracts rows; ZALVITRO derivatives
 // (1, 2) ZALVITROContracts rows. Ids are the tokens (the terminal keys a scrip by its id), sequence
 // ids the rows' positions; prices and ticks are in paise, expiries seconds from 1 Jan 1970 (UTC) with
-// the display form "dd MMM yyyy". Masters.zip
+// the display form "dd MMM yyyy"; its StarMFContracts rows go into the table of that name. Masters.zip
 // holds these rows in a Masters.db of the schema 022_Utilities/src/Masters.sql; DeltaDownload
 // answers the rows past the sequence ids posted, comma separated in the column order below.
 using System;
@@ -114,6 +114,12 @@ namespace BrokerServer
                                     lobjInsert.ExecuteNonQuery();
                                 }
                         }
+                        foreach (Dictionary<string, string> lobjScheme in pobjStore.Table("StarMFContracts"))
+                            using (SqliteCommand lobjInsert = new SqliteCommand("INSERT INTO StarMFContracts (" + string.Join(",", lobjScheme.Keys) + ") VALUES (" + string.Join(",", lobjScheme.Keys.Select((c, i) => "@p" + i)) + ")", lobjConnection, lobjTransaction))
+                            {
+                                foreach (string lstrValue in lobjScheme.Values) lobjInsert.Parameters.AddWithValue("@p" + lobjInsert.Parameters.Count, lstrValue);
+                                lobjInsert.ExecuteNonQuery();
+                            }
                         lobjTransaction.Commit();
                     }
                 }

@@ -52,6 +52,7 @@ namespace BrokerServer
                     case "validatetransactionpassword": return ValidateTransactionPassword(lobjUser, pobjParameters);
                     case "listbasket": case "listbasketdetails": case "addeditbasketdetails": case "deletebasket": case "listbasketorderdetail": case "addbasketorder":
                         return Basket(pstrServlet, lobjUser, pobjParameters);
+                    case "addorder" when pobjParameters["OESeries"] == "*M": return AddStarMFOrder(lobjUser, pobjParameters);
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
                     case "uploadbulkorders": return UploadBulkOrders(lobjUser, pobjParameters);
                     case "addexercise": case "editexercise": return AddExercise(lobjUser, pobjParameters, pstrServlet.Equals("EditExercise", StringComparison.OrdinalIgnoreCase));
@@ -126,6 +127,8 @@ namespace BrokerServer
                     case "getzalvitroauction": return AuctionDepth(pobjParameters);
                     case "turnoversummary": return TurnoverSummary(lobjUser, lblnAdmin, pobjParameters);
                     case "turnoverdetails": return TurnoverDetails(lobjUser, lblnAdmin, pobjParameters);
+                    case "getsipschemedetails": return SIPSchemeDetails(pobjParameters);
+                    case "addsip": return AddSip(lobjUser, pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
