@@ -68,6 +68,13 @@ namespace FasTradeListview
         public bool IsSkipOverrideBackColor { get; set; }
         public bool IsSkipOverrideFont { get; set; }
         public bool IsSkipOverrideForeColor { get; set; }
+
+        /// <summary>The text colour; once IsSkipOverrideForeColor is set, the colour settings no longer change it.</summary>
+        public override System.Drawing.Color ForeColor
+        {
+            get { return base.ForeColor; }
+            set { if (!IsSkipOverrideForeColor) base.ForeColor = value; }
+        }
         public System.Drawing.Font OverriddeFont { get; set; }
         public bool ShowFilterMenuOnRightClick { get; set; }
         public bool SelectAllOnControlA { get; set; }
