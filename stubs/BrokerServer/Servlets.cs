@@ -53,6 +53,7 @@ namespace BrokerServer
                     case "listbasket": case "listbasketdetails": case "addeditbasketdetails": case "deletebasket": case "listbasketorderdetail": case "addbasketorder":
                         return Basket(pstrServlet, lobjUser, pobjParameters);
                     case "addorder" when pobjParameters["OEMarket"] == OFS_MARKET: return AddOFSBid(lobjUser, pobjParameters);
+                    case "addorder" when pobjParameters["OESeries"] == "*M": return AddStarMFOrder(lobjUser, pobjParameters);
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
                     case "uploadbulkorders": return UploadBulkOrders(lobjUser, pobjParameters);
                     case "addexercise": case "editexercise": return AddExercise(lobjUser, pobjParameters, pstrServlet.Equals("EditExercise", StringComparison.OrdinalIgnoreCase));
@@ -130,6 +131,8 @@ namespace BrokerServer
                     case "turnoverdetails": return TurnoverDetails(lobjUser, lblnAdmin, pobjParameters);
                     case "listbulkorders_ofs": return OrderBook(lobjUser, lblnAdmin, pobjParameters);
                     case "editbulkofsorders": return EditBulkOFSOrders(lobjUser, lblnAdmin, pobjParameters);
+                    case "getsipschemedetails": return SIPSchemeDetails(pobjParameters);
+                    case "addsip": return AddSip(lobjUser, pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
