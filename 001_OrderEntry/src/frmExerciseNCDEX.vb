@@ -297,10 +297,10 @@ Partial Public Class frmExerciseNCDEX
             End If
 
             Me.ctlContractSelector.SetExchangeMarket(Constants.General.EX_NCDEX_VALUE, Constants.General.MKT_COMMODITIES_VALUE, "")
-            Me.ctlContractSelector.ExpiryDates = modMDI.gobjUtilityScript.FetchScriptExpiryDates(Constants.General.EX_NCDEX_VALUE, "")
-            Me.ctlContractSelector.ExpiryDate = modMDI.gobjUtilityScript.GetStringExpiryDate(CInt(Constants.General.EX_NCDEX_VALUE), objContract.ExpiryDate, Constants.General.MKT_COMMODITIES_VALUE)
             Me.ctlContractSelector.InstrumentName = objContract.InstrumentName
             Me.ctlContractSelector.Symbol = objContract.Symbol
+            Me.ctlContractSelector.ExpiryDates = modMDI.gobjUtilityScript.FetchScriptExpiryDates(Constants.General.EX_NCDEX_VALUE, "")
+            Me.ctlContractSelector.ExpiryDate = modMDI.gobjUtilityScript.GetStringExpiryDate(CInt(Constants.General.EX_NCDEX_VALUE), objContract.ExpiryDate, Constants.General.MKT_COMMODITIES_VALUE)
 
             Me.ctlContractSelector.OptionType = objContract.OptionType
             strStrikePrice = objContract.StrikePrice

@@ -1006,8 +1006,18 @@ Public Class frmMDI
         lobjExercise.Activate()
     End Sub
 
+    ''' <summary>The exercise (an option) or delivery (a future) of the NCDEX contract selected in the active market watch; none refuses.</summary>
     Private Sub mnu_ExerciseDeliveryNCDEX_Clicked()
-        OpenScreen("frmExerciseNCDEX")
+        Dim lstrKey As String = ""
+        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(If(lstrKey, ""), BUY_VALUE, 0)
+        Dim lobjScrip As OrderEntry.DerivativesOrderInfo = If(lobjOrders.Count = 0, Nothing, TryCast(lobjOrders(0), OrderEntry.DerivativesOrderInfo))
+        If lobjScrip IsNot Nothing AndAlso lobjScrip.ContractInfo.ExchangeId <> EX_NCDEX_VALUE Then lobjScrip = Nothing
+        Dim lobjExercise As New frmExerciseNCDEX With {.MdiParent = Me}
+        lobjExercise.Show()
+        If lobjScrip IsNot Nothing Then lobjExercise.Status = If(lobjScrip.InstrumentName.StartsWith("OPT"), ORDER_TYPE_EXERCISE, ORDER_TYPE_DELIVERY)
+        lobjExercise.Token = If(lobjScrip Is Nothing, 0, lobjScrip.Token)
+        lobjExercise.Activate()
     End Sub
 
     Private Sub mnu_LatestReports_Clicked()

@@ -1,7 +1,8 @@
 // Stand-in for the broker's server (not part of the product): option exercise requests. AddExercise
 // keeps the posted request (the EX fields of the exercise screen) in an Exercise table with its id and
-// user, when its token is an option contract and its quantity whole lots of it; EditExercise changes
-// the user's request of that id.
+// user, when its token is an option contract (any contract for a delivery, EXFlag 3) and its quantity
+// whole lots of it; EditExercise changes the user's request of that id. The NCDEX delivery screen
+// lists its warehouses from the NCDEXWarehouse rows (ListNCDEXWarehouse).
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -13,7 +14,8 @@ namespace BrokerServer
         string AddExercise(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters, bool pblnEdit)
         {
             Dictionary<string, string> lobjContract = Contract(pobjParameters["EXToken"], pobjParameters["EXDestination"]);
-            if (lobjContract == null || (lobjContract["OptionType"] != "CE" && lobjContract["OptionType"] != "PE")) return BrokerServer.Answer.Failure("Option contract " + pobjParameters["EXToken"] + " not found");
+            bool lblnDelivery = pobjParameters["EXFlag"] == "3"; // the NCDEX screen's delivery of a future
+            if (lobjContract == null || (!lblnDelivery && lobjContract["OptionType"] != "CE" && lobjContract["OptionType"] != "PE")) return BrokerServer.Answer.Failure((lblnDelivery ? "Contract " : "Option contract ") + pobjParameters["EXToken"] + " not found");
             long llngQuantity, llngLot;
             if (!long.TryParse(pobjParameters["EXQuantity"], out llngQuantity) || llngQuantity <= 0 || !long.TryParse(lobjContract["LotSize"], out llngLot) || llngQuantity % llngLot != 0)
                 return BrokerServer.Answer.Failure("Quantity should be in multiples of lot size " + lobjContract["LotSize"]);

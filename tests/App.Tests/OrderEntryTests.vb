@@ -323,16 +323,18 @@ Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>An NCDEX future of board lot 10, as the masters carry it.</summary>
+    Private Const SOYBEAN As String = "INSERT INTO NCDEXContracts (NCDID, NCDToken, NCDInstrumentName, NCDSymbol, NCDExpiryDate, NCDDisplayExpiryDate, NCDStrikePrice, NCDOptionType, NCDBoardLotQuantity, NCDTickSize, NCDName, NCDSequenceId) VALUES (410001, 410001, 'FUTCOM', 'SOYBEAN', 1829260800, '20 Dec 2027', -1, 'XX', 10, 100, 'SOYBEAN', 1);"
+
     ''' <summary>
-    ''' A commodity of the market watch (an NCDEX future of board lot 10, as the masters carry it)
-    ''' opens the order on its contract and exchange, and a quantity not in whole lots is refused.
+    ''' A commodity of the market watch (an NCDEX future) opens the order on its contract and exchange, and a quantity not in whole lots is refused.
     ''' </summary>
     <Fact>
     Public Sub ACommodityOfTheWatchOpensTheOrderOnItsContractInWholeLots()
         Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
         Using lobjFolder As New RunnerFolder(), lobjMDI As New frmMDI
             Try
-                Using lobjForm As frmFloatingOrder = OrderWindow("2^3^3^5", "INSERT INTO NCDEXContracts (NCDID, NCDToken, NCDInstrumentName, NCDSymbol, NCDExpiryDate, NCDDisplayExpiryDate, NCDStrikePrice, NCDOptionType, NCDBoardLotQuantity, NCDTickSize, NCDName, NCDSequenceId) VALUES (410001, 410001, 'FUTCOM', 'SOYBEAN', 1829260800, '20 Dec 2027', 0, '', 10, 100, 'SOYBEAN', 1);",
+                Using lobjForm As frmFloatingOrder = OrderWindow("2^3^3^5", SOYBEAN,
                         Function() CType(lobjMDI.GetCurrentlySelectedScript("410001^3^3", Constants.General.BUY_VALUE, 15)(0), OrderEntry.OrderInfo))
                     Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "4500"
                     Dim lobjOrder As OrderEntry.DerivativesOrderEntry = CType(OrderOf(lobjForm), OrderEntry.DerivativesOrderEntry)
@@ -528,6 +530,37 @@ Public Class OrderEntryTests
                     Dim lstrRequest As String = lobjRequests.Single()
                     For Each lstrField As String In {"EXNSEToken=500401&", "EXOptionType=CE&", "EXQuantity=250&"}
                         Assert.Contains(lstrField, lstrRequest & "&")
+                    Next
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The NCDEX delivery screen opened on a future lists its symbol's warehouses and sends the
+    ''' delivery (flag 3) of one lot at the warehouse chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub TheNCDEXDeliveryScreenSendsTheFuturesDeliveryAtTheWarehouseChosen()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjOrderForm As frmFloatingOrder = OrderWindow("2^3^3^5", SOYBEAN, Function() New OrderEntry.DerivativesOrderInfo With {.Exchange = "3", .Market = "3", .BackOfficeId = "CLIENT1"})
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1|5~WHID|WHSeries|WHSymbol|WHLocationName|WHDeleteFlag~~~~1|FUTCOM|SOYBEAN|INDORE|N", "0|Exercise request added"), lobjForm As New frmExerciseNCDEX
+                        lobjForm.Show()
+                        lobjForm.Status = Constants.General.ORDER_TYPE_DELIVERY
+                        lobjForm.Token = 410001
+                        Find(Of Windows.Forms.ComboBox)(lobjForm, "cboEXBuySellIndicator").Text = Constants.General.BUY
+                        Find(Of Windows.Forms.ComboBox)(lobjForm, "cboEXWarehouse").SelectedIndex = 0
+                        Find(Of Windows.Forms.Button)(lobjForm, "btnSubmit").PerformClick()
+                    End Using
+                    Assert.Contains("WHSymbol=SOYBEAN", lobjRequests(0))
+                    For Each lstrField As String In {"EXNSEToken=410001&", "EXFlag=3&", "EXQuantity=10&", "EXWarehouse=INDORE&"}
+                        Assert.Contains(lstrField, lobjRequests(1) & "&")
                     Next
                 End Using
             Finally
