@@ -1367,15 +1367,15 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_NCDEXContracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContractNCDEX With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_NMCEContracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContractNMCE With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_MCXContracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContractMCX With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_GBOTContracts_Clicked()

@@ -48,6 +48,7 @@ namespace BrokerServer
             if (lstrTable == "Securities") lobjColumns.Add("BSCID");
             if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase))
                 return BrokerServer.Answer.Rows(SEARCH_FIELDS.ContainsKey(lstrTable) ? SEARCH_FIELDS[lstrTable] : lobjColumns.ToArray(), Filter(lobjRows, pobjParameters, pstrKey));
+            if (lstrTable != "Securities") return BrokerServer.Answer.Record("", lobjColumns, Filter(lobjRows, pobjParameters, pstrKey)); // a contract screen reads its details as a record
             return BrokerServer.Answer.Table("", lobjColumns, Filter(lobjRows, pobjParameters, pstrKey));
         }
 

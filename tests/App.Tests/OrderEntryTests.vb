@@ -351,6 +351,32 @@ Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>The NCDEX, NMCE and MCX contracts items open the contract screens of their exchanges.</summary>
+    <Fact>
+    Public Sub TheCommodityContractsItemsOpenTheirExchangesContractScreens()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & SOYBEAN
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|2^3^3^5|"))
+            Using lobjMDI As New frmMDI
+                Try
+                    For Each lobjItem As KeyValuePair(Of String, Type) In {New KeyValuePair(Of String, Type)("NCDEX", GetType(Search.frmContractNCDEX)), New KeyValuePair(Of String, Type)("NMCE", GetType(Search.frmContractNMCE)), New KeyValuePair(Of String, Type)("MCX", GetType(Search.frmContractMCX))}
+                        GetType(frmMDI).GetMethod("mnu_" & lobjItem.Key & "Contracts_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                        Assert.Equal(lobjItem.Value, lobjMDI.MdiChildren.Single().GetType())
+                        lobjMDI.MdiChildren.Single().Dispose()
+                    Next
+                Finally
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>
     ''' A spread picked in the market watch (key id^exchange^200) opens the multi-leg window on its
     ''' two futures: the request carries the later future as the first leg in the order's own
