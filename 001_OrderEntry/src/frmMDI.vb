@@ -575,12 +575,15 @@ Public Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' The scrip add bar of the active market watch, as the watch's Add Scrips opens it.
+    ''' The scrip add bar of the active market watch, as the watch's Add Scrips opens it, on the
+    ''' exchange given when one is.
     ''' </summary>
-    Private Sub AddScripToMarketWatch()
+    Private Sub AddScripToMarketWatch(Optional ByVal pstrExchange As String = "")
         If gfrmActiveMarketWatch Is Nothing OrElse gfrmActiveMarketWatch.IsDisposed Then Exit Sub
         gfrmActiveMarketWatch.Activate()
         gfrmActiveMarketWatch.ShowAddScrip(True)
+        If pstrExchange = "" OrElse gfrmScripAdd Is Nothing OrElse Not gfrmScripAdd.Visible Then Exit Sub
+        CType(gfrmScripAdd.ctlScriptAdd.mobjScriptAddControlCollection.Item(0), ScriptAddControl).cboExchange.Text = pstrExchange
     End Sub
 
     Private Sub ActivateWindow(ByVal pstrWindowName As String, ByVal pstrHeader As String)
@@ -1041,15 +1044,15 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_AddNCDEXContract_Clicked()
-        AddScripToMarketWatch()
+        AddScripToMarketWatch(EX_NCDEX)
     End Sub
 
     Private Sub mnu_AddNMCEContract_Clicked()
-        AddScripToMarketWatch()
+        AddScripToMarketWatch(EX_NMCE)
     End Sub
 
     Private Sub mnu_AddMCXContract_Clicked()
-        AddScripToMarketWatch()
+        AddScripToMarketWatch(EX_MCX)
     End Sub
 
     Private Sub mnu_AddGBOTContracts_Clicked()
