@@ -575,12 +575,15 @@ Public Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' The scrip add bar of the active market watch, as the watch's Add Scrips opens it.
+    ''' The scrip add bar of the active market watch, as the watch's Add Scrips opens it, on the
+    ''' exchange given when one is.
     ''' </summary>
-    Private Sub AddScripToMarketWatch()
+    Private Sub AddScripToMarketWatch(Optional ByVal pstrExchange As String = "")
         If gfrmActiveMarketWatch Is Nothing OrElse gfrmActiveMarketWatch.IsDisposed Then Exit Sub
         gfrmActiveMarketWatch.Activate()
         gfrmActiveMarketWatch.ShowAddScrip(True)
+        If pstrExchange = "" OrElse gfrmScripAdd Is Nothing OrElse Not gfrmScripAdd.Visible Then Exit Sub
+        CType(gfrmScripAdd.ctlScriptAdd.mobjScriptAddControlCollection.Item(0), ScriptAddControl).cboExchange.Text = pstrExchange
     End Sub
 
     Private Sub ActivateWindow(ByVal pstrWindowName As String, ByVal pstrHeader As String)
@@ -1006,8 +1009,18 @@ Public Class frmMDI
         lobjExercise.Activate()
     End Sub
 
+    ''' <summary>The exercise (an option) or delivery (a future) of the NCDEX contract selected in the active market watch; none refuses.</summary>
     Private Sub mnu_ExerciseDeliveryNCDEX_Clicked()
-        OpenScreen("frmExerciseNCDEX")
+        Dim lstrKey As String = ""
+        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(If(lstrKey, ""), BUY_VALUE, 0)
+        Dim lobjScrip As OrderEntry.DerivativesOrderInfo = If(lobjOrders.Count = 0, Nothing, TryCast(lobjOrders(0), OrderEntry.DerivativesOrderInfo))
+        If lobjScrip IsNot Nothing AndAlso lobjScrip.ContractInfo.ExchangeId <> EX_NCDEX_VALUE Then lobjScrip = Nothing
+        Dim lobjExercise As New frmExerciseNCDEX With {.MdiParent = Me}
+        lobjExercise.Show()
+        If lobjScrip IsNot Nothing Then lobjExercise.Status = If(lobjScrip.InstrumentName.StartsWith("OPT"), ORDER_TYPE_EXERCISE, ORDER_TYPE_DELIVERY)
+        lobjExercise.Token = If(lobjScrip Is Nothing, 0, lobjScrip.Token)
+        lobjExercise.Activate()
     End Sub
 
     Private Sub mnu_LatestReports_Clicked()
@@ -1031,15 +1044,15 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_AddNCDEXContract_Clicked()
-        AddScripToMarketWatch()
+        AddScripToMarketWatch(EX_NCDEX)
     End Sub
 
     Private Sub mnu_AddNMCEContract_Clicked()
-        AddScripToMarketWatch()
+        AddScripToMarketWatch(EX_NMCE)
     End Sub
 
     Private Sub mnu_AddMCXContract_Clicked()
-        AddScripToMarketWatch()
+        AddScripToMarketWatch(EX_MCX)
     End Sub
 
     Private Sub mnu_AddGBOTContracts_Clicked()
@@ -1359,15 +1372,15 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_NCDEXContracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContractNCDEX With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_NMCEContracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContractNMCE With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_MCXContracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContractMCX With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_GBOTContracts_Clicked()

@@ -323,16 +323,18 @@ Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>An NCDEX future of board lot 10, as the masters carry it.</summary>
+    Private Const SOYBEAN As String = "INSERT INTO NCDEXContracts (NCDID, NCDToken, NCDInstrumentName, NCDSymbol, NCDExpiryDate, NCDDisplayExpiryDate, NCDStrikePrice, NCDOptionType, NCDBoardLotQuantity, NCDTickSize, NCDName, NCDSequenceId) VALUES (410001, 410001, 'FUTCOM', 'SOYBEAN', 1829260800, '20 Dec 2027', -1, 'XX', 10, 100, 'SOYBEAN', 1);"
+
     ''' <summary>
-    ''' A commodity of the market watch (an NCDEX future of board lot 10, as the masters carry it)
-    ''' opens the order on its contract and exchange, and a quantity not in whole lots is refused.
+    ''' A commodity of the market watch (an NCDEX future) opens the order on its contract and exchange, and a quantity not in whole lots is refused.
     ''' </summary>
     <Fact>
     Public Sub ACommodityOfTheWatchOpensTheOrderOnItsContractInWholeLots()
         Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
         Using lobjFolder As New RunnerFolder(), lobjMDI As New frmMDI
             Try
-                Using lobjForm As frmFloatingOrder = OrderWindow("2^3^3^5", "INSERT INTO NCDEXContracts (NCDID, NCDToken, NCDInstrumentName, NCDSymbol, NCDExpiryDate, NCDDisplayExpiryDate, NCDStrikePrice, NCDOptionType, NCDBoardLotQuantity, NCDTickSize, NCDName, NCDSequenceId) VALUES (410001, 410001, 'FUTCOM', 'SOYBEAN', 1829260800, '20 Dec 2027', 0, '', 10, 100, 'SOYBEAN', 1);",
+                Using lobjForm As frmFloatingOrder = OrderWindow("2^3^3^5", SOYBEAN,
                         Function() CType(lobjMDI.GetCurrentlySelectedScript("410001^3^3", Constants.General.BUY_VALUE, 15)(0), OrderEntry.OrderInfo))
                     Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "4500"
                     Dim lobjOrder As OrderEntry.DerivativesOrderEntry = CType(OrderOf(lobjForm), OrderEntry.DerivativesOrderEntry)
@@ -346,6 +348,32 @@ Public Class OrderEntryTests
                 modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
                 modMDI.DisConnectSQLLiteMasters()
             End Try
+        End Using
+    End Sub
+
+    ''' <summary>The NCDEX, NMCE and MCX contracts items open the contract screens of their exchanges.</summary>
+    <Fact>
+    Public Sub TheCommodityContractsItemsOpenTheirExchangesContractScreens()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & SOYBEAN
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|2^3^3^5|"))
+            Using lobjMDI As New frmMDI
+                Try
+                    For Each lobjItem As KeyValuePair(Of String, Type) In {New KeyValuePair(Of String, Type)("NCDEX", GetType(Search.frmContractNCDEX)), New KeyValuePair(Of String, Type)("NMCE", GetType(Search.frmContractNMCE)), New KeyValuePair(Of String, Type)("MCX", GetType(Search.frmContractMCX))}
+                        GetType(frmMDI).GetMethod("mnu_" & lobjItem.Key & "Contracts_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                        Assert.Equal(lobjItem.Value, lobjMDI.MdiChildren.Single().GetType())
+                        lobjMDI.MdiChildren.Single().Dispose()
+                    Next
+                Finally
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
         End Using
     End Sub
 
@@ -583,5 +611,37 @@ Public Class OrderEntryTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The NCDEX delivery screen opened on a future lists its symbol's warehouses and sends the
+    ''' delivery (flag 3) of one lot at the warehouse chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub TheNCDEXDeliveryScreenSendsTheFuturesDeliveryAtTheWarehouseChosen()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjOrderForm As frmFloatingOrder = OrderWindow("2^3^3^5", SOYBEAN, Function() New OrderEntry.DerivativesOrderInfo With {.Exchange = "3", .Market = "3", .BackOfficeId = "CLIENT1"})
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1|5~WHID|WHSeries|WHSymbol|WHLocationName|WHDeleteFlag~~~~1|FUTCOM|SOYBEAN|INDORE|N", "0|Exercise request added"), lobjForm As New frmExerciseNCDEX
+                        lobjForm.Show()
+                        lobjForm.Status = Constants.General.ORDER_TYPE_DELIVERY
+                        lobjForm.Token = 410001
+                        Find(Of Windows.Forms.ComboBox)(lobjForm, "cboEXBuySellIndicator").Text = Constants.General.BUY
+                        Find(Of Windows.Forms.ComboBox)(lobjForm, "cboEXWarehouse").SelectedIndex = 0
+                        Find(Of Windows.Forms.Button)(lobjForm, "btnSubmit").PerformClick()
+                    End Using
+                    Assert.Contains("WHSymbol=SOYBEAN", lobjRequests(0))
+                    For Each lstrField As String In {"EXNSEToken=410001&", "EXFlag=3&", "EXQuantity=10&", "EXWarehouse=INDORE&"}
+                        Assert.Contains(lstrField, lobjRequests(1) & "&")
+                    Next
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
 
 End Class
