@@ -2,6 +2,7 @@ Imports System.Threading
 Imports Constants
 Imports Infrastructure
 Imports SocketConnection
+Imports MWField = MultiLegMW.MultiLegMW.BROADCAST_MSG_NEW
 
 ''' <summary>
 ''' The direct broadcast: after the login the terminal starts its receiver (DirectController),
@@ -142,6 +143,8 @@ Partial Class frmMDI
                             CType(lobjForm, frmOptionAid).MessageArrived(pstrMessage)
                         End If
                     Next
+                    ' The line's prices are the contract's latest, which GetLTPFromHash and its kin read.
+                    If lstrCode = MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT Then UpdatePriceHash(GetPriceRecord(pstrMessage))
                 Case MESSAGE_TIME
                     If gfrmExchangeTime IsNot Nothing Then gfrmExchangeTime.MessageArrived(pstrMessage)
                 Case MESSAGE_INDEX
@@ -159,5 +162,16 @@ Partial Class frmMDI
             Logger.WriteLog("frmMDI RouteDirectBroadcastMessage : " & ex.Message)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A market watch line (fields as MultiLegMW's BROADCAST_MSG_NEW) as a price record in BCAST_MAP
+    ''' order; the line carries no numerator or market lot, which stay blank.
+    ''' </summary>
+    Private Function GetPriceRecord(ByVal pstrMessage As String) As String
+        Dim larrFields() As String = pstrMessage.Split("|"c)
+        Return String.Join("|", larrFields(MWField.MessageIdentifier), larrFields(MWField.Source), larrFields(MWField.Market), larrFields(MWField.Token),
+                           larrFields(MWField.NseToken), larrFields(MWField.ZalvitroToken), larrFields(MWField.LastTradePrice), larrFields(MWField.BuyPrice),
+                           larrFields(MWField.BuyQuantity), larrFields(MWField.SellPrice), larrFields(MWField.SellQuantity), "", "", larrFields(MWField.ClosePrice))
+    End Function
 
 End Class

@@ -50,6 +50,25 @@ Public Class BroadcastTests
     End Sub
 
     ''' <summary>
+    ''' A market watch line keeps its scrip's prices: an order opened on the scrip's key starts a buy
+    ''' at the best offer and a sell at the best bid, and the order window's readers find the rest.
+    ''' </summary>
+    <Fact>
+    Public Sub AMarketWatchLinePricesTheOrdersOfItsScrip()
+        LoginTests.LogIn()
+        Using lobjMDI As New frmMDI
+            ' Code, time, exchange, market, token, NSE and exchange tokens, volume, last price, change,
+            ' last quantity and time, average; buy quantity, price, total; sell quantity, price, total; close.
+            Dim lstrLine As String = "61|09:15:30|1|1|500325||500325|1200|2450.50|+|50.50|2.10|10|9:15:29|2445.00|300|2449.95|900|200|2450.05|800|2400.00" & New String("|"c, 14)
+            GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, {lstrLine})
+            Assert.Equal("2450.05", lobjMDI.GetCurrentlySelectedScriptPrice("500325^1^1", Constants.General.BUY_VALUE))
+            Assert.Equal("2449.95", lobjMDI.GetCurrentlySelectedScriptPrice("500325^1^1", Constants.General.SELL_VALUE))
+            Assert.Equal({2450.5, 2400.0}, {lobjMDI.GetLTPFromHash("500325", "1", "1"), lobjMDI.GetClosePriceFromHash("500325", "1", "1")})
+            Assert.Equal({300L, 200L}, {lobjMDI.GetBidQtyFromHash("500325", "1", "1"), lobjMDI.GetAskQtyFromHash("500325", "1", "1")})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A listener of the test stands for the broker's broadcast server: the terminal names its
     ''' session with the heartbeat's message, and a trade stream line it sends shows on the ticker.
     ''' </summary>
