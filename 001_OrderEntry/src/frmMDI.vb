@@ -41,9 +41,9 @@ Public Class frmMDI
     Public Event RefreshActivityLogAfterPartialDownload()
 
     ''' <summary>
-    ''' The last broadcast record of each contract, by GetMBPFormatKey, in BCAST_MAP order.
+    ''' The last broadcast prices of each contract, by GetMBPFormatKey.
     ''' </summary>
-    Private mobjPriceHash As Hashtable = Hashtable.Synchronized(New Hashtable)
+    Private mobjPriceHash As New BroadCast.BroadCastMap("")
     ''' <summary>
     ''' The mapped keys (MenuDataAccess.AssignShortCuts), each with the name of its menu item's
     ''' event (MYMenuItem.Name): a key runs the handler of that event, mnu_ and the name.
@@ -687,18 +687,17 @@ Public Class frmMDI
 
     ''' <summary>
     ''' Keeps a broadcast record ("|"-separated, fields in BCAST_MAP order) as the contract's
-    ''' latest prices.
+    ''' latest prices; a blank field keeps the price before it.
     ''' </summary>
     Public Sub UpdatePriceHash(ByVal pstrMessage As String)
         Dim lstrFields() As String = pstrMessage.Split("|"c)
         If lstrFields.Length <= BCAST_MAP.ClosePrice Then Exit Sub
-        mobjPriceHash(GetMBPFormatKey(lstrFields(BCAST_MAP.Source), lstrFields(BCAST_MAP.Market), lstrFields(BCAST_MAP.Token))) = lstrFields
+        mobjPriceHash.AddUpdate(CStr(GetMBPFormatKey(lstrFields(BCAST_MAP.Source), lstrFields(BCAST_MAP.Market), lstrFields(BCAST_MAP.Token))), New RecordSplitter.RecordHelper(pstrMessage))
     End Sub
 
-    Private Function GetFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String, ByVal pintField As BCAST_MAP) As String
-        Dim lstrFields() As String = TryCast(mobjPriceHash(GetMBPFormatKey(pstrExchange, pstrMarket, pstrToken)), String())
-        If lstrFields Is Nothing OrElse lstrFields(pintField).Length = 0 Then Return "0"
-        Return lstrFields(pintField)
+    ''' <summary>The contract's latest prices; all 0 before its first broadcast.</summary>
+    Private Function GetFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As BroadCast.BroadCastData
+        Return If(mobjPriceHash.GetBroadCastObj(CStr(GetMBPFormatKey(pstrExchange, pstrMarket, pstrToken))), New BroadCast.BroadCastData)
     End Function
 
     ''' <summary>
@@ -768,35 +767,35 @@ Public Class frmMDI
     End Sub
 
     Public Function GetLTPFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
-        Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.LTP))
+        Return GetFromHash(pstrToken, pstrExchange, pstrMarket).LTP
     End Function
 
     Public Function GetBidPriceFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
-        Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.BidPrice))
+        Return GetFromHash(pstrToken, pstrExchange, pstrMarket).BidPrice
     End Function
 
     Public Function GetAskPriceFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
-        Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.AskPrice))
+        Return GetFromHash(pstrToken, pstrExchange, pstrMarket).AskPrice
     End Function
 
     Public Function GetBidQtyFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Long
-        Return CLng(Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.BidQty)))
+        Return GetFromHash(pstrToken, pstrExchange, pstrMarket).BidQty
     End Function
 
     Public Function GetAskQtyFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Long
-        Return CLng(Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.AskQty)))
+        Return GetFromHash(pstrToken, pstrExchange, pstrMarket).AskQty
     End Function
 
     Public Function GetClosePriceFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As Double
-        Return Val(GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.ClosePrice))
+        Return GetFromHash(pstrToken, pstrExchange, pstrMarket).ClosePrice
     End Function
 
     Public Function GetMultiplierFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As String
-        Return GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.Numerator)
+        Return CStr(GetFromHash(pstrToken, pstrExchange, pstrMarket).Numerator)
     End Function
 
     Public Function GetMktlotFromHash(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String) As String
-        Return GetFromHash(pstrToken, pstrExchange, pstrMarket, BCAST_MAP.MktLot)
+        Return CStr(GetFromHash(pstrToken, pstrExchange, pstrMarket).MktLot)
     End Function
 
     ''' <summary>
