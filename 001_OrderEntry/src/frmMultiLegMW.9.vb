@@ -522,7 +522,7 @@ Partial Public Class frmMultiLegMW
                         ' fields look up their own FieldId.
                         lstrValue.Append(GetColumnInfo(pobjMarketWatchController, objMWField, pobjMarketWatchController.FormulaScreenFieldsHash.Item(CLng("2283")), liMWFieldCount))
                     Else
-                        lstrValue.Append(GetColumnInfo(pobjMarketWatchController, objMWField, pobjMarketWatchController.ScreenFieldsHash.Item(objMWField.FieldId), liMWFieldCount))
+                        lstrValue.Append(GetColumnInfo(pobjMarketWatchController, objMWField, pobjMarketWatchController.ScreenFieldsHash.Item(CLng(objMWField.FieldId)), liMWFieldCount))
                     End If
                     lstrValue.Append("~")
                     ' Counts only non-Nothing fields, so the index passed on matches the emitted

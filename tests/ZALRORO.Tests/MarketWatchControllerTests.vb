@@ -66,7 +66,8 @@ Public Class MarketWatchControllerTests
             Assert.Equal(2, lobjRead.MWTokensRowWise.Length)
             Assert.Equal(35011, lobjRead.MWTokensRowWise(1)(1).Token)
             Assert.Equal(35000, lobjRead.MWTokensRowWise(0)(0).Token)
-            Assert.Equal(1, lobjRead.MarketWatchCollection.Count)
+            ' The templates other than Default are listed beside it.
+            Assert.Equal(4, lobjRead.MarketWatchCollection.Count)
         Finally
             If lobjConnection IsNot Nothing Then lobjConnection.Close()
             File.Delete(lstrUserDb)

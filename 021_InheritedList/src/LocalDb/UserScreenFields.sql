@@ -33,3 +33,45 @@ CREATE TABLE MarketWatchTokens (
     MWTID INTEGER PRIMARY KEY, MWTMWID INTEGER, MWTRowNo INTEGER, MWTLegId INTEGER, MWTEXID INTEGER, MWTSegmentId INTEGER,
     MWTToken INTEGER, MWNSEToken INTEGER, MWBSEToken INTEGER, MWTCreatedBy INTEGER, MWTCreatedAt TEXT, MWTLastUpdatedBy INTEGER,
     MWTLastUpdatedAt TEXT, MWTFIELD1 INTEGER, MWTFIELD2 TEXT, MWTFIELD3 TEXT, MWTFIELD4 TEXT, MWTROWSTATE INTEGER);
+-- The templates that TemporaryMW copies, by name, into each temporary watch (an option chain, an
+-- offer for sale, the lists' "add to market watch"): their legs (MWFIELD4, one name a leg) and
+-- columns, the screen fields of Screens.db (MWFFieldId = SFID, MWFFIELD3 the width).
+INSERT INTO MarketWatch VALUES (1, 0, 'Default', 1, 3, 1, 0, 0, 0, '2026-01-01 00:00:00', 0, NULL, 0, NULL, '', '', 1, '1', 'N');
+INSERT INTO MarketWatch VALUES (2, 0, 'OptionChain', 2, 3, 2, 0, 0, 0, '2026-01-01 00:00:00', 0, NULL, 0, NULL, '', 'Put,Call', 1, '1', 'N');
+INSERT INTO MarketWatch VALUES (3, 0, 'Offer For Sale', 1, 3, 2, 0, 0, 0, '2026-01-01 00:00:00', 0, NULL, 0, NULL, '', 'ZALVITRO,NSE', 1, '1', 'N');
+INSERT INTO MarketWatch VALUES (4, 0, 'OFFER FOR SALE(ZALVITRO)', 1, 3, 1, 0, 0, 0, '2026-01-01 00:00:00', 0, NULL, 0, NULL, '', '', 1, '1', 'N');
+INSERT INTO MarketWatchFields (MWFMWID, MWFLegId, MWFPosition, MWFFieldId, MWFFIELD3, MWFFMId, MWFSortSequence,
+    MWFSortOrder, MWFCreatedBy, MWFCreatedAt, MWFROWSTATE) VALUES
+    (1, 0, 0, 37, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (1, 0, 1, 15, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (1, 0, 2, 16, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (1, 0, 3, 19, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (1, 0, 4, 18, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (1, 0, 5, 8, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 1, 0, 40, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 1, 1, 41, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 1, 2, 8, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 1, 3, 15, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 1, 4, 16, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 1, 5, 19, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 1, 6, 18, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 0, 0, 15, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 0, 1, 16, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 0, 2, 19, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 0, 3, 18, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (2, 0, 4, 8, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 0, 0, 37, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 0, 1, 15, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 0, 2, 16, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 0, 3, 19, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 0, 4, 18, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 0, 5, 8, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 1, 0, 16, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 1, 1, 19, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (3, 1, 2, 8, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (4, 0, 0, 37, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (4, 0, 1, 15, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (4, 0, 2, 16, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (4, 0, 3, 19, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (4, 0, 4, 18, '70', 0, 0, 0, 0, '2026-01-01 00:00:00', 1),
+    (4, 0, 5, 8, '80', 0, 0, 0, 0, '2026-01-01 00:00:00', 1);
