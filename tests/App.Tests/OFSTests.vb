@@ -21,6 +21,9 @@ Public Class OFSTests
     <Fact>
     Public Sub AnOFSBidOfWholeLotsGoesToTheServerWithTheOffersScripQuantityAndPrice()
         Dim lobjRequests As New List(Of String)
+        ' The quote watch is copied on the user's database: not on one an earlier test left open.
+        If modMDI.gobjSQLLiteUserScreenFieldsCon IsNot Nothing Then modMDI.gobjSQLLiteUserScreenFieldsCon.Close()
+        modMDI.gobjSQLLiteUserScreenFieldsCon = Nothing
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, OFFERS, "0|Order 1000000001 Pending|0")
             Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
                 lobjConnection.Open()
@@ -35,6 +38,8 @@ Public Class OFSTests
                 Using lobjForm As New frmOFS
                     lobjForm.Show()
                     WaitFor(Function() lobjForm.Controls.Find("txtSymbol", True)(0).Text <> "" OrElse CType(lobjForm.Controls.Find("ctlInheritedList", True)(0), ListView).SelectedItems.Count > 0)
+                    ' The quote watch, copied from the shipped template of a ZALVITRO offer, lists the offer's scrip.
+                    Assert.Contains("532540", CStr(CObj(lobjForm.Controls.Find("ctlMarketWatchControl", True)(0)).GetKeys(-1, -1)))
                     lobjForm.Controls.Find("btnOFSBuy", True)(0).Select()
                     CType(lobjForm.Controls.Find("btnOFSBuy", True)(0), Button).PerformClick()
                     Assert.Equal({"GAMMA", "10"}, {lobjForm.Controls.Find("txtSymbol", True)(0).Text, lobjForm.Controls.Find("txtQuantity", True)(0).Text})

@@ -153,9 +153,9 @@ Namespace UtilitiesHelper
             Return FirstScript(Query(lstrSql, pintExchangeId, pintMarketId, Upper(pstrSymbol), Upper(pstrInstrumentName), Val(pstrExpiryDate), Val(pstrStrikePrice), Upper(pstrOptionType)))
         End Function
 
-        ''' <summary>Symbols of an exchange and market, optionally of one instrument, sorted.</summary>
+        ''' <summary>Symbols of an exchange and market, optionally of the instruments whose names begin with the one given (OPT: OPTSTK, OPTIDX), sorted.</summary>
         Public Function GetScriptSymbols(ByVal Exchange As Integer, Optional ByVal Market As Integer = -1, Optional ByVal pstrInstrumentName As String = "", Optional ByVal pstrSeries As String = "", Optional ByVal pblnShowName As Boolean = False, Optional ByVal pblnAll As Boolean = False, Optional ByVal pstrExpiryDate As String = "", Optional ByVal pstrOptionType As String = "") As String()
-            Dim lstrSql As String = "SELECT DISTINCT Symbol FROM MYCONTRACTS WHERE Exchange = @p0 AND (@p1 <= 0 OR Market = @p1) AND (@p2 = '' OR UPPER(InstrumentName) = @p2) ORDER BY Symbol"
+            Dim lstrSql As String = "SELECT DISTINCT Symbol FROM MYCONTRACTS WHERE Exchange = @p0 AND (@p1 <= 0 OR Market = @p1) AND (@p2 = '' OR UPPER(InstrumentName) LIKE @p2 || '%') ORDER BY Symbol"
             If Market = MKT_EQUITY_VALUE OrElse Market = MKT_EGR_VALUE Then lstrSql = "SELECT DISTINCT Symbol FROM " & SecuritiesOf(Exchange, Market) & " ORDER BY Symbol"
             Return Column(Query(lstrSql, Exchange, Market, Upper(pstrInstrumentName)))
         End Function
