@@ -39,7 +39,9 @@ Public Class OFSTests
                     lobjForm.Show()
                     WaitFor(Function() lobjForm.Controls.Find("txtSymbol", True)(0).Text <> "" OrElse CType(lobjForm.Controls.Find("ctlInheritedList", True)(0), ListView).SelectedItems.Count > 0)
                     ' The quote watch, copied from the shipped template of a ZALVITRO offer, lists the offer's scrip.
-                    Assert.Contains("532540", CStr(CObj(lobjForm.Controls.Find("ctlMarketWatchControl", True)(0)).GetKeys(-1, -1)))
+                    Dim lobjWatch As Object = lobjForm.Controls.Find("ctlMarketWatchControl", True)(0)
+                    WaitFor(Function() lobjWatch.GetKeys(-1, -1) IsNot Nothing)
+                    Assert.Contains("532540", CStr(lobjWatch.GetKeys(-1, -1)))
                     lobjForm.Controls.Find("btnOFSBuy", True)(0).Select()
                     CType(lobjForm.Controls.Find("btnOFSBuy", True)(0), Button).PerformClick()
                     Assert.Equal({"GAMMA", "10"}, {lobjForm.Controls.Find("txtSymbol", True)(0).Text, lobjForm.Controls.Find("txtQuantity", True)(0).Text})
