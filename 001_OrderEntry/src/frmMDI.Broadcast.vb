@@ -130,6 +130,16 @@ Partial Class frmMDI
                     If gfrmMarketByPrice IsNot Nothing Then gfrmMarketByPrice.MessageArrived(pstrMessage)
                     ' An open chart subscribed to the scrip's depth takes its bars from the same message.
                     If Is_ChartsOpen() Then SendDataToChart(pstrMessage)
+                    ' With Refresh MTM on, the net positions' CMP and MTM follow the depth of their scrips.
+                    If gblnRefreshMTM Then
+                        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                            If TypeOf lobjForm Is frmMasters Then
+                                CType(lobjForm, frmMasters).RefreshMTMInNetPostion(pstrMessage)
+                            ElseIf TypeOf lobjForm Is frmListNetPosition AndAlso lobjForm.Visible Then
+                                CType(lobjForm, frmListNetPosition).UpdateMTM(pstrMessage)
+                            End If
+                        Next
+                    End If
                 Case MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT, MessageIdentifiers.MESSAGE_OPEN_INTEREST_TEXT
                     If gfrmMarketWatch IsNot Nothing Then
                         For Each lobjWatch As frmMultiLegMW In gfrmMarketWatch.ToArray()

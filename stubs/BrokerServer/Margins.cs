@@ -17,16 +17,21 @@ namespace BrokerServer
     public partial class Servlets
     {
         /// <summary>
-        /// The net position with M2M+PL (booked P/L and M2M) last and its closing totals record,
-        /// labelled "Total" in field 1 (USERID), where the screen looks for it.
+        /// The net position with M2M+PL (booked P/L and M2M) and the exchange's name (which the
+        /// screen's depth subscription reads) last, and its closing totals record, labelled "Total"
+        /// in field 1 (USERID), where the screen looks for it.
         /// </summary>
         string NetPositionBook(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
             List<Dictionary<string, string>> lobjRows = Positions(pobjUser, pblnAdmin, pobjParameters).ToList();
-            foreach (Dictionary<string, string> lobjRow in lobjRows) lobjRow["M2M+PL"] = Text(Number(lobjRow["P/L"]) + Number(lobjRow["M2M"]));
+            foreach (Dictionary<string, string> lobjRow in lobjRows)
+            {
+                lobjRow["M2M+PL"] = Text(Number(lobjRow["P/L"]) + Number(lobjRow["M2M"]));
+                lobjRow["Exchange"] = EXCHANGE_NAMES[(int)Number(lobjRow["EXCH"]) % EXCHANGE_NAMES.Length];
+            }
             lobjRows = WithTotals(lobjRows, "B. Qty", "B. Val", "S. Qty.", "S. Val", "P/L", "M2M", "M2M+PL");
             lobjRows[lobjRows.Count - 1]["USERID"] = "Total";
-            return BrokerServer.Answer.Table("", POSITION_FIELDS.Concat(new[] { "M2M+PL" }).ToList(), lobjRows);
+            return BrokerServer.Answer.Table("", POSITION_FIELDS.Concat(new[] { "M2M+PL", "Exchange" }).ToList(), lobjRows);
         }
 
         /// <summary>

@@ -215,6 +215,42 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' With Refresh MTM on, the net position subscribes the depth of its rows' scrips, and a depth
+    ''' line of the scrip moves the row's CMP and its M2M: long 3 at 2450, now 2470.
+    ''' </summary>
+    <Fact>
+    Public Sub ADepthLineMovesTheNetPositionsCMPAndM2M()
+        Const POSITIONS As String = "0||2|25~SELECT|USERID|Dealer Id|Client|EXCH|MKT|Token|Symbol|Series|B. Qty|B. Val|S. Qty.|S. Val|B/F Qty|C/F Qty|C/F Av Pr|CMP|P/L|M2M|Intra/CNC|Intra/CNC Flag|Unique Identifier|CMP Identifier|M2M+PL|Exchange" &
+            "~N|N|S|S|N|N|N|S|S|N|N|N|N|N|N|N|N|N|N|S|S|S|S|N|S~64|64|88|72|48|40|64|64|64|64|64|72|64|72|72|88|56|56|56|88|128|208|128|56|72~1|2|3|4|5|6|7|8|9|10|11|12|13|14|15|16|17|18|19|20|21|22|23|24|25" &
+            "~500325|7|admin|CLIENT1|1|1|500325|ALPHA|EQ|3|7350|0|0|0|3|2450|2450|0|0|INTRA|N|500325^1^1^1^CLIENT1^N^7|500325^1^1|0|ZALVITRO~|||||||||3|7350|0|0|||||0|0|||||0|"
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        modMDI.gblnRefreshMTM = True
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                lobjPositions.Show()
+                lobjPositions.RefreshForm(POSITIONS, "")
+                GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"60|09:15:30|1|1|500325||500325|1200|2470.00" & New String("|"c, 48)})
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjPositions.Controls.Find("ctlInheritedList_NetPosition", True)(0), InheritedList.InheritedVirtualListfast)
+                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                While lobjList.GetItemAt(0, lobjList.GetColumnIndex("CMP")) <> "2470.00" AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Assert.Equal({"2470.00", FormatNumber(60, 2)}, {lobjList.GetItemAt(0, lobjList.GetColumnIndex("CMP")), lobjList.GetItemAt(0, lobjList.GetColumnIndex("M2M"))})
+            Finally
+                lobjPositions.IsStopAutoupdateThread = True
+                modMDI.gblnRefreshMTM = False
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The order trade summary's Refresh lists the server's answer, which comes on the answer's
     ''' own thread, and counts its orders without the totals row.
     ''' </summary>
