@@ -64,27 +64,8 @@ namespace BrokerServer
             if (Field(lobjScheme, lblnPurchase ? "PurchaseAllowed" : "RedemptionAllowed") != "Y") return BrokerServer.Answer.Failure((lblnPurchase ? "Purchase" : "Redemption") + " of " + lobjScheme["SchemeCode"] + " is not allowed");
             if (lblnPurchase ? ldecPrice < Number(lobjScheme["MinimumPurchaseAmount"]) : ldecVolume < Number(lobjScheme["MinimumRedemptionQty"]))
                 return BrokerServer.Answer.Failure(lblnPurchase ? "Purchase amount must be at least " + lobjScheme["MinimumPurchaseAmount"] : "Redemption quantity must be at least " + lobjScheme["MinimumRedemptionQty"]);
-            Dictionary<string, string> lobjOrder = Store.NewRow();
-            long llngId = mobjStore.NextId("Order", "OEID");
-            lobjOrder["OEID"] = llngId.ToString();
-            lobjOrder["OEOrderNumber"] = (1000000000L + llngId).ToString();
-            lobjOrder["OEUSID"] = pobjUser["USID"];
-            lobjOrder["OEUSLOGINID"] = pobjUser["USLoginId"];
-            string lstrClient = Parameter(pobjParameters, n => n.EndsWith("BackOfficeId", StringComparison.OrdinalIgnoreCase));
-            lobjOrder["OEUSBackOfficeId"] = string.IsNullOrEmpty(lstrClient) ? Field(pobjUser, "USBackOfficeId") : lstrClient;
-            lobjOrder["OESource"] = pobjParameters["OEDestination"];
-            lobjOrder["OEMarket"] = pobjParameters["OEMarket"];
-            lobjOrder["OEToken"] = lobjScheme["UniqueNo"];
-            lobjOrder["OESymbol"] = lobjScheme["SchemeCode"];
-            lobjOrder["OESeries"] = "*M";
-            lobjOrder["OEBuySellIndicator"] = lblnPurchase ? "1" : "2";
-            lobjOrder["OEVolume"] = lobjOrder["OEVolumeRemaining"] = Text(ldecVolume);
-            lobjOrder["OEVolumeFilledToday"] = "0";
-            lobjOrder["OEPrice"] = Text(ldecPrice);
-            lobjOrder["OEStatus"] = PENDING;
-            lobjOrder["OEProClientIndicator"] = pobjParameters["OEProClientIndicator"] ?? "1";
-            lobjOrder["OEEntryDateTime"] = lobjOrder["OELastModifiedDateTime"] = Now();
-            mobjStore.Table("Order").Add(lobjOrder);
+            Dictionary<string, string> lobjOrder = NewOrder(pobjUser, pobjParameters, new Dictionary<string, string> { { "Exchange", pobjParameters["OEDestination"] }, { "Market", pobjParameters["OEMarket"] }, { "Token", lobjScheme["UniqueNo"] }, { "Symbol", lobjScheme["SchemeCode"] }, { "Series", "*M" } },
+                lblnPurchase ? "1" : "2", ldecVolume, ldecPrice);
             mobjStore.Save();
             return BrokerServer.Answer.Table("Order " + lobjOrder["OEOrderNumber"] + " " + lobjOrder["OEStatus"], ORDER_FIELDS, new[] { lobjOrder });
         }

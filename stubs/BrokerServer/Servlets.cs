@@ -208,6 +208,19 @@ namespace BrokerServer
             if (lstrSide == null) return BrokerServer.Answer.Failure("Buy or sell is missing");
             string lstrCheck = CheckOrder(pobjUser, lobjContract, lstrSide, ldecVolume, ldecPrice, null);
             if (lstrCheck != null) return BrokerServer.Answer.Failure(lstrCheck);
+            Dictionary<string, string> lobjOrder = NewOrder(pobjUser, pobjParameters, lobjContract, lstrSide, ldecVolume, ldecPrice);
+            if (pobjParameters["OEMarket"] == OFS_MARKET) lobjOrder["OEMarket"] = OFS_MARKET;
+            Match(lobjContract);
+            mobjStore.Save();
+            return BrokerServer.Answer.Table("Order " + lobjOrder["OEOrderNumber"] + " " + lobjOrder["OEStatus"], ORDER_FIELDS, new[] { lobjOrder });
+        }
+
+        /// <summary>
+        /// A pending order of the user (or of the client the request names) for the contract row's
+        /// exchange, market, token, symbol and series, added to the Order table; the caller saves.
+        /// </summary>
+        Dictionary<string, string> NewOrder(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters, Dictionary<string, string> pobjContract, string pstrSide, decimal pdecVolume, decimal pdecPrice)
+        {
             Dictionary<string, string> lobjOrder = Store.NewRow();
             long llngId = mobjStore.NextId("Order", "OEID");
             lobjOrder["OEID"] = llngId.ToString();
@@ -216,24 +229,21 @@ namespace BrokerServer
             lobjOrder["OEUSLOGINID"] = pobjUser["USLoginId"];
             string lstrClient = Parameter(pobjParameters, n => n.EndsWith("BackOfficeId", StringComparison.OrdinalIgnoreCase));
             lobjOrder["OEUSBackOfficeId"] = string.IsNullOrEmpty(lstrClient) ? Field(pobjUser, "USBackOfficeId") : lstrClient;
-            lobjOrder["OESource"] = lobjContract["Exchange"];
-            lobjOrder["OEMarket"] = lobjContract["Market"];
-            if (pobjParameters["OEMarket"] == OFS_MARKET) lobjOrder["OEMarket"] = OFS_MARKET;
-            lobjOrder["OEToken"] = lobjContract["Token"];
-            lobjOrder["OESymbol"] = lobjContract["Symbol"];
-            lobjOrder["OESeries"] = lobjContract["Series"];
-            lobjOrder["OEBuySellIndicator"] = lstrSide;
-            lobjOrder["OEVolume"] = Text(ldecVolume);
-            lobjOrder["OEVolumeRemaining"] = Text(ldecVolume);
+            lobjOrder["OESource"] = pobjContract["Exchange"];
+            lobjOrder["OEMarket"] = pobjContract["Market"];
+            lobjOrder["OEToken"] = pobjContract["Token"];
+            lobjOrder["OESymbol"] = pobjContract["Symbol"];
+            lobjOrder["OESeries"] = pobjContract["Series"];
+            lobjOrder["OEBuySellIndicator"] = pstrSide;
+            lobjOrder["OEVolume"] = Text(pdecVolume);
+            lobjOrder["OEVolumeRemaining"] = Text(pdecVolume);
             lobjOrder["OEVolumeFilledToday"] = "0";
-            lobjOrder["OEPrice"] = Text(ldecPrice);
+            lobjOrder["OEPrice"] = Text(pdecPrice);
             lobjOrder["OEStatus"] = PENDING;
             lobjOrder["OEProClientIndicator"] = pobjParameters["OEProClientIndicator"] ?? "1";
             lobjOrder["OEEntryDateTime"] = lobjOrder["OELastModifiedDateTime"] = Now();
             mobjStore.Table("Order").Add(lobjOrder);
-            Match(lobjContract);
-            mobjStore.Save();
-            return BrokerServer.Answer.Table("Order " + lobjOrder["OEOrderNumber"] + " " + lobjOrder["OEStatus"], ORDER_FIELDS, new[] { lobjOrder });
+            return lobjOrder;
         }
 
         string EditOrder(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
