@@ -130,12 +130,13 @@ Partial Class frmMDI
                     If gfrmMarketByPrice IsNot Nothing Then gfrmMarketByPrice.MessageArrived(pstrMessage)
                     ' An open chart subscribed to the scrip's depth takes its bars from the same message.
                     If Is_ChartsOpen() Then SendDataToChart(pstrMessage)
-                    ' With Refresh MTM on, the net positions' CMP and MTM follow the depth of their scrips.
+                    ' With Refresh MTM on, the net positions' CMP and MTM follow the depth of their scrips; one
+                    ' that a frmMasters holds gets the line through it, once.
                     If gblnRefreshMTM Then
                         For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                             If TypeOf lobjForm Is frmMasters Then
                                 CType(lobjForm, frmMasters).RefreshMTMInNetPostion(pstrMessage)
-                            ElseIf TypeOf lobjForm Is frmListNetPosition AndAlso lobjForm.Visible Then
+                            ElseIf TypeOf lobjForm Is frmListNetPosition AndAlso lobjForm.Visible AndAlso Not (lobjForm.Parent IsNot Nothing AndAlso TypeOf lobjForm.Parent.FindForm() Is frmMasters) Then
                                 CType(lobjForm, frmListNetPosition).UpdateMTM(pstrMessage)
                             End If
                         Next
