@@ -1849,7 +1849,11 @@ Public Class frmMDI
         If Me.ActiveMdiChild Is Nothing Then Exit Sub
         Dim lobjLists As New List(Of Control)
         FindShownLists(Me.ActiveMdiChild, lobjLists)
-        If lobjLists.Count = 0 Then Exit Sub
+        If lobjLists.Count = 0 Then
+            ' A market watch draws its rows itself; its own Export As CSV writes them.
+            If TypeOf Me.ActiveMdiChild Is frmMultiLegMW Then CType(Me.ActiveMdiChild, frmMultiLegMW).mntExportAsCSV_Click(Nothing, EventArgs.Empty)
+            Exit Sub
+        End If
         ExportData.frmExport.ListViewCtl2 = lobjLists(0)
         ExportData.frmExport.ListViewCtl1 = If(lobjLists.Count > 1, lobjLists(1), Nothing)
         ExportData.frmExport.UserName = gobjUtilityLoginDetails.UserLoginId

@@ -1,0 +1,60 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The main window's Export on an active market watch, its Load Layout, and the colour rules of the
+''' books as the order book draws them.
+''' </summary>
+Public Class WatchLayoutColourTests
+
+    ''' <summary>
+    ''' A watch of the scrips ALPHA and BETA (500325^1^1, 500112^1^1) with the last trade price alone.
+    ''' </summary>
+    Private Shared ReadOnly WATCH As String = String.Join("~", "0||19", "5|7|MW5|1|3|7||7||||||^0^0||1|N|1||", "0||1|14", "43|8|0|0|Last Trade Price|||2|0|2|8|||",
+        "0||2|77", "61||1|1|500325||||2450" & New String("|"c, 69), "61||1|1|500112||||810" & New String("|"c, 69), "0||2|6", "8|1|1|500325|1|", "9|1|1|500112|1|")
+
+    ''' <summary>
+    ''' The main window shown, for its active window, without its start (the login).
+    ''' </summary>
+    Private Shared Sub ShowWithoutLogin(ByVal pobjMDI As frmMDI)
+        GetType(Form).GetEvent("Load").RemoveEventHandler(pobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), pobjMDI, "frmMDI_Load"))
+        pobjMDI.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Export on an active market watch, which holds no list, writes the watch's rows through the
+    ''' watch's own Export As CSV: its shown columns, then a line a scrip.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportOnAnActiveMarketWatchWritesTheWatchsRows()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Dim lstrFile As String = Nothing
+        Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, WATCH), lobjMDI As New frmMDI
+            modMDI.gfrmMDIMain = lobjMDI
+            Try
+                ShowWithoutLogin(lobjMDI)
+                Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI}
+                lobjWatch.Show()
+                lobjWatch.LoadMultiLegMW(5)
+                ' The file is named after the watch as it loaded.
+                lstrFile = IO.Path.Combine(IO.Path.GetTempPath(), CStr(GetType(frmMultiLegMW).GetField("mstrMarketWatchName", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjWatch)) & ".csv")
+                IO.File.Delete(lstrFile)
+                GetType(frmMDI).GetMethod("mnu_ExportToExcel_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                Dim ldtmEnd As Date = Date.Now.AddSeconds(10)
+                While Not IO.File.Exists(lstrFile) AndAlso Date.Now < ldtmEnd
+                    Threading.Thread.Sleep(50)
+                End While
+                Threading.Thread.Sleep(200)
+                Assert.Equal({"Last Trade Price", "2450", "810"}, IO.File.ReadAllLines(lstrFile))
+            Finally
+                modMDI.gfrmMarketWatch.Clear()
+                modMDI.gfrmMDIMain = Nothing
+                If lstrFile IsNot Nothing Then IO.File.Delete(lstrFile)
+            End Try
+        End Using
+    End Sub
+
+End Class
