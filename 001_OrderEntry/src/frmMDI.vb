@@ -1763,6 +1763,22 @@ Public Class frmMDI
         SaveSettings()
     End Sub
 
+    ''' <summary>
+    ''' Reads the layout that Save Layout stored (the one the login reads) and puts each open
+    ''' window where it has that window.
+    ''' </summary>
+    Private Sub mnu_LoadLayout_Clicked()
+        If Not GUI.FormDetails.SaveWindowsLocationAndSize Then Exit Sub
+        If gblnZALROROSelf OrElse gblnZALROROAll Then
+            GUI.FormDetails.WindowsLocationAndSize = UserWindowSettingsSQL.GetWindowsLocationAndSize(gobjUserScreenFieldsConn, gobjUtilityLoginDetails.UserId)
+        Else
+            GUI.FormDetails.WindowsLocationAndSize = UserWindowSettings.GetWindowsLocationAndSize(gobjSQLLiteUserScreenFieldsCon, gobjUtilityLoginDetails.UserId)
+        End If
+        For Each lobjForm As GUI.cmpForm In Me.MdiChildren.OfType(Of GUI.cmpForm)()
+            lobjForm.SetFormDetails()
+        Next
+    End Sub
+
     Private Sub mnu_Help_Clicked()
         OpenScreen("frmDownloadProductHelp")
     End Sub

@@ -57,4 +57,34 @@ Public Class WatchLayoutColourTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Load Layout reads the layout that Save Layout stored for the user and puts an open window
+    ''' that it names back at its place and size.
+    ''' </summary>
+    <Fact>
+    Public Sub LoadLayoutPutsAnOpenWindowWhereTheSavedLayoutHasIt()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        If modMDI.gobjSQLLiteUserScreenFieldsCon IsNot Nothing Then modMDI.gobjSQLLiteUserScreenFieldsCon.Close()
+        modMDI.gobjSQLLiteUserScreenFieldsCon = Nothing
+        Using lobjFolder As New RunnerFolder(Constants.General.DATABASE_USER_SCREEN_FIELDS & ".db"), lobjMDI As New frmMDI
+            Try
+                Assert.True(Utilities.LocalDbUtility.OpenUserSpecificDatabase(modMDI.gobjSQLLiteUserScreenFieldsCon, 7, Constants.General.DATABASE_USER_SCREEN_FIELDS, False))
+                UserWindowSettings.OpenTable(modMDI.gobjSQLLiteUserScreenFieldsCon, 7)
+                Dim lobjSaved As New Hashtable From {{"FRMLISTACTIVITYLOG", New GUI.WindowLocationAndSize("FRMLISTACTIVITYLOG", 40, 30, 500, 300)}}
+                UserWindowSettings.SaveWindowsLocationAndSize(modMDI.gobjSQLLiteUserScreenFieldsCon, lobjSaved, False)
+                GUI.FormDetails.SaveWindowsLocationAndSize = True
+                ShowWithoutLogin(lobjMDI)
+                Dim lobjWindow As New GUI.cmpForm With {.Name = "frmListActivityLog", .MdiParent = lobjMDI, .StartPosition = FormStartPosition.Manual, .Location = New Point(200, 150), .Size = New Size(320, 200)}
+                lobjWindow.Show()
+                GetType(frmMDI).GetMethod("mnu_LoadLayout_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                Assert.Equal(New Rectangle(40, 30, 500, 300), lobjWindow.Bounds)
+            Finally
+                GUI.FormDetails.SaveWindowsLocationAndSize = False
+                modMDI.gobjSQLLiteUserScreenFieldsCon.Close()
+                modMDI.gobjSQLLiteUserScreenFieldsCon = Nothing
+            End Try
+        End Using
+    End Sub
+
 End Class
