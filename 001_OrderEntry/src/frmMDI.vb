@@ -132,6 +132,9 @@ Public Class frmMDI
         Else
             GetUserSettings()
         End If
+        ' The lists' colour rules of this user (Color Settings), as the user settings' Save sets them.
+        InheritedList.InheritedList.ListColorController = New MyColorConfiguration.ColorController(gobjUtilityLoginDetails.UserId, Application.StartupPath, gblnZALROROAll OrElse gblnZALROROSelf)
+        FasTradeListview.ObjectListView.ListColorController = InheritedList.InheritedList.ListColorController
         ListMarketWatches()
         ListIndices()
         FillIndicesPanel()

@@ -208,7 +208,7 @@ namespace FasTradeListview
         public OLVListItem MakeListViewItem(int index) { return MakeListViewItem(GetModelObject(index)); }
         public OLVListItem MakeListViewItemNew(int index) { return MakeListViewItem(index); }
 
-        /// <summary>Builds the row of a model: one cell per column, in column order.</summary>
+        /// <summary>Builds the row of a model: one cell per column, in column order, coloured by its form's colour rules.</summary>
         public OLVListItem MakeListViewItem(object model)
         {
             var item = new OLVListItem(model);
@@ -217,7 +217,43 @@ namespace FasTradeListview
             for (int i = 1; i < columns.Count; i++)
                 item.SubItems.Add(columns[i] is OLVColumn ? ((OLVColumn)columns[i]).GetStringValue(model) : "");
             item.Checked = mChecked.Contains(model);
+            ApplyColorRules(item);
             return item;
+        }
+
+        /// <summary>With colours on, each rule of the list's form (ListColorController.GetInfo) whose column's text
+        /// meets its condition gives the row its colours and font; of several, the lowest priority number wins.</summary>
+        private void ApplyColorRules(OLVListItem item)
+        {
+            Form form = FindForm();
+            if (!UseColor || ListColorController == null || form == null) return;
+            var rules = ((dynamic)ListColorController).GetInfo(form.Name) as IEnumerable;
+            if (rules == null) return;
+            foreach (dynamic rule in rules.Cast<object>().OrderByDescending(r => (int)((dynamic)r).Priority))
+            {
+                string name = ((string)rule.ColumnIdentifier ?? "").Trim();
+                var column = Columns.Cast<ColumnHeader>().FirstOrDefault(c => string.Equals(c.Text.Trim(), name, StringComparison.OrdinalIgnoreCase));
+                if (column == null || !Meets(item.SubItems[column.Index].Text, (string)rule.ComparisonCondition, (string)rule.CompareValue ?? "")) continue;
+                item.BackColor = rule.BackColor;
+                item.ForeColor = rule.ForeColor;
+                if (rule.Font != null) item.Font = rule.Font;
+            }
+        }
+
+        /// <summary>"=" matches text alike but for case and blanks; the others compare numbers, a blank cell as 0.</summary>
+        private static bool Meets(string text, string condition, string value)
+        {
+            if (condition == "=") return string.Equals(text.Trim(), value.Trim(), StringComparison.OrdinalIgnoreCase);
+            decimal left, right;
+            if (!decimal.TryParse(text.Trim().Length == 0 ? "0" : text, out left) || !decimal.TryParse(value, out right)) return false;
+            switch (condition)
+            {
+                case ">": return left > right;
+                case "<": return left < right;
+                case ">=": return left >= right;
+                case "<=": return left <= right;
+                default: return false;
+            }
         }
 
         protected override void OnCacheVirtualItems(CacheVirtualItemsEventArgs e)

@@ -87,4 +87,37 @@ Public Class WatchLayoutColourTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A colour rule saved for the order book (Buy/Sell = BUY on navy) colours its buy rows, and
+    ''' no other, with colours on.
+    ''' </summary>
+    <Fact>
+    Public Sub ASavedColourRuleColoursTheMatchingRowsOfTheOrderBook()
+        LoginTests.LogIn()
+        Const ORDERS As String = "0||2|10~OEID|Exch|Market|Symbol|Buy/Sell|Qty|Pending Qty|Price|Value|Status~N|S|S|S|S|N|N|N|N|S~40|80|80|80|60|40|80|60|60|80~1|2|3|4|5|6|7|8|9|10" &
+            "~1|ZALVITRO|Equity|ALPHA|Buy|10|10|2400|24000|Pending~2|ZALVITRO|Equity|BETA|Sell|2|0|800|1600|Traded"
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", Constants.General.DATABASE_USER_SCREEN_FIELDS & ".db"), lobjBook As New frmListOrders
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                Dim lobjColours As New MyColorConfiguration.ColorController(7, Application.StartupPath, False)
+                Assert.True(lobjColours.AddInfo(New MyColorConfiguration.ColorInfo With {.FormId = lobjColours.GetFormID_FromFormName("frmListOrders"), .Description = "Buys",
+                    .ColumnIdentifier = "BUY/SELL", .ComparisonCondition = "=", .CompareValue = "BUY", .BackColor = Color.Navy, .ForeColor = Color.White,
+                    .Font = New Font("Tahoma", 8), .Priority = 1, .ShowInfo = True, .IsListView = True}, Nothing))
+                FasTradeListview.ObjectListView.ListColorController = lobjColours
+                FasTradeListview.ObjectListView.UseColor = True
+                lobjBook.Show()
+                lobjBook.RefreshForm(ORDERS, "")
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Assert.Equal({Color.Navy.ToArgb, Color.White.ToArgb}, {lobjList.MakeListViewItem(0).BackColor.ToArgb, lobjList.MakeListViewItem(0).ForeColor.ToArgb})
+                Assert.NotEqual(Color.Navy.ToArgb, lobjList.MakeListViewItem(1).BackColor.ToArgb)
+            Finally
+                FasTradeListview.ObjectListView.ListColorController = Nothing
+                FasTradeListview.ObjectListView.UseColor = False
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
+        End Using
+    End Sub
+
 End Class
