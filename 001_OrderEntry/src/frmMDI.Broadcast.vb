@@ -114,6 +114,9 @@ Partial Class frmMDI
         For lintMessage As Integer = mobjSync_DirectBCastQueue.Count To 1 Step -1
             RouteDirectBroadcastMessage(CStr(mobjSync_DirectBCastQueue.Dequeue()))
         Next
+        For lintMessage As Integer = mobjSync_BroadcastMsgQueue.Count To 1 Step -1
+            RouteDirectBroadcastMessage(CStr(mobjSync_BroadcastMsgQueue.Dequeue()))
+        Next
     End Sub
 
     ''' <summary>

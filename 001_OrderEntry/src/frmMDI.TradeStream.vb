@@ -5,7 +5,9 @@ Imports SocketConnection
 ''' <summary>
 ''' The broker's broadcast connection: after the login the terminal connects gobjReceiveSocket to
 ''' the broadcast server (BROADCASTSERVERIP of the ports file, "IP:Port"), names its session with the
-''' heartbeat's message, and shows each trade stream message that arrives on the trade ticker.
+''' heartbeat's message, and shows each trade stream message that arrives on the trade ticker; the
+''' prices it sends for the scrips asked for on it (SendMessagesOverSocket) go to the screens as
+''' the direct broadcast's do.
 ''' </summary>
 Partial Class frmMDI
 
@@ -25,6 +27,7 @@ Partial Class frmMDI
             lobjSocket.Connect(larrAddress(0).Trim, CInt(larrAddress(1)))
             lobjSocket.send(lobjSocket.message, True)
             gobjReceiveSocket = lobjSocket
+            tmrDirectBroadcast.Start()
         Catch ex As Exception
             Logger.WriteLog("frmMDI StartTradeStream : " & ex.Message)
         End Try
@@ -34,7 +37,8 @@ Partial Class frmMDI
     ''' Raised on the socket's thread: the ticker is written on this window's thread.
     ''' </summary>
     Private Sub BroadcastServerMessageReceived(ByVal pstrMessage As String)
-        If pstrMessage.Split("|"c)(0) <> MessageIdentifiers.MESSAGE_TRADE_STREAM OrElse Not IsHandleCreated Then Exit Sub
+        If pstrMessage.Split("|"c)(0) <> MessageIdentifiers.MESSAGE_TRADE_STREAM Then mobjSync_BroadcastMsgQueue.Enqueue(pstrMessage) : Exit Sub
+        If Not IsHandleCreated Then Exit Sub
         BeginInvoke(New Action(Of String)(AddressOf mobjTradeTickerController.SetMessageOnTicker), pstrMessage)
     End Sub
 

@@ -657,8 +657,17 @@ Public Class frmMDI
         AddMessageToMessageBoard(pstrMessage)
     End Sub
 
+    ''' <summary>
+    ''' A screen that fills the window (frmMasters, frmMultipleMW) calls this as it loads: the message
+    ''' pane gives it its room while it is open and comes back when it closes, where a click into it
+    ''' gives this window the keys again.
+    ''' </summary>
     Public Sub ShowHideMsgPnl()
-        txtBroadcast.Visible = Not txtBroadcast.Visible
+        ' The screen that is loading is the newest of the MDI children.
+        Dim lobjScreen As Form = MdiChildren.LastOrDefault()
+        If lobjScreen Is Nothing Then Exit Sub
+        txtBroadcast.Visible = False
+        AddHandler lobjScreen.FormClosed, Sub() txtBroadcast.Visible = True
     End Sub
 
     ''' <summary>The font of the index tiles in the indices panel, as the user settings choose it.</summary>

@@ -6,6 +6,8 @@ Partial Class frmOptionAid
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponentPart4()
+        ' As in InitializeComponent: a chart setting that Mono's charting lacks is skipped.
+        On Error Resume Next
 
         '
         'lblExpProbtoExpire

@@ -6,6 +6,9 @@ Partial Class frmOptionAid
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        ' Mono's charting leaves the Chart half built (BeginInit and EndInit throw, a ChartArea has no
+        ' axes nor 3D style): a chart setting that fails is skipped, and the rest of the form builds.
+        On Error Resume Next
         Me.components = New System.ComponentModel.Container()
         Me.tbpMain = New GUI.cmpTabControl(Me.components)
         Me.TabPage1 = New GUI.cmpTabPage(Me.components)

@@ -2,7 +2,7 @@
 // 127.0.0.1 at the HTTP port + 1 (8081; the terminal's BROADCASTSERVERIP in ports.txt). A terminal
 // connects and names its session ("HeartBeat|<user id>|<login key>", a line); from then on each new
 // trade of that user goes to it as a trade stream message (52, transaction code 2222), one a line,
-// fields on "|" at the places the terminal's trade readers take them.
+// fields on "|" at the places the terminal's trade readers take them, and the prices it asks for.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -37,8 +37,9 @@ namespace BrokerServer
                 NetworkStream lobjStream = pobjClient.GetStream();
                 StreamReader lobjReader = new StreamReader(lobjStream, Encoding.ASCII);
                 string[] larrHello = lobjReader.ReadLine().Split('|');
-                // What the terminal sends later (its market watches' requests) is read and dropped.
-                new Thread(() => { try { while (lobjReader.ReadLine() != null) { } } catch (IOException) { } catch (ObjectDisposedException) { } }) { IsBackground = true }.Start();
+                // What the terminal sends later are its market watches' and depths' requests (PriceFeed.cs).
+                PriceSubscriptions lobjSubscriptions = new PriceSubscriptions();
+                new Thread(() => { try { string lstrRequest; while ((lstrRequest = lobjReader.ReadLine()) != null) lobjSubscriptions.Request(lstrRequest); } catch (IOException) { } catch (ObjectDisposedException) { } }) { IsBackground = true }.Start();
                 Dictionary<string, string> lobjUser;
                 long llngSent;
                 lock (mobjStore)
@@ -58,6 +59,7 @@ namespace BrokerServer
                             llngSent = Math.Max(llngSent, (long)Number(lobjTrade["TRID"]));
                             if (lobjTrade["TRUSID"] == lobjUser["USID"]) lobjMessages.Add(TradeMessage(lobjTrade));
                         }
+                        lobjMessages.AddRange(PriceLines(lobjSubscriptions));
                     }
                     foreach (string lstrMessage in lobjMessages)
                     {
