@@ -96,7 +96,8 @@ Public Class frmAdminMessages
             mstrMessagesValues(MessageParameters.Message) = str_Message
 
             mstrMessagesParameters(MessageParameters.MessageType) = UserAlertMessageBean.f_MessageType
-            mstrMessagesValues(MessageParameters.MessageType) = "1"
+            ' Type 3 is Admin, as Open Alert Messages asks for it (frmUserAlertMessages.MessageType).
+            mstrMessagesValues(MessageParameters.MessageType) = "3"
 
 
             mstrMessagesParameters(MessageParameters.Groups) = "TOGROUP"
