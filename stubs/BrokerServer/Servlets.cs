@@ -133,6 +133,7 @@ namespace BrokerServer
                     case "editbulkofsorders": return EditBulkOFSOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "getsipschemedetails": return SIPSchemeDetails(pobjParameters);
                     case "addsip": return AddSip(lobjUser, pobjParameters);
+                    case "listactivitylog": return ListActivityLog(lobjUser, lblnAdmin, pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);
