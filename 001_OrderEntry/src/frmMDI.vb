@@ -239,9 +239,17 @@ Public Class frmMDI
         If pblnAsk AndAlso MessageBox.Show(Me, "Do you want to log out?", gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
         tmrLock.Stop()
         EndSession()
+        ' A screen that cancels its close to be reused only hides: it goes too, so that no screen
+        ' of this user stays for the next; the order windows and the scrip bar, one a session, hide.
         For Each lobjChild As Form In Me.MdiChildren
             lobjChild.Close()
+            If Not lobjChild.IsDisposed Then lobjChild.Dispose()
         Next
+        For Each lobjOwned As Form In Me.OwnedForms
+            If Not lobjOwned.Modal AndAlso lobjOwned IsNot mobjLogin Then lobjOwned.Close()
+        Next
+        gfrmPopupWinColl.Clear()
+        gfrmSwitchPopupWinColl.Clear()
         If pstrMessage.Length > 0 Then MessageBox.Show(Me, pstrMessage, gstrMyTitle)
         If pintLogOutType = LogOutType.LogOutShowLogin Then
             ShowLogin()
