@@ -126,9 +126,8 @@ Public Class frmListShortCutKeys
                         End If
                         strAction = CStr(objDataReader("name"))
                         strAction = strAction.Trim()
-                        ' A NULL KEYCODE makes CStr throw; the catch shows the message and the
-                        ' rows already added stay in the list.
-                        strKeyComb = CStr(objDataReader("keycode"))
+                        ' A key removed in Key Mapping is stored as NULL and shows blank.
+                        strKeyComb = LocalDbUtility.GetStringValue(objDataReader("keycode"))
                         ' Keys are stored comma-separated: "Ctrl,F1" is shown as "Ctrl+F1".
                         strKeyComb = strKeyComb.Replace(",", "+")
 
@@ -229,7 +228,7 @@ Public Class frmListShortCutKeys
                                 End If
                                 strAction = CStr(objDataReader("name"))
                                 strAction = strAction.Trim()
-                                strKeyComb = CStr(objDataReader("keycode"))
+                                strKeyComb = LocalDbUtility.GetStringValue(objDataReader("keycode"))
                                 strKeyComb = strKeyComb.Replace(",", "+")
 
                                 ctlInheritedList.Items.Add(strFormDesc)
@@ -290,7 +289,7 @@ Public Class frmListShortCutKeys
 
                                 strAction = CStr(objDataReader("name"))
                                 strAction = strAction.Trim()
-                                strKeyComb = CStr(objDataReader("keycode"))
+                                strKeyComb = LocalDbUtility.GetStringValue(objDataReader("keycode"))
                                 strKeyComb = strKeyComb.Replace(",", "+")
                                 ' A row whose action is missing from this map gets no cell for
                                 ' this column, so its later keys sit one column further left.
