@@ -114,16 +114,16 @@ Partial Public Class frmUserSettings
             End If
             'Cal Rate
             'For The Interest Rate
-            Dim strIntrestRateValidationMessage As String = UtilityValidateChar.ValidatePrice(True, CDbl(txtIntrestRate.Text), 0, 100, False)
-            If strValidationMessage <> "" AndAlso strValidationMessage.Trim.ToUpper <> "TRUE" Then
-                MessageBox_Show(Me, strValidationMessage, gstrMyTitle, Text, MessageBoxIcon.Asterisk)
+            Dim strIntrestRateValidationMessage As String = UtilityValidateChar.ValidateNumber(True, CDbl(txtIntrestRate.Text), 0, 100, False)
+            If strIntrestRateValidationMessage <> "" AndAlso strIntrestRateValidationMessage.Trim.ToUpper <> "TRUE" Then
+                MessageBox_Show(Me, strIntrestRateValidationMessage, gstrMyTitle, Text, MessageBoxIcon.Asterisk)
                 txtIntrestRate.Focus()
                 Exit Sub
             End If
             'For The Divident Rate
-            Dim strDividentRateValidationMessage As String = UtilityValidateChar.ValidatePrice(True, CDbl(txtDividentRate.Text), 0, 100, False)
-            If strValidationMessage <> "" AndAlso strValidationMessage.Trim.ToUpper <> "TRUE" Then
-                MessageBox_Show(Me, strValidationMessage, gstrMyTitle, Text, MessageBoxIcon.Asterisk)
+            Dim strDividentRateValidationMessage As String = UtilityValidateChar.ValidateNumber(True, CDbl(txtDividentRate.Text), 0, 100, False)
+            If strDividentRateValidationMessage <> "" AndAlso strDividentRateValidationMessage.Trim.ToUpper <> "TRUE" Then
+                MessageBox_Show(Me, strDividentRateValidationMessage, gstrMyTitle, Text, MessageBoxIcon.Asterisk)
                 txtDividentRate.Focus()
                 Exit Sub
             End If
