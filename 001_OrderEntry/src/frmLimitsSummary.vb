@@ -136,6 +136,10 @@ Public Class frmLimitsSummary
         gobjUtilityEMS.SetExchangeId(cboExchange, gobjUtilityEMS.GetExchangeId(gstrDefaultExchange))
         ' Group is the default, so a first Refresh passes the Group / Individual check.
         rbGroup.Checked = True
+        ' Under Mono a bordered label sized to its text is no higher than the text and draws none of it.
+        For Each lobjLabel As Label In Panel2.Controls.OfType(Of Label)().Where(Function(l) l.BorderStyle <> BorderStyle.None)
+            lobjLabel.MinimumSize = New Size(0, 20)
+        Next
 
         ' Set up the parameters
         mstrSummaryParameterNames(LimitsSummary.BackOfficeId) = f_BackOfficeId   ' BackOfficeID

@@ -750,6 +750,8 @@ ErrHandler:
                 lintMarkets(lintExchange, lintMarket) = lintMarket
                 lintSegments(lintExchange, lintMarket, lintSegment) = lintSegment
                 lintExMktCat(lintExchange, lintMarket, CInt(larrIds(0))) = 1
+                ' Category All takes every exchange and market of the other categories.
+                lintExMktCat(lintExchange, lintMarket, General.CTGRY_All_VALUE) = 1
             End If
         Next
         gobjUtilityEMS.InitializeEMS(lintExchanges, lintMarkets, lintSegments, gobjUtilityEMS.MARKETS.Length - 1, gobjUtilityEMS.SEGMENTS.Length - 1, lintExMktCat)

@@ -313,6 +313,8 @@ Public Class frmMDI
         If lobjForm Is Nothing Then Exit Sub
         If lobjForm.MdiParent Is Nothing AndAlso lobjForm.Owner Is Nothing Then lobjForm.MdiParent = Me
         lobjForm.Show()
+        ' A book closed is only hidden; under Mono Activate alone leaves it under the other screens.
+        lobjForm.BringToFront()
         lobjForm.Activate()
         ' A web screen (a report, a site) goes to its address once it has loaded.
         Dim lobjOpenReport As Reflection.MethodInfo = lobjForm.GetType.GetMethod("OpenReport", Type.EmptyTypes)
@@ -341,7 +343,11 @@ Public Class frmMDI
 
     Private Sub TabMenu_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TabMenu.SelectedIndexChanged
         Dim lobjForm As Form = Nothing
-        If TabMenu.SelectedTab IsNot Nothing AndAlso mobjTabForms.TryGetValue(TabMenu.SelectedTab, lobjForm) Then lobjForm.Activate()
+        If TabMenu.SelectedTab IsNot Nothing AndAlso mobjTabForms.TryGetValue(TabMenu.SelectedTab, lobjForm) Then
+            lobjForm.Show()
+            lobjForm.BringToFront()
+            lobjForm.Activate()
+        End If
     End Sub
 
     Private Sub ShowOwnedScreen(ByVal pobjForm As Form)

@@ -320,6 +320,10 @@ Public Class frmModifyTrade
     Private Sub frmModifyTrade_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cboCPCode.Enabled = True
         FillBackOfficeCombo()
+        ' Under Mono a bordered label sized to its text is no higher than the text and draws none of it.
+        For Each lobjLabel As Label In Panel1.Controls.OfType(Of Label)().Where(Function(l) l.BorderStyle <> BorderStyle.None)
+            lobjLabel.MinimumSize = New Size(0, 20)
+        Next
     End Sub
 #End Region
 

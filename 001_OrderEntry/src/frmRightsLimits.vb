@@ -37,6 +37,12 @@ Public Class frmRightsLimits
         ctlRightsLimits.GetParentForm = Me
         ctlRightsLimits.IsMdiChild = True
         ctlRightsLimits.ProfileVisible = gblnProfiles
+        ' Opened from its menu item, the panel starts a new user level limit as the list's Add does,
+        ' the main window its caller.
+        ctlRightsLimits.GetCallerName = "USER LEVEL"
+        ctlRightsLimits.CallingForm = Me.MdiParent
+        ctlRightsLimits.Id = Constants.General.ADD_MODE
+        ctlRightsLimits.CheckMode()
     End Sub
 
     Public Sub ParentFormClosing()
