@@ -41,6 +41,8 @@ namespace BrokerServer
         static readonly string[] RIGHT_LIMIT_COLUMNS = { "RLID", "USLOGINID", "USBackOfficeId", "RLType", "RLUserLevel", "RLExchange", "RLMarket", "RLSegment", "RLSymbol", "RLSeries", "RLInstrumentName", "RLOptionType", "RLStrikePrice", "RLExpiryDate", "RLLimit", "RLPermissions" };
         /// <summary>The list's filters (the names the screen posts) and the columns they match; "0" is all.</summary>
         static readonly Dictionary<string, string> RIGHT_LIMIT_FILTERS = new Dictionary<string, string> { { "exchange", "RLExchange" }, { "market", "RLMarket" }, { "segment", "RLSegment" }, { "symbol", "RLSymbol" }, { "series", "RLSeries" }, { "instrumenttype", "RLInstrumentName" }, { "optiontype", "RLOptionType" }, { "RLPFID", "RLPFID" }, { "RLID", "RLID" } };
+        /// <summary>The contract margin list's filters (the names the screen posts) and the columns they match; "0" or blank is all.</summary>
+        static readonly Dictionary<string, string> CONTRACT_MARGIN_FILTERS = new Dictionary<string, string> { { "exchange", "CMEXID" }, { "market", "CMMarketId" }, { "segment", "CMSegmentId" }, { "symbol", "CMSymbol" }, { "series", "CMSeries" }, { "instrumenttype", "CMInstrumentName" }, { "optiontype", "CMOptionType" }, { "CMPFID", "CMPFID" }, { "CMID", "CMID" } };
         /// <summary>The markets of a security group's members (1 equity, 2 derivatives, 3 commodities) and the lists that add and delete them.</summary>
         static readonly string[][] SECURITY_GROUP_MARKETS = { new[] { "1", "addsecurities", "deletesecurities", "Securities", "SCID" }, new[] { "2", "addcontracts", "deletecontracts", "Contracts", "NCNID" }, new[] { "3", "addncdexcontracts", "deletencdexcontracts", "NCDEXContracts", "" } };
         static readonly string[] USER_PROFILE_FIELDS = { "UPID", "UPUsId", "UPProfileTypeId", "UPProfileId", "UPCreatedBy", "UPCreatedAt", "UPLastUpdatedBy", "UPLastUpdatedAt", "UPFIELD1", "UPFIELD2", "UPFIELD3", "UPFIELD4", "UPROWSTATE", "UPProfileTypeDescription", "UPProfileName" };
@@ -64,6 +66,7 @@ namespace BrokerServer
                 case "editbank": return pblnAdmin ? SaveAccount("UserBank", "UBBnkId", pobjParameters) : BrokerServer.Answer.Failure("Only an administrator may change UserBank");
                 case "editdp": return pblnAdmin ? SaveAccount("UserDP", "UDPDPId", pobjParameters) : BrokerServer.Answer.Failure("Only an administrator may change UserDP");
                 case "listrightlimit": return RightLimits(pobjParameters);
+                case "listcontractmargin": return ContractMargins(pobjParameters);
                 case "listrole": return ByColumn(mobjStore.Table("Role").Where(r => Field(r, "ROName").StartsWith(pobjParameters["rolename"] ?? "", StringComparison.OrdinalIgnoreCase)).Select(r => new[] { r["ROID"], Field(r, "ROName") }));
                 case "listaction": return ByColumn(mobjStore.Table("Action").Select(a => new[] { Field(a, "ACID"), Field(a, "ACName") }));
                 case "getusers": return ByColumn(FoundUsers(pobjParameters).Select(u => new[] { u["USID"], (Field(u, "USFirstName") + " " + Field(u, "USLastName")).Trim() }));
@@ -255,7 +258,8 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// The right limits of the posted account (the back office id of the row's user, RLUSID)
+        /// The right limits of the posted account (the back office id of the row's user, RLUSID, or
+        /// the login id that the search box also takes)
         /// that match the posted criteria, as the list draws them: its columns
         /// shown left (numbers right) at 80 pixels, the rows after the header records.
         /// </summary>
@@ -269,7 +273,7 @@ namespace BrokerServer
                 Dictionary<string, string> lobjRow = new Dictionary<string, string>(lobjLimit, StringComparer.OrdinalIgnoreCase);
                 lobjRow["USLOGINID"] = Field(lobjUser, "USLOGINID");
                 lobjRow["USBackOfficeId"] = Field(lobjUser, "USBackOfficeId");
-                if (lstrAccount.Length > 0 && !string.Equals(lobjRow["USBackOfficeId"], lstrAccount, StringComparison.OrdinalIgnoreCase)) continue;
+                if (lstrAccount.Length > 0 && !string.Equals(lobjRow["USBackOfficeId"], lstrAccount, StringComparison.OrdinalIgnoreCase) && !string.Equals(lobjRow["USLOGINID"], lstrAccount, StringComparison.OrdinalIgnoreCase)) continue;
                 if (RIGHT_LIMIT_FILTERS.Any(f => (pobjParameters[f.Key] ?? "0") != "0" && pobjParameters[f.Key] != "" && !string.Equals(Field(lobjRow, f.Value), pobjParameters[f.Key], StringComparison.OrdinalIgnoreCase))) continue;
                 lobjRows.Add(lobjRow);
             }
@@ -277,6 +281,19 @@ namespace BrokerServer
             return "0||" + lobjRows.Count + "|" + RIGHT_LIMIT_COLUMNS.Length + "~" + string.Join("|", RIGHT_LIMIT_COLUMNS) + "~" + string.Join("|", larrTypes)
                 + "~" + string.Join("|", RIGHT_LIMIT_COLUMNS.Select(c => "80")) + "~" + string.Join("|", RIGHT_LIMIT_COLUMNS.Select((c, i) => (i + 1).ToString()))
                 + string.Concat(lobjRows.Select(r => "~" + string.Join("|", RIGHT_LIMIT_COLUMNS.Select(c => Field(r, c).Replace("|", " ").Replace("~", " ")))));
+        }
+
+        /// <summary>
+        /// The contract margins of the posted account (its back office id, or the login id the
+        /// search box also takes) that match the posted criteria.
+        /// </summary>
+        string ContractMargins(NameValueCollection pobjParameters)
+        {
+            string lstrAccount = pobjParameters["account"] ?? "";
+            List<Dictionary<string, string>> lobjRows = mobjStore.Table("ContractMargin").Where(m => (lstrAccount.Length == 0 || string.Equals(Field(m, "USBackOfficeId"), lstrAccount, StringComparison.OrdinalIgnoreCase)
+                || string.Equals(Field(OwnerOf(m) ?? Store.NewRow(), "USBackOfficeId"), lstrAccount, StringComparison.OrdinalIgnoreCase))
+                && CONTRACT_MARGIN_FILTERS.All(f => (pobjParameters[f.Key] ?? "0") == "0" || pobjParameters[f.Key] == "" || string.Equals(Field(m, f.Value), pobjParameters[f.Key], StringComparison.OrdinalIgnoreCase))).ToList();
+            return BrokerServer.Answer.Table("", Columns(lobjRows, Store.NewRow()), lobjRows);
         }
 
         /// <summary>

@@ -122,7 +122,7 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// EditTrade: the posted trades go to the posted back office id and participant code.
+        /// EditTrade: the posted trades go to the posted back office id (and its user) and participant code.
         /// </summary>
         string EditTrade(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
@@ -132,8 +132,11 @@ namespace BrokerServer
             string lstrClient = (pobjParameters["TRUSBackOfficeId"] ?? "").Trim();
             if (lobjTrades.Count == 0) return BrokerServer.Answer.Failure("Trade " + pobjParameters["tradeid"] + " not found");
             if (lstrClient.Length == 0) return BrokerServer.Answer.Failure("Please enter the new Backoffice Id");
+            Dictionary<string, string> lobjClient = mobjStore.Table("User").FirstOrDefault(u => string.Equals(Field(u, "USBackOfficeId"), lstrClient, StringComparison.OrdinalIgnoreCase));
             foreach (Dictionary<string, string> lobjTrade in lobjTrades)
             {
+                // The trade goes to the books and positions of the user of that back office id.
+                if (lobjClient != null) lobjTrade["TRUSID"] = lobjClient["USID"];
                 lobjTrade["TRUSBackOfficeId"] = lstrClient;
                 lobjTrade["TRParticipantCode"] = pobjParameters["TRParticipantCode"] ?? "";
             }

@@ -22,6 +22,8 @@ namespace BrokerServer
         static readonly string[] OPERATIONS = { "PreAdd", "PreEdit", "Add", "Edit", "Delete", "List", "View", "Get" };
         /// <summary>The Get...Details servlets whose screens read the record layout.</summary>
         static readonly HashSet<string> RECORD_DETAILS = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "GetProfileDetails" };
+        /// <summary>The id of a table whose posted fields name another one first.</summary>
+        static readonly Dictionary<string, string> ROW_IDS = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase) { { "UserRiskPreferences", "URPID" }, { "ContractMargin", "CMID" } };
         /// <summary>The tables whose screens read a saved row's id and row state from records 1 and 2.</summary>
         static readonly HashSet<string> RECORD_SAVES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Address", "Security", "IPAddress" };
         static readonly HashSet<string> ADMIN_TABLES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Role", "UserRole", "RoleAction", "Action", "UserAction", "RightLimit", "TradingRight", "UserDeposit", "Broker", "Profile", "SecurityGroup", "BroadcastMessage" };
@@ -563,7 +565,11 @@ namespace BrokerServer
             foreach (string lstrName in pobjParameters.AllKeys.Take(pobjParameters.Count - 1))
                 if (!string.IsNullOrEmpty(lstrName) && pobjParameters[lstrName] != pstrKey) lobjPosted[lstrName] = pobjParameters[lstrName];
             List<string> lobjNames = lobjRows.SelectMany(r => r.Keys).Concat(lobjPosted.Keys).ToList();
-            string lstrId = lobjNames.FirstOrDefault(n => n.EndsWith("ID", StringComparison.Ordinal)) ?? lobjNames.FirstOrDefault(n => n.EndsWith("ID", StringComparison.OrdinalIgnoreCase)) ?? "ID";
+            string lstrId = ROW_IDS.ContainsKey(lstrTable) ? ROW_IDS[lstrTable] : lobjNames.FirstOrDefault(n => n.EndsWith("ID", StringComparison.Ordinal)) ?? lobjNames.FirstOrDefault(n => n.EndsWith("ID", StringComparison.OrdinalIgnoreCase)) ?? "ID";
+            // A row posted with its user's back office id and a blank user id field (RLUSID) gets that user's id.
+            Dictionary<string, string> lobjOwner = OwnerOf(lobjPosted);
+            foreach (string lstrUserField in lobjPosted.Keys.Where(n => n.Length > 4 && n.EndsWith("USID", StringComparison.OrdinalIgnoreCase) && lobjPosted[n] == "" && lobjOwner != null).ToList())
+                lobjPosted[lstrUserField] = lobjOwner["USID"];
             bool lblnWrite = lstrOperation == "Add" || lstrOperation == "Edit" || lstrOperation == "Delete";
             if (lblnWrite && !pblnAdmin && ADMIN_TABLES.Contains(lstrTable)) return BrokerServer.Answer.Failure("Only an administrator may change " + lstrTable);
             switch (lstrOperation)
@@ -572,6 +578,8 @@ namespace BrokerServer
                     return BrokerServer.Answer.Table("", Columns(lobjRows, lobjPosted), new Dictionary<string, string>[0]);
                 case "Add":
                     Dictionary<string, string> lobjNew = Store.NewRow();
+                    // The id of a table named in ROW_IDS comes first, the column its list opens a row by.
+                    if (ROW_IDS.ContainsKey(lstrTable)) lobjNew[lstrId] = "";
                     foreach (KeyValuePair<string, string> lobjField in lobjPosted) lobjNew[lobjField.Key] = lobjField.Value;
                     lobjNew[lstrId] = mobjStore.NextId(lstrTable, lstrId).ToString();
                     lobjRows.Add(lobjNew);
@@ -592,11 +600,25 @@ namespace BrokerServer
                     mobjStore.Save();
                     return BrokerServer.Answer.Success(lintRemoved + " " + lstrTable + " deleted");
                 case "PreEdit":
-                    return BrokerServer.Answer.Record("", Columns(lobjRows, Store.NewRow()), Filter(lobjRows, pobjParameters, pstrKey));
+                    // A row kept under its user's back office id names that user's login id too.
+                    List<Dictionary<string, string>> lobjFound = Filter(lobjRows, pobjParameters, pstrKey).Select(r => new Dictionary<string, string>(r, StringComparer.OrdinalIgnoreCase)).ToList();
+                    foreach (Dictionary<string, string> lobjFoundRow in lobjFound.Where(r => r.ContainsKey("USBackOfficeId") && !r.ContainsKey("USLOGINID")))
+                        lobjFoundRow["USLOGINID"] = Field(OwnerOf(lobjFoundRow) ?? Store.NewRow(), "USLOGINID");
+                    return BrokerServer.Answer.Record("", Columns(lobjFound, Store.NewRow()), lobjFound);
             }
             if (RECORD_DETAILS.Contains(pstrServlet))
                 return BrokerServer.Answer.Record("", Columns(lobjRows, Store.NewRow()), Filter(lobjRows, pobjParameters, pstrKey));
             return Rows(lobjRows, pobjParameters, pstrKey);
+        }
+
+        /// <summary>
+        /// The user whose back office id or login id is the row's USBackOfficeId (the user search
+        /// boxes take either), or null.
+        /// </summary>
+        Dictionary<string, string> OwnerOf(Dictionary<string, string> pobjRow)
+        {
+            string lstrUser = Field(pobjRow, "USBackOfficeId");
+            return lstrUser.Length == 0 ? null : mobjStore.Table("User").FirstOrDefault(u => string.Equals(Field(u, "USBackOfficeId"), lstrUser, StringComparison.OrdinalIgnoreCase) || string.Equals(Field(u, "USLOGINID"), lstrUser, StringComparison.OrdinalIgnoreCase));
         }
 
         /// <summary>
