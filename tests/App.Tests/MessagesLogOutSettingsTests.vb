@@ -24,8 +24,9 @@ Public Class MessagesLogOutSettingsTests
             lobjSend.Show()
             lobjSend.Controls.Find("txtMessage", True)(0).Text = "Market opens late today"
             Invoke(lobjSend, "btnSend_Click", Nothing, EventArgs.Empty)
+            ' Until the answer is handled (the sent text is cleared): the server is not closed under it.
             Dim ldteGiveUp As Date = Now.AddSeconds(5)
-            While lobjRequests.Count = 0 AndAlso Now < ldteGiveUp
+            While lobjSend.Controls.Find("txtMessage", True)(0).Text <> "" AndAlso Now < ldteGiveUp
                 Application.DoEvents()
             End While
             Assert.Contains(UserAlertMessageBean.f_MessageType & "=" & lobjList.MessageType, lobjRequests.Single)
