@@ -438,6 +438,7 @@ Public Class frmMDI
         If gobjfrmmultilegorderEntry Is Nothing OrElse gobjfrmmultilegorderEntry.IsDisposed Then
             gobjfrmmultilegorderEntry = New frmMultilegOrderEntryPanel
             Me.AddOwnedForm(gobjfrmmultilegorderEntry)
+            AddHandler gobjfrmmultilegorderEntry.OrderSent, AddressOf OrderSentShowBroadCastMsg
             lobjMultiLegOrderEntryControl3 = New MultiLegOrderEntryControl
             lobjMultiLegOrderEntryControl2 = New MultiLegOrderEntryControl
             lobjMultiLegOrderEntryControl1 = New MultiLegOrderEntryControl

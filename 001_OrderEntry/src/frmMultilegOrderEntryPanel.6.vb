@@ -561,9 +561,11 @@ Partial Public Class frmMultilegOrderEntryPanel
     End Sub
 
     ''' <summary>
-    ''' The second leg (pnlBase.Controls(3)) leads the first (pnlBase.Controls(4)): a quantity or
-    ''' rate typed in the second leg is copied into the first, as a spread's legs must trade one
-    ''' quantity at one price, and a side chosen in either leg gives the other the opposite side.
+    ''' A spread's second leg (pnlBase.Controls(3)) leads its first (pnlBase.Controls(4)): a
+    ''' quantity or rate typed in the second leg is copied into the first, as DisableQty and
+    ''' DisableRate lock it, and a side chosen in either leg gives the other the opposite side.
+    ''' The legs of any other multi-leg order are contracts of their own, each with its own lot and
+    ''' price, and keep what is typed in them.
     ''' </summary>
     Private Function LegControl(ByVal pintIndex As Integer) As MultiLegOrderEntryControl
         Return CType(Me.pnlBase.Controls(pintIndex), MultiLegOrderEntryControl)
@@ -578,19 +580,15 @@ Partial Public Class frmMultilegOrderEntryPanel
     End Sub
 
     Private Sub txtQty_TextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
-        LegControl(4).Qty = CType(sender, Control).Text
     End Sub
 
     Private Sub txtRate_TextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
-        LegControl(4).Rate = CType(sender, Control).Text
     End Sub
 
     Private Sub txtQty_CurrTextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
-        LegControl(4).Qty = CType(sender, Control).Text
     End Sub
 
     Private Sub txtRate_CurrTextChanged_InMultiLeg(ByVal sender As Object, ByVal e As System.EventArgs)
-        LegControl(4).Rate = CType(sender, Control).Text
     End Sub
 
     Private Sub cbobuysell_CURSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -544,7 +544,8 @@ Partial Public Class frmOrderSlicing
                     objCashOrderEntry.BusinessLogic = gobjBusinessLogic
                     objCashOrderEntry.BuySellIndicator = objOrderInfo.BuySellIndicator
                     ' Copies this form's shared flag onto the shared CashOrderEntry flag, which
-                    ' affects all cash entries. The derivatives branch does not copy it.
+                    ' the cash entries read until another entry is made. The derivatives branch
+                    ' does not copy it.
                     OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = CONTROL_ON_ORDER_ENTRY
 
                     ' Removing before adding keeps OrderSentToServer attached once per entry

@@ -24,9 +24,12 @@ Partial Public Class frmOrderSlicing
         For lintCtr = 0 To mobjOrderEntry.Count - 1
             If mobjOrderEntry.Item(lintCtr).GetType() Is GetType(OrderEntry.CashOrderEntry) Then
                 lblnFlag = CType(mobjOrderEntry.Item(lintCtr), OrderEntry.CashOrderEntry).SaveOrder(Parent, lstrErrorMessage, lintRetVal, True, True, False)
+                ' Place confirms the slices: one that stops for confirmation is sent at once.
+                If lblnFlag AndAlso CType(mobjOrderEntry.Item(lintCtr), OrderEntry.CashOrderEntry).OrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation Then lblnFlag = CType(mobjOrderEntry.Item(lintCtr), OrderEntry.CashOrderEntry).SaveOrder(Parent, lstrErrorMessage, lintRetVal, True, True, False)
                 mintOrderEntryState = CType(mobjOrderEntry.Item(lintCtr), OrderEntry.CashOrderEntry).OrderEntryState
             Else
                 lblnFlag = CType(mobjOrderEntry.Item(lintCtr), OrderEntry.DerivativesOrderEntry).SaveOrder(Parent, lstrErrorMessage, lintRetVal, True, True, True, False)
+                If lblnFlag AndAlso CType(mobjOrderEntry.Item(lintCtr), OrderEntry.DerivativesOrderEntry).OrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation Then lblnFlag = CType(mobjOrderEntry.Item(lintCtr), OrderEntry.DerivativesOrderEntry).SaveOrder(Parent, lstrErrorMessage, lintRetVal, True, True, True, False)
                 mintOrderEntryState = CType(mobjOrderEntry.Item(lintCtr), OrderEntry.DerivativesOrderEntry).OrderEntryState
             End If
 

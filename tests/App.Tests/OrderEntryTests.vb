@@ -141,9 +141,9 @@ Public Class OrderEntryTests
         ' An empty price is refused at its field, not asked about as a price outside the band.
         Assert.False(CashOrder("10", "").SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
         Assert.Equal(OrderEntry.enumOrderEntryControls.Price, CType(lintCode, OrderEntry.enumOrderEntryControls))
+        Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
         OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = True
         Try
-            Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
             Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
             Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
             ' An entry already sent, as a slice's, is validated again and sent at once for its next slice.

@@ -197,7 +197,9 @@ Partial Public Class BuySellFuturesControl
             SetValuesToControl(pblnAddOrderEntery)
             If mobjOrderEntry.Mode = MODES.Add OrElse mobjOrderEntry.Mode = MODES.None Then
                 If cboBookType.Items.Count > 0 Then
+                    cboBookType.SelectedIndex = 0
                 End If
+                If cboRetensionStatus.Items.Count > 0 Then cboRetensionStatus.SelectedIndex = 0
             End If
 
             ' When modifying, book type becomes editable again for NSE derivatives, NSE currency

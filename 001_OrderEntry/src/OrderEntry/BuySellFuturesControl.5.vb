@@ -239,6 +239,9 @@ Namespace OrderEntry
             Try
                 If pobjDerivativesOrderInfo Is Nothing Then Return False
                 pobjDerivativesOrderInfo.Mode = MODES.Add
+                ' A sent or modified order left the contract selector locked: a new order names
+                ' its own contract, strike included, in it.
+                ctlContractSelector.Enabled = True
                 LoadOrder(pobjDerivativesOrderInfo, pblnPrcNQty)
                 PopulateControls(True, pblnPrcNQty)
                 Return True

@@ -342,6 +342,9 @@ Namespace OrderEntry
 
         Public Sub New()
             mobjReplyDelegate = New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf OrderResponseArrived)
+            ' A new entry starts without the second key: Order Slicing and Manual Quote set it again
+            ' after making theirs, so an order window opened after them sends on its first save.
+            CONTROL_ON_ORDER_ENTRY = False
         End Sub
 
         Public Sub New(ByVal pobjOrderInfo As CashOrderInfo)

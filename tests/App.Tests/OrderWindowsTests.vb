@@ -1,0 +1,129 @@
+Imports Xunit
+
+''' <summary>
+''' Order windows after one another: the slices of Order Slicing, an order window after a screen
+''' that confirms with a second key, the legs of a multi-leg order and a new order's first order
+''' type, validity and strike.
+''' </summary>
+Partial Public Class OrderEntryTests
+
+    ''' <summary>Each slice that Place saves is sent, the first one too, under control on order entry.</summary>
+    <Fact>
+    Public Sub EverySliceOfASlicedOrderIsSent()
+        modMDI.gstrTransactionPwd = "trader1trans"
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjForm As New frmOrderSlicing
+            Dim lobjSlice As OrderEntry.CashOrderEntry = CashOrder("2", "2450")
+            OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = True
+            GetType(frmOrderSlicing).GetField("mobjOrderEntry", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lobjForm, New ArrayList From {lobjSlice})
+            Dim lobjSave As Reflection.MethodInfo = GetType(frmOrderSlicing).GetMethod("SaveOrder", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            lobjSave.Invoke(lobjForm, Nothing)
+            Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderSaved, CType(lobjSlice.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
+        End Using
+        OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = False
+    End Sub
+
+    ''' <summary>An order entry made after Manual Quote or Order Slicing set control on order entry is sent on its first save.</summary>
+    <Fact>
+    Public Sub AnOrderMadeAfterAScreenWithControlOnOrderEntryIsSentOnItsFirstSave()
+        OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = True
+        modMDI.gstrTransactionPwd = "trader1trans"
+        Dim lobjRequests As New List(Of String)
+        Dim lstrMessage As String = ""
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+            Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
+            Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, 0, False, False, False))
+            Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderSaved, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A two-leg order opened on a future of the watch, another future chosen in its first leg: each leg keeps the quantity and price typed
+    ''' in it, both go out, and the refusal of the order is written on the main window's board.
+    ''' </summary>
+    <Fact>
+    Public Sub EachLegOfAMultiLegOrderKeepsItsOwnQuantityAndPriceAndARefusalIsShown()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
+                        "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);" &
+                        "INSERT INTO ZALVITROContracts VALUES (600002, 600002, 'FUTSTK', '', 'BETA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 1500, 0, 'BETA27DECFUT', '600002', 1, 1, 5, 2);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1,1^1^2^2|"))
+            Using lobjMDI As New frmMDI
+                Try
+                    modMDI.gfrmMDIMain = lobjMDI
+                    Dim lobjHandle As IntPtr = lobjMDI.Handle
+                    lobjMDI.OpenMultiLegOrder(2, "600001^1^2", Nothing)
+                    Find(Of Windows.Forms.ComboBox)(modMDI.lobjMultiLegOrderEntryControl, "txtZALVITRODerScripId").SelectedIndex = 1
+                    modMDI.lobjMultiLegOrderEntryControl.Qty = "1500" : modMDI.lobjMultiLegOrderEntryControl.Rate = "810"
+                    modMDI.lobjMultiLegOrderEntryControl1.Qty = "500" : modMDI.lobjMultiLegOrderEntryControl1.Rate = "805"
+                    Assert.Equal({"1500", "810"}, {modMDI.lobjMultiLegOrderEntryControl.Qty, modMDI.lobjMultiLegOrderEntryControl.Rate})
+                    Dim lstrError As String = ""
+                    Assert.True(modMDI.gobjfrmmultilegorderEntry.ValidateOrderContract(lstrError), lstrError)
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|Order refused")
+                        Find(Of Windows.Forms.Button)(modMDI.gobjfrmmultilegorderEntry, "btnSubmit").PerformClick()
+                        For i As Integer = 1 To 300
+                            If Find(Of Windows.Forms.Control)(lobjMDI, "txtBroadcast").Text.Contains("Order refused") Then Exit For
+                            Windows.Forms.Application.DoEvents()
+                            Threading.Thread.Sleep(100)
+                        Next
+                    End Using
+                    Assert.Contains("Order refused", Find(Of Windows.Forms.Control)(lobjMDI, "txtBroadcast").Text)
+                    For Each lstrField As String In {"OEVolume=1500&", "OEPrice=810&", "OEVolume2=500&", "OEPrice2=805&"}
+                        Assert.Contains(lstrField, lobjRequests.Single() & "&")
+                    Next
+                Finally
+                    modMDI.gobjfrmmultilegorderEntry.Dispose()
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new order of a future starts at the first order type and validity; once it is sent, an
+    ''' option opened next in the same window shows its strike and goes out with it.
+    ''' </summary>
+    <Fact>
+    Public Sub ANewOrderStartsAtTheFirstOrderTypeAndValidityAndAnOptionOpenedAfterASentOrderKeepsItsStrike()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES & "INSERT INTO Contracts VALUES (3, 500401, 'OPTSTK', 'ALPHA', 1830124800, '30 Dec 2027', 250000, 'CE', 250, 5, 'ALPHA', 0, 0, 1, 3);",
+                        Function() Future(500325))
+                    Dim lobjBookType As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "cboBookType"), lobjValidity As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "cboRetensionStatus")
+                    Assert.Equal({0, 0}, {lobjBookType.SelectedIndex, lobjValidity.SelectedIndex})
+                    modMDI.gstrTransactionPwd = "trader1trans"
+                    modMDI.gfrmMDIMain = New frmMDI
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+                        Find(Of Windows.Forms.Control)(lobjForm, "txtVolume").Text = "250"
+                        Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "800"
+                        Try
+                            CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellFuturesControl).SaveOrder()
+                        Catch ex As EntryPointNotFoundException
+                            ' The focus moved back through user32 once the order is sent, missing under Mono.
+                        End Try
+                    End Using
+                    lobjForm.Addorder(New ArrayList From {Future(500401)})
+                    Assert.Equal({0, 0}, {lobjBookType.SelectedIndex, lobjValidity.SelectedIndex})
+                    Assert.Equal("2500", Find(Of Windows.Forms.Control)(lobjForm, "cboStrikePrices").Text)
+                    Dim lobjOrder As OrderEntry.DerivativesOrderEntry = CType(OrderOf(lobjForm), OrderEntry.DerivativesOrderEntry)
+                    Assert.Equal("2500", lobjOrder.GetValues()(Array.IndexOf(lobjOrder.GetNames(), "OEStrikePrice")))
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+End Class
