@@ -100,6 +100,8 @@ Public Class WatchLayoutColourTests
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             Try
+                ' The controllers share one connection a process: this test's user database, not an earlier test's.
+                GetType(MyColorConfiguration.ColorController).GetField("mobjConnection", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, Nothing)
                 Dim lobjColours As New MyColorConfiguration.ColorController(7, Application.StartupPath, False)
                 Assert.True(lobjColours.AddInfo(New MyColorConfiguration.ColorInfo With {.FormId = lobjColours.GetFormID_FromFormName("frmListOrders"), .Description = "Buys",
                     .ColumnIdentifier = "BUY/SELL", .ComparisonCondition = "=", .CompareValue = "BUY", .BackColor = Color.Navy, .ForeColor = Color.White,
