@@ -1,0 +1,328 @@
+// Stand-in for the local SQL Server Express: the databases, one SQLite file each (Mono.Data.Sqlite),
+// shared by all sessions and used by one request at a time. Each statement of a batch is
+// translated where T-SQL and SQLite differ in what the terminal's SQL uses, run, and its rows are
+// typed from the declared column types as SQL Server would type them.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Text;
+using System.Text.RegularExpressions;
+using Mono.Data.Sqlite;
+
+namespace SqlServerExpress
+{
+    public class Column { public string Name; public Kind Kind; public int Scale; }
+
+    public class Result
+    {
+        public string Database;
+        public List<Column> Columns;
+        public List<object[]> Rows;
+        public long Count;
+    }
+
+    public class Databases
+    {
+        readonly string mstrFolder, mstrTemplates;
+        readonly Dictionary<string, SqliteConnection> mobjOpen = new Dictionary<string, SqliteConnection>(StringComparer.OrdinalIgnoreCase);
+        TdsSession mobjTransactionOwner;
+        SqliteConnection mobjTransactionConnection;
+
+        public Databases(string pstrFolder, string pstrTemplates)
+        {
+            mstrFolder = pstrFolder;
+            mstrTemplates = pstrTemplates;
+        }
+
+        /// <summary>
+        /// The database's connection; a new database starts as a copy of its template beside the
+        /// program, or empty. sysobjects lists its tables (U) and views (V).
+        /// </summary>
+        public SqliteConnection Open(string pstrDatabase)
+        {
+            lock (this)
+            {
+                SqliteConnection lobjConnection;
+                if (mobjOpen.TryGetValue(pstrDatabase, out lobjConnection)) return lobjConnection;
+                string lstrFile = Path.Combine(mstrFolder, pstrDatabase + ".db");
+                string lstrTemplate = Path.Combine(mstrTemplates, pstrDatabase + ".db");
+                if (!File.Exists(lstrFile) && File.Exists(lstrTemplate)) File.Copy(lstrTemplate, lstrFile);
+                lobjConnection = new SqliteConnection("Data Source=" + lstrFile);
+                lobjConnection.Open();
+                using (SqliteCommand lobjCommand = lobjConnection.CreateCommand())
+                {
+                    lobjCommand.CommandText = "CREATE TEMP VIEW sysobjects AS SELECT name, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE type END AS xtype FROM sqlite_master";
+                    lobjCommand.ExecuteNonQuery();
+                }
+                mobjOpen[pstrDatabase] = lobjConnection;
+                return lobjConnection;
+            }
+        }
+
+        public void BeginTransaction(TdsSession pobjSession, string pstrDatabase)
+        {
+            lock (this)
+            {
+                if (mobjTransactionOwner != null) return;
+                mobjTransactionConnection = Open(pstrDatabase);
+                NonQuery(mobjTransactionConnection, "BEGIN");
+                mobjTransactionOwner = pobjSession;
+            }
+        }
+
+        /// <summary>Commits or rolls back the transaction that the session began; a session that
+        /// began one while another's was open ran inside that one.</summary>
+        public void EndTransaction(TdsSession pobjSession, bool pblnCommit)
+        {
+            lock (this)
+            {
+                if (mobjTransactionOwner != pobjSession) return;
+                mobjTransactionOwner = null;
+                NonQuery(mobjTransactionConnection, pblnCommit ? "COMMIT" : "ROLLBACK");
+            }
+        }
+
+        static void NonQuery(SqliteConnection pobjConnection, string pstrSql)
+        {
+            using (SqliteCommand lobjCommand = pobjConnection.CreateCommand())
+            {
+                lobjCommand.CommandText = pstrSql;
+                lobjCommand.ExecuteNonQuery();
+            }
+        }
+
+        /// <summary>The results of each statement of the batch, in order.</summary>
+        public List<Result> Run(TdsSession pobjSession, ref string pstrDatabase, string pstrSql, Dictionary<string, object> pobjParams)
+        {
+            List<Result> lobjResults = new List<Result>();
+            lock (this)
+            {
+                foreach (string lstrStatement in Split(pstrSql))
+                {
+                    Match lobjUse = Regex.Match(lstrStatement, @"^use\s+\[?(\w+)\]?$", RegexOptions.IgnoreCase);
+                    if (lobjUse.Success)
+                    {
+                        pstrDatabase = lobjUse.Groups[1].Value;
+                        Open(pstrDatabase);
+                        lobjResults.Add(new Result { Database = pstrDatabase });
+                    }
+                    else if (Regex.IsMatch(lstrStatement, @"^set\s", RegexOptions.IgnoreCase))
+                    {
+                        lobjResults.Add(new Result());
+                    }
+                    else if (Regex.IsMatch(lstrStatement, @"^begin\s+tran", RegexOptions.IgnoreCase))
+                    {
+                        BeginTransaction(pobjSession, pstrDatabase);
+                        lobjResults.Add(new Result());
+                    }
+                    else if (Regex.IsMatch(lstrStatement, @"^(commit|rollback)(\s+tran\w*)?$", RegexOptions.IgnoreCase))
+                    {
+                        EndTransaction(pobjSession, lstrStatement.StartsWith("commit", StringComparison.OrdinalIgnoreCase));
+                        lobjResults.Add(new Result());
+                    }
+                    else
+                    {
+                        lobjResults.Add(Statement(Open(pstrDatabase), Translate(lstrStatement), pobjParams));
+                    }
+                }
+            }
+            return lobjResults;
+        }
+
+        static Result Statement(SqliteConnection pobjConnection, string pstrSql, Dictionary<string, object> pobjParams)
+        {
+            Result lobjResult = new Result();
+            using (SqliteCommand lobjCommand = pobjConnection.CreateCommand())
+            {
+                lobjCommand.CommandText = pstrSql;
+                foreach (KeyValuePair<string, object> lobjParam in pobjParams)
+                {
+                    if (pstrSql.IndexOf(lobjParam.Key, StringComparison.OrdinalIgnoreCase) >= 0) lobjCommand.Parameters.AddWithValue(lobjParam.Key, Bind(lobjParam.Value));
+                }
+                using (SqliteDataReader lobjReader = lobjCommand.ExecuteReader())
+                {
+                    if (lobjReader.FieldCount == 0)
+                    {
+                        lobjResult.Count = Math.Max(0, lobjReader.RecordsAffected);
+                        return lobjResult;
+                    }
+                    lobjResult.Columns = new List<Column>();
+                    lobjResult.Rows = new List<object[]>();
+                    for (int i = 0; i < lobjReader.FieldCount; i++)
+                    {
+                        Column lobjColumn = new Column { Name = lobjReader.GetName(i) };
+                        Declared(lobjReader.GetDataTypeName(i), lobjColumn);
+                        lobjResult.Columns.Add(lobjColumn);
+                    }
+                    while (lobjReader.Read())
+                    {
+                        object[] lobjRow = new object[lobjReader.FieldCount];
+                        lobjReader.GetValues(lobjRow);
+                        lobjResult.Rows.Add(lobjRow);
+                    }
+                }
+            }
+            for (int i = 0; i < lobjResult.Columns.Count; i++)
+            {
+                Column lobjColumn = lobjResult.Columns[i];
+                if (lobjColumn.Kind == (Kind)(-1)) lobjColumn.Kind = Inferred(lobjResult.Rows, i);
+                foreach (object[] lobjRow in lobjResult.Rows) lobjRow[i] = Coerce(lobjRow[i], lobjColumn.Kind);
+            }
+            lobjResult.Count = lobjResult.Rows.Count;
+            return lobjResult;
+        }
+
+        static object Bind(object pobjValue)
+        {
+            if (pobjValue is DateTime) return ((DateTime)pobjValue).ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture);
+            if (pobjValue is decimal) return (double)(decimal)pobjValue;
+            if (pobjValue is bool) return (bool)pobjValue ? 1 : 0;
+            if (pobjValue is Guid) return pobjValue.ToString();
+            return pobjValue;
+        }
+
+        /// <summary>The SQL Server type that a declared column type names; none for an expression.</summary>
+        static void Declared(string pstrType, Column pobjColumn)
+        {
+            string lstrType = (pstrType ?? "").ToLowerInvariant();
+            Match lobjScale = Regex.Match(lstrType, @"\(\s*\d+\s*,\s*(\d+)\s*\)");
+            if (lstrType.Contains("bigint")) pobjColumn.Kind = Kind.Int8;
+            else if (lstrType.Contains("smallint")) pobjColumn.Kind = Kind.Int2;
+            else if (lstrType.Contains("tinyint")) pobjColumn.Kind = Kind.Int1;
+            else if (lstrType.Contains("int")) pobjColumn.Kind = Kind.Int4;
+            else if (lstrType.StartsWith("bit")) pobjColumn.Kind = Kind.Bit;
+            else if (lstrType.Contains("float") || lstrType.Contains("real") || lstrType.Contains("double")) pobjColumn.Kind = Kind.Float;
+            else if (lstrType.Contains("money")) { pobjColumn.Kind = Kind.Decimal; pobjColumn.Scale = 4; }
+            else if (lstrType.Contains("decimal") || lstrType.Contains("numeric")) { pobjColumn.Kind = Kind.Decimal; pobjColumn.Scale = lobjScale.Success ? int.Parse(lobjScale.Groups[1].Value) : 0; }
+            else if (lstrType.Contains("date") || lstrType.Contains("time")) pobjColumn.Kind = Kind.DateTime;
+            else if (lstrType.Contains("char") || lstrType.Contains("text") || lstrType.Contains("clob") || lstrType.Contains("uniqueidentifier")) pobjColumn.Kind = Kind.Text;
+            else if (lstrType.Contains("binary") || lstrType.Contains("image") || lstrType.Contains("blob")) pobjColumn.Kind = Kind.Binary;
+            else pobjColumn.Kind = (Kind)(-1);
+        }
+
+        static Kind Inferred(List<object[]> pobjRows, int pintColumn)
+        {
+            Kind lobjKind = Kind.Int4;
+            bool lblnAny = false;
+            foreach (object[] lobjRow in pobjRows)
+            {
+                object lobjValue = lobjRow[pintColumn];
+                if (lobjValue == null || lobjValue is DBNull) continue;
+                lblnAny = true;
+                if (lobjValue is string) return Kind.Text;
+                if (lobjValue is byte[]) return Kind.Binary;
+                if (lobjValue is double || lobjValue is float || lobjValue is decimal) lobjKind = Kind.Float;
+                else if (lobjKind == Kind.Int4 && Convert.ToInt64(lobjValue) != (int)Convert.ToInt64(lobjValue)) lobjKind = Kind.Int8;
+            }
+            return lblnAny ? lobjKind : Kind.Text;
+        }
+
+        static readonly string[] DATE_FORMATS = { "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss.FFFFFFF", "MM/dd/yyyy HH:mm:ss", "M/d/yyyy h:mm:ss tt", "M/d/yyyy" };
+
+        /// <summary>The stored value as the column's type; a value that does not convert reads as null.</summary>
+        static object Coerce(object pobjValue, Kind pobjKind)
+        {
+            if (pobjValue == null || pobjValue is DBNull) return DBNull.Value;
+            try
+            {
+                switch (pobjKind)
+                {
+                    case Kind.Int1: case Kind.Int2: case Kind.Int4: case Kind.Int8: case Kind.Bit:
+                        return pobjValue is string ? (long)double.Parse((string)pobjValue, CultureInfo.InvariantCulture) : Convert.ToInt64(pobjValue);
+                    case Kind.Float: return Convert.ToDouble(pobjValue, CultureInfo.InvariantCulture);
+                    case Kind.Decimal: return pobjValue is string ? decimal.Parse((string)pobjValue, NumberStyles.Float, CultureInfo.InvariantCulture) : Convert.ToDecimal(pobjValue);
+                    case Kind.DateTime:
+                        if (pobjValue is DateTime) return pobjValue;
+                        return DateTime.ParseExact(Convert.ToString(pobjValue, CultureInfo.InvariantCulture).Trim(), DATE_FORMATS, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces);
+                    case Kind.Binary: return pobjValue as byte[] ?? Encoding.UTF8.GetBytes(Convert.ToString(pobjValue));
+                    default:
+                        if (pobjValue is DateTime) return ((DateTime)pobjValue).ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture);
+                        return Convert.ToString(pobjValue, CultureInfo.InvariantCulture);
+                }
+            }
+            catch (Exception)
+            {
+                return DBNull.Value;
+            }
+        }
+
+        /// <summary>The statements of a batch, split at semicolons outside quotes and brackets.</summary>
+        static List<string> Split(string pstrSql)
+        {
+            List<string> lobjStatements = new List<string>();
+            StringBuilder lobjCurrent = new StringBuilder();
+            char lchrQuote = '\0';
+            foreach (char lchr in pstrSql)
+            {
+                if (lchrQuote != '\0') { if (lchr == lchrQuote) lchrQuote = '\0'; }
+                else if (lchr == '\'') lchrQuote = '\'';
+                else if (lchr == '[') lchrQuote = ']';
+                else if (lchr == ';') { lobjStatements.Add(lobjCurrent.ToString().Trim()); lobjCurrent.Clear(); continue; }
+                lobjCurrent.Append(lchr);
+            }
+            lobjStatements.Add(lobjCurrent.ToString().Trim());
+            return lobjStatements.FindAll(s => s.Length > 0);
+        }
+
+        /// <summary>
+        /// The T-SQL that the terminal's statements use and SQLite spells otherwise: TOP, GETDATE,
+        /// ISNULL, LEN, DATEDIFF, N'' literals, (max) lengths, dbo. and NOLOCK. String literals are
+        /// kept aside while the rest is rewritten.
+        /// </summary>
+        public static string Translate(string pstrSql)
+        {
+            List<string> lobjLiterals = new List<string>();
+            string lstrSql = Regex.Replace(pstrSql, @"'(?:[^']|'')*'", m => { lobjLiterals.Add(m.Value); return "\u0001" + (lobjLiterals.Count - 1) + "\u0002"; });
+            lstrSql = Regex.Replace(lstrSql, @"\bN(?=\u0001)", "");
+            lstrSql = Regex.Replace(lstrSql, @"(\[dbo\]|\bdbo)\.", "", RegexOptions.IgnoreCase);
+            lstrSql = Regex.Replace(lstrSql, @"\bwith\s*\(\s*nolock\s*\)", "", RegexOptions.IgnoreCase);
+            lstrSql = Regex.Replace(lstrSql, @"\bgetdate\s*\(\s*\)", "strftime('%Y-%m-%d %H:%M:%f','now','localtime')", RegexOptions.IgnoreCase);
+            lstrSql = Regex.Replace(lstrSql, @"\bisnull\s*\(", "ifnull(", RegexOptions.IgnoreCase);
+            lstrSql = Regex.Replace(lstrSql, @"\blen\s*\(", "length(", RegexOptions.IgnoreCase);
+            lstrSql = Regex.Replace(lstrSql, @"\(\s*max\s*\)", "", RegexOptions.IgnoreCase);
+            lstrSql = Function(lstrSql, "datediff", a =>
+            {
+                string lstrUnit = a[0].Trim().ToLowerInvariant();
+                string lstrFactor = lstrUnit.StartsWith("h") ? "24" : lstrUnit.StartsWith("mi") || lstrUnit == "n" ? "1440" : lstrUnit.StartsWith("s") ? "86400" : null;
+                return lstrFactor == null
+                    ? "CAST(julianday(date(" + a[2] + ")) - julianday(date(" + a[1] + ")) AS INTEGER)"
+                    : "CAST((julianday(" + a[2] + ") - julianday(" + a[1] + ")) * " + lstrFactor + " AS INTEGER)";
+            });
+            Match lobjTop = Regex.Match(lstrSql, @"^(\s*select\s+(?:distinct\s+)?)top\s*\(?\s*(\d+)\s*\)?", RegexOptions.IgnoreCase);
+            if (lobjTop.Success) lstrSql = lobjTop.Groups[1].Value + lstrSql.Substring(lobjTop.Length) + " LIMIT " + lobjTop.Groups[2].Value;
+            return Regex.Replace(lstrSql, "\u0001(\\d+)\u0002", m => lobjLiterals[int.Parse(m.Groups[1].Value)]);
+        }
+
+        /// <summary>Each call of the function, rewritten from its arguments (split at top-level commas).</summary>
+        static string Function(string pstrSql, string pstrName, Func<string[], string> pobjRewrite)
+        {
+            Match lobjCall;
+            while ((lobjCall = Regex.Match(pstrSql, @"\b" + pstrName + @"\s*\(", RegexOptions.IgnoreCase)).Success)
+            {
+                List<string> lobjArgs = new List<string>();
+                int lintDepth = 0, lintStart = lobjCall.Index + lobjCall.Length, i = lintStart;
+                for (; i < pstrSql.Length; i++)
+                {
+                    char lchr = pstrSql[i];
+                    if (lchr == '(') lintDepth++;
+                    else if (lchr == ')' && lintDepth-- == 0) break;
+                    else if (lchr == ',' && lintDepth == 0) { lobjArgs.Add(pstrSql.Substring(lintStart, i - lintStart)); lintStart = i + 1; }
+                }
+                lobjArgs.Add(pstrSql.Substring(lintStart, i - lintStart));
+                pstrSql = pstrSql.Substring(0, lobjCall.Index) + pobjRewrite(lobjArgs.ToArray()) + pstrSql.Substring(Math.Min(i + 1, pstrSql.Length));
+            }
+            return pstrSql;
+        }
+
+        /// <summary>The SQL Server error number of a SQLite message, as callers may test it.</summary>
+        public static int ErrorNumber(string pstrMessage)
+        {
+            if (pstrMessage.Contains("no such table")) return 208;
+            if (pstrMessage.Contains("no such column")) return 207;
+            if (pstrMessage.Contains("already exists")) return 2714;
+            if (pstrMessage.Contains("UNIQUE") || pstrMessage.Contains("unique")) return 2627;
+            return 102;
+        }
+    }
+}
