@@ -10,6 +10,9 @@ out=$(mktemp -d)
 # The terminal's tests write beside the runner (Application.StartupPath): a copy of it per run.
 mkdir "$out/runner" && cp "$packages"/xunit.runner.console/2.9.3/tools/net472/xunit.* "$out/runner"
 runner="$out/runner/xunit.console.exe"
+# The local SQL Server Express stand-in, on a database folder of this run.
+mono stubs/SqlServerExpress/bin/Debug/SqlServerExpress.exe 1433 "$out/sql-data" >"$out/sql.log" 2>&1 & sqlserver=$!
+sleep 1
 # One X display for the whole run: the forms' tests share it.
 xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
   status=0
@@ -18,6 +21,7 @@ xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
   done
   exit $status' "$runner" "$out"
 status=$?
+kill $sqlserver
 python3 - "$out" <<'PY'
 import glob, sys, xml.etree.ElementTree as ET
 passed = failed = 0

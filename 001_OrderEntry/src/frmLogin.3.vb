@@ -720,6 +720,7 @@ ErrHandler:
         ZALRORO.PoplulateGlobal.Ems = gobjUtilityEMS
         gblnZALROROAll = lstrFields(LOGIN_DETAILS_RECD.ZALROROAll) = "1"
         gblnZALROROSelf = lstrFields(LOGIN_DETAILS_RECD.ZALROROSelf) = "1"
+        If gblnZALROROSelf OrElse gblnZALROROAll Then OpenSQLExpressConnections()
         gblnSpeculative = lstrFields(LOGIN_DETAILS_RECD.Speculative) = "1"
         gblnProOrders = lstrFields(LOGIN_DETAILS_RECD.ProOrders) = "1"
         gblnInstitutionalOrders = gobjUtilityLoginDetails.InstitutionalClient

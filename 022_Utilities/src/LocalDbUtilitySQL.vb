@@ -20,7 +20,11 @@ Public Class LocalDbUtilitySQL
         Try
             If pobjConnection Is Nothing OrElse pobjConnection.State <> ConnectionState.Open Then
                 If pstrInstanceName Is Nothing OrElse pstrInstanceName.Trim = "" Then pstrInstanceName = DEFAULT_INSTANCE
-                pobjConnection = New SqlConnection("Server=.\" & pstrInstanceName & ";Database=" & pstrDatabaseName & ";Integrated Security=True")
+                ' A SQL login (SQLExpressUserId, SQLExpressPassword in the settings) as SQLDBProvider
+                ' connects; without one, the Windows login.
+                Dim lstrUserId As String = Configuration.ConfigurationManager.AppSettings("SQLExpressUserId")
+                Dim lstrLogin As String = If(String.IsNullOrEmpty(lstrUserId), "Integrated Security=True", "User Id=" & lstrUserId & ";Password=" & Configuration.ConfigurationManager.AppSettings("SQLExpressPassword") & ";Trusted_Connection=False")
+                pobjConnection = New SqlConnection("Server=.\" & pstrInstanceName & ";Database=" & pstrDatabaseName & ";" & lstrLogin)
                 pobjConnection.Open()
             End If
             Return True

@@ -36,8 +36,8 @@ namespace SqlServerExpress
         }
 
         /// <summary>
-        /// The database's connection; a new database starts as a copy of its template beside the
-        /// program, or empty. sysobjects lists its tables (U) and views (V).
+        /// The database's connection; a new X_Express database starts as a copy of X.db in the data
+        /// folder (Masters.db) or beside the program (Screens.db, UserScreenFields.db), or empty. sysobjects lists its tables (U) and views (V).
         /// </summary>
         public SqliteConnection Open(string pstrDatabase)
         {
@@ -46,8 +46,9 @@ namespace SqlServerExpress
                 SqliteConnection lobjConnection;
                 if (mobjOpen.TryGetValue(pstrDatabase, out lobjConnection)) return lobjConnection;
                 string lstrFile = Path.Combine(mstrFolder, pstrDatabase + ".db");
-                string lstrTemplate = Path.Combine(mstrTemplates, pstrDatabase + ".db");
-                if (!File.Exists(lstrFile) && File.Exists(lstrTemplate)) File.Copy(lstrTemplate, lstrFile);
+                string lstrTemplate = Regex.Replace(pstrDatabase, "_Express$", "", RegexOptions.IgnoreCase) + ".db";
+                if (!File.Exists(lstrFile) && File.Exists(Path.Combine(mstrFolder, lstrTemplate))) File.Copy(Path.Combine(mstrFolder, lstrTemplate), lstrFile);
+                if (!File.Exists(lstrFile) && File.Exists(Path.Combine(mstrTemplates, lstrTemplate))) File.Copy(Path.Combine(mstrTemplates, lstrTemplate), lstrFile);
                 lobjConnection = new SqliteConnection("Data Source=" + lstrFile);
                 lobjConnection.Open();
                 using (SqliteCommand lobjCommand = lobjConnection.CreateCommand())
@@ -267,7 +268,7 @@ namespace SqlServerExpress
 
         /// <summary>
         /// The T-SQL that the terminal's statements use and SQLite spells otherwise: TOP, GETDATE,
-        /// ISNULL, LEN, DATEDIFF, N'' literals, (max) lengths, dbo. and NOLOCK. String literals are
+        /// ISNULL, LEN, DATEDIFF, N'' literals, (max) lengths, CLUSTERED keys, dbo. and NOLOCK. String literals are
         /// kept aside while the rest is rewritten.
         /// </summary>
         public static string Translate(string pstrSql)
@@ -281,6 +282,7 @@ namespace SqlServerExpress
             lstrSql = Regex.Replace(lstrSql, @"\bisnull\s*\(", "ifnull(", RegexOptions.IgnoreCase);
             lstrSql = Regex.Replace(lstrSql, @"\blen\s*\(", "length(", RegexOptions.IgnoreCase);
             lstrSql = Regex.Replace(lstrSql, @"\(\s*max\s*\)", "", RegexOptions.IgnoreCase);
+            lstrSql = Regex.Replace(lstrSql, @"\b(non)?clustered\b", "", RegexOptions.IgnoreCase);
             lstrSql = Function(lstrSql, "datediff", a =>
             {
                 string lstrUnit = a[0].Trim().ToLowerInvariant();
@@ -291,7 +293,20 @@ namespace SqlServerExpress
             });
             Match lobjTop = Regex.Match(lstrSql, @"^(\s*select\s+(?:distinct\s+)?)top\s*\(?\s*(\d+)\s*\)?", RegexOptions.IgnoreCase);
             if (lobjTop.Success) lstrSql = lobjTop.Groups[1].Value + lstrSql.Substring(lobjTop.Length) + " LIMIT " + lobjTop.Groups[2].Value;
-            return Regex.Replace(lstrSql, "\u0001(\\d+)\u0002", m => lobjLiterals[int.Parse(m.Groups[1].Value)]);
+            return Regex.Replace(lstrSql, "\u0001(\\d+)\u0002", m => DateLiteral(lobjLiterals[int.Parse(m.Groups[1].Value)]));
+        }
+
+        /// <summary>
+        /// A date literal written day or month first (as the server's language reads it: this
+        /// machine's culture, as a SQL Server Express installed here takes it) is kept as
+        /// yyyy-MM-dd HH:mm:ss, so that SQLite's date functions and comparisons read it.
+        /// </summary>
+        static string DateLiteral(string pstrLiteral)
+        {
+            DateTime ldtmValue;
+            string lstrValue = pstrLiteral.Substring(1, pstrLiteral.Length - 2).Trim();
+            if (!Regex.IsMatch(lstrValue, @"^\d{1,2}[/.-]\d{1,2}[/.-]\d{4}\b") || !DateTime.TryParse(lstrValue, CultureInfo.CurrentCulture, DateTimeStyles.None, out ldtmValue)) return pstrLiteral;
+            return "'" + ldtmValue.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) + "'";
         }
 
         /// <summary>Each call of the function, rewritten from its arguments (split at top-level commas).</summary>

@@ -2,7 +2,7 @@
 // that SqlClient reaches as the named instance ".\SQLEXPRESS", found through the SQL Server
 // Browser's answer on UDP 1434. Each database is a SQLite file in the data folder, made on first
 // use (from the template of that name beside the program, where there is one: Screens.db,
-// UserScreenFields.db). Arguments: TCP port (1433), data folder ("data" beside the program),
+// UserScreenFields.db, also for the names with "_Express"). Arguments: TCP port (1433), data folder ("data" beside the program),
 // instance name (SQLEXPRESS).
 using System;
 using System.IO;

@@ -634,4 +634,44 @@ Partial Friend Module modMDI
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A ZALRORO user's session keeps its stores on the local SQL Server Express: after the login
+    ''' each connection (the masters' too, for the scrip lookups) is opened, reopened by its handler
+    ''' above whenever it closes, and the tables of the orders, trades, their messages and the quote
+    ''' strategies are made where missing.
+    ''' </summary>
+    Public Sub OpenSQLExpressConnections()
+        Dim llngUserId As Long = gobjUtilityLoginDetails.UserId
+        Dim lstrPath As String = System.Windows.Forms.Application.StartupPath
+        Try
+            LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjTransactionConn, llngUserId, Constants.General.DATABASE_TRANSACTION, lstrPath, "")
+            LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjOrdTransactionConn, llngUserId, Constants.General.DATABASE_TRANSACTION, lstrPath, "")
+            LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjQuoteEntryConn, llngUserId, Constants.General.DATABASE_TRANSACTION, lstrPath, "")
+            LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjTrdTransactionConn, llngUserId, Constants.General.DATABASE_TRANSACTION, lstrPath, "")
+            LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjNetTransactionConn, llngUserId, Constants.General.DATABASE_TRANSACTION, lstrPath, "")
+            LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjLTPUpdConn, llngUserId, Constants.General.DATABASE_TRANSACTION, lstrPath, "")
+            LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjUserScreenFieldsConn, llngUserId, Constants.General.DATABASE_USER_SCREEN_FIELDS, lstrPath, "")
+            ConnectToSQLExpressScreens()
+            LocalDbUtilitySQL.OpenDatabase(gobjSQLMastersConn, "Masters_Express", "")
+            UtilitiesHelper.UtilityScritSql.MastersConnection = gobjSQLMastersConn
+            ConnectToSQLExpressMasters()
+            AddHandler gobjSQLMastersConn.StateChange, AddressOf OnSQLMastersConnStateChanged
+            AddHandler gobjTransactionConn.StateChange, AddressOf OnTransactionConnStateChange
+            AddHandler gobjOrdTransactionConn.StateChange, AddressOf OnOrdTransactionConnStateChanged
+            AddHandler gobjQuoteEntryConn.StateChange, AddressOf OnQuoteEntryTransactionConnStateChanged
+            AddHandler gobjTrdTransactionConn.StateChange, AddressOf OnTrdTransactionConnStateChanged
+            AddHandler gobjNetTransactionConn.StateChange, AddressOf OnNetTransactionConnStateChanged
+            AddHandler gobjLTPUpdConn.StateChange, AddressOf OnLTPUpdConnStateChanged
+            AddHandler gobjUserScreenFieldsConn.StateChange, AddressOf OnUserScreenFieldsConnStateChanged
+            AddHandler gobjSQLScreensConn.StateChange, AddressOf OnSQLScreensConnStateChanged
+            ZALRORO.Order.OpenTable(gobjTransactionConn, llngUserId, lstrPath, True)
+            ZALRORO.Trade.OpenTable(gobjTransactionConn, llngUserId, True)
+            ZALRORO.OrderTradeMessage.OpenTable(gobjTransactionConn, llngUserId, lstrPath, True)
+            ZALRORO.AutoQuoteOrder.OpenTable(gobjQuoteEntryConn, llngUserId, lstrPath, True)
+            ZALRORO.AutoQuoteOrder.CheckView(gobjQuoteEntryConn, llngUserId, True)
+        Catch ex As Exception
+            Infrastructure.Logger.WriteLog("Error in OpenSQLExpressConnections : " & ex.Message)
+        End Try
+    End Sub
+
 End Module
