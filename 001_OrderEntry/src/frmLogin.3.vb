@@ -671,6 +671,9 @@ ErrHandler:
             Exit Sub
         End If
 
+        ' A ZALRORO user's stores are on the local SQL Server Express: its connections open, and the
+        ' scrips are read again with its masters.
+        If gblnZALROROSelf OrElse gblnZALROROAll Then OpenSQLExpressConnections() : ConnectToSQLLiteMasters()
         gobjUtilityLoginDetails.UserLoginId = txtUserId.Text.Trim
         ' The lock screen (frmLockTerminal) unlocks with this password.
         gstrPassword = txtPassword.Text.Trim
@@ -720,7 +723,6 @@ ErrHandler:
         ZALRORO.PoplulateGlobal.Ems = gobjUtilityEMS
         gblnZALROROAll = lstrFields(LOGIN_DETAILS_RECD.ZALROROAll) = "1"
         gblnZALROROSelf = lstrFields(LOGIN_DETAILS_RECD.ZALROROSelf) = "1"
-        If gblnZALROROSelf OrElse gblnZALROROAll Then OpenSQLExpressConnections()
         gblnSpeculative = lstrFields(LOGIN_DETAILS_RECD.Speculative) = "1"
         gblnProOrders = lstrFields(LOGIN_DETAILS_RECD.ProOrders) = "1"
         gblnInstitutionalOrders = gobjUtilityLoginDetails.InstitutionalClient
