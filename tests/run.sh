@@ -12,7 +12,7 @@ mkdir "$out/runner" && cp "$packages"/xunit.runner.console/2.9.3/tools/net472/xu
 runner="$out/runner/xunit.console.exe"
 # The local SQL Server Express stand-in, on a database folder of this run.
 mono stubs/SqlServerExpress/bin/Debug/SqlServerExpress.exe 1433 "$out/sql-data" >"$out/sql.log" 2>&1 & sqlserver=$!
-sleep 1
+for i in $(seq 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
 # One X display for the whole run: the forms' tests share it.
 xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
   status=0

@@ -177,12 +177,12 @@ Partial Public Class frmQuoteOrderEntry
                 MyMessage.Show("Successfully Saved. ", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
 
                 Me.EnableDisableControls(False)
-                ' After a successful add the form stays open in View mode so Start can be pressed.
-                ' Other modes close the form.
+                ' After a successful add the form stays open, saved after add, so Start can be
+                ' pressed. Other modes close the form.
                 If mintMode <> MODES.Add Then
                     Hide()
                 Else
-                    mintMode = MODES.View
+                    mintMode = MODES.SavedAfterAdd
                 End If
             End If
 

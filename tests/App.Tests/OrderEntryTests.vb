@@ -144,14 +144,15 @@ Public Class OrderEntryTests
         OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = True
         Try
             Dim lobjOrder As OrderEntry.CashOrderEntry = CashOrder("10", "2450")
-            Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
+            Dim lobjWindow As New Object
+            Assert.True(lobjOrder.SaveOrder(lobjWindow, lstrMessage, lintCode, False, False, False))
             Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.SendForConfirmation, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
             ' An entry already sent, as a slice's, is validated again and sent at once for its next slice.
             lobjOrder.OrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderSaved
             modMDI.gstrTransactionPwd = "trader1trans"
             Dim lobjRequests As New List(Of String)
             Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
-                Assert.True(lobjOrder.SaveOrder(Nothing, lstrMessage, lintCode, False, False, False))
+                Assert.True(lobjOrder.SaveOrder(lobjWindow, lstrMessage, lintCode, False, False, False))
             End Using
             Assert.Equal(OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderSaved, CType(lobjOrder.OrderEntryState, OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE))
         Finally

@@ -383,7 +383,8 @@ Namespace OrderEntry
 
         ''' <summary>
         ''' A protection band failure asks the user (ConfirmOrder); an answer of yes sends the order
-        ''' from state 2. pblnIsSOR is the smart order routing choice and checks nothing more.
+        ''' from state 2. pblnIsSOR is the smart order routing choice and checks nothing more. An
+        ''' order saved with no window (a strategy's, Excel's) has no one to confirm it and is sent.
         ''' </summary>
         Public Function SaveOrder(ByVal pobjParent As Object, ByRef pstrMessage As String, ByRef pintErrorCode As Integer, ByVal pblnAllowQtyAboveMaxQty As Boolean,
                                   ByVal pblnAllowValueAboveMaxValue As Boolean, ByVal pblnIsSOR As Boolean) As Boolean
@@ -391,7 +392,7 @@ Namespace OrderEntry
             Dim lintCode As Integer = 0
             Dim lintState As Integer = OrderEntryState
             Dim lblnSaved As Boolean = Send(Me, lintState, Function() ValidateOrder(lstrMessage, lintCode, pblnAllowQtyAboveMaxQty, pblnAllowValueAboveMaxValue, True),
-                                            CONTROL_ON_ORDER_ENTRY OrElse BuySellControl.CONTROL_ON_ORDER_ENTRY, AddressOf GetNames, AddressOf GetValues, mobjReplyDelegate, AddressOf RaiseOrderSent)
+                                            pobjParent IsNot Nothing AndAlso (CONTROL_ON_ORDER_ENTRY OrElse BuySellControl.CONTROL_ON_ORDER_ENTRY), AddressOf GetNames, AddressOf GetValues, mobjReplyDelegate, AddressOf RaiseOrderSent)
             OrderEntryState = lintState
             If lintCode = PROTECTION_ERROR AndAlso lstrMessage.Contains("PROT %") Then
                 lintCode = ErrorCodes.enuValidateSaveError.ConfirmOrder
