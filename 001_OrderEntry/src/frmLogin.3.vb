@@ -671,6 +671,9 @@ ErrHandler:
             Exit Sub
         End If
 
+        ' A ZALRORO user's stores are on the local SQL Server Express: its connections open, and the
+        ' scrips are read again with its masters.
+        If gblnZALROROSelf OrElse gblnZALROROAll Then OpenSQLExpressConnections() : ConnectToSQLLiteMasters()
         gobjUtilityLoginDetails.UserLoginId = txtUserId.Text.Trim
         ' The lock screen (frmLockTerminal) unlocks with this password.
         gstrPassword = txtPassword.Text.Trim
