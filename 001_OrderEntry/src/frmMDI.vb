@@ -576,14 +576,16 @@ Public Class frmMDI
 
     ''' <summary>
     ''' The scrip add bar of the active market watch, as the watch's Add Scrips opens it, on the
-    ''' exchange given when one is.
+    ''' exchange and market given when they are.
     ''' </summary>
-    Private Sub AddScripToMarketWatch(Optional ByVal pstrExchange As String = "")
+    Private Sub AddScripToMarketWatch(Optional ByVal pstrExchange As String = "", Optional ByVal pstrMarket As String = "")
         If gfrmActiveMarketWatch Is Nothing OrElse gfrmActiveMarketWatch.IsDisposed Then Exit Sub
         gfrmActiveMarketWatch.Activate()
         gfrmActiveMarketWatch.ShowAddScrip(True)
         If pstrExchange = "" OrElse gfrmScripAdd Is Nothing OrElse Not gfrmScripAdd.Visible Then Exit Sub
-        CType(gfrmScripAdd.ctlScriptAdd.mobjScriptAddControlCollection.Item(0), ScriptAddControl).cboExchange.Text = pstrExchange
+        Dim lobjBar As ScriptAddControl = CType(gfrmScripAdd.ctlScriptAdd.mobjScriptAddControlCollection.Item(0), ScriptAddControl)
+        lobjBar.cboExchange.Text = pstrExchange
+        If pstrMarket <> "" Then lobjBar.cboMarket.Text = pstrMarket
     End Sub
 
     Private Sub ActivateWindow(ByVal pstrWindowName As String, ByVal pstrHeader As String)
@@ -1035,11 +1037,11 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_AddZALVITROCurrencyContract_Clicked()
-        AddScripToMarketWatch()
+        AddScripToMarketWatch(EX_ZALVITRO, MKT_CURRENCY)
     End Sub
 
     Private Sub mnu_AddNSECurrencyContract_Clicked()
-        AddScripToMarketWatch()
+        AddScripToMarketWatch(EX_NSE, MKT_CURRENCY)
     End Sub
 
     Private Sub mnu_AddNCDEXContract_Clicked()

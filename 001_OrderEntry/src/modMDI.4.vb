@@ -346,6 +346,7 @@ Partial Module modMDI
                 ' ValidMarketIDs lists them.
                 gobjUtilityScript.Initialize(2, 200)
                 gobjUtilityScript.Initialize(2, 400)
+                PopulateSymbolNCompanyCache()
 
                 Try
                     ' InitializeAfterLogin runs on a thread-pool task and is not awaited. This

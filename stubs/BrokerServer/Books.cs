@@ -33,6 +33,7 @@ namespace BrokerServer
             {
                 Dictionary<string, string> lobjRow = BookRow(lobjOrder, "OE");
                 if (lobjOrder["OEMarket"] == OFS_MARKET) { lobjRow["Market"] = "OFS"; lobjRow["Segment"] = "Equity"; }
+                if (lobjOrder["OESeries"] == "*M") lobjRow["Market"] = lobjRow["Segment"] = "MutualFund";
                 lobjRow["OEID"] = lobjOrder["OEID"];
                 lobjRow["OEToken"] = lobjOrder["OEToken"];
                 lobjRow["Ser"] = lobjOrder["OESeries"];

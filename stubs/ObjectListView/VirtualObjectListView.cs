@@ -243,6 +243,14 @@ namespace FasTradeListview
             lastRetrieveVirtualItem = (OLVListItem)e.Item;
         }
 
+        /// <summary>A search of the list (FindItemWithText): the first shown row from the start whose text in a column starts with the text.</summary>
+        protected override void OnSearchForVirtualItem(SearchForVirtualItemEventArgs e)
+        {
+            base.OnSearchForVirtualItem(e);
+            var found = Columns.OfType<OLVColumn>().Take(e.IncludeSubItemsInSearch ? Columns.Count : 1).Select(c => FindMatchInRange(e.Text, e.StartIndex, mShown.Count - 1, c)).Where(i => i >= 0);
+            if (found.Any()) e.Index = found.Min();
+        }
+
         /// <summary>Index of the first shown row from first to last whose text in the column starts with the text, else -1.</summary>
         public int FindMatchInRange(string text, int first, int last, OLVColumn column)
         {

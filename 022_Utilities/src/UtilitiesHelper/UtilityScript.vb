@@ -103,6 +103,8 @@ Namespace UtilitiesHelper
             Dim lobjSymbols As DataTable = Query(lstrSource & " WHERE Exchange = @p0 AND Market = @p1 ORDER BY Symbol", pintExchangeId, pintMarketId)
             lobjSymbols.TableName = pintExchangeId & "|" & pintMarketId & "|"
             DTEXMKTINSTNMwise.Tables.Add(lobjSymbols)
+            ' The scrip codes of the ZALVITRO equities, which the odd lot and auction screens offer.
+            If pintExchangeId = EX_ZALVITRO_VALUE AndAlso pintMarketId = MKT_EQUITY_VALUE Then ZalvitroScriptCodes = Column(lobjSymbols.DefaultView.ToTable(True, "Token"))
             If Not DTEXMKTINSTNMwise.Tables.Contains("Series") Then
                 Dim lobjSeries As DataTable = Query("SELECT DISTINCT SCSeries AS Series FROM Securities ORDER BY 1")
                 lobjSeries.TableName = "Series"
