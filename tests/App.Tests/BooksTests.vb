@@ -226,7 +226,8 @@ Public Class BooksTests
         LoginTests.LogIn()
         modMDI.gblnZALROROSelf = False
         modMDI.gblnRefreshMTM = True
-        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
+        ' The server answers these positions too: a refresh that the screen asks for itself does not empty it.
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjServer As Net.HttpListener = Serve(New List(Of String), POSITIONS), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
             modMDI.gfrmMDIMain = lobjMDI
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
