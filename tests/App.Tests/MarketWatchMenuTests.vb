@@ -12,7 +12,7 @@ Public Class MarketWatchMenuTests
     ''' <summary>
     ''' A watch of the scrips ALPHA and BETA (500325^1^1, 500112^1^1) as the server lists it.
     ''' </summary>
-    Private Shared ReadOnly WATCH As String = String.Join("~", "0||19", "5|7|MW5|1|3|7||7||||||^0^0||1|N|1||", "0||1|14", "43|8|0|0|Last Trade Price|||2|0|2|8|||",
+    Friend Shared ReadOnly WATCH As String = String.Join("~", "0||19", "5|7|MW5|1|3|7||7||||||^0^0||1|N|1||", "0||1|14", "43|8|0|0|Last Trade Price|||2|0|2|8|||",
         "0||2|77", "61||1|1|500325||||2450" & New String("|"c, 69), "61||1|1|500112||||810" & New String("|"c, 69), "0||2|6", "8|1|1|500325|1|", "9|1|1|500112|1|")
 
     <Fact>

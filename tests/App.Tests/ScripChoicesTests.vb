@@ -1,9 +1,11 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
 ''' The scrips that the order screens offer once the login has read the masters: the odd lot and
-''' auction screens' symbol and scrip code lists.
+''' auction screens' symbol and scrip code lists, the basket's one row a scrip, and the currency
+''' items' scrip add bar.
 ''' </summary>
 Public Class ScripChoicesTests
 
@@ -82,6 +84,70 @@ Public Class ScripChoicesTests
             Finally
                 modMDI.DisConnectSQLLiteMasters()
             End Try
+        End Using
+    End Sub
+
+    ''' <summary>A scrip already in the basket being made is not added a second time.</summary>
+    <Fact>
+    Public Sub CreateBasketRefusesAScripItAlreadyHolds()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db")
+            Try
+                LogInOnMasters("1^1^1^1")
+                Dim lobjRequests As New List(Of String)
+                Dim lobjTimer As New Timer With {.Interval = 50}
+                ' Yes to "Create New Basket?", as the user clicks it.
+                AddHandler lobjTimer.Tick, Sub()
+                                               Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                               If lobjDialog IsNot Nothing Then StartTests.Buttons(lobjDialog).First(Function(b) b.Text = "Yes").PerformClick()
+                                           End Sub
+                Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||0|3~~~~"), lobjBasket As New frmListBasket
+                    lobjBasket.Show()
+                    lobjTimer.Start()
+                    Find(Of Button)(lobjBasket, "btnNew").PerformClick()
+                    lobjTimer.Stop()
+                    Find(Of ComboBox)(lobjBasket, "cboExchange").Text = Constants.General.EX_ZALVITRO
+                    For Each lintWeight As Integer In {10, 5}
+                        Find(Of Control)(lobjBasket, "txtSymbol").Text = "ALPHA"
+                        Find(Of NumericUpDown)(lobjBasket, "nudAddScriptWeightage").Value = lintWeight
+                        Find(Of Button)(lobjBasket, "btnAdd").PerformClick()
+                    Next
+                    Dim lobjList As InheritedList.InheritedVirtualListfast = Find(Of InheritedList.InheritedVirtualListfast)(lobjBasket, "lsvUser")
+                    Assert.Equal(1, lobjList.GetItemCount())
+                    Assert.Equal({"500325", "10"}, {lobjList.GetItemAt(0, 0), lobjList.GetItemAt(0, 2)})
+                End Using
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Add NSE and Add ZALVITRO Currency Contract open the active watch's scrip add bar on their exchange's currency market.</summary>
+    <Fact>
+    Public Sub TheCurrencyContractItemsOpenTheScripAddBarOnTheirExchangesCurrencyMarket()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db")
+            LogInOnMasters("1^1^1^1,1^1^4^2,1^2^4^2")
+            Dim lobjRequests As New List(Of String)
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, MarketWatchMenuTests.WATCH), lobjMDI As New frmMDI, lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5}
+                modMDI.gfrmMDIMain = lobjMDI
+                Try
+                    lobjWatch.Show()
+                    lobjWatch.LoadMultiLegMW(5)
+                    modMDI.gfrmActiveMarketWatch = lobjWatch
+                    For Each lstrItem As String In {"NSE", "ZALVITRO"}
+                        GetType(frmMDI).GetMethod("mnu_Add" & lstrItem & "CurrencyContract_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                        Dim lobjBar As ScriptAddControl = CType(modMDI.gfrmScripAdd.ctlScriptAdd.mobjScriptAddControlCollection.Item(0), ScriptAddControl)
+                        Assert.Equal({lstrItem, Constants.General.MKT_CURRENCY}, {lobjBar.cboExchange.Text, lobjBar.cboMarket.Text})
+                    Next
+                Finally
+                    lobjWatch.Close()
+                    If modMDI.gfrmScripAdd IsNot Nothing Then modMDI.gfrmScripAdd.Dispose()
+                    modMDI.gfrmScripAdd = Nothing
+                    modMDI.gfrmMarketWatch.Clear()
+                    modMDI.gfrmActiveMarketWatch = Nothing
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
         End Using
     End Sub
 
