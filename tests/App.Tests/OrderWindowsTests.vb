@@ -88,8 +88,8 @@ Partial Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
-    ''' A new order of a future starts at the first order type and validity; once it is sent, an
-    ''' option opened next in the same window shows its strike and goes out with it.
+    ''' A new order of a future starts at the first order type and validity and goes out with them;
+    ''' once it is sent, an option opened next in the same window shows its strike and goes out with it.
     ''' </summary>
     <Fact>
     Public Sub ANewOrderStartsAtTheFirstOrderTypeAndValidityAndAnOptionOpenedAfterASentOrderKeepsItsStrike()
@@ -111,7 +111,15 @@ Partial Public Class OrderEntryTests
                         Catch ex As EntryPointNotFoundException
                             ' The focus moved back through user32 once the order is sent, missing under Mono.
                         End Try
+                        Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                        While lobjRequests.Count = 0 AndAlso Now < ldteGiveUp
+                            Windows.Forms.Application.DoEvents()
+                        End While
                     End Using
+                    ' The book type as the order window's id of Limit (1), the validity as its name.
+                    For Each lstrField As String In {"&OEBookType=1&", "&GTC=GFD&"}
+                        Assert.Contains(lstrField, "&" & lobjRequests.Single() & "&")
+                    Next
                     lobjForm.Addorder(New ArrayList From {Future(500401)})
                     Assert.Equal({0, 0}, {lobjBookType.SelectedIndex, lobjValidity.SelectedIndex})
                     Assert.Equal("2500", Find(Of Windows.Forms.Control)(lobjForm, "cboStrikePrices").Text)

@@ -134,6 +134,9 @@ Namespace OrderEntry
             lstrValues(7) = StrikePrice
             lstrValues(8) = OptionType
             lstrValues(enumOrderEntryControls.GoodTillDate) = GoodTillDate
+            ' The order windows set a derivative's book type as OrderType (an id) and its validity as GoodTillCancel.
+            lstrValues(enumOrderEntryControls.BookType) = OrderType
+            lstrValues(enumOrderEntryControls.GoodTillDays) = CashOrderEntry.GetRetentionTypeId(GoodTillCancel)
             If ErlyRecallRepay <> "" Then lstrValues(35) = ErlyRecallRepay
             Return lstrValues
         End Function
