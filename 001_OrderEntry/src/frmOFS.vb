@@ -1008,7 +1008,9 @@ Public Class frmOFS
         ' Blank replies are ignored.
         If Not String.IsNullOrWhiteSpace(pstrResponse) Then
 
-            If InvokeRequired Then
+            ' The list's thread decides: Mono raises Load, which sends the request, before it
+            ' records the form's own thread, so a quick reply finds the form's InvokeRequired False.
+            If ctlInheritedList.InvokeRequired Then
                 ' Marshals to the UI thread and polls until the call is done; EndInvoke rethrows
                 ' any exception raised there.
                 Dim lhandle As IAsyncResult = BeginInvoke(New ResponseReturned(AddressOf RefreshForm), New Object() {pstrResponse})

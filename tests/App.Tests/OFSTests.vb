@@ -36,8 +36,26 @@ Public Class OFSTests
             Try
                 frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1|"))
                 Using lobjForm As New frmOFS
+                    ' As in the terminal, the offers arrive while the screen is still loading.
+                    AddHandler lobjForm.Load, Sub()
+                                                  Threading.SpinWait.SpinUntil(Function() lobjRequests.Count > 0, 10000)
+                                                  Threading.Thread.Sleep(300)
+                                              End Sub
                     lobjForm.Show()
-                    WaitFor(Function() lobjForm.Controls.Find("txtSymbol", True)(0).Text <> "" OrElse CType(lobjForm.Controls.Find("ctlInheritedList", True)(0), ListView).SelectedItems.Count > 0)
+                    Dim lobjList As ListView = CType(lobjForm.Controls.Find("ctlInheritedList", True)(0), ListView)
+                    WaitFor(Function() lobjForm.Controls.Find("txtSymbol", True)(0).Text <> "" OrElse lobjList.SelectedItems.Count > 0)
+                    For lintPass As Integer = 1 To 10
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    Next
+                    ' The offer's row is drawn: its place on the screen shows more than one colour.
+                    Dim lobjRow As Drawing.Rectangle = Drawing.Rectangle.Intersect(lobjList.RectangleToScreen(lobjList.Items(0).Bounds), Screen.PrimaryScreen.Bounds)
+                    Using lobjShot As New Drawing.Bitmap(lobjRow.Width, lobjRow.Height)
+                        Using lobjGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(lobjShot)
+                            lobjGraphics.CopyFromScreen(lobjRow.Location, Drawing.Point.Empty, lobjRow.Size)
+                        End Using
+                        Assert.True(Enumerable.Range(0, lobjShot.Width * lobjShot.Height).Select(Function(p) lobjShot.GetPixel(p Mod lobjShot.Width, p \ lobjShot.Width)).Distinct.Count > 1)
+                    End Using
                     ' The quote watch, copied from the shipped template of a ZALVITRO offer, lists the offer's scrip.
                     Dim lobjWatch As Object = lobjForm.Controls.Find("ctlMarketWatchControl", True)(0)
                     WaitFor(Function() lobjWatch.GetKeys(-1, -1) IsNot Nothing)
