@@ -44,18 +44,16 @@ Public Class OFSTests
                     lobjForm.Show()
                     Dim lobjList As ListView = CType(lobjForm.Controls.Find("ctlInheritedList", True)(0), ListView)
                     WaitFor(Function() lobjForm.Controls.Find("txtSymbol", True)(0).Text <> "" OrElse lobjList.SelectedItems.Count > 0)
-                    For lintPass As Integer = 1 To 10
-                        Application.DoEvents()
-                        Threading.Thread.Sleep(20)
-                    Next
                     ' The offer's row is drawn: its place on the screen shows more than one colour.
                     Dim lobjRow As Drawing.Rectangle = Drawing.Rectangle.Intersect(lobjList.RectangleToScreen(lobjList.Items(0).Bounds), Screen.PrimaryScreen.Bounds)
-                    Using lobjShot As New Drawing.Bitmap(lobjRow.Width, lobjRow.Height)
-                        Using lobjGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(lobjShot)
-                            lobjGraphics.CopyFromScreen(lobjRow.Location, Drawing.Point.Empty, lobjRow.Size)
-                        End Using
-                        Assert.True(Enumerable.Range(0, lobjShot.Width * lobjShot.Height).Select(Function(p) lobjShot.GetPixel(p Mod lobjShot.Width, p \ lobjShot.Width)).Distinct.Count > 1)
-                    End Using
+                    Dim lobjDrawn As Func(Of Boolean) = Function()
+                                                            Using lobjShot As New Drawing.Bitmap(lobjRow.Width, lobjRow.Height), lobjGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(lobjShot)
+                                                                lobjGraphics.CopyFromScreen(lobjRow.Location, Drawing.Point.Empty, lobjRow.Size)
+                                                                Return Enumerable.Range(0, lobjShot.Width * lobjShot.Height).Select(Function(p) lobjShot.GetPixel(p Mod lobjShot.Width, p \ lobjShot.Width)).Distinct.Count > 1
+                                                            End Using
+                                                        End Function
+                    WaitFor(lobjDrawn)
+                    Assert.True(lobjDrawn())
                     ' The quote watch, copied from the shipped template of a ZALVITRO offer, lists the offer's scrip.
                     Dim lobjWatch As Object = lobjForm.Controls.Find("ctlMarketWatchControl", True)(0)
                     WaitFor(Function() lobjWatch.GetKeys(-1, -1) IsNot Nothing)
