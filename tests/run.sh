@@ -13,15 +13,13 @@ runner="$out/runner/xunit.console.exe"
 # One X display for the whole run: the forms' tests share it.
 xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
   status=0
+  # The ZALRORO stores run on the local SQL Server Express stand-in, on a database folder of this run.
+  mono stubs/SqlServerExpress/bin/Debug/SqlServerExpress.exe 1433 "$1/sql-data" >"$1/sql.log" 2>&1 & sqlserver=$!
+  for i in $(seq 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
   for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
-    # The ZALRORO stores run on the local SQL Server Express stand-in, on a database folder of this run.
-    case $dll in */ZALRORO.Tests.dll)
-      mono stubs/SqlServerExpress/bin/Debug/SqlServerExpress.exe 1433 "$1/sql-data" >"$1/sql.log" 2>&1 & sqlserver=$!
-      for i in $(seq 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done;;
-    esac
     mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml" || status=1
-    [ -n "${sqlserver:-}" ] && kill $sqlserver && sqlserver=
   done
+  kill $sqlserver
   exit $status' "$runner" "$out"
 status=$?
 python3 - "$out" <<'PY'

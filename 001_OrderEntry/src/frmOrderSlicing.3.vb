@@ -280,8 +280,39 @@ Partial Public Class frmOrderSlicing
 
 #Region "OrderSlicing Parameters "
 
+    ''' <summary>
+    ''' The strategy of a placed slicing, from the variables read from the controls; its price is
+    ''' the limit of its side. The status is saved as "I", as the quote strategies are.
+    ''' </summary>
     Private Sub PopulateStrategyDetails(ByRef pobjStrategyDetails As ZALRORO.OrderSlicingDetails)
-
+        pobjStrategyDetails.Strategy_Name = mstrOrderReason & " " & mstrSymbol
+        pobjStrategyDetails.Status = "I"
+        pobjStrategyDetails.Pro_Cli = GetProClientIndicator(mblnProClient)
+        pobjStrategyDetails.User_For_Strategy = mstrLoginID
+        pobjStrategyDetails.UserId = ctlLoginBackOfficeID.SubSelectedUserID
+        pobjStrategyDetails.ExchangeId = mintExchangeId
+        pobjStrategyDetails.ExchangeString = mstrExchangeString
+        pobjStrategyDetails.MarketId = mintMarketId
+        pobjStrategyDetails.MarketString = mstrMarketString
+        pobjStrategyDetails.Token = mlngToken
+        pobjStrategyDetails.Symbol = mstrSymbol
+        pobjStrategyDetails.Series = mstrSeries
+        pobjStrategyDetails.Instrument = mstrInstrumentName
+        pobjStrategyDetails.Expiry_Dt = mstrExpiryDate
+        pobjStrategyDetails.Strike_prc = mstrStrikePrice
+        pobjStrategyDetails.Option_type = mstrOptionType
+        If mstrBuySellString = BUY Then pobjStrategyDetails.Buy_Price_lmt = mdecPrice Else pobjStrategyDetails.Sell_Price_lmt = mdecPrice
+        pobjStrategyDetails.Price_diff = mdecPriceFactor
+        pobjStrategyDetails.Qty = mlngQuantityToSlice
+        pobjStrategyDetails.Frequency = GetFrequecyId(mstrSliceType)
+        pobjStrategyDetails.No_of_Rounds = mlngRounds
+        pobjStrategyDetails.Duration_In_Min = GetDurationInMinutes()
+        pobjStrategyDetails.Price = mdecPrice
+        pobjStrategyDetails.TriggerPrice = mdecTriggerPrice
+        pobjStrategyDetails.PriceType = mstrPriceType
+        pobjStrategyDetails.StartTime = mobjStartTime
+        pobjStrategyDetails.EndTime = mobjEndTime
+        pobjStrategyDetails.Max_Qty_To_Slice = mlngMaxSliceQty
     End Sub
 
 #End Region

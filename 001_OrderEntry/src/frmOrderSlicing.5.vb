@@ -427,12 +427,39 @@ Partial Public Class frmOrderSlicing
 
 #Region "Quote Entry Logic Function"
 
+    ''' <summary>
+    ''' A slicing placed in a ZALRORO session is kept as a strategy: its rounds, or its minutes
+    ''' from start to end, by its slice type; Unlimited has neither.
+    ''' </summary>
     Private Function AutoQuoteEntry() As Boolean
-
+        If mstrSliceType = "Limited Rounds" Then
+            Return Process(mlngRounds)
+        ElseIf mstrSliceType = "Limited Time" Then
+            Return Process(0, GetDurationInMinutes())
+        End If
+        Return Process()
     End Function
 
+    ''' <summary>
+    ''' Saves the strategy of the slicing with the quote strategies of the session's local SQL
+    ''' Server; False, with the message shown, when it is not kept (one a scrip, as those are).
+    ''' </summary>
     Private Function Process(Optional ByVal plngNoOfRounds As Long = 0, Optional ByVal plngDuration As Double = 0) As Boolean
-
+        Dim lobjStrategy As New OrderSlicingStrategy(mobjOrderEntry, mstrOrderReason & " " & mstrSymbol, plngNoOfRounds, plngDuration, mlngQuantityToSlice, mintExchangeId & "^" & mintMarketId & "^" & mlngToken, mdecPriceFactor)
+        Dim lobjStrategyDetails As New ZALRORO.OrderSlicingDetails
+        Dim lstrStrategyErrors As String = String.Empty
+        Dim llngStrategyId As Long
+        PopulateStrategyDetails(lobjStrategyDetails)
+        lobjStrategy.StrategyDetails = lobjStrategyDetails
+        lobjStrategy.StrategyThread = mobjThread
+        SyncLock gobjQuoteEntryConn
+            ZALRORO.AutoQuoteOrder.SaveStrategyToDatabase(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, lobjStrategy.StrategyDetails, lstrStrategyErrors, llngStrategyId)
+        End SyncLock
+        If lstrStrategyErrors.Trim.Length > 0 Then
+            MyMessage.Show(lstrStrategyErrors, gstrMyTitle, Text, CustomDialogIcons.Exclamation)
+            Return False
+        End If
+        Return True
     End Function
 
 #End Region
@@ -542,6 +569,7 @@ Partial Public Class frmOrderSlicing
             ' apart.
             mobjThread.Name = "OrderSlicing" & mlngToken & "^" & mstrExchangeString & "^" & mstrMarketString
             mobjThread.SetApartmentState(ApartmentState.STA)
+            If (gblnZALROROSelf OrElse gblnZALROROAll) AndAlso Not AutoQuoteEntry() Then Exit Sub
             mobjThread.Start(arrstrParmeter)
 
             pnlSlicingIndicator.Visible = True

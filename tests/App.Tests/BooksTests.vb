@@ -35,7 +35,8 @@ Public Class BooksTests
     <Fact>
     Public Sub TheOrderBookListsTheServersOrdersAndAsksForTheChosenStatus()
         LoginTests.LogIn()
-        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjBook As New frmListOrders
+        modMDI.gblnZALROROSelf = False
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(New List(Of String), ORDERS), lobjBook As New frmListOrders
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             lobjBook.Show()
@@ -63,7 +64,8 @@ Public Class BooksTests
     <Fact>
     Public Sub ExportToExcelWritesTheActiveBooksOrdersToExcelAndWord()
         LoginTests.LogIn()
-        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListOrders
+        modMDI.gblnZALROROSelf = False
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(New List(Of String), ORDERS), lobjMDI As New frmMDI, lobjBook As New frmListOrders
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             Dim lstrFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "Export_" & Guid.NewGuid.ToString("N"))

@@ -94,9 +94,10 @@ Public Class WatchLayoutColourTests
     <Fact>
     Public Sub ASavedColourRuleColoursTheMatchingRowsOfTheOrderBook()
         LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
         Const ORDERS As String = "0||2|10~OEID|Exch|Market|Symbol|Buy/Sell|Qty|Pending Qty|Price|Value|Status~N|S|S|S|S|N|N|N|N|S~40|80|80|80|60|40|80|60|60|80~1|2|3|4|5|6|7|8|9|10" &
             "~1|ZALVITRO|Equity|ALPHA|Buy|10|10|2400|24000|Pending~2|ZALVITRO|Equity|BETA|Sell|2|0|800|1600|Traded"
-        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", Constants.General.DATABASE_USER_SCREEN_FIELDS & ".db"), lobjBook As New frmListOrders
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", Constants.General.DATABASE_USER_SCREEN_FIELDS & ".db"), lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), ORDERS), lobjBook As New frmListOrders
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             Try
