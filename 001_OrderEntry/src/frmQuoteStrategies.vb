@@ -952,11 +952,14 @@ Partial Public Class frmQuoteStrategies
         For lintCount = 0 To ctlInheritedList.Items.Count - 1
             If ctlInheritedList.Items(lintCount).Text.Trim.Length > 0 Then
                 If CDbl(ctlInheritedList.Items(lintCount).Text.Trim) = pobjStrategyDetails.Strategy_Id Then
-                    If Not pblnInsertNew Then
-                        Call ZALRORO.AutoQuoteOrder.ChangeStrategyStatus(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, pobjStrategyDetails.Id, frmQuoteOrderEntry.GetStatusID(pobjStrategyDetails.Status))
-                    Else
-                        ZALRORO.AutoQuoteOrder.InsertStrategyImage(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, pobjStrategyDetails)
-                    End If
+                    ' The running strategy's thread writes its rounds on the same connection.
+                    SyncLock gobjQuoteEntryConn
+                        If Not pblnInsertNew Then
+                            Call ZALRORO.AutoQuoteOrder.ChangeStrategyStatus(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, pobjStrategyDetails.Id, frmQuoteOrderEntry.GetStatusID(pobjStrategyDetails.Status))
+                        Else
+                            ZALRORO.AutoQuoteOrder.InsertStrategyImage(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, pobjStrategyDetails)
+                        End If
+                    End SyncLock
 
                     If ctlInheritedList.Items(lintCount).SubItems(2).Text <> pobjStrategyDetails.Status Then
                         ctlInheritedList.Items(lintCount).SubItems(2).Text = pobjStrategyDetails.Status

@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Reflection
+Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
@@ -16,30 +17,140 @@ Partial Public Class OrderEntryTests
     Public Sub AnOrderSlicingPlacedInAZALROROSessionIsKeptAsAStrategy()
         Dim lobjSlice As OrderEntry.CashOrderEntry = CashOrder("4", "2450")
         modMDI.OpenSQLExpressConnections()
-        modMDI.gstrTransactionPwd = "trader1trans"
-        Dim lobjRequests As New List(Of String)
-        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjForm As New frmOrderSlicing
-            ' The variables that Slice reads from the screen.
-            Dim lobjVariables As New Dictionary(Of String, Object) From {{"mobjOrderEntry", New ArrayList From {lobjSlice}}, {"mstrSliceType", "Limited Rounds"},
-                {"mlngRounds", 2L}, {"mlngQuantityToSlice", 4L}, {"mintExchangeId", 1}, {"mintMarketId", 1}, {"mlngToken", 500325L}, {"mstrSymbol", "ALPHA"},
-                {"mstrSeries", "EQ"}, {"mstrExchangeString", "ZALVITRO"}, {"mstrMarketString", "Equity"}, {"mstrLoginID", "CLIENT1"}, {"mstrBuySellString", Constants.General.BUY}, {"mstrPriceType", "MANUAL"}, {"mdecPrice", 2450D}}
-            For Each lobjVariable As KeyValuePair(Of String, Object) In lobjVariables
-                GetType(frmOrderSlicing).GetField(lobjVariable.Key, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjForm, lobjVariable.Value)
-            Next
-            GetType(frmOrderSlicing).GetMethod("btnStart_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})
-            Assert.True(CType(GetType(frmOrderSlicing).GetField("mobjThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjForm), Threading.Thread).Join(20000))
-        End Using
-        Dim lobjOrders As List(Of String) = lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).ToList
-        Assert.Equal(2, lobjOrders.Count)
-        Assert.All(lobjOrders, Sub(r) Assert.Contains("OEVolume=2&", r))
-        Using lobjCommand As New SqlCommand("SELECT Strategy_Name, Qty, No_of_Rounds FROM QuoteMaster WHERE CreatedBy = @UserId AND Token = @Token", modMDI.gobjQuoteEntryConn)
-            lobjCommand.Parameters.AddWithValue("@UserId", 7)
-            lobjCommand.Parameters.AddWithValue("@Token", 500325)
-            Using lobjReader As SqlDataReader = lobjCommand.ExecuteReader()
-                Assert.True(lobjReader.Read())
-                Assert.Equal({"SLICE ALPHA", "4", "2"}, {CStr(lobjReader(0)), CStr(lobjReader(1)), CStr(lobjReader(2))})
+        Try
+            modMDI.gstrTransactionPwd = "trader1trans"
+            Dim lobjRequests As New List(Of String)
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjForm As New frmOrderSlicing
+                ' The variables that Slice reads from the screen.
+                Dim lobjVariables As New Dictionary(Of String, Object) From {{"mobjOrderEntry", New ArrayList From {lobjSlice}}, {"mstrSliceType", "Limited Rounds"},
+                    {"mlngRounds", 2L}, {"mlngQuantityToSlice", 4L}, {"mintExchangeId", 1}, {"mintMarketId", 1}, {"mlngToken", 500325L}, {"mstrSymbol", "ALPHA"},
+                    {"mstrSeries", "EQ"}, {"mstrExchangeString", "ZALVITRO"}, {"mstrMarketString", "Equity"}, {"mstrLoginID", "CLIENT1"}, {"mstrBuySellString", Constants.General.BUY}, {"mstrPriceType", "MANUAL"}, {"mdecPrice", 2450D}}
+                For Each lobjVariable As KeyValuePair(Of String, Object) In lobjVariables
+                    GetType(frmOrderSlicing).GetField(lobjVariable.Key, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjForm, lobjVariable.Value)
+                Next
+                GetType(frmOrderSlicing).GetMethod("btnStart_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})
+                Assert.True(CType(GetType(frmOrderSlicing).GetField("mobjThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjForm), Threading.Thread).Join(20000))
             End Using
-        End Using
+            Dim lobjOrders As List(Of String) = lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).ToList
+            Assert.Equal(2, lobjOrders.Count)
+            Assert.All(lobjOrders, Sub(r) Assert.Contains("OEVolume=2&", r))
+            Using lobjCommand As New SqlCommand("SELECT Strategy_Name, Qty, No_of_Rounds FROM QuoteMaster WHERE CreatedBy = @UserId AND Token = @Token", modMDI.gobjQuoteEntryConn)
+                lobjCommand.Parameters.AddWithValue("@UserId", 7)
+                lobjCommand.Parameters.AddWithValue("@Token", 500325)
+                Using lobjReader As SqlDataReader = lobjCommand.ExecuteReader()
+                    Assert.True(lobjReader.Read())
+                    Assert.Equal({"SLICE ALPHA", "4", "2"}, {CStr(lobjReader(0)), CStr(lobjReader(1)), CStr(lobjReader(2))})
+                End Using
+            End Using
+        Finally
+            EndSQLExpressSession()
+        End Try
     End Sub
+
+    ''' <summary>
+    ''' An auto quote strategy of two rounds made in a new strategy window of the strategies list, as
+    ''' its New joins them: Save keeps it and the list shows it, Start sends its buy and sell quotes and
+    ''' it runs, Stop ends it and keeps it inactive.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAutoQuoteStrategyIsSavedListedStartedAndStopped()
+        LoginTests.LogIn()
+        modMDI.OpenSQLExpressConnections()
+        Try
+            ' BETA in the session's masters.
+            Using lobjCommand As New SqlCommand("SELECT COUNT(*) FROM sysobjects WHERE name = 'Securities'", modMDI.gobjSQLMastersConn)
+                If CInt(lobjCommand.ExecuteScalar()) = 0 Then
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                    lobjCommand.ExecuteNonQuery()
+                End If
+                lobjCommand.CommandText = "INSERT INTO Securities VALUES (500112, 'BETA', 'EQ', 'BETA LTD', '', 500112, 0, 1, 0, 5, 0, '500112', 'BETA', '', 2)"
+                lobjCommand.ExecuteNonQuery()
+            End Using
+            modMDI.gstrTransactionPwd = "trader1trans"
+            ' Answers each message as the user does.
+            Dim lobjAnswered As New List(Of String)
+            Dim lobjTimer As New Timer With {.Interval = 50}
+            AddHandler lobjTimer.Tick, Sub()
+                                           Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                           Dim lobjButton As Button = If(lobjDialog Is Nothing, Nothing, StartTests.Buttons(lobjDialog).FirstOrDefault(Function(b) b.Visible AndAlso (b.Text = "Yes" OrElse b.Text = "OK")))
+                                           If lobjButton Is Nothing Then Exit Sub
+                                           lobjAnswered.Add(String.Join("|", Texts(lobjDialog)))
+                                           lobjButton.PerformClick()
+                                       End Sub
+            Dim lobjRequests As New List(Of String)
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjStrategies As New frmQuoteStrategies, lobjEntry As New frmQuoteOrderEntry
+                lobjTimer.Start()
+                Try
+                    lobjStrategies.Show()
+                    ' As the list's New joins its strategy window to it.
+                    lobjEntry.IsManulaEntry = False
+                    lobjEntry.Mode = 1
+                    For Each lobjHandler As KeyValuePair(Of String, String) In New Dictionary(Of String, String) From {{"SaveStrategyDetails", "SaveStrategyToDatabase"}, {"StrategyStatusChanged", "StrategyStatusChanged"}, {"RefreshBook", "FetchRecords"}}
+                        Dim lobjEvent As EventInfo = GetType(frmQuoteOrderEntry).GetEvent(lobjHandler.Key)
+                        lobjEvent.AddEventHandler(lobjEntry, [Delegate].CreateDelegate(lobjEvent.EventHandlerType, lobjStrategies, lobjHandler.Value))
+                    Next
+                    lobjEntry.Show()
+                    lobjEntry.cboExchange.SelectedIndex = 0
+                    lobjEntry.txtStrategyName.Text = "Quote BETA"
+                    lobjEntry.ctlSymbol.Text = "BETA"
+                    lobjEntry.txtSeries.Text = "EQ"
+                    lobjEntry.ctlUserControl.SetTxtBackOfficeId = "CLIENT1"
+                    lobjEntry.txtQuantity.Text = "3"
+                    lobjEntry.txtBuyPrice.Text = "790"
+                    lobjEntry.txtSellPriceDiff.Text = "20"
+                    lobjEntry.txtSellPrice.Text = "810"
+                    lobjEntry.cboFrequency.Text = "Limited Rounds"
+                    lobjEntry.txtRounds.Text = "2"
+                    lobjEntry.txtDuration.Text = "0"
+                    lobjEntry.btnSave.PerformClick()
+                    Assert.Contains(lobjAnswered, Function(a) a.Contains("Successfully Saved"))
+                    Dim lobjRow As ListViewItem = lobjStrategies.ctlInheritedList.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(frmQuoteStrategies.QuoteStrategyColumns.StrategyName).Text = "QUOTE BETA")
+                    Assert.Equal("500112", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Token).Text)
+                    lobjEntry.btnStart.PerformClick()
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Count < 2 AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)
+                    ' The first round waits for its quotes to be traded before the second.
+                    Assert.Equal("Running", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
+                    lobjEntry.btnStop.PerformClick()
+                    Assert.Contains(lobjAnswered, Function(a) a.Contains("Successfully Stopped"))
+                    Assert.Equal("InActive", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
+                    ' Its run ends and says so.
+                    ldteGiveUp = Now.AddSeconds(10)
+                    While Not lobjAnswered.Any(Function(a) a.Contains("Strategy Finished")) AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Contains(lobjAnswered, Function(a) a.Contains("Strategy Finished"))
+                Finally
+                    lobjTimer.Stop()
+                End Try
+            End Using
+            Using lobjCommand As New SqlCommand("SELECT QT.Status FROM QuoteMaster QM, QuoteTransaction QT WHERE QM.Strategy_Id = QT.Strategy_Id AND QM.CreatedBy = @UserId AND QM.Token = @Token", modMDI.gobjQuoteEntryConn)
+                lobjCommand.Parameters.AddWithValue("@UserId", 7)
+                lobjCommand.Parameters.AddWithValue("@Token", 500112)
+                Assert.Equal("I", CStr(lobjCommand.ExecuteScalar()))
+            End Using
+        Finally
+            EndSQLExpressSession()
+        End Try
+    End Sub
+
+    ''' <summary>The session's connections to the stand-in are dropped, as before its login, for the tests after.</summary>
+    Private Shared Sub EndSQLExpressSession()
+        For Each lobjField As FieldInfo In GetType(modMDI).GetFields(BindingFlags.Static Or BindingFlags.Public).Where(Function(f) f.FieldType Is GetType(SqlConnection))
+            lobjField.SetValue(Nothing, Nothing)
+        Next
+    End Sub
+
+    Private Shared Iterator Function Texts(ByVal pobjControl As Control) As IEnumerable(Of String)
+        If pobjControl.Text <> "" Then Yield pobjControl.Text
+        For Each lobjChild As Control In pobjControl.Controls
+            For Each lstrText As String In Texts(lobjChild)
+                Yield lstrText
+            Next
+        Next
+    End Function
 
 End Class
