@@ -128,6 +128,10 @@ Public Class frmMDI
         GUI.cmpForm.FormColumnHash = gobjKeyMapController.FormColumnHash
         ' The user's settings, order settings among them, from the store the login names.
         If gblnZALROROAll OrElse gblnZALROROSelf Then
+            ' The SQL settings read some keys of the local store too, and the order settings are
+            ' kept only there (UpdateOrderSettings), as GetUserSettings reads them.
+            UserSettings.OpenTable(gobjSQLLiteUserScreenFieldsCon, gobjUtilityLoginDetails.UserId)
+            UpdateOrderSettings()
             GetUserSettingsSQL()
         Else
             GetUserSettings()
