@@ -964,22 +964,23 @@ Partial Public Class ScriptAddControl
         Market = intMarketId
 
         If intMarketId = MKT_EQUITY_VALUE OrElse intMarketId = MKT_EGR_VALUE Then
-            ' The local-database path takes the exchange from the stored mstrExchange. The server
-            ' path reads it from the combo.
+            ' The local-database path reads the exchange and symbol chosen, as the server path does.
             If gblnZALROROAll OrElse gblnZALROROSelf Then
                 ' call the next line even if EGR selected.
                 ' for processing EGR data we require EQ script in the local db
-                blnIsValid = gobjUtilitySQLScript.ValidateScript(gobjUtilityEMS.GetExchangeId(mstrExchange), _
+                blnIsValid = gobjUtilitySQLScript.ValidateScript(gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), _
                         MKT_EQUITY_VALUE, Nothing, Nothing, Nothing, Nothing, ctlEQContractSelector.Symbol, ctlEQContractSelector.Series)
                 ' When the lookup returns Nothing, blnIsValid stays True. A True result can
                 ' therefore still come with pstrError filled and Token at 0. The same holds in
                 ' every branch below.
-                If blnIsValid AndAlso mstrSymbol.Trim.Length > 0 Then
-                    Dim lobjScript As SecurityBase = gobjUtilitySQLScript.GetScript(gobjUtilityEMS.GetExchangeId(mstrExchange), _
+                If blnIsValid AndAlso ctlEQContractSelector.Symbol.Trim.Length > 0 Then
+                    Dim lobjScript As SecurityBase = gobjUtilitySQLScript.GetScript(gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), _
                         MKT_EQUITY_VALUE, ctlEQContractSelector.Symbol, ctlEQContractSelector.Series)
                     If lobjScript IsNot Nothing Then
                         mlngToken = lobjScript.Id
                         Symbol = lobjScript.Symbol
+                        mstrExchange = cboExchange.Text.Trim
+                        mstrMarket = cboMarket.Text.Trim
                     Else
                         pstrError = "Symbol does not exist in database,Please update local database."
                     End If
