@@ -58,3 +58,41 @@ INSERT INTO ScreenFields VALUES (100631, 1006, 'Pending_Buy_Qty', 'Pending Buy Q
 INSERT INTO ScreenFields VALUES (100632, 1006, 'Pending_Sell_Qty', 'Pending Sell Qty', 2, 1011, 80, 0, 32, 0, '', 0, '', '', '', '', '', 1);
 INSERT INTO ScreenFields VALUES (100633, 1006, 'QT_ID', 'Id', 2, 1011, 80, 0, 33, 0, '', 0, '', '', '', '', '', 1);
 INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1, 11, 80, 0, 34, 0, '', 0, '', '', '', '', '', 1);
+-- The order book (screen 11, ScreenConstants.SCREEN_LIST_ORDER) and the trade book (screen 5, SCREEN_LIST_TRADES)
+-- of a ZALRORO user, read from the Orders and Trades tables of the user's transaction database
+-- (LocalDb.ScreenSQL): the columns under the names the books look them up by, each value as stored.
+INSERT INTO Screens VALUES (11, 'Order Book', 0, 'Orders', '', 0, '', 0, '', '', '', '', '', 1, 0);
+INSERT INTO ScreenFields VALUES (1101, 11, 'OEID', 'OEID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1102, 11, 'OESource', 'Exch', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1103, 11, 'OEMarket', 'Market', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1104, 11, 'OESegment', 'Segment', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1105, 11, 'OEToken', 'OEToken', 1, 111, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1106, 11, 'OESymbol', 'Symbol', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1107, 11, 'OESeries', 'Ser', 1, 11, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1108, 11, 'OEBuySellIndicator', 'Buy/Sell', 1, 11, 80, 0, 8, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1109, 11, 'OEVolume', 'Qty', 1, 1011, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1110, 11, 'OEVolumeRemaining', 'Pending Qty', 1, 1011, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1111, 11, 'OEPrice', 'Price', 1, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1112, 11, 'OEStatus', 'Status', 1, 11, 80, 0, 12, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1113, 11, 'OEUSBackOfficeId', 'Client Id', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1114, 11, 'OEUSLOGINID', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1115, 11, 'OEOrderNumber', 'Ex. Order No', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1116, 11, 'OEBookType', 'Book', 1, 11, 80, 0, 16, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1117, 11, 'OEProClientIndicator', 'Pro Cli', 1, 11, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (1118, 11, 'OEEntryDateTime', 'Entry Date Time', 1, 11, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO Screens VALUES (5, 'Trade Book', 0, 'Trades', '', 0, '', 0, '', '', '', '', '', 1, 0);
+INSERT INTO ScreenFields VALUES (501, 5, 'TRID', 'TRID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (502, 5, 'TRNumber', 'Trd No.', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (503, 5, 'TROrderNumber', 'Ord. No', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (504, 5, 'TRSource', 'Exch', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (505, 5, 'TRMarket', 'Market', 1, 11, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (506, 5, 'TRSegment', 'Segment', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (507, 5, 'TRToken', 'Token', 1, 111, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (508, 5, 'TRSymbol', 'Symbol', 1, 11, 80, 0, 8, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (509, 5, 'TRSeries', 'Series', 1, 11, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (510, 5, 'TRBuySellIndicator', 'Buy/Sell', 1, 11, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (511, 5, 'TRVolume', 'Qty', 1, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (512, 5, 'TRPrice', 'Price', 1, 1011, 80, 0, 12, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (513, 5, 'TRUSBackOfficeId', 'ClientId', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (514, 5, 'TRCreatedByLoginId', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime', 'Time', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1);
