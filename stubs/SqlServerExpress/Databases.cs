@@ -268,7 +268,7 @@ namespace SqlServerExpress
 
         /// <summary>
         /// The T-SQL that the terminal's statements use and SQLite spells otherwise: TOP, GETDATE,
-        /// ISNULL, LEN, DATEDIFF, N'' literals, (max) lengths, CLUSTERED keys, dbo. and NOLOCK. String literals are
+        /// ISNULL, LEN, DATEDIFF, CONVERT to text, N'' literals, (max) lengths, CLUSTERED keys, dbo. and NOLOCK. String literals are
         /// kept aside while the rest is rewritten.
         /// </summary>
         public static string Translate(string pstrSql)
@@ -290,6 +290,15 @@ namespace SqlServerExpress
                 return lstrFactor == null
                     ? "CAST(julianday(date(" + a[2] + ")) - julianday(date(" + a[1] + ")) AS INTEGER)"
                     : "CAST((julianday(" + a[2] + ") - julianday(" + a[1] + ")) * " + lstrFactor + " AS INTEGER)";
+            });
+            lstrSql = Function(lstrSql, "convert", a =>
+            {
+                // CONVERT(varchar(n), date, 100 or 109): "Mon dd yyyy hh:mi:ss", cut to n characters.
+                string lstrText = a.Length > 2 && Regex.IsMatch(a[2], @"^\s*10[09]\s*$")
+                    ? "substr('JanFebMarAprMayJunJulAugSepOctNovDec', strftime('%m', " + a[1] + ") * 3 - 2, 3) || printf(' %2d ', strftime('%d', " + a[1] + ")) || strftime('%Y %H:%M:%S', " + a[1] + ")"
+                    : "CAST(" + a[1] + " AS TEXT)";
+                Match lobjLength = Regex.Match(a[0], @"\(\s*(\d+)\s*\)");
+                return lobjLength.Success ? "substr(" + lstrText + ", 1, " + lobjLength.Groups[1].Value + ")" : lstrText;
             });
             Match lobjTop = Regex.Match(lstrSql, @"^(\s*select\s+(?:distinct\s+)?)top\s*\(?\s*(\d+)\s*\)?", RegexOptions.IgnoreCase);
             if (lobjTop.Success) lstrSql = lobjTop.Groups[1].Value + lstrSql.Substring(lobjTop.Length) + " LIMIT " + lobjTop.Groups[2].Value;
