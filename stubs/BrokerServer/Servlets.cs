@@ -96,6 +96,7 @@ namespace BrokerServer
                     case "editdp": if (lblnAdmin || ClientUser(lobjUser, false, pobjParameters) == lobjUser) return SaveAccount("UserDP", "UDPDPId", pobjParameters); break;
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
                     case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
+                    case "deltadownloadtrades": return DeltaTrades(lobjUser, pobjParameters);
                     case "listarbitragetransaction": return ArbitrageTransactions(pobjParameters["APID"]);
                     case "getlistofcashandfutureprice": return CashAndFuturePrices(pobjParameters["SecurityKeys"]);
                     case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);

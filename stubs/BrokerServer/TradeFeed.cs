@@ -3,10 +3,12 @@
 // connects and names its session ("HeartBeat|<user id>|<login key>", a line); from then on each new
 // trade of that user goes to it as a trade stream message (52, transaction code 2222), one a line,
 // fields on "|" at the places the terminal's trade readers take them, and the prices it asks for.
+// Its DeltaDownloadTrades servlet gives a ZALRORO user's trades for the terminal's own store.
 using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Collections.Specialized;
 using System.Net.Sockets;
 using System.Text;
 using System.Threading;
@@ -98,6 +100,35 @@ namespace BrokerServer
             larrFields[31] = pobjTrade["TRUSID"];
             larrFields[36] = pobjTrade["TRSymbol"];
             return string.Join("|", larrFields);
+        }
+
+        /// <summary>
+        /// The user's trades after the TRID asked for (up to "ToTRID" when given), for the ZALRORO
+        /// users' own trade store (Trade.PerformDeltaDownload): the header "0|message|count", then
+        /// each trade as a message 51 record, its 54 values in the order of that store's columns
+        /// (ZALRORO.Trade.TRADES), prices in paise as the trade stream's.
+        /// </summary>
+        string DeltaTrades(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            long llngFrom = (long)Number(pobjParameters["TRID"]), llngTo = (long)Number(pobjParameters["ToTRID"]);
+            List<string> lobjRecords = new List<string>();
+            foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => t["TRUSID"] == pobjUser["USID"]).OrderBy(t => (long)Number(t["TRID"])))
+            {
+                long llngId = (long)Number(lobjTrade["TRID"]);
+                if (llngId <= llngFrom || (llngTo > 0 && llngId > llngTo)) continue;
+                Dictionary<string, string> lobjContract = Contract(lobjTrade["TRToken"], lobjTrade["TRSource"]) ?? new Dictionary<string, string>();
+                string lstrLogin = Field(pobjUser, "USLoginId"), lstrTime = lobjTrade["TRTradeTime"];
+                string lstrAt = DateTime.ParseExact(lstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT).ToString("dd-MM-yyyy HH:mm:ss", INVARIANT);
+                string lstrSegment = lobjTrade["TRMarket"] == "1" ? "1" : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "4" : "3";
+                string lstrPrice = TradeMessage(lobjTrade).Split('|')[10], lstrSymbol = lobjTrade["TRSymbol"];
+                lobjRecords.Add(string.Join("|", "51", lobjTrade["TRID"], lobjTrade["TRSource"], lobjTrade["TRMarket"], lstrSegment, "0", "0", lobjTrade["TRToken"], "", "",
+                    Field(lobjContract, "InstrumentName"), lstrSymbol, Field(lobjTrade, "TRSeries"), "", "", "", "",
+                    ((long)(DateTime.ParseExact(lstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT) - new DateTime(1970, 1, 1)).TotalSeconds).ToString(), lstrSymbol.Substring(0, Math.Min(2, lstrSymbol.Length)),
+                    "2222", "0", lobjTrade["TRUSID"], Field(lobjTrade, "TRUSBackOfficeId"), lobjTrade["TRNumber"], lobjTrade["TRBuySellIndicator"], lobjTrade["TRVolume"], lstrPrice,
+                    lobjTrade["TROrderNumber"], Field(pobjUser, "BrokerId"), "", lobjTrade["TRVolume"], "0", "0", "0", lobjTrade["TRVolume"], lstrTime, "0", "", "", "",
+                    lobjTrade["TRUSID"], lstrLogin, lstrAt, lobjTrade["TRUSID"], lstrLogin, lstrAt, "", "", "", "", "1", "", "", "", ""));
+            }
+            return "0|" + lobjRecords.Count + " trades|" + lobjRecords.Count + (lobjRecords.Count > 0 ? "~" + string.Join("~", lobjRecords) : "");
         }
     }
 }

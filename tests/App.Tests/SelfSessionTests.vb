@@ -45,4 +45,49 @@ Public Class SelfSessionTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A trade of the session reaches the user's own store: the trades after the newest stored one
+    ''' are fetched (DeltaDownloadTrades from TRID 0, then from the stored 5) and kept with their
+    ''' message, which the trade book and the message log read.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSessionsTradesAreFetchedIntoTheLocalStoreWithTheirMessages()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
+        modMDI.gobjTransactionConn = Nothing
+        modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+        Dim lstrTrade As String = "51|5|1|1|1|0|0|500325|||EQUITY|ALPHA|EQ|||||1797343665|AL|2222|0|7|BROKER|2000000005|1|2|250000|1000000005|1||2|0|0|0|2|15-Dec-2026 14:07:45|0||||7|admin1|15-12-2026 14:07:45|7|admin1|15-12-2026 14:07:45|||||1||||"
+        Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0|1 trades|1~" & lstrTrade, "0|0 trades|0")
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
+            Try
+                Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfSession" & Now.Ticks, ""))
+                ZALRORO.Trade.OpenTable(modMDI.gobjTransactionConn, 7, True)
+                ZALRORO.OrderTradeMessage.OpenTable(modMDI.gobjTransactionConn, 7, "", True)
+                modMDI.DownloadZALROROTrades()
+                modMDI.DownloadZALROROTrades()
+                Assert.Equal(2, lobjRequests.Count)
+                Assert.StartsWith("/DeltaDownloadTrades?TRID=0&", lobjRequests(0))
+                Assert.StartsWith("/DeltaDownloadTrades?TRID=5&", lobjRequests(1))
+                Using lobjCommand As SqlClient.SqlCommand = modMDI.gobjTransactionConn.CreateCommand()
+                    lobjCommand.CommandText = "SELECT TRNumber, TRSymbol, TRVolume FROM Trades"
+                    Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
+                        Assert.True(lobjReader.Read())
+                        Assert.Equal("2000000005|ALPHA|2", lobjReader(0).ToString & "|" & lobjReader(1).ToString & "|" & lobjReader(2).ToString)
+                        Assert.False(lobjReader.Read())
+                    End Using
+                    lobjCommand.CommandText = "SELECT OTMUSBackOfficeId, OTMMessage FROM OrderTradeMessages WHERE OTMRowState > 0"
+                    Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
+                        Assert.True(lobjReader.Read())
+                        Assert.Equal("BROKER", lobjReader(0).ToString)
+                        Assert.Contains("TRADE CONFIRMATION  BUY  SCRIP: ALPHA - EQ QTY: 2 AT PRICE : 2500", lobjReader(1).ToString)
+                    End Using
+                End Using
+            Finally
+                modMDI.gobjTransactionConn.Close()
+                modMDI.gobjTransactionConn = lobjOldConnection
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -674,4 +674,19 @@ Partial Friend Module modMDI
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A ZALRORO user's trades are kept in the local store: those the server has after the newest
+    ''' one stored there are fetched and stored with their messages (Trade.PerformDeltaDownload).
+    ''' </summary>
+    Public Sub DownloadZALROROTrades()
+        Try
+            SyncLock gobjTransactionConn
+                Dim lobjTrade As New ZALRORO.Trade
+                lobjTrade.PerformDeltaDownload(gobjTransactionConn, gobjGetDataForStocks, gobjUtilityLoginDetails.UserId, CStr(ZALRORO.Trade.GetMAXId(gobjTransactionConn)), "", 0)
+            End SyncLock
+        Catch ex As Exception
+            Infrastructure.Logger.WriteLog("Error in DownloadZALROROTrades : " & ex.Message)
+        End Try
+    End Sub
+
 End Module
