@@ -6,7 +6,7 @@ Imports SocketConnection
 ''' The broker's broadcast connection: after the login the terminal connects gobjReceiveSocket to
 ''' the broadcast server (BROADCASTSERVERIP of the ports file, "IP:Port"), names its session with the
 ''' heartbeat's message, and shows each trade stream message that arrives on the trade ticker (a
-''' ZALRORO user's trades are first stored in the local store); the
+''' ZALRORO user's orders and trades are first stored in the local store); the
 ''' prices it sends for the scrips asked for on it (SendMessagesOverSocket) go to the screens as
 ''' the direct broadcast's do.
 ''' </summary>
@@ -39,7 +39,7 @@ Partial Class frmMDI
     ''' </summary>
     Private Sub BroadcastServerMessageReceived(ByVal pstrMessage As String)
         If pstrMessage.Split("|"c)(0) <> MessageIdentifiers.MESSAGE_TRADE_STREAM Then mobjSync_BroadcastMsgQueue.Enqueue(pstrMessage) : Exit Sub
-        If gblnZALROROSelf OrElse gblnZALROROAll Then DownloadZALROROTrades()
+        If gblnZALROROSelf OrElse gblnZALROROAll Then DownloadZALROROOrders() : DownloadZALROROTrades()
         If Not IsHandleCreated Then Exit Sub
         BeginInvoke(New Action(Of String)(AddressOf mobjTradeTickerController.SetMessageOnTicker), pstrMessage)
     End Sub

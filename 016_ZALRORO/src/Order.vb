@@ -6,6 +6,7 @@ Imports System.Data.SqlClient
 Imports Utilities.LocalDbUtilitySQL
 Imports Infrastructure
 Imports Constants
+Imports RecordSplitter
 
 ''' <summary>
 ''' The orders of the user's transaction database, kept like Trade keeps the trades: one order row
@@ -245,6 +246,97 @@ Public Class Order
             Logger.WriteLog("Error in GetPreEditOrderUsingOrderId : " & ex.Message)
             Return ""
         End Try
+    End Function
+
+    ''' <summary>
+    ''' The highest OEID stored; an empty table, or any error, gives 0.
+    ''' </summary>
+    Public Shared Function GetMAXId(ByRef pobjConnection As SqlConnection) As Long
+        Try
+            Using objCommand As SqlCommand = pobjConnection.CreateCommand
+                objCommand.CommandText = "SELECT MAX(" & OrderBean.f_Id & ") FROM " & General.TABLE_ORDERS
+                Dim objValue As Object = objCommand.ExecuteScalar
+                If objValue Is Nothing OrElse objValue Is DBNull.Value Then Return 0
+                Return CLng(objValue)
+            End Using
+        Catch ex As Exception
+            Logger.WriteLog("Error in Order.GetMAXId : " & ex.Message)
+            Return 0
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Fetches the user's orders after pstrStartOrderIndex (up to pstrLastOrderIndex when given) from
+    ''' the server, as Trade.PerformDeltaDownload fetches the trades, and stores them with SetOrder:
+    ''' a batch as full as gintDeltaBatchSize asks again from the last OEID stored. False when the
+    ''' answer's header is not 0 or the tries run out.
+    ''' </summary>
+    Public Function PerformDeltaDownload(ByRef pobjConnection As SqlConnection, _
+                                         ByRef pobjGetDataForStocks As DataForStocks.GetDataForStocks, _
+                                         ByVal plngUserId As Long, _
+                                         ByVal pstrStartOrderIndex As String, _
+                                         ByVal pstrLastOrderIndex As String, _
+                                         ByRef plngCount As Long) As Boolean
+        Dim strParams() As String = {OrderBean.f_Id, "To" & OrderBean.f_Id, StockConstants.PARAMDELTABATCHSIZE}
+        Dim strValues() As String = {pstrStartOrderIndex, pstrLastOrderIndex, CStr(modGlobal.gintDeltaBatchSize)}
+        Dim intMaxCount As Integer = modGlobal.gintDeltaMaxTries
+        Do
+            Try
+                Dim strResult As String = pobjGetDataForStocks.GetDataFromServer(Constants.OrderConstants.URL_DELTA_DOWNLOAD_ORDERS, strParams, strValues, False, Nothing)
+                Dim objRecordHelper As New RecordHelper(strResult)
+                If Not objRecordHelper.getField(0, 0).Equals("0") Then Return False
+                SetOrder(pobjConnection, plngUserId, strResult, plngCount)
+                If modGlobal.gintDeltaBatchSize = 0 OrElse Int32.Parse(objRecordHelper.getField(0, 2)) < modGlobal.gintDeltaBatchSize Then Return True
+                strValues(0) = CurrentOrder(OrderConstants.Id)
+                intMaxCount = modGlobal.gintDeltaMaxTries
+            Catch ex As Exception
+                Logger.WriteLog("Error in Order PerformDeltaDownload : " & ex.Message)
+                intMaxCount = intMaxCount - 1
+                If intMaxCount <= 0 Then Return False
+            End Try
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' Stores the orders of a server message: a header record starting with 0 is dropped, then each
+    ''' record of more than one field is an order whose field n is slot n (OrderConstants), inserted
+    ''' into Orders and counted. A record that cannot be inserted is logged and the rest go on.
+    ''' </summary>
+    Public Function SetOrder(ByRef pobjConnection As SqlConnection, _
+                             ByVal plngUserIdForConnection As Long, _
+                             ByVal pstrOrderMessage As String, _
+                             ByRef plngCount As Long) As Boolean
+        If pstrOrderMessage.StartsWith("0" & StockConstants.COLUMNSEPARATOR) Then
+            Dim intIndex As Integer = pstrOrderMessage.IndexOf(StockConstants.RECORDSEPARATOR)
+            pstrOrderMessage = If(intIndex < 0, "", pstrOrderMessage.Substring(intIndex + 1))
+        End If
+        Dim objRecordHelper As New RecordHelper(pstrOrderMessage)
+        Dim arrNames() As String = GetNames()
+        For i As Integer = 0 To objRecordHelper.getRecords.Length - 1
+            If objRecordHelper.getRecord(i).Length > 1 Then
+                ReDim CurrentOrder(OrderConstants.SIZE)
+                Try
+                    Using objCommand As SqlCommand = pobjConnection.CreateCommand
+                        For intField As Integer = 1 To OrderConstants.SIZE
+                            If intField < objRecordHelper.getRecord(i).Length Then CurrentOrder(intField) = objRecordHelper.getField(i, intField)
+                            Dim objValue As Object = DBNull.Value
+                            If Not String.IsNullOrEmpty(CurrentOrder(intField)) Then
+                                objValue = CurrentOrder(intField)
+                                If COLUMNS(intField - 1).EndsWith(" datetime") Then objValue = DateTime.ParseExact(CurrentOrder(intField), "dd-MM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+                            End If
+                            objCommand.Parameters.AddWithValue("@P" & intField, objValue)
+                        Next
+                        objCommand.CommandText = "INSERT INTO " & General.TABLE_ORDERS & " (" & String.Join(", ", arrNames, 1, OrderConstants.SIZE) & _
+                            ") VALUES (@P" & String.Join(", @P", Enumerable.Range(1, OrderConstants.SIZE)) & ")"
+                        objCommand.ExecuteNonQuery()
+                    End Using
+                    plngCount = plngCount + 1
+                Catch ex As Exception
+                    Logger.WriteLog("Error in SetOrder : " & ex.Message)
+                End Try
+            End If
+        Next
+        Return True
     End Function
 
 End Class

@@ -97,6 +97,7 @@ namespace BrokerServer
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
                     case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
                     case "deltadownloadtrades": return DeltaTrades(lobjUser, pobjParameters);
+                    case "deltadownloadorders": return DeltaOrders(lobjUser, pobjParameters);
                     case "listarbitragetransaction": return ArbitrageTransactions(pobjParameters["APID"]);
                     case "getlistofcashandfutureprice": return CashAndFuturePrices(pobjParameters["SecurityKeys"]);
                     case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);

@@ -3,7 +3,8 @@
 // connects and names its session ("HeartBeat|<user id>|<login key>", a line); from then on each new
 // trade of that user goes to it as a trade stream message (52, transaction code 2222), one a line,
 // fields on "|" at the places the terminal's trade readers take them, and the prices it asks for.
-// Its DeltaDownloadTrades servlet gives a ZALRORO user's trades for the terminal's own store.
+// Its DeltaDownloadTrades and DeltaDownloadOrders servlets give a ZALRORO user's trades and orders
+// for the terminal's own store.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -129,6 +130,63 @@ namespace BrokerServer
                     lobjTrade["TRUSID"], lstrLogin, lstrAt, lobjTrade["TRUSID"], lstrLogin, lstrAt, "", "", "", "", "1", "", "", "", ""));
             }
             return "0|" + lobjRecords.Count + " trades|" + lobjRecords.Count + (lobjRecords.Count > 0 ? "~" + string.Join("~", lobjRecords) : "");
+        }
+
+        /// <summary>
+        /// The user's orders after the OEID asked for (up to "ToOEID" when given), for the ZALRORO
+        /// users' own order store (ZALRORO.Order.PerformDeltaDownload): the header "0|message|count",
+        /// then each order as a record whose field n is the store's column n (ZALRORO.Order's
+        /// OrderConstants), in its state now: status 1 pending (an entry confirmation, 2073), 2
+        /// traded (2222), 3 cancelled (2075); prices in paise as the trades'.
+        /// </summary>
+        string DeltaOrders(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            long llngFrom = (long)Number(pobjParameters["OEID"]), llngTo = (long)Number(pobjParameters["ToOEID"]);
+            List<string> lobjRecords = new List<string>();
+            foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order").Where(o => o["OEUSID"] == pobjUser["USID"]).OrderBy(o => (long)Number(o["OEID"])))
+            {
+                long llngId = (long)Number(lobjOrder["OEID"]);
+                if (llngId <= llngFrom || (llngTo > 0 && llngId > llngTo)) continue;
+                Dictionary<string, string> lobjContract = Contract(lobjOrder["OEToken"], lobjOrder["OESource"]) ?? new Dictionary<string, string>();
+                string[] larrFields = Enumerable.Repeat("", 80).ToArray();
+                string lstrStatus = lobjOrder["OEStatus"] == PENDING ? "1" : lobjOrder["OEStatus"] == TRADED ? "2" : "3";
+                bool lblnFourDecimals = lobjOrder["OEMarket"] == "4" || (lobjOrder["OEMarket"] == "3" && (lobjOrder["OESource"] == "1" || lobjOrder["OESource"] == "2"));
+                DateTime ldtmEntry = DateTime.ParseExact(lobjOrder["OEEntryDateTime"], "dd-MMM-yyyy HH:mm:ss", INVARIANT), ldtmModified = DateTime.ParseExact(lobjOrder["OELastModifiedDateTime"], "dd-MMM-yyyy HH:mm:ss", INVARIANT);
+                larrFields[0] = "50";
+                larrFields[1] = lobjOrder["OEID"];
+                larrFields[2] = lobjOrder["OESource"];
+                larrFields[3] = lobjOrder["OEMarket"];
+                larrFields[4] = lobjOrder["OEMarket"] == "1" ? "1" : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "4" : "3";
+                larrFields[7] = lobjOrder["OEToken"];
+                larrFields[10] = Field(lobjContract, "InstrumentName");
+                larrFields[11] = lobjOrder["OESymbol"];
+                larrFields[12] = Field(lobjOrder, "OESeries");
+                larrFields[16] = ((long)(ldtmModified - new DateTime(1970, 1, 1)).TotalSeconds).ToString();
+                larrFields[17] = lobjOrder["OESymbol"].Substring(0, Math.Min(2, lobjOrder["OESymbol"].Length));
+                larrFields[18] = lstrStatus == "1" ? "2073" : lstrStatus == "2" ? "2222" : "2075";
+                larrFields[19] = "0";
+                larrFields[20] = lobjOrder["OEUSID"];
+                larrFields[21] = larrFields[69] = larrFields[72] = Field(pobjUser, "USLoginId");
+                larrFields[22] = Field(lobjOrder, "OEUSBackOfficeId");
+                larrFields[24] = lobjOrder["OEOrderNumber"];
+                larrFields[25] = "1";
+                larrFields[26] = lobjOrder["OEBuySellIndicator"];
+                larrFields[27] = lobjOrder["OEVolume"];
+                larrFields[28] = lobjOrder["OEVolumeRemaining"];
+                larrFields[32] = Field(lobjOrder, "OEVolumeFilledToday");
+                larrFields[33] = Math.Round(Number(lobjOrder["OEPrice"]) * (lblnFourDecimals ? 10000 : 100)).ToString("0");
+                larrFields[36] = Field(pobjUser, "BrokerId");
+                larrFields[40] = ((long)(ldtmEntry - new DateTime(1970, 1, 1)).TotalSeconds).ToString();
+                larrFields[41] = larrFields[16];
+                larrFields[54] = Field(lobjOrder, "OEProClientIndicator");
+                larrFields[63] = lstrStatus;
+                larrFields[68] = larrFields[71] = lobjOrder["OEUSID"];
+                larrFields[70] = ldtmEntry.ToString("dd-MM-yyyy HH:mm:ss", INVARIANT);
+                larrFields[73] = ldtmModified.ToString("dd-MM-yyyy HH:mm:ss", INVARIANT);
+                larrFields[78] = "1";
+                lobjRecords.Add(string.Join("|", larrFields));
+            }
+            return "0|" + lobjRecords.Count + " orders|" + lobjRecords.Count + (lobjRecords.Count > 0 ? "~" + string.Join("~", lobjRecords) : "");
         }
     }
 }

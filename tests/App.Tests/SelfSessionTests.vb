@@ -90,4 +90,47 @@ Public Class SelfSessionTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' An order of the session reaches the user's own store: the orders after the newest stored one
+    ''' are fetched (DeltaDownloadOrders from OEID 0, then from the stored 3) and kept, field n in
+    ''' column n, so the order book's ids name it.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSessionsOrdersAreFetchedIntoTheLocalStore()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
+        modMDI.gobjTransactionConn = Nothing
+        modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+        Dim larrOrder() As String = Enumerable.Repeat("", 80).ToArray()
+        larrOrder(0) = "50" : larrOrder(1) = "3" : larrOrder(2) = "1" : larrOrder(3) = "1" : larrOrder(7) = "500325" : larrOrder(11) = "ALPHA"
+        larrOrder(18) = "2073" : larrOrder(19) = "0" : larrOrder(20) = "7" : larrOrder(24) = "1000000003" : larrOrder(26) = "1"
+        larrOrder(27) = "2" : larrOrder(28) = "2" : larrOrder(33) = "240000" : larrOrder(70) = "15-12-2026 14:07:45" : larrOrder(78) = "1"
+        Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0|1 orders|1~" & String.Join("|", larrOrder), "0|0 orders|0")
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
+            Try
+                Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfSession" & Now.Ticks, ""))
+                ZALRORO.Order.OpenTable(modMDI.gobjTransactionConn, 7, "", True)
+                modMDI.DownloadZALROROOrders()
+                modMDI.DownloadZALROROOrders()
+                Assert.Equal(2, lobjRequests.Count)
+                Assert.StartsWith("/DeltaDownloadOrders?OEID=0&", lobjRequests(0))
+                Assert.StartsWith("/DeltaDownloadOrders?OEID=3&", lobjRequests(1))
+                Assert.Equal("3", ZALRORO.Order.GetOrderIdsToBeDisplayed(modMDI.gobjTransactionConn))
+                Using lobjCommand As SqlClient.SqlCommand = modMDI.gobjTransactionConn.CreateCommand()
+                    lobjCommand.CommandText = "SELECT OEOrderNumber, OESymbol, OEVolumeRemaining, OEPrice, OECreatedAt FROM Orders"
+                    Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
+                        Assert.True(lobjReader.Read())
+                        Assert.Equal("1000000003|ALPHA|2|240000", lobjReader(0).ToString & "|" & lobjReader(1).ToString & "|" & lobjReader(2).ToString & "|" & lobjReader(3).ToString)
+                        Assert.Equal(New Date(2026, 12, 15, 14, 7, 45), lobjReader.GetDateTime(4))
+                        Assert.False(lobjReader.Read())
+                    End Using
+                End Using
+            Finally
+                modMDI.gobjTransactionConn.Close()
+                modMDI.gobjTransactionConn = lobjOldConnection
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -675,6 +675,21 @@ Partial Friend Module modMDI
     End Sub
 
     ''' <summary>
+    ''' A ZALRORO user's orders are kept in the local store as the trades are: those the server has
+    ''' after the newest one stored there are fetched and stored (Order.PerformDeltaDownload).
+    ''' </summary>
+    Public Sub DownloadZALROROOrders()
+        Try
+            SyncLock gobjTransactionConn
+                Dim lobjOrder As New ZALRORO.Order
+                lobjOrder.PerformDeltaDownload(gobjTransactionConn, gobjGetDataForStocks, gobjUtilityLoginDetails.UserId, CStr(ZALRORO.Order.GetMAXId(gobjTransactionConn)), "", 0)
+            End SyncLock
+        Catch ex As Exception
+            Infrastructure.Logger.WriteLog("Error in DownloadZALROROOrders : " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A ZALRORO user's trades are kept in the local store: those the server has after the newest
     ''' one stored there are fetched and stored with their messages (Trade.PerformDeltaDownload).
     ''' </summary>

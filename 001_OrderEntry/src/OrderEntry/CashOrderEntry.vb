@@ -218,8 +218,12 @@ Namespace OrderEntry
             Return If(pstrBuySell.Trim.ToUpper = General.BUY.ToUpper, CStr(General.BUY_VALUE), CStr(General.SELL_VALUE))
         End Function
 
-        ''' <summary>A refused order's reply raises OrderSent with its message and the side it names.</summary>
+        ''' <summary>
+        ''' A refused order's reply raises OrderSent with its message and the side it names; a ZALRORO
+        ''' user's orders are first fetched into the local store.
+        ''' </summary>
         Friend Sub Reply(ByVal pstrResponse As String, ByVal pobjSent As Action(Of String, String))
+            If modMDI.gblnZALROROSelf OrElse modMDI.gblnZALROROAll Then modMDI.DownloadZALROROOrders()
             Dim lobjRecordHelper As New RecordSplitter.RecordHelper(pstrResponse)
             If lobjRecordHelper.getField(0, 0) <> General.SUCCESS_FLAG Then
                 pobjSent(lobjRecordHelper.getField(0, 1), If(lobjRecordHelper.getField(0, 1).ToUpper.IndexOf("BUY") >= 0, "1", "2"))
