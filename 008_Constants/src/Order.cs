@@ -19,33 +19,34 @@ namespace Constants
         }
 
         /// <summary>
-        /// Positions of an order's values in an order stream message (MESSAGE_ORDER_STREAM), as
-        /// the order book reads them.
+        /// Positions of an order's values in an order record as the local order store keeps it
+        /// (ZALRORO.Order's OrderConstants: field 0 the identifier, then the Orders columns), from
+        /// which the order's message in the local log is made (OrderMessageProcessor).
         /// </summary>
         public enum ORDER_VALUES
         {
-            TRANSACTION_CODE = 1,
-            EXCHANGE_ID = 3,
+            EXCHANGE_ID = 2,
+            MARKET_ID = 3,
             SEGMENT = 4,
-            ERROR_NUMBER = 7,
-            ORDER_NUMBER = 8,
-            DISCLOSED_QUANTITY = 12,
-            VOLUME_FILLED_TODAY = 14,
-            PRICE = 15,
-            TRIGGER_PRICE = 16,
-            ENTERED_BY_ADMIN = 30,
-            USER_ID = 45,
-            CLIENT_BACK_OFFICE_ID = 53,
-            INSTRUMENT_TYPE = 54,
-            SYMBOL = 55,
-            SERIES = 56,
-            EXPIRY_DATE = 57,
-            STRIKE_PRICE = 58,
-            OPTION_TYPE = 59,
-            SIDE = 60,
-            GOOD_TILL_DATE = 63,
-            TRADE_DATE = 67,
-            MARKET_ID = 71
+            INSTRUMENT_TYPE = 10,
+            SYMBOL = 11,
+            SERIES = 12,
+            EXPIRY_DATE = 13,
+            STRIKE_PRICE = 14,
+            OPTION_TYPE = 15,
+            TRANSACTION_CODE = 18,
+            USER_ID = 21,
+            ORDER_NUMBER = 24,
+            SIDE = 26,
+            DISCLOSED_QUANTITY = 29,
+            VOLUME_FILLED_TODAY = 32,
+            PRICE = 33,
+            TRIGGER_PRICE = 34,
+            TRADE_DATE = 40,
+            GOOD_TILL_DATE = 50,
+            CLIENT_BACK_OFFICE_ID = 61,
+            ENTERED_BY_ADMIN = 62,
+            ERROR_NUMBER = 79
         }
     }
 }

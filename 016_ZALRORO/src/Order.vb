@@ -300,7 +300,8 @@ Public Class Order
     ''' <summary>
     ''' Stores the orders of a server message: a header record starting with 0 is dropped, then each
     ''' record of more than one field is an order whose field n is slot n (OrderConstants), inserted
-    ''' into Orders and counted. A record that cannot be inserted is logged and the rest go on.
+    ''' into Orders with its message and counted. A record that cannot be inserted is logged and the
+    ''' rest go on.
     ''' </summary>
     Public Function SetOrder(ByRef pobjConnection As SqlConnection, _
                              ByVal plngUserIdForConnection As Long, _
@@ -315,6 +316,7 @@ Public Class Order
         For i As Integer = 0 To objRecordHelper.getRecords.Length - 1
             If objRecordHelper.getRecord(i).Length > 1 Then
                 ReDim CurrentOrder(OrderConstants.SIZE)
+                CurrentOrder(0) = objRecordHelper.getField(i, 0)
                 Try
                     Using objCommand As SqlCommand = pobjConnection.CreateCommand
                         For intField As Integer = 1 To OrderConstants.SIZE
@@ -330,6 +332,7 @@ Public Class Order
                             ") VALUES (@P" & String.Join(", @P", Enumerable.Range(1, OrderConstants.SIZE)) & ")"
                         objCommand.ExecuteNonQuery()
                     End Using
+                    SaveOrderMessage(pobjConnection, plngUserIdForConnection)
                     plngCount = plngCount + 1
                 Catch ex As Exception
                     Logger.WriteLog("Error in SetOrder : " & ex.Message)
@@ -338,6 +341,24 @@ Public Class Order
         Next
         Return True
     End Function
+
+    ''' <summary>
+    ''' Keeps the message of the order just stored (OrderMessageProcessor) in the local log
+    ''' (OrderTradeMessage), as Trade keeps its trades'; a transaction code with no message keeps none.
+    ''' </summary>
+    Private Sub SaveOrderMessage(ByRef pobjConnection As SqlConnection, ByVal plngUserIdForConnection As Long)
+        Try
+            Dim objOrderMessageProcessor As New OrderMessageProcessor
+            objOrderMessageProcessor.SetOrderMessage(CurrentOrder)
+            Dim strOrderMessage As String = objOrderMessageProcessor.GetMessage()
+            If strOrderMessage = "" Then Return
+            OrderTradeMessage.OpenTable(pobjConnection, plngUserIdForConnection, "", False)
+            Dim objOrderTradeMessage As New OrderTradeMessage
+            objOrderTradeMessage.InsertOrderTradeMessage(pobjConnection, plngUserIdForConnection, CurrentOrder, strOrderMessage, Nothing)
+        Catch ex As Exception
+            Logger.WriteLog("Error in SaveOrderMessage : " & ex.Message)
+        End Try
+    End Sub
 
 End Class
 

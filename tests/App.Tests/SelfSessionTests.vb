@@ -93,7 +93,7 @@ Public Class SelfSessionTests
     ''' <summary>
     ''' An order of the session reaches the user's own store: the orders after the newest stored one
     ''' are fetched (DeltaDownloadOrders from OEID 0, then from the stored 3) and kept, field n in
-    ''' column n, so the order book's ids name it.
+    ''' column n, with its message, so the order book's ids name it and the message log reads it.
     ''' </summary>
     <Fact>
     Public Sub TheSessionsOrdersAreFetchedIntoTheLocalStore()
@@ -103,14 +103,15 @@ Public Class SelfSessionTests
         modMDI.gobjTransactionConn = Nothing
         modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
         Dim larrOrder() As String = Enumerable.Repeat("", 80).ToArray()
-        larrOrder(0) = "50" : larrOrder(1) = "3" : larrOrder(2) = "1" : larrOrder(3) = "1" : larrOrder(7) = "500325" : larrOrder(11) = "ALPHA"
-        larrOrder(18) = "2073" : larrOrder(19) = "0" : larrOrder(20) = "7" : larrOrder(24) = "1000000003" : larrOrder(26) = "1"
-        larrOrder(27) = "2" : larrOrder(28) = "2" : larrOrder(33) = "240000" : larrOrder(70) = "15-12-2026 14:07:45" : larrOrder(78) = "1"
+        larrOrder(0) = "50" : larrOrder(1) = "3" : larrOrder(2) = "1" : larrOrder(3) = "1" : larrOrder(4) = "1" : larrOrder(7) = "500325" : larrOrder(11) = "ALPHA"
+        larrOrder(18) = "2073" : larrOrder(19) = "0" : larrOrder(20) = "7" : larrOrder(21) = "self1" : larrOrder(22) = "CLIENT4" : larrOrder(24) = "1000000003" : larrOrder(26) = "1"
+        larrOrder(27) = "2" : larrOrder(28) = "2" : larrOrder(32) = "0" : larrOrder(33) = "240000" : larrOrder(40) = "1797343665" : larrOrder(68) = "7" : larrOrder(69) = "self1" : larrOrder(70) = "15-12-2026 14:07:45" : larrOrder(78) = "1"
         Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0|1 orders|1~" & String.Join("|", larrOrder), "0|0 orders|0")
             DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
             Try
                 Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfSession" & Now.Ticks, ""))
                 ZALRORO.Order.OpenTable(modMDI.gobjTransactionConn, 7, "", True)
+                ZALRORO.OrderTradeMessage.OpenTable(modMDI.gobjTransactionConn, 7, "", True)
                 modMDI.DownloadZALROROOrders()
                 modMDI.DownloadZALROROOrders()
                 Assert.Equal(2, lobjRequests.Count)
@@ -125,6 +126,8 @@ Public Class SelfSessionTests
                         Assert.Equal(New Date(2026, 12, 15, 14, 7, 45), lobjReader.GetDateTime(4))
                         Assert.False(lobjReader.Read())
                     End Using
+                    lobjCommand.CommandText = "SELECT OTMMessage FROM OrderTradeMessages"
+                    Assert.Contains("ORDER CONFIRMATION: BUY: ZALVITRO ORD NO: 1000000003", CStr(lobjCommand.ExecuteScalar()))
                 End Using
             Finally
                 modMDI.gobjTransactionConn.Close()
