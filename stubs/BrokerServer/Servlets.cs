@@ -264,6 +264,7 @@ namespace BrokerServer
             lobjOrder["OEVolume"] = lobjOrder["OEVolumeRemaining"] = Text(ldecVolume);
             lobjOrder["OEPrice"] = Text(ldecPrice);
             lobjOrder["OELastModifiedDateTime"] = Now();
+            Changed(lobjOrder);
             Match(lobjContract);
             mobjStore.Save();
             return BrokerServer.Answer.Table("Order " + lobjOrder["OEOrderNumber"] + " modified, " + lobjOrder["OEStatus"], ORDER_FIELDS, new[] { lobjOrder });
@@ -285,6 +286,7 @@ namespace BrokerServer
                     lobjOrder["OEStatus"] = CANCELLED;
                     lobjOrder["OEVolumeRemaining"] = "0";
                     lobjOrder["OELastModifiedDateTime"] = Now();
+                    Changed(lobjOrder);
                     lobjDone.Add(lobjOrder["OEOrderNumber"]);
                 }
                 else lobjRefused.Add(lobjOrder["OEOrderNumber"]);
@@ -372,11 +374,25 @@ namespace BrokerServer
                     lobjOrder["OEVolumeFilledToday"] = lobjOrder["OEVolume"];
                     lobjOrder["OEVolumeRemaining"] = "0";
                     lobjOrder["OEStatus"] = TRADED;
+                    Changed(lobjOrder);
                     pobjContract["LastPrice"] = Text(ldecFill);
                     lblnFilled = ldecFill != ldecLast;
                     if (lblnFilled) break;
                 }
             }
+        }
+
+        /// <summary>
+        /// A modified, cancelled or filled order takes the next OEID: the terminal keeps each state of
+        /// an order as a row of its own (the newest row of an order number is the order) and its delta
+        /// download (DeltaOrders) asks for the ids past the newest one stored. The order number stays;
+        /// the other legs of a spread follow their first leg's.
+        /// </summary>
+        void Changed(Dictionary<string, string> pobjOrder)
+        {
+            string lstrOld = pobjOrder["OEID"], lstrNew = mobjStore.NextId("Order", "OEID").ToString();
+            foreach (Dictionary<string, string> lobjLeg in mobjStore.Table("Order").Where(r => Field(r, "OESpreadId") == lstrOld)) lobjLeg["OESpreadId"] = lstrNew;
+            pobjOrder["OEID"] = lstrNew;
         }
 
         Dictionary<string, string> FindOrder(string pstrId, string pstrNumber)
