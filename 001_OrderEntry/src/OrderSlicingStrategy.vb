@@ -81,7 +81,7 @@ Public Class OrderSlicingStrategy
         mstrToken_Key = pstrToken_Key
         ' The buy/sell side of the whole strategy comes from the first order, so an empty list
         ' throws here.
-        mintBuySellIndicator = CInt(SideValue(DirectCast(pobjOrderEntry(0), OrderEntry.OrderInfo).BuySellIndicator))
+        mintBuySellIndicator = CInt(DirectCast(pobjOrderEntry(0), OrderEntry.OrderInfo).BuySellIndicator)
         ' The key has the form exchange^market^token. For example, "A^B^C" gives exchange A,
         ' market B and token C. A key with fewer than three parts throws IndexOutOfRangeException.
         Dim lstrKeys() As String = mstrToken_Key.Split("^"c)

@@ -428,15 +428,10 @@ Partial Public Class frmOrderSlicing
 #Region "Quote Entry Logic Function"
 
     ''' <summary>
-    ''' A slicing placed in a ZALRORO session is kept as a strategy: its rounds, or its minutes
-    ''' from start to end, by its slice type; Unlimited has neither.
+    ''' A slicing placed in a ZALRORO session is kept as a strategy (Process); its details carry its
+    ''' rounds and its minutes from start to end (PopulateStrategyDetails).
     ''' </summary>
     Private Function AutoQuoteEntry() As Boolean
-        If mstrSliceType = "Limited Rounds" Then
-            Return Process(mlngRounds)
-        ElseIf mstrSliceType = "Limited Time" Then
-            Return Process(0, GetDurationInMinutes())
-        End If
         Return Process()
     End Function
 
@@ -445,15 +440,12 @@ Partial Public Class frmOrderSlicing
     ''' Server; False, with the message shown, when it is not kept (one a scrip, as those are).
     ''' </summary>
     Private Function Process(Optional ByVal plngNoOfRounds As Long = 0, Optional ByVal plngDuration As Double = 0) As Boolean
-        Dim lobjStrategy As New OrderSlicingStrategy(mobjOrderEntry, mstrOrderReason & " " & mstrSymbol, plngNoOfRounds, plngDuration, mlngQuantityToSlice, mintExchangeId & "^" & mintMarketId & "^" & mlngToken, mdecPriceFactor)
         Dim lobjStrategyDetails As New ZALRORO.OrderSlicingDetails
         Dim lstrStrategyErrors As String = String.Empty
         Dim llngStrategyId As Long
         PopulateStrategyDetails(lobjStrategyDetails)
-        lobjStrategy.StrategyDetails = lobjStrategyDetails
-        lobjStrategy.StrategyThread = mobjThread
         SyncLock gobjQuoteEntryConn
-            ZALRORO.AutoQuoteOrder.SaveStrategyToDatabase(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, lobjStrategy.StrategyDetails, lstrStrategyErrors, llngStrategyId)
+            ZALRORO.AutoQuoteOrder.SaveStrategyToDatabase(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, lobjStrategyDetails, lstrStrategyErrors, llngStrategyId)
         End SyncLock
         If lstrStrategyErrors.Trim.Length > 0 Then
             MyMessage.Show(lstrStrategyErrors, gstrMyTitle, Text, CustomDialogIcons.Exclamation)

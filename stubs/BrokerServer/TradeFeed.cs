@@ -87,7 +87,6 @@ namespace BrokerServer
         static string TradeMessage(Dictionary<string, string> pobjTrade)
         {
             string[] larrFields = Enumerable.Repeat("", 42).ToArray();
-            bool lblnFourDecimals = pobjTrade["TRMarket"] == "4" || (pobjTrade["TRMarket"] == "3" && (pobjTrade["TRSource"] == "1" || pobjTrade["TRSource"] == "2"));
             larrFields[0] = "52";
             larrFields[1] = "2222";
             larrFields[2] = pobjTrade["TRNumber"];
@@ -95,12 +94,40 @@ namespace BrokerServer
             larrFields[4] = pobjTrade["TRMarket"];
             larrFields[5] = pobjTrade["TRToken"];
             larrFields[9] = larrFields[11] = pobjTrade["TRVolume"];
-            larrFields[10] = Math.Round(Number(pobjTrade["TRPrice"]) * (lblnFourDecimals ? 10000 : 100)).ToString("0");
+            larrFields[10] = Paise(pobjTrade["TRPrice"], pobjTrade["TRMarket"], pobjTrade["TRSource"]);
             larrFields[19] = larrFields[32] = Field(pobjTrade, "TRUSBackOfficeId");
             larrFields[24] = larrFields[41] = pobjTrade["TRBuySellIndicator"];
             larrFields[31] = pobjTrade["TRUSID"];
             larrFields[36] = pobjTrade["TRSymbol"];
             return string.Join("|", larrFields);
+        }
+
+        /// <summary>
+        /// A price in paise as the terminal's trade readers take it (currency, and commodities of
+        /// exchanges 1 and 2, in 1/10000).
+        /// </summary>
+        static string Paise(string pstrPrice, string pstrMarket, string pstrSource)
+        {
+            bool lblnFourDecimals = pstrMarket == "4" || (pstrMarket == "3" && (pstrSource == "1" || pstrSource == "2"));
+            return Math.Round(Number(pstrPrice) * (lblnFourDecimals ? 10000 : 100)).ToString("0");
+        }
+
+        /// <summary>The segment of a market's contract: 1 equity, 4 options, 3 futures.</summary>
+        static string Segment(string pstrMarket, Dictionary<string, string> pobjContract)
+        {
+            return pstrMarket == "1" ? "1" : Field(pobjContract, "OptionType") == "CE" || Field(pobjContract, "OptionType") == "PE" ? "4" : "3";
+        }
+
+        /// <summary>A stored time in seconds since 1970, as the records' time fields carry it.</summary>
+        static string Seconds(string pstrTime)
+        {
+            return ((long)(DateTime.ParseExact(pstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT) - new DateTime(1970, 1, 1)).TotalSeconds).ToString();
+        }
+
+        /// <summary>A stored time as the local store's date columns are read (dd-MM-yyyy HH:mm:ss).</summary>
+        static string StoreTime(string pstrTime)
+        {
+            return DateTime.ParseExact(pstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT).ToString("dd-MM-yyyy HH:mm:ss", INVARIANT);
         }
 
         /// <summary>
@@ -119,12 +146,11 @@ namespace BrokerServer
                 if (llngId <= llngFrom || (llngTo > 0 && llngId > llngTo)) continue;
                 Dictionary<string, string> lobjContract = Contract(lobjTrade["TRToken"], lobjTrade["TRSource"]) ?? new Dictionary<string, string>();
                 string lstrLogin = Field(pobjUser, "USLoginId"), lstrTime = lobjTrade["TRTradeTime"];
-                string lstrAt = DateTime.ParseExact(lstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT).ToString("dd-MM-yyyy HH:mm:ss", INVARIANT);
-                string lstrSegment = lobjTrade["TRMarket"] == "1" ? "1" : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "4" : "3";
-                string lstrPrice = TradeMessage(lobjTrade).Split('|')[10], lstrSymbol = lobjTrade["TRSymbol"];
-                lobjRecords.Add(string.Join("|", "51", lobjTrade["TRID"], lobjTrade["TRSource"], lobjTrade["TRMarket"], lstrSegment, "0", "0", lobjTrade["TRToken"], "", "",
+                string lstrAt = StoreTime(lstrTime);
+                string lstrPrice = Paise(lobjTrade["TRPrice"], lobjTrade["TRMarket"], lobjTrade["TRSource"]), lstrSymbol = lobjTrade["TRSymbol"];
+                lobjRecords.Add(string.Join("|", "51", lobjTrade["TRID"], lobjTrade["TRSource"], lobjTrade["TRMarket"], Segment(lobjTrade["TRMarket"], lobjContract), "0", "0", lobjTrade["TRToken"], "", "",
                     Field(lobjContract, "InstrumentName"), lstrSymbol, Field(lobjTrade, "TRSeries"), "", "", "", "",
-                    ((long)(DateTime.ParseExact(lstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT) - new DateTime(1970, 1, 1)).TotalSeconds).ToString(), lstrSymbol.Substring(0, Math.Min(2, lstrSymbol.Length)),
+                    Seconds(lstrTime), lstrSymbol.Substring(0, Math.Min(2, lstrSymbol.Length)),
                     "2222", "0", lobjTrade["TRUSID"], Field(lobjTrade, "TRUSBackOfficeId"), lobjTrade["TRNumber"], lobjTrade["TRBuySellIndicator"], lobjTrade["TRVolume"], lstrPrice,
                     lobjTrade["TROrderNumber"], Field(pobjUser, "BrokerId"), "", lobjTrade["TRVolume"], "0", "0", "0", lobjTrade["TRVolume"], lstrTime, "0", "", "", "",
                     lobjTrade["TRUSID"], lstrLogin, lstrAt, lobjTrade["TRUSID"], lstrLogin, lstrAt, "", "", "", "", "1", "", "", "", ""));
@@ -150,18 +176,16 @@ namespace BrokerServer
                 Dictionary<string, string> lobjContract = Contract(lobjOrder["OEToken"], lobjOrder["OESource"]) ?? new Dictionary<string, string>();
                 string[] larrFields = Enumerable.Repeat("", 80).ToArray();
                 string lstrStatus = lobjOrder["OEStatus"] == PENDING ? "1" : lobjOrder["OEStatus"] == TRADED ? "2" : "3";
-                bool lblnFourDecimals = lobjOrder["OEMarket"] == "4" || (lobjOrder["OEMarket"] == "3" && (lobjOrder["OESource"] == "1" || lobjOrder["OESource"] == "2"));
-                DateTime ldtmEntry = DateTime.ParseExact(lobjOrder["OEEntryDateTime"], "dd-MMM-yyyy HH:mm:ss", INVARIANT), ldtmModified = DateTime.ParseExact(lobjOrder["OELastModifiedDateTime"], "dd-MMM-yyyy HH:mm:ss", INVARIANT);
                 larrFields[0] = "50";
                 larrFields[1] = lobjOrder["OEID"];
                 larrFields[2] = lobjOrder["OESource"];
                 larrFields[3] = lobjOrder["OEMarket"];
-                larrFields[4] = lobjOrder["OEMarket"] == "1" ? "1" : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "4" : "3";
+                larrFields[4] = Segment(lobjOrder["OEMarket"], lobjContract);
                 larrFields[7] = lobjOrder["OEToken"];
                 larrFields[10] = Field(lobjContract, "InstrumentName");
                 larrFields[11] = lobjOrder["OESymbol"];
                 larrFields[12] = Field(lobjOrder, "OESeries");
-                larrFields[16] = ((long)(ldtmModified - new DateTime(1970, 1, 1)).TotalSeconds).ToString();
+                larrFields[16] = Seconds(lobjOrder["OELastModifiedDateTime"]);
                 larrFields[17] = lobjOrder["OESymbol"].Substring(0, Math.Min(2, lobjOrder["OESymbol"].Length));
                 larrFields[18] = lstrStatus == "1" ? "2073" : lstrStatus == "2" ? "2222" : "2075";
                 larrFields[19] = "0";
@@ -174,15 +198,15 @@ namespace BrokerServer
                 larrFields[27] = lobjOrder["OEVolume"];
                 larrFields[28] = lobjOrder["OEVolumeRemaining"];
                 larrFields[32] = Field(lobjOrder, "OEVolumeFilledToday");
-                larrFields[33] = Math.Round(Number(lobjOrder["OEPrice"]) * (lblnFourDecimals ? 10000 : 100)).ToString("0");
+                larrFields[33] = Paise(lobjOrder["OEPrice"], lobjOrder["OEMarket"], lobjOrder["OESource"]);
                 larrFields[36] = Field(pobjUser, "BrokerId");
-                larrFields[40] = ((long)(ldtmEntry - new DateTime(1970, 1, 1)).TotalSeconds).ToString();
+                larrFields[40] = Seconds(lobjOrder["OEEntryDateTime"]);
                 larrFields[41] = larrFields[16];
                 larrFields[54] = Field(lobjOrder, "OEProClientIndicator");
                 larrFields[63] = lstrStatus;
                 larrFields[68] = larrFields[71] = lobjOrder["OEUSID"];
-                larrFields[70] = ldtmEntry.ToString("dd-MM-yyyy HH:mm:ss", INVARIANT);
-                larrFields[73] = ldtmModified.ToString("dd-MM-yyyy HH:mm:ss", INVARIANT);
+                larrFields[70] = StoreTime(lobjOrder["OEEntryDateTime"]);
+                larrFields[73] = StoreTime(lobjOrder["OELastModifiedDateTime"]);
                 larrFields[78] = "1";
                 lobjRecords.Add(string.Join("|", larrFields));
             }

@@ -52,42 +52,24 @@ Public Class SelfSessionTests
     ''' </summary>
     <Fact>
     Public Sub TheSessionsTradesAreFetchedIntoTheLocalStoreWithTheirMessages()
-        LoginTests.LogIn()
-        Dim lobjRequests As New List(Of String)
-        Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
-        modMDI.gobjTransactionConn = Nothing
-        modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
         Dim lstrTrade As String = "51|5|1|1|1|0|0|500325|||EQUITY|ALPHA|EQ|||||1797343665|AL|2222|0|7|BROKER|2000000005|1|2|250000|1000000005|1||2|0|0|0|2|15-Dec-2026 14:07:45|0||||7|admin1|15-12-2026 14:07:45|7|admin1|15-12-2026 14:07:45|||||1||||"
-        Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0|1 trades|1~" & lstrTrade, "0|0 trades|0")
-            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
-            Try
-                Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfSession" & Now.Ticks, ""))
-                ZALRORO.Trade.OpenTable(modMDI.gobjTransactionConn, 7, True)
-                ZALRORO.OrderTradeMessage.OpenTable(modMDI.gobjTransactionConn, 7, "", True)
-                modMDI.DownloadZALROROTrades()
-                modMDI.DownloadZALROROTrades()
-                Assert.Equal(2, lobjRequests.Count)
+        DownloadTwice(Sub() ZALRORO.Trade.OpenTable(modMDI.gobjTransactionConn, 7, True), AddressOf modMDI.DownloadZALROROTrades,
+            Sub(lobjRequests, lobjCommand)
                 Assert.StartsWith("/DeltaDownloadTrades?TRID=0&", lobjRequests(0))
                 Assert.StartsWith("/DeltaDownloadTrades?TRID=5&", lobjRequests(1))
-                Using lobjCommand As SqlClient.SqlCommand = modMDI.gobjTransactionConn.CreateCommand()
-                    lobjCommand.CommandText = "SELECT TRNumber, TRSymbol, TRVolume FROM Trades"
-                    Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
-                        Assert.True(lobjReader.Read())
-                        Assert.Equal("2000000005|ALPHA|2", lobjReader(0).ToString & "|" & lobjReader(1).ToString & "|" & lobjReader(2).ToString)
-                        Assert.False(lobjReader.Read())
-                    End Using
-                    lobjCommand.CommandText = "SELECT OTMUSBackOfficeId, OTMMessage FROM OrderTradeMessages WHERE OTMRowState > 0"
-                    Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
-                        Assert.True(lobjReader.Read())
-                        Assert.Equal("BROKER", lobjReader(0).ToString)
-                        Assert.Contains("TRADE CONFIRMATION  BUY  SCRIP: ALPHA - EQ QTY: 2 AT PRICE : 2500", lobjReader(1).ToString)
-                    End Using
+                lobjCommand.CommandText = "SELECT TRNumber, TRSymbol, TRVolume FROM Trades"
+                Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
+                    Assert.True(lobjReader.Read())
+                    Assert.Equal("2000000005|ALPHA|2", lobjReader(0).ToString & "|" & lobjReader(1).ToString & "|" & lobjReader(2).ToString)
+                    Assert.False(lobjReader.Read())
                 End Using
-            Finally
-                modMDI.gobjTransactionConn.Close()
-                modMDI.gobjTransactionConn = lobjOldConnection
-            End Try
-        End Using
+                lobjCommand.CommandText = "SELECT OTMUSBackOfficeId, OTMMessage FROM OrderTradeMessages WHERE OTMRowState > 0"
+                Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
+                    Assert.True(lobjReader.Read())
+                    Assert.Equal("BROKER", lobjReader(0).ToString)
+                    Assert.Contains("TRADE CONFIRMATION  BUY  SCRIP: ALPHA - EQ QTY: 2 AT PRICE : 2500", lobjReader(1).ToString)
+                End Using
+            End Sub, "0|1 trades|1~" & lstrTrade, "0|0 trades|0")
     End Sub
 
     ''' <summary>
@@ -97,37 +79,49 @@ Public Class SelfSessionTests
     ''' </summary>
     <Fact>
     Public Sub TheSessionsOrdersAreFetchedIntoTheLocalStore()
+        Dim larrOrder() As String = Enumerable.Repeat("", 80).ToArray()
+        larrOrder(0) = "50" : larrOrder(1) = "3" : larrOrder(2) = "1" : larrOrder(3) = "1" : larrOrder(4) = "1" : larrOrder(7) = "500325" : larrOrder(11) = "ALPHA"
+        larrOrder(18) = "2073" : larrOrder(19) = "0" : larrOrder(20) = "7" : larrOrder(21) = "self1" : larrOrder(22) = "CLIENT4" : larrOrder(24) = "1000000003" : larrOrder(26) = "1"
+        larrOrder(27) = "2" : larrOrder(28) = "2" : larrOrder(32) = "0" : larrOrder(33) = "240000" : larrOrder(40) = "1797343665" : larrOrder(68) = "7" : larrOrder(69) = "self1" : larrOrder(70) = "15-12-2026 14:07:45" : larrOrder(78) = "1"
+        DownloadTwice(Sub() ZALRORO.Order.OpenTable(modMDI.gobjTransactionConn, 7, "", True), AddressOf modMDI.DownloadZALROROOrders,
+            Sub(lobjRequests, lobjCommand)
+                Assert.StartsWith("/DeltaDownloadOrders?OEID=0&", lobjRequests(0))
+                Assert.StartsWith("/DeltaDownloadOrders?OEID=3&", lobjRequests(1))
+                Assert.Equal("3", ZALRORO.Order.GetOrderIdsToBeDisplayed(modMDI.gobjTransactionConn))
+                lobjCommand.CommandText = "SELECT OEOrderNumber, OESymbol, OEVolumeRemaining, OEPrice, OECreatedAt FROM Orders"
+                Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
+                    Assert.True(lobjReader.Read())
+                    Assert.Equal("1000000003|ALPHA|2|240000", lobjReader(0).ToString & "|" & lobjReader(1).ToString & "|" & lobjReader(2).ToString & "|" & lobjReader(3).ToString)
+                    Assert.Equal(New Date(2026, 12, 15, 14, 7, 45), lobjReader.GetDateTime(4))
+                    Assert.False(lobjReader.Read())
+                End Using
+                lobjCommand.CommandText = "SELECT OTMMessage FROM OrderTradeMessages"
+                Assert.Contains("ORDER CONFIRMATION: BUY: ZALVITRO ORD NO: 1000000003", CStr(lobjCommand.ExecuteScalar()))
+            End Sub, "0|1 orders|1~" & String.Join("|", larrOrder), "0|0 orders|0")
+    End Sub
+
+    ''' <summary>
+    ''' The test user's session on a new transaction database of the stand-in, its tables made by
+    ''' pobjOpen and the message log's: pobjDownload runs twice against a server giving the answers,
+    ''' then pobjCheck reads the requests and the database.
+    ''' </summary>
+    Private Shared Sub DownloadTwice(ByVal pobjOpen As System.Action, ByVal pobjDownload As System.Action, ByVal pobjCheck As System.Action(Of List(Of String), SqlClient.SqlCommand), ByVal ParamArray parrAnswers() As String)
         LoginTests.LogIn()
         Dim lobjRequests As New List(Of String)
         Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
         modMDI.gobjTransactionConn = Nothing
         modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
-        Dim larrOrder() As String = Enumerable.Repeat("", 80).ToArray()
-        larrOrder(0) = "50" : larrOrder(1) = "3" : larrOrder(2) = "1" : larrOrder(3) = "1" : larrOrder(4) = "1" : larrOrder(7) = "500325" : larrOrder(11) = "ALPHA"
-        larrOrder(18) = "2073" : larrOrder(19) = "0" : larrOrder(20) = "7" : larrOrder(21) = "self1" : larrOrder(22) = "CLIENT4" : larrOrder(24) = "1000000003" : larrOrder(26) = "1"
-        larrOrder(27) = "2" : larrOrder(28) = "2" : larrOrder(32) = "0" : larrOrder(33) = "240000" : larrOrder(40) = "1797343665" : larrOrder(68) = "7" : larrOrder(69) = "self1" : larrOrder(70) = "15-12-2026 14:07:45" : larrOrder(78) = "1"
-        Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0|1 orders|1~" & String.Join("|", larrOrder), "0|0 orders|0")
+        Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, parrAnswers)
             DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
             Try
                 Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfSession" & Now.Ticks, ""))
-                ZALRORO.Order.OpenTable(modMDI.gobjTransactionConn, 7, "", True)
+                pobjOpen()
                 ZALRORO.OrderTradeMessage.OpenTable(modMDI.gobjTransactionConn, 7, "", True)
-                modMDI.DownloadZALROROOrders()
-                modMDI.DownloadZALROROOrders()
+                pobjDownload()
+                pobjDownload()
                 Assert.Equal(2, lobjRequests.Count)
-                Assert.StartsWith("/DeltaDownloadOrders?OEID=0&", lobjRequests(0))
-                Assert.StartsWith("/DeltaDownloadOrders?OEID=3&", lobjRequests(1))
-                Assert.Equal("3", ZALRORO.Order.GetOrderIdsToBeDisplayed(modMDI.gobjTransactionConn))
                 Using lobjCommand As SqlClient.SqlCommand = modMDI.gobjTransactionConn.CreateCommand()
-                    lobjCommand.CommandText = "SELECT OEOrderNumber, OESymbol, OEVolumeRemaining, OEPrice, OECreatedAt FROM Orders"
-                    Using lobjReader As SqlClient.SqlDataReader = lobjCommand.ExecuteReader()
-                        Assert.True(lobjReader.Read())
-                        Assert.Equal("1000000003|ALPHA|2|240000", lobjReader(0).ToString & "|" & lobjReader(1).ToString & "|" & lobjReader(2).ToString & "|" & lobjReader(3).ToString)
-                        Assert.Equal(New Date(2026, 12, 15, 14, 7, 45), lobjReader.GetDateTime(4))
-                        Assert.False(lobjReader.Read())
-                    End Using
-                    lobjCommand.CommandText = "SELECT OTMMessage FROM OrderTradeMessages"
-                    Assert.Contains("ORDER CONFIRMATION: BUY: ZALVITRO ORD NO: 1000000003", CStr(lobjCommand.ExecuteScalar()))
+                    pobjCheck(lobjRequests, lobjCommand)
                 End Using
             Finally
                 modMDI.gobjTransactionConn.Close()
