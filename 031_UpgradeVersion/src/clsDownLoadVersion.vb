@@ -76,9 +76,10 @@ Public Class clsDownLoadVersion
 
             startUp.CreateBackUpFolder()
 
-            If File.Exists(FILE_VERSION) Then
-                File.SetAttributes(FILE_VERSION, FileAttributes.Normal)
-                File.Delete(FILE_VERSION)
+            Dim strZipFile As String = Path.Combine(Application.StartupPath, FILE_VERSION)
+            If File.Exists(strZipFile) Then
+                File.SetAttributes(strZipFile, FileAttributes.Normal)
+                File.Delete(strZipFile)
             End If
 
             'Set the Ftp REquest Values
@@ -119,7 +120,7 @@ Public Class clsDownLoadVersion
             msTmp.Close()
             response.Close()
 
-            SaveDownloadedData(FILE_VERSION)
+            SaveDownloadedData(strZipFile)
         Catch ex As Exception
             blnSuccess = False
             RaiseEvent EShowDownLoadStatus(False, "Error While Downloading ")

@@ -45,11 +45,11 @@ Public Module startUp
     End Sub
 
     ''' <summary>
-    ''' Copies the files of the application folder (the current folder) into its BackUp folder,
-    ''' replacing an older backup, before the download overwrites them.
+    ''' Copies the files of the application folder (the program's own, where the download is unpacked)
+    ''' into its BackUp folder, replacing an older backup, before the download overwrites them.
     ''' </summary>
     Public Sub CreateBackUpFolder()
-        Dim strAppFolder As String = Directory.GetCurrentDirectory()
+        Dim strAppFolder As String = Application.StartupPath
         Dim strBackUpFolder As String = Path.Combine(strAppFolder, BACKUP_FOLDER_NAME)
 
         Directory.CreateDirectory(strBackUpFolder)

@@ -5,20 +5,25 @@ Imports UpgradeVersion
 
 Public Class UpgradeFileStepsTests
     <Fact>
-    Public Sub BackUpCopiesTheApplicationFilesAndReplacesAnOlderBackUp()
-        Dim lstrFolder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
+    Public Sub BackUpCopiesTheProgramFolderWhateverTheCurrentFolderAndReplacesAnOlderBackUp()
+        Dim lstrCurrent As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
         Dim lstrSaved As String = Directory.GetCurrentDirectory()
-        Directory.CreateDirectory(lstrFolder)
+        Dim lstrFile As String = Path.Combine(Application.StartupPath, "upgrade_" & Guid.NewGuid.ToString("N") & ".config")
+        Dim lstrBackUp As String = Path.Combine(Application.StartupPath, "BackUp", Path.GetFileName(lstrFile))
+        Directory.CreateDirectory(lstrCurrent)
         Try
-            Directory.SetCurrentDirectory(lstrFolder)
-            File.WriteAllText(Path.Combine(lstrFolder, "App.exe.config"), "old")
+            Directory.SetCurrentDirectory(lstrCurrent)
+            File.WriteAllText(lstrFile, "old")
             startUp.CreateBackUpFolder()
-            File.WriteAllText(Path.Combine(lstrFolder, "App.exe.config"), "new")
+            File.WriteAllText(lstrFile, "new")
             startUp.CreateBackUpFolder()
-            Assert.Equal("new", File.ReadAllText(Path.Combine(lstrFolder, "BackUp", "App.exe.config")))
+            Assert.Equal("new", File.ReadAllText(lstrBackUp))
+            Assert.False(Directory.Exists(Path.Combine(lstrCurrent, "BackUp")))
         Finally
             Directory.SetCurrentDirectory(lstrSaved)
-            Directory.Delete(lstrFolder, True)
+            Directory.Delete(lstrCurrent, True)
+            File.Delete(lstrFile)
+            File.Delete(lstrBackUp)
         End Try
     End Sub
 
