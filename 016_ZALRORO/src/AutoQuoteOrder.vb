@@ -412,6 +412,10 @@ Public Class AutoQuoteOrder
                                     pobjStrategyDetails.Strategy_Id = 0
 
 
+                                Else
+                                    ' Element 0 is the Qt_id computed in GetQ_T_Values: the row
+                                    ' that the status changes and value updates target.
+                                    pobjStrategyDetails.Id = CLng(strColumnValues(0))
                                 End If
                             Else
                                 pstrErrorMessage = "Failed to update QuoteTransaction."

@@ -50,7 +50,7 @@ Partial Public Class OrderEntryTests
     ''' <summary>
     ''' An auto quote strategy of two rounds made in a new strategy window of the strategies list, as
     ''' its New joins them: Save keeps it and the list shows it, Start sends its buy and sell quotes and
-    ''' it runs, Stop ends it and keeps it inactive.
+    ''' it runs, in the list and in its kept row, Stop ends it and keeps it inactive.
     ''' </summary>
     <Fact>
     Public Sub AnAutoQuoteStrategyIsSavedListedStartedAndStopped()
@@ -77,6 +77,16 @@ Partial Public Class OrderEntryTests
                                            lobjAnswered.Add(String.Join("|", Texts(lobjDialog)))
                                            lobjButton.PerformClick()
                                        End Sub
+            ' The status kept in its newest row, under the lock that its thread writes its rounds under.
+            Dim lobjStatus As Func(Of String) = Function()
+                                                    SyncLock modMDI.gobjQuoteEntryConn
+                                                        Using lobjCommand As New SqlCommand("SELECT QT.Status FROM QuoteMaster QM, QuoteTransaction QT WHERE QM.Strategy_Id = QT.Strategy_Id AND QM.CreatedBy = @UserId AND QM.Token = @Token ORDER BY QT.Qt_id DESC", modMDI.gobjQuoteEntryConn)
+                                                            lobjCommand.Parameters.AddWithValue("@UserId", 7)
+                                                            lobjCommand.Parameters.AddWithValue("@Token", 500112)
+                                                            Return CStr(lobjCommand.ExecuteScalar())
+                                                        End Using
+                                                    End SyncLock
+                                                End Function
             Dim lobjRequests As New List(Of String)
             Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjStrategies As New frmQuoteStrategies, lobjEntry As New frmQuoteOrderEntry
                 lobjTimer.Start()
@@ -114,6 +124,7 @@ Partial Public Class OrderEntryTests
                     Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)
                     ' The first round waits for its quotes to be traded before the second.
                     Assert.Equal("Running", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
+                    Assert.Equal("R", lobjStatus())
                     lobjEntry.btnStop.PerformClick()
                     Assert.Contains(lobjAnswered, Function(a) a.Contains("Successfully Stopped"))
                     Assert.Equal("InActive", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
@@ -127,11 +138,7 @@ Partial Public Class OrderEntryTests
                     lobjTimer.Stop()
                 End Try
             End Using
-            Using lobjCommand As New SqlCommand("SELECT QT.Status FROM QuoteMaster QM, QuoteTransaction QT WHERE QM.Strategy_Id = QT.Strategy_Id AND QM.CreatedBy = @UserId AND QM.Token = @Token", modMDI.gobjQuoteEntryConn)
-                lobjCommand.Parameters.AddWithValue("@UserId", 7)
-                lobjCommand.Parameters.AddWithValue("@Token", 500112)
-                Assert.Equal("I", CStr(lobjCommand.ExecuteScalar()))
-            End Using
+            Assert.Equal("I", lobjStatus())
         Finally
             EndSQLExpressSession()
         End Try
