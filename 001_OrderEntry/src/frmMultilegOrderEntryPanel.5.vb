@@ -397,6 +397,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 'derivative only scrip
                                 If ((CType(pobjScriptInfoHash(lintScriptCount), OrderEntry.OrderInfo).ExchangeID <> Constants.General.EX_ZALVITRO_VALUE)) Then
                                     MyMessage.Show("MultiLeg Order Only Allowed for ZALVITRO Exchange.", gstrMyTitle, Text, CustomDialogIcons.Information)
+                                    Me.ResumeLayout()
                                     Exit Sub
                                 End If
                                 cboLegType.Enabled = True

@@ -1,0 +1,70 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The multi-leg order after a refused scrip, and Manual Quote Entry opened from its menu item.
+''' </summary>
+Partial Public Class OrderEntryTests
+
+    ''' <summary>
+    ''' A multi-leg order opened on an NSE future is refused with the product's message; the next one,
+    ''' on a ZALVITRO future in the same panel, shows its two legs in the panel and goes.
+    ''' </summary>
+    <Fact>
+    Public Sub AMultiLegOrderAfterARefusedNSEScripShowsItsLegsAndGoes()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & FUTURES &
+                        "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);" &
+                        "INSERT INTO ZALVITROContracts VALUES (600002, 600002, 'FUTSTK', '', 'BETA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 1500, 0, 'BETA27DECFUT', '600002', 1, 1, 5, 2);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1,1^1^2^2,1^2^2^2|"))
+            ' Answers each message as the user does.
+            Dim lobjAnswered As New List(Of String)
+            Dim lobjTimer As New Timer With {.Interval = 50}
+            AddHandler lobjTimer.Tick, Sub()
+                                           Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                           If lobjDialog Is Nothing Then Exit Sub
+                                           lobjAnswered.Add(String.Join("|", Texts(lobjDialog)))
+                                           StartTests.Buttons(lobjDialog).First(Function(b) b.Text = "OK").PerformClick()
+                                       End Sub
+            Using lobjMDI As New frmMDI
+                Try
+                    modMDI.gfrmMDIMain = lobjMDI
+                    Dim lobjHandle As IntPtr = lobjMDI.Handle
+                    lobjTimer.Start()
+                    lobjMDI.OpenMultiLegOrder(2, "500325^2^2", Nothing)
+                    Assert.Contains(lobjAnswered, Function(a) a.Contains("MultiLeg Order Only Allowed for ZALVITRO Exchange."))
+                    lobjMDI.OpenMultiLegOrder(2, "600001^1^2", Nothing)
+                    Application.DoEvents()
+                    Dim lobjBase As Control = Find(Of Control)(modMDI.gobjfrmmultilegorderEntry, "pnlBase")
+                    For Each lobjLeg As Control In {modMDI.lobjMultiLegOrderEntryControl, modMDI.lobjMultiLegOrderEntryControl1}
+                        Assert.True(lobjBase.ClientRectangle.Contains(lobjLeg.Bounds), lobjLeg.Bounds.ToString & " outside " & lobjBase.ClientRectangle.ToString)
+                    Next
+                    Find(Of ComboBox)(modMDI.lobjMultiLegOrderEntryControl, "txtZALVITRODerScripId").SelectedIndex = 1
+                    modMDI.lobjMultiLegOrderEntryControl.Rate = "810" : modMDI.lobjMultiLegOrderEntryControl1.Rate = "805"
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Spread order placed|0")
+                        Find(Of Button)(modMDI.gobjfrmmultilegorderEntry, "btnSubmit").PerformClick()
+                        Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                        While lobjRequests.Count = 0 AndAlso Now < ldteGiveUp
+                            Application.DoEvents()
+                        End While
+                    End Using
+                    Assert.StartsWith("/AddMultiLegOrder?", lobjRequests.Single())
+                Finally
+                    lobjTimer.Stop()
+                    modMDI.gobjfrmmultilegorderEntry.Dispose()
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+End Class
