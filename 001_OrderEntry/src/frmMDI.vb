@@ -975,6 +975,10 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_ManualQuoteEntry_Clicked()
+        ' The item opens a manual entry: named so, without the strategy's panels and buttons.
+        If Not IsFormAlreadyOpen(GetType(frmQuoteOrderEntry), False, False, False) Then
+            Dim lobjManualEntry As New frmQuoteOrderEntry With {.MdiParent = Me, .IsManulaEntry = True}
+        End If
         OpenScreen("frmQuoteOrderEntry")
     End Sub
 

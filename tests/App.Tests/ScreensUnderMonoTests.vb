@@ -67,4 +67,62 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Manual Quote Entry from its menu item is the manual entry, so named and without the strategy's
+    ''' Save; the quote made in it (Enter in a field) sends its buy and its sell.
+    ''' </summary>
+    <Fact>
+    Public Sub ManualQuoteEntryFromItsMenuItemSendsTheQuote()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
+                        "INSERT INTO Securities VALUES (1, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', 'A', 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1|"))
+            modMDI.gstrTransactionPwd = "trader1trans"
+            Using lobjMDI As New frmMDI
+                Try
+                    modMDI.gfrmMDIMain = lobjMDI
+                    ' The main window is shown without its start (the login).
+                    GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
+                    lobjMDI.Show()
+                    GetType(frmMDI).GetMethod("mnu_ManualQuoteEntry_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                    Dim lobjEntry As frmQuoteOrderEntry = lobjMDI.MdiChildren.OfType(Of frmQuoteOrderEntry).Single
+                    Assert.Equal("Manual Entry", lobjEntry.txtStrategyName.Text)
+                    Assert.False(lobjEntry.btnSave.Visible)
+                    lobjEntry.cboExchange.SelectedIndex = 0
+                    lobjEntry.ctlSymbol.Text = "ALPHA"
+                    lobjEntry.txtSeries.Text = "EQ"
+                    lobjEntry.ctlUserControl.SetTxtBackOfficeId = "CLIENT1"
+                    lobjEntry.txtQuantity.Text = "1"
+                    lobjEntry.txtBuyPrice.Text = "2440"
+                    lobjEntry.txtSellPrice.Text = "2460"
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+                        ' Enter shows the quote, Ctrl confirms it.
+                        For Each lintKey As Keys In {Keys.Enter, Keys.ControlKey}
+                            Try
+                                GetType(frmQuoteOrderEntry).GetMethod("ControlKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjEntry, {lobjEntry.txtSellPrice, New KeyEventArgs(lintKey)})
+                            Catch ex As TargetInvocationException When TypeOf ex.InnerException Is EntryPointNotFoundException
+                                ' The focus moved back through user32 once the orders are sent, missing under Mono.
+                            End Try
+                        Next
+                        Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                        While lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Count < 2 AndAlso Now < ldteGiveUp
+                            Application.DoEvents()
+                        End While
+                    End Using
+                    Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)
+                Finally
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
 End Class
