@@ -117,6 +117,10 @@ Partial Public Class frmAuctionMBP
             End If
 
         End If
+        ' Under Mono a label no higher inside its border than its font draws none of its text.
+        For Each lobjLabel As Label In CmpGroupBox1.Controls.OfType(Of Label)().Concat(grpZALVITRO.Controls.OfType(Of Label)())
+            lobjLabel.MinimumSize = New Size(0, lobjLabel.Height - lobjLabel.ClientSize.Height + lobjLabel.Font.Height + 1)
+        Next
         Me.Invalidate()
 
         ' RefreshForm and UpdateMBP ignore data until this is set, since they can be called before

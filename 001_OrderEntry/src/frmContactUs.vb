@@ -35,6 +35,8 @@ Public Class frmContactUs
         Catch ex As Exception
             Logger.WriteLog("Error in frmContactUs_Load : " & ex.Message)
         End Try
+        ' Under Mono a label no higher than its font draws none of its text.
+        Label1.MinimumSize = New Size(0, Label1.Font.Height + 1)
 
     End Sub
 End Class

@@ -58,6 +58,8 @@ Public Class MarketWatchMenuTests
             End Using
             LoginTests.LogIn()
             modMDI.gstrDefaultExchange = "ZALVITRO"
+            ' The offers' colours that the login reads, red on white unless the user chose others.
+            modMDI.gobjMBPSellForeColor = Constants.General.MBPSELLColor : modMDI.gobjMBPSellBackColor = Constants.General.MBPSELLBackGroundColor
             Dim lobjRequests As New List(Of String)
             Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0||1~4141|1|1|500325|500325|500325|101|1|1|N101|500325|500|2695.00|2205.00|2460.00|300|2450.00|2460.00|100|2470.00|200|0|0|0|0|0|0|27"),
                   lobjAuction As New frmAuctionMBP
@@ -72,6 +74,10 @@ Public Class MarketWatchMenuTests
                     End While
                     Assert.Contains("marketbypricetoken=500325", lobjRequests(0))
                     Assert.Equal({"2460.00", "100", "2450.00", "300"}, {lobjAuction.lblZALVITROPrice6.Text, lobjAuction.lblZALVITROQuantity6.Text, lobjAuction.lblLtpDisp.Text, lobjAuction.lblAuctionQtyDisp.Text})
+                    ' Each figure is drawn, under Mono too.
+                    For Each lobjFigure As Label In lobjAuction.CmpGroupBox1.Controls.OfType(Of Label)().Concat(lobjAuction.grpZALVITRO.Controls.OfType(Of Label)()).Where(Function(l) l.Text <> "")
+                        Assert.True(DrawsItsText(lobjFigure), lobjFigure.Name)
+                    Next
                 Finally
                     modMDI.DisConnectSQLLiteMasters()
                 End Try

@@ -41,6 +41,8 @@ Public Class MessagesLogOutSettingsTests
             For Each lstrLabel As String In {"Label1", "Label2", "Label5", "Label7"}
                 Assert.NotEqual("", lobjContact.Controls(lstrLabel).Text)
             Next
+            ' Its first line, bold, is drawn, under Mono too.
+            Assert.True(DrawsItsText(CType(lobjContact.Controls("Label1"), Label)))
         End Using
     End Sub
 

@@ -1,6 +1,25 @@
+Imports System.Drawing
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
+
+''' <summary>A label as Mono draws it.</summary>
+Friend Module DrawnText
+
+    ''' <summary>Whether the label, drawn as it stands, shows its text: its picture differs from its picture without the text.</summary>
+    Friend Function DrawsItsText(ByVal pobjLabel As Label) As Boolean
+        Dim lstrText As String = pobjLabel.Text
+        Dim lobjPictures As New List(Of Bitmap)
+        For Each lstrShown As String In {lstrText, ""}
+            pobjLabel.Text = lstrShown
+            lobjPictures.Add(New Bitmap(pobjLabel.Width, pobjLabel.Height))
+            pobjLabel.DrawToBitmap(lobjPictures.Last, New Rectangle(Point.Empty, pobjLabel.Size))
+        Next
+        pobjLabel.Text = lstrText
+        Return Enumerable.Range(0, pobjLabel.Width * pobjLabel.Height).Any(Function(i) lobjPictures(0).GetPixel(i Mod pobjLabel.Width, i \ pobjLabel.Width) <> lobjPictures(1).GetPixel(i Mod pobjLabel.Width, i \ pobjLabel.Width))
+    End Function
+
+End Module
 
 ''' <summary>
 ''' The multi-leg order after a refused scrip, and Manual Quote Entry opened from its menu item.
