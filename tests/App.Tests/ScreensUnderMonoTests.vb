@@ -26,6 +26,18 @@ End Module
 ''' </summary>
 Partial Public Class OrderEntryTests
 
+    ''' <summary>A trader's session of the exchanges and markets given (CategoryExchgMkt) on a masters database of the rows given.</summary>
+    Private Shared Sub LogInOnMasters(ByVal pstrRows As String, ByVal pstrCategories As String)
+        Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+            lobjConnection.Open()
+            Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & pstrRows
+                lobjCommand.ExecuteNonQuery()
+            End Using
+        End Using
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|" & pstrCategories & "|"))
+    End Sub
+
     ''' <summary>
     ''' A multi-leg order opened on an NSE future is refused with the product's message; the next one,
     ''' on a ZALVITRO future in the same panel, shows its two legs in the panel and goes.
@@ -33,16 +45,9 @@ Partial Public Class OrderEntryTests
     <Fact>
     Public Sub AMultiLegOrderAfterARefusedNSEScripShowsItsLegsAndGoes()
         Using lobjFolder As New RunnerFolder()
-            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
-                lobjConnection.Open()
-                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
-                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & FUTURES &
-                        "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);" &
-                        "INSERT INTO ZALVITROContracts VALUES (600002, 600002, 'FUTSTK', '', 'BETA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 1500, 0, 'BETA27DECFUT', '600002', 1, 1, 5, 2);"
-                    lobjCommand.ExecuteNonQuery()
-                End Using
-            End Using
-            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1,1^1^2^2,1^2^2^2|"))
+            LogInOnMasters(FUTURES &
+                "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);" &
+                "INSERT INTO ZALVITROContracts VALUES (600002, 600002, 'FUTSTK', '', 'BETA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 1500, 0, 'BETA27DECFUT', '600002', 1, 1, 5, 2);", "1^1^1^1,1^1^2^2,1^2^2^2")
             ' Answers each message as the user does.
             Dim lobjAnswered As New List(Of String)
             Dim lobjTimer As New Timer With {.Interval = 50}
@@ -93,15 +98,7 @@ Partial Public Class OrderEntryTests
     <Fact>
     Public Sub ManualQuoteEntryFromItsMenuItemSendsTheQuote()
         Using lobjFolder As New RunnerFolder()
-            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
-                lobjConnection.Open()
-                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
-                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
-                        "INSERT INTO Securities VALUES (1, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', 'A', 1);"
-                    lobjCommand.ExecuteNonQuery()
-                End Using
-            End Using
-            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1|"))
+            LogInOnMasters("INSERT INTO Securities VALUES (1, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', 'A', 1);", "1^1^1^1")
             modMDI.gstrTransactionPwd = "trader1trans"
             Using lobjMDI As New frmMDI
                 Try
