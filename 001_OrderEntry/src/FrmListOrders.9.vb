@@ -279,6 +279,8 @@ Partial Public Class frmListOrders
             If Not blnOrderSent Then
                 Dim rh As New RecordHelper(stData)
                 If rh.getField(0, 0) = "0" Then
+                    ' A ZALRORO user's book reads the local store: the cancelled order is fetched into it.
+                    If gblnZALROROSelf OrElse gblnZALROROAll Then DownloadZALROROOrders()
                     'Fix for Bug #4965 "Popup message does not shows.
                     If gblnShowOrderSent Then
                         ' The side code passed to the broadcast is "1" for a buy, "2" otherwise,

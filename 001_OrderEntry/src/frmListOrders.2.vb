@@ -141,13 +141,9 @@ Partial Public Class frmListOrders
                         End If
                     Else
 
-                        ' The column indexes and label are set after SetMessageForOrderBook has
-                        ' loaded the new data.
-                        ClearOrderStatusStrip()
-
-                        ctlInheritedList.SetMessageForOrderBook(strData, modMDI.glstRemarksColl, mstrInternalRemarks)
-                        InitializeColumnIndexes()
-                        GetLablelNSetFocus(Nothing)
+                        ' The whole book ends in its totals row, which RefreshForm reads apart, as it
+                        ' does the server's.
+                        RefreshForm(strData, "")
 
                     End If
 

@@ -429,11 +429,9 @@ Partial Public Class frmListTrades
                 Else
                     ''-----------issue -- 00125600 -- In twin environment the green blink is happen at one instance
 
-                    ClearStatusStrip()
-                    Logger.WriteLog("TradeBook : AutoRefresh b4 SetMessage." & lstrListTradeMessage)
-                    ctlInheritedList.SetMessage(lstrListTradeMessage)
-                    InitializeColumnIndexes() 'bug 00125016:Unable to scroll cross the grid shown in the below screen after uninstalling and reinstalling
-                    GetLablelNSetFocus()
+                    ' The whole book ends in its totals row, which RefreshForm leaves out, as it does
+                    ' the server's.
+                    RefreshForm(lstrListTradeMessage)
                 End If
 
             Catch ex As Exception

@@ -721,6 +721,7 @@ ErrHandler:
         ZALRORO.PoplulateGlobal.LoginDetails = gobjUtilityLoginDetails
         ZALRORO.PoplulateGlobal.ConnectionParameters = gobjUtilityConnParameters
         ZALRORO.PoplulateGlobal.Ems = gobjUtilityEMS
+        LocalDb.ScreenSQL.UtilityEMS = gobjUtilityEMS
         gblnZALROROAll = lstrFields(LOGIN_DETAILS_RECD.ZALROROAll) = "1"
         gblnZALROROSelf = lstrFields(LOGIN_DETAILS_RECD.ZALROROSelf) = "1"
         gblnSpeculative = lstrFields(LOGIN_DETAILS_RECD.Speculative) = "1"

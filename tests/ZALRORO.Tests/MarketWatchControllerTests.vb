@@ -20,8 +20,8 @@ Public Class MarketWatchControllerTests
         Dim lobjConnection As SQLiteConnection = Nothing
         Try
             Dim lstrSql As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Screens.sql")) & _
-                "INSERT INTO ScreenFields VALUES (11, 141, 'LTP', 'Last Price', 2, 0, 60, 2, 1, 0, '', 0, '', '', '', '', '', 1);" & _
-                "INSERT INTO ScreenFields VALUES (12, 141, 'BQTY', 'Buy Qty', 2, 0, 50, 0, 2, 0, '', 0, '', '', '', '', '', 1);"
+                "INSERT INTO ScreenFields VALUES (11, 141, 'LTP', 'Last Price', 2, 0, 60, 2, 1, 0, '', 0, '', '', '', '', '', 1, '');" & _
+                "INSERT INTO ScreenFields VALUES (12, 141, 'BQTY', 'Buy Qty', 2, 0, 50, 0, 2, 0, '', 0, '', '', '', '', '', 1, '');"
             Using lobjScreens As New SQLiteConnection("Data Source=" & lstrScreens & ";New=True")
                 lobjScreens.Open()
                 Using lobjCommand As IDbCommand = lobjScreens.CreateCommand()

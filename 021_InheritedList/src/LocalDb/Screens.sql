@@ -3,96 +3,101 @@
 CREATE TABLE Screens (
     SCRID INTEGER PRIMARY KEY, SCRNAME TEXT, SCRTYPE INTEGER, SCRTables TEXT, SCRWhereClause TEXT,
     SCRCreatedBy INTEGER, SCRCreatedAt TEXT, SCRLastUpdatedBy INTEGER, SCRLastUpdatedAt TEXT,
-    SCRFIELD1 TEXT, SCRFIELD2 TEXT, SCRFIELD3 TEXT, SCRFIELD4 TEXT, SCRROWSTATE INTEGER, SCRDISPLAYTYPE INTEGER);
+    SCRFIELD1 TEXT, SCRFIELD2 TEXT, SCRFIELD3 TEXT, SCRFIELD4 TEXT, SCRROWSTATE INTEGER, SCRDISPLAYTYPE INTEGER, SCRSUMMARYTYPE INTEGER);
 CREATE TABLE ScreenFields (
     SFID INTEGER PRIMARY KEY, SFSCRID INTEGER, SFName TEXT, SFDisplayName TEXT, SFDataType INTEGER,
     SFType INTEGER, SFWidth INTEGER, SFPrecision INTEGER, SFPosition INTEGER,
     SFCreatedBy INTEGER, SFCreatedAt TEXT, SFLastUpdatedBy INTEGER, SFLastUpdatedAt TEXT,
-    SFFIELD1 TEXT, SFFIELD2 TEXT, SFFIELD3 TEXT, SFFIELD4 TEXT, SFROWSTATE INTEGER);
+    SFFIELD1 TEXT, SFFIELD2 TEXT, SFFIELD3 TEXT, SFFIELD4 TEXT, SFROWSTATE INTEGER, SFAggregateFunction TEXT);
 -- The columns of the local market watches (screen 141, ScreenConstants.SCREEN_ARBITRAGE_MARKET_WATCH),
 -- which the temporary watches copy from their templates in UserScreenFields.db. The id and the
 -- position of each are its place in the market watch message; SFType's digits from the right:
 -- default, removable, hidden, right-aligned, exchange.
-INSERT INTO ScreenFields VALUES (37, 141, 'Symbol', 'Symbol', 1, 1, 80, 0, 37, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (15, 141, 'BuyQuantity', 'Buy Qty', 2, 1011, 70, 0, 15, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (16, 141, 'BuyPrice', 'Buy Price', 3, 1011, 70, 2, 16, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (19, 141, 'SellPrice', 'Sell Price', 3, 1011, 70, 2, 19, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (18, 141, 'SellQuantity', 'Sell Qty', 2, 1011, 70, 0, 18, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (8, 141, 'LastTradePrice', 'Last Trade Price', 3, 1011, 80, 2, 8, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (40, 141, 'ExpiryDate', 'Expiry Date', 1, 11, 80, 0, 40, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (41, 141, 'StrikePrice', 'Strike Price', 3, 1011, 70, 2, 41, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO ScreenFields VALUES (37, 141, 'Symbol', 'Symbol', 1, 1, 80, 0, 37, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (15, 141, 'BuyQuantity', 'Buy Qty', 2, 1011, 70, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (16, 141, 'BuyPrice', 'Buy Price', 3, 1011, 70, 2, 16, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (19, 141, 'SellPrice', 'Sell Price', 3, 1011, 70, 2, 19, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (18, 141, 'SellQuantity', 'Sell Qty', 2, 1011, 70, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (8, 141, 'LastTradePrice', 'Last Trade Price', 3, 1011, 80, 2, 8, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (40, 141, 'ExpiryDate', 'Expiry Date', 1, 11, 80, 0, 40, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (41, 141, 'StrikePrice', 'Strike Price', 3, 1011, 70, 2, 41, 0, '', 0, '', '', '', '', '', 1, '');
 -- The auto quote strategies (screen 1006, ScreenConstants.SCREEN_LIST_QUOTESTRATEGIES): the columns of the
 -- VVStrategyDetails view, placed in the order of QuoteStrategyColumns; prices and duration are kept times 10000.
-INSERT INTO Screens VALUES (1006, 'Quote Strategies', 0, 'VVStrategyDetails', '', 0, '', 0, '', '', '', '', '', 1, 0);
-INSERT INTO ScreenFields VALUES (100601, 1006, 'Strategy_Id', 'Strategy Id', 2, 11, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100602, 1006, 'Status', 'Status', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100603, 1006, 'Strategy_Name', 'Strategy Name', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100604, 1006, 'User_For_Strategy', 'Back Office Id', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100605, 1006, 'UserId', 'UserId', 2, 1011, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100606, 1006, 'Pro_Cli', 'Pro/Client', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100607, 1006, 'ExchangeString', 'Exchange', 1, 11, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100608, 1006, 'ExchangeId', 'ExchangeId', 2, 1011, 80, 0, 8, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100609, 1006, 'MarketString', 'Market', 1, 11, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100610, 1006, 'MarketId', 'MarketId', 2, 1011, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100611, 1006, 'Token', 'Token', 2, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100612, 1006, 'Symbol', 'Symbol', 1, 11, 80, 0, 12, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100613, 1006, 'Series', 'Series', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100614, 1006, 'Instrument', 'Instrument', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100615, 1006, 'Expiry_Dt', 'Expiry Date', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100616, 1006, 'Strike_prc', 'Strike Price', 1, 11, 80, 0, 16, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100617, 1006, 'Option_type', 'Option Type', 1, 11, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100618, 1006, 'Qty', 'Qty', 2, 1011, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100619, 1006, 'Buy_Price_lmt', 'Buy Price', 3, 1011, 80, 4, 19, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100620, 1006, 'Price_diff', 'Price Diff', 3, 1011, 80, 4, 20, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100621, 1006, 'Sell_Price_lmt', 'Sell Price', 3, 1011, 80, 4, 21, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100622, 1006, 'Frequency', 'Frequency', 1, 11, 80, 0, 22, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100623, 1006, 'No_of_Rounds', 'No Of Rounds', 2, 1011, 80, 0, 23, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100624, 1006, 'Duration_In_Min', 'Duration', 3, 1011, 80, 4, 24, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100625, 1006, 'Executed_Buy_Rounds', 'Executed Buy Rounds', 2, 1011, 80, 0, 25, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100626, 1006, 'Executed_Sell_Rounds', 'Executed Sell Rounds', 2, 1011, 80, 0, 26, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100627, 1006, 'Pending_Buy_Rounds', 'Pending Buy Rounds', 2, 1011, 80, 0, 27, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100628, 1006, 'Pending_Sell_Rounds', 'Pending Sell Rounds', 2, 1011, 80, 0, 28, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100629, 1006, 'Executed_Buy_Qty', 'Executed Buy Qty', 2, 1011, 80, 0, 29, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100630, 1006, 'Executed_Sell_Qty', 'Executed Sell Qty', 2, 1011, 80, 0, 30, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100631, 1006, 'Pending_Buy_Qty', 'Pending Buy Qty', 2, 1011, 80, 0, 31, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100632, 1006, 'Pending_Sell_Qty', 'Pending Sell Qty', 2, 1011, 80, 0, 32, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100633, 1006, 'QT_ID', 'Id', 2, 1011, 80, 0, 33, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1, 11, 80, 0, 34, 0, '', 0, '', '', '', '', '', 1);
+INSERT INTO Screens VALUES (1006, 'Quote Strategies', 0, 'VVStrategyDetails', '', 0, '', 0, '', '', '', '', '', 1, 0, 0);
+INSERT INTO ScreenFields VALUES (100601, 1006, 'Strategy_Id', 'Strategy Id', 2, 11, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100602, 1006, 'Status', 'Status', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100603, 1006, 'Strategy_Name', 'Strategy Name', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100604, 1006, 'User_For_Strategy', 'Back Office Id', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100605, 1006, 'UserId', 'UserId', 2, 1011, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100606, 1006, 'Pro_Cli', 'Pro/Client', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100607, 1006, 'ExchangeString', 'Exchange', 1, 11, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100608, 1006, 'ExchangeId', 'ExchangeId', 2, 1011, 80, 0, 8, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100609, 1006, 'MarketString', 'Market', 1, 11, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100610, 1006, 'MarketId', 'MarketId', 2, 1011, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100611, 1006, 'Token', 'Token', 2, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100612, 1006, 'Symbol', 'Symbol', 1, 11, 80, 0, 12, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100613, 1006, 'Series', 'Series', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100614, 1006, 'Instrument', 'Instrument', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100615, 1006, 'Expiry_Dt', 'Expiry Date', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100616, 1006, 'Strike_prc', 'Strike Price', 1, 11, 80, 0, 16, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100617, 1006, 'Option_type', 'Option Type', 1, 11, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100618, 1006, 'Qty', 'Qty', 2, 1011, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100619, 1006, 'Buy_Price_lmt', 'Buy Price', 3, 1011, 80, 4, 19, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100620, 1006, 'Price_diff', 'Price Diff', 3, 1011, 80, 4, 20, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100621, 1006, 'Sell_Price_lmt', 'Sell Price', 3, 1011, 80, 4, 21, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100622, 1006, 'Frequency', 'Frequency', 1, 11, 80, 0, 22, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100623, 1006, 'No_of_Rounds', 'No Of Rounds', 2, 1011, 80, 0, 23, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100624, 1006, 'Duration_In_Min', 'Duration', 3, 1011, 80, 4, 24, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100625, 1006, 'Executed_Buy_Rounds', 'Executed Buy Rounds', 2, 1011, 80, 0, 25, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100626, 1006, 'Executed_Sell_Rounds', 'Executed Sell Rounds', 2, 1011, 80, 0, 26, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100627, 1006, 'Pending_Buy_Rounds', 'Pending Buy Rounds', 2, 1011, 80, 0, 27, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100628, 1006, 'Pending_Sell_Rounds', 'Pending Sell Rounds', 2, 1011, 80, 0, 28, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100629, 1006, 'Executed_Buy_Qty', 'Executed Buy Qty', 2, 1011, 80, 0, 29, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100630, 1006, 'Executed_Sell_Qty', 'Executed Sell Qty', 2, 1011, 80, 0, 30, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100631, 1006, 'Pending_Buy_Qty', 'Pending Buy Qty', 2, 1011, 80, 0, 31, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100632, 1006, 'Pending_Sell_Qty', 'Pending Sell Qty', 2, 1011, 80, 0, 32, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100633, 1006, 'QT_ID', 'Id', 2, 1011, 80, 0, 33, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1, 11, 80, 0, 34, 0, '', 0, '', '', '', '', '', 1, '');
 -- The order book (screen 11, ScreenConstants.SCREEN_LIST_ORDER) and the trade book (screen 5, SCREEN_LIST_TRADES)
 -- of a ZALRORO user, read from the Orders and Trades tables of the user's transaction database
--- (LocalDb.ScreenSQL): the columns under the names the books look them up by, each value as stored.
-INSERT INTO Screens VALUES (11, 'Order Book', 0, 'Orders', '', 0, '', 0, '', '', '', '', '', 1, 0);
-INSERT INTO ScreenFields VALUES (1101, 11, 'OEID', 'OEID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1102, 11, 'OESource', 'Exch', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1103, 11, 'OEMarket', 'Market', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1104, 11, 'OESegment', 'Segment', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1105, 11, 'OEToken', 'OEToken', 1, 111, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1106, 11, 'OESymbol', 'Symbol', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1107, 11, 'OESeries', 'Ser', 1, 11, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1108, 11, 'OEBuySellIndicator', 'Buy/Sell', 1, 11, 80, 0, 8, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1109, 11, 'OEVolume', 'Qty', 1, 1011, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1110, 11, 'OEVolumeRemaining', 'Pending Qty', 1, 1011, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1111, 11, 'OEPrice', 'Price', 1, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1112, 11, 'OEStatus', 'Status', 1, 11, 80, 0, 12, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1113, 11, 'OEUSBackOfficeId', 'Client Id', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1114, 11, 'OEUSLOGINID', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1115, 11, 'OEOrderNumber', 'Ex. Order No', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1116, 11, 'OEBookType', 'Book', 1, 11, 80, 0, 16, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1117, 11, 'OEProClientIndicator', 'Pro Cli', 1, 11, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (1118, 11, 'OEEntryDateTime', 'Entry Date Time', 1, 11, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO Screens VALUES (5, 'Trade Book', 0, 'Trades', '', 0, '', 0, '', '', '', '', '', 1, 0);
-INSERT INTO ScreenFields VALUES (501, 5, 'TRID', 'TRID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (502, 5, 'TRNumber', 'Trd No.', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (503, 5, 'TROrderNumber', 'Ord. No', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (504, 5, 'TRSource', 'Exch', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (505, 5, 'TRMarket', 'Market', 1, 11, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (506, 5, 'TRSegment', 'Segment', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (507, 5, 'TRToken', 'Token', 1, 111, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (508, 5, 'TRSymbol', 'Symbol', 1, 11, 80, 0, 8, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (509, 5, 'TRSeries', 'Series', 1, 11, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (510, 5, 'TRBuySellIndicator', 'Buy/Sell', 1, 11, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (511, 5, 'TRVolume', 'Qty', 1, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (512, 5, 'TRPrice', 'Price', 1, 1011, 80, 0, 12, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (513, 5, 'TRUSBackOfficeId', 'ClientId', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (514, 5, 'TRCreatedByLoginId', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1);
-INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime', 'Time', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1);
+-- (LocalDb.ScreenSQL), the columns under the names the books look them up by: exchange, market and segment by
+-- name (the special fields, their column in SFFIELD3), Buy/Sell by name (data type 11, the names in SFFIELD3),
+-- prices and values in rupees (stored in paise: data type 3, precision 2); Qty, Pending Qty and Value are summed
+-- (SCRSUMMARYTYPE, SFAggregateFunction) in the totals row that the books read apart.
+INSERT INTO Screens VALUES (11, 'Order Book', 0, 'Orders', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
+INSERT INTO ScreenFields VALUES (1101, 11, 'OEID', 'OEID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1102, 11, '$Exchange$', 'Exch', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', 'OESource', '', 1, '');
+INSERT INTO ScreenFields VALUES (1103, 11, '$Market$', 'Market', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', 'OEMarket', '', 1, '');
+INSERT INTO ScreenFields VALUES (1104, 11, '$Segment$', 'Segment', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', 'OESegment', '', 1, '');
+INSERT INTO ScreenFields VALUES (1105, 11, 'OEToken', 'OEToken', 1, 111, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1106, 11, 'OESymbol', 'Symbol', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1107, 11, 'OESeries', 'Ser', 1, 11, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1108, 11, 'OEBuySellIndicator', 'Buy/Sell', 11, 11, 80, 0, 8, 0, '', 0, '', '', '', '|BUY|SELL', '', 1, '');
+INSERT INTO ScreenFields VALUES (1109, 11, 'OEVolume', 'Qty', 1, 1011, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (1110, 11, 'OEVolumeRemaining', 'Pending Qty', 1, 1011, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (1111, 11, 'OEPrice', 'Price', 3, 1011, 80, 2, 11, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1119, 11, 'OEVolume * OEPrice', 'Value', 3, 1011, 80, 2, 19, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (1112, 11, 'OEStatus', 'Status', 1, 11, 80, 0, 12, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1113, 11, 'OEUSBackOfficeId', 'Client Id', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1114, 11, 'OEUSLOGINID', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1115, 11, 'OEOrderNumber', 'Ex. Order No', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1116, 11, 'OEBookType', 'Book', 1, 11, 80, 0, 16, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1117, 11, 'OEProClientIndicator', 'Pro Cli', 1, 11, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1118, 11, 'OEEntryDateTime', 'Entry Date Time', 1, 11, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO Screens VALUES (5, 'Trade Book', 0, 'Trades', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
+INSERT INTO ScreenFields VALUES (501, 5, 'TRID', 'TRID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (502, 5, 'TRNumber', 'Trd No.', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (503, 5, 'TROrderNumber', 'Ord. No', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (504, 5, '$Exchange$', 'Exch', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', 'TRSource', '', 1, '');
+INSERT INTO ScreenFields VALUES (505, 5, '$Market$', 'Market', 1, 11, 80, 0, 5, 0, '', 0, '', '', '', 'TRMarket', '', 1, '');
+INSERT INTO ScreenFields VALUES (506, 5, '$Segment$', 'Segment', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', 'TRSegment', '', 1, '');
+INSERT INTO ScreenFields VALUES (507, 5, 'TRToken', 'Token', 1, 111, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (508, 5, 'TRSymbol', 'Symbol', 1, 11, 80, 0, 8, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (509, 5, 'TRSeries', 'Series', 1, 11, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (510, 5, 'TRBuySellIndicator', 'Buy/Sell', 11, 11, 80, 0, 10, 0, '', 0, '', '', '', '|BUY|SELL', '', 1, '');
+INSERT INTO ScreenFields VALUES (511, 5, 'TRVolume', 'Qty', 1, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (512, 5, 'TRPrice', 'Price', 3, 1011, 80, 2, 12, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (516, 5, 'TRVolume * TRPrice', 'Value', 3, 1011, 80, 2, 16, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (513, 5, 'TRUSBackOfficeId', 'ClientId', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (514, 5, 'TRCreatedByLoginId', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime', 'Time', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');

@@ -1,0 +1,140 @@
+Imports RecordSplitter
+Imports Xunit
+
+''' <summary>
+''' The order and trade books of a ZALRORO user (the test login sets ZALROROSelf), read by their
+''' screens (LocalDb.ScreenSQL) from the user's transaction database on the SQL Server Express
+''' stand-in, which tests/run.sh starts on 127.0.0.1.
+''' </summary>
+Public Class SelfBooksTests
+
+    ''' <summary>
+    ''' The book's screen lists two stored orders, ids and prices in paise as the session keeps
+    ''' them, with their exchange, market and side by name, prices and values in rupees, and ends in
+    ''' a totals row under the columns it sums.
+    ''' </summary>
+    <Fact>
+    Public Sub TheOrderBooksScreenNamesTheStoredIdsAndTotalsItsRows()
+        LoginTests.LogIn()
+        Dim lobjConnection As SqlClient.SqlConnection = StoreWithTwoOrders()
+        Try
+            Dim lobjScreen As New LocalDb.ScreenSQL(7, CInt(Constants.ScreenConstants.SCREEN_LIST_ORDER), Nothing, Nothing)
+            AddHandler lobjScreen.GetDatabaseConnection, Sub(ByRef pobjConnection As SqlClient.SqlConnection, pintScreenId As Integer) pobjConnection = lobjConnection
+            lobjScreen.ProcessHeaderData("", Nothing)
+            Dim lobjBook As New RecordHelper(lobjScreen.FullData)
+            Dim larrColumns() As String = {"Exch", "Market", "Buy/Sell", "Qty", "Pending Qty", "Price", "Value"}
+            Dim lobjRows = Enumerable.Range(5, 3).Select(Function(r) String.Join("|", larrColumns.Select(Function(c) lobjBook.getFieldByName(r, c, 1))))
+            Assert.Equal({"ZALVITRO|Equity|BUY|2|2|2300.00|4600.00", "ZALVITRO|Equity|SELL|3|1|2310.50|6931.50", "|||5|3||11531.5"}, lobjRows.ToArray)
+        Finally
+            lobjConnection.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The order book lists the stored orders without the totals row and totals them; its Cancel
+    ''' sends the chosen order to the server by id and fetches the orders after it into the store.
+    ''' </summary>
+    <Fact>
+    Public Sub TheOrderBookListsTheStoredOrdersWithTheirTotalsAndCancelsOne()
+        LoginTests.LogIn()
+        ' No message pane: the main window is not loaded; no order settings of the user's.
+        modMDI.gblnShowOrderSent = False
+        modMDI.gstrOrdSettings = New Hashtable From {{"1|1|1", Enumerable.Repeat(" ", 31).ToArray}, {"1|1|2", Enumerable.Repeat(" ", 31).ToArray}}
+        Dim lobjRequests As New List(Of String)
+        Dim lobjOldConnections() As SqlClient.SqlConnection = {modMDI.gobjTransactionConn, modMDI.gobjOrdTransactionConn}
+        modMDI.gobjTransactionConn = StoreWithTwoOrders()
+        modMDI.gobjOrdTransactionConn = modMDI.gobjTransactionConn
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0|Cancelled 11|0", "0|0 orders|0"), lobjMDI As New frmMDI, lobjBook As New frmListOrders
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                lobjBook.Show()
+                lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Assert.Equal(2, lobjList.GetItemCount)
+                Assert.Equal({5, 3}, {CInt(lobjBook.GetValue(KeyMaps.KeyMapConstants.TOTALQTY)), CInt(lobjBook.GetValue(KeyMaps.KeyMapConstants.TOTALPENDINGQTY))})
+                lobjList.SetFocusNSelection(0, True)
+                AdminTests.MessageOf(Sub() lobjBook.CancelOrderNew(False))
+                Assert.Equal(2, lobjRequests.Count)
+                Assert.StartsWith("/DeleteOrder?", lobjRequests(0))
+                Assert.Contains("oeid=" & lobjList.GetItemAt(0, lobjList.GetColumnIndex("OEID")) & "&", lobjRequests(0).ToLower)
+                Assert.StartsWith("/DeltaDownloadOrders?OEID=2&", lobjRequests(1))
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                modMDI.gobjTransactionConn.Close()
+                modMDI.gobjTransactionConn = lobjOldConnections(0)
+                modMDI.gobjOrdTransactionConn = lobjOldConnections(1)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The trade book lists a stored trade by name, its price in rupees, without the totals row.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTradeBookListsTheStoredTradeWithoutTheTotalsRow()
+        LoginTests.LogIn()
+        Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
+        Dim lobjConnection As SqlClient.SqlConnection = Nothing
+        Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjConnection, "SelfBooks" & Now.Ticks, ""))
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+            Try
+                ZALRORO.Trade.OpenTable(lobjConnection, 7, True)
+                Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = "INSERT INTO Trades (TRID, TRSource, TRMarket, TRSegment, TRNSEToken, TRBSEToken, TRToken, TRSymbol, TRLogTime, TRAlphaChar, TRTransactionCode, TRErrorCode, TRUSID, TRUSBackOfficeId, TRNumber, TRBuySellIndicator, TRVolume, TRPrice, TROrderNumber, TRBrokerId, " &
+                        "TROrginalVolume, TROriginalDisclosedVolume, TRRemainingVolume, TRDisclosedVolumeRemaining, TRVolumeFilledToday, TRTradeTime, TRCounterOrderNumber, TRCreatedBy, TRCreatedByLoginId, TRROWSTATE) VALUES " &
+                        "(1, 1, 1, 1, 0, 0, 500325, 'ALPHA', 0, 'AL', 2222, 0, 7, 'BROKER', 21, 1, 4, 250000, 11, 'BROKER', 4, 0, 0, 0, 4, 0, 0, 7, 'admin1', 1)"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+                ' The main window is shown without its start (the login); the book opens as its key opens it.
+                GetType(Windows.Forms.Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
+                lobjMDI.Show()
+                modMDI.gfrmMDIMain = lobjMDI
+                modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+                GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+                lobjMDI.OpenScreen("frmListTrades")
+                Dim lobjBook As frmListTrades = lobjMDI.MdiChildren.OfType(Of frmListTrades).Single
+                modMDI.gobjTransactionConn = lobjConnection
+                ' The day the book's time filters read from the server (getformattedDate): the stand-in
+                ' under the test runner breaks the connection on that query, which the terminal's does not.
+                GetType(frmListTrades).GetField("mstrFormattedtFortime", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
+                lobjBook.FindTrade()
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Assert.Equal(1, lobjList.GetItemCount)
+                Assert.Equal({"ZALVITRO", "Equity", "BUY", "2500"}, {"Exch", "Market", "Buy/Sell", "Price"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(0), lobjList.GetColumnIndex(c))).ToArray)
+            Finally
+                For Each lobjChild As Windows.Forms.Form In lobjMDI.MdiChildren
+                    lobjChild.Close()
+                Next
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                lobjConnection.Close()
+                modMDI.gobjTransactionConn = lobjOldConnection
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new transaction database of the stand-in whose Orders hold two pending orders of ALPHA on
+    ''' ZALVITRO's equity market, as the session stores them: a buy of 2 at 2300.00 and a sell of 3,
+    ''' 1 pending, at 2310.50.
+    ''' </summary>
+    Private Shared Function StoreWithTwoOrders() As SqlClient.SqlConnection
+        Dim lobjConnection As SqlClient.SqlConnection = Nothing
+        Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjConnection, "SelfBooks" & Now.Ticks, ""))
+        ZALRORO.Order.OpenTable(lobjConnection, 7, "", True)
+        Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
+            lobjCommand.CommandText = "INSERT INTO Orders (OEID, OESource, OEMarket, OESegment, OEToken, OESymbol, OESeries, OEBuySellIndicator, OEVolume, OEVolumeRemaining, OEPrice, OETransactionCode, OEErrorCode, OEUSID, OEOrderNumber, OEROWSTATE) VALUES " &
+                "(1, 1, 1, 1, 500325, 'ALPHA', 'EQ', 1, 2, 2, 230000, 2073, 0, 7, 11, 1), (2, 1, 1, 1, 500325, 'ALPHA', 'EQ', 2, 3, 1, 231050, 2073, 0, 7, 12, 1)"
+            lobjCommand.ExecuteNonQuery()
+        End Using
+        Return lobjConnection
+    End Function
+
+End Class
