@@ -345,9 +345,9 @@ Public Class LocalDbUtility
         Try
             mstrNew = "False"
             ' This parses as (State = Open) = False, so any connection that is not open is
-            ' replaced by a new one. An already open connection is reused as it is, even if
-            ' pstrDataSource names a different file.
-            If pobjConnection Is Nothing OrElse pobjConnection.State = ConnectionState.Open = False Then
+            ' replaced by a new one. An already open connection is reused only on the file that
+            ' pstrDataSource names: one on another file (the last user's) is replaced too.
+            If pobjConnection Is Nothing OrElse pobjConnection.State = ConnectionState.Open = False OrElse Not pobjConnection.ConnectionString.StartsWith("Data Source=" & Application.StartupPath & "\" & pstrDataSource & ".db;") Then
                 'Open new conection.
                 pobjConnection = New SQLiteConnection
                 If pblnCreateNewFile Then

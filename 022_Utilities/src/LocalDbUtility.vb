@@ -519,6 +519,8 @@ Public Class LocalDbUtility
             If Not IO.File.Exists(lstrUserLocalDbFileName) Then
                 IO.File.Copy(lstrActualFileName, lstrUserLocalDbFileName)
             End If
+            ' A connection open on another user's store (the last login's) is not this user's.
+            If pobjConnection IsNot Nothing AndAlso Not pobjConnection.ConnectionString.StartsWith("Data Source=" & lstrUserLocalDbFileName & ";") Then pobjConnection = Nothing
             If IO.File.Exists(lstrUserLocalDbFileName) Then
                 Return OpenDatabase(pobjConnection, plngUserIdForConnection & "\" & pstrDatabaseName, pblnCreateNewFile)
             Else

@@ -9,7 +9,7 @@ Public Class ColorController
     Private mlngUserId As Long
     ''' <summary>
     ''' Shared, so every ColorController in the process uses this one SQLite connection. The
-    ''' constructor opens it only while it is still Nothing.
+    ''' constructor opens it on its user's file, where it is not open on that file already.
     ''' </summary>
     Private Shared mobjConnection As SQLiteConnection
     Private Shared mobjSQLConnection As System.Data.SqlClient.SqlConnection
@@ -43,9 +43,10 @@ Public Class ColorController
         mblnIS_ZALRORO = IsZALRORO
         ' Makes sure that only one copy of user specific database is openend.
         If Not mblnIS_ZALRORO Then
-            ' The database is opened only for a user ID above zero and only once per process.
-            ' With a zero or negative ID the connection stays Nothing.
-            If mobjConnection Is Nothing AndAlso mlngUserId > 0 Then
+            ' The database is opened only for a user ID above zero, and again for each other user:
+            ' the open connection is reused only on this user's file. With a zero or negative ID
+            ' the connection stays as it is.
+            If mlngUserId > 0 Then
                 ' Opens the user-specific database.
                 LocalDbUtility.OpenUserSpecificDatabase(mobjConnection, mlngUserId, Constants.General.DATABASE_USER_SCREEN_FIELDS, False)
             End If

@@ -101,8 +101,8 @@ Public Class WatchLayoutColourTests
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             Try
-                ' The controllers share one connection a process: this test's user database, not an earlier test's.
-                GetType(MyColorConfiguration.ColorController).GetField("mobjConnection", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).SetValue(Nothing, Nothing)
+                ' The terminal's last user, 8, read its colour rules before this user's login.
+                Dim lobjLastUser As New MyColorConfiguration.ColorController(8, Application.StartupPath, False)
                 Dim lobjColours As New MyColorConfiguration.ColorController(7, Application.StartupPath, False)
                 Assert.True(lobjColours.AddInfo(New MyColorConfiguration.ColorInfo With {.FormId = lobjColours.GetFormID_FromFormName("frmListOrders"), .Description = "Buys",
                     .ColumnIdentifier = "BUY/SELL", .ComparisonCondition = "=", .CompareValue = "BUY", .BackColor = Color.Navy, .ForeColor = Color.White,
@@ -114,6 +114,8 @@ Public Class WatchLayoutColourTests
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                 Assert.Equal({Color.Navy.ToArgb, Color.White.ToArgb}, {lobjList.MakeListViewItem(0).BackColor.ToArgb, lobjList.MakeListViewItem(0).ForeColor.ToArgb})
                 Assert.NotEqual(Color.Navy.ToArgb, lobjList.MakeListViewItem(1).BackColor.ToArgb)
+                ' The rule is kept in this user's store: user 8's next login finds none, this user's finds it.
+                Assert.Equal({0, 1}, {New MyColorConfiguration.ColorController(8, Application.StartupPath, False).ColorInfoCollection.Count, New MyColorConfiguration.ColorController(7, Application.StartupPath, False).ColorInfoCollection.Count})
             Finally
                 FasTradeListview.ObjectListView.ListColorController = Nothing
                 FasTradeListview.ObjectListView.UseColor = False
