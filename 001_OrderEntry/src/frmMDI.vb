@@ -252,6 +252,17 @@ Public Class frmMDI
             lobjChild.Close()
             If Not lobjChild.IsDisposed Then lobjChild.Dispose()
         Next
+        ' A screen disposed raises no FormClosed, which takes its tab page: the pages go here, and
+        ' this user's messages and window layout, as at the start (the login keeps a layout that
+        ' holds a window; the windows that close from here on are not kept in it).
+        TabMenu.TabPages.Clear()
+        mobjTabForms.Clear()
+        TabMenu.Visible = False
+        txtBroadcast.Clear()
+        GUI.FormDetails.SaveWindowsLocationAndSize = False
+        ' Nor are its alerts watched: the next login starts the alerts of its own store.
+        If gobjUserAlertController IsNot Nothing Then gobjUserAlertController.StopBroadcastPump = True
+        gobjUserAlertController = Nothing
         For Each lobjOwned As Form In Me.OwnedForms
             If Not lobjOwned.Modal AndAlso lobjOwned IsNot mobjLogin Then lobjOwned.Close()
         Next
