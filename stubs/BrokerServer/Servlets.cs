@@ -619,10 +619,11 @@ namespace BrokerServer
                     mobjStore.Save();
                     return BrokerServer.Answer.Success(lintRemoved + " " + lstrTable + " deleted");
                 case "PreEdit":
-                    // A row kept under its user's back office id names that user's login id too.
+                    // A row kept under a back office id alone (a risk preference) gives it under USLOGINID
+                    // too, the field that the risk preference's edit fills its back office box from.
                     List<Dictionary<string, string>> lobjFound = Filter(lobjRows, pobjParameters, pstrKey).Select(r => new Dictionary<string, string>(r, StringComparer.OrdinalIgnoreCase)).ToList();
                     foreach (Dictionary<string, string> lobjFoundRow in lobjFound.Where(r => r.ContainsKey("USBackOfficeId") && !r.ContainsKey("USLOGINID")))
-                        lobjFoundRow["USLOGINID"] = Field(OwnerOf(lobjFoundRow) ?? Store.NewRow(), "USLOGINID");
+                        lobjFoundRow["USLOGINID"] = lobjFoundRow["USBackOfficeId"];
                     return BrokerServer.Answer.Record("", Columns(lobjFound, Store.NewRow()), lobjFound);
             }
             if (RECORD_DETAILS.Contains(pstrServlet))
