@@ -139,7 +139,9 @@ Public Class frmExchangeErrorMessages
     ''' <param name="sender">The source of the event.</param>
     ''' <param name="e">The <see cref="System.EventArgs"/> instance containing the event data.</param>
     Private Sub cboExchange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboExchange.SelectedIndexChanged
-        Call FillComboWithValues()
+        ' An exchange change refills the market and segment combos, not the exchange's own.
+        gobjUtilityEMS.FillMarketCombo(cboMarket, True)
+        gobjUtilityEMS.FillSegmentCombo(cboSegment, True, False)
     End Sub
 
     ''' <summary>

@@ -2,7 +2,8 @@
 // A forgotten password (before the login) and a new authentication image are "sent" to the
 // user's registered e-mail when the login id is known (no mail leaves this machine); friends told
 // about the terminal are kept in TellAFriend; the release notes are the NewRelease rows; the
-// exchanges' status rows (Status) are listed and updated by exchange and market; the market
+// exchanges' status rows (Status) are listed and updated by exchange and market, and their error
+// messages (ExchangeError) listed by error number, exchange and segment; the market
 // statistics over a period (MarketAtGlancePeriodical: WEEKLY, MONTHLY, QUARTERLY, YEARLY) take the
 // trades of that period: top gainers and losers by the change from the first price of the period
 // (the previous close when none traded), most active by volume or value, within the price band.
@@ -66,6 +67,18 @@ namespace BrokerServer
             lobjStatus["Status"] = STATUS_NAMES[lintStatus];
             mobjStore.Save();
             return BrokerServer.Answer.Success("Status of " + lobjStatus["Exchange"] + " " + lobjStatus["Market"] + " is " + lobjStatus["Status"]);
+        }
+
+        /// <summary>
+        /// The exchanges' error messages of the posted error number, exchange and segment ("0" is
+        /// all), as Exchange Status reads them: the count in the header, then id|segment|error
+        /// number|message records, to which the screen adds the names.
+        /// </summary>
+        string ListExchangeError(NameValueCollection pobjParameters)
+        {
+            string[] larrFilters = { "EEErrorNumber", "EEEXID", "EESegmentId" };
+            List<Dictionary<string, string>> lobjRows = mobjStore.Table("ExchangeError").Where(e => larrFilters.All(f => string.IsNullOrEmpty(pobjParameters[f]) || pobjParameters[f] == "0" || Field(e, f) == pobjParameters[f])).ToList();
+            return "0||" + lobjRows.Count + "~" + string.Join("~", lobjRows.Select(e => string.Join("|", new[] { "EEID", "EESegmentId", "EEErrorNumber", "EEMessage" }.Select(f => Clean(Field(e, f))))));
         }
 
         string MarketAtGlancePeriodical(NameValueCollection pobjParameters)

@@ -125,6 +125,7 @@ namespace BrokerServer
                     case "tellafriend": return TellAFriend(lobjUser, pobjParameters);
                     case "listnewrelease": return ListNewRelease();
                     case "editstatus": return EditStatus(lblnAdmin, pobjParameters);
+                    case "listexchangeerror": return ListExchangeError(pobjParameters);
                     case "marketatglanceperiodical": return MarketAtGlancePeriodical(pobjParameters);
                     case "addaddress": case "editaddress": case "listgroups": case "addgroup": case "savegroupusers": case "listgroupusers": case "currentlyloggedinuser": case "listinteropprefexchange": case "editinteropprefexchange": case "profilesearch":
                     case "downloadnetpayfile": case "downloadpayout": case "downloaduserdeposittransactions": case "paymentreleasefile": case "downloaddprelease": case "getdmatdetails": case "listuserbank": case "edituserbank": case "edituserconfiguration": case "preedituserconfiguration": case "listuserconfigurations": case "addprofile": case "editprofile":
