@@ -327,10 +327,7 @@ Public Class frmMDI
         Dim lobjForm As Form = TryCast(GetFormFromString(pstrFormName), Form)
         If lobjForm Is Nothing Then Exit Sub
         If lobjForm.MdiParent Is Nothing AndAlso lobjForm.Owner Is Nothing Then lobjForm.MdiParent = Me
-        lobjForm.Show()
-        ' A book closed is only hidden; under Mono Activate alone leaves it under the other screens.
-        lobjForm.BringToFront()
-        lobjForm.Activate()
+        ShowInFront(lobjForm)
         ' A web screen (a report, a site) goes to its address once it has loaded.
         Dim lobjOpenReport As Reflection.MethodInfo = lobjForm.GetType.GetMethod("OpenReport", Type.EmptyTypes)
         If lobjOpenReport IsNot Nothing Then lobjOpenReport.Invoke(lobjForm, Nothing)
@@ -359,10 +356,20 @@ Public Class frmMDI
     Private Sub TabMenu_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TabMenu.SelectedIndexChanged
         Dim lobjForm As Form = Nothing
         If TabMenu.SelectedTab IsNot Nothing AndAlso mobjTabForms.TryGetValue(TabMenu.SelectedTab, lobjForm) Then
-            lobjForm.Show()
-            lobjForm.BringToFront()
-            lobjForm.Activate()
+            ShowInFront(lobjForm)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows a screen in front, active. A book closed is only hidden: under Mono its Show makes it
+    ''' the first child without raising its window, and BringToFront of the first child does
+    ''' nothing, so SendToBack moves it first.
+    ''' </summary>
+    Private Sub ShowInFront(ByVal pobjForm As Form)
+        pobjForm.Show()
+        pobjForm.SendToBack()
+        pobjForm.BringToFront()
+        pobjForm.Activate()
     End Sub
 
     Private Sub ShowOwnedScreen(ByVal pobjForm As Form)
