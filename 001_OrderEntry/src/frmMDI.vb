@@ -372,6 +372,18 @@ Public Class frmMDI
         pobjForm.Activate()
     End Sub
 
+    ''' <summary>
+    ''' A screen closed over others: Windows activates the screen now in front, Mono's MDI client
+    ''' not always, and a market watch draws only while it is active.
+    ''' </summary>
+    Private Sub frmMDI_ControlAdded(ByVal sender As Object, ByVal e As ControlEventArgs) Handles Me.ControlAdded
+        If TypeOf e.Control Is MdiClient Then AddHandler e.Control.ControlRemoved, AddressOf MdiChildRemoved
+    End Sub
+
+    Private Sub MdiChildRemoved(ByVal sender As Object, ByVal e As ControlEventArgs)
+        If Me.ActiveMdiChild IsNot Nothing Then Me.ActiveMdiChild.Activate()
+    End Sub
+
     Private Sub ShowOwnedScreen(ByVal pobjForm As Form)
         Me.AddOwnedForm(pobjForm)
         pobjForm.Show()

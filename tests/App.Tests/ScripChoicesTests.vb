@@ -10,7 +10,7 @@ Imports Xunit
 Public Class ScripChoicesTests
 
     ''' <summary>The masters of the ZALVITRO equities ALPHA (500325) and BETA (500112), then the login of a trader of the categories given.</summary>
-    Private Shared Sub LogInOnMasters(ByVal pstrCategories As String)
+    Friend Shared Sub LogInOnMasters(ByVal pstrCategories As String)
         Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
             lobjConnection.Open()
             Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
