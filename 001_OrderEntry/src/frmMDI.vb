@@ -366,8 +366,9 @@ Public Class frmMDI
     ''' nothing, so SendToBack moves it first.
     ''' </summary>
     Private Sub ShowInFront(ByVal pobjForm As Form)
+        Dim lblnHidden As Boolean = pobjForm.IsHandleCreated AndAlso Not pobjForm.Visible
         pobjForm.Show()
-        pobjForm.SendToBack()
+        If lblnHidden Then pobjForm.SendToBack()
         pobjForm.BringToFront()
         pobjForm.Activate()
     End Sub
@@ -377,10 +378,10 @@ Public Class frmMDI
     ''' not always, and a market watch draws only while it is active.
     ''' </summary>
     Private Sub frmMDI_ControlAdded(ByVal sender As Object, ByVal e As ControlEventArgs) Handles Me.ControlAdded
-        If TypeOf e.Control Is MdiClient Then AddHandler e.Control.ControlRemoved, AddressOf MdiChildRemoved
+        If TypeOf e.Control Is MdiClient Then AddHandler e.Control.ControlAdded, Sub(s, c) AddHandler CType(c.Control, Form).FormClosed, AddressOf MdiChildClosed
     End Sub
 
-    Private Sub MdiChildRemoved(ByVal sender As Object, ByVal e As ControlEventArgs)
+    Private Sub MdiChildClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
         If Me.ActiveMdiChild IsNot Nothing Then Me.ActiveMdiChild.Activate()
     End Sub
 
