@@ -68,6 +68,8 @@ namespace BrokerServer
                 case "listrightlimit": return RightLimits(pobjParameters);
                 case "listcontractmargin": return ContractMargins(pobjParameters);
                 case "listrole": return ByColumn(mobjStore.Table("Role").Where(r => Field(r, "ROName").StartsWith(pobjParameters["rolename"] ?? "", StringComparison.OrdinalIgnoreCase)).Select(r => new[] { r["ROID"], Field(r, "ROName") }));
+                case "addrole": case "editrole":
+                    return pblnAdmin ? SaveRole(pobjParameters) : BrokerServer.Answer.Failure("Only an administrator may change Role");
                 case "listaction": return ByColumn(mobjStore.Table("Action").Select(a => new[] { Field(a, "ACID"), Field(a, "ACName") }));
                 case "getusers": return ByColumn(FoundUsers(pobjParameters).Select(u => new[] { u["USID"], (Field(u, "USFirstName") + " " + Field(u, "USLastName")).Trim() }));
                 case "listsecuritygroup": return ByColumn(mobjStore.Table("SecurityGroup").Where(g => Field(g, "SGName").StartsWith(pobjParameters["securitygroupname"] ?? "", StringComparison.OrdinalIgnoreCase)).Select(g => new[] { g["SGID"], Field(g, "SGName"), Field(g, "SGPurpose"), Field(g, "SGROWSTATE") }));
@@ -120,6 +122,30 @@ namespace BrokerServer
             List<string[]> lobjRows = mobjStore.Table("RoleAction").Where(a => Field(a, "RAROID") == lobjRole["ROID"])
                 .Select(a => new[] { Field(a, "RAID"), Field(a, "RAACID"), Field(a, "RAGrant"), Field(a, "RAROWSTATE") }).ToList();
             return Positional(lobjRows) + "~" + Field(lobjRole, "ROROWSTATE") + "|" + Field(lobjRole, "ROCREATEDBY");
+        }
+
+        /// <summary>
+        /// Adds the role (no ROID posted) or renames the one posted, and keeps as its actions the
+        /// rowcount pairs RAACID0, RAGrant0 ... posted (0 allowed, 1 disallowed), an edit's RAID of
+        /// each kept ("Null" for a new one); the others are dropped. The answer: the count, each
+        /// action's id, action id and row state, then the role's row state, creator and id.
+        /// </summary>
+        string SaveRole(NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjRole = mobjStore.Table("Role").FirstOrDefault(r => Field(r, "ROID") == pobjParameters["ROID"]);
+            if (lobjRole == null && pobjParameters["ROID"] != null) return BrokerServer.Answer.Failure("Role " + pobjParameters["ROID"] + " not found");
+            if (lobjRole == null) mobjStore.Table("Role").Add(lobjRole = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase) { { "ROID", mobjStore.NextId("Role", "ROID").ToString() } });
+            lobjRole["ROName"] = pobjParameters["ROName"];
+            List<Dictionary<string, string>> lobjActions = mobjStore.Table("RoleAction");
+            long llngNextId = mobjStore.NextId("RoleAction", "RAID");
+            lobjActions.RemoveAll(a => Field(a, "RAROID") == lobjRole["ROID"]);
+            List<Dictionary<string, string>> lobjSaved = Enumerable.Range(0, int.Parse(pobjParameters["rowcount"] ?? "0")).Select(i => new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase) {
+                { "RAID", (pobjParameters["RAID" + i] ?? "Null") == "Null" ? (llngNextId++).ToString() : pobjParameters["RAID" + i] },
+                { "RAROID", lobjRole["ROID"] }, { "RAACID", pobjParameters["RAACID" + i] }, { "RAGrant", pobjParameters["RAGrant" + i] } }).ToList();
+            lobjActions.AddRange(lobjSaved);
+            mobjStore.Save();
+            return "0|Role saved" + Positional(lobjSaved.Select(a => new[] { a["RAID"], a["RAACID"], Field(a, "RAROWSTATE") })).Substring(2)
+                + "~" + Field(lobjRole, "ROROWSTATE") + "|" + Field(lobjRole, "ROCREATEDBY") + "|" + lobjRole["ROID"];
         }
 
         /// <summary>

@@ -23,7 +23,7 @@ namespace BrokerServer
         /// <summary>The Get...Details servlets whose screens read the record layout.</summary>
         static readonly HashSet<string> RECORD_DETAILS = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "GetProfileDetails" };
         /// <summary>The id of a table whose posted fields name another one first.</summary>
-        static readonly Dictionary<string, string> ROW_IDS = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase) { { "UserRiskPreferences", "URPID" }, { "ContractMargin", "CMID" }, { "TradingRight", "TRGID" } };
+        static readonly Dictionary<string, string> ROW_IDS = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase) { { "UserRiskPreferences", "URPID" }, { "ContractMargin", "CMID" }, { "TradingRight", "TRGID" }, { "Broker", "BRID" } };
         /// <summary>The tables whose screens read a saved row's id and row state from records 1 and 2.</summary>
         static readonly HashSet<string> RECORD_SAVES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Address", "Security", "IPAddress" };
         static readonly HashSet<string> ADMIN_TABLES = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "User", "Role", "UserRole", "RoleAction", "Action", "UserAction", "RightLimit", "TradingRight", "UserDeposit", "Broker", "Profile", "SecurityGroup", "BroadcastMessage" };

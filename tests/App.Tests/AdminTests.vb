@@ -62,6 +62,78 @@ Public Class AdminTests
     End Sub
 
     ''' <summary>
+    ''' Branches on the server stand-in: a branch added from the list is listed under its id, and
+    ''' an edit of it opens with its exchange and keeps it with the new name.
+    ''' </summary>
+    <Fact>
+    Public Sub ABranchEditedFromTheListKeepsItsExchange()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
+        Using lobjList As New frmListBrokers
+            lobjList.Show()
+            Dim lobjRows As ListView = CType(lobjList.Controls.Find("ctlInheritedList", True)(0), ListView)
+            Dim lstrName As String = "Branch" & Environment.TickCount
+            Dim Broker As Func(Of frmBroker) = Function() Application.OpenForms.OfType(Of frmBroker).Last()
+            Dim Save As Func(Of String) = Function() MessageOf(Sub() Invoke(Broker(), "btnSave_Click", Nothing, EventArgs.Empty))
+            Dim Cell As Func(Of String, String) = Function(c) lobjRows.Items.Cast(Of ListViewItem).Last().SubItems(lobjRows.Columns.Cast(Of ColumnHeader).First(Function(h) h.Text = c).Index).Text
+            Invoke(lobjList, "btnAdd_Click", Nothing, EventArgs.Empty)
+            For Each lstrField As String In {"txtBRNAME", "txtBRBrokerId", "txtBRBranchId", "txtBRTraderId"}
+                Broker().Controls(lstrField).Text = lstrName
+            Next
+            Assert.Contains("Successfully Added", Save())
+
+            lobjRows.Items.Cast(Of ListViewItem).Last().Selected = True
+            Invoke(lobjList, "btnEdit_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("NCDEX", Broker().Controls("cmbBREXID").Text)
+            Broker().Controls("txtBRNAME").Text = lstrName & "N"
+            Assert.Contains("Successfully Updated", Save())
+            Assert.Equal({lstrName & "N", modMDI.gobjUtilityEMS.GetExchangeId("NCDEX")}, {Cell("BRNAME"), Cell("BREXID")})
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Roles and actions on the server stand-in: a role added with one action allowed and one
+    ''' disallowed, then edited to allow another and drop the disallowed one, shows each time what
+    ''' was saved when its details are got again.
+    ''' </summary>
+    <Fact>
+    Public Sub ARoleIsGivenActionsAndKeepsThem()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
+        Using lobjRoles As New frmUserRoles
+            lobjRoles.Show()
+            Dim lstrRole As String = "Dealer" & Environment.TickCount
+            Dim List As Func(Of String, ListView) = Function(n) CType(lobjRoles.Controls.Find(n, True)(0), ListView)
+            Dim Texts As Func(Of String, String()) = Function(n) List(n).Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+            Dim Press As Func(Of String, String) = Function(b) MessageOf(Sub() Invoke(lobjRoles, b & "_Click", Nothing, EventArgs.Empty))
+            Dim Move As Action(Of String, String) = Sub(pstrAction, pstrButton)
+                                                        List("lstActions").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = pstrAction).Selected = True
+                                                        Press(pstrButton)
+                                                    End Sub
+            Dim Details As System.Action = Sub()
+                                               lobjRoles.Controls.Find("txtRole", True)(0).Text = lstrRole
+                                               Press("btnFindRoles")
+                                               List("lstRoles").Items(0).Selected = True
+                                               Press("btnGetRoleDetails")
+                                           End Sub
+            Press("btnAddRole")
+            lobjRoles.Controls.Find("txtRoleName", True)(0).Text = lstrRole
+            Move("My Order Book", "btnAddAllowAction")
+            Move("Users", "btnAddDisAllowAction")
+            Assert.Contains("Role saved", Press("btnSaveRoleActions"))
+            Details()
+            Assert.Equal({"My Order Book", "Users"}, {Texts("lstAllowedActions").Single(), Texts("lstDisAllowedActions").Single()})
+
+            Press("btnEditRole")
+            List("lstDisAllowedActions").Items(0).Selected = True
+            Press("btnRemDisAllowAction")
+            Move("Branch", "btnAddAllowAction")
+            Assert.Contains("Role saved", Press("btnSaveRoleActions"))
+            Details()
+            Assert.Equal({"My Order Book", "Branch"}, Texts("lstAllowedActions"))
+            Assert.Empty(Texts("lstDisAllowedActions"))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Each permission box stands for one bit of the user's permission value: web login is bit 0
     ''' and view-only bit 38; the value read back checks the same boxes.
     ''' </summary>
