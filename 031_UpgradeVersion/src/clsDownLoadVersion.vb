@@ -272,9 +272,9 @@ Public Class clsDownLoadVersion
         Dim oStreamRdr As StreamReader = Nothing
 
         Try
-            If File.Exists(Directory.GetCurrentDirectory() & "\" & mstrKeyFileName & ".txt") Then
+            If File.Exists(Application.StartupPath & "\" & mstrKeyFileName & ".txt") Then
                 mobjBatchFilesToRun = New ArrayList
-                oStreamRdr = File.OpenText(Directory.GetCurrentDirectory() & "\" & mstrKeyFileName & ".txt")
+                oStreamRdr = File.OpenText(Application.StartupPath & "\" & mstrKeyFileName & ".txt")
                 While oStreamRdr.Peek <> -1
                     strReadLine = oStreamRdr.ReadLine()
 
@@ -329,12 +329,12 @@ Public Class clsDownLoadVersion
     Private Shared Sub DeleteUserFolders()
         Try
             If mblnUpdate_DBFolders AndAlso mblnSuccessFullDownload Then
-                If File.Exists(Directory.GetCurrentDirectory() & "\" & mstrDeletSubFolderExeName & ".exe") Then
-                    Process.Start(mstrDeletSubFolderExeName & ".exe")
+                If File.Exists(Application.StartupPath & "\" & mstrDeletSubFolderExeName & ".exe") Then
+                    Process.Start(Path.Combine(Application.StartupPath, mstrDeletSubFolderExeName & ".exe"))
                     System.Threading.Thread.Sleep(500)
-                    File.Delete(Directory.GetCurrentDirectory() & "\" & mstrKeyFileName & ".txt")
+                    File.Delete(Application.StartupPath & "\" & mstrKeyFileName & ".txt")
                 End If
-                File.Delete(Directory.GetCurrentDirectory() & "\" & mstrDeletSubFolderExeName & ".exe")
+                File.Delete(Application.StartupPath & "\" & mstrDeletSubFolderExeName & ".exe")
             End If
         Catch ex As Exception
             System.Diagnostics.Debug.WriteLine("Error while Calling DeleteSubFolders or deleting the Flag File" & ex.Message)

@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Reflection.Emit
 Imports Xunit
 Imports ICSharpCode.SharpZipLib.Zip
 Imports UpgradeVersion
@@ -49,6 +51,57 @@ Public Class UpgradeFileStepsTests
             File.Delete(lstrZip)
             File.Delete(lstrTarget)
             File.Delete(lstrOutside)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An upgrade whose instructions ask to update the databases, unpacked while the current folder
+    ''' is another: its folder cleaner (DeleteSubDirectories.exe, here one that leaves a mark) runs
+    ''' from the program's folder, and it and the instructions are removed from there.
+    ''' </summary>
+    <Fact>
+    Public Sub AnUpgradeThatUpdatesTheDatabasesRunsItsCleanerWhateverTheCurrentFolder()
+        Dim lstrCurrent As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
+        Dim lstrMark As String = Path.Combine(lstrCurrent, "cleaned")
+        Dim lstrZip As String = Path.Combine(lstrCurrent, "upgrade.zip")
+        Dim lstrSaved As String = Directory.GetCurrentDirectory()
+        Directory.CreateDirectory(lstrCurrent)
+        Dim lobjCleaner As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("DeleteSubDirectories"), AssemblyBuilderAccess.Save, lstrCurrent)
+        Dim lobjType As TypeBuilder = lobjCleaner.DefineDynamicModule("DeleteSubDirectories", "DeleteSubDirectories.exe").DefineType("Cleaner")
+        Dim lobjMain As MethodBuilder = lobjType.DefineMethod("Main", MethodAttributes.Public Or MethodAttributes.Static)
+        With lobjMain.GetILGenerator()
+            .Emit(OpCodes.Ldstr, lstrMark)
+            .Emit(OpCodes.Ldstr, "")
+            .Emit(OpCodes.Call, GetType(File).GetMethod("WriteAllText", {GetType(String), GetType(String)}))
+            .Emit(OpCodes.Ret)
+        End With
+        lobjType.CreateType()
+        lobjCleaner.SetEntryPoint(lobjMain)
+        lobjCleaner.Save("DeleteSubDirectories.exe")
+        File.WriteAllText(Path.Combine(lstrCurrent, "UpgradeVersionConfiguration.txt"), "UPDATEDB=TRUE")
+        Using lobjZip As New ZipOutputStream(File.Create(lstrZip))
+            For Each lstrFile As String In {"UpgradeVersionConfiguration.txt", "DeleteSubDirectories.exe"}
+                lobjZip.PutNextEntry(New ZipEntry(lstrFile))
+                Dim larrData() As Byte = File.ReadAllBytes(Path.Combine(lstrCurrent, lstrFile))
+                lobjZip.Write(larrData, 0, larrData.Length)
+                File.Delete(Path.Combine(lstrCurrent, lstrFile))
+            Next
+        End Using
+        Try
+            Directory.SetCurrentDirectory(lstrCurrent)
+            Assert.True(clsDownLoadVersion.UnZip(lstrZip, 1024))
+            For lintWait As Integer = 1 To 100
+                If File.Exists(lstrMark) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.True(File.Exists(lstrMark))
+            Assert.False(File.Exists(Path.Combine(Application.StartupPath, "DeleteSubDirectories.exe")))
+            Assert.False(File.Exists(Path.Combine(Application.StartupPath, "UpgradeVersionConfiguration.txt")))
+        Finally
+            Directory.SetCurrentDirectory(lstrSaved)
+            Directory.Delete(lstrCurrent, True)
+            File.Delete(Path.Combine(Application.StartupPath, "DeleteSubDirectories.exe"))
+            File.Delete(Path.Combine(Application.StartupPath, "UpgradeVersionConfiguration.txt"))
         End Try
     End Sub
 End Class
