@@ -1,4 +1,4 @@
-Imports System.Text
+﻿Imports System.Text
 Imports Constants
 Imports Infrastructure
 
@@ -226,7 +226,8 @@ Namespace OrderEntry
             If modMDI.gblnZALROROSelf OrElse modMDI.gblnZALROROAll Then modMDI.DownloadZALROROOrders()
             Dim lobjRecordHelper As New RecordSplitter.RecordHelper(pstrResponse)
             If lobjRecordHelper.getField(0, 0) <> General.SUCCESS_FLAG Then
-                pobjSent(lobjRecordHelper.getField(0, 1), If(lobjRecordHelper.getField(0, 1).ToUpper.IndexOf("BUY") >= 0, "1", "2"))
+                Dim lstrMessage As String = If(lobjRecordHelper.getField(0, 1), "")
+                pobjSent(lstrMessage, If(lstrMessage.ToUpper.IndexOf("BUY") >= 0, "1", "2"))
             End If
         End Sub
 
