@@ -1118,9 +1118,8 @@ Partial Public Class frmAuctionMBP
 
     End Sub
     ''' <summary>
-    ''' Only the five ladder rows and their prices are reset. Lowest rate, LTP, floor, ceiling,
-    ''' Prem/Disc and the quantity totals keep their last text, as do mdblLowestRateDisp and
-    ''' mdblBSELTP.
+    ''' The five ladder rows and their prices are reset, and the lowest rate, LTP, floor, ceiling,
+    ''' Prem/Disc and the quantity totals blanked: a scrip with no auction shows none of another's.
     ''' </summary>
     Private Sub UpdateZALVITRODataWithZeros(Optional ByVal pblnMCxSelect As Boolean = False, Optional ByVal pblnInitializeWithZeros As Boolean = False)
         Text = ""
@@ -1129,6 +1128,11 @@ Partial Public Class frmAuctionMBP
         mdblZALVITROPrice8 = 0
         mdblZALVITROPrice9 = 0
         mdblZALVITROPrice10 = 0
+        mdblLowestRateDisp = 0
+        mdblBSELTP = 0
+        For Each lobjFigure As Label In {lblTotalOffQtyDisp, lblLowestRateDisp, lblLowestRateDisp1, lblPremDiscDisp, lblPremDiscDisp1, lblLtpDisp, lblLtpDisp1, lblFloorRateDisp, lblFloorRateDisp1, lblCeilingRateDisp, lblCeilingRateDisp1, lblAuctionQtyDisp}
+            lobjFigure.Text = ""
+        Next
 
         If Not pblnInitializeWithZeros Then
             lblZALVITROPrice6.Text = ""

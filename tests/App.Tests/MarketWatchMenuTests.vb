@@ -43,7 +43,8 @@ Public Class MarketWatchMenuTests
 
     ''' <summary>
     ''' Auction depth: Find looks the typed equity up in the masters and asks the server for its
-    ''' auction; the offers and the last price of the answer fill the ladder.
+    ''' auction; the offers and the last price of the answer fill the ladder. An equity with no
+    ''' auction found next shows none of those figures.
     ''' </summary>
     <Fact>
     Public Sub AuctionDepthFindsTheTypedEquityAndShowsItsOffers()
@@ -52,7 +53,8 @@ Public Class MarketWatchMenuTests
                 lobjConnection.Open()
                 Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
                     lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & _
-                        "INSERT INTO Securities VALUES (500325, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', '', 1);"
+                        "INSERT INTO Securities VALUES (500325, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', '', 1);" & _
+                        "INSERT INTO Securities VALUES (532540, 'GAMMA', 'EQ', 'GAMMA LTD', '', 532540, 0, 1, 0, 5, 0, '532540', 'GAMMA', '', 1);"
                     lobjCommand.ExecuteNonQuery()
                 End Using
             End Using
@@ -61,7 +63,7 @@ Public Class MarketWatchMenuTests
             ' The offers' colours that the login reads, red on white unless the user chose others.
             modMDI.gobjMBPSellForeColor = Constants.General.MBPSELLColor : modMDI.gobjMBPSellBackColor = Constants.General.MBPSELLBackGroundColor
             Dim lobjRequests As New List(Of String)
-            Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0||1~4141|1|1|500325|500325|500325|101|1|1|N101|500325|500|2695.00|2205.00|2460.00|300|2450.00|2460.00|100|2470.00|200|0|0|0|0|0|0|27"),
+            Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0||1~4141|1|1|500325|500325|500325|101|1|1|N101|500325|500|2695.00|2205.00|2460.00|300|2450.00|2460.00|100|2470.00|200|0|0|0|0|0|0|27", "1|No auction for 532540|0"),
                   lobjAuction As New frmAuctionMBP
                 Try
                     lobjAuction.Show()
@@ -78,6 +80,15 @@ Public Class MarketWatchMenuTests
                     For Each lobjFigure As Label In lobjAuction.CmpGroupBox1.Controls.OfType(Of Label)().Concat(lobjAuction.grpZALVITRO.Controls.OfType(Of Label)()).Where(Function(l) l.Text <> "")
                         Assert.True(DrawsItsText(lobjFigure), lobjFigure.Name)
                     Next
+                    lobjAuction.txtSymbol.Text = "GAMMA"
+                    GetType(frmAuctionMBP).GetMethod("btnFind_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjAuction, {Nothing, Nothing})
+                    ldteGiveUp = Now.AddSeconds(10)
+                    While lobjRequests.Count < 2 AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Application.DoEvents()
+                    Assert.Contains("marketbypricetoken=532540", lobjRequests(1))
+                    Assert.Empty(lobjAuction.CmpGroupBox1.Controls.OfType(Of Label)().Concat(lobjAuction.grpZALVITRO.Controls.OfType(Of Label)()).Where(Function(l) l.Name.Contains("Disp") AndAlso l.Text <> ""))
                 Finally
                     modMDI.DisConnectSQLLiteMasters()
                 End Try
