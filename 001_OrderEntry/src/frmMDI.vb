@@ -385,11 +385,13 @@ Public Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' A screen closed over others: Windows activates the screen now in front, Mono's MDI client
-    ''' not always, and a market watch draws only while it is active.
+    ''' A screen closed or hidden over others: Windows activates the screen now in front, Mono's MDI
+    ''' client not always, and a market watch draws only while it is active.
     ''' </summary>
     Private Sub frmMDI_ControlAdded(ByVal sender As Object, ByVal e As ControlEventArgs) Handles Me.ControlAdded
         If TypeOf e.Control Is MdiClient Then AddHandler e.Control.ControlAdded, Sub(s, c) AddHandler CType(c.Control, Form).FormClosed, AddressOf MdiChildClosed
+        ' A screen hidden raises no VisibleChanged (cmpForm), but lays out the MDI client.
+        If TypeOf e.Control Is MdiClient Then AddHandler e.Control.Layout, Sub(s, l) If l.AffectedProperty = "Visible" AndAlso TypeOf l.AffectedComponent Is Form AndAlso Not CType(l.AffectedComponent, Form).Visible Then MdiChildClosed(s, Nothing)
     End Sub
 
     Private Sub MdiChildClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
@@ -1006,11 +1008,13 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_ManualQuoteEntry_Clicked()
-        ' The item opens a manual entry: named so, without the strategy's panels and buttons.
+        ' The item opens a manual entry: named so, without the strategy's panels and buttons; one
+        ' already open (hidden once its quote is sent) is cleared for the next quote.
         If Not IsFormAlreadyOpen(GetType(frmQuoteOrderEntry), False, False, False) Then
             Dim lobjManualEntry As New frmQuoteOrderEntry With {.MdiParent = Me, .IsManulaEntry = True}
         End If
         OpenScreen("frmQuoteOrderEntry")
+        CType(GetFormFromString("frmQuoteOrderEntry"), frmQuoteOrderEntry).CurrentKey(Nothing)
     End Sub
 
     Private Sub mnu_AutoQuoteEntry_Clicked()

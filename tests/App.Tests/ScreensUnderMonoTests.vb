@@ -93,12 +93,13 @@ Partial Public Class OrderEntryTests
 
     ''' <summary>
     ''' Manual Quote Entry from its menu item is the manual entry, so named and without the strategy's
-    ''' Save; the quote made in it (Enter in a field) sends its buy and its sell.
+    ''' Save; the quote made in it (Enter in a field) sends its buy and its sell, and the entry hides:
+    ''' the market watch under it draws again, and the item opens the entry afresh for the next quote.
     ''' </summary>
     <Fact>
     Public Sub ManualQuoteEntryFromItsMenuItemSendsTheQuote()
         Using lobjFolder As New RunnerFolder()
-            LogInOnMasters("INSERT INTO Securities VALUES (1, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', 'A', 1);", "1^1^1^1")
+            ScripChoicesTests.LogInOnMasters("1^1^1^1")
             modMDI.gstrTransactionPwd = "trader1trans"
             Using lobjMDI As New frmMDI
                 Try
@@ -106,34 +107,47 @@ Partial Public Class OrderEntryTests
                     ' The main window is shown without its start (the login).
                     GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
                     lobjMDI.Show()
-                    GetType(frmMDI).GetMethod("mnu_ManualQuoteEntry_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
-                    Dim lobjEntry As frmQuoteOrderEntry = lobjMDI.MdiChildren.OfType(Of frmQuoteOrderEntry).Single
-                    Assert.Equal("Manual Entry", lobjEntry.txtStrategyName.Text)
-                    Assert.False(lobjEntry.btnSave.Visible)
-                    lobjEntry.cboExchange.SelectedIndex = 0
-                    lobjEntry.ctlSymbol.Text = "ALPHA"
-                    lobjEntry.txtSeries.Text = "EQ"
-                    lobjEntry.ctlUserControl.SetTxtBackOfficeId = "CLIENT1"
-                    lobjEntry.txtQuantity.Text = "1"
-                    lobjEntry.txtBuyPrice.Text = "2440"
-                    lobjEntry.txtSellPrice.Text = "2460"
-                    Dim lobjRequests As New List(Of String)
-                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
-                        ' Enter shows the quote, Ctrl confirms it.
-                        For Each lintKey As Keys In {Keys.Enter, Keys.ControlKey}
-                            Try
-                                GetType(frmQuoteOrderEntry).GetMethod("ControlKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjEntry, {lobjEntry.txtSellPrice, New KeyEventArgs(lintKey)})
-                            Catch ex As TargetInvocationException When TypeOf ex.InnerException Is EntryPointNotFoundException
-                                ' The focus moved back through user32 once the orders are sent, missing under Mono.
-                            End Try
-                        Next
-                        Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                        While lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Count < 2 AndAlso Now < ldteGiveUp
-                            Application.DoEvents()
-                        End While
+                    Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI, .FormBorderStyle = FormBorderStyle.None}
+                    lobjWatch.Show()
+                    Using lobjServer As Net.HttpListener = Serve(New List(Of String), MarketWatchMenuTests.WATCH)
+                        lobjWatch.LoadMultiLegMW(5)
                     End Using
-                    Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)
+                    Dim lobjRequests As New List(Of String)
+                    For lintQuote As Integer = 1 To 2
+                        GetType(frmMDI).GetMethod("mnu_ManualQuoteEntry_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                        Dim lobjEntry As frmQuoteOrderEntry = lobjMDI.MdiChildren.OfType(Of frmQuoteOrderEntry).Single
+                        Assert.Equal("Manual Entry", lobjEntry.txtStrategyName.Text)
+                        Assert.False(lobjEntry.btnSave.Visible)
+                        lobjEntry.cboExchange.SelectedIndex = 0
+                        lobjEntry.ctlSymbol.Text = "ALPHA"
+                        lobjEntry.txtSeries.Text = "EQ"
+                        lobjEntry.ctlUserControl.SetTxtBackOfficeId = "CLIENT1"
+                        lobjEntry.txtQuantity.Text = "1"
+                        lobjEntry.txtBuyPrice.Text = "2440"
+                        lobjEntry.txtSellPrice.Text = "2460"
+                        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+                            ' Enter shows the quote, Ctrl confirms it.
+                            For Each lintKey As Keys In {Keys.Enter, Keys.ControlKey}
+                                Try
+                                    GetType(frmQuoteOrderEntry).GetMethod("ControlKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjEntry, {lobjEntry.txtSellPrice, New KeyEventArgs(lintKey)})
+                                Catch ex As TargetInvocationException When TypeOf ex.InnerException Is EntryPointNotFoundException
+                                    ' The focus moved back through user32 once the orders are sent, missing under Mono.
+                                End Try
+                            Next
+                            Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                            While lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Count < 2 * lintQuote AndAlso Now < ldteGiveUp
+                                Application.DoEvents()
+                            End While
+                        End Using
+                        Assert.False(lobjEntry.Visible)
+                        Assert.True(lobjWatch.ctlMarketWatchControl.RePaintCell(0, 0))
+                    Next
+                    Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=1", "OEBuySellIndicator=2", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)
                 Finally
+                    For Each lobjChild As Form In lobjMDI.MdiChildren
+                        lobjChild.Dispose()
+                    Next
+                    modMDI.gfrmMarketWatch.Clear()
                     modMDI.gfrmMDIMain = Nothing
                     modMDI.DisConnectSQLLiteMasters()
                 End Try
