@@ -28,23 +28,25 @@ namespace BroadcastSender
             foreach (XmlElement lobjAdd in lobjConfig.SelectNodes("configuration/appSettings/add"))
                 lobjSettings[lobjAdd.GetAttribute("key")] = lobjAdd.GetAttribute("value");
 
-            Dictionary<string, Dictionary<int, int>> lobjPrices = Contracts(args.Length > 1 ? Path.Combine(args[1], "state.json") : null);
+            Dictionary<string, Dictionary<int, int[]>> lobjPrices = Contracts(args.Length > 1 ? Path.Combine(args[1], "state.json") : null);
             int lintIndex = 7250000;
             using (UdpClient lobjClient = new UdpClient())
             {
                 while (true)
                 {
                     lintIndex += mobjRandom.Next(-2000, 2001);
-                    foreach (KeyValuePair<string, Dictionary<int, int>> lobjSegment in lobjPrices)
+                    foreach (KeyValuePair<string, Dictionary<int, int[]>> lobjSegment in lobjPrices)
                     {
                         string lstrHost = lobjSettings[lobjSegment.Key + "MultiCastInterfaceIP"];
                         int lintPort = int.Parse(lobjSettings[lobjSegment.Key + "MultiCastPort"]);
                         List<byte[]> lobjPackets = new List<byte[]> { Time() };
                         foreach (int lintCode in new List<int>(lobjSegment.Value.Keys))
                         {
-                            int lintPrice = lobjSegment.Value[lintCode] = Math.Max(5, lobjSegment.Value[lintCode] + mobjRandom.Next(-50, 51) * 5);
+                            int[] larrDay = lobjSegment.Value[lintCode];
+                            int lintPrice = larrDay[0] = Math.Max(5, larrDay[0] + mobjRandom.Next(-50, 51) * 5);
+                            larrDay[2] = Math.Max(larrDay[2], lintPrice); larrDay[3] = Math.Min(larrDay[3], lintPrice);
                             lobjPackets.Add(OpenInterest(lintCode, 1000 + lintPrice % 977));
-                            lobjPackets.Add(MarketPicture(lintCode, lintPrice));
+                            lobjPackets.Add(MarketPicture(lintCode, larrDay));
                         }
                         if (lobjSegment.Key == "BSEEQ")
                             lobjPackets.Add(Index(lintIndex));
@@ -59,22 +61,24 @@ namespace BroadcastSender
 
         /// <summary>
         /// The contracts of the server's Contract table (state.json of its data folder when given,
-        /// else its seed.json) that the exchange's feed carries (exchange 1), with their last prices
-        /// in paise, by the segment of their market: 1 equity, 2 derivatives, 3 commodities, 4
-        /// currency.
+        /// else its seed.json) that the exchange's feed carries (exchange 1), by the segment of their
+        /// market: 1 equity, 2 derivatives, 3 commodities, 4 currency; each with its day in paise:
+        /// last price, previous close (the last price where it has none), high and low so far.
         /// </summary>
-        static Dictionary<string, Dictionary<int, int>> Contracts(string pstrState)
+        static Dictionary<string, Dictionary<int, int[]>> Contracts(string pstrState)
         {
             string lstrFile = pstrState != null && File.Exists(pstrState) ? pstrState : Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "seed.json");
             Dictionary<string, object> lobjTables = (Dictionary<string, object>)new JavaScriptSerializer { MaxJsonLength = int.MaxValue }.DeserializeObject(File.ReadAllText(lstrFile));
             string[] larrSegments = { "", "BSEEQ", "ZALVITRODerivative", "ZALVITROCommodity", "ZALVITROCurrency" };
-            Dictionary<string, Dictionary<int, int>> lobjPrices = new Dictionary<string, Dictionary<int, int>> { { "BSEEQ", new Dictionary<int, int>() } };
+            Dictionary<string, Dictionary<int, int[]>> lobjPrices = new Dictionary<string, Dictionary<int, int[]>> { { "BSEEQ", new Dictionary<int, int[]>() } };
             foreach (Dictionary<string, object> lobjContract in ((IEnumerable)lobjTables["Contract"]).Cast<Dictionary<string, object>>())
             {
                 int lintMarket;
                 if (Convert.ToString(lobjContract["Exchange"]) != "1" || !int.TryParse(Convert.ToString(lobjContract["Market"]), out lintMarket) || lintMarket < 1 || lintMarket >= larrSegments.Length) continue;
-                if (!lobjPrices.ContainsKey(larrSegments[lintMarket])) lobjPrices[larrSegments[lintMarket]] = new Dictionary<int, int>();
-                lobjPrices[larrSegments[lintMarket]][int.Parse(Convert.ToString(lobjContract["Token"]))] = (int)(decimal.Parse(Convert.ToString(lobjContract["LastPrice"]), CultureInfo.InvariantCulture) * 100);
+                if (!lobjPrices.ContainsKey(larrSegments[lintMarket])) lobjPrices[larrSegments[lintMarket]] = new Dictionary<int, int[]>();
+                Func<string, int> lobjPaise = n => lobjContract.ContainsKey(n) && Convert.ToString(lobjContract[n]) != "" ? (int)(decimal.Parse(Convert.ToString(lobjContract[n]), CultureInfo.InvariantCulture) * 100) : 0;
+                int lintLast = lobjPaise("LastPrice"), lintClose = lobjPaise("ClosePrice");
+                lobjPrices[larrSegments[lintMarket]][int.Parse(Convert.ToString(lobjContract["Token"]))] = new[] { lintLast, lintClose > 0 ? lintClose : lintLast, 0, int.MaxValue };
             }
             return lobjPrices;
         }
@@ -100,8 +104,9 @@ namespace BroadcastSender
             return lobjStream.ToArray();
         }
 
-        static byte[] MarketPicture(int pintCode, int pintLTP)
+        static byte[] MarketPicture(int pintCode, int[] parrDay)
         {
+            int pintLTP = parrDay[0];
             MemoryStream lobjStream = new MemoryStream();
             BinaryWriter lobjWriter = Header(lobjStream, 2020);
             Short(lobjWriter, 0); Short(lobjWriter, 0); Short(lobjWriter, 1);
@@ -113,11 +118,12 @@ namespace BroadcastSender
             Short(lobjWriter, 0); Short(lobjWriter, 5);
             byte[] larrTime = BitConverter.GetBytes((ldtNow.ToUniversalTime() - new DateTime(1970, 1, 1)).Ticks * 100);
             Array.Reverse(larrTime); lobjWriter.Write(larrTime);
-            Long(lobjWriter, pintLTP - 1500); Long(lobjWriter, 100); Long(lobjWriter, pintLTP);
+            Long(lobjWriter, parrDay[1]); Long(lobjWriter, 100); Long(lobjWriter, pintLTP);
             // Open, previous close, high, low, reserved, equilibrium price as deltas from LTP; then
             // equilibrium, bid and offer quantities from the last quantity; circuits and average.
-            foreach (int lintDelta in new[] { -1000, -1500, 700, -1200, 0, 0, 0, 4900, 6900, -24000, 24000, -300 })
-                Short(lobjWriter, lintDelta);
+            foreach (int lintDelta in new[] { -1000, parrDay[1] - pintLTP, parrDay[2] - pintLTP, parrDay[3] - pintLTP, 0, 0, 0, 4900, 6900, -24000, 24000, -300 })
+                if (lintDelta > short.MinValue && lintDelta < short.MaxValue) Short(lobjWriter, lintDelta);
+                else { Short(lobjWriter, short.MaxValue); Long(lobjWriter, pintLTP + lintDelta); }
             for (int lintSide = 1; lintSide >= -1; lintSide -= 2)
                 for (int i = 0; i < 5; i++)
                 {

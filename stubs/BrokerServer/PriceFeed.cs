@@ -14,6 +14,7 @@ namespace BrokerServer
     public partial class Servlets
     {
         readonly Dictionary<string, decimal> mobjFeedPrices = new Dictionary<string, decimal>();
+        readonly Dictionary<string, decimal[]> mobjFeedHighLows = new Dictionary<string, decimal[]>();
         readonly Random mobjFeedRandom = new Random();
 
         /// <summary>
@@ -65,8 +66,11 @@ namespace BrokerServer
                 decimal ldecPrice;
                 if (!mobjFeedPrices.TryGetValue(lstrKey, out ldecPrice)) ldecPrice = Number(Field(lobjContract, "LastPrice"));
                 ldecPrice = mobjFeedPrices[lstrKey] = Math.Max(ldecTick, ldecPrice + mobjFeedRandom.Next(-5, 6) * ldecTick);
-                if (lobjWatched.Contains(lstrKey)) lobjLines.Add(PriceLine("61", larrKey, lobjContract, ldecPrice, ldecTick));
-                if (lobjDepths.Contains(lstrKey)) lobjLines.Add(PriceLine("60", larrKey, lobjContract, ldecPrice, ldecTick));
+                decimal[] larrHighLow;
+                if (!mobjFeedHighLows.TryGetValue(lstrKey, out larrHighLow)) larrHighLow = mobjFeedHighLows[lstrKey] = new[] { ldecPrice, ldecPrice };
+                larrHighLow[0] = Math.Max(larrHighLow[0], ldecPrice); larrHighLow[1] = Math.Min(larrHighLow[1], ldecPrice);
+                if (lobjWatched.Contains(lstrKey)) lobjLines.Add(PriceLine("61", larrKey, lobjContract, ldecPrice, ldecTick, larrHighLow));
+                if (lobjDepths.Contains(lstrKey)) lobjLines.Add(PriceLine("60", larrKey, lobjContract, ldecPrice, ldecTick, larrHighLow));
             }
             return lobjLines;
         }
@@ -77,8 +81,9 @@ namespace BrokerServer
         /// best sell quantity, price, total; close, open, high, low, two blanks, value, trades, circuits and
         /// five blanks. 60: the same head to the average, five buy and five sell levels (quantity, price,
         /// orders), total buy and sell, open, high, low, close, blank, trades, value, blank, circuits.
+        /// The high and low are the extremes of the prices sent.
         /// </summary>
-        static string PriceLine(string pstrCode, string[] parrKey, Dictionary<string, string> pobjContract, decimal pdecPrice, decimal pdecTick)
+        static string PriceLine(string pstrCode, string[] parrKey, Dictionary<string, string> pobjContract, decimal pdecPrice, decimal pdecTick, decimal[] parrHighLow)
         {
             string lstrFormat = parrKey[2] == "4" ? "0.0000" : "0.00";
             Func<decimal, string> lobjPrice = d => d.ToString(lstrFormat, INVARIANT);
@@ -90,7 +95,7 @@ namespace BrokerServer
             List<string> lobjFields = new List<string> { pstrCode, ldtNow.ToString("HH:mm:ss"), parrKey[1], parrKey[2], parrKey[0], "", parrKey[0], lintVolume.ToString(), lobjPrice(pdecPrice),
                 ldecChange < 0 ? "-" : "+", lobjPrice(Math.Abs(ldecChange)), ldecClose == 0 ? "0.00" : (ldecChange * 100 / ldecClose).ToString("0.00", INVARIANT),
                 "10", ldtNow.ToString("H:m:s"), lobjPrice(ldecClose + ldecChange / 2) };
-            string lstrOpen = lobjPrice(Math.Max(pdecTick, ldecClose - 2 * pdecTick)), lstrHigh = lobjPrice(Math.Max(pdecPrice, ldecClose) + pdecTick), lstrLow = lobjPrice(Math.Max(pdecTick, Math.Min(pdecPrice, ldecClose) - pdecTick));
+            string lstrOpen = lobjPrice(Math.Max(pdecTick, ldecClose - 2 * pdecTick)), lstrHigh = lobjPrice(parrHighLow[0]), lstrLow = lobjPrice(parrHighLow[1]);
             string lstrValue = (lintVolume * pdecPrice).ToString("0", INVARIANT), lstrUpper = lobjPrice(ldecClose * 1.2m), lstrLower = lobjPrice(ldecClose * 0.8m);
             if (pstrCode == "61")
             {
