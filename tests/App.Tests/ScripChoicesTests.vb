@@ -121,23 +121,24 @@ Public Class ScripChoicesTests
         End Using
     End Sub
 
-    ''' <summary>Add NSE and Add ZALVITRO Currency Contract open the active watch's scrip add bar on their exchange's currency market.</summary>
-    <Fact>
-    Public Sub TheCurrencyContractItemsOpenTheScripAddBarOnTheirExchangesCurrencyMarket()
+    ''' <summary>
+    ''' A trader of the categories given, the watch of the server's first answer (MW5) active, and
+    ''' Add Script: pobjAction gets the watch and the leg of its scrip add bar. The server answers
+    ''' in turn with parrAnswers.
+    ''' </summary>
+    Friend Shared Sub OnTheScripAddBar(ByVal pstrCategories As String, ByVal pobjRequests As List(Of String), ByVal pobjAction As Action(Of frmMultiLegMW, ScriptAddControl), ByVal ParamArray parrAnswers() As String)
         Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db")
-            LogInOnMasters("1^1^1^1,1^1^4^2,1^2^4^2")
-            Dim lobjRequests As New List(Of String)
-            Using lobjServer As Net.HttpListener = Serve(lobjRequests, MarketWatchMenuTests.WATCH), lobjMDI As New frmMDI, lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5}
+            LogInOnMasters(pstrCategories)
+            ' As the main window's start reads them: the light theme.
+            modMDI.ReadColorSettingsInGlobalVars()
+            Using lobjServer As Net.HttpListener = Serve(pobjRequests, parrAnswers), lobjMDI As New frmMDI, lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5}
                 modMDI.gfrmMDIMain = lobjMDI
                 Try
                     lobjWatch.Show()
                     lobjWatch.LoadMultiLegMW(5)
                     modMDI.gfrmActiveMarketWatch = lobjWatch
-                    For Each lstrItem As String In {"NSE", "ZALVITRO"}
-                        GetType(frmMDI).GetMethod("mnu_Add" & lstrItem & "CurrencyContract_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
-                        Dim lobjBar As ScriptAddControl = CType(modMDI.gfrmScripAdd.ctlScriptAdd.mobjScriptAddControlCollection.Item(0), ScriptAddControl)
-                        Assert.Equal({lstrItem, Constants.General.MKT_CURRENCY}, {lobjBar.cboExchange.Text, lobjBar.cboMarket.Text})
-                    Next
+                    GetType(frmMDI).GetMethod("mnu_AddScript_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                    pobjAction(lobjWatch, CType(modMDI.gfrmScripAdd.ctlScriptAdd.mobjScriptAddControlCollection.Item(0), ScriptAddControl))
                 Finally
                     lobjWatch.Close()
                     If modMDI.gfrmScripAdd IsNot Nothing Then modMDI.gfrmScripAdd.Dispose()
@@ -149,6 +150,32 @@ Public Class ScripChoicesTests
                 End Try
             End Using
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The scrip add bar refuses a symbol that the masters lack, though the scrip code box still
+    ''' holds the code of the scrip it was typed over: nothing goes to the server.
+    ''' </summary>
+    <Fact>
+    Public Sub TheScripAddBarRefusesAnUnknownSymbolWhateverTheCodeBoxHolds()
+        Dim lobjRequests As New List(Of String)
+        OnTheScripAddBar("1^1^1^1", lobjRequests, Sub(pobjWatch, pobjBar)
+                                                      pobjBar.ctlEQContractSelector.Symbol = "ZZZQ"
+                                                      Assert.Equal("500325", pobjBar.ctlEQContractSelector.ScripCode)
+                                                      Assert.Contains("Invalid Symbol.", AdminTests.MessageOf(Sub() modMDI.gfrmScripAdd.ctlScriptAdd.validateNReturn()))
+                                                  End Sub, MarketWatchMenuTests.WATCH)
+        Assert.Equal(1, lobjRequests.Count)
+    End Sub
+
+    ''' <summary>Add NSE and Add ZALVITRO Currency Contract open the active watch's scrip add bar on their exchange's currency market.</summary>
+    <Fact>
+    Public Sub TheCurrencyContractItemsOpenTheScripAddBarOnTheirExchangesCurrencyMarket()
+        OnTheScripAddBar("1^1^1^1,1^1^4^2,1^2^4^2", New List(Of String), Sub(pobjWatch, pobjBar)
+                                                                             For Each lstrItem As String In {"NSE", "ZALVITRO"}
+                                                                                 GetType(frmMDI).GetMethod("mnu_Add" & lstrItem & "CurrencyContract_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(modMDI.gfrmMDIMain, Nothing)
+                                                                                 Assert.Equal({lstrItem, Constants.General.MKT_CURRENCY}, {pobjBar.cboExchange.Text, pobjBar.cboMarket.Text})
+                                                                             Next
+                                                                         End Sub, MarketWatchMenuTests.WATCH)
     End Sub
 
 End Class

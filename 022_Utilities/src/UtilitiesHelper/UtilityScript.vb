@@ -344,12 +344,15 @@ Namespace UtilitiesHelper
         End Function
 
         ''' <summary>
-        ''' True when the script exists: an equity by symbol and series (or ZALVITRO scrip code),
+        ''' True when the script exists: an equity by symbol and series (or ZALVITRO scrip code of that symbol),
         ''' a contract by all its fields (expiry in long form, strike as stored, as its callers convert it).
         ''' </summary>
         Public Function ValidateScript(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, ByVal pstrInstrumentName As String, ByVal pstrExpiryDate As String, ByVal pstrStrikePrice As String, ByVal pstrOptionType As String, ByVal pstrSymbol As String, ByVal pstrSeries As String, Optional ByVal pstrScripCode As String = "") As Boolean
             If pintMarketId = MKT_EQUITY_VALUE OrElse pintMarketId = MKT_EGR_VALUE Then
-                If Val(pstrScripCode) > 0 Then Return GetSecurityWithZalvitroScripCode(pstrScripCode) IsNot Nothing
+                If Val(pstrScripCode) > 0 Then
+                    Dim lobjScript As SecurityBase = GetSecurityWithZalvitroScripCode(pstrScripCode)
+                    If lobjScript IsNot Nothing AndAlso Upper(lobjScript.Symbol) = Upper(pstrSymbol) Then Return True
+                End If
                 Return GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrSeries) IsNot Nothing
             End If
             Return GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrInstrumentName, pstrExpiryDate, pstrStrikePrice, pstrOptionType, pstrSeries) IsNot Nothing
