@@ -285,6 +285,11 @@ Partial Public Class frmMultiLegMW
     ''' Rejects every add on a fixed watch. Also rejects when the limit is 0 or the watch is full.
     ''' </summary>
     Public Sub AddRowToMW(ByVal pstrMessage As String)
+        ' The scrip bar's worker thread raises the add: the rows and the header are made on the window's thread.
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of String)(AddressOf AddRowToMW), pstrMessage)
+            Return
+        End If
         If Not mblnISFixedMW Then
             If (CDbl(Me.mobjMarketWatchHelper.NoOfLegs) = 1) Then
                 If (MAX_MARKET_WATCH_TOKENS_PER_MW = 0 OrElse Me.ctlMarketWatchControl.MaxRow >= MAX_MARKET_WATCH_TOKENS_PER_MW) Then

@@ -42,4 +42,33 @@ Public Class ScreenOverWatchTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The watch's column names read on its light header, and after the scrip add bar over it has
+    ''' added a scrip (its worker thread raises the add) the header is still drawn.
+    ''' </summary>
+    <Fact>
+    Public Sub AWatchsColumnNamesReadAndAreDrawnAfterAScripIsAdded()
+        ScripChoicesTests.OnTheScripAddBar("1^1^1^1", New List(Of String), Sub(pobjWatch, pobjBar)
+                                                                               pobjBar.ctlEQContractSelector.Symbol = "BETA"
+                                                                               pobjBar.ctlEQContractSelector.ScripCode = "500112"
+                                                                               Assert.Null(AdminTests.MessageOf(Sub() modMDI.gfrmScripAdd.ctlScriptAdd.validateNReturn()))
+                                                                               Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                                                               While pobjWatch.ctlMarketWatchControl.MaxRow < 2 AndAlso Now < ldteGiveUp
+                                                                                   Application.DoEvents()
+                                                                               End While
+                                                                               Assert.Equal(2, pobjWatch.ctlMarketWatchControl.MaxRow)
+                                                                               Dim lobjHeader As Label = pobjWatch.ctlMarketWatchControl.Controls.OfType(Of Label).First
+                                                                               Assert.True(Math.Abs(lobjHeader.ForeColor.GetBrightness - lobjHeader.BackColor.GetBrightness) > 0.5, lobjHeader.ForeColor.ToString & " on " & lobjHeader.BackColor.ToString)
+                                                                               Dim lblnDrawn As Boolean = False
+                                                                               AddHandler lobjHeader.Paint, Sub() lblnDrawn = True
+                                                                               lobjHeader.Invalidate()
+                                                                               ldteGiveUp = Now.AddSeconds(2)
+                                                                               While Not lblnDrawn AndAlso Now < ldteGiveUp
+                                                                                   Application.DoEvents()
+                                                                               End While
+                                                                               Assert.True(lblnDrawn)
+                                                                           End Sub, String.Join("~", "0||19", "5|7|MW5|1|3|7||7||||||^0^0||1|N|1||", "0||1|14", "43|8|0|0|Last Trade Price|||2|0|2|8|||",
+                                                                               "0||1|77", "61||1|1|500325||||2450" & New String("|"c, 69), "0||1|6", "8|1|1|500325|1|"), "0||1|77~61||1|1|500112||||810" & New String("|"c, 69) & "~0||1|6~9|1|1|500112|1|")
+    End Sub
+
 End Class
