@@ -10,6 +10,10 @@ out=$(mktemp -d)
 # The terminal's tests write beside the runner (Application.StartupPath): a copy of it per run.
 mkdir "$out/runner" && cp "$packages"/xunit.runner.console/2.9.3/tools/net472/xunit.* "$out/runner"
 runner="$out/runner/xunit.console.exe"
+# Mono's HttpListener can throw on a pool thread when a test's listener closes under a late request
+# (HttpConnection.LocalEndPoint); such a throw ends the runner and every result with it: the runner
+# lets a background thread's exception end that thread alone (it is still printed).
+sed -i 's|<runtime>|<runtime><legacyUnhandledExceptionPolicy enabled="1"/>|' "$runner.config"
 # One X display for the whole run: the forms' tests share it.
 xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
   status=0
