@@ -5,7 +5,8 @@ Imports SocketConnection
 ''' <summary>
 ''' The broker's broadcast connection: after the login the terminal connects gobjReceiveSocket to
 ''' the broadcast server (BROADCASTSERVERIP of the ports file, "IP:Port"), names its session with the
-''' heartbeat's message, and shows each trade stream message that arrives on the trade ticker (a
+''' heartbeat's message, and shows each trade stream message that arrives on the trade ticker and
+''' hands it to the auto quote strategies (a
 ''' ZALRORO user's orders and trades are first stored in the local store); the
 ''' prices it sends for the scrips asked for on it (SendMessagesOverSocket) go to the screens as
 ''' the direct broadcast's do.
@@ -42,6 +43,7 @@ Partial Class frmMDI
         If gblnZALROROSelf OrElse gblnZALROROAll Then DownloadZALROROOrders() : DownloadZALROROTrades()
         If Not IsHandleCreated Then Exit Sub
         BeginInvoke(New Action(Of String)(AddressOf mobjTradeTickerController.SetMessageOnTicker), pstrMessage)
+        If gobjfrmQuoteStrategies IsNot Nothing Then BeginInvoke(New Action(Of RecordSplitter.RecordHelper)(AddressOf gobjfrmQuoteStrategies.AutoRefresh), New RecordSplitter.RecordHelper(pstrMessage))
     End Sub
 
 End Class

@@ -77,6 +77,8 @@ Partial Public Class frmQuoteStrategies
     Public Event ForceFullOrderSent(ByVal pstrMessage As String, ByVal pstrBuySellIndicator As String)
     Private Sub frmQuoteStrategies_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
+            ' The list outlives its close (hidden), and the trade stream reaches it through this.
+            gobjfrmQuoteStrategies = Me
             ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_QUOTESTRATEGIES
             ctlSearchControl.LoginDetails = gobjUtilityLoginDetails
             ShowDockableMsgPnl(Me, pnlSearch, "Strategy Search.", 3, pnlSearchResult, dockmanger)
@@ -787,7 +789,9 @@ Partial Public Class frmQuoteStrategies
                         plngQty = CLng(pobjRecordHelper.getField(0, 10).Trim)
                     ElseIf (lstrMessageType = Constants.MessageIdentifiers.MESSAGE_TRADE_STREAM) Then
 
-                        lstrExchangeId = gobjUtilityEMS.GetExchangeId(pobjRecordHelper.getField(0, 3).Trim)
+                        ' The trade stream carries the exchange's id and the side's value (1 buy), as
+                        ' the trade ticker reads them.
+                        lstrExchangeId = pobjRecordHelper.getField(0, 3).Trim
 
                         ' For trades, exchange id 1 always maps to market 1. Other exchanges
                         ' derive it from segment field 4 and instrument type field 35.
@@ -803,7 +807,7 @@ Partial Public Class frmQuoteStrategies
                         lstrUserId = CLng(pobjRecordHelper.getField(0, 31).Trim)
                         lstrBuyOrSell = pobjRecordHelper.getField(0, 41).Trim
 
-                        If lstrBuyOrSell.Trim.ToUpper = "BUY" Then
+                        If lstrBuyOrSell.Trim = General.BUY_VALUE Then
                             lstrBuyOrSell = CStr(1)
                         Else
                             lstrBuyOrSell = CStr(2)
@@ -899,7 +903,10 @@ Partial Public Class frmQuoteStrategies
     Private Sub UpdateDB(ByVal pobjStrategy As Strategy)
         Try
             Dim lstrErrorMessage As String = ""
-            ZALRORO.AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, pobjStrategy.StrategyDetails, lstrErrorMessage)
+            ' The running strategy's thread writes its rounds on the same connection.
+            SyncLock gobjQuoteEntryConn
+                ZALRORO.AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, pobjStrategy.StrategyDetails, lstrErrorMessage)
+            End SyncLock
         Catch ex As Exception
 
         End Try

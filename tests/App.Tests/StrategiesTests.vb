@@ -50,7 +50,8 @@ Partial Public Class OrderEntryTests
     ''' <summary>
     ''' An auto quote strategy of two rounds made in a new strategy window of the strategies list, as
     ''' its New joins them: Save keeps it and the list shows it, Start sends its buy and sell quotes and
-    ''' it runs, in the list and in its kept row, Stop ends it and keeps it inactive.
+    ''' it runs, in the list and in its kept row, its buy traded (the trade stream's message to the main
+    ''' window) is executed in its window, the list and its kept row, Stop ends it and keeps it inactive.
     ''' </summary>
     <Fact>
     Public Sub AnAutoQuoteStrategyIsSavedListedStartedAndStopped()
@@ -77,18 +78,18 @@ Partial Public Class OrderEntryTests
                                            lobjAnswered.Add(String.Join("|", Texts(lobjDialog)))
                                            lobjButton.PerformClick()
                                        End Sub
-            ' The status kept in its newest row, under the lock that its thread writes its rounds under.
-            Dim lobjStatus As Func(Of String) = Function()
-                                                    SyncLock modMDI.gobjQuoteEntryConn
-                                                        Using lobjCommand As New SqlCommand("SELECT QT.Status FROM QuoteMaster QM, QuoteTransaction QT WHERE QM.Strategy_Id = QT.Strategy_Id AND QM.CreatedBy = @UserId AND QM.Token = @Token ORDER BY QT.Qt_id DESC", modMDI.gobjQuoteEntryConn)
-                                                            lobjCommand.Parameters.AddWithValue("@UserId", 7)
-                                                            lobjCommand.Parameters.AddWithValue("@Token", 500112)
-                                                            Return CStr(lobjCommand.ExecuteScalar())
-                                                        End Using
-                                                    End SyncLock
-                                                End Function
+            ' A column kept in its newest row, under the lock that its thread writes its rounds under.
+            Dim lobjKept As Func(Of String, String) = Function(pstrColumn)
+                                                            SyncLock modMDI.gobjQuoteEntryConn
+                                                                Using lobjCommand As New SqlCommand("SELECT QT." & pstrColumn & " FROM QuoteMaster QM, QuoteTransaction QT WHERE QM.Strategy_Id = QT.Strategy_Id AND QM.CreatedBy = @UserId AND QM.Token = @Token ORDER BY QT.Qt_id DESC", modMDI.gobjQuoteEntryConn)
+                                                                    lobjCommand.Parameters.AddWithValue("@UserId", 7)
+                                                                    lobjCommand.Parameters.AddWithValue("@Token", 500112)
+                                                                    Return CStr(lobjCommand.ExecuteScalar())
+                                                                End Using
+                                                            End SyncLock
+                                                        End Function
             Dim lobjRequests As New List(Of String)
-            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjStrategies As New frmQuoteStrategies, lobjEntry As New frmQuoteOrderEntry
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjMDI As New frmMDI, lobjStrategies As New frmQuoteStrategies, lobjEntry As New frmQuoteOrderEntry
                 lobjTimer.Start()
                 Try
                     lobjStrategies.Show()
@@ -124,7 +125,24 @@ Partial Public Class OrderEntryTests
                     Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)
                     ' The first round waits for its quotes to be traded before the second.
                     Assert.Equal("Running", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
-                    Assert.Equal("R", lobjStatus())
+                    Assert.Equal("R", lobjKept("Status"))
+                    ' The main window, without its start (the login), gets the trade stream's message of its buy of 3.
+                    GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
+                    lobjMDI.Show()
+                    GetType(frmMDI).GetField("mobjTradeTickerController", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjMDI, New TradeTickerController(Nothing))
+                    Dim larrTrade(41) As String
+                    larrTrade(0) = "52" : larrTrade(1) = "2222" : larrTrade(3) = "1" : larrTrade(4) = "1" : larrTrade(5) = "500112" : larrTrade(9) = "3" : larrTrade(41) = "1"
+                    larrTrade(31) = modMDI.gobjActiveStrategyCache.Keys.Cast(Of String).Single(Function(k) k.EndsWith("^1^1^500112")).Split("^"c)(0)
+                    ' Without the fetch of the session's trades into its store, which the test's server does not answer at once.
+                    modMDI.gblnZALROROSelf = False
+                    GetType(frmMDI).GetMethod("BroadcastServerMessageReceived", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {String.Join("|", larrTrade)})
+                    modMDI.gblnZALROROSelf = True
+                    ldteGiveUp = Now.AddSeconds(10)
+                    While lobjEntry.lblBuyExecutedLots.Text <> "3" AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal({"3", "3"}, {lobjEntry.lblBuyExecutedLots.Text, lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Executed_Buy_Qty).Text})
+                    Assert.Equal("3", lobjKept("Executed_Buy_Qty"))
                     lobjEntry.btnStop.PerformClick()
                     Assert.Contains(lobjAnswered, Function(a) a.Contains("Successfully Stopped"))
                     Assert.Equal("InActive", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
@@ -136,9 +154,10 @@ Partial Public Class OrderEntryTests
                     Assert.Contains(lobjAnswered, Function(a) a.Contains("Strategy Finished"))
                 Finally
                     lobjTimer.Stop()
+                    modMDI.gobjfrmQuoteStrategies = Nothing
                 End Try
             End Using
-            Assert.Equal("I", lobjStatus())
+            Assert.Equal("I", lobjKept("Status"))
         Finally
             EndSQLExpressSession()
         End Try
