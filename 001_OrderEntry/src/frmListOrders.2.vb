@@ -199,8 +199,9 @@ Partial Public Class frmListOrders
                             End If
                         Else
 
-                            ctlTradeInheritedListview.SetMessage(strData)
-                            GetTradeLablelNSetFocus(Nothing, False)
+                            ' The whole list ends in its totals record, which RefreshTradeBook reads
+                            ' apart, as it does the server's.
+                            RefreshTradeBook(strData)
 
                         End If
                     End If

@@ -17,7 +17,7 @@ namespace BrokerServer
     public partial class Servlets
     {
         static readonly string[] ORDER_BOOK_FIELDS = { "OEID", "Exch", "Market", "Segment", "OEToken", "Symbol", "Ser", "Buy/Sell", "Qty", "Pending Qty", "OEVolumeFilledToday", "Price", "Value", "Status", "Client Id", "User/Admin", "Ex. Order No", "Internal Ref. No.", "Book", "Pro Cli", "Entry Date Time", "Last Modified" };
-        static readonly string[] TRADE_BOOK_FIELDS = { "TRID", "Trd No.", "Ord. No", "Exch", "Market", "Segment", "Token", "Symbol", "Series", "Buy/Sell", "Qty", "Price", "Value", "ClientId", "User/Admin", "Time" };
+        static readonly string[] TRADE_BOOK_FIELDS = { "TRID", "Trd No.", "Ord. No", "Exch", "Market", "Segment", "Token", "Symbol", "Series", "Buy/Sell", "Qty", "Price", "Value", "ClientId", "User/Admin", "Time", "Inst Type", "MarketLot" };
         static readonly string[] EXCHANGE_NAMES = { "All", "ZALVITRO", "NSE", "NCDEX", "NMCE", "MCX", "DGCX", "USE" };
         static readonly string[] MARKET_NAMES = { "All", "Equity", "Derivative", "Commodities", "Currency" };
         static readonly string[] STATUS_CODES = { "", PENDING, TRADED, CANCELLED };
@@ -263,6 +263,8 @@ namespace BrokerServer
             lobjRow["Segment"] = lintMarket == 1 ? "Equity" : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "Options" : "Futures";
             lobjRow["Symbol"] = pobjRow[pstrPrefix + "Symbol"];
             lobjRow["Buy/Sell"] = pobjRow[pstrPrefix + "BuySellIndicator"] == "1" ? "BUY" : "SELL";
+            lobjRow["Inst Type"] = Field(lobjContract, "InstrumentName");
+            lobjRow["MarketLot"] = Field(lobjContract, "LotSize");
             return lobjRow;
         }
 

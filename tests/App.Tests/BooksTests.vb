@@ -283,6 +283,29 @@ Public Class BooksTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The trade book lists the server's trades (the stand-in's dealer1 has one: an NSE future of
+    ''' ALPHA, 250 bought at 2440) and draws their buy and sell totals.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTradeBookTotalsTheServersTrades()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("dealer1")))
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListTrades
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                lobjBook.Show()
+                lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"", ""}, {"", ""}))
+                Assert.Equal({"TBQ = 250", "TBV = 610000", "TSQ = 0", "NQ =250", "BAP = " & FormatNumber(2440, 2), "TTV = 610000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbarTotalSell.Text, lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), ToolStripStatusLabel).Text})
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PartialSquareOffOfAShortPositionHandsOnTheChosenQuantity()
         ' A net position of -300 may be closed by up to 300; 300 itself is allowed.

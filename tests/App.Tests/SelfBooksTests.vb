@@ -74,7 +74,8 @@ Public Class SelfBooksTests
     End Sub
 
     ''' <summary>
-    ''' The trade book lists a stored trade by name, its price in rupees, without the totals row.
+    ''' The trade book lists a stored trade by name, its price in rupees, without the totals row,
+    ''' and draws its buy and sell totals.
     ''' </summary>
     <Fact>
     Public Sub TheTradeBookListsTheStoredTradeWithoutTheTotalsRow()
@@ -84,13 +85,7 @@ Public Class SelfBooksTests
         Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjConnection, "SelfBooks" & Now.Ticks, ""))
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
             Try
-                ZALRORO.Trade.OpenTable(lobjConnection, 7, True)
-                Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
-                    lobjCommand.CommandText = "INSERT INTO Trades (TRID, TRSource, TRMarket, TRSegment, TRNSEToken, TRBSEToken, TRToken, TRSymbol, TRLogTime, TRAlphaChar, TRTransactionCode, TRErrorCode, TRUSID, TRUSBackOfficeId, TRNumber, TRBuySellIndicator, TRVolume, TRPrice, TROrderNumber, TRBrokerId, " &
-                        "TROrginalVolume, TROriginalDisclosedVolume, TRRemainingVolume, TRDisclosedVolumeRemaining, TRVolumeFilledToday, TRTradeTime, TRCounterOrderNumber, TRCreatedBy, TRCreatedByLoginId, TRROWSTATE) VALUES " &
-                        "(1, 1, 1, 1, 0, 0, 500325, 'ALPHA', 0, 'AL', 2222, 0, 7, 'BROKER', 21, 1, 4, 250000, 11, 'BROKER', 4, 0, 0, 0, 4, 0, 0, 7, 'admin1', 1)"
-                    lobjCommand.ExecuteNonQuery()
-                End Using
+                StoreTrade(lobjConnection)
                 ' The main window is shown without its start (the login); the book opens as its key opens it.
                 GetType(Windows.Forms.Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
                 lobjMDI.Show()
@@ -107,6 +102,7 @@ Public Class SelfBooksTests
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                 Assert.Equal(1, lobjList.GetItemCount)
                 Assert.Equal({"ZALVITRO", "Equity", "BUY", "2500"}, {"Exch", "Market", "Buy/Sell", "Price"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(0), lobjList.GetColumnIndex(c))).ToArray)
+                Assert.Equal({"TBQ = 4", "TBV = 10000", "BAP = " & FormatNumber(2500, 2), "TTV = 10000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjBook), Windows.Forms.ToolStripStatusLabel).Text})
             Finally
                 For Each lobjChild As Windows.Forms.Form In lobjMDI.MdiChildren
                     lobjChild.Close()
@@ -117,6 +113,55 @@ Public Class SelfBooksTests
                 lobjConnection.Close()
                 modMDI.gobjTransactionConn = lobjOldConnection
             End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' With its executed orders shown, the order book lists the stored trade once, without the
+    ''' totals record, and counts and totals it from that record.
+    ''' </summary>
+    <Fact>
+    Public Sub TheOrderBooksExecutedOrdersListTheStoredTradeAndItsTotals()
+        LoginTests.LogIn()
+        Dim lobjOldConnections() As SqlClient.SqlConnection = {modMDI.gobjTransactionConn, modMDI.gobjOrdTransactionConn, modMDI.gobjTrdTransactionConn}
+        modMDI.gobjTransactionConn = StoreWithTwoOrders()
+        StoreTrade(modMDI.gobjTransactionConn)
+        modMDI.gobjOrdTransactionConn = modMDI.gobjTransactionConn
+        modMDI.gobjTrdTransactionConn = modMDI.gobjTransactionConn
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListOrders
+            modMDI.gfrmMDIMain = lobjMDI
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                lobjBook.Show()
+                lobjBook.showCombinedBook(True)
+                lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
+                Assert.Equal(1, CType(lobjBook.Controls.Find("ctlTradeInheritedListview", True)(0), InheritedList.InheritedVirtualListfast).GetItemCount)
+                Dim larrTexts() As String = CType(lobjBook.Controls.Find("sbarStatusStrip", True)(0), Windows.Forms.StatusStrip).Items.Cast(Of Windows.Forms.ToolStripItem).Select(Function(i) i.Text).ToArray
+                Assert.Contains("Tot. No. of Trades = 1", larrTexts)
+                Assert.Contains("Tot.Trd.Val.=10000", larrTexts)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                modMDI.gobjTransactionConn.Close()
+                modMDI.gobjTransactionConn = lobjOldConnections(0)
+                modMDI.gobjOrdTransactionConn = lobjOldConnections(1)
+                modMDI.gobjTrdTransactionConn = lobjOldConnections(2)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The stand-in's Trades of the user, as the session stores them: a buy of 4 ALPHA at 2500.00.
+    ''' </summary>
+    Private Shared Sub StoreTrade(ByVal pobjConnection As SqlClient.SqlConnection)
+        ZALRORO.Trade.OpenTable(pobjConnection, 7, True)
+        Using lobjCommand As SqlClient.SqlCommand = pobjConnection.CreateCommand()
+            lobjCommand.CommandText = "INSERT INTO Trades (TRID, TRSource, TRMarket, TRSegment, TRNSEToken, TRBSEToken, TRToken, TRSymbol, TRLogTime, TRAlphaChar, TRTransactionCode, TRErrorCode, TRUSID, TRUSBackOfficeId, TRNumber, TRBuySellIndicator, TRVolume, TRPrice, TROrderNumber, TRBrokerId, " &
+                "TROrginalVolume, TROriginalDisclosedVolume, TRRemainingVolume, TRDisclosedVolumeRemaining, TRVolumeFilledToday, TRTradeTime, TRCounterOrderNumber, TRCreatedBy, TRCreatedByLoginId, TRROWSTATE) VALUES " &
+                "(1, 1, 1, 1, 0, 0, 500325, 'ALPHA', 0, 'AL', 2222, 0, 7, 'BROKER', 21, 1, 4, 250000, 11, 'BROKER', 4, 0, 0, 0, 4, 0, 0, 7, 'admin1', 1)"
+            lobjCommand.ExecuteNonQuery()
         End Using
     End Sub
 

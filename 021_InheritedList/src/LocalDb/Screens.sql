@@ -64,6 +64,7 @@ INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1,
 -- name (the special fields, their column in SFFIELD3), Buy/Sell by name (data type 11, the names in SFFIELD3),
 -- prices and values in rupees (stored in paise: data type 3, precision 2); Qty, Pending Qty and Value are summed
 -- (SCRSUMMARYTYPE, SFAggregateFunction) in the totals row that the books read apart.
+-- The trade book's totals read Inst Type and MarketLot: the store keeps no lot, and an empty one counts as 1.
 INSERT INTO Screens VALUES (11, 'Order Book', 0, 'Orders', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
 INSERT INTO ScreenFields VALUES (1101, 11, 'OEID', 'OEID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1102, 11, '$Exchange$', 'Exch', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', 'OESource', '', 1, '');
@@ -101,3 +102,5 @@ INSERT INTO ScreenFields VALUES (516, 5, 'TRVolume * TRPrice', 'Value', 3, 1011,
 INSERT INTO ScreenFields VALUES (513, 5, 'TRUSBackOfficeId', 'ClientId', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (514, 5, 'TRCreatedByLoginId', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime', 'Time', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (517, 5, 'TRInstrumentType', 'Inst Type', 1, 111, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (518, 5, '''''', 'MarketLot', 1, 111, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
