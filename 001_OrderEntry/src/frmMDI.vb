@@ -252,11 +252,19 @@ Public Class frmMDI
             lobjChild.Close()
             If Not lobjChild.IsDisposed Then lobjChild.Dispose()
         Next
+        ' The order windows of the books' Modify are the books' own (frmListOrders.EditOrder): they
+        ' go with the books, and the next Modify makes its own.
+        For Each lobjOrderWindow As Form In {gfrmEQFloatingOrder, gfrmDERVFloatingOrder}
+            If lobjOrderWindow IsNot Nothing Then lobjOrderWindow.Dispose()
+        Next
+        gfrmEQFloatingOrder = Nothing
+        gfrmDERVFloatingOrder = Nothing
         ' A screen disposed raises no FormClosed, which takes its tab page: the pages go here, and
         ' this user's messages and window layout, as at the start (the login keeps a layout that
-        ' holds a window; the windows that close from here on are not kept in it).
-        TabMenu.TabPages.Clear()
+        ' holds a window; the windows that close from here on are not kept in it). The pages'
+        ' screens are disposed: the page selected as the others go shows none of them.
         mobjTabForms.Clear()
+        TabMenu.TabPages.Clear()
         TabMenu.Visible = False
         txtBroadcast.Clear()
         GUI.FormDetails.SaveWindowsLocationAndSize = False
@@ -282,6 +290,11 @@ Public Class frmMDI
 
     Private Sub EndSession()
         If gobjUtilityLoginDetails IsNot Nothing AndAlso gobjUtilityLoginDetails.LoginDone Then
+            ' A ZALRORO session's running strategies end with it, marked inactive in its store.
+            If gblnZALROROAll OrElse gblnZALROROSelf Then
+                Strategy.KillAllStratagies()
+                OrderSlicingStrategy.KillAllStratagies()
+            End If
             gobjUtilityLoginDetails.LoginDone = False
             Try
                 GetDataFromServer("logout", New String(1) {}, New String(1) {})
@@ -307,11 +320,12 @@ Public Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' Locks the terminal after the idle time of the connection settings (never when 0).
+    ''' Locks the terminal after the idle time of the connection settings (never when 0), while
+    ''' a user is logged in.
     ''' </summary>
     Public Sub SetLockTerminal()
         tmrLock.Stop()
-        If glngLockInterval > 0 Then
+        If glngLockInterval > 0 AndAlso gobjUtilityLoginDetails IsNot Nothing AndAlso gobjUtilityLoginDetails.LoginDone Then
             tmrLock.Interval = CInt(Math.Min(glngLockInterval, Integer.MaxValue))
             tmrLock.Start()
         End If
@@ -914,9 +928,12 @@ Public Class frmMDI
 
     ''' <summary>
     ''' Fills the indices panel with a tile of each index that the user's default indices name
-    ''' (as GetIndicesByTag saves them), or of every index that the server lists while none are saved.
+    ''' (as GetIndicesByTag saves them), or of every index that the server lists while none are saved,
+    ''' in the user's font as the user settings save it ("name,size,style"), else the default.
     ''' </summary>
     Public Sub FillIndicesPanel()
+        Dim larrFont() As String = If(gobjIndicesFont, "").Split(","c)
+        SetIndicesFont = If(larrFont.Length = 3, New Font(larrFont(0), CSng(larrFont(1)), CType(CInt(larrFont(2)), FontStyle)), CType(New FontConverter().ConvertFromInvariantString(Constants.General.INDICES_FONT), Font))
         pnlIndicesContainer.Controls.Clear()
         RefreshIndicesCollection()
         For Each lstrName As String In If(String.IsNullOrEmpty(gstrDefaultIndices), gobjSortedIndicesByName.ToArray, gstrDefaultIndices.Split("~"c))

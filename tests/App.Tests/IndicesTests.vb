@@ -70,4 +70,30 @@ Public Class IndicesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The index bar's tiles take the font that the login reads from the user's settings (as the
+    ''' user settings save it), and the default of one who saved none.
+    ''' </summary>
+    <Fact>
+    Public Sub TheIndexTilesTakeTheLoggedInUsersSavedFont()
+        LoginTests.LogIn()
+        Using lobjMDI As New frmMDI
+            LogOutNextUserTests.ShowWithoutLogin(lobjMDI)
+            Try
+                Invoke(lobjMDI, "FillIndices", LIST)
+                modMDI.gstrDefaultIndices = ""
+                For Each lobjCase As KeyValuePair(Of String, Drawing.Font) In {New KeyValuePair(Of String, Drawing.Font)("DejaVu Serif,14,2", New Drawing.Font("DejaVu Serif", 14, Drawing.FontStyle.Italic)),
+                                                                             New KeyValuePair(Of String, Drawing.Font)(Constants.General.INDICES_FONT, New Drawing.Font("Microsoft Sans Serif", 8.25))}
+                    modMDI.gobjIndicesFont = lobjCase.Key
+                    lobjMDI.FillIndicesPanel()
+                    Windows.Forms.Application.DoEvents()
+                    Dim lobjFont As Drawing.Font = CType(lobjMDI.pnlIndicesContainer.Controls(0), IndexInfoControl).lblIndexName.Font
+                    Assert.Equal({lobjCase.Value.Name, CStr(lobjCase.Value.Size), lobjCase.Value.Style.ToString}, {lobjFont.Name, CStr(lobjFont.Size), lobjFont.Style.ToString})
+                Next
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+            End Try
+        End Using
+    End Sub
+
 End Class

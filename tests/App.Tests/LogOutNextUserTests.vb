@@ -9,6 +9,9 @@ Imports Xunit
 Public Class LogOutNextUserTests
 
     Private Const ORDERS As String = "0||2|3~OEID|Symbol|Status~N|S|S~40|80|80~1|2|3~1|ALPHA|Pending~||"
+    ''' <summary>A pending ZALVITRO order of ALPHA in the regular book, as the order book lists it, and the totals record.</summary>
+    Private Const BOOK As String = "0||2|10~OEID|Exch|Market|OEToken|Book|Symbol|Buy/Sell|Qty|Pending Qty|Price~N|S|S|N|S|S|S|N|N|N~40|80|80|60|40|80|60|40|80|60~1|2|3|4|5|6|7|8|9|10" &
+        "~1|ZALVITRO|Equity|500325|1|ALPHA|Buy|10|10|2400~|||||||10|10|"
 
     ''' <summary>
     ''' User 7 leaves an order book in a tab (it only hides on close), a message, and its layout
@@ -75,6 +78,137 @@ Public Class LogOutNextUserTests
                 GUI.FormDetails.WindowsLocationAndSize = Nothing
                 modMDI.gobjKeyMapController = Nothing
                 GUI.cmpForm.FormColumnHash = Nothing
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gblnMDIClosing = False
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The main window shown as in a session, without its start (the login), and its log out with
+    ''' the session not told (no server here).
+    ''' </summary>
+    Friend Shared Sub ShowWithoutLogin(ByVal pobjMDI As frmMDI)
+        modMDI.gfrmMDIMain = pobjMDI
+        GetType(Form).GetEvent("Load").RemoveEventHandler(pobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), pobjMDI, "frmMDI_Load"))
+        pobjMDI.Show()
+    End Sub
+
+    Private Shared Sub LogOut(ByVal pobjMDI As frmMDI)
+        Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance.LoginDone = False
+        pobjMDI.LogOut(LogOutType.LogOutExit, "", False)
+    End Sub
+
+    ''' <summary>
+    ''' Top Gainers maximized, Most Active by Value maximized and closed, Gapping Up Today closed
+    ''' (it only hides in its tab), Gapping Down Today open: the log out goes on to its end, with no
+    ''' page left.
+    ''' </summary>
+    <Fact>
+    Public Sub ALogOutAfterScreensMaximizedAndClosedGoesThrough()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), "0|0"), lobjMDI As New frmMDI
+            ShowWithoutLogin(lobjMDI)
+            Try
+                Dim lobjMenu As Action(Of String) = Sub(pstrItem) GetType(frmMDI).GetMethod("mnu_" & pstrItem & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                lobjMenu("TopGainers")
+                lobjMDI.ActiveMdiChild.WindowState = FormWindowState.Maximized
+                lobjMenu("MostActiveByValue")
+                lobjMDI.ActiveMdiChild.WindowState = FormWindowState.Maximized
+                lobjMDI.ActiveMdiChild.Close()
+                lobjMenu("GappingUpToday")
+                lobjMDI.ActiveMdiChild.Close()
+                lobjMenu("GappingDownToday")
+                Application.DoEvents()
+                Dim lobjTabs As TabControl = CType(lobjMDI.Controls.Find("TabMenu", True)(0), TabControl)
+                LogOut(lobjMDI)
+                Assert.Equal(0, lobjTabs.TabCount)
+                Assert.True(modMDI.gblnMDIClosing)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gblnMDIClosing = False
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Modify in the order book opens the order in a window that the book owns; the log out
+    ''' disposes the book and that window with it: after it, F1 and the book's Modify open an
+    ''' order window again.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderWindowsOpenAfterALogOutThatFollowsAModifyFromTheBook()
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), BOOK), lobjMDI As New frmMDI
+            ScripChoicesTests.LogInOnMasters("1^1^1^1")
+            modMDI.gblnZALROROSelf = False
+            modMDI.UpdateOrderSettings()
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(1, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            ShowWithoutLogin(lobjMDI)
+            Try
+                Dim lobjBook As New frmListOrders With {.MdiParent = lobjMDI}
+                lobjBook.Show()
+                lobjBook.RefreshForm(BOOK, "")
+                lobjBook.EditOrder()
+                Assert.True(modMDI.gfrmFloatingOrder.Visible)
+                Assert.Same(lobjBook, modMDI.gfrmFloatingOrder.Owner)
+                LogOut(lobjMDI)
+                ' F1 opens a new buy, not the window left with the modification.
+                lobjMDI.CMBuyOrder(Nothing)
+                Assert.True(modMDI.gfrmFloatingOrder.Visible)
+                Assert.NotEqual(2, CType(modMDI.gfrmFloatingOrder.Controls.Find("ctlBuySellControl", True)(0), OrderEntry.BuySellControl).GetOrdersInfo()(0).Mode)
+                modMDI.gfrmFloatingOrder.Hide()
+                lobjBook = New frmListOrders With {.MdiParent = lobjMDI}
+                lobjBook.Show()
+                lobjBook.RefreshForm(BOOK, "")
+                lobjBook.EditOrder()
+                Assert.True(modMDI.gfrmFloatingOrder.Visible)
+                Assert.Same(lobjBook, modMDI.gfrmFloatingOrder.Owner)
+            Finally
+                For Each lobjOwned As Form In lobjMDI.OwnedForms
+                    lobjOwned.Dispose()
+                Next
+                modMDI.gfrmFloatingOrder = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gblnMDIClosing = False
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Connection Settings saved from the login after a log out set the lock's interval: no lock
+    ''' comes while nobody is logged in.
+    ''' </summary>
+    <Fact>
+    Public Sub NoLockComesWhileNobodyIsLoggedIn()
+        LoginTests.LogIn()
+        Dim llngInterval As Long = modMDI.glngLockInterval
+        Dim lintLocks As Integer = 0
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       For Each lobjLock As frmLockTerminal In Application.OpenForms.OfType(Of frmLockTerminal)().ToList
+                                           lintLocks += 1
+                                           lobjLock.CloseExpilitly()
+                                       Next
+                                   End Sub
+        Using lobjMDI As New frmMDI
+            ShowWithoutLogin(lobjMDI)
+            Try
+                Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance.LoginDone = False
+                modMDI.glngLockInterval = 200
+                lobjMDI.SetLockTerminal()
+                lobjTimer.Start()
+                Dim ldteUntil As Date = Now.AddSeconds(1)
+                While Now < ldteUntil
+                    Application.DoEvents()
+                End While
+                Assert.Equal(0, lintLocks)
+            Finally
+                lobjTimer.Stop()
+                modMDI.glngLockInterval = llngInterval
                 modMDI.gfrmMDIMain = Nothing
                 modMDI.gblnMDIClosing = False
             End Try

@@ -50,10 +50,13 @@ Partial Public Class OrderEntryTests
     ''' <summary>
     ''' An auto quote strategy of two rounds made in a new strategy window of the strategies list, as
     ''' its New joins them: Save keeps it and the list shows it, Start sends its buy and sell quotes and
-    ''' it runs, in the list and in its kept row, Stop ends it and keeps it inactive.
+    ''' it runs, in the list and in its kept row, Stop ends it and keeps it inactive; so does the
+    ''' session's end (Log Out, and Exit alike).
     ''' </summary>
-    <Fact>
-    Public Sub AnAutoQuoteStrategyIsSavedListedStartedAndStopped()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub AnAutoQuoteStrategyIsSavedListedStartedAndStopped(ByVal pblnLogOut As Boolean)
         LoginTests.LogIn()
         modMDI.OpenSQLExpressConnections()
         Try
@@ -62,9 +65,9 @@ Partial Public Class OrderEntryTests
                 If CInt(lobjCommand.ExecuteScalar()) = 0 Then
                     lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
                     lobjCommand.ExecuteNonQuery()
+                    lobjCommand.CommandText = "INSERT INTO Securities VALUES (500112, 'BETA', 'EQ', 'BETA LTD', '', 500112, 0, 1, 0, 5, 0, '500112', 'BETA', '', 2)"
+                    lobjCommand.ExecuteNonQuery()
                 End If
-                lobjCommand.CommandText = "INSERT INTO Securities VALUES (500112, 'BETA', 'EQ', 'BETA LTD', '', 500112, 0, 1, 0, 5, 0, '500112', 'BETA', '', 2)"
-                lobjCommand.ExecuteNonQuery()
             End Using
             modMDI.gstrTransactionPwd = "trader1trans"
             ' Answers each message as the user does.
@@ -125,9 +128,18 @@ Partial Public Class OrderEntryTests
                     ' The first round waits for its quotes to be traded before the second.
                     Assert.Equal("Running", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
                     Assert.Equal("R", lobjStatus())
-                    lobjEntry.btnStop.PerformClick()
-                    Assert.Contains(lobjAnswered, Function(a) a.Contains("Successfully Stopped"))
-                    Assert.Equal("InActive", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
+                    If pblnLogOut Then
+                        Using lobjMDI As New frmMDI
+                            LogOutNextUserTests.ShowWithoutLogin(lobjMDI)
+                            lobjMDI.LogOut(LogOutType.LogOutExit, "", False)
+                            modMDI.gfrmMDIMain = Nothing
+                            modMDI.gblnMDIClosing = False
+                        End Using
+                    Else
+                        lobjEntry.btnStop.PerformClick()
+                        Assert.Contains(lobjAnswered, Function(a) a.Contains("Successfully Stopped"))
+                        Assert.Equal("InActive", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
+                    End If
                     ' Its run ends and says so.
                     ldteGiveUp = Now.AddSeconds(10)
                     While Not lobjAnswered.Any(Function(a) a.Contains("Strategy Finished")) AndAlso Now < ldteGiveUp
@@ -139,6 +151,8 @@ Partial Public Class OrderEntryTests
                 End Try
             End Using
             Assert.Equal("I", lobjStatus())
+            ' It goes, for the test's next case.
+            Call New SqlCommand("DELETE FROM QuoteMaster WHERE CreatedBy = 7 AND Token = 500112", modMDI.gobjQuoteEntryConn).ExecuteNonQuery()
         Finally
             EndSQLExpressSession()
         End Try
