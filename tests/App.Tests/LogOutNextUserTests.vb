@@ -107,7 +107,8 @@ Public Class LogOutNextUserTests
     <Fact>
     Public Sub ALogOutAfterScreensMaximizedAndClosedGoesThrough()
         LoginTests.LogIn()
-        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), "0|0"), lobjMDI As New frmMDI
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0|0"), lobjMDI As New frmMDI
             ShowWithoutLogin(lobjMDI)
             Try
                 Dim lobjMenu As Action(Of String) = Sub(pstrItem) GetType(frmMDI).GetMethod("mnu_" & pstrItem & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
@@ -119,7 +120,12 @@ Public Class LogOutNextUserTests
                 lobjMenu("GappingUpToday")
                 lobjMDI.ActiveMdiChild.Close()
                 lobjMenu("GappingDownToday")
-                Application.DoEvents()
+                ' Until the four lists have their answers, which come on threads of their own.
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While lobjRequests.Count < 4 AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Threading.Thread.Sleep(500)
                 Dim lobjTabs As TabControl = CType(lobjMDI.Controls.Find("TabMenu", True)(0), TabControl)
                 LogOut(lobjMDI)
                 Assert.Equal(0, lobjTabs.TabCount)
