@@ -14,6 +14,8 @@ Public Class LoginTests
     ''' whose exchanges are ZALVITRO (1) alone: securities (1) on its equity market and segment (1).
     ''' </summary>
     Friend Shared Function LogIn() As String
+        ' The session's main window is open, as its start (frmMDI_Load) leaves it, whichever an earlier test closed.
+        modMDI.gblnMDIClosing = False
         Return frmLogin.ApplyLoginDetails(New RecordHelper("0|Login successful|1|18~" & FIELDS & "~S~1~1~7|abc123|Admin|One|BROKER|3|1|0|1|0|1|1|1|1|0|1|1^1^1^1|"))
     End Function
 
