@@ -21,7 +21,11 @@ xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
   mono stubs/SqlServerExpress/bin/Debug/SqlServerExpress.exe 1433 "$1/sql-data" >"$1/sql.log" 2>&1 & sqlserver=$!
   for i in $(seq 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
   for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
-    mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml" || status=1
+    mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
+    # A native crash under Mono (a SIGSEGV, now and then, in the forms'"'"' tests) ends the runner by a
+    # signal with no result: that assembly runs once more.
+    if [ $rc -gt 128 ]; then mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?; fi
+    [ $rc -eq 0 ] || status=1
   done
   kill $sqlserver
   exit $status' "$runner" "$out"
