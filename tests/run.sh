@@ -18,13 +18,22 @@ sed -i 's|<runtime>|<runtime><legacyUnhandledExceptionPolicy enabled="1"/>|' "$r
 xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
   status=0
   # The ZALRORO stores run on the local SQL Server Express stand-in, on a database folder of this run.
-  mono stubs/SqlServerExpress/bin/Debug/SqlServerExpress.exe 1433 "$1/sql-data" >"$1/sql.log" 2>&1 & sqlserver=$!
-  for i in $(seq 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
+  sqlserver() {
+    mono stubs/SqlServerExpress/bin/Debug/SqlServerExpress.exe 1433 "$1" >"$1.log" 2>&1 & sqlserver=$!
+    for i in $(seq 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
+  }
+  sqlserver "$1/sql-data"
+  cp -r "$(dirname "$0")" "$1/runner.new"
   for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
     mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
-    # A native crash under Mono (a SIGSEGV, now and then, in the forms'"'"' tests) ends the runner by a
-    # signal with no result: that assembly runs once more.
-    if [ $rc -gt 128 ]; then mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?; fi
+    # A native crash under Mono (libgdiplus freeing a font family twice, now and then, in the forms'"'"'
+    # tests) ends the runner by a signal with no result: that assembly runs once more, from a new
+    # runner folder on new stores.
+    if [ $rc -gt 128 ]; then
+      kill $sqlserver; wait $sqlserver; sqlserver "$1/sql-data.new"
+      rm -rf "$(dirname "$0")" && cp -r "$1/runner.new" "$(dirname "$0")"
+      mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
+    fi
     [ $rc -eq 0 ] || status=1
   done
   kill $sqlserver
