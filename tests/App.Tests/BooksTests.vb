@@ -71,8 +71,7 @@ Public Class BooksTests
             Dim lstrFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "Export_" & Guid.NewGuid.ToString("N"))
             Try
                 ' The main window is shown, for its active window, without its start (the login).
-                GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
-                lobjMDI.Show()
+                LoginTests.ShowWithoutLogin(lobjMDI)
                 lobjBook.MdiParent = lobjMDI
                 lobjBook.Show()
                 lobjBook.RefreshForm(ORDERS, "")

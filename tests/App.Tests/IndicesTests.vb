@@ -78,7 +78,8 @@ Public Class IndicesTests
     Public Sub TheIndexTilesTakeTheLoggedInUsersSavedFont()
         LoginTests.LogIn()
         Using lobjMDI As New frmMDI
-            LogOutNextUserTests.ShowWithoutLogin(lobjMDI)
+            modMDI.gfrmMDIMain = lobjMDI
+            LoginTests.ShowWithoutLogin(lobjMDI)
             Try
                 Invoke(lobjMDI, "FillIndices", LIST)
                 modMDI.gstrDefaultIndices = ""

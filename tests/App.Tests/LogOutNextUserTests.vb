@@ -42,8 +42,7 @@ Public Class LogOutNextUserTests
                 modMDI.gfrmMDIMain = lobjMDI
                 modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
                 GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-                GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
-                lobjMDI.Show()
+                LoginTests.ShowWithoutLogin(lobjMDI)
                 Dim lobjBook As New frmListOrders With {.MdiParent = lobjMDI}
                 lobjBook.Show()
                 ' Until the book has listed the server's order: no answer comes after the log out.
@@ -85,15 +84,8 @@ Public Class LogOutNextUserTests
     End Sub
 
     ''' <summary>
-    ''' The main window shown as in a session, without its start (the login), and its log out with
-    ''' the session not told (no server here).
+    ''' The log out of a main window shown without its start, the session not told (no server here).
     ''' </summary>
-    Friend Shared Sub ShowWithoutLogin(ByVal pobjMDI As frmMDI)
-        modMDI.gfrmMDIMain = pobjMDI
-        GetType(Form).GetEvent("Load").RemoveEventHandler(pobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), pobjMDI, "frmMDI_Load"))
-        pobjMDI.Show()
-    End Sub
-
     Private Shared Sub LogOut(ByVal pobjMDI As frmMDI)
         Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance.LoginDone = False
         pobjMDI.LogOut(LogOutType.LogOutExit, "", False)
@@ -109,7 +101,8 @@ Public Class LogOutNextUserTests
         LoginTests.LogIn()
         Dim lobjRequests As New List(Of String)
         Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0|0"), lobjMDI As New frmMDI
-            ShowWithoutLogin(lobjMDI)
+            modMDI.gfrmMDIMain = lobjMDI
+            LoginTests.ShowWithoutLogin(lobjMDI)
             Try
                 Dim lobjMenu As Action(Of String) = Sub(pstrItem) GetType(frmMDI).GetMethod("mnu_" & pstrItem & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                 lobjMenu("TopGainers")
@@ -150,7 +143,8 @@ Public Class LogOutNextUserTests
             modMDI.UpdateOrderSettings()
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(1, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-            ShowWithoutLogin(lobjMDI)
+            modMDI.gfrmMDIMain = lobjMDI
+            LoginTests.ShowWithoutLogin(lobjMDI)
             Try
                 Dim lobjBook As New frmListOrders With {.MdiParent = lobjMDI}
                 lobjBook.Show()
@@ -201,7 +195,8 @@ Public Class LogOutNextUserTests
                                        Next
                                    End Sub
         Using lobjMDI As New frmMDI
-            ShowWithoutLogin(lobjMDI)
+            modMDI.gfrmMDIMain = lobjMDI
+            LoginTests.ShowWithoutLogin(lobjMDI)
             Try
                 Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance.LoginDone = False
                 modMDI.glngLockInterval = 200

@@ -13,6 +13,14 @@ Public Class LoginTests
     ''' The terminal's state after a good login of user 7, an administrator (type 3), in a session
     ''' whose exchanges are ZALVITRO (1) alone: securities (1) on its equity market and segment (1).
     ''' </summary>
+    ''' <summary>
+    ''' The main window shown, for its active window, without its start (the login).
+    ''' </summary>
+    Friend Shared Sub ShowWithoutLogin(ByVal pobjMDI As frmMDI)
+        GetType(Form).GetEvent("Load").RemoveEventHandler(pobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), pobjMDI, "frmMDI_Load"))
+        pobjMDI.Show()
+    End Sub
+
     Friend Shared Function LogIn() As String
         ' The session's main window is open, as its start (frmMDI_Load) leaves it, whichever an earlier test closed.
         modMDI.gblnMDIClosing = False

@@ -55,9 +55,7 @@ Public Class MessagesLogOutSettingsTests
         LoginTests.LogIn()
         Using lobjMDI As New frmMDI, lobjList As New frmUserAlertMessages
             modMDI.gfrmMDIMain = lobjMDI
-            ' The main window is shown without its start (the login).
-            GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
-            lobjMDI.Show()
+            LoginTests.ShowWithoutLogin(lobjMDI)
             lobjList.MdiParent = lobjMDI
             lobjList.Show()
             lobjList.Close()

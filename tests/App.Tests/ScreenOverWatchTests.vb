@@ -13,9 +13,7 @@ Public Class ScreenOverWatchTests
             ScripChoicesTests.LogInOnMasters("1^1^1^1")
             Dim lobjRequests As New List(Of String)
             Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, MarketWatchMenuTests.WATCH), lobjMDI As New frmMDI
-                ' The main window is shown without its start (the login).
-                GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
-                lobjMDI.Show()
+                LoginTests.ShowWithoutLogin(lobjMDI)
                 modMDI.gfrmMDIMain = lobjMDI
                 Try
                     ' As the market watch list opens a watch.

@@ -104,9 +104,7 @@ Partial Public Class OrderEntryTests
             Using lobjMDI As New frmMDI
                 Try
                     modMDI.gfrmMDIMain = lobjMDI
-                    ' The main window is shown without its start (the login).
-                    GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
-                    lobjMDI.Show()
+                    LoginTests.ShowWithoutLogin(lobjMDI)
                     Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI, .FormBorderStyle = FormBorderStyle.None}
                     lobjWatch.Show()
                     Using lobjServer As Net.HttpListener = Serve(New List(Of String), MarketWatchMenuTests.WATCH)

@@ -87,8 +87,7 @@ Public Class SelfBooksTests
             Try
                 StoreTrade(lobjConnection)
                 ' The main window is shown without its start (the login); the book opens as its key opens it.
-                GetType(Windows.Forms.Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
-                lobjMDI.Show()
+                LoginTests.ShowWithoutLogin(lobjMDI)
                 modMDI.gfrmMDIMain = lobjMDI
                 modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
                 GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash

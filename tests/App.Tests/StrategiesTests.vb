@@ -130,8 +130,7 @@ Partial Public Class OrderEntryTests
                     Assert.Equal("Running", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
                     Assert.Equal("R", lobjKept("Status"))
                     ' The main window, without its start (the login), gets the trade stream's message of its buy of 3.
-                    GetType(Form).GetEvent("Load").RemoveEventHandler(lobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), lobjMDI, "frmMDI_Load"))
-                    lobjMDI.Show()
+                    LoginTests.ShowWithoutLogin(lobjMDI)
                     GetType(frmMDI).GetField("mobjTradeTickerController", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjMDI, New TradeTickerController(Nothing))
                     Dim larrTrade(41) As String
                     larrTrade(0) = "52" : larrTrade(1) = "2222" : larrTrade(3) = "1" : larrTrade(4) = "1" : larrTrade(5) = "500112" : larrTrade(9) = "3" : larrTrade(41) = "1"

@@ -16,14 +16,6 @@ Public Class WatchLayoutColourTests
         "0||2|77", "61||1|1|500325||||2450" & New String("|"c, 69), "61||1|1|500112||||810" & New String("|"c, 69), "0||2|6", "8|1|1|500325|1|", "9|1|1|500112|1|")
 
     ''' <summary>
-    ''' The main window shown, for its active window, without its start (the login).
-    ''' </summary>
-    Private Shared Sub ShowWithoutLogin(ByVal pobjMDI As frmMDI)
-        GetType(Form).GetEvent("Load").RemoveEventHandler(pobjMDI, [Delegate].CreateDelegate(GetType(EventHandler), pobjMDI, "frmMDI_Load"))
-        pobjMDI.Show()
-    End Sub
-
-    ''' <summary>
     ''' Export on an active market watch, which holds no list, writes the watch's rows through the
     ''' watch's own Export As CSV: its shown columns, then a line a scrip.
     ''' </summary>
@@ -35,7 +27,7 @@ Public Class WatchLayoutColourTests
         Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, WATCH), lobjMDI As New frmMDI
             modMDI.gfrmMDIMain = lobjMDI
             Try
-                ShowWithoutLogin(lobjMDI)
+                LoginTests.ShowWithoutLogin(lobjMDI)
                 Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI}
                 lobjWatch.Show()
                 lobjWatch.LoadMultiLegMW(5)
@@ -74,7 +66,7 @@ Public Class WatchLayoutColourTests
                 Dim lobjSaved As New Hashtable From {{"FRMLISTACTIVITYLOG", New GUI.WindowLocationAndSize("FRMLISTACTIVITYLOG", 40, 30, 500, 300)}}
                 UserWindowSettings.SaveWindowsLocationAndSize(modMDI.gobjSQLLiteUserScreenFieldsCon, lobjSaved, False)
                 GUI.FormDetails.SaveWindowsLocationAndSize = True
-                ShowWithoutLogin(lobjMDI)
+                LoginTests.ShowWithoutLogin(lobjMDI)
                 Dim lobjWindow As New GUI.cmpForm With {.Name = "frmListActivityLog", .MdiParent = lobjMDI, .StartPosition = FormStartPosition.Manual, .Location = New Point(200, 150), .Size = New Size(320, 200)}
                 lobjWindow.Show()
                 GetType(frmMDI).GetMethod("mnu_LoadLayout_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
