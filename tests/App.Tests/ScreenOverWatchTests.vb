@@ -7,27 +7,24 @@ Imports Xunit
 ''' </summary>
 Public Class ScreenOverWatchTests
 
-    <Fact>
-    Public Sub AWatchDrawsAgainOnceTheScreenOverItIsClosed()
+    ''' <summary>
+    ''' A trader's watch MW5 (MarketWatchMenuTests.WATCH) open, as the market watch list opens one,
+    ''' in a main window shown without its start: pobjAction gets both.
+    ''' </summary>
+    Friend Shared Sub OnAWatch(ByVal pobjAction As Action(Of frmMDI, frmMultiLegMW))
         Using lobjFolder As New RunnerFolder()
             ScripChoicesTests.LogInOnMasters("1^1^1^1")
-            Dim lobjRequests As New List(Of String)
-            Using lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, MarketWatchMenuTests.WATCH), lobjMDI As New frmMDI
-                LoginTests.ShowWithoutLogin(lobjMDI)
-                modMDI.gfrmMDIMain = lobjMDI
+            Using lobjMDI As New frmMDI
                 Try
-                    ' As the market watch list opens a watch.
+                    modMDI.gfrmMDIMain = lobjMDI
+                    LoginTests.ShowWithoutLogin(lobjMDI)
                     Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI, .FormBorderStyle = FormBorderStyle.None}
                     lobjWatch.Show()
-                    lobjWatch.LoadMultiLegMW(5)
+                    Using lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), MarketWatchMenuTests.WATCH)
+                        lobjWatch.LoadMultiLegMW(5)
+                    End Using
                     Application.DoEvents()
-                    Assert.True(lobjWatch.ctlMarketWatchControl.RePaintCell(0, 0))
-                    lobjMDI.OpenScreen("frmChangePwd")
-                    Application.DoEvents()
-                    Assert.False(lobjWatch.ctlMarketWatchControl.RePaintCell(0, 0))
-                    lobjMDI.MdiChildren.OfType(Of frmChangePwd).Single.Close()
-                    Application.DoEvents()
-                    Assert.True(lobjWatch.ctlMarketWatchControl.RePaintCell(0, 0))
+                    pobjAction(lobjMDI, lobjWatch)
                 Finally
                     For Each lobjChild As Form In lobjMDI.MdiChildren
                         lobjChild.Dispose()
@@ -38,6 +35,19 @@ Public Class ScreenOverWatchTests
                 End Try
             End Using
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AWatchDrawsAgainOnceTheScreenOverItIsClosed()
+        OnAWatch(Sub(pobjMDI, pobjWatch)
+                     Assert.True(pobjWatch.ctlMarketWatchControl.RePaintCell(0, 0))
+                     pobjMDI.OpenScreen("frmChangePwd")
+                     Application.DoEvents()
+                     Assert.False(pobjWatch.ctlMarketWatchControl.RePaintCell(0, 0))
+                     pobjMDI.MdiChildren.OfType(Of frmChangePwd).Single.Close()
+                     Application.DoEvents()
+                     Assert.True(pobjWatch.ctlMarketWatchControl.RePaintCell(0, 0))
+                 End Sub)
     End Sub
 
     ''' <summary>

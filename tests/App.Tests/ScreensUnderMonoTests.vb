@@ -98,18 +98,8 @@ Partial Public Class OrderEntryTests
     ''' </summary>
     <Fact>
     Public Sub ManualQuoteEntryFromItsMenuItemSendsTheQuote()
-        Using lobjFolder As New RunnerFolder()
-            ScripChoicesTests.LogInOnMasters("1^1^1^1")
-            modMDI.gstrTransactionPwd = "trader1trans"
-            Using lobjMDI As New frmMDI
-                Try
-                    modMDI.gfrmMDIMain = lobjMDI
-                    LoginTests.ShowWithoutLogin(lobjMDI)
-                    Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI, .FormBorderStyle = FormBorderStyle.None}
-                    lobjWatch.Show()
-                    Using lobjServer As Net.HttpListener = Serve(New List(Of String), MarketWatchMenuTests.WATCH)
-                        lobjWatch.LoadMultiLegMW(5)
-                    End Using
+        ScreenOverWatchTests.OnAWatch(Sub(lobjMDI, lobjWatch)
+                    modMDI.gstrTransactionPwd = "trader1trans"
                     Dim lobjRequests As New List(Of String)
                     For lintQuote As Integer = 1 To 2
                         GetType(frmMDI).GetMethod("mnu_ManualQuoteEntry_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
@@ -141,16 +131,7 @@ Partial Public Class OrderEntryTests
                         Assert.True(lobjWatch.ctlMarketWatchControl.RePaintCell(0, 0))
                     Next
                     Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=1", "OEBuySellIndicator=2", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)
-                Finally
-                    For Each lobjChild As Form In lobjMDI.MdiChildren
-                        lobjChild.Dispose()
-                    Next
-                    modMDI.gfrmMarketWatch.Clear()
-                    modMDI.gfrmMDIMain = Nothing
-                    modMDI.DisConnectSQLLiteMasters()
-                End Try
-            End Using
-        End Using
+        End Sub)
     End Sub
 
 End Class
