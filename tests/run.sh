@@ -14,8 +14,9 @@ runner="$out/runner/xunit.console.exe"
 # (HttpConnection.LocalEndPoint); such a throw ends the runner and every result with it: the runner
 # lets a background thread's exception end that thread alone (it is still printed).
 sed -i 's|<runtime>|<runtime><legacyUnhandledExceptionPolicy enabled="1"/>|' "$runner.config"
-# One X display for the whole run: the forms' tests share it.
-xvfb-run -a -s "-screen 0 1280x1024x24" bash -c '
+# One X display for the whole run, the forms' tests share it; -noreset: Xvfb resetting as the last
+# client of an assembly leaves refused the next assembly's first connection.
+xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" bash -c '
   status=0
   # The ZALRORO stores run on the local SQL Server Express stand-in, on a database folder of this run.
   sqlserver() {
