@@ -154,13 +154,13 @@ Partial Public Class OrderEntryTests
                         lobjEntry.btnStop.PerformClick()
                         Assert.Contains(lobjAnswered, Function(a) a.Contains("Successfully Stopped"))
                         Assert.Equal("InActive", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Status).Text)
-                        ' Its run ends and says so (after a log out the message may come behind the closing window).
-                        ldteGiveUp = Now.AddSeconds(10)
-                        While Not lobjAnswered.Any(Function(a) a.Contains("Strategy Finished")) AndAlso Now < ldteGiveUp
-                            Application.DoEvents()
-                        End While
-                        Assert.Contains(lobjAnswered, Function(a) a.Contains("Strategy Finished"))
                     End If
+                    ' Its run ends and says so.
+                    ldteGiveUp = Now.AddSeconds(10)
+                    While Not lobjAnswered.Any(Function(a) a.Contains("Strategy Finished")) AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Contains(lobjAnswered, Function(a) a.Contains("Strategy Finished"))
                 Finally
                     lobjTimer.Stop()
                     modMDI.gobjfrmQuoteStrategies = Nothing
