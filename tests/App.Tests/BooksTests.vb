@@ -124,7 +124,7 @@ Public Class BooksTests
                 lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                 Dim ldteGiveUp As Date = Now.AddSeconds(5)
-                While (lobjList.GetItemCount < 2 OrElse Not lobjRequests.Any(Function(r) r.StartsWith("/ManageUnSentOrders?") AndAlso r.Contains("whattodo=listunsent"))) AndAlso Now < ldteGiveUp
+                While (lobjList.GetItemCount < 2 OrElse Received(lobjRequests, Function(r) r.StartsWith("/ManageUnSentOrders?") AndAlso r.Contains("whattodo=listunsent")) = 0) AndAlso Now < ldteGiveUp
                     Application.DoEvents()
                 End While
                 lobjList.SetFocusNSelection(0, True)

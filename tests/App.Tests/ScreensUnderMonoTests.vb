@@ -123,7 +123,7 @@ Partial Public Class OrderEntryTests
                                 End Try
                             Next
                             Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                            While lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Count < 2 * lintQuote AndAlso Now < ldteGiveUp
+                            While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) < 2 * lintQuote AndAlso Now < ldteGiveUp
                                 Application.DoEvents()
                             End While
                         End Using

@@ -122,7 +122,7 @@ Partial Public Class OrderEntryTests
                     Assert.Equal("500112", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Token).Text)
                     lobjEntry.btnStart.PerformClick()
                     Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                    While lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Count < 2 AndAlso Now < ldteGiveUp
+                    While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) < 2 AndAlso Now < ldteGiveUp
                         Application.DoEvents()
                     End While
                     Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)

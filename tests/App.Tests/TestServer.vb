@@ -18,7 +18,10 @@ Friend Module TestServer
                          Try
                              Dim lobjContext As Net.HttpListenerContext = lobjServer.EndGetContext(r)
                              Dim lbytAnswer() As Byte = Text.Encoding.UTF8.GetBytes(parrAnswers(Math.Min(pobjRequests.Count, parrAnswers.Length - 1)))
-                             pobjRequests.Add(lobjContext.Request.Url.AbsolutePath & "?" & New IO.StreamReader(lobjContext.Request.InputStream).ReadToEnd())
+                             Dim lstrRequest As String = lobjContext.Request.Url.AbsolutePath & "?" & New IO.StreamReader(lobjContext.Request.InputStream).ReadToEnd()
+                             SyncLock pobjRequests
+                                 pobjRequests.Add(lstrRequest)
+                             End SyncLock
                              lobjContext.Response.OutputStream.Write(lbytAnswer, 0, lbytAnswer.Length)
                              lobjContext.Response.Close()
                              lobjServer.BeginGetContext(lobjAnswer, Nothing)
@@ -29,6 +32,13 @@ Friend Module TestServer
         lobjServer.BeginGetContext(lobjAnswer, Nothing)
         Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER = "127.0.0.1:" & lintPort
         Return lobjServer
+    End Function
+
+    ''' <summary>How many of the requests come so far match, read under the lock that the server adds them with.</summary>
+    Friend Function Received(ByVal pobjRequests As List(Of String), ByVal pobjMatch As Func(Of String, Boolean)) As Integer
+        SyncLock pobjRequests
+            Return Linq.Enumerable.Count(pobjRequests, pobjMatch)
+        End SyncLock
     End Function
 
 End Module
