@@ -30,6 +30,11 @@ Partial Public Class OrderEntryTests
                 Next
                 GetType(frmOrderSlicing).GetMethod("btnStart_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})
                 Assert.True(CType(GetType(frmOrderSlicing).GetField("mobjThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjForm), Threading.Thread).Join(20000))
+                ' Each slice goes out with a reply delegate: the last request may come after the thread.
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) < 2 AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
             End Using
             Dim lobjOrders As List(Of String) = lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).ToList
             Assert.Equal(2, lobjOrders.Count)
