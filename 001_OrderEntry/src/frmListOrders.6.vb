@@ -57,7 +57,9 @@ Partial Public Class frmListOrders
         If mblnLoadComplete = False Then
             Return
         End If
-        If Me.InvokeRequired Then
+        ' The answer to the load's own request can come before the window's creation has returned,
+        ' while InvokeRequired still says False on every thread: the load's thread is compared too.
+        If Me.InvokeRequired OrElse Threading.Thread.CurrentThread IsNot mobjLoadThread Then
             Dim Obj As New del_RefreshForm(AddressOf RefreshForm)
             Me.BeginInvoke(Obj, pstrResult, pstrOrdNumber)
         Else

@@ -44,6 +44,8 @@ Partial Public Class frmListOrders
     ''''' This variable is to check if the frmListOrders is completely loaded or not. If true it is completely loaded then we can process the autorefresh data or else not.
     ''''' This flag will solve error during consequent loading of the form
     Private mblnLoadComplete As Boolean
+    ''' <summary>The thread that loaded the form: its UI thread.</summary>
+    Private mobjLoadThread As Thread
     ''' <summary>
     ''' Both maps are shared by every instance of this form, so one instance's changes are visible
     ''' to all others.
@@ -257,6 +259,7 @@ Partial Public Class frmListOrders
     ''' Sets up the filters, the request names and the column maps, then lists the whole book.
     ''' </summary>
     Private Sub frmListOrders_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        mobjLoadThread = Thread.CurrentThread
         IntializeComponent_Custom()
         mStrBookType = {{"-1", "All"}, {"1", "Normal"}, {"7", "Auction"}}
         mStrStatus = {{"-1", "All"}, {"1", "Pending"}, {"2", "Traded"}, {"3", "Cancelled"}, {"6", "Unsent Orders"}}

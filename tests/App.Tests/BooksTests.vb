@@ -58,6 +58,43 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' A server answer that comes on another thread while the book is still being shown (its load
+    ''' has asked, the window's creation has not returned) is listed on the book's own thread, not
+    ''' on the answering one beside the showing.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAnswerThatComesWhileTheBookIsShownIsListedOnTheBooksThread()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(New List(Of String), ORDERS), lobjMDI As New frmMDI, lobjBook As New frmListOrders
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                lobjBook.MdiParent = lobjMDI
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Dim lintListedMeanwhile As Integer = -1
+                AddHandler lobjBook.Load, Sub()
+                                              Dim lobjAnswer As New Threading.Thread(Sub() lobjBook.RefreshForm(ORDERS, ""))
+                                              lobjAnswer.Start()
+                                              lobjAnswer.Join()
+                                              lintListedMeanwhile = lobjList.GetItemCount
+                                          End Sub
+                lobjBook.Show()
+                Assert.Equal(0, lintListedMeanwhile)
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While lobjList.GetItemCount = 0 AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Assert.Equal(2, lobjList.GetItemCount)
+            Finally
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Export To Excel exports the active window's list: the order book's two orders reach both
     ''' the Excel and the Word stand-ins' files under its caption, header first.
     ''' </summary>
