@@ -26,14 +26,14 @@ xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" bash -c '
   sqlserver "$1/sql-data"
   cp -r "$(dirname "$0")" "$1/runner.new"
   for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
-    mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
+    timeout -s KILL 300 mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
     # A native crash under Mono (libgdiplus freeing a font family twice, now and then, in the forms'"'"'
-    # tests) ends the runner by a signal with no result: that assembly runs once more, from a new
-    # runner folder on new stores.
+    # tests) ends the runner by a signal with no result, or leaves it hanging in Mono'"'"'s crash dumper
+    # (killed after 5 minutes): that assembly runs once more, from a new runner folder on new stores.
     if [ $rc -gt 128 ]; then
       kill $sqlserver; wait $sqlserver; sqlserver "$1/sql-data.new"
       rm -rf "$(dirname "$0")" && cp -r "$1/runner.new" "$(dirname "$0")"
-      mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
+      timeout -s KILL 300 mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
     fi
     [ $rc -eq 0 ] || status=1
   done
