@@ -18,10 +18,25 @@ Public Class SharedPartsTests
 
     <Fact>
     Public Sub AfterLoginTheContractSearchOpensOnTheSessionsExchanges()
-        LoginTests.LogIn()
-        Using lobjSearch As New Search.frmSearchContracts
-            lobjSearch.Show()
-            Assert.Contains("ZALVITRO", CType(GetType(Search.frmSearchContracts).GetProperty("cboExchange", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjSearch), ComboBox).Items.Cast(Of Object).Select(Function(i) i.ToString()))
+        ' The masters that a login finds beside the program: the search's Load reads its expiries there. Without
+        ' them the Load threw, and Mono then closed every open form and left a quit message that ended the next dialog.
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            LoginTests.LogIn()
+            Try
+                Using lobjSearch As New Search.frmSearchContracts
+                    lobjSearch.Show()
+                    Assert.Contains("ZALVITRO", CType(GetType(Search.frmSearchContracts).GetProperty("cboExchange", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjSearch), ComboBox).Items.Cast(Of Object).Select(Function(i) i.ToString()))
+                End Using
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
         End Using
     End Sub
 
