@@ -15,6 +15,7 @@ Public Class ExitTests
     <Fact>
     Public Sub ClosingTheMainWindowStopsTheForegroundThreads()
         LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
         Using lobjFolder As New RunnerFolder("UserAlerts.db"), lobjMDI As New frmMDI, lobjNetPosition As New frmListNetPosition
             modMDI.gfrmMDIMain = lobjMDI
             modMDI.gobjUserAlertController = New UserAlertsController()
