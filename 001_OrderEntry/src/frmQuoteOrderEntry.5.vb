@@ -173,9 +173,14 @@ Partial Public Class frmQuoteOrderEntry
 
     ''' <summary>
     ''' An empty or blank message means the strategy ended without an error. Either way the status
-    ''' returns to "I", which re-enables only Start through lblStatus_TextChanged.
+    ''' returns to "I", which re-enables only Start through lblStatus_TextChanged. Raised on the
+    ''' strategy's thread, it is posted to the window's own thread.
     ''' </summary>
     Private Sub HandleValidation(ByVal pstrMessage As String)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New Action(Of String)(AddressOf HandleValidation), pstrMessage)
+            Exit Sub
+        End If
         If pstrMessage Is Nothing OrElse pstrMessage.Trim.Length = 0 Then
             MyMessage.Show(" Strategy Finished ", gstrMyTitle, Text, CustomDialogIcons.Exclamation)
 
