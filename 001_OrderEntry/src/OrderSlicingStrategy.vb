@@ -457,13 +457,17 @@ Public Class OrderSlicingStrategy
                     End If
                 Next
                 '---------Kill all strategies
-                AutoQuoteOrder.KillAllStrategies(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId)
+                SyncLock gobjQuoteEntryConn
+                    AutoQuoteOrder.KillAllStrategies(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId)
+                End SyncLock
 
             Else
                 lobjstrategy = DirectCast(gobjActiveStrategyCache.Item(pstrKey), OrderSlicingStrategy)
                 lobjStrategyDetails.Strategy_Id = DirectCast(lobjstrategy.StrategyDetails, ZALRORO.StrategyDetails).Strategy_Id
                 lobjStrategyDetails.Status = "InActive"
-                AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, lobjStrategyDetails, ltrrutnStr)
+                SyncLock gobjQuoteEntryConn
+                    AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, lobjStrategyDetails, ltrrutnStr)
+                End SyncLock
             End If
         Catch exp As Exception
             Logger.WriteLog("Error in KillAllStratagies. Value of pstrKey = " & pstrKey & " and Exception = " & exp.Message)

@@ -610,16 +610,21 @@ Public Class Strategy
                     objStrategyDetails.Strategy_Id = objStrategy.StrategyDetails.Strategy_Id
                     objStrategyDetails.Status = "InActive"
                 Next
-                ' After the threads are stopped, every strategy of the current user is marked
-                ' inactive in the database.
-                ZALRORO.AutoQuoteOrder.KillAllStrategies(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId)
+                ' After the threads are told to stop, every strategy of the current user is marked
+                ' inactive in the database, under the lock that a thread still ending its round
+                ' writes under.
+                SyncLock gobjQuoteEntryConn
+                    ZALRORO.AutoQuoteOrder.KillAllStrategies(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId)
+                End SyncLock
             Else
                 ' With a key, only the stored status is set to InActive. The strategy's thread is
                 ' not told to stop here.
                 Dim objStrategy As Strategy = CType(gobjActiveStrategyCache.Item(pstrKey), Strategy)
                 objStrategyDetails.Strategy_Id = objStrategy.StrategyDetails.Strategy_Id
                 objStrategyDetails.Status = "InActive"
-                ZALRORO.AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, objStrategyDetails, pstrResult)
+                SyncLock gobjQuoteEntryConn
+                    ZALRORO.AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, objStrategyDetails, pstrResult)
+                End SyncLock
             End If
         Catch ex As Exception
             Logger.WriteLog("Error in KillAllStratagies. Value of pstrKey = " & pstrKey & " and Exception = " & ex.Message)
