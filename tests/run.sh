@@ -6,6 +6,8 @@ cd "$(dirname "$0")/.."
 dotnet build Trading.sln -nologo -v q -clp:NoSummary || exit 1
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 export MONO_IOMAP=all
+# Mono's crash report after a native abort (below) could hang in its telemetry dump: it is left out.
+export MONO_DEBUG=no-gdb-backtrace
 out=$(mktemp -d)
 # The terminal's tests write beside the runner (Application.StartupPath): a copy of it per run.
 mkdir "$out/runner" && cp "$packages"/xunit.runner.console/2.9.3/tools/net472/xunit.* "$out/runner"
@@ -28,8 +30,8 @@ xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" bash -c '
   for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
     timeout -s KILL 300 mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
     # A native crash under Mono (libgdiplus freeing a font family twice, now and then, in the forms'"'"'
-    # tests) ends the runner by a signal with no result, or leaves it hanging in Mono'"'"'s crash dumper
-    # (killed after 5 minutes): that assembly runs once more, from a new runner folder on new stores.
+    # tests) ends the runner by a signal with no result (a runner still running after 5 minutes is
+    # killed): that assembly runs once more, from a new runner folder on new stores.
     if [ $rc -gt 128 ]; then
       kill $sqlserver; wait $sqlserver; sqlserver "$1/sql-data.new"
       rm -rf "$(dirname "$0")" && cp -r "$1/runner.new" "$(dirname "$0")"
