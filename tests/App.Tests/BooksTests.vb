@@ -22,6 +22,22 @@ Public Class BooksTests
     End Function
 
     ''' <summary>
+    ''' Runs pobjAction with the books' columns from user 7's key map, as a login sets them, and
+    ''' takes them and the main window away after.
+    ''' </summary>
+    Friend Shared Sub WithBookColumns(ByVal pobjAction As System.Action)
+        modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+        GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+        Try
+            pobjAction()
+        Finally
+            modMDI.gfrmMDIMain = Nothing
+            modMDI.gobjKeyMapController = Nothing
+            GUI.cmpForm.FormColumnHash = Nothing
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' An order book answer: two orders under the book's column names, then the totals record
     ''' that the book reads apart (header field 2 counts it).
     ''' </summary>
@@ -67,9 +83,7 @@ Public Class BooksTests
         LoginTests.LogIn()
         modMDI.gblnZALROROSelf = False
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(New List(Of String), ORDERS), lobjMDI As New frmMDI, lobjBook As New frmListOrders
-            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
-            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-            Try
+            WithBookColumns(Sub()
                 LoginTests.ShowWithoutLogin(lobjMDI)
                 lobjBook.MdiParent = lobjMDI
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
@@ -87,10 +101,7 @@ Public Class BooksTests
                     Application.DoEvents()
                 End While
                 Assert.Equal(2, lobjList.GetItemCount)
-            Finally
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
-            End Try
+            End Sub)
         End Using
     End Sub
 
@@ -152,9 +163,7 @@ Public Class BooksTests
         Dim lobjRequests As New List(Of String)
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, ORDERS, ORDERS, "0|Cancelled 1000000001|0", ORDERS), lobjMDI As New frmMDI, lobjBook As New frmListOrders
             modMDI.gfrmMDIMain = lobjMDI
-            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
-            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-            Try
+            WithBookColumns(Sub()
                 lobjBook.Show()
                 ' As Cancel Unsent Orders of the main window leaves it.
                 lobjBook.cboStatus.Text = "Unsent Orders"
@@ -167,11 +176,7 @@ Public Class BooksTests
                 lobjList.SetFocusNSelection(0, True)
                 AdminTests.MessageOf(Sub() lobjBook.CancelOrderNew(False))
                 Assert.Contains("oeid=1&whattodo=cancelunsent", lobjRequests.Last)
-            Finally
-                modMDI.gfrmMDIMain = Nothing
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
-            End Try
+            End Sub)
         End Using
     End Sub
 
@@ -223,9 +228,7 @@ Public Class BooksTests
         modMDI.gblnZALROROSelf = False
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
             modMDI.gfrmMDIMain = lobjMDI
-            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
-            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-            Try
+            WithBookColumns(Sub()
                 lobjPositions.Show()
                 Assert.Null(AdminTests.MessageOf(Sub() lobjPositions.RefreshForm(POSITIONS, "")))
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjPositions.Controls.Find("ctlInheritedList_NetPosition", True)(0), InheritedList.InheritedVirtualListfast)
@@ -244,11 +247,7 @@ Public Class BooksTests
                 GetType(frmListNetPosition).GetMethod("MarkForDeliveryOrIntradayNew", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjPositions, {Nothing, EventArgs.Empty})
                 lobjTimer.Stop()
                 Assert.True(lblnOpened)
-            Finally
-                modMDI.gfrmMDIMain = Nothing
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
-            End Try
+            End Sub)
         End Using
     End Sub
 
@@ -299,9 +298,7 @@ Public Class BooksTests
         modMDI.gblnZALROROSelf = False
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(New List(Of String), "0||2|4~Symbol|Buy/Sell|EXECUTED QTY|PENDING QTY~S|S|N|N~80|60|60|60~1|2|3|4~ALPHA|Buy|4|6~||4|6"), lobjMDI As New frmMDI, lobjSummary As New frmOrdTrdSummary
             modMDI.gfrmMDIMain = lobjMDI
-            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
-            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-            Try
+            WithBookColumns(Sub()
                 lobjSummary.Show()
                 lobjSummary.ListOrdTrdSummary(True, False)
                 Dim lobjList As InheritedList.InheritedList = CType(lobjSummary.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedList)
@@ -311,11 +308,7 @@ Public Class BooksTests
                 End While
                 Assert.Equal("ALPHA", lobjList.Items(0).SubItems(0).Text)
                 Assert.Equal("Tot. No. of Orders = 1", CType(GetType(GUI.cmpForm).GetProperty("sbarTotal", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjSummary), ToolStripStatusLabel).Text)
-            Finally
-                modMDI.gfrmMDIMain = Nothing
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
-            End Try
+            End Sub)
         End Using
     End Sub
 
@@ -328,17 +321,11 @@ Public Class BooksTests
         frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("dealer1")))
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListTrades
             modMDI.gfrmMDIMain = lobjMDI
-            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
-            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-            Try
+            WithBookColumns(Sub()
                 lobjBook.Show()
                 lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"", ""}, {"", ""}))
                 Assert.Equal({"TBQ = 250", "TBV = 610000", "TSQ = 0", "NQ =250", "BAP = " & FormatNumber(2440, 2), "TTV = 610000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbarTotalSell.Text, lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), ToolStripStatusLabel).Text})
-            Finally
-                modMDI.gfrmMDIMain = Nothing
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
-            End Try
+            End Sub)
         End Using
     End Sub
 

@@ -47,17 +47,11 @@ Public Class MarginsTests
         modMDI.gblnZALROROSelf = False
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
             modMDI.gfrmMDIMain = lobjMDI
-            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
-            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-            Try
+            BooksTests.WithBookColumns(Sub()
                 lobjPositions.Show()
                 Assert.Null(AdminTests.MessageOf(Sub() lobjPositions.RefreshForm(POSITIONS, "")))
                 Assert.Equal("Net Value =30,910.00", CType(GetType(frmListNetPosition).GetProperty("sbpNetValue", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(lobjPositions), ToolStripItem).Text)
-            Finally
-                modMDI.gfrmMDIMain = Nothing
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
-            End Try
+            End Sub)
         End Using
     End Sub
 

@@ -48,24 +48,21 @@ Public Class SelfBooksTests
             modMDI.gfrmMDIMain = lobjMDI
             modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
             DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
-            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
-            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             Try
-                lobjBook.Show()
-                lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
-                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                Assert.Equal(2, lobjList.GetItemCount)
-                Assert.Equal({5, 3}, {CInt(lobjBook.GetValue(KeyMaps.KeyMapConstants.TOTALQTY)), CInt(lobjBook.GetValue(KeyMaps.KeyMapConstants.TOTALPENDINGQTY))})
-                lobjList.SetFocusNSelection(0, True)
-                AdminTests.MessageOf(Sub() lobjBook.CancelOrderNew(False))
-                Assert.Equal(2, lobjRequests.Count)
-                Assert.StartsWith("/DeleteOrder?", lobjRequests(0))
-                Assert.Contains("oeid=" & lobjList.GetItemAt(0, lobjList.GetColumnIndex("OEID")) & "&", lobjRequests(0).ToLower)
-                Assert.StartsWith("/DeltaDownloadOrders?OEID=2&", lobjRequests(1))
+                BooksTests.WithBookColumns(Sub()
+                    lobjBook.Show()
+                    lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
+                    Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Assert.Equal(2, lobjList.GetItemCount)
+                    Assert.Equal({5, 3}, {CInt(lobjBook.GetValue(KeyMaps.KeyMapConstants.TOTALQTY)), CInt(lobjBook.GetValue(KeyMaps.KeyMapConstants.TOTALPENDINGQTY))})
+                    lobjList.SetFocusNSelection(0, True)
+                    AdminTests.MessageOf(Sub() lobjBook.CancelOrderNew(False))
+                    Assert.Equal(2, lobjRequests.Count)
+                    Assert.StartsWith("/DeleteOrder?", lobjRequests(0))
+                    Assert.Contains("oeid=" & lobjList.GetItemAt(0, lobjList.GetColumnIndex("OEID")) & "&", lobjRequests(0).ToLower)
+                    Assert.StartsWith("/DeltaDownloadOrders?OEID=2&", lobjRequests(1))
+                End Sub)
             Finally
-                modMDI.gfrmMDIMain = Nothing
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
                 modMDI.gobjTransactionConn.Close()
                 modMDI.gobjTransactionConn = lobjOldConnections(0)
                 modMDI.gobjOrdTransactionConn = lobjOldConnections(1)
@@ -129,20 +126,17 @@ Public Class SelfBooksTests
         modMDI.gobjTrdTransactionConn = modMDI.gobjTransactionConn
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListOrders
             modMDI.gfrmMDIMain = lobjMDI
-            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
-            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             Try
-                lobjBook.Show()
-                lobjBook.showCombinedBook(True)
-                lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
-                Assert.Equal(1, CType(lobjBook.Controls.Find("ctlTradeInheritedListview", True)(0), InheritedList.InheritedVirtualListfast).GetItemCount)
-                Dim larrTexts() As String = CType(lobjBook.Controls.Find("sbarStatusStrip", True)(0), Windows.Forms.StatusStrip).Items.Cast(Of Windows.Forms.ToolStripItem).Select(Function(i) i.Text).ToArray
-                Assert.Contains("Tot. No. of Trades = 1", larrTexts)
-                Assert.Contains("Tot.Trd.Val.=10000", larrTexts)
+                BooksTests.WithBookColumns(Sub()
+                    lobjBook.Show()
+                    lobjBook.showCombinedBook(True)
+                    lobjBook.ListOrders(True, False, "", "", "", "", "", "", Nothing)
+                    Assert.Equal(1, CType(lobjBook.Controls.Find("ctlTradeInheritedListview", True)(0), InheritedList.InheritedVirtualListfast).GetItemCount)
+                    Dim larrTexts() As String = CType(lobjBook.Controls.Find("sbarStatusStrip", True)(0), Windows.Forms.StatusStrip).Items.Cast(Of Windows.Forms.ToolStripItem).Select(Function(i) i.Text).ToArray
+                    Assert.Contains("Tot. No. of Trades = 1", larrTexts)
+                    Assert.Contains("Tot.Trd.Val.=10000", larrTexts)
+                End Sub)
             Finally
-                modMDI.gfrmMDIMain = Nothing
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
                 modMDI.gobjTransactionConn.Close()
                 modMDI.gobjTransactionConn = lobjOldConnections(0)
                 modMDI.gobjOrdTransactionConn = lobjOldConnections(1)
