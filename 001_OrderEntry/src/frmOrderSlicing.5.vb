@@ -437,7 +437,8 @@ Partial Public Class frmOrderSlicing
 
     ''' <summary>
     ''' Saves the strategy of the slicing with the quote strategies of the session's local SQL
-    ''' Server; False, with the message shown, when it is not kept (one a scrip, as those are).
+    ''' Server; False, with the message shown, when it is not kept (one a scrip, as those are): the
+    ''' slices go either way.
     ''' </summary>
     Private Function Process(Optional ByVal plngNoOfRounds As Long = 0, Optional ByVal plngDuration As Double = 0) As Boolean
         Dim lobjStrategyDetails As New ZALRORO.OrderSlicingDetails
@@ -561,7 +562,7 @@ Partial Public Class frmOrderSlicing
             ' apart.
             mobjThread.Name = "OrderSlicing" & mlngToken & "^" & mstrExchangeString & "^" & mstrMarketString
             mobjThread.SetApartmentState(ApartmentState.STA)
-            If (gblnZALROROSelf OrElse gblnZALROROAll) AndAlso Not AutoQuoteEntry() Then Exit Sub
+            If gblnZALROROSelf OrElse gblnZALROROAll Then AutoQuoteEntry()
             mobjThread.Start(arrstrParmeter)
 
             pnlSlicingIndicator.Visible = True

@@ -22,7 +22,8 @@ Partial Public Class frmQuoteOrderEntry
 #End Region
 
 #Region "Private Declarations"
-
+    ' The window's own thread: under Mono a window shown modal and then hidden has no handle to post through.
+    Private ReadOnly mobjWindowContext As SynchronizationContext = SynchronizationContext.Current
 #End Region
 
 #Region "Private Sub"
@@ -174,11 +175,11 @@ Partial Public Class frmQuoteOrderEntry
     ''' <summary>
     ''' An empty or blank message means the strategy ended without an error. Either way the status
     ''' returns to "I", which re-enables only Start through lblStatus_TextChanged. Raised on the
-    ''' strategy's thread, it is posted to the window's own thread.
+    ''' strategy's thread, it is posted to the window's own thread, hidden or not.
     ''' </summary>
     Private Sub HandleValidation(ByVal pstrMessage As String)
         If Me.InvokeRequired Then
-            Me.BeginInvoke(New Action(Of String)(AddressOf HandleValidation), pstrMessage)
+            mobjWindowContext.Post(Sub(pobjState) HandleValidation(pstrMessage), Nothing)
             Exit Sub
         End If
         If pstrMessage Is Nothing OrElse pstrMessage.Trim.Length = 0 Then

@@ -11,53 +11,97 @@ Partial Public Class OrderEntryTests
 
     ''' <summary>
     ''' A slicing placed in the session (two rounds of 4, by hand at 2450) is kept as a strategy
-    ''' with the quote strategies, and each of its slices is sent.
+    ''' with the quote strategies, and each of its slices is sent; so are those of the scrip's next
+    ''' slicing, which is not kept (one strategy a scrip).
     ''' </summary>
     <Fact>
     Public Sub AnOrderSlicingPlacedInAZALROROSessionIsKeptAsAStrategy()
-        Dim lobjSlice As OrderEntry.CashOrderEntry = CashOrder("4", "2450")
+        Dim lobjFirst As OrderEntry.CashOrderEntry = CashOrder("4", "2450"), lobjNext As OrderEntry.CashOrderEntry = CashOrder("4", "2450")
         modMDI.OpenSQLExpressConnections()
-        Try
-            modMDI.gstrTransactionPwd = "trader1trans"
-            Dim lobjRequests As New List(Of String)
-            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjForm As New frmOrderSlicing
-                ' The variables that Slice reads from the screen.
-                Dim lobjVariables As New Dictionary(Of String, Object) From {{"mobjOrderEntry", New ArrayList From {lobjSlice}}, {"mstrSliceType", "Limited Rounds"},
-                    {"mlngRounds", 2L}, {"mlngQuantityToSlice", 4L}, {"mintExchangeId", 1}, {"mintMarketId", 1}, {"mlngToken", 500325L}, {"mstrSymbol", "ALPHA"},
-                    {"mstrSeries", "EQ"}, {"mstrExchangeString", "ZALVITRO"}, {"mstrMarketString", "Equity"}, {"mstrLoginID", "CLIENT1"}, {"mstrBuySellString", Constants.General.BUY}, {"mstrPriceType", "MANUAL"}, {"mdecPrice", 2450D}}
-                For Each lobjVariable As KeyValuePair(Of String, Object) In lobjVariables
-                    GetType(frmOrderSlicing).GetField(lobjVariable.Key, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjForm, lobjVariable.Value)
-                Next
-                GetType(frmOrderSlicing).GetMethod("btnStart_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})
-                Assert.True(CType(GetType(frmOrderSlicing).GetField("mobjThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjForm), Threading.Thread).Join(20000))
-                ' Each slice goes out with a reply delegate: the last request may come after the thread.
-                Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) < 2 AndAlso Now < ldteGiveUp
-                    Application.DoEvents()
-                End While
-            End Using
-            Dim lobjOrders As List(Of String) = lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).ToList
-            Assert.Equal(2, lobjOrders.Count)
-            Assert.All(lobjOrders, Sub(r) Assert.Contains("OEVolume=2&", r))
-            Using lobjCommand As New SqlCommand("SELECT Strategy_Name, Qty, No_of_Rounds FROM QuoteMaster WHERE CreatedBy = @UserId AND Token = @Token", modMDI.gobjQuoteEntryConn)
-                lobjCommand.Parameters.AddWithValue("@UserId", 7)
-                lobjCommand.Parameters.AddWithValue("@Token", 500325)
-                Using lobjReader As SqlDataReader = lobjCommand.ExecuteReader()
-                    Assert.True(lobjReader.Read())
-                    Assert.Equal({"SLICE ALPHA", "4", "2"}, {CStr(lobjReader(0)), CStr(lobjReader(1)), CStr(lobjReader(2))})
+        Dim lobjAnswered As New List(Of String)
+        Using lobjTimer As Timer = Answering(lobjAnswered)
+            Try
+                Assert.All(PlaceSlices(lobjFirst, 2, 4, 1, 500325), Sub(r) Assert.Contains("OEVolume=2&", r))
+                Assert.All(PlaceSlices(lobjNext, 2, 4, 1, 500325), Sub(r) Assert.Contains("OEVolume=2&", r))
+                Assert.Contains(lobjAnswered, Function(a) a.Contains("Strategy for the user already exists."))
+                Using lobjCommand As New SqlCommand("SELECT Strategy_Name, Qty, No_of_Rounds FROM QuoteMaster WHERE CreatedBy = @UserId AND Token = @Token", modMDI.gobjQuoteEntryConn)
+                    lobjCommand.Parameters.AddWithValue("@UserId", 7)
+                    lobjCommand.Parameters.AddWithValue("@Token", 500325)
+                    Using lobjReader As SqlDataReader = lobjCommand.ExecuteReader()
+                        Assert.True(lobjReader.Read())
+                        Assert.Equal({"SLICE ALPHA", "4", "2"}, {CStr(lobjReader(0)), CStr(lobjReader(1)), CStr(lobjReader(2))})
+                        Assert.False(lobjReader.Read())
+                    End Using
                 End Using
-            End Using
-        Finally
-            EndSQLExpressSession()
-        End Try
+            Finally
+                EndSQLExpressSession()
+            End Try
+        End Using
     End Sub
+
+    ''' <summary>
+    ''' A future sliced in three rounds of 750: each slice carries the whole quantity as its
+    ''' disclosed quantity, as the slicing gives it to a derivative, and goes with its own 250.
+    ''' </summary>
+    <Fact>
+    Public Sub EachSliceOfASlicedFutureIsSent()
+        Dim lobjFuture As OrderEntry.DerivativesOrderEntry = FutureOrder("750", "100")
+        lobjFuture.DisclosedVolume = "750"
+        ' A trader's session: the slicing is kept as a strategy only in a ZALRORO session.
+        modMDI.gblnZALROROSelf = False
+        Assert.All(PlaceSlices(lobjFuture, 3, 750, 2, 800001), Sub(r) Assert.Contains("OEVolume=250&", r))
+    End Sub
+
+    ''' <summary>
+    ''' Place of Order Slicing on the variables that Slice reads from the screen: rounds of one entry
+    ''' by hand at its price; the orders the server got, one a round.
+    ''' </summary>
+    Private Shared Function PlaceSlices(ByVal pobjEntry As OrderEntry.OrderInfo, ByVal plngRounds As Long, ByVal plngQuantity As Long, ByVal pintMarketId As Integer, ByVal plngToken As Long) As List(Of String)
+        modMDI.gstrTransactionPwd = "trader1trans"
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjForm As New frmOrderSlicing
+            ' The session's user, as the screen's Load gives it.
+            lobjForm.ctlLoginBackOfficeID.LoginDetails = modMDI.gobjUtilityLoginDetails
+            Dim lobjVariables As New Dictionary(Of String, Object) From {{"mobjOrderEntry", New ArrayList From {pobjEntry}}, {"mstrSliceType", "Limited Rounds"},
+                {"mlngRounds", plngRounds}, {"mlngQuantityToSlice", plngQuantity}, {"mintExchangeId", 1}, {"mintMarketId", pintMarketId}, {"mlngToken", plngToken}, {"mstrSymbol", "ALPHA"},
+                {"mstrSeries", "EQ"}, {"mstrExchangeString", "ZALVITRO"}, {"mstrMarketString", "Equity"}, {"mstrLoginID", "CLIENT1"}, {"mstrBuySellString", pobjEntry.BuySellIndicator}, {"mstrPriceType", "MANUAL"}, {"mdecPrice", CDec(pobjEntry.Price)}}
+            For Each lobjVariable As KeyValuePair(Of String, Object) In lobjVariables
+                GetType(frmOrderSlicing).GetField(lobjVariable.Key, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjForm, lobjVariable.Value)
+            Next
+            GetType(frmOrderSlicing).GetMethod("btnStart_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})
+            Assert.True(CType(GetType(frmOrderSlicing).GetField("mobjThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjForm), Threading.Thread).Join(20000))
+            ' Each slice goes out with a reply delegate: the last request may come after the thread.
+            Dim ldteGiveUp As Date = Now.AddSeconds(10)
+            While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) < plngRounds AndAlso Now < ldteGiveUp
+                Application.DoEvents()
+            End While
+        End Using
+        Dim lobjOrders As List(Of String) = lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).ToList
+        Assert.Equal(CInt(plngRounds), lobjOrders.Count)
+        Return lobjOrders
+    End Function
+
+    ''' <summary>A timer, started, that answers each message as the user does (Yes or OK) and notes its texts.</summary>
+    Private Shared Function Answering(ByVal pobjAnswered As List(Of String)) As Timer
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                       Dim lobjButton As Button = If(lobjDialog Is Nothing, Nothing, StartTests.Buttons(lobjDialog).FirstOrDefault(Function(b) b.Visible AndAlso (b.Text = "Yes" OrElse b.Text = "OK")))
+                                       If lobjButton Is Nothing Then Exit Sub
+                                       pobjAnswered.Add(String.Join("|", Texts(lobjDialog)))
+                                       lobjButton.PerformClick()
+                                   End Sub
+        lobjTimer.Start()
+        Return lobjTimer
+    End Function
 
     ''' <summary>
     ''' An auto quote strategy of two rounds made in a new strategy window of the strategies list, as
     ''' its New joins them: Save keeps it and the list shows it, Start sends its buy and sell quotes and
     ''' it runs, in the list and in its kept row, its buy traded (the trade stream's message to the main
     ''' window) is executed in its window, the list and its kept row, Stop ends it and keeps it inactive;
-    ''' so does the session's end (Log Out, and Exit alike).
+    ''' so does the session's end (Log Out, and Exit alike), with its window shown by the list's New and
+    ''' hidden, and its end is told.
     ''' </summary>
     <Theory>
     <InlineData(False)>
@@ -76,16 +120,7 @@ Partial Public Class OrderEntryTests
                 End If
             End Using
             modMDI.gstrTransactionPwd = "trader1trans"
-            ' Answers each message as the user does.
             Dim lobjAnswered As New List(Of String)
-            Dim lobjTimer As New Timer With {.Interval = 50}
-            AddHandler lobjTimer.Tick, Sub()
-                                           Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
-                                           Dim lobjButton As Button = If(lobjDialog Is Nothing, Nothing, StartTests.Buttons(lobjDialog).FirstOrDefault(Function(b) b.Visible AndAlso (b.Text = "Yes" OrElse b.Text = "OK")))
-                                           If lobjButton Is Nothing Then Exit Sub
-                                           lobjAnswered.Add(String.Join("|", Texts(lobjDialog)))
-                                           lobjButton.PerformClick()
-                                       End Sub
             ' A column kept in its newest row, under the lock that its thread writes its rounds under.
             Dim lobjKept As Func(Of String, String) = Function(pstrColumn)
                                                             SyncLock modMDI.gobjQuoteEntryConn
@@ -97,35 +132,54 @@ Partial Public Class OrderEntryTests
                                                             End SyncLock
                                                         End Function
             Dim lobjRequests As New List(Of String)
-            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjMDI As New frmMDI, lobjStrategies As New frmQuoteStrategies, lobjEntry As New frmQuoteOrderEntry
-                lobjTimer.Start()
+            Dim lobjEntry As frmQuoteOrderEntry = Nothing
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjMDI As New frmMDI, lobjStrategies As New frmQuoteStrategies
+                Dim lobjTimer As Timer = Answering(lobjAnswered)
                 Try
                     lobjStrategies.Show()
-                    ' As the list's New joins its strategy window to it.
-                    lobjEntry.IsManulaEntry = False
-                    lobjEntry.Mode = 1
-                    For Each lobjHandler As KeyValuePair(Of String, String) In New Dictionary(Of String, String) From {{"SaveStrategyDetails", "SaveStrategyToDatabase"}, {"StrategyStatusChanged", "StrategyStatusChanged"}, {"RefreshBook", "FetchRecords"}}
-                        Dim lobjEvent As EventInfo = GetType(frmQuoteOrderEntry).GetEvent(lobjHandler.Key)
-                        lobjEvent.AddEventHandler(lobjEntry, [Delegate].CreateDelegate(lobjEvent.EventHandlerType, lobjStrategies, lobjHandler.Value))
-                    Next
-                    lobjEntry.Show()
-                    lobjEntry.cboExchange.SelectedIndex = 0
-                    lobjEntry.txtStrategyName.Text = "Quote BETA"
-                    lobjEntry.ctlSymbol.Text = "BETA"
-                    lobjEntry.txtSeries.Text = "EQ"
-                    lobjEntry.ctlUserControl.SetTxtBackOfficeId = "CLIENT1"
-                    lobjEntry.txtQuantity.Text = "3"
-                    lobjEntry.txtBuyPrice.Text = "790"
-                    lobjEntry.txtSellPriceDiff.Text = "20"
-                    lobjEntry.txtSellPrice.Text = "810"
-                    lobjEntry.cboFrequency.Text = "Limited Rounds"
-                    lobjEntry.txtRounds.Text = "2"
-                    lobjEntry.txtDuration.Text = "0"
-                    lobjEntry.btnSave.PerformClick()
+                    ' Filled, saved and started in its window, as the user does.
+                    Dim lobjStart As MethodInvoker = Sub()
+                                                  lobjEntry.cboExchange.SelectedIndex = 0
+                                                  lobjEntry.txtStrategyName.Text = "Quote BETA"
+                                                  lobjEntry.ctlSymbol.Text = "BETA"
+                                                  lobjEntry.txtSeries.Text = "EQ"
+                                                  lobjEntry.ctlUserControl.SetTxtBackOfficeId = "CLIENT1"
+                                                  lobjEntry.txtQuantity.Text = "3"
+                                                  lobjEntry.txtBuyPrice.Text = "790"
+                                                  lobjEntry.txtSellPriceDiff.Text = "20"
+                                                  lobjEntry.txtSellPrice.Text = "810"
+                                                  lobjEntry.cboFrequency.Text = "Limited Rounds"
+                                                  lobjEntry.txtRounds.Text = "2"
+                                                  lobjEntry.txtDuration.Text = "0"
+                                                  lobjEntry.btnSave.PerformClick()
+                                                  lobjEntry.btnStart.PerformClick()
+                                              End Sub
+                    If pblnLogOut Then
+                        ' The list's New shows it modal; the user hides it once it runs, and under
+                        ' Mono the hidden window has no handle.
+                        lobjStrategies.BeginInvoke(New MethodInvoker(Sub()
+                                                                         lobjEntry = Application.OpenForms.OfType(Of frmQuoteOrderEntry).Single
+                                                                         Try
+                                                                             lobjStart()
+                                                                         Finally
+                                                                             lobjEntry.bntCancel.PerformClick()
+                                                                         End Try
+                                                                     End Sub))
+                        lobjStrategies.btnNew.PerformClick()
+                        Assert.False(lobjEntry.IsHandleCreated)
+                    Else
+                        ' As the list's New joins its strategy window to it.
+                        lobjEntry = New frmQuoteOrderEntry With {.IsManulaEntry = False, .Mode = 1}
+                        For Each lobjHandler As KeyValuePair(Of String, String) In New Dictionary(Of String, String) From {{"SaveStrategyDetails", "SaveStrategyToDatabase"}, {"StrategyStatusChanged", "StrategyStatusChanged"}, {"RefreshBook", "FetchRecords"}}
+                            Dim lobjEvent As EventInfo = GetType(frmQuoteOrderEntry).GetEvent(lobjHandler.Key)
+                            lobjEvent.AddEventHandler(lobjEntry, [Delegate].CreateDelegate(lobjEvent.EventHandlerType, lobjStrategies, lobjHandler.Value))
+                        Next
+                        lobjEntry.Show()
+                        lobjStart()
+                    End If
                     Assert.Contains(lobjAnswered, Function(a) a.Contains("Successfully Saved"))
                     Dim lobjRow As ListViewItem = lobjStrategies.ctlInheritedList.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(frmQuoteStrategies.QuoteStrategyColumns.StrategyName).Text = "QUOTE BETA")
                     Assert.Equal("500112", lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Token).Text)
-                    lobjEntry.btnStart.PerformClick()
                     Dim ldteGiveUp As Date = Now.AddSeconds(10)
                     While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) < 2 AndAlso Now < ldteGiveUp
                         Application.DoEvents()
@@ -169,6 +223,7 @@ Partial Public Class OrderEntryTests
                 Finally
                     lobjTimer.Stop()
                     modMDI.gobjfrmQuoteStrategies = Nothing
+                    If lobjEntry IsNot Nothing Then lobjEntry.Dispose()
                 End Try
             End Using
             Assert.Equal("I", lobjKept("Status"))

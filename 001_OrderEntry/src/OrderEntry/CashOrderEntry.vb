@@ -159,7 +159,8 @@ Namespace OrderEntry
                     pstrMessage = ValidateTriggerPrice(pobjOrder.BuySellIndicator, pobjOrder.Price, pobjOrder.TriggerPrice, lblnStopLoss)
                     pintPropertyId = enumOrderEntryControls.StopLoss
                 End If
-                If pstrMessage = "" AndAlso Val(pobjOrder.DisclosedVolume) > 0 Then
+                ' The cash entry's rule: a derivative slice carries its whole order's quantity (frmOrderSlicing).
+                If pstrMessage = "" AndAlso Val(pobjOrder.DisclosedVolume) > 0 AndAlso TypeOf pobjOrder Is CashOrderEntry Then
                     pstrMessage = CashOrderEntry.ValidateDQ(CLng(Val(pobjOrder.Volume)), CLng(Val(pobjOrder.DisclosedVolume)))
                     pintPropertyId = enumOrderEntryControls.DisclosedVolume
                 End If
