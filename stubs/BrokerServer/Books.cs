@@ -16,7 +16,7 @@ namespace BrokerServer
 {
     public partial class Servlets
     {
-        static readonly string[] ORDER_BOOK_FIELDS = { "OEID", "Exch", "Market", "Segment", "OEToken", "Symbol", "Ser", "Buy/Sell", "Qty", "Pending Qty", "OEVolumeFilledToday", "Price", "Value", "Status", "Client Id", "User/Admin", "Ex. Order No", "Internal Ref. No.", "Book", "Pro Cli", "Entry Date Time", "Last Modified" };
+        static readonly string[] ORDER_BOOK_FIELDS = { "OEID", "Exch", "Market", "Segment", "OEToken", "Symbol", "Ser", "Buy/Sell", "Qty", "Pending Qty", "OEVolumeFilledToday", "Price", "Value", "Status", "Client Id", "User/Admin", "Ex. Order No", "Internal Ref. No.", "Book", "Use Retn", "Pro Cli", "Entry Date Time", "Last Modified" };
         static readonly string[] TRADE_BOOK_FIELDS = { "TRID", "Trd No.", "Ord. No", "Exch", "Market", "Segment", "Token", "Symbol", "Series", "Buy/Sell", "Qty", "Price", "Value", "ClientId", "User/Admin", "Time", "Inst Type", "MarketLot" };
         static readonly string[] EXCHANGE_NAMES = { "All", "ZALVITRO", "NSE", "NCDEX", "NMCE", "MCX", "DGCX", "USE" };
         static readonly string[] MARKET_NAMES = { "All", "Equity", "Derivative", "Commodities", "Currency" };
@@ -47,6 +47,7 @@ namespace BrokerServer
                 lobjRow["User/Admin"] = lobjOrder["OEUSLOGINID"];
                 lobjRow["Ex. Order No"] = lobjRow["Internal Ref. No."] = lobjOrder["OEOrderNumber"];
                 lobjRow["Book"] = "1";
+                lobjRow["Use Retn"] = Field(lobjOrder, "OEGTC");
                 lobjRow["Pro Cli"] = lobjOrder["OEProClientIndicator"];
                 lobjRow["Entry Date Time"] = lobjOrder["OEEntryDateTime"];
                 lobjRow["Last Modified"] = lobjOrder["OELastModifiedDateTime"];

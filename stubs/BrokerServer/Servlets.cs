@@ -247,6 +247,7 @@ namespace BrokerServer
             lobjOrder["OEPrice"] = Text(pdecPrice);
             lobjOrder["OEStatus"] = PENDING;
             lobjOrder["OEProClientIndicator"] = pobjParameters["OEProClientIndicator"] ?? "1";
+            lobjOrder["OEGTC"] = pobjParameters["GTC"] ?? "";
             lobjOrder["OEEntryDateTime"] = lobjOrder["OELastModifiedDateTime"] = Now();
             mobjStore.Table("Order").Add(lobjOrder);
             return lobjOrder;
@@ -264,6 +265,7 @@ namespace BrokerServer
             if (lstrCheck != null) return BrokerServer.Answer.Failure(lstrCheck);
             lobjOrder["OEVolume"] = lobjOrder["OEVolumeRemaining"] = Text(ldecVolume);
             lobjOrder["OEPrice"] = Text(ldecPrice);
+            if (pobjParameters["GTC"] != null) lobjOrder["OEGTC"] = pobjParameters["GTC"];
             lobjOrder["OELastModifiedDateTime"] = Now();
             Changed(lobjOrder);
             Match(lobjContract);

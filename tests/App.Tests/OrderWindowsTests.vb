@@ -134,4 +134,69 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>A pending ZALVITRO future of ALPHA in the regular book (Book 1) with its validity, as the order book lists it, and the totals record.</summary>
+    Private Const FUTURE_BOOK As String = "0||2|12~OEID|Exch|Market|OEToken|Book|Use Retn|Symbol|Buy/Sell|Qty|Pending Qty|Price|Client Id~N|S|S|N|S|S|S|S|N|N|N|S" &
+        "~40|80|80|60|40|40|80|60|40|80|60|60~1|2|3|4|5|6|7|8|9|10|11|12~4|ZALVITRO|Derivative|600001|1|GFD|ALPHA|Buy|250|250|2000|CLIENT1~||||||||250|250||"
+
+    ''' <summary>
+    ''' Modify in the order book on a pending future: its window shows the order's own order type,
+    ''' validity and price, and the new price goes out as the order's modification, which closes it.
+    ''' </summary>
+    <Fact>
+    Public Sub AFutureOfTheBookOpensForModificationAtItsOrderTypeAndValidityAndIsModified()
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, FUTURE_BOOK), lobjMDI As New frmMDI
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
+                        "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1,1^1^2^2|"))
+            modMDI.gblnZALROROSelf = False
+            modMDI.UpdateOrderSettings()
+            modMDI.gstrTransactionPwd = "trader1trans"
+            ' Close on submit, as the user settings have it unless changed.
+            Dim lblnCloseOnSubmit As Boolean = modMDI.gblnCloseOnSubmit
+            modMDI.gblnCloseOnSubmit = True
+            BooksTests.WithBookColumns(Sub()
+                                           modMDI.gfrmMDIMain = lobjMDI
+                                           LoginTests.ShowWithoutLogin(lobjMDI)
+                                           ' The future's ask on the market is 2465, which a new limit order would take.
+                                           lobjMDI.UpdatePriceHash("0|1|2|600001|0|0|2464|2464|10|2465|10|1|250|2450")
+                                           Try
+                                               Dim lobjBook As New frmListOrders With {.MdiParent = lobjMDI}
+                                               lobjBook.Show()
+                                               lobjBook.RefreshForm(FUTURE_BOOK, "")
+                                               lobjBook.EditOrder()
+                                               Dim lobjForm As frmFloatingOrder = modMDI.gfrmFloatingOrder
+                                               Assert.Equal({"Limit", "GFD", "2000.00"}, {Find(Of Windows.Forms.Control)(lobjForm, "cboBookType").Text, Find(Of Windows.Forms.Control)(lobjForm, "cboRetensionStatus").Text,
+                                                            Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text})
+                                               Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "2010"
+                                               Try
+                                                   CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellFuturesControl).SaveOrder()
+                                               Catch ex As EntryPointNotFoundException
+                                                   ' The focus moved back through user32 once the order is sent, missing under Mono.
+                                               End Try
+                                               Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                                               While Received(lobjRequests, Function(r) r.Contains("/EditOrder?")) = 0 AndAlso Now < ldteGiveUp
+                                                   Windows.Forms.Application.DoEvents()
+                                               End While
+                                               Assert.Contains("&OEPrice=2010&", "&" & lobjRequests.Single(Function(r) r.Contains("/EditOrder?")) & "&")
+                                               Assert.False(lobjForm.Visible)
+                                           Finally
+                                               For Each lobjOwned As Windows.Forms.Form In lobjMDI.OwnedForms
+                                                   lobjOwned.Dispose()
+                                               Next
+                                               modMDI.gfrmFloatingOrder = Nothing
+                                               modMDI.gblnMDIClosing = False
+                                               modMDI.gblnCloseOnSubmit = lblnCloseOnSubmit
+                                               modMDI.DisConnectSQLLiteMasters()
+                                           End Try
+                                       End Sub)
+        End Using
+    End Sub
+
 End Class

@@ -290,7 +290,8 @@ Namespace OrderEntry
         Private Sub SetValuesToControl(ByVal pblnAddOrderEntry As Boolean)
             ' Naming the contract runs ctlContractSelector_SymValueChanged, which takes the contract
             ' the selector shows (the previous one, as the instrument is named) and starts it at
-            ' price 0: the order's own contract and prices are kept across it.
+            ' price 0, and a modification's order type takes the market's price: the order's own
+            ' contract and prices are kept across both.
             Dim lstrPrice As String = mobjOrderEntry.Price, lstrTriggerPrice As String = mobjOrderEntry.TriggerPrice
             Dim lstrSymbol As String = mobjOrderEntry.Symbol, lstrExpiryDate As String = mobjOrderEntry.ExpiryDate
             Dim lstrStrikePrice As String = mobjOrderEntry.StrikePrice, lstrOptionType As String = mobjOrderEntry.OptionType
@@ -299,6 +300,11 @@ Namespace OrderEntry
             ctlContractSelector.ExpiryDate = lstrExpiryDate
             ctlContractSelector.DisplayStrikePrice = lstrStrikePrice
             ctlContractSelector.OptionType = lstrOptionType
+            If Not pblnAddOrderEntry Then
+                If mobjOrderEntry.BookType <> "" Then cboBookType.Text = mobjOrderEntry.BookType
+                If mobjOrderEntry.OrderRetentionStatus <> "" Then cboRetensionStatus.Text = mobjOrderEntry.OrderRetentionStatus
+                ctlBackOfficeId.SetTxtBackOfficeId = mobjOrderEntry.BackOfficeId
+            End If
             mobjOrderEntry.Price = lstrPrice
             mobjOrderEntry.TriggerPrice = lstrTriggerPrice
             txtVolume.Text = mobjOrderEntry.Volume
@@ -306,11 +312,6 @@ Namespace OrderEntry
             txtTriggerPrice.Text = mobjOrderEntry.TriggerPrice
             txtDisclosedVolume.Text = mobjOrderEntry.DisclosedVolume
             SetBuySellIndicatorColor()
-            If Not pblnAddOrderEntry Then
-                If mobjOrderEntry.BookType <> "" Then cboBookType.Text = mobjOrderEntry.BookType
-                If mobjOrderEntry.GoodTillCancel <> "" Then cboRetensionStatus.Text = mobjOrderEntry.GoodTillCancel
-                ctlBackOfficeId.SetTxtBackOfficeId = mobjOrderEntry.BackOfficeId
-            End If
         End Sub
 
         Private Sub DisabledScripChangingControls()

@@ -467,10 +467,11 @@ Namespace OrderEntry
             Set(Value As String)
                 ' MarketID is derived from the Market already stored, so Market must be set before
                 ' BookType. In that market the value is kept as given, and Nothing is stored
-                ' unchanged, unlike in the string setters that trim.
+                ' unchanged, unlike in the string setters that trim. A regular lot is the book's 1
+                ' (Limit's id) as well as the 5 that a cash order is sent with.
                 If (MarketID = Constants.General.MKT_OFS_VALUE) Then
                     mstrBookType = Value
-                ElseIf Value = CStr(Constants.General.ORDER_TYPE_RL_VALUE) Then
+                ElseIf Value = CStr(Constants.General.ORDER_TYPE_RL_VALUE) OrElse Value = CStr(Constants.General.ORDER_TYPE_LIMIT_VALUE) Then
                     mstrBookType = Constants.General.ORDER_TYPE_LIMIT
                 ElseIf Value = CStr(Constants.General.ORDER_TYPE_SL_VALUE) Then
                     mstrBookType = Constants.General.ORDER_TYPE_SL
