@@ -246,6 +246,8 @@ Public Class frmMDI
         If pblnAsk AndAlso MessageBox.Show(Me, "Do you want to log out?", gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
         tmrLock.Stop()
         EndSession()
+        ' The next login gives its own transaction password.
+        gstrTransactionPwd = ""
         ' A screen that cancels its close to be reused only hides: it goes too, so that no screen
         ' of this user stays for the next; the order windows and the scrip bar, one a session, hide.
         For Each lobjChild As Form In Me.MdiChildren

@@ -216,4 +216,36 @@ Public Class LogOutNextUserTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The log out forgets the last user's transaction password: the next login's first order asks
+    ''' for its own, and with the prompt closed it is not sent.
+    ''' </summary>
+    <Fact>
+    Public Sub TheNextLoginsFirstOrderAsksForItsTransactionPassword()
+        LoginTests.LogIn()
+        modMDI.gstrTransactionPwd = "trader1trans"
+        Dim lintPrompts As Integer = 0
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       For Each lobjPrompt As frmLockTerminal In Application.OpenForms.OfType(Of frmLockTerminal)().ToList
+                                           lintPrompts += 1
+                                           lobjPrompt.Close()
+                                       Next
+                                   End Sub
+        Using lobjMDI As New frmMDI
+            modMDI.gfrmMDIMain = lobjMDI
+            LoginTests.ShowWithoutLogin(lobjMDI)
+            Try
+                LogOut(lobjMDI)
+                lobjTimer.Start()
+                Assert.False(New OrderEntry.CashOrderEntry().ValidateTransactionPwd())
+                Assert.Equal(1, lintPrompts)
+            Finally
+                lobjTimer.Stop()
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gblnMDIClosing = False
+            End Try
+        End Using
+    End Sub
+
 End Class
