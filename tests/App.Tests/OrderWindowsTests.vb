@@ -199,4 +199,61 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Buy, the transaction password prompt closed with its close box: nothing is sent, and the
+    ''' quantity and price changed after it go out on the next Buy, the password given.
+    ''' </summary>
+    <Fact>
+    Public Sub AnOrderWhosePasswordPromptIsClosedGoesOutAsChangedOnTheNextBuy()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Dim lintPrompts As Integer = 0
+        Dim lobjTimer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       For Each lobjPrompt As frmLockTerminal In Windows.Forms.Application.OpenForms.OfType(Of frmLockTerminal)().ToList
+                                           lintPrompts += 1
+                                           If lintPrompts > 1 Then
+                                               Find(Of Windows.Forms.Control)(lobjPrompt, "txtPassword").Text = "trader1trans"
+                                               Find(Of Windows.Forms.Button)(lobjPrompt, "btnLogin").PerformClick()
+                                           Else
+                                               lobjPrompt.Close()
+                                           End If
+                                       Next
+                                   End Sub
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1", "INSERT INTO Securities VALUES (1, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', 'A', 1);",
+                        Function() New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .Token = 500325, .Symbol = "ALPHA", .BackOfficeId = "CLIENT1"})
+                    modMDI.gstrTransactionPwd = ""
+                    modMDI.gfrmMDIMain = New frmMDI
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Transaction password valid|0", "0|Order placed")
+                        lobjTimer.Start()
+                        For Each lstrOrder As String() In {New String() {"1", "2460.45"}, New String() {"10", "2400"}}
+                            Find(Of Windows.Forms.Control)(lobjForm, "txtVolume").Text = lstrOrder(0)
+                            Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = lstrOrder(1)
+                            Try
+                                Find(Of Windows.Forms.Button)(lobjForm, "btnSaveOrder").PerformClick()
+                            Catch ex As EntryPointNotFoundException
+                                ' The focus moved back through user32 once the order is sent, missing under Mono.
+                            End Try
+                            Assert.Equal(0, Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?") AndAlso r.Contains("&OEVolume=1&")))
+                        Next
+                        Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                        While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) = 0 AndAlso Now < ldteGiveUp
+                            Windows.Forms.Application.DoEvents()
+                        End While
+                    End Using
+                    Dim lstrSent As String = "&" & lobjRequests.Single(Function(r) r.StartsWith("/AddOrder?")) & "&"
+                    Assert.True(lstrSent.Contains("&OEVolume=10&") AndAlso lstrSent.Contains("&OEPrice=2400&"), lstrSent)
+                    Assert.Equal(2, lintPrompts)
+                End Using
+            Finally
+                lobjTimer.Stop()
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -201,7 +201,11 @@ Namespace OrderEntry
                 If Not lblnSentBefore AndAlso (pblnConfirmFirst OrElse modMDI.gstrOrderKey2 <> "" OrElse pobjOrder.UsedForBulkOrders) Then Return True
             End If
             If pintState <> 2 Then Return False
-            If Not pobjOrder.ValidateTransactionPwd() Then Return False
+            ' With no transaction password the order is not sent: the next save reads and checks it again.
+            If Not pobjOrder.ValidateTransactionPwd() Then
+                pintState = 1
+                Return False
+            End If
             Dim lstrServlet As String = If(pobjOrder.Mode = General.ModifyOrderEntry, OrderConstants.URL_EDIT_ORDER, OrderConstants.URL_ADD_ORDER)
             If modMDI.gblnSendOrderOverInteractiveIP Then
                 modMDI.GetDataFromInteractiveServer(lstrServlet, pobjNames(), pobjValues(), False, pobjReply, False, "")
