@@ -882,8 +882,9 @@ Public Class frmMDI
     ''' Cuts, without rounding, to the given number of decimals: 12.349 to 2 gives "12.34".
     ''' </summary>
     Public Function TruncateNumber(ByVal pdblNumber As Double, ByVal pintDecimals As Integer) As String
-        Dim ldblFactor As Double = Math.Pow(10, pintDecimals)
-        Return (Math.Truncate(pdblNumber * ldblFactor) / ldblFactor).ToString("F" & pintDecimals)
+        ' As a Decimal, so that a price such as 2460.45 (246044.99999999997 cents as a Double) keeps its last digit.
+        Dim ldecFactor As Decimal = CDec(Math.Pow(10, pintDecimals))
+        Return (Math.Truncate(CDec(pdblNumber) * ldecFactor) / ldecFactor).ToString("F" & pintDecimals)
     End Function
 
     ''' <summary>

@@ -329,6 +329,26 @@ Public Class BooksTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The trade book cuts each price to two decimals without losing its last one: a trade at
+    ''' 2460.45 (246044.99999999997 hundredths as a Double) is listed at 2460.45.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTradeBookListsAPriceToItsLastDecimal()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Const TRADES As String = "0||2|7~TRID|Exch|Market|Symbol|Buy/Sell|Qty|Price~N|S|S|S|S|N|N~40|80|80|80|60|40|60~1|2|3|4|5|6|7~1|ZALVITRO|Equity|ALPHA|BUY|1|2460.45~|||||1|"
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(New List(Of String), TRADES), lobjMDI As New frmMDI, lobjBook As New frmListTrades
+            modMDI.gfrmMDIMain = lobjMDI
+            WithBookColumns(Sub()
+                lobjBook.Show()
+                lobjBook.RefreshForm(TRADES)
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Assert.Equal("2460.45", lobjList.GetValueOfObjectAt(lobjList.GetModelObject(0), lobjList.GetColumnIndex("Price")))
+            End Sub)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PartialSquareOffOfAShortPositionHandsOnTheChosenQuantity()
         ' A net position of -300 may be closed by up to 300; 300 itself is allowed.
