@@ -7,7 +7,7 @@ namespace Constants
     {
         public static string f_Id = "CMID";
         public static string f_ExId = "CMEXID";
-        public static string f_Market = "CMMarket";
+        public static string f_Market = "CMMarketId";
         public static string f_SegmentId = "CMSegmentId";
         public static string f_PfId = "CMPFID";
         public static string f_ExpiryDate = "CMExpiryDate";

@@ -213,7 +213,7 @@ namespace Constants
         public const int EXERCISE_TYPE_DONT_VALUE = 2;
 
         // Margin types
-        public const string MARGIN_TYPE_PERCENTAGE = "Percentage";
+        public const string MARGIN_TYPE_PERCENTAGE = "PERCENTAGE";
         public const string MARGIN_TYPE_BOARDLOTAMT = "Board Lot Amount";
         public const string MARGIN_TYPE_SINGLESECURITY = "Single Security";
         public const string MARGIN_TYPE_PERCENTAGE_VALUE = "1";

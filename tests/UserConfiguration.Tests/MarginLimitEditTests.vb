@@ -1,0 +1,64 @@
+Imports UserConfiguration
+Imports Xunit
+
+Partial Public Class ScreenRulesTests
+
+    ''' <summary>
+    ''' A contract margin added for CLIENT1 on NSE's derivatives (12 percent) and edited from the
+    ''' list, on the server stand-in: the edit shows what was saved, its level, market, margin type
+    ''' and value.
+    ''' </summary>
+    <Fact>
+    Public Sub ListContractMargin_AnEditShowsTheSavedMargin()
+        BrokerStandIn.LogIn("admin1")
+        Dim lobjList As ListContractMargin = Open(New ListContractMargin)
+        lobjList.ParentForm.ClientSize = New Drawing.Size(900, 500)
+        lobjList.LoginId = "CLIENT1"
+        lobjList.BackofficeId = "CLIENT1"
+        Dim lobjRows As ListView = Part(Of ListView)(lobjList, "ctlInheritedList")
+
+        Press(lobjList, "btnAdd")
+        Part(Of ComboBox)(lobjList, "cboCMEXID").SelectedItem = "NSE"
+        Part(Of ComboBox)(lobjList, "cboCMMarketId").SelectedItem = "Derivative"
+        Part(Of TextBox)(lobjList, "txtCMValue").Text = "12"
+        Assert.Contains("Successfully Added", Press(lobjList, "btnSave"))
+        ' The list asks for its rows again and lists the answer when it comes.
+        Dim ldteGiveUp As Date = Now.AddSeconds(5)
+        While lobjRows.Items.Count = 0 AndAlso Now < ldteGiveUp
+            Application.DoEvents()
+        End While
+        lobjRows.Items.Cast(Of ListViewItem).Last().Selected = True
+        Press(lobjList, "btnEdit")
+        Assert.Equal({"USER", "Derivative", "PERCENTAGE", "12"}, {"cboUserProfilelevel", "cboCMMarketId", "cboCMMarginType", "txtCMValue"}.Select(Function(c) Part(Of Control)(lobjList, c).Text))
+        lobjList.ParentForm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A user limit added for CLIENT1 on NSE's futures and edited from the list, on the server
+    ''' stand-in: the edit shows the instrument type saved (the save keeps its first three letters).
+    ''' </summary>
+    <Fact>
+    Public Sub ListRightLimits_AnEditShowsTheSavedInstrumentType()
+        BrokerStandIn.LogIn("admin1")
+        Dim lobjList As ListRightLimits = Open(New ListRightLimits)
+        lobjList.ParentForm.ClientSize = New Drawing.Size(900, 500)
+        lobjList.BackofficeId = "CLIENT1"
+        Dim lobjRows As ListView = Part(Of ListView)(lobjList, "ctlInheritedList")
+
+        Press(lobjList, "btnAdd")
+        Part(Of ComboBox)(lobjList, "cboRLCategory").SelectedIndex = 1
+        Part(Of ComboBox)(lobjList, "cboRLExchange").SelectedItem = "NSE"
+        Part(Of ComboBox)(lobjList, "cboRLMarket").SelectedItem = "Derivative"
+        Part(Of ComboBox)(lobjList, "cboRLCommInstType").SelectedItem = "Futures"
+        For Each lobjAmount As TextBox In Part(Of Control)(lobjList, "pnlRightsControls").Controls.OfType(Of TextBox)().Where(Function(t) t.Tag IsNot Nothing AndAlso t.Tag.ToString.Length > 0)
+            lobjAmount.Text = "500000"
+        Next
+        Assert.Contains("Successfully Added", Press(lobjList, "btnSubmit"))
+
+        lobjRows.Items.Cast(Of ListViewItem).Last().Selected = True
+        Press(lobjList, "btnEdit")
+        Assert.Equal("Futures", Part(Of ComboBox)(lobjList, "cboRLCommInstType").Text)
+        lobjList.ParentForm.Close()
+    End Sub
+
+End Class
