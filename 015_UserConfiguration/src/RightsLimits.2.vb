@@ -334,9 +334,8 @@ Partial Public Class RightsLimits
 
         If Not lstrCommInstType Is Nothing Then
             If lstrCommInstType <> "" Then
-                ' The stored value is used directly as the list index. A non-numeric value or an
-                ' index outside the list throws here.
-                cboRLCommInstType.SelectedIndex = Convert.ToInt32(lstrCommInstType)
+                ' The save stores the first three letters of the item, e.g. "FUT" for Futures.
+                cboRLCommInstType.SelectedIndex = cboRLCommInstType.FindString(lstrCommInstType)
             End If
         End If
         mblnFillingOnEdit = False
