@@ -1438,15 +1438,15 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_Securities_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmSecurity With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_Contracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContract With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_ZALVITROContracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContractZALVITRO With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_ZALVITROCurrencyContracts_Clicked()
@@ -1472,7 +1472,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_GBOTContracts_Clicked()
-        OpenScreen("frmMasters")
+        Call New Search.frmContractDGCX With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_Messages_Clicked()

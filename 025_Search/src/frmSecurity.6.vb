@@ -168,11 +168,14 @@ Partial Public Class frmSecurity
     End Sub
 
     Private Sub RefreshFormWithDetails(ByVal pstrResult As String)
-        ' This switches off, for the whole application, the check that throws when a control is
-        ' touched from a thread other than its owner; the update below sets control values
-        ' directly, without Invoke.
-        Control.CheckForIllegalCrossThreadCalls = False
-        UpdateControlsWithDetailValues(pstrResult)
+        ' The answer comes on the request's own thread; the controls are filled on the form's
+        ' thread, one answer after the other (Get Security Detail asks twice, and two answers
+        ' filling the same boxes at once on their threads left each text twice under Mono).
+        If InvokeRequired Then
+            BeginInvoke(New del_RefreshForm(AddressOf RefreshFormWithDetails), pstrResult)
+        Else
+            UpdateControlsWithDetailValues(pstrResult)
+        End If
     End Sub
 
     Private Sub UpdateControlsWithDetailValues(ByVal pstrResult As String)
@@ -402,6 +405,8 @@ Partial Public Class frmSecurity
             Me.tapNSESecurity.Enabled = False
             Me.tapZALVITROSecurity.Enabled = False
             EnableDisableControls(tapSecurity.Controls, True)
+            ' Save and Cancel, off since the form was made, take the new security.
+            EnableDisableButttons(True)
             btnAddSecurity.Enabled = False
             btnEditSecurity.Enabled = False
             btnFindSymbol.Enabled = True

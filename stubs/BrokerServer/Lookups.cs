@@ -27,6 +27,7 @@ namespace BrokerServer
             { "ZALVITROContracts", new[] { "BCNID", "BCNToken", "BCNInstrumentType", "BCNSeriesCode", "BCNExpiryDate", "BCNStrikePrice", "BCNCallPut" } },
             { "ZALVITROCurrencyContracts", new[] { "BCCID", "BCCToken", "BCCInstrumentType", "BCCSeriesCode", "BCCExpiryDate", "BCCStrikePrice", "BCCOptionStyle" } },
             { "NSECurrencyContracts", new[] { "NCCID", "NCCContractToken", "NCCInstrument", "NCCSymbol", "NCCExpiryDate", "NCCStrikePrice", "NCCOptionType" } },
+            { "GBOTContracts", new[] { "GBID", "GBToken", "GBInstrumentName", "GBContractCode", "GBExpiryDate", "GBStrikePrice", "GBOptionType" } },
         };
 
         /// <summary>
@@ -40,6 +41,7 @@ namespace BrokerServer
                 : lstrName.Contains("MCXCURR") ? "MCXCurrencyContracts" : lstrName.Contains("CURR") ? "NSECurrencyContracts" : lstrName.Contains("MCX") ? "MCXContracts"
                 : lstrName.Contains("NCDEX") ? "NCDEXContracts" : lstrName.Contains("NMCE") ? "NMCEContracts" : lstrName.Contains("GBOT") || lstrName.Contains("DGCX") ? "GBOTContracts" : "Contracts";
             List<string> lobjColumns = Masters.TABLES.First(t => t[0] == lstrTable).Skip(2).ToList();
+            if (pobjParameters["DGCXID"] != null) pobjParameters["GBID"] = pobjParameters["DGCXID"]; // the GBOT (DGCX) screen names a contract's GBID so
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
             foreach (string[] larrRow in Masters.Rows(mobjStore)[lstrTable])
             {
@@ -50,7 +52,7 @@ namespace BrokerServer
             }
             if (lstrTable == "Securities") lobjColumns.Add("BSCID");
             if (pstrServlet.EndsWith("Search", StringComparison.OrdinalIgnoreCase))
-                return BrokerServer.Answer.Rows(SEARCH_FIELDS.ContainsKey(lstrTable) ? SEARCH_FIELDS[lstrTable] : lobjColumns.ToArray(), Filter(lobjRows, pobjParameters, pstrKey));
+                return BrokerServer.Answer.Rows(SEARCH_FIELDS.ContainsKey(lstrTable) ? SEARCH_FIELDS[lstrTable] : lobjColumns.ToArray(), Filter(BySymbol(lobjRows, lobjColumns.FirstOrDefault(c => c.EndsWith("Symbol") || c.EndsWith("AssetCode") || c.EndsWith("ContractCode")) ?? "", pobjParameters["symbol"]), pobjParameters, pstrKey));
             if (lstrTable != "Securities") return BrokerServer.Answer.Record("", lobjColumns, Filter(lobjRows, pobjParameters, pstrKey)); // a contract screen reads its details as a record
             return BrokerServer.Answer.Table("", lobjColumns, Filter(lobjRows, pobjParameters, pstrKey));
         }

@@ -1,7 +1,7 @@
 // Stand-in for the broker's server (not part of the product): the masters it hands out, made from
 // its Contract table. Equities (market 1) of ZALVITRO (exchange 1) and NSE (2) become Securities
 // rows, one per symbol and series; NSE derivatives (2, 2) Contracts rows; ZALVITRO derivatives
-// (1, 2) ZALVITROContracts rows; commodities (market 3) of NCDEX (3), NMCE (4) and MCX (5) the rows
+// (1, 2) ZALVITROContracts rows; commodities (market 3) of NCDEX (3), NMCE (4), MCX (5) and GBOT (6) the rows
 // of their tables; currency contracts (market 4) ZALVITROCurrencyContracts and
 // NSECurrencyContracts rows, strikes times 10000 and ticks times 10^7, in the order of the delta records
 // (id and sequence id first). Ids are the tokens (the terminal keys a scrip by its id), sequence
@@ -39,7 +39,7 @@ namespace BrokerServer
             new[] { "ZALVITROContracts", "sqliteBsecontractsid", "BCNID", "BCNToken", "BCNInstrumentType", "BCNProductType", "BCNAssetCode", "BCNExpiryDate", "BCNDisplayExpiryDate", "BCNContractMonth", "BCNStrikePrice", "BCNCallPut", "BCNOptionStyle", "BCNStartDate", "BCNMarketLot", "BCNCeilingDepth", "BCNSeriesName", "BCNSeriesCode", "BCNPQFactor", "BCNTradingUnit", "BCNTickSize", "BCNSequenceId" },
             new[] { "ZALVITROCurrencyContracts", "sqliteZalvitroCurrencyContractsid", "BCCID", "BCCSequenceId", "BCCToken", "BCCInstrumentType", "BCCProductType", "BCCAssetCode", "BCCExpiryDate", "BCCDisplayExpiryDate", "BCCContractMonth", "BCCStrikePrice", "BCCCallPut", "BCCOptionStyle", "BCCStartDate", "BCCMarketLot", "BCCCeilingDepth", "BCCSeriesName", "BCCSeriesCode", "BCCPQFactor", "BCCExpirationTime", "BCCTickSize" },
             new[] { "NSECurrencyContracts", "sqliteNseCurrencyContractsid", "NCCID", "NCCSequenceId", "NCCContractToken", "NCCInstrument", "NCCSymbol", "NCCExpiryDate", "NCCDisplayExpiryDate", "NCCStrikePrice", "NCCOptionType", "NCCBoardLotQty", "NCCTickSize", "NCCExerciseStartDate", "NCCExerciseEndDate" },
-            new[] { "GBOTContracts", "sqliteGBOTContractsid" },
+            new[] { "GBOTContracts", "sqliteGBOTContractsid", "GBID", "GBSequenceId", "GBInstrumentName", "GBToken", "GBUnderlyingAsset", "GBContractCode", "GBStrikePrice", "GBOptionType", "GBExpiryDate", "GBDisplayExpiryDate", "GBContractDescription", "GBQuotationUnit", "GBQuotationMetric", "GBBoardLot", "GBPriceTick" },
             new[] { "MCXCurrencyContracts", "sqliteMCXCurrencyContractsid" },
             new[] { "NTACurrencyContracts", "sqliteNTACurrencyContractsid" },
         };
@@ -91,11 +91,17 @@ namespace BrokerServer
             // Commodities (market 3) of NCDEX (3), NMCE (4) and MCX (5): their tables share one column order.
             foreach (Dictionary<string, string> lobjContract in lobjContracts.Where(c => Field(c, "Market") == "3"))
             {
-                string lstrTable = Field(lobjContract, "Exchange") == "3" ? "NCDEXContracts" : Field(lobjContract, "Exchange") == "4" ? "NMCEContracts" : Field(lobjContract, "Exchange") == "5" ? "MCXContracts" : null;
+                string lstrTable = Field(lobjContract, "Exchange") == "3" ? "NCDEXContracts" : Field(lobjContract, "Exchange") == "4" ? "NMCEContracts" : Field(lobjContract, "Exchange") == "5" ? "MCXContracts" : Field(lobjContract, "Exchange") == "6" ? "GBOTContracts" : null;
                 if (lstrTable == null) continue;
                 DateTime ldtExpiry;
                 DateTime.TryParse(Field(lobjContract, "ExpiryDate"), INVARIANT, DateTimeStyles.AssumeUniversal | DateTimeStyles.AdjustToUniversal, out ldtExpiry);
                 List<string[]> lobjRows = lobjTables[lstrTable];
+                // GBOT (6) in the order of its delta records: id, sequence id, instrument, token, underlying, contract code...
+                if (lstrTable == "GBOTContracts")
+                {
+                    lobjRows.Add(new[] { Field(lobjContract, "Token"), (lobjRows.Count + 1).ToString(), Field(lobjContract, "InstrumentName"), Field(lobjContract, "Token"), "0", Field(lobjContract, "Symbol"), Paise(Field(lobjContract, "StrikePrice")), Field(lobjContract, "OptionType"), ((long)(ldtExpiry - new DateTime(1970, 1, 1)).TotalSeconds).ToString(), ldtExpiry.ToString("dd MMM yyyy", INVARIANT), Field(lobjContract, "Symbol"), "", "", Field(lobjContract, "LotSize"), Paise(Field(lobjContract, "TickSize")) });
+                    continue;
+                }
                 lobjRows.Add(new[] { Field(lobjContract, "Token"), Field(lobjContract, "Token"), Field(lobjContract, "InstrumentName"), Field(lobjContract, "Symbol"), ((long)(ldtExpiry - new DateTime(1970, 1, 1)).TotalSeconds).ToString(), ldtExpiry.ToString("dd MMM yyyy", INVARIANT), Paise(Field(lobjContract, "StrikePrice")), Field(lobjContract, "OptionType"), Field(lobjContract, "LotSize"), Paise(Field(lobjContract, "TickSize")), Field(lobjContract, "Symbol"), (lobjRows.Count + 1).ToString() });
             }
             foreach (Dictionary<string, string> lobjContract in lobjContracts.Where(c => Field(c, "Market") == "4"))

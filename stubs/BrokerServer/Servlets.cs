@@ -139,6 +139,7 @@ namespace BrokerServer
                     case "getsipschemedetails": return SIPSchemeDetails(pobjParameters);
                     case "addsip": return AddSip(lobjUser, pobjParameters);
                     case "listactivitylog": return ListActivityLog(lobjUser, lblnAdmin, pobjParameters);
+                    case "securitiessearch": case "getsecuritydetail": case "addsecurity": case "editsecurity": return Securities(pstrServlet.ToLowerInvariant(), pobjParameters);
                 }
                 if (CLIENT_REPORT.Contains(pstrServlet)) return ClientReport(pstrServlet, lobjUser, lblnAdmin, pobjParameters);
                 string lstrAnswer = Administration(pstrServlet, lblnAdmin, pobjParameters, lstrKey);

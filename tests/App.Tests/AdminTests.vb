@@ -134,6 +134,96 @@ Public Class AdminTests
     End Sub
 
     ''' <summary>
+    ''' The server stand-in's session of admin1, its masters downloaded beside the program as the
+    ''' login's Script Master does (for the screens' Loads and the scrips they look up), and the main
+    ''' window, whose menu items pobjTest clicks.
+    ''' </summary>
+    Private Shared Sub OnStandInsMastersAsAdmin(ByVal pobjTest As System.Action(Of frmMDI))
+        Using lobjFolder As New RunnerFolder()
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
+            Dim lstrSaved As String = IO.Directory.GetCurrentDirectory()
+            IO.Directory.SetCurrentDirectory(IO.Path.GetTempPath())
+            Try
+                Call New Downloads.clsFTP().HTTPDownload("Masters.zip", "http://" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER, Nothing)
+            Finally
+                IO.File.Delete("Masters.zip")
+                IO.Directory.SetCurrentDirectory(lstrSaved)
+            End Try
+            Using lobjMDI As New frmMDI
+                Try
+                    modMDI.gfrmMDIMain = lobjMDI
+                    LoginTests.ShowWithoutLogin(lobjMDI)
+                    pobjTest(lobjMDI)
+                Finally
+                    For Each lobjChild As Form In lobjMDI.MdiChildren
+                        lobjChild.Dispose()
+                    Next
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Securities opens the securities screen on the server stand-in: a security added there is
+    ''' saved and given its id, the search of a symbol lists its security, and its details show it
+    ''' (filled on the screen's thread, from both answers of its two requests).
+    ''' </summary>
+    <Fact>
+    Public Sub TheSecuritiesItemAddsFindsAndShowsSecurities()
+        OnStandInsMastersAsAdmin(Sub(lobjMDI)
+                MessageOf(Sub() Invoke(lobjMDI, "mnu_Securities_Clicked"))
+                Dim lobjForm As Search.frmSecurity = CType(lobjMDI.MdiChildren.Single(), Search.frmSecurity)
+                Dim Box As Func(Of String, Control) = Function(n) lobjForm.Controls.Find(n, True)(0)
+                Dim Press As Func(Of String, String) = Function(b) MessageOf(Sub() CType(Box(b), Button).PerformClick())
+                CType(Box("tabSecurity"), TabControl).SelectedTab = CType(Box("tapSecurity"), TabPage)
+                Press("btnAddSecurity")
+                For Each larrField As String() In {({"txtSCSymbol", "DELTA"}), ({"txtSCSeries", "EQ"}), ({"txtSCCompanyName", "Delta Ltd"}), ({"txtSCBuyBack", "N"})}
+                    Box(larrField(0)).Text = larrField(1)
+                Next
+                Assert.Contains("Sucessfully Added Security", Press("btnSaveSecurity"))
+                Assert.True(CLng(Box("txtSCID").Text) > 500325)
+
+                Dim lblnOffThread As Boolean
+                AddHandler Box("txtSCCompanyName").TextChanged, Sub() lblnOffThread = lblnOffThread OrElse lobjForm.InvokeRequired
+                Box("txtSymbol").Text = "ALPHA"
+                Press("btnFind")
+                Dim lobjList As ListView = CType(Box("lvwSecurity"), ListView)
+                Assert.Equal("ALPHA", lobjList.Items.Cast(Of ListViewItem).Single().SubItems(1).Text)
+                lobjList.Items(0).Selected = True
+                Press("btnGetSelectedSecurity")
+                Dim ldteGiveUp As Date = Now.AddSeconds(3)
+                Do While Now < ldteGiveUp
+                    Application.DoEvents()
+                Loop
+                Assert.Equal({"ALPHA", "EQ", "ALPHA"}, {Box("txtSCSymbol").Text, Box("txtSCSeries").Text, Box("txtSCCompanyName").Text})
+                Assert.False(lblnOffThread)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Contracts, ZALVITRO Contracts and GBOT Contracts open the contract screens of NSE, ZALVITRO
+    ''' and exchange 6 (whose contracts the GBOT table holds) on the server stand-in: each finds a
+    ''' symbol's contracts and shows the details of the one chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub TheContractsItemsFindAndShowTheirExchangesContracts()
+        OnStandInsMastersAsAdmin(Sub(lobjMDI)
+                For Each larrItem As String() In {({"Contracts", "ALPHA", "txtNCNSymbol"}), ({"ZALVITROContracts", "BETA", "txtBCNAssetCode"}), ({"GBOTContracts", "GOLD", "txtGBContractCode"})}
+                    MessageOf(Sub() Invoke(lobjMDI, "mnu_" & larrItem(0) & "_Clicked"))
+                    Dim lobjForm As Form = lobjMDI.MdiChildren.Single()
+                    lobjForm.Controls.Find("txtSymbol", True)(0).Text = larrItem(1)
+                    MessageOf(Sub() Invoke(lobjForm, "btnFind_Click", Nothing, EventArgs.Empty))
+                    CType(lobjForm.Controls.Find("lstContract", True)(0), ListView).Items(0).Selected = True
+                    MessageOf(Sub() Invoke(lobjForm, "btnGetSelectedContract_Click", Nothing, EventArgs.Empty))
+                    Assert.Equal(larrItem(1), lobjForm.Controls.Find(larrItem(2), True)(0).Text)
+                    lobjForm.Dispose()
+                Next
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Each permission box stands for one bit of the user's permission value: web login is bit 0
     ''' and view-only bit 38; the value read back checks the same boxes.
     ''' </summary>
