@@ -41,7 +41,7 @@ namespace BrokerServer
                 : lstrName.Contains("MCXCURR") ? "MCXCurrencyContracts" : lstrName.Contains("CURR") ? "NSECurrencyContracts" : lstrName.Contains("MCX") ? "MCXContracts"
                 : lstrName.Contains("NCDEX") ? "NCDEXContracts" : lstrName.Contains("NMCE") ? "NMCEContracts" : lstrName.Contains("GBOT") || lstrName.Contains("DGCX") ? "GBOTContracts" : "Contracts";
             List<string> lobjColumns = Masters.TABLES.First(t => t[0] == lstrTable).Skip(2).ToList();
-            if (pobjParameters["DGCXID"] != null) pobjParameters["GBID"] = pobjParameters["DGCXID"]; // the GBOT (DGCX) screen names a contract's GBID so
+            if (pobjParameters["DGCXID"] != null) pobjParameters["GBID"] = pobjParameters["DGCXID"]; // the DGCX screen posts a GBOT contract's GBID as DGCXID
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
             foreach (string[] larrRow in Masters.Rows(mobjStore)[lstrTable])
             {
