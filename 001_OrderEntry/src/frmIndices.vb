@@ -164,7 +164,7 @@ Public Class frmIndices
                 LoadUserSelectedColors()
 
                 'Update the Server list with the updated Values
-                GetDataFromServer(Constants.MarketConstants.URL_LIST_INDICES, lstrNames, lstrValues, False, mobjDelegate, False, "")
+                GetDataFromServer(Constants.MarketConstants.URL_LIST_INDICES, lstrNames, lstrValues, False, New HTTPHelper.ResponseReturned(Sub(pstrResult) BeginInvoke(mobjDelegate, pstrResult)), False, "")
 
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
@@ -176,8 +176,9 @@ Public Class frmIndices
 
 
     Private Sub RefreshBook(ByVal pstrResult As String)
-        ' Runs off the UI thread here. The same delegate is posted to the UI thread and polled
-        ' every 5 ms, so this call returns only after the grid has been refilled.
+        ' The server's answer is posted to the window's thread (GetIndiceValues). Called from another
+        ' thread, the same delegate is posted to the UI thread and polled every 5 ms, so this call
+        ' returns only after the grid has been refilled.
         If Me.InvokeRequired Then
             Dim lobjResult As IAsyncResult
             lobjResult = BeginInvoke(mobjDelegate, New Object() {pstrResult})

@@ -65,7 +65,8 @@ Partial Public Class frmListGappingUpToday
 
 
         Dim objDelegate As [Delegate]
-        objDelegate = New HTTPHelper.ResponseReturned(AddressOf DisplayData)
+        ' The answer comes on the sending thread; it is listed on the window's thread, which paints the list.
+        objDelegate = New HTTPHelper.ResponseReturned(Sub(pstrResult) BeginInvoke(New HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult))
 
         Try
             ' The reply arrives in DisplayData through the delegate. Only exceptions raised while

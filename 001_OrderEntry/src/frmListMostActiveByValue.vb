@@ -437,8 +437,9 @@ Public Class frmListMostActiveByValue
 
         '/************** SELECTED COLUMNS and Values to find
         Dim objResponseReturned As HTTPHelper.ResponseReturned
-        ' The server reply is handled by DisplayData, not within this method.
-        objResponseReturned = New HTTPHelper.ResponseReturned(AddressOf DisplayData)
+        ' The server reply is handled by DisplayData, not within this method, on the window's thread
+        ' (the answer comes on the sending thread, while the window's thread paints the list).
+        objResponseReturned = Sub(pstrResult) BeginInvoke(New HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult)
 
         Try
             If chkhistory.Checked = True Then

@@ -136,7 +136,8 @@ Public Class frmListMostActiveByVolume
             arrstrValues(6) = tbLow.Text
         End If
 
-        Dim objResponseHandler As HTTPRequestHelper.HTTPHelper.ResponseReturned = AddressOf DisplayData
+        ' The answer comes on the sending thread; it is listed on the window's thread, which paints the list.
+        Dim objResponseHandler As HTTPRequestHelper.HTTPHelper.ResponseReturned = Sub(pstrResult) BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult)
         Try
             If chkhistory.Checked = True Then
                 GetDataFromServer("MarketAtGlancePeriodical", arrstrFields, arrstrValues, False, objResponseHandler, False, "")

@@ -470,7 +470,8 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
 
 
 
-        objDisplay = AddressOf DisplayData
+        ' The answer comes on the sending thread; it is listed on the window's thread, which paints the list.
+        objDisplay = Sub(pstrResult) BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult)
 
 
         Try

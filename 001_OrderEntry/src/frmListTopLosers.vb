@@ -429,8 +429,9 @@ Public Class frmListTopLosers
             strParamVal(6) = tbLow.Text
         End If
 
-        ' DisplayData receives the server's reply.
-        obj = New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf DisplayData)
+        ' DisplayData receives the server's reply, on the window's thread (the answer comes on the
+        ' sending thread, while the window's thread paints the list).
+        obj = New HTTPRequestHelper.HTTPHelper.ResponseReturned(Sub(pstrResult) BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult))
         Try
             If chkhistory.Checked Then
                 modMDI.GetDataFromServer("MarketAtGlancePeriodical", strParam, strParamVal, False, obj, False, "")

@@ -289,7 +289,8 @@ Partial Public Class frmListTrades
     Private Function GetDataByCallingServlet() As Boolean
         Try
             EnabledDisableButton(False)
-            Dim objRR As New HTTPHelper.ResponseReturned(AddressOf RefreshForm)
+            ' The answer comes on the sending thread; it is listed on the window's thread, which paints the list.
+            Dim objRR As New HTTPHelper.ResponseReturned(Sub(pstrResult) BeginInvoke(New del_RefreshForm(AddressOf RefreshForm), pstrResult))
             GetDataFromServer(OrderConstants.URL_LIST_TRADE, mstrNameParameters, mstrValueParameters, False, objRR)
             Return True
         Catch ex As Exception
