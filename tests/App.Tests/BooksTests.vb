@@ -106,6 +106,32 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' The answer to the trade book's Refresh comes on the thread that sent it and is listed on the
+    ''' book's own thread, which paints the list: while that thread is held, nothing is listed; once
+    ''' it runs again, the server's trade is (the stand-in's dealer1 has one).
+    ''' </summary>
+    <Fact>
+    Public Sub ATradeBookRefreshIsListedOnTheBooksOwnThread()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("dealer1")))
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListTrades
+            modMDI.gfrmMDIMain = lobjMDI
+            WithBookColumns(Sub()
+                                lobjBook.Show()
+                                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                                lobjBook.FindTrades(True, False, "", "", "", "", "", Nothing)
+                                Threading.Thread.Sleep(1500)
+                                Dim lintListedMeanwhile As Integer = lobjList.GetItemCount
+                                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                ' Refresh is enabled again once the answer has been listed.
+                                While Not lobjBook.Controls.Find("cmdFind", True)(0).Enabled AndAlso Now < ldteGiveUp
+                                    Application.DoEvents()
+                                End While
+                                Assert.Equal({0, 1}, {lintListedMeanwhile, lobjList.GetItemCount})
+                            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Export To Excel exports the active window's list: the order book's two orders reach both
     ''' the Excel and the Word stand-ins' files under its caption, header first.
     ''' </summary>

@@ -46,6 +46,34 @@ Public Class IndicesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The indices board's answer, come on the thread that sent it while the board still loads (when
+    ''' Mono's InvokeRequired says False on every thread), is shown on the board's own thread after
+    ''' its load, not beside it on the answering thread.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAnswerThatComesWhileTheBoardLoadsIsShownOnItsOwnThread()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, LIST), lobjIndices As New frmIndices
+            Dim lintShownMeanwhile As Integer = -1
+            AddHandler lobjIndices.Load, Sub()
+                                             Dim ldteAsked As Date = Now.AddSeconds(10)
+                                             While Received(lobjRequests, Function(r) True) = 0 AndAlso Now < ldteAsked
+                                                 Threading.Thread.Sleep(10)
+                                             End While
+                                             Threading.Thread.Sleep(1000)
+                                             lintShownMeanwhile = lobjIndices.ctlIndices.MaxRow
+                                         End Sub
+            lobjIndices.Show()
+            Dim ldteGiveUp As Date = Now.AddSeconds(10)
+            While lobjIndices.ctlIndices.MaxRow = 0 AndAlso Now < ldteGiveUp
+                Application.DoEvents()
+            End While
+            Assert.Equal({0, 2}, {lintShownMeanwhile, lobjIndices.ctlIndices.MaxRow})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheSavedDefaultIndicesFillTheIndicesBarTheBroadcastMovesItAndTheMenuChangesATile()
         LoginTests.LogIn()

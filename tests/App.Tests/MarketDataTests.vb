@@ -110,6 +110,37 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
+    ''' A list screen's answer comes on the thread that sent its request and is listed on the screen's
+    ''' own thread, which paints the list: while that thread is held, nothing is listed; once it runs
+    ''' again, the rows are.
+    ''' </summary>
+    <Theory>
+    <InlineData(GetType(frmListMostActiveByVolume))>
+    <InlineData(GetType(frmListMostActiveByValue))>
+    <InlineData(GetType(frmListTopGainers))>
+    <InlineData(GetType(frmListTopLosers))>
+    <InlineData(GetType(frmListGappingUpToday))>
+    Public Sub AListsAnswerIsListedOnTheScreensOwnThread(ByVal pobjScreen As Type)
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, "0||2|3~TGSymbol|TGLastTradePrice|TGPercentageChangeInPrice~S|N|N~5|7|4~1|2|3~ALPHA|2450|2.08~GAMMA|3980.75|2.07"), lobjList As Form = CType(Activator.CreateInstance(pobjScreen), Form)
+            lobjList.Show()
+            Dim lobjRows As InheritedList.InheritedVirtualListfast = CType(lobjList.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+            Dim ldteGiveUp As Date = Now.AddSeconds(10)
+            While Received(lobjRequests, Function(r) True) = 0 AndAlso Now < ldteGiveUp
+                Threading.Thread.Sleep(10)
+            End While
+            Threading.Thread.Sleep(1000)
+            Dim lintListedMeanwhile As Integer = lobjRows.GetItemCount()
+            ldteGiveUp = Now.AddSeconds(10)
+            While lobjRows.GetItemCount() = 0 AndAlso Now < ldteGiveUp
+                Application.DoEvents()
+            End While
+            Assert.Equal({0, 2}, {lintListedMeanwhile, lobjRows.GetItemCount()})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The 52 week screen puts each answer in its own list, and a failure's message in the note of
     ''' that list.
     ''' </summary>
