@@ -222,12 +222,13 @@ Partial Public Class frmBroker
     End Sub
 
     ''' <summary>
-    ''' This runs on any close, including one without a save.
+    ''' This runs on any close, including one without a save. The list is shown again before it is
+    ''' refreshed: under Mono the column names of a list rebuilt while hidden are not drawn.
     ''' </summary>
     Private Sub frmBroker_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If mobjFrmListBroker IsNot Nothing Then
-            mobjFrmListBroker.RefreshMe()
             mobjFrmListBroker.Show()
+            mobjFrmListBroker.RefreshMe()
         End If
     End Sub
 

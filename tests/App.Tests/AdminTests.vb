@@ -62,8 +62,27 @@ Public Class AdminTests
     End Sub
 
     ''' <summary>
-    ''' Branches on the server stand-in: a branch added from the list is listed under its id, and
-    ''' an edit of it opens with its exchange and keeps it with the new name.
+    ''' Whether the list's column names are drawn on the screen: its header's pixels, as the screen
+    ''' shows them, are mostly not the list's own background.
+    ''' </summary>
+    Private Shared Function DrawsItsColumnNames(ByVal pobjList As ListView) As Boolean
+        Dim ldteDrawn As Date = Now.AddSeconds(1)
+        While Now < ldteDrawn
+            Application.DoEvents()
+        End While
+        Dim lobjHeader As Drawing.Rectangle = pobjList.RectangleToScreen(New Drawing.Rectangle(2, 2, pobjList.ClientSize.Width - 4, 12))
+        Using lobjShot As New Drawing.Bitmap(lobjHeader.Width, lobjHeader.Height)
+            Using lobjGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(lobjShot)
+                lobjGraphics.CopyFromScreen(lobjHeader.Location, Drawing.Point.Empty, lobjHeader.Size)
+            End Using
+            Return Enumerable.Range(0, lobjShot.Width * lobjShot.Height).Count(Function(i) lobjShot.GetPixel(i Mod lobjShot.Width, i \ lobjShot.Width).ToArgb <> pobjList.BackColor.ToArgb) > lobjShot.Width * lobjShot.Height \ 2
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Branches on the server stand-in: a branch added from the list is listed under its id, under
+    ''' the column names drawn, and an edit of it opens with its exchange and keeps it with the new
+    ''' name.
     ''' </summary>
     <Fact>
     Public Sub ABranchEditedFromTheListKeepsItsExchange()
@@ -80,6 +99,7 @@ Public Class AdminTests
                 Broker().Controls(lstrField).Text = lstrName
             Next
             Assert.Contains("Successfully Added", Save())
+            Assert.True(DrawsItsColumnNames(lobjRows))
 
             lobjRows.Items.Cast(Of ListViewItem).Last().Selected = True
             Invoke(lobjList, "btnEdit_Click", Nothing, EventArgs.Empty)
