@@ -1021,7 +1021,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_Myhome_Clicked()
-        OpenScreen("frmListMarketWatch")
+        OpenScreen("frmMasters")
     End Sub
 
     Private Sub mnu_ManualQuoteEntry_Clicked()
@@ -1406,7 +1406,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_ArbitragePortfolio_Clicked()
-        OpenScreen("frmMaintainArbritrageMarketWatch")
+        Call New Portfolio.frmPortfolio(gobjGetDataForStocks) With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_Portfolio_Clicked()
@@ -1414,7 +1414,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_PortfolioMapping_Clicked()
-        OpenScreen("frmMypf")
+        Call New Portfolio.frmPortfolioMapping(gobjGetDataForStocks) With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_UploadBulkOrder_Clicked()
@@ -1528,7 +1528,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_SecurityLevel_Clicked()
-        OpenScreen("frmSearchGroups")
+        Call New Search.frmSecurityGroupDetails With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_TradingRights_Clicked()
@@ -1631,7 +1631,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_SecurityGroupDetails_Clicked()
-        OpenScreen("frmSearchGroups")
+        Call New Search.frmSecurityGroupDetails With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_UserAlertDetails_Clicked()

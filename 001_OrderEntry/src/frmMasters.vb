@@ -32,10 +32,17 @@ Public Class frmMasters
     Private mstrFormSeqArr As String()
     Private mPnlFrmRel As Hashtable
     ''' <summary>
-    ''' The Win32 SetParent call places a form's window under a panel's handle, so whole forms are
-    ''' embedded without being added as controls.
+    ''' Places the form of the first handle inside the panel of the second as a child control
+    ''' (user32's SetParent, which placed its window there, is missing under Mono).
     ''' </summary>
-    Public Declare Auto Function SetParent Lib "user32" (ByVal hWndChild As IntPtr, ByVal nWndPArent As IntPtr) As Integer
+    Public Shared Function SetParent(ByVal hWndChild As IntPtr, ByVal nWndPArent As IntPtr) As Integer
+        Dim lobjForm As Form = CType(Control.FromHandle(hWndChild), Form)
+        lobjForm.TopLevel = False
+        Control.FromHandle(nWndPArent).Controls.Add(lobjForm)
+        ' Maximized, as the home page shows each form, fills the panel.
+        lobjForm.Dock = DockStyle.Fill
+        Return 0
+    End Function
 
 #Region "Constructor and destructors"
     Public Sub New()

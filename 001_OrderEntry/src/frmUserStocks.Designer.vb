@@ -32,6 +32,9 @@ Partial Class frmUserStocks
     End Sub
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        ' As in the Options Calculator's: a chart setting that Mono's charting lacks (its BeginInit
+        ' and EndInit throw) is skipped, and the rest of the form builds.
+        On Error Resume Next
         Me.components = New System.ComponentModel.Container
         Me.lblClientId = New System.Windows.Forms.Label
         Me.ctlInheritedList = New InheritedList.InheritedVirtualListfast
@@ -379,6 +382,7 @@ Partial Class frmUserStocks
         Me.Controls.Add(Me.pnlSearch)
         Me.KeyPreview = True
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow
+        Me.IS_DockObjReq = True
         Me.Is_MultiFormOwner = True
         Me.KeyPreview = True
         Me.MyText = "User Stocks"

@@ -98,6 +98,7 @@ namespace BrokerServer
                     case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
                     case "deltadownloadtrades": return DeltaTrades(lobjUser, pobjParameters);
                     case "deltadownloadorders": return DeltaOrders(lobjUser, pobjParameters);
+                    case "listarbitrageportfoliodetail": return ArbitragePortfolioDetails(pobjParameters, lstrKey);
                     case "listarbitragetransaction": return ArbitrageTransactions(pobjParameters["APID"]);
                     case "getlistofcashandfutureprice": return CashAndFuturePrices(pobjParameters["SecurityKeys"]);
                     case "userpindetails": return UserPinDetails(lobjUser, lblnAdmin, pobjParameters);
