@@ -1,0 +1,156 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' Menu items whose screens stand in other parts, opened by their items and run on the server
+''' stand-in: the arbitrage portfolios and their mapping (006), the security groups (025).
+''' </summary>
+Public Class ItemScreensTests
+
+    ''' <summary>The screen that the item opens (a message it shows on opening is closed).</summary>
+    Private Shared Function Item(ByVal pobjMDI As frmMDI, ByVal pstrItem As String) As Form
+        If Not pobjMDI.Visible Then LoginTests.ShowWithoutLogin(pobjMDI)
+        Dim lintOpen As Integer = pobjMDI.MdiChildren.Length
+        AdminTests.MessageOf(Sub() GetType(frmMDI).GetMethod("mnu_" & pstrItem & "_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pobjMDI, Nothing))
+        Return pobjMDI.MdiChildren.Except(pobjMDI.MdiChildren.Take(lintOpen)).Single()
+    End Function
+
+    ''' <summary>The message that the button's click shows, or Nothing.</summary>
+    Private Shared Function Press(ByVal pobjForm As Form, ByVal pstrButton As String) As String
+        Return AdminTests.MessageOf(Sub() pobjForm.GetType().GetMethod(pstrButton & "_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pobjForm, {Nothing, EventArgs.Empty}))
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal pobjForm As Form, ByVal pstrName As String) As T
+        Return CType(pobjForm.Controls.Find(pstrName, True)(0), T)
+    End Function
+
+    ''' <summary>
+    ''' My Home opens the home page with the books of the user's layout inside its panels.
+    ''' </summary>
+    <Fact>
+    Public Sub MyHomeShowsTheBooksInsideTheHomePage()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+            ' The login connects the masters beside the program, whose symbols the page offers.
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+            ' The user's layout leaves out User Stocks, whose Load wants a key map context menu that the
+            ' main window's start alone could give.
+            IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "1"))
+            IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, "1", "MyHomePageFormsSeq.txt"), {"", "Net Position,Trade Book,Order Book,,User Margin"})
+            modMDI.gfrmMDIMain = lobjMDI
+            Try
+                Dim lobjHome As Form = Item(lobjMDI, "Myhome")
+                Assert.IsType(Of frmMasters)(lobjHome)
+                Dim lobjBooks() As Form = {"frmListNetPosition", "frmListTrades", "frmListOrders", "frmUserMarginDetail"}.Select(Function(n) CType(lobjHome.Controls.Find(n, True).Single(), Form)).ToArray()
+                Assert.All(lobjBooks, Sub(f) Assert.True(f.Visible AndAlso f.Dock = DockStyle.Fill))
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Arbitrage Portfolio: a portfolio added there takes a line, listed under the lines' columns
+    ''' (none was kept before), whose weightage an edit changes on the server.
+    ''' </summary>
+    <Fact>
+    Public Sub ArbitragePortfolioAddsAPortfolioWhoseLineIsEdited()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+        Using lobjMDI As New frmMDI
+            Dim lobjForm As Form = Item(lobjMDI, "ArbitragePortfolio")
+            Assert.IsType(Of Portfolio.frmPortfolio)(lobjForm)
+            Press(lobjForm, "btnAddPortfolio")
+            Find(Of TextBox)(lobjForm, "txtName").Text = "Banks" & Environment.TickCount
+            Assert.Contains("Successfully added", Press(lobjForm, "btnSavePortfolio"))
+            Dim lobjPortfolios As ComboBox = Find(Of ComboBox)(lobjForm, "cboPortfolios")
+            lobjPortfolios.SelectedIndex = lobjPortfolios.Items.Count - 1
+            Find(Of TextBox)(lobjForm, "txtSymbolIndex").Text = "ALPHA"
+            Find(Of TextBox)(lobjForm, "txtWeightage").Text = "60"
+            Press(lobjForm, "btnAddRecord")
+            Dim lobjLines As ListView = Find(Of ListView)(lobjForm, "lstPortfolioDetails")
+            Dim Cells As Func(Of String()) = Function() {"APDSymbolIndex", "APDWeightage"}.Select(Function(c) lobjLines.Items(lobjLines.Items.Count - 1).SubItems(lobjLines.Columns.Cast(Of ColumnHeader).First(Function(h) h.Text = c).Index).Text).ToArray()
+            Assert.Equal({"ALPHA", "60"}, Cells())
+
+            lobjLines.Items(lobjLines.Items.Count - 1).Selected = True
+            Press(lobjForm, "btnEditRecord")
+            Find(Of TextBox)(lobjForm, "txtWeightage").Text = "40"
+            Press(lobjForm, "btnEditRecord")
+            Press(lobjForm, "btnFatchPortfolioDetails")
+            Assert.Equal(1, lobjLines.Items.Count)
+            Assert.Equal({"ALPHA", "40"}, Cells())
+            ' The line goes, so that the next opening finds none kept.
+            Call New Portfolio.ArbitragePortfolioDetails(CInt(lobjLines.Items(0).Text)).Delete("")
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Portfolio Mapping lists the portfolios kept on the server and fetches the lines of the two
+    ''' chosen, each with its future's lot.
+    ''' </summary>
+    <Fact>
+    Public Sub PortfolioMappingFetchesTheLinesOfTheTwoPortfoliosChosen()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+        Dim lobjIndex As New Portfolio.ArbitragePortfolio("Index" & Environment.TickCount, 1), lobjStocks As New Portfolio.ArbitragePortfolio("Stocks" & Environment.TickCount, 1)
+        lobjIndex.Add()
+        lobjStocks.Add()
+        Dim larrLines() As RecordSplitter.RecordHelper = {New Portfolio.ArbitragePortfolioDetails(lobjIndex.ID, 2, 0, 0, 0, 0, 0, "ALPHA", "EQ", 100, 0, 1).Add(),
+                                                          New Portfolio.ArbitragePortfolioDetails(lobjStocks.ID, 1, 0, 0, 0, 0, 0, "BETA", "EQ", 100, 0, 1).Add()}
+        Using lobjMDI As New frmMDI
+            Dim lobjForm As Form = Item(lobjMDI, "PortfolioMapping")
+            Assert.IsType(Of Portfolio.frmPortfolioMapping)(lobjForm)
+            For Each lobjChoice As KeyValuePair(Of String, Portfolio.ArbitragePortfolio) In {New KeyValuePair(Of String, Portfolio.ArbitragePortfolio)("cboPortfolios1", lobjIndex), New KeyValuePair(Of String, Portfolio.ArbitragePortfolio)("cboPortfolios2", lobjStocks)}
+                Dim lobjPortfolios As ComboBox = Find(Of ComboBox)(lobjForm, lobjChoice.Key)
+                lobjPortfolios.SelectedItem = lobjPortfolios.Items.Cast(Of Portfolio.ArbitragePortfolio).Single(Function(p) p.ID = lobjChoice.Value.ID)
+            Next
+            Assert.Null(Press(lobjForm, "btnFetchPortfolioDetails"))
+            Dim Line As Func(Of String, String()) = Function(n) Find(Of ListView)(lobjForm, n).Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Where(Function(s, i) i = 0 OrElse i = 6).Select(Function(s) s.Text).ToArray()
+            Assert.Equal({"ALPHA", "250"}, Line("lstPortfolio1"))
+            Assert.Equal({"BETA", "1500"}, Line("lstPortfolio2"))
+        End Using
+        ' The lines go, so that Arbitrage Portfolio opens on none kept.
+        For Each lobjLine As RecordSplitter.RecordHelper In larrLines
+            Call New Portfolio.ArbitragePortfolioDetails(CInt(lobjLine.getFieldByName(5, "APDID", 1))).Delete("")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Security Group Details (and Security Level) add a group with a security found in its market,
+    ''' and the group found again lists that security.
+    ''' </summary>
+    <Fact>
+    Public Sub SecurityGroupDetailsAddsAGroupThatListsItsSecurity()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
+        Using lobjMDI As New frmMDI
+            Using lobjLevel As Form = Item(lobjMDI, "SecurityLevel")
+                Assert.IsType(Of Search.frmSecurityGroupDetails)(lobjLevel)
+            End Using
+            Dim lobjForm As Form = Item(lobjMDI, "SecurityGroupDetails")
+            Assert.IsType(Of Search.frmSecurityGroupDetails)(lobjForm)
+            Dim lstrName As String = "Blue" & Environment.TickCount
+            Press(lobjForm, "btnAddSecurityGroup")
+            Find(Of TextBox)(lobjForm, "txtSGName").Text = lstrName
+            Dim lobjMarket As ComboBox = Find(Of ComboBox)(lobjForm, "cboMarket")
+            lobjMarket.SelectedIndex = lobjMarket.FindStringExact("Equity")
+            Find(Of TextBox)(lobjForm, "txtSelectSecurityName").Text = "ALPHA"
+            Press(lobjForm, "btnFindSecurities")
+            Find(Of ListView)(lobjForm, "lvwSecurities").Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "ALPHA").Selected = True
+            Press(lobjForm, "btnAssignSelectedSecurities")
+            Assert.Contains("Security group added", Press(lobjForm, "btnSaveSecurityGroupDetails"))
+
+            Find(Of TextBox)(lobjForm, "txtSecurityGroupName").Text = lstrName
+            Press(lobjForm, "btnFindSecurityGroups")
+            Find(Of ListView)(lobjForm, "lvwSecurityGroup").Items(0).Selected = True
+            Press(lobjForm, "btnGetSecurityGroupDetails")
+            Assert.Equal({"ALPHA"}, Find(Of ListBox)(lobjForm, "lbxAssignedSecurities").Items.Cast(Of Object).Select(Function(s) CStr(CallByName(s, "Symbol", CallType.Get))))
+        End Using
+    End Sub
+
+End Class
