@@ -49,6 +49,18 @@ Public Class ItemScreensTests
                 Dim lobjHome As Form = Item(lobjMDI, "Myhome")
                 Assert.IsType(Of frmMasters)(lobjHome)
                 Dim lobjBooks() As Form = {"frmListNetPosition", "frmListTrades", "frmListOrders", "frmUserMarginDetail"}.Select(Function(n) CType(lobjHome.Controls.Find(n, True).Single(), Form)).ToArray()
+                ' The books list on threads of their own that hold their book's lock while they wait for
+                ' this thread: they end before the page goes.
+                For lintPass As Integer = 1 To 100
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                Next
+                For Each lobjBook As Form In lobjBooks
+                    While Not Threading.Monitor.TryEnter(lobjBook)
+                        Application.DoEvents()
+                    End While
+                    Threading.Monitor.Exit(lobjBook)
+                Next
                 Assert.All(lobjBooks, Sub(f) Assert.True(f.Visible AndAlso f.Dock = DockStyle.Fill))
             Finally
                 modMDI.gfrmMDIMain = Nothing
