@@ -1024,7 +1024,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_Myhome_Clicked()
-        OpenScreen("frmListMarketWatch")
+        OpenScreen("frmMasters")
     End Sub
 
     Private Sub mnu_ManualQuoteEntry_Clicked()
@@ -1409,7 +1409,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_ArbitragePortfolio_Clicked()
-        OpenScreen("frmMaintainArbritrageMarketWatch")
+        Call New Portfolio.frmPortfolio(gobjGetDataForStocks) With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_Portfolio_Clicked()
@@ -1417,7 +1417,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_PortfolioMapping_Clicked()
-        OpenScreen("frmMypf")
+        Call New Portfolio.frmPortfolioMapping(gobjGetDataForStocks) With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_UploadBulkOrder_Clicked()
@@ -1531,7 +1531,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_SecurityLevel_Clicked()
-        OpenScreen("frmSearchGroups")
+        Call New Search.frmSecurityGroupDetails With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_TradingRights_Clicked()
@@ -1634,7 +1634,7 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_SecurityGroupDetails_Clicked()
-        OpenScreen("frmSearchGroups")
+        Call New Search.frmSecurityGroupDetails With {.MdiParent = Me}.Show()
     End Sub
 
     Private Sub mnu_UserAlertDetails_Clicked()
