@@ -3,7 +3,7 @@
 // names of Masters.sql, as the terminal's contract beans name them, in record 2, the rows from record 3,
 // where the contract screens read them), searches the same rows bare, in the
 // order of the names the screens insert; the arbitrage screens get a
-// portfolio's lines priced from the contracts; the pin mailer gets the users' address records.
+// portfolio's lines, as kept and priced from the contracts; the pin mailer gets the users' address records.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -15,6 +15,7 @@ namespace BrokerServer
     public partial class Servlets
     {
         static readonly string[] ARBITRAGE_FIELDS = { "Symbol", "Series", "Cash Price", "Weightage", "Future Price", "Calculated Amount", "Lot Size", "Calculated Lots", "Actual Lots", "Calculated Quantity", "Actual Amount", "Flag", "SecurityKey" };
+        static readonly string[] ARBITRAGE_DETAIL_FIELDS = { "APDID", "APDAPID", "APDIndexStockFlag", "APDIDExchange", "APDIDMarket", "APDIDSegment", "APDToken", "APDSymbolIndex", "APDSeries", "APDWeightage", "APDRowState", "APDFutureLeg" };
         static readonly string[] USER_STATUS = { "", "Active", "Inactive", "Suspended" };
         /// <summary>
         /// The fields of a search answer's rows, in the order of the names that the search screens
@@ -63,6 +64,15 @@ namespace BrokerServer
         static string SecurityKey(Dictionary<string, string> pobjContract)
         {
             return pobjContract == null ? "" : pobjContract["Exchange"] + "^" + pobjContract["Market"] + "^" + pobjContract["Token"];
+        }
+
+        /// <summary>
+        /// The lines kept of an arbitrage portfolio, under the lines' columns even while none is kept:
+        /// the screen adds each line it saves under the columns of its first listing.
+        /// </summary>
+        string ArbitragePortfolioDetails(NameValueCollection pobjParameters, string pstrKey)
+        {
+            return BrokerServer.Answer.Table("", ARBITRAGE_DETAIL_FIELDS, Filter(mobjStore.Table("ArbitragePortfolioDetail"), pobjParameters, pstrKey));
         }
 
         /// <summary>
