@@ -180,7 +180,6 @@ Partial Public Class frmSecurity
             chgControlCollection = tapZALVITROSecurity.Controls
             EnableDisableControls(chgControlCollection, True)
         Else
-            tapZALVITROSecurity.BringToFront()
             tabSecurity.SelectedTab = tapZALVITROSecurity
 
         End If

@@ -158,7 +158,7 @@ Public Class AdminTests
     ''' login's Script Master does (for the screens' Loads and the scrips they look up), and the main
     ''' window, whose menu items pobjTest clicks.
     ''' </summary>
-    Private Shared Sub OnStandInsMastersAsAdmin(ByVal pobjTest As System.Action(Of frmMDI))
+    Friend Shared Sub OnStandInsMastersAsAdmin(ByVal pobjTest As System.Action(Of frmMDI))
         Using lobjFolder As New RunnerFolder()
             frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
             Dim lstrSaved As String = IO.Directory.GetCurrentDirectory()
@@ -186,9 +186,10 @@ Public Class AdminTests
     End Sub
 
     ''' <summary>
-    ''' Securities opens the securities screen on the server stand-in: a security added there is
-    ''' saved and given its id, the search of a symbol lists its security, and its details show it
-    ''' (filled on the screen's thread, from both answers of its two requests).
+    ''' Securities opens the securities screen on the server stand-in: each tab's header brings its page
+    ''' in front at the first click, a security added there is saved and given its id, the search of a
+    ''' symbol lists its security, and its details show it (filled on the screen's thread, from both
+    ''' answers of its two requests).
     ''' </summary>
     <Fact>
     Public Sub TheSecuritiesItemAddsFindsAndShowsSecurities()
@@ -197,7 +198,13 @@ Public Class AdminTests
                 Dim lobjForm As Search.frmSecurity = CType(lobjMDI.MdiChildren.Single(), Search.frmSecurity)
                 Dim Box As Func(Of String, Control) = Function(n) lobjForm.Controls.Find(n, True)(0)
                 Dim Press As Func(Of String, String) = Function(b) MessageOf(Sub() CType(Box(b), Button).PerformClick())
-                CType(Box("tabSecurity"), TabControl).SelectedTab = CType(Box("tapSecurity"), TabPage)
+                Dim lobjTabs As TabControl = CType(Box("tabSecurity"), TabControl)
+                For Each lstrPage As String In {"tapNSESecurity", "tapZALVITROSecurity", "tapSecurity"}
+                    Dim lobjHeader As Drawing.Rectangle = lobjTabs.GetTabRect(lobjTabs.TabPages.IndexOf(CType(Box(lstrPage), TabPage)))
+                    Invoke(lobjTabs, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, lobjHeader.X + lobjHeader.Width \ 2, lobjHeader.Y + lobjHeader.Height \ 2, 0))
+                    Dim lobjPage As Drawing.Rectangle = lobjTabs.DisplayRectangle
+                    Assert.Equal(lstrPage, lobjTabs.GetChildAtPoint(New Drawing.Point(lobjPage.X + lobjPage.Width \ 2, lobjPage.Y + lobjPage.Height \ 2), GetChildAtPointSkip.Invisible).Name)
+                Next
                 Press("btnAddSecurity")
                 For Each larrField As String() In {({"txtSCSymbol", "DELTA"}), ({"txtSCSeries", "EQ"}), ({"txtSCCompanyName", "Delta Ltd"}), ({"txtSCBuyBack", "N"})}
                     Box(larrField(0)).Text = larrField(1)
