@@ -278,7 +278,7 @@ Public Class frmSecurityGroupDetails
     Private Sub btnRemSelectedSecurities_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemSelectedSecurities.Click
         Dim lobjSecurityToRemove As SecurityContractItem
         Dim lintIndex As Integer
-        Dim lobjDialogResult As DialogResult
+        Dim lobjDialogResult As CustomDialogResults
 
         If lbxAssignedSecurities.Items.Count = 0 Then
             Exit Sub
@@ -287,9 +287,9 @@ Public Class frmSecurityGroupDetails
             MyMessage.Show("Please select Securities to be removed", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
-        lobjDialogResult = MyMessage.Show("Do you really want to remove Selected Securities?", Me.MyText, CustomDialogButtons.YesNo)
+        lobjDialogResult = MyMessage.Show("Do you really want to remove Selected Securities?", "", Me.MyText, CustomDialogButtons.YesNo, CustomDialogIcons.Question)
         ' Removal happens only in the list. The server changes only on Save.
-        If lobjDialogResult = DialogResult.Yes Then
+        If lobjDialogResult = CustomDialogResults.Yes Then
             For lintIndex = 0 To lbxAssignedSecurities.SelectedItems.Count - 1
                 ' Always takes SelectedItems(0). Each Remove takes that item out of the selection,
                 ' so the next selected item moves to index 0. Indexing with lintIndex would skip
@@ -302,10 +302,10 @@ Public Class frmSecurityGroupDetails
     End Sub
 
     Private Sub btnRemAllSecurities_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemAllSecurities.Click
-        Dim lobjDialogResult As DialogResult
+        Dim lobjDialogResult As CustomDialogResults
         If lbxAssignedSecurities.Items.Count > 0 Then
-            lobjDialogResult = MyMessage.Show("Do you really want to remove all Assigned Securities?", Me.MyText, CustomDialogButtons.YesNo)
-            If lobjDialogResult = DialogResult.Yes Then
+            lobjDialogResult = MyMessage.Show("Do you really want to remove all Assigned Securities?", "", Me.MyText, CustomDialogButtons.YesNo, CustomDialogIcons.Question)
+            If lobjDialogResult = CustomDialogResults.Yes Then
                 ' Removal happens only in the list. The server changes only on Save.
                 lbxAssignedSecurities.Items.Clear()
             End If

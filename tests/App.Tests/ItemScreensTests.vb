@@ -134,8 +134,9 @@ Public Class ItemScreensTests
     End Sub
 
     ''' <summary>
-    ''' Security Group Details (and Security Level) add a group with a security found in its market,
-    ''' and the group found again lists that security.
+    ''' Security Group Details (and Security Level) add a group with two securities found in its
+    ''' market, and the group found again lists them; one removed there by ">" (Yes to its question)
+    ''' and the group saved, the group found again lists only the other.
     ''' </summary>
     <Fact>
     Public Sub SecurityGroupDetailsAddsAGroupThatListsItsSecurity()
@@ -151,17 +152,32 @@ Public Class ItemScreensTests
             Find(Of TextBox)(lobjForm, "txtSGName").Text = lstrName
             Dim lobjMarket As ComboBox = Find(Of ComboBox)(lobjForm, "cboMarket")
             lobjMarket.SelectedIndex = lobjMarket.FindStringExact("Equity")
-            Find(Of TextBox)(lobjForm, "txtSelectSecurityName").Text = "ALPHA"
-            Press(lobjForm, "btnFindSecurities")
-            Find(Of ListView)(lobjForm, "lvwSecurities").Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "ALPHA").Selected = True
-            Press(lobjForm, "btnAssignSelectedSecurities")
+            For Each lstrSymbol As String In {"ALPHA", "BETA"}
+                Find(Of TextBox)(lobjForm, "txtSelectSecurityName").Text = lstrSymbol
+                Press(lobjForm, "btnFindSecurities")
+                Find(Of ListView)(lobjForm, "lvwSecurities").Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = lstrSymbol).Selected = True
+                Press(lobjForm, "btnAssignSelectedSecurities")
+            Next
             Assert.Contains("Security group added", Press(lobjForm, "btnSaveSecurityGroupDetails"))
 
-            Find(Of TextBox)(lobjForm, "txtSecurityGroupName").Text = lstrName
-            Press(lobjForm, "btnFindSecurityGroups")
-            Find(Of ListView)(lobjForm, "lvwSecurityGroup").Items(0).Selected = True
-            Press(lobjForm, "btnGetSecurityGroupDetails")
-            Assert.Equal({"ALPHA"}, Find(Of ListBox)(lobjForm, "lbxAssignedSecurities").Items.Cast(Of Object).Select(Function(s) CStr(CallByName(s, "Symbol", CallType.Get))))
+            Dim lobjAssigned As ListBox = Find(Of ListBox)(lobjForm, "lbxAssignedSecurities")
+            Dim Listed As Func(Of String()) = Function()
+                                                  Find(Of TextBox)(lobjForm, "txtSecurityGroupName").Text = lstrName
+                                                  Press(lobjForm, "btnFindSecurityGroups")
+                                                  Find(Of ListView)(lobjForm, "lvwSecurityGroup").Items(0).Selected = True
+                                                  Press(lobjForm, "btnGetSecurityGroupDetails")
+                                                  Return lobjAssigned.Items.Cast(Of Object).Select(Function(s) CStr(CallByName(s, "Symbol", CallType.Get))).OrderBy(Function(s) s).ToArray()
+                                              End Function
+            Assert.Equal({"ALPHA", "BETA"}, Listed())
+            Press(lobjForm, "btnEditSecurityGroup")
+            lobjAssigned.SelectedIndex = lobjAssigned.Items.Cast(Of Object).ToList().FindIndex(Function(s) CStr(CallByName(s, "Symbol", CallType.Get)) = "ALPHA")
+            Dim lobjAnswered As New List(Of String)
+            Using lobjAnswering As Timer = OrderEntryTests.Answering(lobjAnswered)
+                Find(Of Button)(lobjForm, "btnRemSelectedSecurities").PerformClick()
+            End Using
+            Assert.Contains("Do you really want to remove Selected Securities?", lobjAnswered.Single())
+            Press(lobjForm, "btnSaveSecurityGroupDetails")
+            Assert.Equal({"BETA"}, Listed())
         End Using
     End Sub
 

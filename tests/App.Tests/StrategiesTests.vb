@@ -82,7 +82,7 @@ Partial Public Class OrderEntryTests
     End Function
 
     ''' <summary>A timer, started, that answers each message as the user does (Yes or OK) and notes its texts.</summary>
-    Private Shared Function Answering(ByVal pobjAnswered As List(Of String)) As Timer
+    Friend Shared Function Answering(ByVal pobjAnswered As List(Of String)) As Timer
         Dim lobjTimer As New Timer With {.Interval = 50}
         AddHandler lobjTimer.Tick, Sub()
                                        Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
