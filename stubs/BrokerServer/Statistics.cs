@@ -9,7 +9,8 @@
 // (bearish) bar reversal: today's low below the previous low and the last price above the previous close
 // (today's high above the previous high and the last price below the previous close); new 52 week high
 // (low): today's high above (low below) every price of the 52 weeks before today. Each lists the
-// contracts of the posted exchange and market (any, for "All"), the greatest first, at most Top of them.
+// contracts of the posted exchange and market (any, for "All") whose last price lies within the posted
+// High and Low (either left empty bounds nothing), the greatest first, at most Top of them.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -61,8 +62,10 @@ namespace BrokerServer
         string Ranked(string pstrPrefix, NameValueCollection pobjParameters, string pstrExchange, string pstrMarket, Func<Day, decimal> pobjBase, Func<Day, bool> pobjWhere, Func<Day, decimal> pobjOrder)
         {
             int lintTop = (int)Number(pobjParameters["Top"]);
+            decimal ldecHigh = Number(pobjParameters["High"]), ldecLow = Number(pobjParameters["Low"]);
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
-            foreach (Day lobjDay in Days(pobjParameters[pstrExchange], pobjParameters[pstrMarket], pobjBase).Where(pobjWhere).OrderByDescending(pobjOrder).Take(lintTop > 0 ? lintTop : int.MaxValue))
+            foreach (Day lobjDay in Days(pobjParameters[pstrExchange], pobjParameters[pstrMarket], pobjBase).Where(pobjWhere)
+                .Where(d => (ldecHigh <= 0 || d.Last <= ldecHigh) && (ldecLow <= 0 || d.Last >= ldecLow)).OrderByDescending(pobjOrder).Take(lintTop > 0 ? lintTop : int.MaxValue))
             {
                 Dictionary<string, string> lobjContract = lobjDay.Contract, lobjRow = Store.NewRow();
                 string[] larrValues = { lobjContract["Exchange"], lobjContract["Market"], lobjContract["Token"], lobjContract["Symbol"], lobjContract["Series"], lobjContract["InstrumentName"], Text(lobjDay.Last),

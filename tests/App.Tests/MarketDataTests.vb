@@ -141,6 +141,42 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
+    ''' Most Active by Volume, opened by its item on the server stand-in, lists of ZALVITRO's equities
+    ''' traded today (ALPHA at 2450, BETA at 810.5, GAMMA at 3980.75) only those whose last price lies
+    ''' within the price band it posts: 500 to 1000 is BETA alone.
+    ''' </summary>
+    <Fact>
+    Public Sub MostActiveByVolumeListsOnlyTheScripsWithinItsPriceBand()
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db")
+            AdminTests.OnStandInsMastersAsAdmin(Sub(lobjMDI)
+                    For Each lstrToken As String In {"500325", "500112", "532540"}
+                        DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {lstrToken, "1", "2", "1", "0", "", ""})
+                    Next
+                    AdminTests.MessageOf(Sub() GetType(frmMDI).GetMethod("mnu_MostActiveByVolume_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing))
+                    Dim lobjList As Form = lobjMDI.MdiChildren.Single()
+                    Dim lobjRows As InheritedList.InheritedVirtualListfast = CType(lobjList.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Dim Listed As Func(Of Integer, String()) = Function(pintCount)
+                                                                   Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                                                   While lobjRows.GetItemCount() <> pintCount AndAlso Now < ldteGiveUp
+                                                                       Application.DoEvents()
+                                                                   End While
+                                                                   Dim lintSymbol As Integer = Array.IndexOf(lobjRows.GetColumnHeaders(), "MVOSymbol")
+                                                                   Return Enumerable.Range(0, lobjRows.GetItemCount()).Select(Function(i) lobjRows.GetItemAt(i, lintSymbol)).ToArray()
+                                                               End Function
+                    Dim Box As Func(Of String, Control) = Function(n) lobjList.Controls.Find(n, True)(0)
+                    CType(Box("cboExchange"), ComboBox).SelectedIndex = CType(Box("cboExchange"), ComboBox).FindStringExact(Constants.General.EX_ZALVITRO)
+                    CType(Box("cboMarket"), ComboBox).SelectedIndex = CType(Box("cboMarket"), ComboBox).FindStringExact("Equity")
+                    CType(Box("btnFind"), Button).PerformClick()
+                    Assert.Equal({"ALPHA", "BETA", "GAMMA"}, Listed(3).OrderBy(Function(s) s))
+                    Box("tbLow").Text = "500"
+                    Box("tbhigh").Text = "1000"
+                    CType(Box("btnFind"), Button).PerformClick()
+                    Assert.Equal({"BETA"}, Listed(1))
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The 52 week screen puts each answer in its own list, and a failure's message in the note of
     ''' that list.
     ''' </summary>
