@@ -36,14 +36,49 @@ Partial Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' Raised on the socket's thread: the ticker is written on this window's thread.
+    ''' Raised on the socket's thread: the ticker and the screens are written on this window's
+    ''' thread; a ZALRORO user's books list again from the store once the trade is downloaded.
     ''' </summary>
     Private Sub BroadcastServerMessageReceived(ByVal pstrMessage As String)
         If pstrMessage.Split("|"c)(0) <> MessageIdentifiers.MESSAGE_TRADE_STREAM Then mobjSync_BroadcastMsgQueue.Enqueue(pstrMessage) : Exit Sub
-        If gblnZALROROSelf OrElse gblnZALROROAll Then DownloadZALROROOrders() : DownloadZALROROTrades()
+        If gblnZALROROSelf OrElse gblnZALROROAll Then
+            DownloadZALROROOrders() : DownloadZALROROTrades()
+            RaiseEvent RefreshTradeBookAfterPartialDownload()
+            RaiseEvent RefreshNetPositionBookAfterPartialDownload()
+        End If
         If Not IsHandleCreated Then Exit Sub
         BeginInvoke(New Action(Of String)(AddressOf mobjTradeTickerController.SetMessageOnTicker), pstrMessage)
         If gobjfrmQuoteStrategies IsNot Nothing Then BeginInvoke(New Action(Of RecordSplitter.RecordHelper)(AddressOf gobjfrmQuoteStrategies.AutoRefresh), New RecordSplitter.RecordHelper(pstrMessage))
+        BeginInvoke(New Action(Of String)(AddressOf TradeArrived), pstrMessage)
+    End Sub
+
+    ''' <summary>
+    ''' Hands a trade (fields as TradeInfoRetriever and the trade book's map read them) to the open
+    ''' trade books, trade-wise net positions, margin summaries, Activity Logs and My Home pages.
+    ''' </summary>
+    Private Sub TradeArrived(ByVal pstrMessage As String)
+        Dim larrFields() As String = pstrMessage.Split("|"c)
+        Dim lobjTrade As New RecordSplitter.RecordHelper(pstrMessage)
+        Dim lstrUsId As String = larrFields(31), lstrExch As String = larrFields(3), lstrToken As String = larrFields(5)
+        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            Try
+                If TypeOf lobjForm Is frmMasters Then
+                    CType(lobjForm, frmMasters).GetRefreshData("T", lstrUsId, lstrToken, lstrExch, larrFields(4), larrFields(11), larrFields(8), larrFields(1), lobjTrade, pstrMessage)
+                ElseIf lobjForm.Parent IsNot Nothing AndAlso TypeOf lobjForm.Parent.FindForm() Is frmMasters Then
+                    ' A book of My Home gets the trade through the page.
+                ElseIf TypeOf lobjForm Is frmListTrades AndAlso Not (gblnZALROROSelf OrElse gblnZALROROAll) Then
+                    CType(lobjForm, frmListTrades).FindTrades(False, True, larrFields(8), lstrUsId, lstrExch, lstrToken, larrFields(11), lobjTrade)
+                ElseIf TypeOf lobjForm Is frmListNetPosition_TradeWise Then
+                    CType(lobjForm, frmListNetPosition_TradeWise).AutoRefreshNetBook(lstrUsId, lstrExch, lstrToken, lobjTrade, pstrMessage)
+                ElseIf TypeOf lobjForm Is frmAdminMarginSummary Then
+                    CType(lobjForm, frmAdminMarginSummary).AutoRefresh(lobjTrade)
+                ElseIf TypeOf lobjForm Is frmListActivityLog Then
+                    CType(lobjForm, frmListActivityLog).RunTimeUpdate(lobjTrade)
+                End If
+            Catch ex As Exception
+                Logger.WriteLog("frmMDI TradeArrived : " & ex.Message)
+            End Try
+        Next
     End Sub
 
 End Class

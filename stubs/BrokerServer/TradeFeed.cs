@@ -79,26 +79,40 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// 0 the code, 1 the transaction code, 2 the trade number, 3 exchange, 4 market, 5 token,
-        /// 9 and 11 the quantity, 10 the price in paise (currency, and commodities of exchanges 1 and
-        /// 2, in 1/10000), 19 and 32 the client code, 24 and 41 the side (1 buy, 2 sell), 31 the user
-        /// id, 36 the symbol.
+        /// 0 the code, 1 the transaction code, 2 the trade's id, 3 exchange, 4 market, 5 token, 8 the
+        /// trade number, 9 the quantity, 10 the price in paise (currency, and commodities of
+        /// exchanges 1 and 2, in 1/10000), 11 the order number, 17 the user's login, 19 and 32 the
+        /// client code, 31 the user id, 35 to 40 the contract (instrument, symbol, series, expiry,
+        /// strike, option type), 41 the side (1 buy, 2 sell), 43 the value, 44 the lot, 45 the time:
+        /// the places the trade ticker, the trade books and the quote strategies read them at.
         /// </summary>
-        static string TradeMessage(Dictionary<string, string> pobjTrade)
+        string TradeMessage(Dictionary<string, string> pobjTrade)
         {
-            string[] larrFields = Enumerable.Repeat("", 42).ToArray();
+            Dictionary<string, string> lobjContract = Contract(pobjTrade["TRToken"], pobjTrade["TRSource"]) ?? Store.NewRow();
+            string[] larrFields = Enumerable.Repeat("", 46).ToArray();
             larrFields[0] = "52";
             larrFields[1] = "2222";
-            larrFields[2] = pobjTrade["TRNumber"];
+            larrFields[2] = pobjTrade["TRID"];
             larrFields[3] = pobjTrade["TRSource"];
             larrFields[4] = pobjTrade["TRMarket"];
             larrFields[5] = pobjTrade["TRToken"];
-            larrFields[9] = larrFields[11] = pobjTrade["TRVolume"];
+            larrFields[8] = pobjTrade["TRNumber"];
+            larrFields[9] = pobjTrade["TRVolume"];
             larrFields[10] = Paise(pobjTrade["TRPrice"], pobjTrade["TRMarket"], pobjTrade["TRSource"]);
+            larrFields[11] = pobjTrade["TROrderNumber"];
+            larrFields[17] = Field(mobjStore.Table("User").FirstOrDefault(u => u["USID"] == pobjTrade["TRUSID"]) ?? Store.NewRow(), "USLoginId");
             larrFields[19] = larrFields[32] = Field(pobjTrade, "TRUSBackOfficeId");
-            larrFields[24] = larrFields[41] = pobjTrade["TRBuySellIndicator"];
             larrFields[31] = pobjTrade["TRUSID"];
+            larrFields[35] = Field(lobjContract, "InstrumentName");
             larrFields[36] = pobjTrade["TRSymbol"];
+            larrFields[37] = Field(pobjTrade, "TRSeries");
+            larrFields[38] = Field(lobjContract, "ExpiryDate");
+            larrFields[39] = Field(lobjContract, "StrikePrice");
+            larrFields[40] = Field(lobjContract, "OptionType");
+            larrFields[41] = pobjTrade["TRBuySellIndicator"];
+            larrFields[43] = Text(Number(pobjTrade["TRVolume"]) * Number(pobjTrade["TRPrice"]));
+            larrFields[44] = Field(lobjContract, "LotSize");
+            larrFields[45] = pobjTrade["TRTradeTime"];
             return string.Join("|", larrFields);
         }
 
@@ -112,10 +126,10 @@ namespace BrokerServer
             return Math.Round(Number(pstrPrice) * (lblnFourDecimals ? 10000 : 100)).ToString("0");
         }
 
-        /// <summary>The segment of a market's contract: 1 equity, 4 options, 3 futures.</summary>
+        /// <summary>The segment of a market's contract: 1 equity, 3 options, 2 futures.</summary>
         static string Segment(string pstrMarket, Dictionary<string, string> pobjContract)
         {
-            return pstrMarket == "1" ? "1" : Field(pobjContract, "OptionType") == "CE" || Field(pobjContract, "OptionType") == "PE" ? "4" : "3";
+            return pstrMarket == "1" ? "1" : Field(pobjContract, "OptionType") == "CE" || Field(pobjContract, "OptionType") == "PE" ? "3" : "2";
         }
 
         /// <summary>A stored time in seconds since 1970, as the records' time fields carry it.</summary>
