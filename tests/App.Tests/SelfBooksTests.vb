@@ -113,6 +113,48 @@ Public Class SelfBooksTests
     End Sub
 
     ''' <summary>
+    ''' A trade of the session in a ZALVITRO future (the server stand-in's ALPHA future, bought at its
+    ''' last price) is fetched into the store as the trade stream's announcement fetches it, and the
+    ''' trade book, opened by its key, lists it under the segment Futures.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSessionsFutureTradeIsListedAsAFuture()
+        LoginTests.LogIn()
+        BrokerStandIn.LogIn("self1")
+        modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+        Assert.StartsWith("0|", modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"600011", "1", "2", "1", "250", "2450", "", ""}))
+        Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
+        modMDI.gobjTransactionConn = Nothing
+        Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfBooks" & Now.Ticks, ""))
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+            Try
+                ZALRORO.Trade.OpenTable(modMDI.gobjTransactionConn, 7, True)
+                ZALRORO.OrderTradeMessage.OpenTable(modMDI.gobjTransactionConn, 7, "", True)
+                modMDI.DownloadZALROROTrades()
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+                GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+                lobjMDI.OpenScreen("frmListTrades")
+                Dim lobjBook As frmListTrades = lobjMDI.MdiChildren.OfType(Of frmListTrades).Single
+                GetType(frmListTrades).GetField("mstrFormattedtFortime", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
+                lobjBook.FindTrade()
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Assert.Equal({"ALPHA", "Futures"}, {"Symbol", "Segment"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(0), lobjList.GetColumnIndex(c))).ToArray)
+            Finally
+                For Each lobjChild As Windows.Forms.Form In lobjMDI.MdiChildren
+                    lobjChild.Close()
+                Next
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                modMDI.gobjTransactionConn.Close()
+                modMDI.gobjTransactionConn = lobjOldConnection
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' With its executed orders shown, the order book lists the stored trade once, without the
     ''' totals record, and counts and totals it from that record.
     ''' </summary>

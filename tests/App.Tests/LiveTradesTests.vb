@@ -1,0 +1,44 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' Trades that reach the open books by themselves, through the main window's broadcast connection.
+''' </summary>
+Public Class LiveTradesTests
+
+    ''' <summary>
+    ''' A trade stream line (as the server stand-in's broadcast connection sends it: the trade's id
+    ''' at 2, its number at 8, quantity 9, price in paise 10, order number 11, value 43) comes to the
+    ''' main window while the trade book lists one trade: the book lists the new one after it,
+    ''' without a Refresh.
+    ''' </summary>
+    <Fact>
+    Public Sub ATradeOfTheStreamIsListedInTheOpenTradeBook()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Const TRADES As String = "0||2|8~TRID|Trd No.|Ord. No|Exch|Symbol|Qty|Price|Value~N|S|S|S|S|N|N|N~40|80|80|80|80|40|60|60~1|2|3|4|5|6|7|8~1|2000000001|1000000001|ZALVITRO|ALPHA|1|2450|2450~|||||1||2450"
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), TRADES), lobjMDI As New frmMDI, lobjBook As New frmListTrades
+            BooksTests.WithBookColumns(Sub()
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                GetType(frmMDI).GetField("mobjTradeTickerController", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjMDI, New TradeTickerController(Nothing))
+                lobjBook.Show()
+                lobjBook.RefreshForm(TRADES)
+                Dim larrTrade() As String = Enumerable.Repeat("", 46).ToArray
+                larrTrade(0) = "52" : larrTrade(1) = "2222" : larrTrade(2) = "2" : larrTrade(3) = "1" : larrTrade(4) = "1" : larrTrade(5) = "500325" : larrTrade(8) = "2000000002"
+                larrTrade(9) = "7" : larrTrade(10) = "246045" : larrTrade(11) = "1000000002" : larrTrade(31) = "7" : larrTrade(32) = "CLIENT1" : larrTrade(36) = "ALPHA" : larrTrade(41) = "1" : larrTrade(43) = "17223.15"
+                GetType(frmMDI).GetMethod("BroadcastServerMessageReceived", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {String.Join("|", larrTrade)})
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While lobjList.GetItemCount < 2 AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Assert.Equal(2, lobjList.GetItemCount)
+                Dim lobjNew As Object = Enumerable.Range(0, 2).Select(Function(i) lobjList.GetModelObject(i)).Single(Function(o) lobjList.GetValueOfObjectAt(o, lobjList.GetColumnIndex("TRID")) = "2")
+                Assert.Equal({"2000000002", "1000000002", "7", "17223.15"}, {"Trd No.", "Ord. No", "Qty", "Value"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjNew, lobjList.GetColumnIndex(c))).ToArray)
+            End Sub)
+        End Using
+    End Sub
+
+End Class
