@@ -18,6 +18,9 @@ Partial Class frmMDI
 
     Private WithEvents tmrDirectBroadcast As New System.Windows.Forms.Timer With {.Interval = 50}
 
+    ''' <summary>A ZALRORO user's orders have been fetched into the local store, which the order books list.</summary>
+    Public Event RefreshOrderBookAfterPartialDownload()
+
     Private Sub StartDirectBroadcast()
         If Not gblnDirectBroadcastConfigured Then Exit Sub
         Try
@@ -121,7 +124,8 @@ Partial Class frmMDI
 
     ''' <summary>
     ''' Hands a broadcast message to the screens of its code: 60 the depth, 61 and 62 the market
-    ''' watches and the offer for sale, 61 the option aid too, 63 the exchange clock, 72 the indices.
+    ''' watches and the offer for sale, 61 the option aid too, 63 the exchange clock, 72 the indices,
+    ''' 50 (the broker's order confirmations) the order books and the Activity Log.
     ''' </summary>
     Private Sub RouteDirectBroadcastMessage(ByVal pstrMessage As String)
         Try
@@ -171,10 +175,40 @@ Partial Class frmMDI
                         lobjControl.UpdateIndexControl(lobjIndex)
                     Next
                     If gobjfrmIndices IsNot Nothing AndAlso gobjfrmIndices.Visible Then gobjfrmIndices.MessageArrived(pstrMessage)
+                Case MessageIdentifiers.MESSAGE_ORDER_STREAM
+                    OrderStreamArrived(pstrMessage)
             End Select
         Catch ex As Exception
             Logger.WriteLog("frmMDI RouteDirectBroadcastMessage : " & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' An order's entry, modification or cancellation confirmation (50; 1 its code, 3 the exchange,
+    ''' 4 the segment, 5 the token, 8 the order number, 29 the user): each order book of this window
+    ''' changes the order's row, My Home's through its GetRefreshData, and the Activity Log adds it. A ZALRORO
+    ''' user's books read the local store: the order is fetched into it, and they list again.
+    ''' </summary>
+    Private Sub OrderStreamArrived(ByVal pstrMessage As String)
+        If gblnZALROROSelf OrElse gblnZALROROAll Then
+            ThreadPool.QueueUserWorkItem(Sub()
+                                             DownloadZALROROOrders()
+                                             RaiseEvent RefreshOrderBookAfterPartialDownload()
+                                             RaiseEvent RefreshActivityLogAfterPartialDownload()
+                                         End Sub)
+            Exit Sub
+        End If
+        Dim larrFields() As String = pstrMessage.Split("|"c)
+        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            Dim lobjRecord As New RecordSplitter.RecordHelper(pstrMessage)
+            If TypeOf lobjForm Is frmMasters Then
+                CType(lobjForm, frmMasters).GetRefreshData("O", larrFields(29), larrFields(5), larrFields(3), larrFields(4), larrFields(8), "", larrFields(1), lobjRecord)
+            ElseIf TypeOf lobjForm Is frmListOrders AndAlso lobjForm.MdiParent Is Me Then
+                CType(lobjForm, frmListOrders).ListOrders(False, True, larrFields(8), larrFields(29), larrFields(3), larrFields(5), "", larrFields(1), lobjRecord)
+            ElseIf TypeOf lobjForm Is frmListActivityLog Then
+                CType(lobjForm, frmListActivityLog).RunTimeUpdate(lobjRecord)
+            End If
+        Next
     End Sub
 
     ''' <summary>

@@ -16,7 +16,7 @@ namespace BrokerServer
 {
     public partial class Servlets
     {
-        static readonly string[] ORDER_BOOK_FIELDS = { "OEID", "Exch", "Market", "Segment", "OEToken", "Symbol", "Ser", "Buy/Sell", "Qty", "Pending Qty", "OEVolumeFilledToday", "Price", "Value", "Status", "Client Id", "User/Admin", "Ex. Order No", "Internal Ref. No.", "Book", "Use Retn", "Pro Cli", "Entry Date Time", "Last Modified" };
+        static readonly string[] ORDER_BOOK_FIELDS = { "OEID", "Exch", "Market", "Segment", "OEToken", "Inst Type", "Symbol", "Ser", "Buy/Sell", "Qty", "Pending Qty", "OEVolumeFilledToday", "Price", "Value", "Status", "Client Id", "User/Admin", "Ex. Order No", "Internal Ref. No.", "Book", "Use Retn", "Pro Cli", "Entry Date Time", "Last Modified" };
         static readonly string[] TRADE_BOOK_FIELDS = { "TRID", "Trd No.", "Ord. No", "Exch", "Market", "Segment", "Token", "Symbol", "Series", "Buy/Sell", "Qty", "Price", "Value", "ClientId", "User/Admin", "Time", "Inst Type", "MarketLot" };
         static readonly string[] EXCHANGE_NAMES = { "All", "ZALVITRO", "NSE", "NCDEX", "NMCE", "MCX", "DGCX", "USE" };
         static readonly string[] MARKET_NAMES = { "All", "Equity", "Derivative", "Commodities", "Currency" };
@@ -29,31 +29,34 @@ namespace BrokerServer
             IEnumerable<Dictionary<string, string>> lobjOrders = BookRows(Own(mobjStore.Table("Order"), "OEUSID", pobjUser, pblnAdmin), "OE", pobjParameters);
             if (int.TryParse(lstrStatus, out lintStatus) && lintStatus > 0 && lintStatus < STATUS_CODES.Length) lobjOrders = lobjOrders.Where(o => o["OEStatus"] == STATUS_CODES[lintStatus]);
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
-            foreach (Dictionary<string, string> lobjOrder in lobjOrders)
-            {
-                Dictionary<string, string> lobjRow = BookRow(lobjOrder, "OE");
-                if (lobjOrder["OEMarket"] == OFS_MARKET) { lobjRow["Market"] = "OFS"; lobjRow["Segment"] = "Equity"; }
-                if (lobjOrder["OESeries"] == "*M") lobjRow["Market"] = lobjRow["Segment"] = "MutualFund";
-                lobjRow["OEID"] = lobjOrder["OEID"];
-                lobjRow["OEToken"] = lobjOrder["OEToken"];
-                lobjRow["Ser"] = lobjOrder["OESeries"];
-                lobjRow["Qty"] = lobjOrder["OEVolume"];
-                lobjRow["Pending Qty"] = lobjOrder["OEVolumeRemaining"];
-                lobjRow["OEVolumeFilledToday"] = lobjOrder["OEVolumeFilledToday"];
-                lobjRow["Price"] = lobjOrder["OEPrice"];
-                lobjRow["Value"] = Text(Number(lobjOrder["OEVolume"]) * Number(lobjOrder["OEPrice"]));
-                lobjRow["Status"] = lobjOrder["OEStatus"];
-                lobjRow["Client Id"] = lobjOrder["OEUSBackOfficeId"];
-                lobjRow["User/Admin"] = lobjOrder["OEUSLOGINID"];
-                lobjRow["Ex. Order No"] = lobjRow["Internal Ref. No."] = lobjOrder["OEOrderNumber"];
-                lobjRow["Book"] = "1";
-                lobjRow["Use Retn"] = Field(lobjOrder, "OEGTC");
-                lobjRow["Pro Cli"] = lobjOrder["OEProClientIndicator"];
-                lobjRow["Entry Date Time"] = lobjOrder["OEEntryDateTime"];
-                lobjRow["Last Modified"] = lobjOrder["OELastModifiedDateTime"];
-                lobjRows.Add(lobjRow);
-            }
+            foreach (Dictionary<string, string> lobjOrder in lobjOrders) lobjRows.Add(OrderRow(lobjOrder));
             return BrokerServer.Answer.Table("", ORDER_BOOK_FIELDS, WithTotals(lobjRows, "Qty", "Pending Qty", "Value"));
+        }
+
+        /// <summary>An order as the order book lists it (its live confirmation carries the same values).</summary>
+        Dictionary<string, string> OrderRow(Dictionary<string, string> pobjOrder)
+        {
+            Dictionary<string, string> lobjRow = BookRow(pobjOrder, "OE");
+            if (pobjOrder["OEMarket"] == OFS_MARKET) { lobjRow["Market"] = "OFS"; lobjRow["Segment"] = "Equity"; }
+            if (pobjOrder["OESeries"] == "*M") lobjRow["Market"] = lobjRow["Segment"] = "MutualFund";
+            lobjRow["OEID"] = pobjOrder["OEID"];
+            lobjRow["OEToken"] = pobjOrder["OEToken"];
+            lobjRow["Ser"] = pobjOrder["OESeries"];
+            lobjRow["Qty"] = pobjOrder["OEVolume"];
+            lobjRow["Pending Qty"] = pobjOrder["OEVolumeRemaining"];
+            lobjRow["OEVolumeFilledToday"] = pobjOrder["OEVolumeFilledToday"];
+            lobjRow["Price"] = pobjOrder["OEPrice"];
+            lobjRow["Value"] = Text(Number(pobjOrder["OEVolume"]) * Number(pobjOrder["OEPrice"]));
+            lobjRow["Status"] = pobjOrder["OEStatus"];
+            lobjRow["Client Id"] = pobjOrder["OEUSBackOfficeId"];
+            lobjRow["User/Admin"] = pobjOrder["OEUSLOGINID"];
+            lobjRow["Ex. Order No"] = lobjRow["Internal Ref. No."] = pobjOrder["OEOrderNumber"];
+            lobjRow["Book"] = "1";
+            lobjRow["Use Retn"] = Field(pobjOrder, "OEGTC");
+            lobjRow["Pro Cli"] = pobjOrder["OEProClientIndicator"];
+            lobjRow["Entry Date Time"] = pobjOrder["OEEntryDateTime"];
+            lobjRow["Last Modified"] = pobjOrder["OELastModifiedDateTime"];
+            return lobjRow;
         }
 
         string TradeBook(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)

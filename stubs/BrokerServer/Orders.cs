@@ -3,7 +3,8 @@
 // the terminal asks for before its first order of a session against the user's own. The baskets
 // (Basket rows, their scrips and weights in BasketScrip rows) are listed, saved and deleted, turned
 // into quantities for an amount at the scrips' last prices, and placed as one order a scrip. A spread
-// or multi-leg order is placed, and modified, as one order a leg.
+// or multi-leg order is placed, and modified, as one order a leg. Each new state of a user's order
+// goes out on the broadcast connection (TradeFeed.cs) as an order stream message (50).
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -18,6 +19,11 @@ namespace BrokerServer
         const string BASKET = "Basket", BASKET_SCRIP = "BasketScrip";
         static readonly string[] BASKET_SCRIP_FIELDS = { "ScripCode", "Symbol", "Weightage" };
         static readonly string[] BASKET_ORDER_FIELDS = { "ScripCode", "Symbol", "Weightage", "Price", "Qty" };
+        /// <summary>Where the terminal's order stream readers take each column of the order book's row.</summary>
+        static readonly Dictionary<string, int> ORDER_STREAM_FIELDS = new Dictionary<string, int> { { "OEID", 2 }, { "Exch", 3 }, { "Segment", 4 }, { "OEToken", 5 },
+            { "Ex. Order No", 8 }, { "Book", 9 }, { "Qty", 10 }, { "Pending Qty", 11 }, { "OEVolumeFilledToday", 14 }, { "Price", 15 }, { "Pro Cli", 28 }, { "User/Admin", 30 },
+            { "Status", 32 }, { "Client Id", 53 }, { "Inst Type", 54 }, { "Symbol", 55 }, { "Ser", 56 }, { "Buy/Sell", 60 }, { "Internal Ref. No.", 61 }, { "Value", 64 },
+            { "Use Retn", 66 }, { "Entry Date Time", 68 }, { "Last Modified", 69 }, { "Market", 71 } };
 
         string ValidateTransactionPassword(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
         {
@@ -188,6 +194,35 @@ namespace BrokerServer
                 lobjLegs.Add(lobjLeg);
             }
             return lobjLegs;
+        }
+
+        /// <summary>
+        /// The order stream messages (50) of the user's orders that changed after the OEID given (each
+        /// change takes a new OEID), oldest first: an entry confirmation (2073) for an order not yet
+        /// confirmed (also when it has traded since: its trade follows), a cancellation (2075), else a
+        /// modification (2074); a fill alone sends none, the trade stream tells it. Each message holds
+        /// the order book's row at the places of ORDER_STREAM_FIELDS, 29 and 52 the user id, 67 the
+        /// time of the change.
+        /// </summary>
+        List<string> OrderMessages(Dictionary<string, string> pobjUser, ref long plngSent, HashSet<string> pobjConfirmed)
+        {
+            List<string> lobjMessages = new List<string>();
+            long llngSent = plngSent;
+            foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order").Where(o => (long)Number(o["OEID"]) > llngSent).OrderBy(o => (long)Number(o["OEID"])).ToList())
+            {
+                plngSent = Math.Max(plngSent, (long)Number(lobjOrder["OEID"]));
+                if (lobjOrder["OEUSID"] != pobjUser["USID"]) continue;
+                string lstrCode = pobjConfirmed.Add(lobjOrder["OEOrderNumber"]) ? "2073" : lobjOrder["OEStatus"] == CANCELLED ? "2075" : lobjOrder["OEStatus"] == PENDING ? "2074" : null;
+                if (lstrCode == null) continue;
+                string[] larrFields = Enumerable.Repeat("", 72).ToArray();
+                foreach (KeyValuePair<string, string> lobjColumn in OrderRow(lobjOrder)) if (ORDER_STREAM_FIELDS.ContainsKey(lobjColumn.Key)) larrFields[ORDER_STREAM_FIELDS[lobjColumn.Key]] = lobjColumn.Value;
+                larrFields[0] = "50";
+                larrFields[1] = lstrCode;
+                larrFields[29] = larrFields[52] = lobjOrder["OEUSID"];
+                larrFields[67] = larrFields[69];
+                lobjMessages.Add(string.Join("|", larrFields.Select(v => (v ?? "").Replace("|", " "))));
+            }
+            return lobjMessages;
         }
     }
 }

@@ -1,7 +1,8 @@
 // Stand-in for the broker's server (not part of the product): its TCP broadcast connection, on
 // 127.0.0.1 at the HTTP port + 1 (8081; the terminal's BROADCASTSERVERIP in ports.txt). A terminal
 // connects and names its session ("HeartBeat|<user id>|<login key>", a line); from then on each new
-// trade of that user goes to it as a trade stream message (52, transaction code 2222), one a line,
+// state of that user's orders goes to it as an order stream message (50, Orders.cs) and each new
+// trade as a trade stream message (52, transaction code 2222), one a line,
 // fields on "|" at the places the terminal's trade readers take them, and the prices it asks for.
 // Its DeltaDownloadTrades and DeltaDownloadOrders servlets give a ZALRORO user's trades and orders
 // for the terminal's own store.
@@ -44,11 +45,14 @@ namespace BrokerServer
                 PriceSubscriptions lobjSubscriptions = new PriceSubscriptions();
                 new Thread(() => { try { string lstrRequest; while ((lstrRequest = lobjReader.ReadLine()) != null) lobjSubscriptions.Request(lstrRequest); } catch (IOException) { } catch (ObjectDisposedException) { } }) { IsBackground = true }.Start();
                 Dictionary<string, string> lobjUser;
-                long llngSent;
+                long llngSent, llngOrdersSent;
+                HashSet<string> lobjConfirmed;
                 lock (mobjStore)
                 {
                     if (larrHello.Length < 3 || !mobjSessions.TryGetValue(larrHello[2], out lobjUser)) return;
                     llngSent = mobjStore.Table("Trade").Select(t => (long)Number(t["TRID"])).DefaultIfEmpty(0).Max();
+                    llngOrdersSent = mobjStore.Table("Order").Select(o => (long)Number(o["OEID"])).DefaultIfEmpty(0).Max();
+                    lobjConfirmed = new HashSet<string>(mobjStore.Table("Order").Select(o => o["OEOrderNumber"]));
                 }
                 while (pobjClient.Connected)
                 {
@@ -57,6 +61,8 @@ namespace BrokerServer
                     {
                         // The session has logged out.
                         if (!mobjSessions.ContainsKey(larrHello[2])) return;
+                        // The order confirmations go before the trades of the same orders (Orders.cs).
+                        lobjMessages.AddRange(OrderMessages(lobjUser, ref llngOrdersSent, lobjConfirmed));
                         foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => (long)Number(t["TRID"]) > llngSent).ToList())
                         {
                             llngSent = Math.Max(llngSent, (long)Number(lobjTrade["TRID"]));
