@@ -280,7 +280,7 @@ Partial Public Class frmListOrders
         SetNameParameters()
         PopulateOrderNameLocationMapColl()
         PopulateTradeNameLocationMapColl()
-        AddHandler gfrmMDIMain.RefreshOrderBookAfterPartialDownload, AddressOf HandleOrderBookRefreshAfterPartialDownload
+        If gfrmMDIMain IsNot Nothing Then AddHandler gfrmMDIMain.RefreshOrderBookAfterPartialDownload, AddressOf HandleOrderBookRefreshAfterPartialDownload
         ctlSearchControl.LoginDetails = gobjUtilityLoginDetails
         Me.AcceptButton = cmdFind
         ShowBookPanels(chkShowCombinedBook.Checked)
