@@ -123,9 +123,11 @@ Public Class frmMDI
         If gobjUtilityLoginDetails Is Nothing OrElse Not gobjUtilityLoginDetails.LoginDone Then Exit Sub
         Me.Text = gstrMyTitle & " - " & gobjUtilityLoginDetails.UserLoginId
         AssignShortCuts()
-        ' The user's key map: the screens find their columns of common names (totals) through it.
+        ' The user's key map: the screens find their columns of common names (totals) and the
+        ' actions of their context menus through it.
         gobjKeyMapController = New KeyMaps.KeyMapController(gobjUtilityLoginDetails.UserId, gstrMyTitle)
         GUI.cmpForm.FormColumnHash = gobjKeyMapController.FormColumnHash
+        GUI.cmpForm.FormsHash = gobjKeyMapController.FormHash
         ' The user's settings, order settings among them, from the store the login names.
         If gblnZALROROAll OrElse gblnZALROROSelf Then
             ' The SQL settings read some keys of the local store too, and the order settings are

@@ -1,7 +1,9 @@
 -- Template of the user's key map (KeyMap1.db and KeyMap2.db are made from it; KeyMapController
 -- copies one into the user's folder). One menu item per parameterless event of the main window's
 -- menu (010 UserControl1), Id in their declared order; the main window (FormMaster 1, frmMDI) maps
--- each of them to an action of the same Id whose FunctionName is the event's name.
+-- each of them to an action of the same Id whose FunctionName is the event's name. The book screens
+-- (FormMaster 2-5) offer the main window's default-keyed actions in their context menus under the
+-- same keys, which the main window runs; frmUserStocks has its row, with no actions of its own.
 CREATE TABLE FormMaster (Id INTEGER PRIMARY KEY, Name VARCHAR(64), Description VARCHAR(128));
 CREATE TABLE ActionMaster (ActionId INTEGER PRIMARY KEY, Name VARCHAR(128), FunctionName VARCHAR(64));
 CREATE TABLE FormKeyMappings (FormID INTEGER, ActionCode INTEGER, KeyCode VARCHAR(64), KeyData INTEGER, Modifiable VARCHAR(8), MenuID INTEGER, Show VARCHAR(8), PRIMARY KEY (FormID, ActionCode));
@@ -10,6 +12,7 @@ CREATE TABLE MYMenuItem (Id INTEGER PRIMARY KEY, ParentId INTEGER, DisplayOrder 
 INSERT INTO FormMaster VALUES (1, 'frmMDI', 'Main Window');
 INSERT INTO FormMaster VALUES (2, 'frmListOrders', 'Order Book'), (3, 'frmListTrades', 'Trade Book'), (4, 'frmListNetPosition', 'Net Position');
 INSERT INTO FormMaster VALUES (5, 'frmOFSBulkOrderModificationBook', 'OFS Order Book');
+INSERT INTO FormMaster VALUES (6, 'frmUserStocks', 'User Stocks');
 INSERT INTO FormColumnMap VALUES (2, 'TOTAL QUANTITY', 'Qty'), (2, 'TOTAL PENDING QTY', 'Pending Qty'), (2, 'TOTAL VALUE', 'Value'),
 (3, 'TOTAL QUANTITY', 'Qty'), (3, 'TOTAL VALUE', 'Value'),
 (4, 'TOKEN', 'Token'), (4, 'EXCHANGE', 'EXCH'), (4, 'MARKET', 'MKT'), (4, 'USERID', 'USERID'), (4, 'DELINTRA', 'Intra/CNC'), (4, 'BFQTY', 'B/F Qty'), (4, 'BFVAL', 'B/F Val'), (4, 'BFAVPR', 'B/F Av Pr'), (4, 'CFQTY', 'C/F Qty'), (4, 'CFVAL', 'C/F Val'), (4, 'CFAVPR', 'C/F Av Pr'), (4, 'CMP', 'CMP'), (4, 'LT Repo Rate', 'LT Repo Rate'), (4, 'BQTY', 'B. Qty'), (4, 'BVAL', 'B. Val'), (4, 'SQTY', 'S. Qty.'), (4, 'SVAL', 'S. Val'), (4, 'P/L', 'P/L'), (4, 'M2M', 'M2M');
@@ -534,3 +537,5 @@ UPDATE FormKeyMappings SET KeyCode = 'F5', KeyData = 116 WHERE MenuID = 98;
 UPDATE FormKeyMappings SET KeyCode = 'F6', KeyData = 117 WHERE MenuID = 70;
 UPDATE FormKeyMappings SET KeyCode = 'F8', KeyData = 119 WHERE MenuID = 69;
 UPDATE FormKeyMappings SET KeyCode = 'F12', KeyData = 123 WHERE MenuID = 209;
+INSERT INTO FormKeyMappings SELECT F.Id, K.ActionCode, K.KeyCode, K.KeyData, K.Modifiable, K.MenuID, K.Show FROM FormMaster F, FormKeyMappings K
+WHERE F.Id BETWEEN 2 AND 5 AND K.FormID = 1 AND K.KeyData IN (112, 113, 114, 116, 117, 119);

@@ -730,6 +730,8 @@ Partial Public Class cmpForm
                         ' throws here; it is logged and only that item is skipped. Hashtable
                         ' order is not defined, so the order of menu items is not either.
                         Dim lobjCMenuitem As ToolStripMenuItem = New ToolStripMenuItem(lobjActions.Name, Nothing, AddressOf MyMenuOnClick, CType(CInt(lKeyData), Keys))
+                        ' Mono's constructor drops the keys: they are set again.
+                        lobjCMenuitem.ShortcutKeys = CType(CInt(lKeyData), Keys)
                         lobjContextMenu.Items.Add(lobjCMenuitem)
                     Catch ex As Exception
                         Infrastructure.Logger.WriteLog("Context menu Error  " & lobjActions.Name & " .  KeyData is " & lKeyData & ". Exception = >" & ex.Message)
@@ -775,8 +777,9 @@ Partial Public Class cmpForm
     End Sub
     ''' <summary>
     ''' The click is passed on by a late-bound call, in this order. With an MDI parent, its
-    ''' CallKeyMappedFunction gets the key only. A linked form with no SetMultiFrmOnwer calls
-    ''' the Owner's CallKeyMappedFunction with the key and this form. Otherwise
+    ''' CallKeyMappedFunction gets the key and this form (a late-bound call fills in no optional
+    ''' parameter). A linked form with no SetMultiFrmOnwer calls the Owner's
+    ''' CallKeyMappedFunction with the key and this form. Otherwise
     ''' SetMultiFrmOnwer's MenuOnClick is called, and failing all of these, ApplicationRoot.
     ''' DeclaredOnly means the target method must be declared on the target's own runtime type,
     ''' not inherited.
@@ -785,7 +788,7 @@ Partial Public Class cmpForm
         If Not Me.MdiParent Is Nothing Then
             If Not sender Is Nothing Then
                 Try
-                    MdiParent.GetType.InvokeMember("CallKeyMappedFunction", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, MdiParent, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).ShortcutKeys)})
+                    MdiParent.GetType.InvokeMember("CallKeyMappedFunction", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, MdiParent, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).ShortcutKeys), Me})
                 Catch ex As Exception
                     Infrastructure.Logger.WriteLog("Error in MyMenuOnClick : " & ex.Message)
                 End Try
