@@ -365,9 +365,9 @@ Partial Public Class frmUserStocks
                     Dim iExchangeId As Integer
 
                     lngToken = CLng(pstrToken)
-                    ' The token's own exchange is decided by the 500000 split: 499999 is ZALVITRO and
-                    ' 500000 is NSE.
-                    If lngToken < 500000 Then
+                    ' The token's own exchange is decided by the 500000 split: ZALVITRO's scrip codes
+                    ' run from 500000, so 500000 is ZALVITRO and 499999 NSE.
+                    If lngToken >= 500000 Then
                         iExchangeId = Constants.General.EX_ZALVITRO_VALUE
                     Else
                         iExchangeId = Constants.General.EX_NSE_VALUE
@@ -521,7 +521,7 @@ Partial Public Class frmUserStocks
 
         ' Slot 11 was filled at 452 and is replaced here by "BROKER", so this block must stay
         ' after that line. InstitutionalClient is read only for ZALVITRO because of AndAlso.
-        If mobjCashOrderInfo.ProClientIndicator OrElse (mobjCashOrderInfo.Exchange = EX_ZALVITRO_VALUE AndAlso mobjCashOrderInfo.InstitutionalClient.ToUpper = OWN.ToUpper) Then
+        If mobjCashOrderInfo.ProClientIndicator OrElse (mobjCashOrderInfo.ExchangeID = EX_ZALVITRO_VALUE AndAlso mobjCashOrderInfo.InstitutionalClient.ToUpper = OWN.ToUpper) Then
             pstrValueParameters(11) = "BROKER"
             pstrValueParameters(22) = "2" ''This is client Business
         Else
@@ -546,7 +546,7 @@ Partial Public Class frmUserStocks
 
         ' NSE always sends 0 for good-till-date. Other exchanges send the id derived from the
         ' retention status.
-        If mobjCashOrderInfo.Exchange = EX_NSE_VALUE Then
+        If mobjCashOrderInfo.ExchangeID = EX_NSE_VALUE Then
             pstrValueParameters(25) = CStr(0)
         Else
             pstrValueParameters(25) = OrderEntry.CashOrderEntry.GetRetentionTypeId(mobjCashOrderInfo.OrderRetentionStatus.ToUpper)
@@ -568,7 +568,7 @@ Partial Public Class frmUserStocks
         pstrValueParameters(31) = OrderEntry.CashOrderEntry.GetBookTypeId(mobjCashOrderInfo.BookType)
 
         pstrValueParameters(33) = mobjCashOrderInfo.SegmentValue
-        If mobjCashOrderInfo.Exchange = EX_ZALVITRO_VALUE Then
+        If mobjCashOrderInfo.ExchangeID = EX_ZALVITRO_VALUE Then
             ' ZALVITRO orders need the security to be a ZALVITROSecurity so its Group can be read. NSE sends
             ' an empty group.
             pstrValueParameters(34) = CType(mobjCashOrderInfo.SecurityInfo, Utilities.ZALVITROSecurity).Group
@@ -578,7 +578,7 @@ Partial Public Class frmUserStocks
         pstrValueParameters(37) = mobjCashOrderInfo.ExcelFlag
         ' Only a ZALVITRO equity regular-lot order with a blank or zero price gets a protection value.
         ' The blank test runs first so CDec never sees an empty price.
-        If mobjCashOrderInfo.Exchange = EX_ZALVITRO_VALUE AndAlso mobjCashOrderInfo.Market = MKT_EQUITY_VALUE AndAlso (mobjCashOrderInfo.Price.Trim.Length = 0 OrElse CDec(mobjCashOrderInfo.Price) = 0) AndAlso mobjCashOrderInfo.OrderType = ORDER_TYPE_RL_VALUE Then
+        If mobjCashOrderInfo.ExchangeID = EX_ZALVITRO_VALUE AndAlso mobjCashOrderInfo.MarketID = MKT_EQUITY_VALUE AndAlso (mobjCashOrderInfo.Price.Trim.Length = 0 OrElse CDec(mobjCashOrderInfo.Price) = 0) AndAlso mobjCashOrderInfo.OrderType = ORDER_TYPE_RL_VALUE Then
             If Not String.IsNullOrWhiteSpace(mobjCashOrderInfo.TriggerPrice) Then
                 ' Order of precedence: trigger price, then the security's own default protection
                 ' when its default settings are on and the value is positive, then the global

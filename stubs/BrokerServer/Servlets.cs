@@ -122,6 +122,8 @@ namespace BrokerServer
                     case "adduseralertmessage": return AddUserAlertMessage(lobjUser, pobjParameters);
                     case "listuseralertmessage": return ListUserAlertMessage(lobjUser, lblnAdmin, pobjParameters);
                     case "listportfolio": return ListPortfolio(lobjUser, pobjParameters);
+                    case "listuserstocks": return ListUserStocks(lobjUser, lblnAdmin, pobjParameters);
+                    case "dpsquareoff": return DpSquareOff(lobjUser, lblnAdmin, pobjParameters);
                     case "resetuserkeymap": return ResetUserKeyMap(lobjUser, lblnAdmin, pobjParameters);
                     case "tellafriend": return TellAFriend(lobjUser, pobjParameters);
                     case "listnewrelease": return ListNewRelease();
