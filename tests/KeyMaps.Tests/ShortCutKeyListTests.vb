@@ -35,7 +35,7 @@ Partial Public Class KeyMapTests
                 lobjList.Show()
                 lobjTimer.Stop()
                 Dim lobjRows As List(Of ListViewItem) = CType(lobjList.Controls.Find("ctlInheritedList", True)(0), ListView).Items.Cast(Of ListViewItem).Where(Function(r) r.SubItems.Count = 3).ToList
-                Assert.Equal("", lobjRows.Single(Function(r) r.SubItems(1).Text = lobjBuy.ActionName).SubItems(2).Text)
+                Assert.Equal("", lobjRows.Single(Function(r) r.Text = "Main Window" AndAlso r.SubItems(1).Text = lobjBuy.ActionName).SubItems(2).Text)
                 Assert.Contains(lobjRows, Function(r) r.SubItems(2).Text = "F2")
             End Using
         Finally
