@@ -613,6 +613,7 @@ Public Class frmMDI
         If gfrmDeptOrderEntry Is Nothing OrElse gfrmDeptOrderEntry.IsDisposed Then
             gfrmDeptOrderEntry = New frmDeptOrderEntryPanel
             Me.AddOwnedForm(gfrmDeptOrderEntry)
+            AddHandler gfrmDeptOrderEntry.ForceFullOrderSent, AddressOf OrderSentShowBroadCastMsg
         End If
         gfrmDeptOrderEntry.Show()
         gfrmDeptOrderEntry.Activate()
@@ -727,7 +728,8 @@ Public Class frmMDI
     End Sub
 
     Public Sub OrderSentShowBroadCastMsg(ByVal pstrMessage As String, ByVal pstrBuySellIndicator As String)
-        AddMessageToMessageBoard(pstrMessage)
+        ' An answer with no text (the odd lots' query that lists them) writes no line.
+        If pstrMessage <> "" Then AddMessageToMessageBoard(pstrMessage)
     End Sub
 
     ''' <summary>
@@ -1032,16 +1034,25 @@ Public Class frmMDI
         ' already open (hidden once its quote is sent) is cleared for the next quote.
         If Not IsFormAlreadyOpen(GetType(frmQuoteOrderEntry), False, False, False) Then
             Dim lobjManualEntry As New frmQuoteOrderEntry With {.MdiParent = Me, .IsManulaEntry = True}
+            AddHandler lobjManualEntry.ForceFullOrderSent, AddressOf OrderSentShowBroadCastMsg
         End If
         OpenScreen("frmQuoteOrderEntry")
         CType(GetFormFromString("frmQuoteOrderEntry"), frmQuoteOrderEntry).CurrentKey(Nothing)
     End Sub
 
     Private Sub mnu_AutoQuoteEntry_Clicked()
+        If Not IsFormAlreadyOpen(GetType(frmQuoteStrategies), False, False, False) Then
+            Dim lobjStrategies As New frmQuoteStrategies With {.MdiParent = Me}
+            AddHandler lobjStrategies.ForceFullOrderSent, AddressOf OrderSentShowBroadCastMsg
+        End If
         OpenScreen("frmQuoteStrategies")
     End Sub
 
     Private Sub mnu_AutoOrderSlicing_Clicked()
+        If Not IsFormAlreadyOpen(GetType(frmOrderSlicing), False, False, False) Then
+            Dim lobjSlicing As New frmOrderSlicing With {.MdiParent = Me}
+            AddHandler lobjSlicing.ForceFullOrderSent, AddressOf OrderSentShowBroadCastMsg
+        End If
         OpenScreen("frmOrderSlicing")
     End Sub
 
@@ -1079,6 +1090,7 @@ Public Class frmMDI
 
     Private Sub mnu_OddLots_Clicked()
         Dim lobjOddLot As New FrmOddLot With {.MdiParent = Me}
+        AddHandler lobjOddLot.OrderSent, AddressOf OrderSentShowBroadCastMsg
         lobjOddLot.InitializeData()
         lobjOddLot.Show()
         lobjOddLot.Activate()
@@ -1281,6 +1293,10 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_MySLBNEWTRADEDWD_Clicked()
+        If Not IsFormAlreadyOpen(GetType(frmEarlyRecallReturn), False, False, False) Then
+            Dim lobjEarlyRecallReturn As New frmEarlyRecallReturn With {.MdiParent = Me}
+            AddHandler lobjEarlyRecallReturn.ForceFullOrderSent, AddressOf OrderSentShowBroadCastMsg
+        End If
         OpenScreen("frmEarlyRecallReturn")
     End Sub
 

@@ -529,6 +529,7 @@ Public Class frmMasters
                 mPnlFrmRel.Add(pobjPanel.Name, mobjfrmOrd)
             Case "USER STOCKS"
                 mobjfrmDP = New frmUserStocks
+                AddHandler mobjfrmDP.OrderSent, AddressOf gfrmMDIMain.OrderSentShowBroadCastMsg
                 mobjfrmDP.Location = New System.Drawing.Point(0, 0)
                 SetParent(mobjfrmDP.Handle, pobjPanel.Handle)
                 mobjfrmDP.Size = New Size(pobjPanel.Width, pobjPanel.Height)

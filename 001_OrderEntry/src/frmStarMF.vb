@@ -350,6 +350,7 @@ Public Class frmStarMF
         If mobjfrmStarMFBuySell Is Nothing OrElse mobjfrmStarMFBuySell.IsDisposed Then
             mobjfrmStarMFBuySell = New frmStarMFBuySell(InheritedVirtualList1.GetItemAt(InheritedVirtualList1.SelectedIndices(0), intSchmeColumnIndex), InheritedVirtualList1.GetItemAt(InheritedVirtualList1.SelectedIndices(0), intNAVColumnindex), InheritedVirtualList1.GetItemAt(InheritedVirtualList1.SelectedIndices(0), 0), pblnIsPurchase, pblnIsEdit, "", Nothing)
             mobjfrmStarMFBuySell.MdiParent = gfrmMDIMain
+            AddHandler mobjfrmStarMFBuySell.OrderSent, AddressOf gfrmMDIMain.OrderSentShowBroadCastMsg
             mobjfrmStarMFBuySell.IS_OpenInTab = False
             mobjfrmStarMFBuySell.TopMost = True
             mobjfrmStarMFBuySell.StartPosition = System.Windows.Forms.FormStartPosition.Manual

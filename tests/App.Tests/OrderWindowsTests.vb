@@ -88,6 +88,90 @@ Partial Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
+    ''' Order Slicing and Odd Lot, each opened by its item, write the server's answers on the main
+    ''' window's message board: each of two slices refused over the limit, and an odd lot refused.
+    ''' </summary>
+    <Fact>
+    Public Sub TheAnswersToTheSlicesOfOrderSlicingAndToAnOddLotAreShownOnTheBoard()
+        Using lobjFolder As New RunnerFolder()
+            ScripChoicesTests.LogInOnMasters("1^1^1^1")
+            modMDI.gstrTransactionPwd = "trader1trans"
+            Using lobjMDI As New frmMDI
+                Try
+                    modMDI.gfrmMDIMain = lobjMDI
+                    LoginTests.ShowWithoutLogin(lobjMDI)
+                    Dim lobjBoard As Windows.Forms.Control = Find(Of Windows.Forms.Control)(lobjMDI, "txtBroadcast")
+                    Dim lobjOpen As Func(Of String, Windows.Forms.Form) = Function(pstrItem)
+                                                                              Dim lobjOpened() As Windows.Forms.Form = lobjMDI.MdiChildren
+                                                                              GetType(frmMDI).GetMethod("mnu_" & pstrItem & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                                                                              Return lobjMDI.MdiChildren.Except(lobjOpened).Single()
+                                                                          End Function
+                    ' The lines of the board that show the answer, once it shows pintLines of them or after 30 seconds.
+                    Dim lobjWait As Func(Of String, Integer, Integer) = Function(pstrAnswer, pintLines)
+                                                                            For i As Integer = 1 To 300
+                                                                                If lobjBoard.Text.Split(ControlChars.Lf).Count(Function(l) l.Contains(pstrAnswer)) >= pintLines Then Exit For
+                                                                                Windows.Forms.Application.DoEvents()
+                                                                                Threading.Thread.Sleep(100)
+                                                                            Next
+                                                                            Return lobjBoard.Text.Split(ControlChars.Lf).Count(Function(l) l.Contains(pstrAnswer))
+                                                                        End Function
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|Order value 1250000 exceeds the available limit 1000000|0")
+                        Dim lobjSlicing As Windows.Forms.Form = lobjOpen("AutoOrderSlicing")
+                        Dim lobjSymbol As GUI.AutoCompleteTextBox = Find(Of GUI.AutoCompleteTextBox)(lobjSlicing, "ctlSymbol")
+                        lobjSymbol.Focus()
+                        lobjSymbol.SelectedIndex = lobjSymbol.FindStringExact("ALPHA")
+                        Find(Of Windows.Forms.Control)(lobjSlicing, "txtQuantity").Focus()
+                        Find(Of Windows.Forms.ComboBox)(lobjSlicing, "cboPriceType").SelectedItem = "MANUAL"
+                        For Each lobjField As String() In {({"txtQuantity", "1000"}), ({"txtMaxSliceQuantity", "500"}), ({"txtPrice", "2500"}), ({"txtRounds", "2"})}
+                            Find(Of Windows.Forms.Control)(lobjSlicing, lobjField(0)).Text = lobjField(1)
+                        Next
+                        Find(Of Windows.Forms.Button)(lobjSlicing, "btnSlice").PerformClick()
+                        Dim lobjPlace As Windows.Forms.Button = Find(Of Windows.Forms.Button)(lobjSlicing, "btnPlace")
+                        Dim ldteGiveUp As Date = Now.AddSeconds(30)
+                        While Not lobjPlace.Enabled AndAlso Now < ldteGiveUp
+                            Windows.Forms.Application.DoEvents()
+                        End While
+                        lobjPlace.PerformClick()
+                        Assert.Equal(2, lobjWait("exceeds the available limit", 2))
+                        ' Its end is told, and Slice is offered again.
+                        Dim lobjSlice As Windows.Forms.Button = Find(Of Windows.Forms.Button)(lobjSlicing, "btnSlice")
+                        ldteGiveUp = Now.AddSeconds(30)
+                        While Not lobjSlice.Enabled AndAlso Now < ldteGiveUp
+                            Dim lobjTold As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.Modal)
+                            If lobjTold IsNot Nothing Then lobjTold.Invoke(New Windows.Forms.MethodInvoker(AddressOf lobjTold.Close))
+                            Windows.Forms.Application.DoEvents()
+                        End While
+                    End Using
+                    Assert.Equal(2, Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")))
+                    Dim lobjOddLotRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjOddLotRequests, "1|Odd lot refused|0", "0||0|0~~~~")
+                        Dim lobjOddLot As Windows.Forms.Form = lobjOpen("OddLots")
+                        Dim lobjSymbol As GUI.AutoCompleteTextBox = Find(Of GUI.AutoCompleteTextBox)(lobjOddLot, "txtSymbol")
+                        lobjSymbol.SelectedIndex = lobjSymbol.FindStringExact("ALPHA")
+                        Find(Of Windows.Forms.ComboBox)(lobjOddLot, "cboBuySell").SelectedItem = Constants.General.BUY
+                        Find(Of Windows.Forms.Control)(lobjOddLot, "txtoddLotQty").Text = "7"
+                        Find(Of Windows.Forms.Control)(lobjOddLot, "txtOddlotPrice").Text = "2500"
+                        AdminTests.MessageOf(Sub() Find(Of Windows.Forms.Button)(lobjOddLot, "btnPlaceOddLotOrder").PerformClick())
+                        Assert.Equal(1, lobjWait("Odd lot refused", 1))
+                        ' The odd lots asked for again, none found: that answer writes no line.
+                        Dim ldteGiveUp As Date = Now.AddSeconds(30)
+                        While Received(lobjOddLotRequests, Function(r) r.StartsWith("/ViewOddLotQuery?")) = 0 AndAlso Now < ldteGiveUp
+                            Windows.Forms.Application.DoEvents()
+                        End While
+                        Windows.Forms.Application.DoEvents()
+                        Assert.Equal(1, Received(lobjOddLotRequests, Function(r) r.StartsWith("/GetOddLotQuery?")))
+                        Assert.DoesNotContain(lobjBoard.Text.Split(ControlChars.Lf), Function(l) l.Trim() Like "##:##:##")
+                    End Using
+                Finally
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A new order of a future starts at the first order type and validity and goes out with them;
     ''' once it is sent, an option opened next in the same window shows its strike and goes out with it.
     ''' </summary>

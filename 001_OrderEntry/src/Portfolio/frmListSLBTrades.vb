@@ -131,6 +131,7 @@ Partial Public Class frmListSLBTrades
         If lobjEarlyRecallReturm IsNot Nothing AndAlso Not lobjEarlyRecallReturm.IsDisposed Then lobjEarlyRecallReturm.Close()
         lobjEarlyRecallReturm = New frmEarlyRecallReturn
         lobjEarlyRecallReturm.MdiParent = Me.MdiParent
+        AddHandler lobjEarlyRecallReturm.ForceFullOrderSent, AddressOf gfrmMDIMain.OrderSentShowBroadCastMsg
         If lobjEarlyRecallReturm.EditTradeAndPlaceNewOrder(ctlInheritedList.GetSelectedValue("Exch"), ctlInheritedList.GetSelectedValue("Market"), _
                 CLng(ctlInheritedList.GetSelectedValue("TRID")), lstrBorrowLend = "LEND" OrElse lstrBorrowLend = "SELL", ctlInheritedList.GetSelectedValue("Token"), _
                 ctlInheritedList.GetSelectedValue("Ord. No"), ctlInheritedList.GetSelectedValue("ClientId"), CInt(ctlInheritedList.GetSelectedValue("Qty")), pblnIsRollOver) Then
