@@ -13,6 +13,7 @@ Imports SocketConnection
 ''' </summary>
 Partial Class frmMDI
 
+    Private Const MESSAGE_NET_POSITION As String = "82"
     Private mobjTradeTickerController As TradeTickerController
 
     Private Sub StartTradeStream()
@@ -40,6 +41,8 @@ Partial Class frmMDI
     ''' thread; a ZALRORO user's books list again from the store once the trade is downloaded.
     ''' </summary>
     Private Sub BroadcastServerMessageReceived(ByVal pstrMessage As String)
+        ' A net position goes to the books in its turn with the trades, which follow it.
+        If pstrMessage.Split("|"c)(0) = MESSAGE_NET_POSITION AndAlso IsHandleCreated Then mstrNetPositionRefreshData.Enqueue(pstrMessage) : BeginInvoke(New MethodInvoker(AddressOf NetPositionsArrived)) : Exit Sub
         If pstrMessage.Split("|"c)(0) <> MessageIdentifiers.MESSAGE_TRADE_STREAM Then mobjSync_BroadcastMsgQueue.Enqueue(pstrMessage) : Exit Sub
         If gblnZALROROSelf OrElse gblnZALROROAll Then
             DownloadZALROROOrders() : DownloadZALROROTrades()
@@ -79,6 +82,30 @@ Partial Class frmMDI
                 Logger.WriteLog("frmMDI TradeArrived : " & ex.Message)
             End Try
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Hands each queued net position (3 the exchange, 4 the user, 6 the market, 7 the token) to
+    ''' the open net positions and My Home pages, which keep the in-memory positions (gNetPosMap)
+    ''' current. A ZALRORO user's books list again from the local store after the trade's download.
+    ''' </summary>
+    Private Sub NetPositionsArrived()
+        While mstrNetPositionRefreshData.Count > 0
+            Dim lstrMessage As String = CStr(mstrNetPositionRefreshData.Dequeue())
+            If gblnZALROROSelf OrElse gblnZALROROAll Then Continue While
+            Dim larrFields() As String = lstrMessage.Split("|"c)
+            For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                Try
+                    If TypeOf lobjForm Is frmMasters Then
+                        CType(lobjForm, frmMasters).GetRefreshData("N", larrFields(4), larrFields(7), larrFields(3), larrFields(6), "", "", "", New RecordSplitter.RecordHelper(lstrMessage), lstrMessage)
+                    ElseIf TypeOf lobjForm Is frmListNetPosition AndAlso Not (lobjForm.Parent IsNot Nothing AndAlso TypeOf lobjForm.Parent.FindForm() Is frmMasters) Then
+                        CType(lobjForm, frmListNetPosition).AutoRefreshNetBook(larrFields(4), larrFields(3), larrFields(7), New RecordSplitter.RecordHelper(lstrMessage), lstrMessage)
+                    End If
+                Catch ex As Exception
+                    Logger.WriteLog("frmMDI NetPositionsArrived : " & ex.Message)
+                End Try
+            Next
+        End While
     End Sub
 
 End Class

@@ -479,7 +479,7 @@ namespace BrokerServer
                 lobjRow["M2M"] = Text(Math.Round(ldecTotal - ldecBooked, 2));
                 lobjRow["Intra/CNC"] = lblnCnc ? "CNC" : "INTRA";
                 lobjRow["Intra/CNC Flag"] = lblnCnc ? "Y" : "N";
-                lobjRow["Unique Identifier"] = lobjFirst["TRToken"] + "^" + lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"] + "^" + lintSegment + "^" + lobjFirst["TRUSBackOfficeId"] + "^" + (lblnCnc ? "Y" : "N") + "^" + lobjFirst["TRUSID"];
+                lobjRow["Unique Identifier"] = lobjFirst["TRToken"] + "^" + lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"] + "^" + lintSegment + "^" + lobjRow["USERID"] + "^" + (lblnCnc ? "Y" : "N") + "^" + lobjRow["Dealer Id"];
                 lobjRow["CMP Identifier"] = lobjFirst["TRToken"] + "^" + lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"];
                 lobjRows.Add(lobjRow);
             }

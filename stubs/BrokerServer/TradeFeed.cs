@@ -1,8 +1,9 @@
 // Stand-in for the broker's server (not part of the product): its TCP broadcast connection, on
 // 127.0.0.1 at the HTTP port + 1 (8081; the terminal's BROADCASTSERVERIP in ports.txt). A terminal
 // connects and names its session ("HeartBeat|<user id>|<login key>", a line); from then on each new
-// state of that user's orders goes to it as an order stream message (50, Orders.cs) and each new
-// trade as a trade stream message (52, transaction code 2222), one a line,
+// state of that user's orders goes to it as an order stream message (50, Orders.cs), each new
+// trade as a trade stream message (52, transaction code 2222) after the net position messages (82)
+// of the positions it changed, one a line,
 // fields on "|" at the places the terminal's trade readers take them, and the prices it asks for.
 // Its DeltaDownloadTrades and DeltaDownloadOrders servlets give a ZALRORO user's trades and orders
 // for the terminal's own store.
@@ -66,7 +67,10 @@ namespace BrokerServer
                         foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => (long)Number(t["TRID"]) > llngSent).ToList())
                         {
                             llngSent = Math.Max(llngSent, (long)Number(lobjTrade["TRID"]));
-                            if (lobjTrade["TRUSID"] == lobjUser["USID"]) lobjMessages.Add(TradeMessage(lobjTrade));
+                            if (lobjTrade["TRUSID"] != lobjUser["USID"]) continue;
+                            // The positions the trade changed go first: the books list their trade from them.
+                            lobjMessages.AddRange(NetPositionMessages(lobjTrade));
+                            lobjMessages.Add(TradeMessage(lobjTrade));
                         }
                         lobjMessages.AddRange(PriceLines(lobjSubscriptions));
                     }
@@ -120,6 +124,44 @@ namespace BrokerServer
             larrFields[44] = Field(lobjContract, "LotSize");
             larrFields[45] = pobjTrade["TRTradeTime"];
             return string.Join("|", larrFields);
+        }
+
+        /// <summary>
+        /// The net position lines (82) of the trade's user, client and contract, one a product
+        /// (PositionRows), fields where the net position's live reader (ReCalculateValues and its
+        /// column map) takes them: 3 exchange, 4 user id, 5 client, 6 market, 7 token, 8 and 47 the
+        /// segment, 17 to 20 the intraday buy and sell quantities and values (22 and 24 the values
+        /// too, where options read them), 21 to 24 those of a CNC row, 33 the booked P/L, values in
+        /// 1/10000 of a rupee, 48 to 53 the contract, 54 its lot, 58 the dealer (the login).
+        /// </summary>
+        IEnumerable<string> NetPositionMessages(Dictionary<string, string> pobjTrade)
+        {
+            Dictionary<string, string> lobjContract = Contract(pobjTrade["TRToken"], pobjTrade["TRSource"]) ?? Store.NewRow();
+            foreach (Dictionary<string, string> lobjRow in PositionRows(pobjTrade["TRUSID"]).Where(r => r["CMP Identifier"] == pobjTrade["TRToken"] + "^" + pobjTrade["TRSource"] + "^" + pobjTrade["TRMarket"] && r["Client"] == Field(pobjTrade, "TRUSBackOfficeId")))
+            {
+                string[] larrFields = Enumerable.Repeat("", 76).ToArray();
+                string[] larrFigures = { lobjRow["B. Qty"], Text(Number(lobjRow["B. Val"]) * 10000), lobjRow["S. Qty."], Text(Number(lobjRow["S. Val"]) * 10000) };
+                for (int lintField = 17; lintField <= 24; lintField++) larrFields[lintField] = "0";
+                larrFields[0] = "82";
+                larrFields[3] = lobjRow["EXCH"];
+                larrFields[4] = lobjRow["USERID"];
+                larrFields[5] = lobjRow["Client"];
+                larrFields[6] = lobjRow["MKT"];
+                larrFields[7] = lobjRow["Token"];
+                larrFields[8] = larrFields[47] = lobjRow["Unique Identifier"].Split('^')[3];
+                Array.Copy(larrFigures, 0, larrFields, lobjRow["Intra/CNC Flag"] == "Y" ? 21 : 17, 4);
+                if (lobjRow["Intra/CNC Flag"] != "Y") { larrFields[22] = larrFigures[1]; larrFields[24] = larrFigures[3]; }
+                larrFields[33] = Text(Number(lobjRow["P/L"]) * 10000);
+                larrFields[48] = Field(lobjContract, "InstrumentName");
+                larrFields[49] = lobjRow["Symbol"];
+                larrFields[50] = lobjRow["Series"];
+                larrFields[51] = Field(lobjContract, "ExpiryDate");
+                larrFields[52] = Field(lobjContract, "StrikePrice");
+                larrFields[53] = Field(lobjContract, "OptionType");
+                larrFields[54] = Field(lobjContract, "LotSize");
+                larrFields[58] = lobjRow["Dealer Id"];
+                yield return string.Join("|", larrFields);
+            }
         }
 
         /// <summary>

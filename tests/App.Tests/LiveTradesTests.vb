@@ -41,4 +41,37 @@ Public Class LiveTradesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A net position line (82, as the server stand-in's broadcast connection sends it before the
+    ''' trade: user 4, client 5, token 7, segment 8, intraday buy quantity and value 17 and 18, in
+    ''' 1/10000 of a rupee) comes to the main window while the net position lists that position:
+    ''' its row shows the new quantity and value without a Refresh, and stays one row.
+    ''' </summary>
+    <Fact>
+    Public Sub ANetPositionOfTheStreamChangesTheOpenNetPositionsRow()
+        Const POSITIONS As String = "0||2|23~SELECT|USERID|Dealer Id|Client|EXCH|MKT|Token|Symbol|Series|B. Qty|B. Val|S. Qty.|S. Val|B/F Qty|C/F Qty|C/F Av Pr|CMP|P/L|M2M|Intra/CNC|Intra/CNC Flag|Unique Identifier|CMP Identifier" &
+            "~N|N|S|S|N|N|N|S|S|N|N|N|N|N|N|N|N|N|N|S|S|S|S~64|64|88|72|48|40|64|64|64|64|64|72|64|72|72|88|56|56|56|88|128|208|128~1|2|3|4|5|6|7|8|9|10|11|12|13|14|15|16|17|18|19|20|21|22|23" &
+            "~600011|7|trader1|BROKER|1|2|600011|ALPHA|FUT|3|7350|0|0|0|3|2450|2450|0|0|INTRA|N|600011^1^2^2^7^N^trader1|600011^1^2~|||||||||3|7350|0|0|||||0|0||||"
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
+            BooksTests.WithBookColumns(Sub()
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                lobjPositions.Show()
+                lobjPositions.RefreshForm(POSITIONS, "")
+                Dim larrPosition() As String = Enumerable.Repeat("0", 76).ToArray
+                larrPosition(0) = "82" : larrPosition(3) = "1" : larrPosition(4) = "7" : larrPosition(5) = "BROKER" : larrPosition(6) = "2" : larrPosition(7) = "600011" : larrPosition(8) = "2" : larrPosition(47) = "2"
+                larrPosition(17) = "5" : larrPosition(18) = "122500000" : larrPosition(49) = "ALPHA" : larrPosition(54) = "1" : larrPosition(58) = "trader1"
+                GetType(frmMDI).GetMethod("BroadcastServerMessageReceived", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {String.Join("|", larrPosition)})
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjPositions.Controls.Find("ctlInheritedList_NetPosition", True)(0), InheritedList.InheritedVirtualListfast)
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While lobjList.GetItemAt(0, lobjList.GetColumnIndex("B. Qty")) <> "5" AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Assert.Equal({"1", "5", "12250", "5"}, {CStr(lobjList.GetItemCount), lobjList.GetItemAt(0, lobjList.GetColumnIndex("B. Qty")), lobjList.GetItemAt(0, lobjList.GetColumnIndex("B. Val")), lobjList.GetItemAt(0, lobjList.GetColumnIndex("C/F Qty"))})
+            End Sub)
+        End Using
+    End Sub
+
 End Class
