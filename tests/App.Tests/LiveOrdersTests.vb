@@ -1,0 +1,61 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' Order confirmations that reach the open order book by themselves, through the main window's
+''' broadcast connection.
+''' </summary>
+Public Class LiveOrdersTests
+
+    ''' <summary>
+    ''' trader1's order book (F3) is open while the main window's broadcast connection is on the
+    ''' server stand-in: an order of trader1's placed and then modified on the server is listed in the
+    ''' book, and then shows its new price, without a Refresh.
+    ''' </summary>
+    <Fact>
+    Public Sub AnOrderPlacedAndModifiedIsListedInTheOpenOrderBook()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+            BooksTests.WithBookColumns(Sub()
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                ' The broadcast connection is on the stand-in's port beside its HTTP one, as the README's ports file sets it.
+                Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
+                modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
+                GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                Try
+                    lobjMDI.OpenScreen("frmListOrders")
+                    Dim lobjBook As frmListOrders = lobjMDI.MdiChildren.OfType(Of frmListOrders).Single
+                    Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Dim Listed As Func(Of Func(Of Boolean), Boolean) = Function(pobjDone)
+                                                                           Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                                                           While Not pobjDone() AndAlso Now < ldteGiveUp
+                                                                               Application.DoEvents()
+                                                                           End While
+                                                                           Return pobjDone()
+                                                                       End Function
+                    Listed(Function() lobjBook.cmdFind.Enabled)
+                    Dim lintBefore As Integer = lobjList.GetItemCount
+                    Dim lobjAnswer As New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "5", "2000", "", ""}))
+                    Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
+                    Dim Row As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lstrOrderNumber).DefaultIfEmpty(-1).First
+                    Assert.True(Listed(Function() Row() >= 0), "The new order is not listed")
+                    Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "2100", "", ""})
+                    Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Price"))) = 2100), "The modified price is not listed")
+                    Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrOrderNumber, "", ""})
+                Finally
+                    modMDI.gobjReceiveSocket.Disconnect()
+                    modMDI.gobjReceiveSocket = Nothing
+                    For Each lobjChild As Form In lobjMDI.MdiChildren
+                        lobjChild.Close()
+                        lobjChild.Dispose()
+                    Next
+                End Try
+            End Sub)
+        End Using
+    End Sub
+
+End Class
