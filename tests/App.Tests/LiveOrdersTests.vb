@@ -37,13 +37,13 @@ Public Class LiveOrdersTests
                                                                        End Function
                     Listed(Function() lobjBook.cmdFind.Enabled)
                     Dim lintBefore As Integer = lobjList.GetItemCount
-                    Dim lobjAnswer As New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "5", "2000", "", ""}))
+                    Dim lobjAnswer As New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "2", "5", "99000", "", ""}))
                     Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
                     Dim Row As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lstrOrderNumber).DefaultIfEmpty(-1).First
                     Assert.True(Listed(Function() Row() >= 0), "The new order is not listed")
                     Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
-                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "2100", "", ""})
-                    Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Price"))) = 2100), "The modified price is not listed")
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "99100", "", ""})
+                    Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Price"))) = 99100), "The modified price is not listed")
                     Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
                     DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrOrderNumber, "", ""})
                 Finally
