@@ -187,24 +187,25 @@ Partial Class frmMDI
     ''' An order's entry, modification or cancellation confirmation (50; 1 its code, 3 the exchange,
     ''' 4 the segment, 5 the token, 8 the order number, 29 the user): each order book of this window
     ''' changes the order's row, My Home's through its GetRefreshData, and the Activity Log adds it. A ZALRORO
-    ''' user's books read the local store: the order is fetched into it, and they list again.
+    ''' user's order books read the local store: the order is fetched into it first (pblnStored),
+    ''' and they read the order's row there by its number, exchange id and token.
     ''' </summary>
-    Private Sub OrderStreamArrived(ByVal pstrMessage As String)
-        If gblnZALROROSelf OrElse gblnZALROROAll Then
+    Private Sub OrderStreamArrived(ByVal pstrMessage As String, Optional ByVal pblnStored As Boolean = False)
+        If (gblnZALROROSelf OrElse gblnZALROROAll) AndAlso Not pblnStored Then
             ThreadPool.QueueUserWorkItem(Sub()
                                              DownloadZALROROOrders()
-                                             RaiseEvent RefreshOrderBookAfterPartialDownload()
-                                             RaiseEvent RefreshActivityLogAfterPartialDownload()
+                                             BeginInvoke(New Action(Of String, Boolean)(AddressOf OrderStreamArrived), pstrMessage, True)
                                          End Sub)
             Exit Sub
         End If
         Dim larrFields() As String = pstrMessage.Split("|"c)
+        Dim lstrExch As String = gobjUtilityEMS.GetExchangeId(larrFields(3))
         For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             Dim lobjRecord As New RecordSplitter.RecordHelper(pstrMessage)
             If TypeOf lobjForm Is frmMasters Then
-                CType(lobjForm, frmMasters).GetRefreshData("O", larrFields(29), larrFields(5), larrFields(3), larrFields(4), larrFields(8), "", larrFields(1), lobjRecord)
+                CType(lobjForm, frmMasters).GetRefreshData("O", larrFields(29), larrFields(5), lstrExch, larrFields(4), larrFields(8), "", larrFields(1), lobjRecord)
             ElseIf TypeOf lobjForm Is frmListOrders AndAlso lobjForm.MdiParent Is Me Then
-                CType(lobjForm, frmListOrders).ListOrders(False, True, larrFields(8), larrFields(29), larrFields(3), larrFields(5), "", larrFields(1), lobjRecord)
+                CType(lobjForm, frmListOrders).ListOrders(False, True, larrFields(8), larrFields(29), lstrExch, larrFields(5), "", larrFields(1), lobjRecord)
             ElseIf TypeOf lobjForm Is frmListActivityLog Then
                 CType(lobjForm, frmListActivityLog).RunTimeUpdate(lobjRecord)
             End If

@@ -64,6 +64,7 @@ INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1,
 -- name (the special fields, their column in SFFIELD3), Buy/Sell by name (data type 11, the names in SFFIELD3),
 -- prices and values in rupees (stored in paise: data type 3, precision 2); Qty, Pending Qty and Value are summed
 -- (SCRSUMMARYTYPE, SFAggregateFunction) in the totals row that the books read apart.
+-- The order book finds an order's row by its number, exchange, segment and Inst Type.
 -- The trade book's totals read Inst Type and MarketLot: the store keeps no lot, and an empty one counts as 1.
 INSERT INTO Screens VALUES (11, 'Order Book', 0, 'Orders', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
 INSERT INTO ScreenFields VALUES (1101, 11, 'OEID', 'OEID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
@@ -71,6 +72,7 @@ INSERT INTO ScreenFields VALUES (1102, 11, '$Exchange$', 'Exch', 1, 11, 80, 0, 2
 INSERT INTO ScreenFields VALUES (1103, 11, '$Market$', 'Market', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', 'OEMarket', '', 1, '');
 INSERT INTO ScreenFields VALUES (1104, 11, '$Segment$', 'Segment', 1, 11, 80, 0, 4, 0, '', 0, '', '', '', 'OESegment', '', 1, '');
 INSERT INTO ScreenFields VALUES (1105, 11, 'OEToken', 'OEToken', 1, 111, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1120, 11, 'OEInstrumentType', 'Inst Type', 1, 111, 80, 0, 20, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1106, 11, 'OESymbol', 'Symbol', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1107, 11, 'OESeries', 'Ser', 1, 11, 80, 0, 7, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1108, 11, 'OEBuySellIndicator', 'Buy/Sell', 11, 11, 80, 0, 8, 0, '', 0, '', '', '', '|BUY|SELL', '', 1, '');
