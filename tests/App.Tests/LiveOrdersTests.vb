@@ -9,13 +9,20 @@ Imports Xunit
 Public Class LiveOrdersTests
 
     ''' <summary>
-    ''' trader1's order book (F3) is open while the main window's broadcast connection is on the
-    ''' server stand-in: an order of trader1's placed and then modified on the server is listed in the
-    ''' book, and then shows its new price, without a Refresh.
+    ''' The user's order book (F3), listing one order, is open while the main window's broadcast
+    ''' connection is on the server stand-in: an order of the user's placed and then modified on the
+    ''' server is listed in the book, and then shows its new price, without a Refresh. self1's books
+    ''' read its local store (on the SQL Server Express stand-in), which the order is fetched into.
     ''' </summary>
-    <Fact>
-    Public Sub AnOrderPlacedAndModifiedIsListedInTheOpenOrderBook()
-        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+    <Theory>
+    <InlineData("trader1")>
+    <InlineData("self1")>
+    Public Sub AnOrderPlacedAndModifiedIsListedInTheOpenOrderBook(ByVal pstrUser As String)
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn(pstrUser)))
+        modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+        Dim Place As Func(Of String, RecordSplitter.RecordHelper) = Function(pstrPrice) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "2", "5", pstrPrice, "", ""}))
+        Dim lobjListed As RecordSplitter.RecordHelper = Place("99000")
+        If modMDI.gblnZALROROSelf Then modMDI.OpenSQLExpressConnections() : modMDI.DownloadZALROROOrders()
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
             BooksTests.WithBookColumns(Sub()
                 LoginTests.ShowWithoutLogin(lobjMDI)
@@ -35,18 +42,19 @@ Public Class LiveOrdersTests
                                                                            End While
                                                                            Return pobjDone()
                                                                        End Function
-                    Listed(Function() lobjBook.cmdFind.Enabled)
+                    Listed(Function() lobjList.GetItemCount > 0)
                     Dim lintBefore As Integer = lobjList.GetItemCount
-                    Dim lobjAnswer As New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "2", "5", "99000", "", ""}))
+                    Dim lobjAnswer As RecordSplitter.RecordHelper = Place("99000")
                     Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
                     Dim Row As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lstrOrderNumber).DefaultIfEmpty(-1).First
                     Assert.True(Listed(Function() Row() >= 0), "The new order is not listed")
                     Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
-                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "99100", "", ""})
+                    modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "99100", "", ""})
                     Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Price"))) = 99100), "The modified price is not listed")
                     Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
-                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrOrderNumber, "", ""})
+                    modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrOrderNumber & "," & lobjListed.getFieldByName(5, "OEOrderNumber", 1), "", ""})
                 Finally
+                    OrderEntryTests.EndSQLExpressSession()
                     modMDI.gobjReceiveSocket.Disconnect()
                     modMDI.gobjReceiveSocket = Nothing
                     For Each lobjChild As Form In lobjMDI.MdiChildren

@@ -235,7 +235,7 @@ Partial Public Class OrderEntryTests
     End Sub
 
     ''' <summary>The session's connections to the stand-in are dropped, as before its login, for the tests after.</summary>
-    Private Shared Sub EndSQLExpressSession()
+    Friend Shared Sub EndSQLExpressSession()
         For Each lobjField As FieldInfo In GetType(modMDI).GetFields(BindingFlags.Static Or BindingFlags.Public).Where(Function(f) f.FieldType Is GetType(SqlConnection))
             lobjField.SetValue(Nothing, Nothing)
         Next
