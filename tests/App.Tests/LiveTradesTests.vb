@@ -54,6 +54,8 @@ Public Class LiveTradesTests
             "~600011|7|trader1|BROKER|1|2|600011|ALPHA|FUT|3|7350|0|0|0|3|2450|2450|0|0|INTRA|N|600011^1^2^2^7^N^trader1|600011^1^2~|||||||||3|7350|0|0|||||0|0||||"
         LoginTests.LogIn()
         modMDI.gblnZALROROSelf = False
+        ' A trader's net position lists nothing as it loads (an administrator's asks the server then).
+        modMDI.gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_NORMAL
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
             BooksTests.WithBookColumns(Sub()
                 LoginTests.ShowWithoutLogin(lobjMDI)
