@@ -154,6 +154,21 @@ Public Class AdminTests
     End Sub
 
     ''' <summary>
+    ''' The masters of the server stand-in that the login names, beside the program, as the login's
+    ''' Script Master fetches them.
+    ''' </summary>
+    Friend Shared Sub DownloadStandInsMasters()
+        Dim lstrSaved As String = IO.Directory.GetCurrentDirectory()
+        IO.Directory.SetCurrentDirectory(IO.Path.GetTempPath())
+        Try
+            Call New Downloads.clsFTP().HTTPDownload("Masters.zip", "http://" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER, Nothing)
+        Finally
+            IO.File.Delete("Masters.zip")
+            IO.Directory.SetCurrentDirectory(lstrSaved)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The server stand-in's session of admin1, its masters downloaded beside the program as the
     ''' login's Script Master does (for the screens' Loads and the scrips they look up), and the main
     ''' window, whose menu items pobjTest clicks.
@@ -161,14 +176,7 @@ Public Class AdminTests
     Friend Shared Sub OnStandInsMastersAsAdmin(ByVal pobjTest As System.Action(Of frmMDI))
         Using lobjFolder As New RunnerFolder()
             frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
-            Dim lstrSaved As String = IO.Directory.GetCurrentDirectory()
-            IO.Directory.SetCurrentDirectory(IO.Path.GetTempPath())
-            Try
-                Call New Downloads.clsFTP().HTTPDownload("Masters.zip", "http://" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER, Nothing)
-            Finally
-                IO.File.Delete("Masters.zip")
-                IO.Directory.SetCurrentDirectory(lstrSaved)
-            End Try
+            DownloadStandInsMasters()
             Using lobjMDI As New frmMDI
                 Try
                     modMDI.gfrmMDIMain = lobjMDI

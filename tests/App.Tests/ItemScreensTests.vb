@@ -70,6 +70,52 @@ Public Class ItemScreensTests
     End Sub
 
     ''' <summary>
+    ''' My Home's User Stocks lists the client's holdings after two delivery buys; its Sell in
+    ''' ZALVITRO At Market asks for a checked stock, then sells a checked one's quantity at market,
+    ''' which the server holds no more.
+    ''' </summary>
+    <Fact>
+    Public Sub MyHomesUserStocksListsTheHoldingsAndSellsACheckedOneAtMarket()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+            Try
+                BrokerStandIn.LogIn("trader1")
+                AdminTests.DownloadStandInsMasters()
+                LoginTests.StartAs(lobjMDI, "trader1")
+                For Each lstrToken As String In {"500325", "500112"}
+                    modMDI.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {lstrToken, "1", "1", "5", "0", "", ""})
+                Next
+                ' The user's layout: User Stocks alone.
+                IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, "1", "MyHomePageFormsSeq.txt"), {"", ",,,User Stocks,"})
+                Dim lobjHome As Form = Item(lobjMDI, "Myhome")
+                Dim lobjStocks As frmUserStocks = CType(lobjHome.Controls.Find("frmUserStocks", True).Single(), frmUserStocks)
+                Dim lobjList As InheritedList.InheritedVirtualListfast = lobjStocks.ctlInheritedList
+                Dim Holding As Func(Of String, Integer) = Function(pstrSymbol) Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItem(i).SubItems(lobjList.GetColumnIndex("Stock Name")).Text = pstrSymbol).DefaultIfEmpty(-1).Single()
+                Assert.True(Holding("ALPHA") >= 0 AndAlso Holding("BETA") >= 0)
+                Dim lobjSell As ToolStripItem = lobjStocks.ContextMenuStrip.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Sell in ZALVITRO At Market")
+                Assert.Contains("Please select a Stock to Sell", AdminTests.MessageOf(Sub() lobjSell.PerformClick()))
+                ' As the user checks the row and clicks it.
+                lobjList.CheckObject(lobjList.GetModelObject(Holding("BETA")))
+                lobjList.SelectedIndices.Add(Holding("BETA"))
+                lobjSell.PerformClick()
+                Dim lstrHoldings As String = ""
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While (lstrHoldings = "" OrElse lstrHoldings.Contains("BETA")) AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                    lstrHoldings = modMDI.GetDataFromServer(Constants.UserConstants.URL_LIST_USER_STOCKS, {"USBackOfficeId", "", ""}, {"CLIENT1", "", ""})
+                End While
+                Assert.Contains("ALPHA", lstrHoldings)
+                Assert.DoesNotContain("BETA", lstrHoldings)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                GUI.cmpForm.FormsHash = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Arbitrage Portfolio: a portfolio added there takes a line, listed under the lines' columns
     ''' (none was kept before), whose weightage an edit changes on the server.
     ''' </summary>

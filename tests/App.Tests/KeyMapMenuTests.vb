@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
@@ -13,17 +12,9 @@ Public Class KeyMapMenuTests
     ''' </summary>
     <Fact>
     Public Sub TheOrderBooksMenuOffersTheKeyMapsBuyWhichOpensTheBuyWindow()
-        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
-        modMDI.gblnZALROROSelf = False
         Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
-            modMDI.gfrmMDIMain = lobjMDI
             Try
-                ' The login's key map, as ShowLogin reads it, with its dialog left out.
-                LoginTests.ShowWithoutLogin(lobjMDI)
-                GetType(frmMDI).GetMethod("AssignShortCuts", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {True})
-                modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(modMDI.gobjUtilityLoginDetails.UserId, modMDI.gstrMyTitle)
-                GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
-                GUI.cmpForm.FormsHash = modMDI.gobjKeyMapController.FormHash
+                LoginTests.StartAs(lobjMDI, "trader1")
                 lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F3))
                 Dim lobjBook As Form = lobjMDI.MdiChildren.OfType(Of frmListOrders)().Single()
                 Dim lobjBuy As ToolStripMenuItem = lobjBook.ContextMenuStrip.Items.OfType(Of ToolStripMenuItem)().Single(Function(i) i.Text = "Buy")

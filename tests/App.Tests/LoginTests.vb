@@ -21,6 +21,23 @@ Public Class LoginTests
         pobjMDI.Show()
     End Sub
 
+    ''' <summary>
+    ''' The main window's start as the program runs it: its Load asks for the login, which the
+    ''' user's good login on the server stand-in answers (the dialog's input left out).
+    ''' </summary>
+    Friend Shared Sub StartAs(ByVal pobjMDI As frmMDI, ByVal pstrUser As String)
+        Using lobjTimer As New Timer With {.Interval = 50}
+            AddHandler lobjTimer.Tick, Sub()
+                                           For Each lobjLogin As frmLogin In Application.OpenForms.OfType(Of frmLogin)().Where(Function(f) f.Visible).ToArray()
+                                               frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn(pstrUser)))
+                                               lobjLogin.Hide()
+                                           Next
+                                       End Sub
+            lobjTimer.Start()
+            pobjMDI.Show()
+        End Using
+    End Sub
+
     Friend Shared Function LogIn() As String
         ' The session's main window is open, as its start (frmMDI_Load) leaves it, whichever an earlier test closed.
         modMDI.gblnMDIClosing = False
