@@ -163,6 +163,11 @@ Public Class MarketDataTests
                                                                    Dim lintSymbol As Integer = Array.IndexOf(lobjRows.GetColumnHeaders(), "MVOSymbol")
                                                                    Return Enumerable.Range(0, lobjRows.GetItemCount()).Select(Function(i) lobjRows.GetItemAt(i, lintSymbol)).ToArray()
                                                                End Function
+                    ' The screen lists every exchange's as it loads: that answer comes first, not after the Find's.
+                    Dim ldteLoaded As Date = Now.AddSeconds(10)
+                    While lobjRows.GetItemCount() = 0 AndAlso Now < ldteLoaded
+                        Application.DoEvents()
+                    End While
                     Dim Box As Func(Of String, Control) = Function(n) lobjList.Controls.Find(n, True)(0)
                     CType(Box("cboExchange"), ComboBox).SelectedIndex = CType(Box("cboExchange"), ComboBox).FindStringExact(Constants.General.EX_ZALVITRO)
                     CType(Box("cboMarket"), ComboBox).SelectedIndex = CType(Box("cboMarket"), ComboBox).FindStringExact("Equity")
