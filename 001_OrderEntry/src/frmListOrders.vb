@@ -280,7 +280,6 @@ Partial Public Class frmListOrders
         SetNameParameters()
         PopulateOrderNameLocationMapColl()
         PopulateTradeNameLocationMapColl()
-        If gfrmMDIMain IsNot Nothing Then AddHandler gfrmMDIMain.RefreshOrderBookAfterPartialDownload, AddressOf HandleOrderBookRefreshAfterPartialDownload
         ctlSearchControl.LoginDetails = gobjUtilityLoginDetails
         Me.AcceptButton = cmdFind
         ShowBookPanels(chkShowCombinedBook.Checked)

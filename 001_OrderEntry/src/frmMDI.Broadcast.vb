@@ -18,9 +18,6 @@ Partial Class frmMDI
 
     Private WithEvents tmrDirectBroadcast As New System.Windows.Forms.Timer With {.Interval = 50}
 
-    ''' <summary>A ZALRORO user's orders have been fetched into the local store, which the order books list.</summary>
-    Public Event RefreshOrderBookAfterPartialDownload()
-
     Private Sub StartDirectBroadcast()
         If Not gblnDirectBroadcastConfigured Then Exit Sub
         Try

@@ -13,7 +13,6 @@ Imports SocketConnection
 ''' </summary>
 Partial Class frmMDI
 
-    Private Const MESSAGE_NET_POSITION As String = "82"
     Private mobjTradeTickerController As TradeTickerController
 
     Private Sub StartTradeStream()
@@ -42,7 +41,7 @@ Partial Class frmMDI
     ''' </summary>
     Private Sub BroadcastServerMessageReceived(ByVal pstrMessage As String)
         ' A net position goes to the books in its turn with the trades, which follow it.
-        If pstrMessage.Split("|"c)(0) = MESSAGE_NET_POSITION AndAlso IsHandleCreated Then mstrNetPositionRefreshData.Enqueue(pstrMessage) : BeginInvoke(New MethodInvoker(AddressOf NetPositionsArrived)) : Exit Sub
+        If pstrMessage.Split("|"c)(0) = MessageIdentifiers.MESSAGE_NET_POSITION AndAlso IsHandleCreated Then mstrNetPositionRefreshData.Enqueue(pstrMessage) : BeginInvoke(New MethodInvoker(AddressOf NetPositionsArrived)) : Exit Sub
         If pstrMessage.Split("|"c)(0) <> MessageIdentifiers.MESSAGE_TRADE_STREAM Then mobjSync_BroadcastMsgQueue.Enqueue(pstrMessage) : Exit Sub
         If gblnZALROROSelf OrElse gblnZALROROAll Then
             DownloadZALROROOrders() : DownloadZALROROTrades()

@@ -15,5 +15,7 @@ namespace Constants
         /// <summary>Order and trade confirmations the broker's server streams to the terminal.</summary>
         public const string MESSAGE_ORDER_STREAM = "50";
         public const string MESSAGE_TRADE_STREAM = "52";
+        /// <summary>A position of the user's net position, as a trade changed it.</summary>
+        public const string MESSAGE_NET_POSITION = "82";
     }
 }
