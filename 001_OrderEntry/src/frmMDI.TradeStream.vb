@@ -56,7 +56,8 @@ Partial Class frmMDI
 
     ''' <summary>
     ''' Hands a trade (fields as TradeInfoRetriever and the trade book's map read them) to the open
-    ''' trade books, trade-wise net positions, margin summaries, Activity Logs and My Home pages.
+    ''' trade books, trade-wise net positions, margin summaries, Activity Logs and My Home pages. A
+    ''' ZALRORO user's trade books, My Home's too, list the downloaded trade from the store instead.
     ''' </summary>
     Private Sub TradeArrived(ByVal pstrMessage As String)
         Dim larrFields() As String = pstrMessage.Split("|"c)
@@ -64,7 +65,7 @@ Partial Class frmMDI
         Dim lstrUsId As String = larrFields(31), lstrExch As String = larrFields(3), lstrToken As String = larrFields(5)
         For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             Try
-                If TypeOf lobjForm Is frmMasters Then
+                If TypeOf lobjForm Is frmMasters AndAlso Not (gblnZALROROSelf OrElse gblnZALROROAll) Then
                     CType(lobjForm, frmMasters).GetRefreshData("T", lstrUsId, lstrToken, lstrExch, larrFields(4), larrFields(11), larrFields(8), larrFields(1), lobjTrade, pstrMessage)
                 ElseIf lobjForm.Parent IsNot Nothing AndAlso TypeOf lobjForm.Parent.FindForm() Is frmMasters Then
                     ' A book of My Home gets the trade through the page.

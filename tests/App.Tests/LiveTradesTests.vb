@@ -76,4 +76,65 @@ Public Class LiveTradesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' self1's My Home, its trade book in the layout, is open while the main window's broadcast
+    ''' connection is on the server stand-in: a trade of the user's (an order at market) is fetched
+    ''' into the local store (on the SQL Server Express stand-in) and listed in the page's trade book
+    ''' once, as it is stored, with no second row made from the trade stream's line.
+    ''' </summary>
+    <Fact>
+    Public Sub ASelfUsersTradeIsListedOnceInMyHomesTradeBook()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+            ' The page's symbols come from the masters beside the program, which the login connects.
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("self1")))
+            modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+            modMDI.OpenSQLExpressConnections()
+            BooksTests.WithBookColumns(Sub()
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
+                modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
+                GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
+                IO.Directory.CreateDirectory(lstrFolder)
+                IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", "Trade Book,,,,"})
+                Try
+                    lobjMDI.OpenScreen("frmMasters")
+                    Dim lobjBook As frmListTrades = CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListTrades", True).Single, frmListTrades)
+                    GetType(frmListTrades).GetField("mstrFormattedtFortime", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
+                    Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Dim lobjAnswer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", "0", "", ""}))
+                    Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
+                    Dim Rows As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Count(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ord. No")) = lstrOrderNumber)
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While Rows() = 0 AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    ' The trade stream's line comes to the page with the download's relisting.
+                    For lintPass As Integer = 1 To 100
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    Next
+                    Assert.Equal(1, Rows())
+                Finally
+                    OrderEntryTests.EndSQLExpressSession()
+                    modMDI.gobjReceiveSocket.Disconnect()
+                    modMDI.gobjReceiveSocket = Nothing
+                    For Each lobjChild As Form In lobjMDI.MdiChildren
+                        lobjChild.Close()
+                        lobjChild.Dispose()
+                    Next
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Sub)
+        End Using
+    End Sub
+
 End Class
