@@ -181,11 +181,12 @@ Partial Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' An order's entry, modification or cancellation confirmation (50; 1 its code, 3 the exchange,
-    ''' 4 the segment, 5 the token, 8 the order number, 29 the user): each order book of this window
-    ''' changes the order's row, My Home's through its GetRefreshData, and the Activity Log adds it. A ZALRORO
-    ''' user's order books read the local store: the order is fetched into it first (pblnStored),
-    ''' and they read the order's row there by its number, exchange id and token.
+    ''' An order's entry, modification, cancellation or trade confirmation (50; 1 its code, 3 the
+    ''' exchange, 4 the segment, 5 the token, 8 the order number, 29 the user): each order book of this
+    ''' window changes the order's row, My Home's through its GetRefreshData, and the Activity Log adds
+    ''' it (a trade it takes from the trade stream). A ZALRORO user's order books read the local
+    ''' store: the order is fetched into it first (pblnStored), and they read the order's row there
+    ''' by its number, exchange id and token.
     ''' </summary>
     Private Sub OrderStreamArrived(ByVal pstrMessage As String, Optional ByVal pblnStored As Boolean = False)
         If (gblnZALROROSelf OrElse gblnZALROROAll) AndAlso Not pblnStored Then
@@ -203,7 +204,7 @@ Partial Class frmMDI
                 CType(lobjForm, frmMasters).GetRefreshData("O", larrFields(29), larrFields(5), lstrExch, larrFields(4), larrFields(8), "", larrFields(1), lobjRecord)
             ElseIf TypeOf lobjForm Is frmListOrders AndAlso lobjForm.MdiParent Is Me Then
                 CType(lobjForm, frmListOrders).ListOrders(False, True, larrFields(8), larrFields(29), lstrExch, larrFields(5), "", larrFields(1), lobjRecord)
-            ElseIf TypeOf lobjForm Is frmListActivityLog Then
+            ElseIf TypeOf lobjForm Is frmListActivityLog AndAlso larrFields(1) <> CStr(StockConstants.TRADE_CONFIRMATION) Then
                 CType(lobjForm, frmListActivityLog).RunTimeUpdate(lobjRecord)
             End If
         Next

@@ -199,10 +199,10 @@ namespace BrokerServer
         /// <summary>
         /// The order stream messages (50) of the user's orders that changed after the OEID given (each
         /// change takes a new OEID), oldest first: an entry confirmation (2073) for an order not yet
-        /// confirmed (also when it has traded since: its trade follows), a cancellation (2075), else a
-        /// modification (2074); a fill alone sends none, the trade stream tells it. Each message holds
-        /// the order book's row at the places of ORDER_STREAM_FIELDS, 29 and 52 the user id, 67 the
-        /// time of the change.
+        /// confirmed (also when it has traded since: its trade follows), a cancellation (2075), a fill
+        /// as a trade confirmation (2222, as DeltaOrders codes a traded order), else a modification
+        /// (2074). Each message holds the order book's row at the places of ORDER_STREAM_FIELDS, 29
+        /// and 52 the user id, 67 the time of the change.
         /// </summary>
         List<string> OrderMessages(Dictionary<string, string> pobjUser, ref long plngSent, HashSet<string> pobjConfirmed)
         {
@@ -212,7 +212,7 @@ namespace BrokerServer
             {
                 plngSent = Math.Max(plngSent, (long)Number(lobjOrder["OEID"]));
                 if (lobjOrder["OEUSID"] != pobjUser["USID"]) continue;
-                string lstrCode = pobjConfirmed.Add(lobjOrder["OEOrderNumber"]) ? "2073" : lobjOrder["OEStatus"] == CANCELLED ? "2075" : lobjOrder["OEStatus"] == PENDING ? "2074" : null;
+                string lstrCode = pobjConfirmed.Add(lobjOrder["OEOrderNumber"]) ? "2073" : lobjOrder["OEStatus"] == CANCELLED ? "2075" : lobjOrder["OEStatus"] == TRADED ? "2222" : lobjOrder["OEStatus"] == PENDING ? "2074" : null;
                 if (lstrCode == null) continue;
                 string[] larrFields = Enumerable.Repeat("", 72).ToArray();
                 foreach (KeyValuePair<string, string> lobjColumn in OrderRow(lobjOrder)) if (ORDER_STREAM_FIELDS.ContainsKey(lobjColumn.Key)) larrFields[ORDER_STREAM_FIELDS[lobjColumn.Key]] = lobjColumn.Value;

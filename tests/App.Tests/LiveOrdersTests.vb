@@ -11,8 +11,9 @@ Public Class LiveOrdersTests
     ''' <summary>
     ''' The user's order book (F3), listing one order, is open while the main window's broadcast
     ''' connection is on the server stand-in: an order of the user's placed and then modified on the
-    ''' server is listed in the book, and then shows its new price, without a Refresh. self1's books
-    ''' read its local store (on the SQL Server Express stand-in), which the order is fetched into.
+    ''' server is listed in the book, and then shows its new price, and a resting buy shows its fill
+    ''' (nothing pending), without a Refresh. self1's books read its local store (on the SQL Server
+    ''' Express stand-in), which the order is fetched into.
     ''' </summary>
     <Theory>
     <InlineData("trader1")>
@@ -20,8 +21,8 @@ Public Class LiveOrdersTests
     Public Sub AnOrderPlacedAndModifiedIsListedInTheOpenOrderBook(ByVal pstrUser As String)
         frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn(pstrUser)))
         modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
-        Dim Place As Func(Of String, RecordSplitter.RecordHelper) = Function(pstrPrice) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "2", "5", pstrPrice, "", ""}))
-        Dim lobjListed As RecordSplitter.RecordHelper = Place("99000")
+        Dim Place As Func(Of String, String, RecordSplitter.RecordHelper) = Function(pstrSide, pstrPrice) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", pstrSide, "5", pstrPrice, "", ""}))
+        Dim lobjListed As RecordSplitter.RecordHelper = Place("2", "99000")
         If modMDI.gblnZALROROSelf Then modMDI.OpenSQLExpressConnections() : modMDI.DownloadZALROROOrders()
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
             BooksTests.WithBookColumns(Sub()
@@ -44,7 +45,7 @@ Public Class LiveOrdersTests
                                                                        End Function
                     Listed(Function() lobjList.GetItemCount > 0)
                     Dim lintBefore As Integer = lobjList.GetItemCount
-                    Dim lobjAnswer As RecordSplitter.RecordHelper = Place("99000")
+                    Dim lobjAnswer As RecordSplitter.RecordHelper = Place("2", "99000")
                     Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
                     Dim Row As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lstrOrderNumber).DefaultIfEmpty(-1).First
                     Assert.True(Listed(Function() Row() >= 0), "The new order is not listed")
@@ -52,7 +53,15 @@ Public Class LiveOrdersTests
                     modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "99100", "", ""})
                     Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Price"))) = 99100), "The modified price is not listed")
                     Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
-                    modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrOrderNumber & "," & lobjListed.getFieldByName(5, "OEOrderNumber", 1), "", ""})
+                    Dim lstrSell As String = lstrOrderNumber
+                    ' A buy far below the market rests, listed open; made a market order, it trades at the last price.
+                    lobjAnswer = Place("1", "100")
+                    lstrOrderNumber = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
+                    Assert.True(Listed(Function() Row() >= 0), "The resting buy is not listed")
+                    modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "0", "", ""})
+                    Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Pending Qty"))) = 0), "The trade is not listed")
+                    Assert.Equal(lintBefore + 2, lobjList.GetItemCount)
+                    modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrSell & "," & lobjListed.getFieldByName(5, "OEOrderNumber", 1), "", ""})
                 Finally
                     OrderEntryTests.EndSQLExpressSession()
                     modMDI.gobjReceiveSocket.Disconnect()
