@@ -36,6 +36,19 @@ Partial Class frmMDI
     End Sub
 
     ''' <summary>
+    ''' A trader's net positions are held in memory (gNetPosMap), which My Home's net position lists
+    ''' and the live lines keep current: after the login the net position book, loaded hidden as this
+    ''' window's child (which F6 shows), downloads them all (its FullDownload).
+    ''' </summary>
+    Private Sub DownloadNetPositions()
+        If gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_ADMINISTRATOR OrElse (gblnIsAdminMenu AndAlso Not gbAllInMemory) OrElse gblnZALROROSelf OrElse gblnZALROROAll Then Exit Sub
+        Dim lobjNetPosition As frmListNetPosition = CType(GetFormFromString("frmListNetPosition"), frmListNetPosition)
+        If lobjNetPosition.MdiParent Is Nothing Then lobjNetPosition.MdiParent = Me : lobjNetPosition.Show() : lobjNetPosition.Hide()
+        lobjNetPosition.FullDownload = True
+        lobjNetPosition.ListNetPositions(False, False, False, "", "", "", Nothing, "")
+    End Sub
+
+    ''' <summary>
     ''' Raised on the socket's thread: the ticker and the screens are written on this window's
     ''' thread; a ZALRORO user's books list again from the store once the trade is downloaded.
     ''' </summary>

@@ -146,6 +146,7 @@ Public Class frmMDI
         FillIndicesPanel()
         SetLockTerminal()
         StartDirectBroadcast()
+        DownloadNetPositions()
         StartTradeStream()
     End Sub
 

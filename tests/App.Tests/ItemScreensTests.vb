@@ -76,7 +76,7 @@ Public Class ItemScreensTests
     ''' </summary>
     <Fact>
     Public Sub MyHomesUserStocksListsTheHoldingsAndSellsACheckedOneAtMarket()
-        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
             Try
                 BrokerStandIn.LogIn("trader1")
                 AdminTests.DownloadStandInsMasters()
@@ -105,6 +105,40 @@ Public Class ItemScreensTests
                 End While
                 Assert.Contains("ALPHA", lstrHoldings)
                 Assert.DoesNotContain("BETA", lstrHoldings)
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                GUI.cmpForm.FormsHash = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A trader's My Home lists the net positions that the trader's trades made before the login
+    ''' hold on the server, with their quantities and values: the main window downloads them after
+    ''' the login into the positions that the page lists (before, it listed Total=0).
+    ''' </summary>
+    <Fact>
+    Public Sub MyHomesNetPositionListsTheTradersPositionsAfterTheLogin()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
+            Try
+                BrokerStandIn.LogIn("trader1")
+                AdminTests.DownloadStandInsMasters()
+                DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
+                Dim lobjServer As New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
+                LoginTests.StartAs(lobjMDI, "trader1")
+                IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, "1", "MyHomePageFormsSeq.txt"), {"", "Net Position,,,,"})
+                Dim lobjBook As frmListNetPosition = CType(Item(lobjMDI, "Myhome").Controls.Find("frmListNetPosition", True).Single(), frmListNetPosition)
+                Dim lobjList As InheritedList.InheritedVirtualListfast = lobjBook.ctlInheritedList
+                ' The server's totals record is its last; the page's rows add up to it.
+                Dim Listed As Func(Of String, Decimal) = Function(pstrColumn) Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDec(Val(lobjList.GetItemAt(i, lobjList.GetColumnIndex(pstrColumn)))))
+                Assert.True(CDec(lobjServer.getFieldByName(lobjServer.numberOfRecords - 1, "B. Qty", 1)) > 0)
+                Assert.Equal({lobjServer.getFieldByName(lobjServer.numberOfRecords - 1, "B. Qty", 1), lobjServer.getFieldByName(lobjServer.numberOfRecords - 1, "B. Val", 1)}.Select(Function(v) CDec(v)).ToArray, {Listed("B. Qty"), Listed("B. Val")})
+                ' F6 shows the book that downloaded them, listing them.
+                lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F6))
+                Assert.True(lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single().ctlInheritedList.GetItemCount > 0)
             Finally
                 modMDI.gfrmMDIMain = Nothing
                 modMDI.gobjKeyMapController = Nothing

@@ -12,7 +12,7 @@ Public Class KeyMapMenuTests
     ''' </summary>
     <Fact>
     Public Sub TheOrderBooksMenuOffersTheKeyMapsBuyWhichOpensTheBuyWindow()
-        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
             Try
                 LoginTests.StartAs(lobjMDI, "trader1")
                 lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F3))

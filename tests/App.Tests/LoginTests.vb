@@ -26,6 +26,7 @@ Public Class LoginTests
     ''' user's good login on the server stand-in answers (the dialog's input left out).
     ''' </summary>
     Friend Shared Sub StartAs(ByVal pobjMDI As frmMDI, ByVal pstrUser As String)
+        modMDI.gNetPosMap.Clear()
         Using lobjTimer As New Timer With {.Interval = 50}
             AddHandler lobjTimer.Tick, Sub()
                                            For Each lobjLogin As frmLogin In Application.OpenForms.OfType(Of frmLogin)().Where(Function(f) f.Visible).ToArray()
@@ -36,6 +37,12 @@ Public Class LoginTests
             lobjTimer.Start()
             pobjMDI.Show()
         End Using
+        ' A trader's start downloads the net positions in a hidden net position book, whose answer
+        ' writes them from "Total" on: it lands before the test goes on (and ends the window).
+        Dim ldteGiveUp As Date = Now.AddSeconds(10)
+        While pobjMDI.MdiChildren.OfType(Of frmListNetPosition).Any AndAlso Not modMDI.gNetPosMap.ContainsKey("Total") AndAlso Now < ldteGiveUp
+            Application.DoEvents()
+        End While
     End Sub
 
     Friend Shared Function LogIn() As String
