@@ -366,9 +366,11 @@ Partial Public Class frmListTrades
                 Else
                     lstrListTradeMessage = GetListViewRecordFromBroadcastMessage(pobjRecordHelper)
                 End If
-                ' With nothing to show, the current list is left unchanged.
+                ' With nothing to show (a book not listed yet has no columns), the book lists the
+                ' server's trades, this one with them, as the Activity Log does for an empty list.
                 If (lstrListTradeMessage Is Nothing) Then
                     Logger.WriteLog("FrmListTrade:AutoRefresh :If lstrListMessage Is Nothing ")
+                    FindTrades(True, pblnSetPrefix, "", "", "", "", "", Nothing)
                     Exit Sub
                 End If
                 ''----BugId:00125087---Used pobjRecordHelper(not nothig) to decide whether to populate the code( pobjRecordHelper =nothing--Start
@@ -490,6 +492,18 @@ Partial Public Class frmListTrades
                         lstrListBookRecord.Append(New RecordSplitter.RecordHelper(pobjRecordHelper.GetActualData).getField(0, 4))
                         lstrListBookRecord.Append("^")
                         lstrListBookRecord.Append(New RecordSplitter.RecordHelper(pobjRecordHelper.GetActualData).getField(0, mobjTradeNameLocationMap.Item("BUY/SELL")))
+                    ElseIf lintLoc = 3 Then
+                        ' The trade stream carries the exchange's id, the side's value (1 buy) and the
+                        ' price in paise (1/10000 for currencies, and commodities of exchanges 1 and 2),
+                        ' as the trade ticker reads them; the book lists names and rupees, as the
+                        ' server's list does.
+                        lstrListBookRecord.Append(gobjUtilityEMS.GetExchangeString(pobjRecordHelper.getField(0, 3)))
+                    ElseIf lintLoc = 41 Then
+                        lstrListBookRecord.Append(If(pobjRecordHelper.getField(0, 41) = CStr(Constants.General.BUY_VALUE), "BUY", "SELL"))
+                    ElseIf lintLoc = 10 Then
+                        Dim lstrMarket As String = pobjRecordHelper.getField(0, 4), lstrExchange As String = pobjRecordHelper.getField(0, 3)
+                        Dim lblnFourDecimals As Boolean = lstrMarket = CStr(Constants.General.MKT_CURRENCY_VALUE) OrElse (lstrMarket = CStr(Constants.General.MKT_COMMODITIES_VALUE) AndAlso (lstrExchange = CStr(Constants.General.EX_ZALVITRO_VALUE) OrElse lstrExchange = CStr(Constants.General.EX_NSE_VALUE)))
+                        lstrListBookRecord.Append(Val(pobjRecordHelper.getField(0, 10)) / If(lblnFourDecimals, 10000, 100))
                     Else
                         lstrListBookRecord.Append(pobjRecordHelper.getField(0, lintLoc))
                     End If

@@ -8,35 +8,41 @@ Imports Xunit
 Public Class LiveTradesTests
 
     ''' <summary>
-    ''' A trade stream line (as the server stand-in's broadcast connection sends it: the trade's id
-    ''' at 2, its number at 8, quantity 9, price in paise 10, order number 11, value 43) comes to the
-    ''' main window while the trade book lists one trade: the book lists the new one after it,
-    ''' without a Refresh.
+    ''' Trade stream lines (as the server stand-in's broadcast connection sends them: the trade's id
+    ''' at 2, exchange id 3, its number at 8, quantity 9, price in paise 10, order number 11, side 41
+    ''' (1 buy), value 43, lot 44) come to the main window while the trade book is open and not
+    ''' listed: the first lists the server's book (that trade), the second is listed after it,
+    ''' without a Refresh, as the server's list shows a trade (exchange's name, price in rupees,
+    ''' BUY), and counted as a buy.
     ''' </summary>
     <Fact>
     Public Sub ATradeOfTheStreamIsListedInTheOpenTradeBook()
         LoginTests.LogIn()
         modMDI.gblnZALROROSelf = False
-        Const TRADES As String = "0||2|8~TRID|Trd No.|Ord. No|Exch|Symbol|Qty|Price|Value~N|S|S|S|S|N|N|N~40|80|80|80|80|40|60|60~1|2|3|4|5|6|7|8~1|2000000001|1000000001|ZALVITRO|ALPHA|1|2450|2450~|||||1||2450"
+        Const TRADES As String = "0||2|12~TRID|Trd No.|Ord. No|Exch|Market|Symbol|Inst Type|Buy/Sell|Qty|Price|Value|MarketLot~N|S|S|S|S|S|S|S|N|N|N|N~40|80|80|80|80|80|60|60|40|60|60|40~1|2|3|4|5|6|7|8|9|10|11|12" &
+            "~1|2000000001|1000000001|ZALVITRO|Equity|ALPHA|EQUITY|BUY|1|2450|2450|1~||||||||1||2450|"
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), TRADES), lobjMDI As New frmMDI, lobjBook As New frmListTrades
             BooksTests.WithBookColumns(Sub()
                 LoginTests.ShowWithoutLogin(lobjMDI)
                 modMDI.gfrmMDIMain = lobjMDI
                 GetType(frmMDI).GetField("mobjTradeTickerController", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjMDI, New TradeTickerController(Nothing))
                 lobjBook.Show()
-                lobjBook.RefreshForm(TRADES)
-                Dim larrTrade() As String = Enumerable.Repeat("", 46).ToArray
-                larrTrade(0) = "52" : larrTrade(1) = "2222" : larrTrade(2) = "2" : larrTrade(3) = "1" : larrTrade(4) = "1" : larrTrade(5) = "500325" : larrTrade(8) = "2000000002"
-                larrTrade(9) = "7" : larrTrade(10) = "246045" : larrTrade(11) = "1000000002" : larrTrade(31) = "7" : larrTrade(32) = "CLIENT1" : larrTrade(36) = "ALPHA" : larrTrade(41) = "1" : larrTrade(43) = "17223.15"
-                GetType(frmMDI).GetMethod("BroadcastServerMessageReceived", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {String.Join("|", larrTrade)})
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                While lobjList.GetItemCount < 2 AndAlso Now < ldteGiveUp
-                    Application.DoEvents()
-                End While
+                Dim larrTrade() As String = Enumerable.Repeat("", 46).ToArray
+                larrTrade(0) = "52" : larrTrade(1) = "2222" : larrTrade(3) = "1" : larrTrade(4) = "1" : larrTrade(5) = "500325" : larrTrade(31) = "7" : larrTrade(32) = "CLIENT1" : larrTrade(36) = "ALPHA" : larrTrade(41) = "1" : larrTrade(44) = "1"
+                For Each larrValues As String() In {New String() {"1", "2000000001", "1", "245000", "1000000001", "2450"}, New String() {"2", "2000000002", "7", "246045", "1000000002", "17223.15"}}
+                    For lintField As Integer = 0 To 5
+                        larrTrade({2, 8, 9, 10, 11, 43}(lintField)) = larrValues(lintField)
+                    Next
+                    GetType(frmMDI).GetMethod("BroadcastServerMessageReceived", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {String.Join("|", larrTrade)})
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While lobjList.GetItemCount < CInt(larrValues(0)) AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                Next
                 Assert.Equal(2, lobjList.GetItemCount)
                 Dim lobjNew As Object = Enumerable.Range(0, 2).Select(Function(i) lobjList.GetModelObject(i)).Single(Function(o) lobjList.GetValueOfObjectAt(o, lobjList.GetColumnIndex("TRID")) = "2")
-                Assert.Equal({"2000000002", "1000000002", "7", "17223.15"}, {"Trd No.", "Ord. No", "Qty", "Value"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjNew, lobjList.GetColumnIndex(c))).ToArray)
+                Assert.Equal({"2000000002", "1000000002", "ZALVITRO", "BUY", "7", "2460.45", "17223.15", "TBQ=8"}, {"Trd No.", "Ord. No", "Exch", "Buy/Sell", "Qty", "Price", "Value"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjNew, lobjList.GetColumnIndex(c))).Concat({lobjBook.sbarTotalBuy.Text}).ToArray)
             End Sub)
         End Using
     End Sub
