@@ -328,8 +328,12 @@ Partial Public Class frmListNetPosition
         End Try
     End Sub
 
+    ''' <summary>
+    ''' After a ZALRORO user's download the positions are listed again from the local store, as
+    ''' Refresh lists them: the in-memory positions are kept for the other users only.
+    ''' </summary>
     Private Sub RefreshNetPosition()
-        ListNetPositions(True, True, True, "", "", "", Nothing, "")
+        ListNetPositions(True, True, False, "", "", "", Nothing, "")
     End Sub
 
 End Class

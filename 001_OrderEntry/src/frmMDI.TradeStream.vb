@@ -44,7 +44,7 @@ Partial Class frmMDI
         If pstrMessage.Split("|"c)(0) = MessageIdentifiers.MESSAGE_NET_POSITION AndAlso IsHandleCreated Then mstrNetPositionRefreshData.Enqueue(pstrMessage) : BeginInvoke(New MethodInvoker(AddressOf NetPositionsArrived)) : Exit Sub
         If pstrMessage.Split("|"c)(0) <> MessageIdentifiers.MESSAGE_TRADE_STREAM Then mobjSync_BroadcastMsgQueue.Enqueue(pstrMessage) : Exit Sub
         If gblnZALROROSelf OrElse gblnZALROROAll Then
-            DownloadZALROROOrders() : DownloadZALROROTrades()
+            DownloadZALROROOrders() : DownloadZALROROTrades() : DownloadZALROROMarginPositions()
             RaiseEvent RefreshTradeBookAfterPartialDownload()
             RaiseEvent RefreshNetPositionBookAfterPartialDownload()
         End If

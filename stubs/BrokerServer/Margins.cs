@@ -220,6 +220,49 @@ namespace BrokerServer
         }
 
         /// <summary>
+        /// DeltaDownloadMarginPositions: for the ZALRORO users' own store (MarginPosition's delta
+        /// download), the user's positions of a client, exchange, market and token whose sequence
+        /// id is past MPSEQUENCEID (up to ToMPSEQUENCEID when given): the header "0||count", then a
+        /// record each, its values in the order of that store's columns (MPID ... MPAdminLoginId),
+        /// amounts in paise. Its id is its first trade's TRID and its sequence id its newest one's,
+        /// so each trade sends it again. Intraday cash and futures are kept as trading limit, CNC
+        /// cash and options as deposit, as the store's VVNetPosition view reads them; its
+        /// outstanding (pending order) and margin columns are 0.
+        /// </summary>
+        string DeltaMarginPositions(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            long llngFrom = (long)Number(pobjParameters["MPSEQUENCEID"]), llngTo = (long)Number(pobjParameters["ToMPSEQUENCEID"]);
+            string lstrLogin = Field(pobjUser, "USLoginId"), lstrAt = DateTime.Now.ToString("dd-MM-yyyy HH:mm:ss", INVARIANT);
+            List<string> lobjRecords = new List<string>();
+            foreach (var lobjGroup in PositionRows(pobjUser["USID"]).GroupBy(p => p["Client"] + "^" + p["EXCH"] + "^" + p["MKT"] + "^" + p["Token"]))
+            {
+                Dictionary<string, string> lobjFirst = lobjGroup.First(), lobjContract = Contract(lobjFirst["Token"], lobjFirst["EXCH"]) ?? Store.NewRow();
+                List<long> lobjIds = mobjStore.Table("Trade").Where(t => t["TRUSID"] == pobjUser["USID"] && Field(t, "TRUSBackOfficeId") == lobjFirst["Client"] && t["TRSource"] == lobjFirst["EXCH"]
+                    && t["TRMarket"] == lobjFirst["MKT"] && t["TRToken"] == lobjFirst["Token"]).Select(t => (long)Number(t["TRID"])).ToList();
+                if (lobjIds.Max() <= llngFrom || (llngTo > 0 && lobjIds.Max() > llngTo)) continue;
+                int lintSegment = lobjFirst["MKT"] == "1" ? 1 : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? 3 : 2;
+                // Buy quantity, buy amount, sell quantity, sell amount: as deposit, as trading limit.
+                decimal[] larrDeposit = new decimal[4], larrLimit = new decimal[4];
+                foreach (Dictionary<string, string> lobjRow in lobjGroup)
+                {
+                    decimal[] larrTo = lintSegment == 3 || (lintSegment == 1 && lobjRow["Intra/CNC Flag"] == "Y") ? larrDeposit : larrLimit;
+                    larrTo[0] += Number(lobjRow["B. Qty"]); larrTo[1] += Number(lobjRow["B. Val"]) * 100; larrTo[2] += Number(lobjRow["S. Qty."]); larrTo[3] += Number(lobjRow["S. Val"]) * 100;
+                }
+                decimal ldecBuy = larrDeposit[1] + larrLimit[1], ldecSell = larrDeposit[3] + larrLimit[3];
+                string[] larrFields = Enumerable.Repeat("0", 73).ToArray();
+                new[] { lobjIds.Min().ToString(), lobjIds.Max().ToString(), lobjFirst["EXCH"], pobjUser["USID"], lobjFirst["Client"], lobjFirst["Token"], lobjFirst["MKT"], lintSegment.ToString(),
+                    Field(lobjContract, "InstrumentName"), lobjFirst["Symbol"], lobjFirst["Series"], "0", "0", Field(lobjContract, "OptionType") }.CopyTo(larrFields, 0);
+                new[] { ldecBuy + ldecSell, ldecBuy + ldecSell, Math.Abs(ldecBuy - ldecSell), ldecBuy - ldecSell, Math.Abs(ldecBuy - ldecSell), ldecBuy - ldecSell, ldecBuy, ldecSell, 0, 0, ldecBuy, ldecSell }
+                    .Select(d => Text(Math.Round(d))).ToArray().CopyTo(larrFields, 14);
+                new[] { larrDeposit[0], larrLimit[0], larrDeposit[1], larrLimit[1], larrDeposit[2], larrLimit[2], larrDeposit[3], larrLimit[3],
+                    larrDeposit[0] + larrLimit[0] - larrDeposit[2] - larrLimit[2], lobjGroup.Sum(r => Number(r["P/L"])) * 100 }.Select(d => Text(Math.Round(d))).ToArray().CopyTo(larrFields, 34);
+                new[] { pobjUser["USID"], lstrLogin, lstrAt, pobjUser["USID"], lstrLogin, lstrAt, "0", "", "", "", "1", "", "", "" }.CopyTo(larrFields, 59);
+                lobjRecords.Add(string.Join("|", larrFields));
+            }
+            return "0||" + lobjRecords.Count + (lobjRecords.Count > 0 ? "~" + string.Join("~", lobjRecords) : "");
+        }
+
+        /// <summary>
         /// ListMarginPositionNew: the client's deposits (header with their count, names, types,
         /// lengths, positions, a row each: key flags "YY" and key "back office id^login id" in
         /// fields 1 and 2), then the margin list in the same layout, one row per open position

@@ -97,6 +97,7 @@ namespace BrokerServer
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
                     case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
                     case "deltadownloadtrades": return DeltaTrades(lobjUser, pobjParameters);
+                    case "deltadownloadmarginpositions": return DeltaMarginPositions(lobjUser, pobjParameters);
                     case "deltadownloadorders": return DeltaOrders(lobjUser, pobjParameters);
                     case "listarbitrageportfoliodetail": return ArbitragePortfolioDetails(pobjParameters, lstrKey);
                     case "listarbitragetransaction": return ArbitrageTransactions(pobjParameters["APID"]);

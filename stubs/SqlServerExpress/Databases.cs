@@ -1,11 +1,14 @@
 // Stand-in for the local SQL Server Express: the databases, one SQLite file each (Mono.Data.Sqlite),
 // shared by all sessions and used by one request at a time. Each statement of a batch is
 // translated where T-SQL and SQLite differ in what the terminal's SQL uses, run, and its rows are
-// typed from the declared column types as SQL Server would type them.
+// typed from the declared column types as SQL Server would type them. A scalar function that a
+// batch creates (CREATE FUNCTION, its body one IF ... SET, ELSE SET, RETURN) is kept in the
+// database's sysfunctions table and written out where a statement calls it.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
+using System.Linq;
 using System.Text;
 using System.Text.RegularExpressions;
 using Mono.Data.Sqlite;
@@ -53,7 +56,8 @@ namespace SqlServerExpress
                 lobjConnection.Open();
                 using (SqliteCommand lobjCommand = lobjConnection.CreateCommand())
                 {
-                    lobjCommand.CommandText = "CREATE TEMP VIEW sysobjects AS SELECT name, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE type END AS xtype FROM sqlite_master";
+                    lobjCommand.CommandText = "CREATE TABLE IF NOT EXISTS sysfunctions (name TEXT PRIMARY KEY, parameters TEXT, body TEXT);"
+                        + "CREATE TEMP VIEW sysobjects AS SELECT name, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE type END AS xtype FROM sqlite_master WHERE name <> 'sysfunctions' UNION ALL SELECT name, 'FN' FROM sysfunctions";
                     lobjCommand.ExecuteNonQuery();
                 }
                 mobjOpen[pstrDatabase] = lobjConnection;
@@ -122,13 +126,51 @@ namespace SqlServerExpress
                         EndTransaction(pobjSession, lstrStatement.StartsWith("commit", StringComparison.OrdinalIgnoreCase));
                         lobjResults.Add(new Result());
                     }
+                    else if (Regex.IsMatch(lstrStatement, @"^create\s+function\s", RegexOptions.IgnoreCase))
+                    {
+                        lobjResults.Add(CreateFunction(Open(pstrDatabase), lstrStatement));
+                    }
                     else
                     {
-                        lobjResults.Add(Statement(Open(pstrDatabase), Translate(lstrStatement), pobjParams));
+                        SqliteConnection lobjConnection = Open(pstrDatabase);
+                        lobjResults.Add(Statement(lobjConnection, Translate(lstrStatement, Functions(lobjConnection)), pobjParams));
                     }
                 }
             }
             return lobjResults;
+        }
+
+        /// <summary>
+        /// Keeps a scalar function whose body sets its result by one IF ... ELSE and returns it as
+        /// the CASE expression of its parameters; any other body is refused as SQL Server's own
+        /// syntax error would be.
+        /// </summary>
+        static Result CreateFunction(SqliteConnection pobjConnection, string pstrSql)
+        {
+            Match lobjFunction = Regex.Match(pstrSql, @"^create\s+function\s+(?:dbo\.)?(\w+)\s*\((.*?)\)\s*returns\s+\w+\s+as\s+begin\s+declare\s+(@@?\w+)\s+\w+\s+if\s+(.+?)\s+set\s+\3\s*=\s*(.+?)\s+else\s+set\s+\3\s*=\s*(.+?)\s+return\s+\3\s+end$", RegexOptions.IgnoreCase | RegexOptions.Singleline);
+            if (!lobjFunction.Success) throw new SqliteException("near \"function\": syntax error");
+            using (SqliteCommand lobjCommand = pobjConnection.CreateCommand())
+            {
+                lobjCommand.CommandText = "INSERT INTO sysfunctions VALUES (@name, @parameters, @body)";
+                lobjCommand.Parameters.AddWithValue("@name", lobjFunction.Groups[1].Value);
+                lobjCommand.Parameters.AddWithValue("@parameters", string.Join(",", Regex.Matches(lobjFunction.Groups[2].Value, @"@\w+").Cast<Match>().Select(m => m.Value)));
+                lobjCommand.Parameters.AddWithValue("@body", "CASE WHEN " + lobjFunction.Groups[4].Value + " THEN " + lobjFunction.Groups[5].Value + " ELSE " + lobjFunction.Groups[6].Value + " END");
+                lobjCommand.ExecuteNonQuery();
+            }
+            return new Result();
+        }
+
+        /// <summary>The database's functions: name, then its parameters and its body.</summary>
+        static Dictionary<string, string[]> Functions(SqliteConnection pobjConnection)
+        {
+            Dictionary<string, string[]> lobjFunctions = new Dictionary<string, string[]>(StringComparer.OrdinalIgnoreCase);
+            using (SqliteCommand lobjCommand = pobjConnection.CreateCommand())
+            {
+                lobjCommand.CommandText = "SELECT name, parameters, body FROM sysfunctions";
+                using (SqliteDataReader lobjReader = lobjCommand.ExecuteReader())
+                    while (lobjReader.Read()) lobjFunctions[lobjReader.GetString(0)] = new[] { lobjReader.GetString(1), lobjReader.GetString(2) };
+            }
+            return lobjFunctions;
         }
 
         static Result Statement(SqliteConnection pobjConnection, string pstrSql, Dictionary<string, object> pobjParams)
@@ -268,15 +310,20 @@ namespace SqlServerExpress
 
         /// <summary>
         /// The T-SQL that the terminal's statements use and SQLite spells otherwise: TOP, GETDATE,
-        /// ISNULL, LEN, DATEDIFF, CONVERT to text, N'' literals, (max) lengths, CLUSTERED keys, dbo. and NOLOCK. String literals are
-        /// kept aside while the rest is rewritten.
+        /// ISNULL, LEN, DATEDIFF, CONVERT to text, N'' literals, (max) lengths, CLUSTERED keys, dbo., NOLOCK,
+        /// the select list's "alias = expression" and the calls of the database's functions (their
+        /// bodies with the arguments in place of the parameters). String literals are kept aside
+        /// while the rest is rewritten.
         /// </summary>
-        public static string Translate(string pstrSql)
+        public static string Translate(string pstrSql, Dictionary<string, string[]> pobjFunctions = null)
         {
             List<string> lobjLiterals = new List<string>();
             string lstrSql = Regex.Replace(pstrSql, @"'(?:[^']|'')*'", m => { lobjLiterals.Add(m.Value); return "\u0001" + (lobjLiterals.Count - 1) + "\u0002"; });
             lstrSql = Regex.Replace(lstrSql, @"\bN(?=\u0001)", "");
             lstrSql = Regex.Replace(lstrSql, @"(\[dbo\]|\bdbo)\.", "", RegexOptions.IgnoreCase);
+            foreach (KeyValuePair<string, string[]> lobjFunction in pobjFunctions ?? new Dictionary<string, string[]>())
+                lstrSql = Function(lstrSql, lobjFunction.Key, a => "(" + lobjFunction.Value[0].Split(',').Select((p, i) => new { p, i }).Aggregate(lobjFunction.Value[1], (b, p) => Regex.Replace(b, Regex.Escape(p.p) + @"\b", "(" + a[p.i] + ")", RegexOptions.IgnoreCase)) + ")");
+            lstrSql = SelectAliases(lstrSql);
             lstrSql = Regex.Replace(lstrSql, @"\bwith\s*\(\s*nolock\s*\)", "", RegexOptions.IgnoreCase);
             lstrSql = Regex.Replace(lstrSql, @"\bgetdate\s*\(\s*\)", "strftime('%Y-%m-%d %H:%M:%f','now','localtime')", RegexOptions.IgnoreCase);
             lstrSql = Regex.Replace(lstrSql, @"\bisnull\s*\(", "ifnull(", RegexOptions.IgnoreCase);
@@ -337,6 +384,42 @@ namespace SqlServerExpress
                 pstrSql = pstrSql.Substring(0, lobjCall.Index) + pobjRewrite(lobjArgs.ToArray()) + pstrSql.Substring(Math.Min(i + 1, pstrSql.Length));
             }
             return pstrSql;
+        }
+
+        /// <summary>
+        /// Each item "alias = expression" of a select list (up to its FROM, or the end of its
+        /// bracket or statement) as "expression AS alias".
+        /// </summary>
+        static readonly Regex LIST_END = new Regex(@"\G(from|select)\b", RegexOptions.IgnoreCase);
+
+        static string SelectAliases(string pstrSql)
+        {
+            StringBuilder lobjSql = new StringBuilder();
+            int lintDone = 0;
+            foreach (Match lobjSelect in Regex.Matches(pstrSql, @"\bselect\b", RegexOptions.IgnoreCase))
+            {
+                int lintStart = lobjSelect.Index + lobjSelect.Length, lintDepth = 0, i = lintStart;
+                if (lintStart < lintDone) continue;
+                List<int> lobjCommas = new List<int> { lintStart - 1 };
+                for (; i < pstrSql.Length; i++)
+                {
+                    char lchr = pstrSql[i];
+                    if (lchr == '(') lintDepth++;
+                    else if (lchr == ')' && lintDepth-- == 0) break;
+                    else if (lintDepth == 0 && lchr == ',') lobjCommas.Add(i);
+                    else if (lintDepth == 0 && !char.IsLetterOrDigit(pstrSql[i - 1]) && pstrSql[i - 1] != '_' && LIST_END.IsMatch(pstrSql, i)) break;
+                }
+                lobjCommas.Add(i);
+                lobjSql.Append(pstrSql, lintDone, lintStart - lintDone);
+                for (int k = 0; k < lobjCommas.Count - 1; k++)
+                {
+                    string lstrItem = pstrSql.Substring(lobjCommas[k] + 1, lobjCommas[k + 1] - lobjCommas[k] - 1);
+                    Match lobjAlias = Regex.Match(lstrItem, @"^(\s*)(\w+)\s*=(?!=)(.*?)(\s*)$", RegexOptions.Singleline);
+                    lobjSql.Append(k == 0 ? "" : ",").Append(lobjAlias.Success ? lobjAlias.Groups[1].Value + lobjAlias.Groups[3].Value.Trim() + " AS " + lobjAlias.Groups[2].Value + lobjAlias.Groups[4].Value : lstrItem);
+                }
+                lintDone = i;
+            }
+            return lobjSql.Append(pstrSql, lintDone, pstrSql.Length - lintDone).ToString();
         }
 
         /// <summary>The SQL Server error number of a SQLite message, as callers may test it.</summary>

@@ -637,7 +637,8 @@ Partial Friend Module modMDI
     ''' <summary>
     ''' A ZALRORO user's session keeps its stores on the local SQL Server Express: after the login
     ''' each connection (the masters' too, for the scrip lookups) is opened, reopened by its handler
-    ''' above whenever it closes, and the tables of the orders, trades, their messages and the quote
+    ''' above whenever it closes, and the tables of the orders, trades, their messages, the margin
+    ''' positions (with the net position's views over them and what those join) and the quote
     ''' strategies are made where missing.
     ''' </summary>
     Public Sub OpenSQLExpressConnections()
@@ -667,6 +668,11 @@ Partial Friend Module modMDI
             ZALRORO.Order.OpenTable(gobjTransactionConn, llngUserId, lstrPath, True)
             ZALRORO.Trade.OpenTable(gobjTransactionConn, llngUserId, True)
             ZALRORO.OrderTradeMessage.OpenTable(gobjTransactionConn, llngUserId, lstrPath, True)
+            ZALRORO.MarginPosition.OpenTable(gobjTransactionConn, llngUserId, True)
+            ZALRORO.StartOfDayPositions.OpenTable(gobjTransactionConn, llngUserId, True)
+            ZALRORO.CurrentMarketByPrice.OpenTable(gobjTransactionConn, llngUserId, True)
+            ZALRORO.Trade.CheckFunction(gobjTransactionConn, llngUserId, True)
+            ZALRORO.NetPositions.CheckViews(gobjTransactionConn, llngUserId, lstrPath, 0, True)
             ZALRORO.AutoQuoteOrder.OpenTable(gobjQuoteEntryConn, llngUserId, lstrPath, True)
             ZALRORO.AutoQuoteOrder.CheckView(gobjQuoteEntryConn, llngUserId, True)
         Catch ex As Exception
@@ -686,6 +692,22 @@ Partial Friend Module modMDI
             End SyncLock
         Catch ex As Exception
             Infrastructure.Logger.WriteLog("Error in DownloadZALROROOrders : " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A ZALRORO user's net positions are read from the margin positions of the local store: those
+    ''' changed on the server after the newest one stored are fetched and stored
+    ''' (MarginPosition.PerformDeltaDownload).
+    ''' </summary>
+    Public Sub DownloadZALROROMarginPositions()
+        Try
+            SyncLock gobjTransactionConn
+                Dim lobjMarginPosition As New ZALRORO.MarginPosition
+                lobjMarginPosition.PerformDeltaDownload(gobjTransactionConn, gobjGetDataForStocks, gobjUtilityLoginDetails.UserId, CStr(ZALRORO.MarginPosition.GetMAXId(gobjTransactionConn)), "", 0)
+            End SyncLock
+        Catch ex As Exception
+            Infrastructure.Logger.WriteLog("Error in DownloadZALROROMarginPositions : " & ex.Message)
         End Try
     End Sub
 

@@ -106,3 +106,27 @@ INSERT INTO ScreenFields VALUES (514, 5, 'TRCreatedByLoginId', 'User/Admin', 1, 
 INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime', 'Time', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (517, 5, 'TRInstrumentType', 'Inst Type', 1, 111, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (518, 5, '''''', 'MarketLot', 1, 111, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
+-- The net position (screen 101, General.VIEW_VVNETPOSITON_ID) of a ZALRORO user, read from the VVNetPosition view of
+-- the margin positions in the user's transaction database, under the names the net position screen looks its columns
+-- up by (SELECT, USERID, EXCH and MKT the token, user, exchange and market ids); amounts in rupees (kept in paise).
+INSERT INTO Screens VALUES (101, 'Net Position', 0, 'VVNetPosition', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
+INSERT INTO ScreenFields VALUES (10101, 101, 'Token', 'SELECT', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10102, 101, 'UserId', 'USERID', 1, 111, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10103, 101, 'USERBackOfficeId', 'Client', 1, 11, 80, 0, 3, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10104, 101, 'Exchange', 'EXCH', 1, 111, 80, 0, 4, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10105, 101, 'Market', 'MKT', 1, 111, 80, 0, 5, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10106, 101, '$Exchange$', 'Exchange', 1, 11, 80, 0, 6, 0, '', 0, '', '', '', 'Exchange', '', 1, '');
+INSERT INTO ScreenFields VALUES (10107, 101, '$Segment$', 'Segment', 1, 11, 80, 0, 7, 0, '', 0, '', '', '', 'Segment', '', 1, '');
+INSERT INTO ScreenFields VALUES (10108, 101, 'Token', 'Token', 1, 11, 80, 0, 8, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10109, 101, 'Symbol', 'Symbol', 1, 11, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10110, 101, 'Series', 'Series', 1, 11, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10111, 101, 'BuyQuantity', 'B. Qty', 1, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (10112, 101, 'BuyAmount', 'B. Val', 3, 1011, 80, 2, 12, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (10113, 101, 'SellQuantity', 'S. Qty.', 1, 1011, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (10114, 101, 'SellAmount', 'S. Val', 3, 1011, 80, 2, 14, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (10115, 101, 'StartOfDayNetQuantity', 'B/F Qty', 1, 1011, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10116, 101, 'TotalNetQuantity', 'C/F Qty', 1, 1011, 80, 0, 16, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (10117, 101, 'CurrentMarketPrice', 'CMP', 3, 1011, 80, 2, 17, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10118, 101, 'ProfitLoss', 'P/L', 3, 1011, 80, 2, 18, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (10119, 101, 'MTM', 'M2M', 3, 1011, 80, 2, 19, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (10120, 101, 'INTRADELV', 'Intra/CNC Flag', 1, 11, 80, 0, 20, 0, '', 0, '', '', '', '', '', 1, '');
