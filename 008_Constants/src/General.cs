@@ -331,7 +331,7 @@ namespace Constants
         public const int VIEW_VVCLIENTWISENETPOSITION_ID = 103;
         public const string PROCEDURE_CREATE_TRADE_FILE_ALL = "CreateTradeFileAll";
         public const string PROCEDURE_CREATE_TRADE_FILE_PRO = "CreateTradeFilePro";
-        public const string FUNCTION_IS_USE_SPREAD_SYMBOL = "IsUseSpreadSymbol";
+        public const string FUNCTION_IS_USE_SPREAD_SYMBOL = "fn_IsUSESpreadSymbol";
 
         // Type names of the controls and forms (GetType().ToString())
         public const string TYPE_FORM = "GUI.cmpForm";

@@ -137,4 +137,47 @@ Public Class LiveTradesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' self1's net position, opened by its key, is open on the broadcast connection: after a market
+    ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists
+    ''' ALPHA once, with the buy quantity and value of the server's net position.
+    ''' </summary>
+    <Fact>
+    Public Sub ASelfUsersTradeIsListedInItsNetPosition()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("self1")))
+            modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+            modMDI.OpenSQLExpressConnections()
+            BooksTests.WithBookColumns(Sub()
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
+                modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
+                GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                Try
+                    lobjMDI.OpenScreen("frmListNetPosition")
+                    Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
+                    modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
+                    Dim lobjServer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
+                    Dim lintServerRow As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "Symbol", 1) = "ALPHA" AndAlso lobjServer.getFieldByName(r, "MKT", 1) = "1")
+                    Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Symbol")) = "ALPHA").Select(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Qty"))) & "|" & CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Val")))).ToArray
+                    Dim lstrExpected As String = CDbl(lobjServer.getFieldByName(lintServerRow, "B. Qty", 1)) & "|" & CDbl(lobjServer.getFieldByName(lintServerRow, "B. Val", 1))
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While Not Rows().Contains(lstrExpected) AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal({lstrExpected}, Rows())
+                Finally
+                    OrderEntryTests.EndSQLExpressSession()
+                    modMDI.gobjReceiveSocket.Disconnect()
+                    modMDI.gobjReceiveSocket = Nothing
+                    For Each lobjChild As Form In lobjMDI.MdiChildren
+                        lobjChild.Close()
+                        lobjChild.Dispose()
+                    Next
+                End Try
+            End Sub)
+        End Using
+    End Sub
+
 End Class
