@@ -139,8 +139,8 @@ Public Class LiveTradesTests
 
     ''' <summary>
     ''' self1's net position, opened by its key, is open on the broadcast connection: after a market
-    ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists
-    ''' ALPHA once, with the buy quantity and value of the server's net position.
+    ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists the
+    ''' equity ALPHA once, with the buy quantity and value of the server's net position.
     ''' </summary>
     <Fact>
     Public Sub ASelfUsersTradeIsListedInItsNetPosition()
@@ -160,7 +160,7 @@ Public Class LiveTradesTests
                     modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
                     Dim lobjServer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
                     Dim lintServerRow As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "Symbol", 1) = "ALPHA" AndAlso lobjServer.getFieldByName(r, "MKT", 1) = "1")
-                    Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Symbol")) = "ALPHA").Select(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Qty"))) & "|" & CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Val")))).ToArray
+                    Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Symbol")) = "ALPHA" AndAlso lobjList.GetItemAt(i, lobjList.GetColumnIndex("MKT")) = "1").Select(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Qty"))) & "|" & CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Val")))).ToArray
                     Dim lstrExpected As String = CDbl(lobjServer.getFieldByName(lintServerRow, "B. Qty", 1)) & "|" & CDbl(lobjServer.getFieldByName(lintServerRow, "B. Val", 1))
                     Dim ldteGiveUp As Date = Now.AddSeconds(10)
                     While Not Rows().Contains(lstrExpected) AndAlso Now < ldteGiveUp
