@@ -205,7 +205,8 @@ Partial Class frmMDI
             ElseIf TypeOf lobjForm Is frmListOrders AndAlso lobjForm.MdiParent Is Me Then
                 CType(lobjForm, frmListOrders).ListOrders(False, True, larrFields(8), larrFields(29), lstrExch, larrFields(5), "", larrFields(1), lobjRecord)
             ElseIf TypeOf lobjForm Is frmListActivityLog AndAlso larrFields(1) <> CStr(StockConstants.TRADE_CONFIRMATION) Then
-                CType(lobjForm, frmListActivityLog).RunTimeUpdate(lobjRecord)
+                ' Off this window's thread: the log's reload holds the log's lock while it waits for this thread.
+                ThreadPool.QueueUserWorkItem(Sub(pobjLog) CType(pobjLog, frmListActivityLog).RunTimeUpdate(lobjRecord), lobjForm)
             End If
         Next
     End Sub

@@ -76,7 +76,8 @@ Partial Class frmMDI
                 ElseIf TypeOf lobjForm Is frmAdminMarginSummary Then
                     CType(lobjForm, frmAdminMarginSummary).AutoRefresh(lobjTrade)
                 ElseIf TypeOf lobjForm Is frmListActivityLog Then
-                    CType(lobjForm, frmListActivityLog).RunTimeUpdate(lobjTrade)
+                    ' Off this window's thread, as an order's line (OrderStreamArrived).
+                    Threading.ThreadPool.QueueUserWorkItem(Sub(pobjLog) CType(pobjLog, frmListActivityLog).RunTimeUpdate(lobjTrade), lobjForm)
                 End If
             Catch ex As Exception
                 Logger.WriteLog("frmMDI TradeArrived : " & ex.Message)

@@ -3,8 +3,8 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' Order confirmations that reach the open order book by themselves, through the main window's
-''' broadcast connection.
+''' Order confirmations that reach the open order book and Activity Log by themselves, through the
+''' main window's broadcast connection.
 ''' </summary>
 Public Class LiveOrdersTests
 
@@ -72,6 +72,62 @@ Public Class LiveOrdersTests
                     Next
                 End Try
             End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The Activity Log, open and empty, lists again from the server on an order's line; the next
+    ''' line comes while the main window's thread is still busy and the new list waits for it: the
+    ''' terminal goes on (the log's lock is not waited for on that thread) and the log lists the
+    ''' server's row and then the next line's.
+    ''' </summary>
+    <Fact>
+    Public Sub ALineThatComesWhileTheEmptyActivityLogListsAgainIsListedWithoutAHang()
+        Const HEADER As String = "~Time|Activity|Exchange|Order No|Account~SLA|SLA|SLA|SRN|SLA~176|136|80|96|72~1|2|3|4|5"
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = TestServer.Serve(lobjRequests, "0||0|5" & HEADER, "0||1|5" & HEADER & "~10:00:01|Ord.Conf.|ZALVITRO|1000000001|CLIENT1"), lobjMDI As New frmMDI
+            ScripChoicesTests.LogInOnMasters("1^1^1^1")
+            modMDI.gblnZALROROSelf = False
+            Try
+                BooksTests.WithBookColumns(Sub()
+                    LoginTests.ShowWithoutLogin(lobjMDI)
+                    modMDI.gfrmMDIMain = lobjMDI
+                    lobjMDI.OpenScreen("frmListActivityLog")
+                    Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjMDI.MdiChildren.OfType(Of frmListActivityLog).Single.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Dim Wait As Func(Of Func(Of Boolean), Boolean) = Function(pobjDone)
+                                                                         Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                                                         While Not pobjDone() AndAlso Now < ldteGiveUp
+                                                                             Application.DoEvents()
+                                                                         End While
+                                                                         Return pobjDone()
+                                                                     End Function
+                    Dim Lists As Func(Of Integer) = Function() TestServer.Received(lobjRequests, Function(r) r.StartsWith(Constants.OrderConstants.URL_LIST_ACTIVITYLOG))
+                    Wait(Function() Lists() = 1 AndAlso lobjList.Columns.Count = 5)
+                    Dim Arrive As Action(Of String) = Sub(pstrOrderNumber)
+                                                          Dim larrLine() As String = Enumerable.Repeat("", 72).ToArray
+                                                          larrLine(0) = "50" : larrLine(1) = "2073" : larrLine(3) = "ZALVITRO" : larrLine(4) = "Equity" : larrLine(5) = "500325" : larrLine(8) = pstrOrderNumber
+                                                          larrLine(29) = "1" : larrLine(53) = "CLIENT1" : larrLine(55) = "ALPHA" : larrLine(67) = "10:00:02"
+                                                          GetType(frmMDI).GetMethod("OrderStreamArrived", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {String.Join("|", larrLine), False})
+                                                      End Sub
+                    Arrive("1000000001")
+                    Assert.True(Wait(Function() Lists() = 2), "The empty log does not list again")
+                    ' The window's thread is busy with other screens while the answer comes.
+                    Threading.Thread.Sleep(1000)
+                    Dim lobjWindowThread As Threading.Thread = Threading.Thread.CurrentThread, lblnHung As Boolean
+                    Using lobjWatch As New Threading.Timer(Sub(o)
+                                                               lblnHung = True
+                                                               lobjWindowThread.Interrupt()
+                                                           End Sub, Nothing, 10000, Threading.Timeout.Infinite)
+                        Arrive("1000000002")
+                    End Using
+                    Dim lblnListed As Boolean = Wait(Function() lobjList.GetItemCount = 2)
+                    Assert.False(lblnHung, "The terminal hangs at the next line")
+                    Assert.True(lblnListed, "The log does not list both orders")
+                    Assert.Equal({"1000000002", "1000000001"}, Enumerable.Range(0, 2).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Order No"))).ToArray)
+                End Sub)
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
         End Using
     End Sub
 
