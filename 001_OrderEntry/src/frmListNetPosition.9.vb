@@ -26,9 +26,9 @@ Partial Public Class frmListNetPosition
 
     Public Sub ListNetPositions(Optional ByVal pblnGetValuesFromControl As Boolean = True, Optional ByVal pblnSetPrefix As Boolean = True, Optional ByVal pblnIsGetFromMemory As Boolean = True, Optional ByVal pstrUsID As String = "", Optional ByVal pstrExch As String = "", Optional ByVal pstrToken As String = "", Optional ByVal pobjRecordHelper As RecordSplitter.RecordHelper = Nothing, Optional ByVal pstrData As String = "")
         ' The in-memory path runs only for non-administrators, and only when the admin menu is off
-        ' or everything is held in memory. Every other user goes straight to ListNetPosition at
-        ' the bottom.
-        If gobjUtilityLoginDetails.UserType <> Constants.UserBean.USER_TYPE_ADMINISTRATOR AndAlso (gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_ADMINISTRATOR OrElse gblnIsAdminMenu = False OrElse gbAllInMemory = True) Then
+        ' or everything is held in memory. Every other user, and a ZALRORO user (whose positions
+        ' are in the local store), goes straight to ListNetPosition at the bottom.
+        If gobjUtilityLoginDetails.UserType <> Constants.UserBean.USER_TYPE_ADMINISTRATOR AndAlso (gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_ADMINISTRATOR OrElse gblnIsAdminMenu = False OrElse gbAllInMemory = True) AndAlso Not (gblnZALROROSelf OrElse gblnZALROROAll) Then
             Dim lstrXml As String = ""
 
 

@@ -83,10 +83,12 @@ Public Class LiveTradesTests
     End Sub
 
     ''' <summary>
-    ''' self1's My Home, its trade book in the layout, is open while the main window's broadcast
-    ''' connection is on the server stand-in: a trade of the user's (an order at market) is fetched
-    ''' into the local store (on the SQL Server Express stand-in) and listed in the page's trade book
-    ''' once, as it is stored, with no second row made from the trade stream's line.
+    ''' self1's My Home, its net position and trade book in the layout, is open while the main
+    ''' window's broadcast connection is on the server stand-in: a trade of the user's (an order at
+    ''' market) is fetched into the local store (on the SQL Server Express stand-in) and listed in
+    ''' the page's trade book once, as it is stored, with no second row made from the trade stream's
+    ''' line; the page's Refresh lists the equity ALPHA's position from the store once, with the
+    ''' server's buy quantity and value.
     ''' </summary>
     <Fact>
     Public Sub ASelfUsersTradeIsListedOnceInMyHomesTradeBook()
@@ -110,7 +112,7 @@ Public Class LiveTradesTests
                 GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                 Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
                 IO.Directory.CreateDirectory(lstrFolder)
-                IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", "Trade Book,,,,"})
+                IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", "Net Position,Trade Book,,,"})
                 Try
                     lobjMDI.OpenScreen("frmMasters")
                     Dim lobjBook As frmListTrades = CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListTrades", True).Single, frmListTrades)
@@ -129,6 +131,11 @@ Public Class LiveTradesTests
                         Threading.Thread.Sleep(20)
                     Next
                     Assert.Equal(1, Rows())
+                    Dim lobjServer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
+                    Dim lintServerRow As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "Symbol", 1) = "ALPHA" AndAlso lobjServer.getFieldByName(r, "MKT", 1) = "1")
+                    CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("btnRefresh", True).Single, Button).PerformClick()
+                    Dim lobjNet As InheritedList.InheritedVirtualListfast = CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListNetPosition", True).Single, frmListNetPosition).ctlInheritedList
+                    Assert.Equal({CDbl(lobjServer.getFieldByName(lintServerRow, "B. Qty", 1)) & "|" & CDbl(lobjServer.getFieldByName(lintServerRow, "B. Val", 1))}, Enumerable.Range(0, lobjNet.GetItemCount).Where(Function(i) lobjNet.GetItemAt(i, lobjNet.GetColumnIndex("Symbol")) = "ALPHA" AndAlso lobjNet.GetItemAt(i, lobjNet.GetColumnIndex("MKT")) = "1").Select(Function(i) CDbl(lobjNet.GetItemAt(i, lobjNet.GetColumnIndex("B. Qty"))) & "|" & CDbl(lobjNet.GetItemAt(i, lobjNet.GetColumnIndex("B. Val")))).ToArray)
                 Finally
                     OrderEntryTests.EndSQLExpressSession()
                     modMDI.gobjReceiveSocket.Disconnect()
