@@ -140,7 +140,8 @@ Public Class SelfBooksTests
                 GetType(frmListTrades).GetField("mstrFormattedtFortime", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
                 lobjBook.FindTrade()
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                Assert.Equal({"ALPHA", "Futures"}, {"Symbol", "Segment"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(0), lobjList.GetColumnIndex(c))).ToArray)
+                ' Other tests of the run may have traded ALPHA's equity for self1 the same day.
+                Assert.Contains("ALPHA|Futures", Enumerable.Range(0, lobjList.GetItemCount).Select(Function(r) String.Join("|", {"Symbol", "Segment"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(r), lobjList.GetColumnIndex(c))))))
             Finally
                 For Each lobjChild As Windows.Forms.Form In lobjMDI.MdiChildren
                     lobjChild.Close()
