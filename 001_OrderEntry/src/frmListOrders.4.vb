@@ -72,18 +72,15 @@ Partial Public Class frmListOrders
                             ' An empty book given anything other than a cancel or modify
                             ' confirmation takes the message as the whole book.
                             If ctlInheritedList.GetItemCount() = 0 AndAlso pstrOrdTrnsCd <> StockConstants.ORDER_CANCELLATION_CONFIRMATION AndAlso pstrOrdTrnsCd <> StockConstants.ORDER_MODIFICATION_CONFIRMATION Then
-                                ' With the ZALRORO flags set, the total line is built from the order
-                                ' row. Otherwise the message's own last record is used as the
-                                ' total line.
+                                ' With the ZALRORO flags set, the order row is listed with no totals
+                                ' row (its header names row 0 as one), as a Refresh lists it, and the
+                                ' totals are summed from it. Otherwise the message's own last record
+                                ' is used as the total line.
                                 If gblnZALROROSelf OrElse gblnZALROROAll Then
-                                    lobjRecordHelper = New RecordHelper(pstrMessage & "~" & ConstructBlankRecord(lobjRecordHelper))
-                                    lobjRecordHelper.setField(0, 2, 2)
-                                    lobjRecordHelper.setField(0, 4, 1)
-                                    lobjRecordHelper.setField(6, mintQtyColumnIndex, lobjRecordHelper.getField(5, mintQtyColumnIndex))
-                                    lobjRecordHelper.setField(6, mintPendingQtyColumnIndex, lobjRecordHelper.getField(5, mintPendingQtyColumnIndex))
-                                    lobjRecordHelper.setField(6, mintValueColumnIndex, lobjRecordHelper.getField(5, mintValueColumnIndex))
+                                    lobjRecordHelper.setField(0, 4, -1)
                                     ctlInheritedList.SetMessageForOrderBook(lobjRecordHelper, glstRemarksColl, mstrInternalRemarks)
                                     InitializeColumnIndexes()
+                                    ReCalculateTotals()
                                 Else
                                     ' Only when the message has records beyond the order row is
                                     ' the last one read as the total line.
@@ -301,8 +298,8 @@ Partial Public Class frmListOrders
                                                         End If
                                                     End If
                                                     ' The following CalculateTotals and selection calls
-                                                    ' work on row 0 after an insert.
-                                                    shrItemPos = 0
+                                                    ' work on the new row, where the book's sort put it.
+                                                    shrItemPos = Enumerable.Range(0, ctlInheritedList.GetItemCount).FirstOrDefault(Function(i) ctlInheritedList.GetItemAt(i, mintOrderIDIndex) = lstrOrderId)
                                                     If gblnRowSelectionChangeOnAutoRefresh Then
                                                         If ctlInheritedList.SelectedIndices.Count > 0 Then
                                                             ctlInheritedList.CheckSetNRemoveFocusNSelectionAnyWhere(shrItemPos, ctlInheritedList.SelectedIndices)

@@ -24,6 +24,80 @@ Public Class LiveOrdersTests
         Dim Place As Func(Of String, String, RecordSplitter.RecordHelper) = Function(pstrSide, pstrPrice) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", pstrSide, "5", pstrPrice, "", ""}))
         Dim lobjListed As RecordSplitter.RecordHelper = Place("2", "99000")
         If modMDI.gblnZALROROSelf Then modMDI.OpenSQLExpressConnections() : modMDI.DownloadZALROROOrders()
+        WithLiveOrderBook(Sub(lobjBook, lobjList, Listed)
+                              Listed(Function() lobjList.GetItemCount > 0)
+                              Dim lintBefore As Integer = lobjList.GetItemCount
+                              Dim lobjAnswer As RecordSplitter.RecordHelper = Place("2", "99000")
+                              Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
+                              Dim Row As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lstrOrderNumber).DefaultIfEmpty(-1).First
+                              Assert.True(Listed(Function() Row() >= 0), "The new order is not listed")
+                              Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
+                              modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "99100", "", ""})
+                              Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Price"))) = 99100), "The modified price is not listed")
+                              Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
+                              Dim lstrSell As String = lstrOrderNumber
+                              ' A buy far below the market rests, listed open; made a market order, it trades at the last price.
+                              lobjAnswer = Place("1", "100")
+                              lstrOrderNumber = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
+                              Assert.True(Listed(Function() Row() >= 0), "The resting buy is not listed")
+                              modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "0", "", ""})
+                              Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Pending Qty"))) = 0), "The trade is not listed")
+                              Assert.Equal(lintBefore + 2, lobjList.GetItemCount)
+                              modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrSell & "," & lobjListed.getFieldByName(5, "OEOrderNumber", 1), "", ""})
+                          End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The book's status bar counts and totals its rows (Tot.Ords, Tot.Qty, Tot.Pen.Qty) as live
+    ''' lines change them: trader1's book, listing orders and sorted by a Refresh, lists a new resting
+    ''' buy where its order id sorts it, and then its larger quantity; self1's, on a new store, is
+    ''' empty when that buy arrives, and lists it alone, with no totals row.
+    ''' </summary>
+    <Theory>
+    <InlineData("trader1")>
+    <InlineData("self1")>
+    Public Sub TheOpenOrderBooksTotalsAreThoseOfItsRows(ByVal pstrUser As String)
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn(pstrUser)))
+        modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+        Dim Place As Func(Of String, RecordSplitter.RecordHelper) = Function(pstrQty) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", pstrQty, "100", "", ""}))
+        Dim lobjListed As RecordSplitter.RecordHelper = Place("2")
+        If modMDI.gblnZALROROSelf Then
+            modMDI.OpenSQLExpressConnections()
+            modMDI.gobjTransactionConn = Nothing
+            Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "LiveOrders" & Now.Ticks, ""))
+            modMDI.gobjOrdTransactionConn = modMDI.gobjTransactionConn
+            ZALRORO.Order.OpenTable(modMDI.gobjTransactionConn, modMDI.gobjUtilityLoginDetails.UserId, "", True)
+        End If
+        WithLiveOrderBook(Sub(lobjBook, lobjList, Listed)
+                              Dim lobjRefresh As Button = CType(lobjBook.Controls.Find("cmdFind", True)(0), Button)
+                              ' Refresh is enabled again once the load's answer is listed; a click focuses it, as a mouse's does.
+                              Listed(Function() lobjRefresh.Enabled)
+                              lobjRefresh.Focus()
+                              lobjRefresh.PerformClick()
+                              Listed(Function() lobjRefresh.Enabled)
+                              Dim lobjAnswer As RecordSplitter.RecordHelper = Place("4")
+                              Dim lobjStrip As StatusStrip = CType(lobjBook.Controls.Find("sbarStatusStrip", True)(0), StatusStrip)
+                              Dim Shown As Func(Of Decimal()) = Function() {"Tot.Ords", "Tot.Qty", "Tot.Pen.Qty"}.Select(Function(p) CDec("0" & (lobjStrip.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).FirstOrDefault(Function(t) t.StartsWith(p)) & "").Split("="c).Last.Trim)).ToArray
+                              Dim Sum As Func(Of String, Decimal) = Function(pstrColumn) Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDec("0" & lobjList.GetItemAt(i, lobjList.GetColumnIndex(pstrColumn))))
+                              Dim Rows As Func(Of Decimal()) = Function() {lobjList.GetItemCount, Sum("Qty"), Sum("Pending Qty")}
+                              Dim Check As Action(Of Decimal) = Sub(pdecQty)
+                                                                    Assert.True(Listed(Function() Enumerable.Range(0, lobjList.GetItemCount).Any(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1) AndAlso CDec(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Qty"))) = pdecQty)), "The order's quantity is not listed")
+                                                                    Listed(Function() Shown().SequenceEqual(Rows()))
+                                                                    Assert.Equal(Rows(), Shown())
+                                                                End Sub
+                              Check(4)
+                              modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEVolume", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "6", "", ""})
+                              Check(6)
+                              modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lobjAnswer.getFieldByName(5, "OEOrderNumber", 1) & "," & lobjListed.getFieldByName(5, "OEOrderNumber", 1), "", ""})
+                          End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the main window with its broadcast connection on the server stand-in, opens the user's
+    ''' order book (F3) in it and hands the book, its list and a wait (up to 10 seconds for a
+    ''' condition, which it answers) on; closes all after.
+    ''' </summary>
+    Private Shared Sub WithLiveOrderBook(ByVal pobjAction As Action(Of frmListOrders, InheritedList.InheritedVirtualListfast, Func(Of Func(Of Boolean), Boolean)))
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
             BooksTests.WithBookColumns(Sub()
                 LoginTests.ShowWithoutLogin(lobjMDI)
@@ -35,33 +109,14 @@ Public Class LiveOrdersTests
                 Try
                     lobjMDI.OpenScreen("frmListOrders")
                     Dim lobjBook As frmListOrders = lobjMDI.MdiChildren.OfType(Of frmListOrders).Single
-                    Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                    Dim Listed As Func(Of Func(Of Boolean), Boolean) = Function(pobjDone)
-                                                                           Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                                                                           While Not pobjDone() AndAlso Now < ldteGiveUp
-                                                                               Application.DoEvents()
-                                                                           End While
-                                                                           Return pobjDone()
-                                                                       End Function
-                    Listed(Function() lobjList.GetItemCount > 0)
-                    Dim lintBefore As Integer = lobjList.GetItemCount
-                    Dim lobjAnswer As RecordSplitter.RecordHelper = Place("2", "99000")
-                    Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
-                    Dim Row As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lstrOrderNumber).DefaultIfEmpty(-1).First
-                    Assert.True(Listed(Function() Row() >= 0), "The new order is not listed")
-                    Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
-                    modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "99100", "", ""})
-                    Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Price"))) = 99100), "The modified price is not listed")
-                    Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
-                    Dim lstrSell As String = lstrOrderNumber
-                    ' A buy far below the market rests, listed open; made a market order, it trades at the last price.
-                    lobjAnswer = Place("1", "100")
-                    lstrOrderNumber = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
-                    Assert.True(Listed(Function() Row() >= 0), "The resting buy is not listed")
-                    modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "0", "", ""})
-                    Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Pending Qty"))) = 0), "The trade is not listed")
-                    Assert.Equal(lintBefore + 2, lobjList.GetItemCount)
-                    modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrSell & "," & lobjListed.getFieldByName(5, "OEOrderNumber", 1), "", ""})
+                    pobjAction(lobjBook, CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast),
+                               Function(pobjDone)
+                                   Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                   While Not pobjDone() AndAlso Now < ldteGiveUp
+                                       Application.DoEvents()
+                                   End While
+                                   Return pobjDone()
+                               End Function)
                 Finally
                     OrderEntryTests.EndSQLExpressSession()
                     modMDI.gobjReceiveSocket.Disconnect()
