@@ -229,7 +229,7 @@ Partial Public Class frmListOrders
                                                     ' highest order number first.
                                                     If IsNumeric(mintOrderIDIndex) AndAlso mintOrderIDIndex > -1 Then
                                                         Logger.WriteLog("start Sort msg", True)
-                                                        ctlInheritedList.Sort(ctlInheritedList.Columns(mintOrderIDIndex), SortOrder.Descending)
+                                                        ctlInheritedList.Sort(ctlInheritedList.Columns(mintOrderIDIndex), Windows.Forms.SortOrder.Descending)
                                                         Logger.WriteLog("end Sort msg", True)
                                                     End If
                                                 End If
@@ -257,7 +257,7 @@ Partial Public Class frmListOrders
                                 Else
                                     If IsNumeric(mintOrderIDIndex) AndAlso mintOrderIDIndex > -1 Then
                                         Logger.WriteLog("start Sort msg", True)
-                                        ctlInheritedList.Sort(ctlInheritedList.Columns(mintOrderIDIndex), SortOrder.Descending)
+                                        ctlInheritedList.Sort(ctlInheritedList.Columns(mintOrderIDIndex), Windows.Forms.SortOrder.Descending)
                                         Logger.WriteLog("end Sort msg", True)
                                     End If
                                 End If
@@ -275,7 +275,7 @@ Partial Public Class frmListOrders
                                 Else
                                     If IsNumeric(mintOrderIDIndex) AndAlso mintOrderIDIndex > -1 Then
                                         Logger.WriteLog("start Sort msg", True)
-                                        ctlInheritedList.Sort(ctlInheritedList.Columns(mintOrderIDIndex), SortOrder.Descending)
+                                        ctlInheritedList.Sort(ctlInheritedList.Columns(mintOrderIDIndex), Windows.Forms.SortOrder.Descending)
                                         Logger.WriteLog("end Sort msg", True)
                                     End If
                                     If FullOrderDownload = True Then
