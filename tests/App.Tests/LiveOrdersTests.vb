@@ -50,6 +50,9 @@ Public Class LiveOrdersTests
                     Dim Row As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lstrOrderNumber).DefaultIfEmpty(-1).First
                     Assert.True(Listed(Function() Row() >= 0), "The new order is not listed")
                     Assert.Equal(lintBefore + 1, lobjList.GetItemCount)
+                    ' The order listed at the opening (self1's from its store) shows its status by name, as a live one.
+                    Dim lstrListed As String = lobjListed.getFieldByName(5, "OEOrderNumber", 1)
+                    Assert.Equal("Pending", Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lstrListed).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Status"))).FirstOrDefault)
                     modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEPrice", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "99100", "", ""})
                     Assert.True(Listed(Function() Row() >= 0 AndAlso CDec(lobjList.GetItemAt(Row(), lobjList.GetColumnIndex("Price"))) = 99100), "The modified price is not listed")
                     Assert.Equal(lintBefore + 1, lobjList.GetItemCount)

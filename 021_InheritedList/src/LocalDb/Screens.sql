@@ -61,7 +61,8 @@ INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1,
 -- The order book (screen 11, ScreenConstants.SCREEN_LIST_ORDER) and the trade book (screen 5, SCREEN_LIST_TRADES)
 -- of a ZALRORO user, read from the Orders and Trades tables of the user's transaction database
 -- (LocalDb.ScreenSQL), the columns under the names the books look them up by: exchange, market and segment by
--- name (the special fields, their column in SFFIELD3), Buy/Sell by name (data type 11, the names in SFFIELD3),
+-- name (the special fields, their column in SFFIELD3), Buy/Sell and Status by name (data type 11, the names by id
+-- in SFFIELD3, the book's status filter's),
 -- prices and values in rupees (stored in paise: data type 3, precision 2); Qty, Pending Qty and Value are summed
 -- (SCRSUMMARYTYPE, SFAggregateFunction) in the totals row that the books read apart.
 -- The order book finds an order's row by its number, exchange, segment and Inst Type.
@@ -80,7 +81,7 @@ INSERT INTO ScreenFields VALUES (1109, 11, 'OEVolume', 'Qty', 1, 1011, 80, 0, 9,
 INSERT INTO ScreenFields VALUES (1110, 11, 'OEVolumeRemaining', 'Pending Qty', 1, 1011, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (1111, 11, 'OEPrice', 'Price', 3, 1011, 80, 2, 11, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1119, 11, 'OEVolume * OEPrice', 'Value', 3, 1011, 80, 2, 19, 0, '', 0, '', '', '', '', '', 1, 'SUM');
-INSERT INTO ScreenFields VALUES (1112, 11, 'OEStatus', 'Status', 1, 11, 80, 0, 12, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1112, 11, 'OEStatus', 'Status', 11, 11, 80, 0, 12, 0, '', 0, '', '', '', '|Pending|Traded|Cancelled|||Unsent Orders', '', 1, '');
 INSERT INTO ScreenFields VALUES (1113, 11, 'OEUSBackOfficeId', 'Client Id', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1114, 11, 'OEUSLOGINID', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1115, 11, 'OEOrderNumber', 'Ex. Order No', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
