@@ -365,8 +365,8 @@ Public Class frmMDI
 
     ''' <summary>
     ''' cmpForm.ShowTab calls this by name for a screen that opens in a tab: the screen gets a page
-    ''' of TabMenu (Tag "1", which Ctrl+Shift+Tab looks for), selecting the page activates the
-    ''' screen, and the page goes when the screen closes.
+    ''' of TabMenu (Tag "1", which Ctrl+Shift+Tab looks for), selecting the page, or a click on
+    ''' it when it is already selected, shows the screen, and the page goes when the screen closes.
     ''' </summary>
     Private Sub AddTabPage(ByVal sender As Object, ByVal pblShow As Boolean)
         Dim lobjForm As Form = CType(sender, Form)
@@ -383,7 +383,7 @@ Public Class frmMDI
                                         End Sub
     End Sub
 
-    Private Sub TabMenu_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TabMenu.SelectedIndexChanged
+    Private Sub TabMenu_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TabMenu.SelectedIndexChanged, TabMenu.Click
         Dim lobjForm As Form = Nothing
         If TabMenu.SelectedTab IsNot Nothing AndAlso mobjTabForms.TryGetValue(TabMenu.SelectedTab, lobjForm) Then
             ShowInFront(lobjForm)
@@ -398,9 +398,20 @@ Public Class frmMDI
     Private Sub ShowInFront(ByVal pobjForm As Form)
         Dim lblnHidden As Boolean = pobjForm.IsHandleCreated AndAlso Not pobjForm.Visible
         pobjForm.Show()
-        If lblnHidden Then pobjForm.SendToBack()
+        If lblnHidden Then pobjForm.SendToBack() : LayOutLists(pobjForm)
         pobjForm.BringToFront()
         pobjForm.Activate()
+    End Sub
+
+    ''' <summary>
+    ''' Mono does not restack the parts of a hidden screen: a list filled while its screen was hidden
+    ''' keeps its rows' area over its column names. Laid out again once shown, its names are in front.
+    ''' </summary>
+    Private Shared Sub LayOutLists(ByVal pobjParent As Control)
+        For Each lobjControl As Control In pobjParent.Controls
+            If TypeOf lobjControl Is ListView Then CType(lobjControl, ListView).BeginUpdate() : CType(lobjControl, ListView).EndUpdate()
+            LayOutLists(lobjControl)
+        Next
     End Sub
 
     ''' <summary>

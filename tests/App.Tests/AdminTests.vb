@@ -63,14 +63,14 @@ Public Class AdminTests
 
     ''' <summary>
     ''' Whether the list's column names are drawn on the screen: its header's pixels, as the screen
-    ''' shows them, are mostly not the list's own background.
+    ''' shows them (the part on the screen), are mostly not the list's own background.
     ''' </summary>
-    Private Shared Function DrawsItsColumnNames(ByVal pobjList As ListView) As Boolean
+    Friend Shared Function DrawsItsColumnNames(ByVal pobjList As ListView) As Boolean
         Dim ldteDrawn As Date = Now.AddSeconds(1)
         While Now < ldteDrawn
             Application.DoEvents()
         End While
-        Dim lobjHeader As Drawing.Rectangle = pobjList.RectangleToScreen(New Drawing.Rectangle(2, 2, pobjList.ClientSize.Width - 4, 12))
+        Dim lobjHeader As Drawing.Rectangle = Drawing.Rectangle.Intersect(pobjList.RectangleToScreen(New Drawing.Rectangle(2, 2, pobjList.ClientSize.Width - 4, 12)), Screen.PrimaryScreen.Bounds)
         Using lobjShot As New Drawing.Bitmap(lobjHeader.Width, lobjHeader.Height)
             Using lobjGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(lobjShot)
                 lobjGraphics.CopyFromScreen(lobjHeader.Location, Drawing.Point.Empty, lobjHeader.Size)

@@ -129,6 +129,12 @@ Public Class ItemScreensTests
                 DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
                 Dim lobjServer As New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
                 LoginTests.StartAs(lobjMDI, "trader1")
+                ' A click on the book's tab, the only one and so already selected, shows the hidden
+                ' book that downloaded them, under its column names.
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI.TabMenu, {EventArgs.Empty})
+                Dim lobjShown As frmListNetPosition = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single()
+                Assert.True(lobjShown.Visible AndAlso AdminTests.DrawsItsColumnNames(lobjShown.ctlInheritedList))
+                lobjShown.Hide()
                 IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, "1", "MyHomePageFormsSeq.txt"), {"", "Net Position,,,,"})
                 Dim lobjBook As frmListNetPosition = CType(Item(lobjMDI, "Myhome").Controls.Find("frmListNetPosition", True).Single(), frmListNetPosition)
                 Dim lobjList As InheritedList.InheritedVirtualListfast = lobjBook.ctlInheritedList
