@@ -92,8 +92,61 @@ Public Class LiveTradesTests
     ''' </summary>
     <Fact>
     Public Sub ASelfUsersTradeIsListedOnceInMyHomesTradeBook()
+        WithSelfTradeStream(Sub(lobjMDI)
+                                Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
+                                IO.Directory.CreateDirectory(lstrFolder)
+                                IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", "Net Position,Trade Book,,,"})
+                                lobjMDI.OpenScreen("frmMasters")
+                                Dim lobjPage As frmMasters = lobjMDI.MdiChildren.OfType(Of frmMasters).Single
+                                Dim lobjBook As frmListTrades = CType(lobjPage.Controls.Find("frmListTrades", True).Single, frmListTrades)
+                                GetType(frmListTrades).GetField("mstrFormattedtFortime", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
+                                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                                Dim lobjAnswer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", "0", "", ""}))
+                                Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
+                                Dim Rows As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Count(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ord. No")) = lstrOrderNumber)
+                                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                While Rows() = 0 AndAlso Now < ldteGiveUp
+                                    Application.DoEvents()
+                                End While
+                                ' The trade stream's line comes to the page with the download's relisting.
+                                For lintPass As Integer = 1 To 100
+                                    Application.DoEvents()
+                                    Threading.Thread.Sleep(20)
+                                Next
+                                Assert.Equal(1, Rows())
+                                Dim lstrExpected As String = ServersAlphaPosition()
+                                CType(lobjPage.Controls.Find("btnRefresh", True).Single, Button).PerformClick()
+                                Assert.Equal({lstrExpected}, AlphaPositions(CType(lobjPage.Controls.Find("frmListNetPosition", True).Single, frmListNetPosition).ctlInheritedList))
+                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' self1's net position, opened by its key, is open on the broadcast connection: after a market
+    ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists the
+    ''' equity ALPHA once, with the buy quantity and value of the server's net position.
+    ''' </summary>
+    <Fact>
+    Public Sub ASelfUsersTradeIsListedInItsNetPosition()
+        WithSelfTradeStream(Sub(lobjMDI)
+                                lobjMDI.OpenScreen("frmListNetPosition")
+                                Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
+                                modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
+                                Dim lstrExpected As String = ServersAlphaPosition()
+                                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                While Not AlphaPositions(lobjList).Contains(lstrExpected) AndAlso Now < ldteGiveUp
+                                    Application.DoEvents()
+                                End While
+                                Assert.Equal({lstrExpected}, AlphaPositions(lobjList))
+                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' self1 logged in, with the masters beside the program (which the login connects; My Home's
+    ''' symbols come from them) and its local store on the SQL Server Express stand-in, and the main
+    ''' window shown with its broadcast connection on the server stand-in; closes all after.
+    ''' </summary>
+    Private Shared Sub WithSelfTradeStream(ByVal pobjAction As Action(Of frmMDI))
         Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
-            ' The page's symbols come from the masters beside the program, which the login connects.
             Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
                 lobjConnection.Open()
                 Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
@@ -110,32 +163,8 @@ Public Class LiveTradesTests
                 Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
                 modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
                 GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
-                Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
-                IO.Directory.CreateDirectory(lstrFolder)
-                IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", "Net Position,Trade Book,,,"})
                 Try
-                    lobjMDI.OpenScreen("frmMasters")
-                    Dim lobjBook As frmListTrades = CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListTrades", True).Single, frmListTrades)
-                    GetType(frmListTrades).GetField("mstrFormattedtFortime", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
-                    Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                    Dim lobjAnswer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", "0", "", ""}))
-                    Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)
-                    Dim Rows As Func(Of Integer) = Function() Enumerable.Range(0, lobjList.GetItemCount).Count(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ord. No")) = lstrOrderNumber)
-                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                    While Rows() = 0 AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                    End While
-                    ' The trade stream's line comes to the page with the download's relisting.
-                    For lintPass As Integer = 1 To 100
-                        Application.DoEvents()
-                        Threading.Thread.Sleep(20)
-                    Next
-                    Assert.Equal(1, Rows())
-                    Dim lobjServer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
-                    Dim lintServerRow As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "Symbol", 1) = "ALPHA" AndAlso lobjServer.getFieldByName(r, "MKT", 1) = "1")
-                    CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("btnRefresh", True).Single, Button).PerformClick()
-                    Dim lobjNet As InheritedList.InheritedVirtualListfast = CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListNetPosition", True).Single, frmListNetPosition).ctlInheritedList
-                    Assert.Equal({CDbl(lobjServer.getFieldByName(lintServerRow, "B. Qty", 1)) & "|" & CDbl(lobjServer.getFieldByName(lintServerRow, "B. Val", 1))}, Enumerable.Range(0, lobjNet.GetItemCount).Where(Function(i) lobjNet.GetItemAt(i, lobjNet.GetColumnIndex("Symbol")) = "ALPHA" AndAlso lobjNet.GetItemAt(i, lobjNet.GetColumnIndex("MKT")) = "1").Select(Function(i) CDbl(lobjNet.GetItemAt(i, lobjNet.GetColumnIndex("B. Qty"))) & "|" & CDbl(lobjNet.GetItemAt(i, lobjNet.GetColumnIndex("B. Val")))).ToArray)
+                    pobjAction(lobjMDI)
                 Finally
                     OrderEntryTests.EndSQLExpressSession()
                     modMDI.gobjReceiveSocket.Disconnect()
@@ -151,46 +180,19 @@ Public Class LiveTradesTests
     End Sub
 
     ''' <summary>
-    ''' self1's net position, opened by its key, is open on the broadcast connection: after a market
-    ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists the
-    ''' equity ALPHA once, with the buy quantity and value of the server's net position.
+    ''' The equity ALPHA's buy quantity and value in the server's net position, as "quantity|value".
     ''' </summary>
-    <Fact>
-    Public Sub ASelfUsersTradeIsListedInItsNetPosition()
-        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
-            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("self1")))
-            modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
-            modMDI.OpenSQLExpressConnections()
-            BooksTests.WithBookColumns(Sub()
-                LoginTests.ShowWithoutLogin(lobjMDI)
-                modMDI.gfrmMDIMain = lobjMDI
-                Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
-                modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
-                GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
-                Try
-                    lobjMDI.OpenScreen("frmListNetPosition")
-                    Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
-                    modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
-                    Dim lobjServer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
-                    Dim lintServerRow As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "Symbol", 1) = "ALPHA" AndAlso lobjServer.getFieldByName(r, "MKT", 1) = "1")
-                    Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Symbol")) = "ALPHA" AndAlso lobjList.GetItemAt(i, lobjList.GetColumnIndex("MKT")) = "1").Select(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Qty"))) & "|" & CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Val")))).ToArray
-                    Dim lstrExpected As String = CDbl(lobjServer.getFieldByName(lintServerRow, "B. Qty", 1)) & "|" & CDbl(lobjServer.getFieldByName(lintServerRow, "B. Val", 1))
-                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                    While Not Rows().Contains(lstrExpected) AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                    End While
-                    Assert.Equal({lstrExpected}, Rows())
-                Finally
-                    OrderEntryTests.EndSQLExpressSession()
-                    modMDI.gobjReceiveSocket.Disconnect()
-                    modMDI.gobjReceiveSocket = Nothing
-                    For Each lobjChild As Form In lobjMDI.MdiChildren
-                        lobjChild.Close()
-                        lobjChild.Dispose()
-                    Next
-                End Try
-            End Sub)
-        End Using
-    End Sub
+    Private Shared Function ServersAlphaPosition() As String
+        Dim lobjServer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
+        Dim lintRow As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "Symbol", 1) = "ALPHA" AndAlso lobjServer.getFieldByName(r, "MKT", 1) = "1")
+        Return CDbl(lobjServer.getFieldByName(lintRow, "B. Qty", 1)) & "|" & CDbl(lobjServer.getFieldByName(lintRow, "B. Val", 1))
+    End Function
+
+    ''' <summary>
+    ''' The equity ALPHA rows of a net position list, each as "quantity|value".
+    ''' </summary>
+    Private Shared Function AlphaPositions(ByVal pobjList As InheritedList.InheritedVirtualListfast) As String()
+        Return Enumerable.Range(0, pobjList.GetItemCount).Where(Function(i) pobjList.GetItemAt(i, pobjList.GetColumnIndex("Symbol")) = "ALPHA" AndAlso pobjList.GetItemAt(i, pobjList.GetColumnIndex("MKT")) = "1").Select(Function(i) CDbl(pobjList.GetItemAt(i, pobjList.GetColumnIndex("B. Qty"))) & "|" & CDbl(pobjList.GetItemAt(i, pobjList.GetColumnIndex("B. Val")))).ToArray
+    End Function
 
 End Class
