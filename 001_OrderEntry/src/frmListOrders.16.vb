@@ -430,7 +430,7 @@ Partial Public Class frmListOrders : Inherits GUI.cmpForm
             sbpQty.Text = ""
             sbarTotal.Text = ""
             sbpValue.Text = ""
-            ' The Shared totals are zeroed before summing, otherwise each recalculation would add
+            ' The totals are zeroed before summing, otherwise each recalculation would add
             ' onto the last.
             mlngTotalQty = 0
             mlngTotalPendingQty = 0

@@ -36,12 +36,12 @@ Partial Public Class frmListOrders
     Dim messagesLock As Object
     Dim strHeaderKey As String = "OrderHeader"
     ''' <summary>
-    ''' Shared, so the totals are the same for every open instance of the form and outlive any one
-    ''' instance.
+    ''' The totals of this book's own rows: each open order book (My Home's too) gets every order
+    ''' line and keeps its own.
     ''' </summary>
-    Private Shared mlngTotalQty As Long
-    Private Shared mlngTotalPendingQty As Long
-    Private Shared mdmlTotalOrderValue As Decimal
+    Private mlngTotalQty As Long
+    Private mlngTotalPendingQty As Long
+    Private mdmlTotalOrderValue As Decimal
 
 #End Region
 

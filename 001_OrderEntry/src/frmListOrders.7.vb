@@ -533,8 +533,8 @@ Partial Public Class frmListOrders
         sbpQty.Text = ""
         sbarTotal.Text = ""
         sbpValue.Text = ""
-        ' The Shared totals are reset before summing. Without this, each rebuild would add onto
-        ' the previous totals, also those left by another instance of the form.
+        ' The totals are reset before summing. Without this, each rebuild would add onto the
+        ' previous totals.
         mlngTotalQty = 0
         mlngTotalPendingQty = 0
         mdmlTotalOrderValue = 0

@@ -54,7 +54,8 @@ Public Class LiveOrdersTests
     ''' The book's status bar counts and totals its rows (Tot.Ords, Tot.Qty, Tot.Pen.Qty) as live
     ''' lines change them: trader1's book, listing orders and sorted by a Refresh, lists a new resting
     ''' buy where its order id sorts it, and then its larger quantity; self1's, on a new store, is
-    ''' empty when that buy arrives, and lists it alone, with no totals row.
+    ''' empty when that buy arrives, and lists it alone, with no totals row. My Home's order book,
+    ''' open beside it and given the same lines, totals its own rows alike.
     ''' </summary>
     <Theory>
     <InlineData("trader1")>
@@ -78,15 +79,32 @@ Public Class LiveOrdersTests
                               lobjRefresh.Focus()
                               lobjRefresh.PerformClick()
                               Listed(Function() lobjRefresh.Enabled)
+                              ' My Home, its order book alone in the layout, is open beside it: each book totals its own rows.
+                              Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
+                              IO.Directory.CreateDirectory(lstrFolder)
+                              IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", "Order Book,,,,"})
+                              Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                                  lobjConnection.Open()
+                                  Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                                      lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                                      lobjCommand.ExecuteNonQuery()
+                                  End Using
+                              End Using
+                              modMDI.ConnectToSQLLiteMasters()
+                              CType(lobjBook.MdiParent, frmMDI).OpenScreen("frmMasters")
+                              Dim lobjHome As frmListOrders = CType(lobjBook.MdiParent.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListOrders", True).Single, frmListOrders)
                               Dim lobjAnswer As RecordSplitter.RecordHelper = Place("4")
-                              Dim lobjStrip As StatusStrip = CType(lobjBook.Controls.Find("sbarStatusStrip", True)(0), StatusStrip)
-                              Dim Shown As Func(Of Decimal()) = Function() {"Tot.Ords", "Tot.Qty", "Tot.Pen.Qty"}.Select(Function(p) CDec("0" & (lobjStrip.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).FirstOrDefault(Function(t) t.StartsWith(p)) & "").Split("="c).Last.Trim)).ToArray
-                              Dim Sum As Func(Of String, Decimal) = Function(pstrColumn) Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDec("0" & lobjList.GetItemAt(i, lobjList.GetColumnIndex(pstrColumn))))
-                              Dim Rows As Func(Of Decimal()) = Function() {lobjList.GetItemCount, Sum("Qty"), Sum("Pending Qty")}
                               Dim Check As Action(Of Decimal) = Sub(pdecQty)
-                                                                    Assert.True(Listed(Function() Enumerable.Range(0, lobjList.GetItemCount).Any(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1) AndAlso CDec(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Qty"))) = pdecQty)), "The order's quantity is not listed")
-                                                                    Listed(Function() Shown().SequenceEqual(Rows()))
-                                                                    Assert.Equal(Rows(), Shown())
+                                                                    For Each lobjShown As frmListOrders In {lobjBook, lobjHome}
+                                                                        Dim lobjRows As InheritedList.InheritedVirtualListfast = CType(lobjShown.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                                                                        Dim lobjStrip As StatusStrip = CType(lobjShown.Controls.Find("sbarStatusStrip", True)(0), StatusStrip)
+                                                                        Dim Shown As Func(Of Decimal()) = Function() {"Tot.Ords", "Tot.Qty", "Tot.Pen.Qty"}.Select(Function(p) CDec("0" & (lobjStrip.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).FirstOrDefault(Function(t) t.StartsWith(p)) & "").Split("="c).Last.Trim)).ToArray
+                                                                        Dim Sum As Func(Of String, Decimal) = Function(pstrColumn) Enumerable.Range(0, lobjRows.GetItemCount).Sum(Function(i) CDec("0" & lobjRows.GetItemAt(i, lobjRows.GetColumnIndex(pstrColumn))))
+                                                                        Dim Rows As Func(Of Decimal()) = Function() {lobjRows.GetItemCount, Sum("Qty"), Sum("Pending Qty")}
+                                                                        Assert.True(Listed(Function() Enumerable.Range(0, lobjRows.GetItemCount).Any(Function(i) lobjRows.GetItemAt(i, lobjRows.GetColumnIndex("Ex. Order No")) = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1) AndAlso CDec(lobjRows.GetItemAt(i, lobjRows.GetColumnIndex("Qty"))) = pdecQty)), "The order's quantity is not listed")
+                                                                        Listed(Function() Shown().SequenceEqual(Rows()))
+                                                                        Assert.Equal(Rows(), Shown())
+                                                                    Next
                                                                 End Sub
                               Check(4)
                               modMDI.gobjGetDataForStocks.GetDataFromServer("EditOrder", {"OEID", "OEVolume", "", ""}, {lobjAnswer.getFieldByName(5, "OEID", 1), "6", "", ""})
@@ -128,6 +146,7 @@ Public Class LiveOrdersTests
                         lobjChild.Close()
                         lobjChild.Dispose()
                     Next
+                    modMDI.DisConnectSQLLiteMasters()
                 End Try
             End Sub)
         End Using
