@@ -80,7 +80,8 @@ namespace BrokerServer
                     case "changemarginfordeliverybulk": return ConvertPositions(lobjUser, lblnAdmin, pobjParameters);
                     case "adminsquareoff": return SquareOff(lobjUser, lblnAdmin, pobjParameters);
                     case "getmarketbyprice": return MarketByPrice(pobjParameters);
-                    case "marginsummary": case "margindetails": return Limits(lobjUser, lblnAdmin);
+                    case "marginsummary": return Limits(lobjUser, lblnAdmin, pobjParameters);
+                    case "margindetails": return Limits(lobjUser, lblnAdmin);
                     case "drarinexlimitssummary": return LimitsSummary(lobjUser, lblnAdmin, pobjParameters);
                     case "manageunsentorders": return UnsentOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "preedittrade": return PreEditTrade(lobjUser, lblnAdmin, pobjParameters);
@@ -517,22 +518,31 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// Limit, used and available per user with a limit (the user's own row for a trader).
+        /// Limit, used and available per user with a limit (the user's own row for a trader); the
+        /// margin summary's (posted) of the client whose login id or back office id it posts
+        /// (USLOGINID, USBackOfficeId), all with none. Key (back office id^login id), Exchange and
+        /// Market (the limit's) are how the margin summary finds a client's rows again.
         /// </summary>
-        string Limits(Dictionary<string, string> pobjUser, bool pblnAdmin)
+        string Limits(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters = null)
         {
+            string lstrLogin = pobjParameters == null ? "" : pobjParameters["USLOGINID"] ?? "", lstrClient = pobjParameters == null ? "" : pobjParameters["USBackOfficeId"] ?? "";
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
             foreach (Dictionary<string, string> lobjLimit in mobjStore.Table("RightLimit").Where(r => pblnAdmin || Field(r, "RLUSID") == pobjUser["USID"]))
             {
+                Dictionary<string, string> lobjOwner = mobjStore.Table("User").FirstOrDefault(u => u["USID"] == Field(lobjLimit, "RLUSID")) ?? Store.NewRow();
+                if ((lstrLogin + lstrClient).Length > 0 && !string.Equals(lstrLogin, Field(lobjOwner, "USLoginId"), StringComparison.OrdinalIgnoreCase) && !string.Equals(lstrClient, Field(lobjOwner, "USBackOfficeId"), StringComparison.OrdinalIgnoreCase)) continue;
                 decimal ldecUsed = Used(Field(lobjLimit, "RLUSID"), null);
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["USERID"] = Field(lobjLimit, "RLUSID");
+                lobjRow["Key"] = Field(lobjOwner, "USBackOfficeId") + "^" + Field(lobjOwner, "USLoginId");
+                lobjRow["Exchange"] = Field(lobjLimit, "RLExchange");
+                lobjRow["Market"] = Field(lobjLimit, "RLMarket");
                 lobjRow["Limit"] = Field(lobjLimit, "RLLimit");
                 lobjRow["Used"] = Text(ldecUsed);
                 lobjRow["Available"] = Text(Number(Field(lobjLimit, "RLLimit")) - ldecUsed);
                 lobjRows.Add(lobjRow);
             }
-            return BrokerServer.Answer.Table("", new[] { "USERID", "Limit", "Used", "Available" }, lobjRows);
+            return BrokerServer.Answer.Table("", new[] { "USERID", "Key", "Exchange", "Market", "Limit", "Used", "Available" }, lobjRows);
         }
 
         /// <summary>

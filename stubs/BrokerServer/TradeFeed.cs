@@ -2,8 +2,9 @@
 // 127.0.0.1 at the HTTP port + 1 (8081; the terminal's BROADCASTSERVERIP in ports.txt). A terminal
 // connects and names its session ("HeartBeat|<user id>|<login key>", a line); from then on each new
 // state of that user's orders goes to it as an order stream message (50, Orders.cs), each new
-// trade as a trade stream message (52, transaction code 2222) after the net position messages (82)
-// of the positions it changed, one a line,
+// trade of that user (of every user, to an administrator's session: its clients') as a trade
+// stream message (52, transaction code 2222) after the net position messages (82) of the
+// positions it changed, one a line,
 // fields on "|" at the places the terminal's trade readers take them, and the prices it asks for.
 // Its DeltaDownloadTrades and DeltaDownloadOrders servlets give a ZALRORO user's trades and orders
 // for the terminal's own store.
@@ -67,7 +68,7 @@ namespace BrokerServer
                         foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => (long)Number(t["TRID"]) > llngSent).ToList())
                         {
                             llngSent = Math.Max(llngSent, (long)Number(lobjTrade["TRID"]));
-                            if (lobjTrade["TRUSID"] != lobjUser["USID"]) continue;
+                            if (lobjTrade["TRUSID"] != lobjUser["USID"] && lobjUser["USType"] != ADMINISTRATOR) continue;
                             // The positions the trade changed go first: the books list their trade from them.
                             lobjMessages.AddRange(NetPositionMessages(lobjTrade));
                             lobjMessages.Add(TradeMessage(lobjTrade));
