@@ -56,6 +56,52 @@ Public Class MarginsTests
     End Sub
 
     ''' <summary>
+    ''' admin1's margin summary, opened by its item and listed by its Auto Refresh, is open while the
+    ''' main window's broadcast connection is on the server stand-in: a market buy of trader1's, from
+    ''' trader1's own session, changes trader1's Used and Available to the server's new figures
+    ''' without a Refresh.
+    ''' </summary>
+    <Fact>
+    Public Sub TheAdministratorsMarginSummaryFollowsAClientsTrade()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjWeb As New Net.WebClient
+            Try
+                Dim lstrTraderKey As String = New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")).getFieldByName(5, "LoginKeyValue", 1)
+                LoginTests.StartAs(lobjMDI, "admin1")
+                Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
+                modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
+                GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                GetType(frmMDI).GetMethod("mnu_MarginSummary_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                Dim lobjSummary As frmAdminMarginSummary = lobjMDI.MdiChildren.OfType(Of frmAdminMarginSummary).Single
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjSummary.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                CType(lobjSummary.Controls.Find("chkAutoRefresh", True)(0), CheckBox).Checked = True
+                Dim Figures As Func(Of String) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("USERID")) = "1").Select(Function(i) CDec(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Used"))) & "|" & CDec(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Available")))).FirstOrDefault
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While Figures() Is Nothing AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Dim lstrBefore As String = Figures()
+                lobjWeb.UploadString("http://" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER & "/AddOrder", "OEToken=500325&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=3&OEPrice=0&LoginKey=" & lstrTraderKey)
+                Dim lobjServer As New RecordSplitter.RecordHelper(modMDI.GetDataFromServer(Constants.RmsConstants.URL_MARGIN_SUMMARY, {"USBackOfficeId", "", ""}, {"CLIENT1", "", ""}))
+                Dim lintRow As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "USERID", 1) = "1")
+                Dim lstrServer As String = CDec(lobjServer.getFieldByName(lintRow, "Used", 1)) & "|" & CDec(lobjServer.getFieldByName(lintRow, "Available", 1))
+                Assert.NotEqual(lstrBefore, lstrServer)
+                ldteGiveUp = Now.AddSeconds(15)
+                While Figures() <> lstrServer AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Assert.Equal(lstrServer, Figures())
+            Finally
+                If modMDI.gobjReceiveSocket IsNot Nothing Then modMDI.gobjReceiveSocket.Disconnect()
+                modMDI.gobjReceiveSocket = Nothing
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                GUI.cmpForm.FormsHash = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Mark to market opens with the list its control needs, and the user picked in its search fills
     ''' both the back office id and the login id.
     ''' </summary>
