@@ -42,7 +42,6 @@ namespace BrokerServer
         Dictionary<string, string> ActivityRow(Dictionary<string, string> pobjRow, string pstrPrefix, string pstrActivity, string pstrTime, string pstrOrderNumber, string pstrPrice)
         {
             Dictionary<string, string> lobjRow = BookRow(pobjRow, pstrPrefix);
-            string lstrUserId = pobjRow[pstrPrefix + "USID"];
             lobjRow["Time"] = pstrTime;
             lobjRow["Activity"] = pstrActivity;
             lobjRow["Exchange"] = lobjRow["Exch"];
@@ -51,8 +50,9 @@ namespace BrokerServer
             lobjRow["B/S"] = lobjRow["Buy/Sell"];
             lobjRow["Volume"] = pobjRow[pstrPrefix + "Volume"];
             lobjRow["Price"] = pstrPrice;
-            lobjRow["User"] = Field(mobjStore.Table("User").FirstOrDefault(u => u["USID"] == lstrUserId) ?? Store.NewRow(), "USLoginId");
-            lobjRow["Account"] = pobjRow[pstrPrefix + "USBackOfficeId"];
+            // The log's User is the back-office id, as its Account (the terminal reads both from one
+            // field of a live line, and looks a User up by that id).
+            lobjRow["User"] = lobjRow["Account"] = pobjRow[pstrPrefix + "USBackOfficeId"];
             return lobjRow;
         }
 

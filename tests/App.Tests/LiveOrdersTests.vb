@@ -96,6 +96,43 @@ Public Class LiveOrdersTests
     End Sub
 
     ''' <summary>
+    ''' The Activity Log, opened by the main window beside the live order book and listing an order,
+    ''' lists a market buy's order and trade lines as the server lists them after its Refresh: the
+    ''' exchange, market and segment by name, BUY, the price in rupees with two decimals, and the
+    ''' back-office id as the User.
+    ''' </summary>
+    <Fact>
+    Public Sub TheActivityLogsLiveRowsReadAsAfterARefresh()
+        ' The log's search panel reads the masters, which the login connects.
+        Using lobjMasters As New RunnerFolder()
+            ScripChoicesTests.LogInOnMasters("1^1^1^1")
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+            modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+            Dim Place As Func(Of String, String) = Function(pstrPrice) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", pstrPrice, "", ""})).getFieldByName(5, "OEOrderNumber", 1)
+            Dim lstrListed As String = Place("100")
+            Try
+                WithLiveOrderBook(Sub(lobjBook, lobjOrders, Listed)
+                                      modMDI.gfrmMDIMain.OpenScreen("frmListActivityLog")
+                                      Dim lobjLog As frmListActivityLog = modMDI.gfrmMDIMain.MdiChildren.OfType(Of frmListActivityLog).Single
+                                      Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjLog.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                                      Dim lobjRefresh As Button = CType(lobjLog.Controls.Find("btnFind", True)(0), Button)
+                                      Listed(Function() lobjRefresh.Enabled AndAlso lobjList.GetItemCount > 0)
+                                      Dim lstrOrderNumber As String = Place("0")
+                                      Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Order No")) = lstrOrderNumber).Select(Function(i) String.Join("|", Enumerable.Range(0, lobjList.Columns.Count).Select(Function(c) (lobjList.GetItemAt(i, c) & "").Trim))).OrderBy(Function(r) r).ToArray
+                                      Assert.True(Listed(Function() Rows().Length = 2), "The order's and trade's lines are not listed")
+                                      Dim larrLive() As String = Rows()
+                                      lobjRefresh.PerformClick()
+                                      Listed(Function() lobjRefresh.Enabled)
+                                      Assert.Equal(Rows(), larrLive)
+                                  End Sub)
+            Finally
+                modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrListed, "", ""})
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Shows the main window with its broadcast connection on the server stand-in, opens the user's
     ''' order book (F3) in it and hands the book, its list and a wait (up to 10 seconds for a
     ''' condition, which it answers) on; closes all after.
