@@ -130,7 +130,7 @@ Partial Public Class frmListNetPosition
             ' the main window's key mapping.
             If (e.Alt = True AndAlso e.KeyCode = Keys.Menu) OrElse (e.Shift = True) OrElse (e.Control = True) Then
             Else
-                gfrmMDIMain.CallKeyMappedFunction(e)
+                gfrmMDIMain.CallKeyMappedFunction(e, Me)
             End If
         End If
     End Sub

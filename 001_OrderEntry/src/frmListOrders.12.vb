@@ -248,7 +248,7 @@ Partial Public Class frmListOrders
                     SendMessageW(ctlInheritedList.handleForTab, &H1217, 0, 0)
                 End If
             ElseIf Not (e.Alt AndAlso e.KeyCode = System.Windows.Forms.Keys.Menu OrElse (e.Shift OrElse e.Control)) Then
-                gfrmMDIMain.CallKeyMappedFunction(e)
+                gfrmMDIMain.CallKeyMappedFunction(e, Me)
             End If
         End If
     End Sub

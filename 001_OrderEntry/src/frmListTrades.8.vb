@@ -389,7 +389,7 @@ Partial Public Class frmListTrades
             ElseIf Not (e.Alt AndAlso e.KeyCode = Keys.Menu) Then 'code added to call keymapped function
                 ' Shifted keys and the lone Alt key are not forwarded to key-mapped functions.
                 If Not e.Shift Then
-                    gfrmMDIMain.CallKeyMappedFunction(e)
+                    gfrmMDIMain.CallKeyMappedFunction(e, Me)
                 End If
             End If
         End If

@@ -55,6 +55,7 @@ Public Class frmMDI
     Private WithEvents tmrLock As New Timer
     Private mobjLogin As frmLogin
     Private mobjTabForms As New Dictionary(Of TabPage, Form)
+    Private mobjKeyForm As Form
 #End Region
 
 #Region "Start, login and logout"
@@ -232,9 +233,25 @@ Public Class frmMDI
         If Not mobjShortCuts.TryGetValue(e.KeyData, lstrMenuName) Then Return False
         Dim lobjHandler As Reflection.MethodInfo = GetType(frmMDI).GetMethod("mnu_" & lstrMenuName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, Type.EmptyTypes, Nothing)
         If lobjHandler Is Nothing Then Return False
-        lobjHandler.Invoke(Me, Nothing)
+        ' The screen that handed the key or menu item, for the handlers that act on its row.
+        mobjKeyForm = pobjActiveForm
+        Try
+            lobjHandler.Invoke(Me, Nothing)
+        Finally
+            mobjKeyForm = Nothing
+        End Try
         e.Handled = True
         Return True
+    End Function
+
+    ''' <summary>
+    ''' The scrip key (token^exchange id^market id) of the row selected in the book that handed the
+    ''' key, else in the active market watch.
+    ''' </summary>
+    Private Function GetSelectedScripKey() As String
+        If TypeOf mobjKeyForm Is frmListOrders OrElse TypeOf mobjKeyForm Is frmListTrades OrElse TypeOf mobjKeyForm Is frmListNetPosition Then Return CObj(mobjKeyForm).GetCurrentKey
+        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then Return gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        Return ""
     End Function
 
     Public Sub frmMDI_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
@@ -482,11 +499,10 @@ Public Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' The depth of the scrip selected in the active market watch.
+    ''' The depth of the scrip selected in the book that asked, else in the active market watch.
     ''' </summary>
     Public Sub ShowMarketByPrice(ByVal e As KeyEventArgs)
-        Dim lstrKey As String = ""
-        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        Dim lstrKey As String = GetSelectedScripKey()
         ShowMarketByPriceWindow(If(If(lstrKey, "").Split("^"c).Length < 3, "", GetMBPFormatKeyFrom_TEM_Key(lstrKey)))
     End Sub
 
@@ -583,15 +599,14 @@ Public Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' Opens an order on the side given (1 buy, 2 sell) for the scrip selected in the active market
-    ''' watch when it is of one of the markets given: a debt scrip in the debt panel, the others in
-    ''' the floating order window, as My Stocks opens its orders. Otherwise an empty order of the
-    ''' first market given, cash for equity and derivatives for the rest, on the default exchange
-    ''' chosen in the menu, else the segment's own.
+    ''' Opens an order on the side given (1 buy, 2 sell) for the scrip selected in the book that asked,
+    ''' else in the active market watch, when it is of one of the markets given: a debt scrip in the
+    ''' debt panel, the others in the floating order window, as My Stocks opens its orders. Otherwise
+    ''' an empty order of the first market given, cash for equity and derivatives for the rest, on the
+    ''' default exchange chosen in the menu, else the segment's own.
     ''' </summary>
     Private Sub OpenOrderWindow(ByVal pintBuySell As Integer, ByVal ParamArray pintMarkets() As Integer)
-        Dim lstrKey As String = ""
-        If gfrmActiveMarketWatch IsNot Nothing AndAlso Not gfrmActiveMarketWatch.IsDisposed Then lstrKey = gfrmActiveMarketWatch.ctlMarketWatchControl.GetCurrentKey
+        Dim lstrKey As String = GetSelectedScripKey()
         Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(If(lstrKey, ""), pintBuySell, 0)
         If lobjOrders.Count = 0 OrElse Array.IndexOf(pintMarkets, CType(lobjOrders(0), OrderEntry.OrderInfo).MarketID) < 0 Then
             Dim lobjOrder As OrderEntry.OrderInfo
@@ -1070,11 +1085,11 @@ Public Class frmMDI
         OpenScreen("frmOrderSlicing")
     End Sub
 
-    Private Sub mnu_Buy_Clicked()
+    Friend Sub mnu_Buy_Clicked()
         OpenOrderWindow(BUY_VALUE, MKT_EQUITY_VALUE, MKT_EGR_VALUE, MKT_DEBT_VALUE, MKT_DERIVATIVE_VALUE, MKT_COMMODITIES_VALUE, MKT_CURRENCY_VALUE)
     End Sub
 
-    Private Sub mnu_Sell_Clicked()
+    Friend Sub mnu_Sell_Clicked()
         OpenOrderWindow(SELL_VALUE, MKT_EQUITY_VALUE, MKT_EGR_VALUE, MKT_DEBT_VALUE, MKT_DERIVATIVE_VALUE, MKT_COMMODITIES_VALUE, MKT_CURRENCY_VALUE)
     End Sub
 

@@ -421,7 +421,8 @@ Partial Public Class frmMultiLegMW
     End Sub
 
     Private Sub mntBuy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mntBuy.Click
-        gfrmMDIMain.CMBuyOrder(Nothing)
+        ' As Buy (F1) on the row: the order window of its market.
+        gfrmMDIMain.mnu_Buy_Clicked()
     End Sub
 
     ''' <summary>
@@ -452,7 +453,7 @@ Partial Public Class frmMultiLegMW
     End Sub
 
     Private Sub mntSell_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mntSell.Click
-        gfrmMDIMain.CMSellOrder(Nothing)
+        gfrmMDIMain.mnu_Sell_Clicked()
     End Sub
 
     Private Sub ctlMarketWatchControl_GridRowShifted(ByVal RowKey() As String, ByVal OldPosition As Integer, ByVal NewPosition As Integer) Handles ctlMarketWatchControl.GridRowShifted
