@@ -114,6 +114,51 @@ Public Class MarketWatchMenuTests
     End Sub
 
     ''' <summary>
+    ''' The masters beside the runner: the tables, then the rows given.
+    ''' </summary>
+    Friend Shared Sub WriteMasters(ByVal pstrRows As String)
+        Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+            lobjConnection.Open()
+            Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & pstrRows
+                lobjCommand.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The watch's right-click Buy on a future (600001^1^2) opens the future's order window, as Buy
+    ''' (F1) on the row does, not an empty cash one.
+    ''' </summary>
+    <Fact>
+    Public Sub TheWatchsBuyOnAFutureOpensTheFuturesOrderWindow()
+        Using lobjFolder As New RunnerFolder()
+            WriteMasters("INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);")
+            LoginTests.LogIn()
+            Dim lstrWatch As String = String.Join("~", "0||19", "5|7|MW5|1|3|7||7||||||^0^0||1|N|1||", "0||1|14", "43|8|0|0|Last Trade Price|||2|0|2|8|||",
+                "0||1|77", "61||1|2|600001||||2450" & New String("|"c, 69), "0||1|6", "8|1|2|600001|1|")
+            Using lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), lstrWatch), lobjMDI As New frmMDI
+                modMDI.gfrmMDIMain = lobjMDI
+                Try
+                    Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI}
+                    lobjWatch.Show()
+                    lobjWatch.LoadMultiLegMW(5)
+                    modMDI.gfrmActiveMarketWatch = lobjWatch
+                    lobjWatch.mntBuy.PerformClick()
+                    Dim lobjOrder As OrderEntry.OrderInfo = CType(modMDI.gfrmFloatingOrder.Controls.Find("ctlBuySellControl", True)(0), OrderEntry.BuySellControl).GetOrdersInfo()(0)
+                    Assert.Equal({"600001", "ALPHA"}, {CStr(lobjOrder.Token), CType(lobjOrder, OrderEntry.DerivativesOrderEntry).Symbol})
+                Finally
+                    If modMDI.gfrmFloatingOrder IsNot Nothing Then modMDI.gfrmFloatingOrder.Dispose()
+                    modMDI.gfrmFloatingOrder = Nothing
+                    modMDI.gfrmMarketWatch.Clear()
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' ZALVITRO Charts opens the exchange's chart of the active watch's selected scrip.
     ''' </summary>
     <Fact>

@@ -219,7 +219,7 @@ Partial Public Class OrderEntryTests
     End Sub
 
     ''' <summary>A pending ZALVITRO future of ALPHA in the regular book (Book 1) with its validity, as the order book lists it, and the totals record.</summary>
-    Private Const FUTURE_BOOK As String = "0||2|12~OEID|Exch|Market|OEToken|Book|Use Retn|Symbol|Buy/Sell|Qty|Pending Qty|Price|Client Id~N|S|S|N|S|S|S|S|N|N|N|S" &
+    Friend Const FUTURE_BOOK As String = "0||2|12~OEID|Exch|Market|OEToken|Book|Use Retn|Symbol|Buy/Sell|Qty|Pending Qty|Price|Client Id~N|S|S|N|S|S|S|S|N|N|N|S" &
         "~40|80|80|60|40|40|80|60|40|80|60|60~1|2|3|4|5|6|7|8|9|10|11|12~4|ZALVITRO|Derivative|600001|1|GFD|ALPHA|Buy|250|250|2000|CLIENT1~||||||||250|250||"
 
     ''' <summary>
