@@ -36,6 +36,35 @@ Public Class ExitTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A trader's start loads the net position book hidden: after the lock screen's Exit with Yes
+    ''' (the log out that ends the program, as after Log Out the login's Exit does), its MTM thread,
+    ''' a foreground thread, has ended with the main window, so the program ends.
+    ''' </summary>
+    <Fact>
+    Public Sub ATradersExitStopsTheHiddenNetPositionBooksThread()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
+            Try
+                LoginTests.StartAs(lobjMDI, "trader1")
+                Dim lobjMTM As Threading.Thread = ThreadOf(lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single(), "mobjCMPThread")
+                Assert.True(lobjMTM.IsAlive)
+                lobjMDI.LogOut(LogOutType.OnPasswordCancel, "", False)
+                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                While lobjMDI.Visible AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Assert.False(lobjMDI.Visible)
+                Assert.True(lobjMTM.Join(2000))
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gblnMDIClosing = False
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                GUI.cmpForm.FormsHash = Nothing
+            End Try
+        End Using
+    End Sub
+
     <Theory>
     <InlineData(GetType(frmListTrades))>
     <InlineData(GetType(frmListOrders))>
