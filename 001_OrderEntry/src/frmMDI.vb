@@ -16,6 +16,7 @@ End Enum
 ''' ElementHost1) and opens every screen that a menu item or a mapped key names.
 ''' </summary>
 Public Class frmMDI
+    Implements IMessageFilter
 
 #Region "Variables"
     Public LoginStarted As Boolean
@@ -60,6 +61,7 @@ Public Class frmMDI
 #Region "Start, login and logout"
     Private Sub frmMDI_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         gfrmMDIMain = Me
+        Application.AddMessageFilter(Me)
         Me.Text = gstrMyTitle
         getCurrSettingsFile()
         ReadSettingsInGlobalVars()
@@ -337,6 +339,15 @@ Public Class frmMDI
             tmrLock.Start()
         End If
     End Sub
+
+    ''' <summary>
+    ''' A key or a click in any of the terminal's windows starts the idle time again.
+    ''' </summary>
+    Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        Const WM_KEYDOWN As Integer = &H100, WM_SYSKEYDOWN As Integer = &H104, WM_LBUTTONDOWN As Integer = &H201, WM_RBUTTONDOWN As Integer = &H204, WM_MBUTTONDOWN As Integer = &H207
+        If tmrLock.Enabled AndAlso {WM_KEYDOWN, WM_SYSKEYDOWN, WM_LBUTTONDOWN, WM_RBUTTONDOWN, WM_MBUTTONDOWN}.Contains(m.Msg) Then tmrLock.Stop() : tmrLock.Start()
+        Return False
+    End Function
 
     Private Sub tmrLock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrLock.Tick
         LockTerminal()

@@ -217,6 +217,60 @@ Public Class LogOutNextUserTests
     End Sub
 
     ''' <summary>
+    ''' With a lock time of a second, a key or a click every 300 ms keeps the terminal unlocked; it
+    ''' locks a second after the last.
+    ''' </summary>
+    <Fact>
+    Public Sub KeysAndClicksKeepTheTerminalUnlockedAndItLocksTheLockTimeAfterTheLast()
+        Dim llngInterval As Long = modMDI.glngLockInterval
+        Dim lintLocks As Integer = 0
+        Dim ldteLocked As Date
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjTimer As New Timer With {.Interval = 50}
+            AddHandler lobjTimer.Tick, Sub()
+                                           For Each lobjLock As frmLockTerminal In Application.OpenForms.OfType(Of frmLockTerminal)().Where(Function(f) f.Visible).ToList
+                                               If lintLocks = 0 Then ldteLocked = Now
+                                               lintLocks += 1
+                                               lobjLock.CloseExpilitly()
+                                           Next
+                                       End Sub
+            Try
+                LoginTests.StartAs(lobjMDI, "trader1")
+                modMDI.glngLockInterval = 1000
+                lobjMDI.SetLockTerminal()
+                lobjTimer.Start()
+                ' A key and a click in turn, queued as Mono's window system queues them (WM_KEYDOWN, WM_LBUTTONDOWN).
+                Dim lobjMsg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+                Dim lobjPost As Reflection.MethodInfo = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(IntPtr), lobjMsg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+                Dim lintInput As Integer = 0
+                Dim ldteUntil As Date = Now.AddSeconds(2.5)
+                While Now < ldteUntil
+                    lintInput += 1
+                    lobjPost.Invoke(Nothing, {lobjMDI.Handle, [Enum].ToObject(lobjMsg, If(lintInput Mod 2 = 0, &H100, &H201)), CType(Keys.Scroll, IntPtr), IntPtr.Zero})
+                    Dim ldteNext As Date = Now.AddMilliseconds(300)
+                    While Now < ldteNext
+                        Application.DoEvents()
+                    End While
+                End While
+                Assert.Equal(0, lintLocks)
+                Dim ldteLast As Date = Now
+                While lintLocks = 0 AndAlso Now < ldteLast.AddSeconds(3)
+                    Application.DoEvents()
+                End While
+                Assert.InRange((ldteLocked - ldteLast).TotalMilliseconds, 500, 1500)
+            Finally
+                lobjTimer.Stop()
+                modMDI.glngLockInterval = llngInterval
+                Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance.LoginDone = False
+                lobjMDI.SetLockTerminal()
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                GUI.cmpForm.FormsHash = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The log out forgets the last user's transaction password: the next login's first order asks
     ''' for its own, and with the prompt closed it is not sent.
     ''' </summary>
