@@ -16,6 +16,7 @@ End Enum
 ''' ElementHost1) and opens every screen that a menu item or a mapped key names.
 ''' </summary>
 Public Class frmMDI
+    Implements IMessageFilter
 
 #Region "Variables"
     Public LoginStarted As Boolean
@@ -61,6 +62,7 @@ Public Class frmMDI
 #Region "Start, login and logout"
     Private Sub frmMDI_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         gfrmMDIMain = Me
+        Application.AddMessageFilter(Me)
         Me.Text = gstrMyTitle
         getCurrSettingsFile()
         ReadSettingsInGlobalVars()
@@ -271,6 +273,8 @@ Public Class frmMDI
         ' A screen that cancels its close to be reused only hides: it goes too, so that no screen
         ' of this user stays for the next; the order windows and the scrip bar, one a session, hide.
         For Each lobjChild As Form In Me.MdiChildren
+            ' The net position book's MTM thread, a foreground thread, stops as at the close.
+            If TypeOf lobjChild Is frmListNetPosition Then CType(lobjChild, frmListNetPosition).IsStopAutoupdateThread = True
             lobjChild.Close()
             If Not lobjChild.IsDisposed Then lobjChild.Dispose()
         Next
@@ -352,6 +356,15 @@ Public Class frmMDI
             tmrLock.Start()
         End If
     End Sub
+
+    ''' <summary>
+    ''' A key or a click in any of the terminal's windows starts the idle time again.
+    ''' </summary>
+    Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        Const WM_KEYDOWN As Integer = &H100, WM_SYSKEYDOWN As Integer = &H104, WM_LBUTTONDOWN As Integer = &H201, WM_RBUTTONDOWN As Integer = &H204, WM_MBUTTONDOWN As Integer = &H207
+        If tmrLock.Enabled AndAlso {WM_KEYDOWN, WM_SYSKEYDOWN, WM_LBUTTONDOWN, WM_RBUTTONDOWN, WM_MBUTTONDOWN}.Contains(m.Msg) Then tmrLock.Stop() : tmrLock.Start()
+        Return False
+    End Function
 
     Private Sub tmrLock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrLock.Tick
         LockTerminal()
