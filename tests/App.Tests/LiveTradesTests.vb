@@ -121,6 +121,32 @@ Public Class LiveTradesTests
     End Sub
 
     ''' <summary>
+    ''' self1's pending orders, fetched into the local store as the order stream announces them, are
+    ''' listed in My Home's order book, which lists the page's account from the rows it keeps in memory.
+    ''' </summary>
+    <Fact>
+    Public Sub ASelfUsersPendingOrdersAreListedInMyHomesOrderBook()
+        WithSelfTradeStream(Sub(lobjMDI)
+                                Dim lobjNumbers As New List(Of String)
+                                For Each lstrPrice As String In {"1000", "1100"}
+                                    lobjNumbers.Add(New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", lstrPrice, "", ""})).getFieldByName(5, "OEOrderNumber", 1))
+                                Next
+                                For lintPass As Integer = 1 To 100
+                                    Application.DoEvents()
+                                    Threading.Thread.Sleep(20)
+                                Next
+                                Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
+                                IO.Directory.CreateDirectory(lstrFolder)
+                                IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", ",,Order Book,,"})
+                                lobjMDI.OpenScreen("frmMasters")
+                                Dim lobjBook As frmListOrders = CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListOrders", True).Single, frmListOrders)
+                                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                                Dim lobjListed = Enumerable.Range(0, lobjList.GetItemCount).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")))
+                                Assert.Empty(lobjNumbers.Except(lobjListed))
+                            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' self1's net position, opened by its key, is open on the broadcast connection: after a market
     ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists the
     ''' equity ALPHA once, with the buy quantity and value of the server's net position.

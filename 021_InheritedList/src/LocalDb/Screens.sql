@@ -65,7 +65,8 @@ INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1,
 -- in SFFIELD3, the book's status filter's),
 -- prices and values in rupees (stored in paise: data type 3, precision 2); Qty, Pending Qty and Value are summed
 -- (SCRSUMMARYTYPE, SFAggregateFunction) in the totals row that the books read apart.
--- The order book finds an order's row by its number, exchange, segment and Inst Type.
+-- The order book finds an order's row by its number, exchange, segment and Inst Type; its rows are kept in
+-- memory by Client Id and Internal Ref. No. (the order's number, as the server's book gives it).
 -- The trade book's totals read Inst Type and MarketLot: the store keeps no lot, and an empty one counts as 1.
 INSERT INTO Screens VALUES (11, 'Order Book', 0, 'Orders', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
 INSERT INTO ScreenFields VALUES (1101, 11, 'OEID', 'OEID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
@@ -85,6 +86,7 @@ INSERT INTO ScreenFields VALUES (1112, 11, 'OEStatus', 'Status', 11, 11, 80, 0, 
 INSERT INTO ScreenFields VALUES (1113, 11, 'OEUSBackOfficeId', 'Client Id', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1114, 11, 'OEUSLOGINID', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1115, 11, 'OEOrderNumber', 'Ex. Order No', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1121, 11, 'OEOrderNumber', 'Internal Ref. No.', 1, 11, 80, 0, 21, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1116, 11, 'OEBookType', 'Book', 1, 11, 80, 0, 16, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1117, 11, 'OEProClientIndicator', 'Pro Cli', 1, 11, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1118, 11, 'OEEntryDateTime', 'Entry Date Time', 1, 11, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
