@@ -227,6 +227,9 @@ Partial Public Class frmListNetPosition
                         HideColumnsForCFBFSD()
 
                         SetColumnDtlsFrmFile()
+                        ' Under Mono the list keeps the layout of its fill, its rows' area over its
+                        ' column names, until it is laid out again.
+                        frmMDI.LayOutLists(Me)
                     Catch ex As Exception
                         Logger.WriteLog("Error in ListNetPosition.ListNetPosition : " + ex.Message)
                     Finally

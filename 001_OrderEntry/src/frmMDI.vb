@@ -406,8 +406,9 @@ Public Class frmMDI
     ''' <summary>
     ''' Mono does not restack the parts of a hidden screen: a list filled while its screen was hidden
     ''' keeps its rows' area over its column names. Laid out again once shown, its names are in front.
+    ''' A list whose columns a screen reorders and resizes after filling it is laid out again too.
     ''' </summary>
-    Private Shared Sub LayOutLists(ByVal pobjParent As Control)
+    Friend Shared Sub LayOutLists(ByVal pobjParent As Control)
         For Each lobjControl As Control In pobjParent.Controls
             If TypeOf lobjControl Is ListView Then CType(lobjControl, ListView).BeginUpdate() : CType(lobjControl, ListView).EndUpdate()
             LayOutLists(lobjControl)

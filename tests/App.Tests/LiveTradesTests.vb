@@ -149,11 +149,13 @@ Public Class LiveTradesTests
     ''' <summary>
     ''' self1's net position, opened by its key, is open on the broadcast connection: after a market
     ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists the
-    ''' equity ALPHA once, with the buy quantity and value of the server's net position.
+    ''' equity ALPHA once, with the buy quantity and value of the server's net position, under its
+    ''' drawn column names (in the order of the user's netpositioncollist.txt).
     ''' </summary>
     <Fact>
     Public Sub ASelfUsersTradeIsListedInItsNetPosition()
         WithSelfTradeStream(Sub(lobjMDI)
+                                IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId)))
                                 lobjMDI.OpenScreen("frmListNetPosition")
                                 Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
                                 modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
@@ -163,6 +165,7 @@ Public Class LiveTradesTests
                                     Application.DoEvents()
                                 End While
                                 Assert.Equal({lstrExpected}, AlphaPositions(lobjList))
+                                Assert.True(AdminTests.DrawsItsColumnNames(lobjList))
                             End Sub)
     End Sub
 
@@ -172,7 +175,7 @@ Public Class LiveTradesTests
     ''' window shown with its broadcast connection on the server stand-in; closes all after.
     ''' </summary>
     Private Shared Sub WithSelfTradeStream(ByVal pobjAction As Action(Of frmMDI))
-        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
             Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
                 lobjConnection.Open()
                 Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
