@@ -121,13 +121,41 @@ Public Class LiveTradesTests
     End Sub
 
     ''' <summary>
+    ''' self1's pending orders, fetched into the local store as the order stream announces them, are
+    ''' listed in My Home's order book, which lists the page's account from the rows it keeps in memory.
+    ''' </summary>
+    <Fact>
+    Public Sub ASelfUsersPendingOrdersAreListedInMyHomesOrderBook()
+        WithSelfTradeStream(Sub(lobjMDI)
+                                Dim lobjNumbers As New List(Of String)
+                                For Each lstrPrice As String In {"1000", "1100"}
+                                    lobjNumbers.Add(New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", lstrPrice, "", ""})).getFieldByName(5, "OEOrderNumber", 1))
+                                Next
+                                For lintPass As Integer = 1 To 100
+                                    Application.DoEvents()
+                                    Threading.Thread.Sleep(20)
+                                Next
+                                Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
+                                IO.Directory.CreateDirectory(lstrFolder)
+                                IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", ",,Order Book,,"})
+                                lobjMDI.OpenScreen("frmMasters")
+                                Dim lobjBook As frmListOrders = CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListOrders", True).Single, frmListOrders)
+                                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                                Dim lobjListed = Enumerable.Range(0, lobjList.GetItemCount).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")))
+                                Assert.Empty(lobjNumbers.Except(lobjListed))
+                            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' self1's net position, opened by its key, is open on the broadcast connection: after a market
     ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists the
-    ''' equity ALPHA once, with the buy quantity and value of the server's net position.
+    ''' equity ALPHA once, with the buy quantity and value of the server's net position, under its
+    ''' drawn column names (in the order of the user's netpositioncollist.txt).
     ''' </summary>
     <Fact>
     Public Sub ASelfUsersTradeIsListedInItsNetPosition()
         WithSelfTradeStream(Sub(lobjMDI)
+                                IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId)))
                                 lobjMDI.OpenScreen("frmListNetPosition")
                                 Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
                                 modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
@@ -137,6 +165,7 @@ Public Class LiveTradesTests
                                     Application.DoEvents()
                                 End While
                                 Assert.Equal({lstrExpected}, AlphaPositions(lobjList))
+                                Assert.True(AdminTests.DrawsItsColumnNames(lobjList))
                             End Sub)
     End Sub
 
@@ -146,7 +175,7 @@ Public Class LiveTradesTests
     ''' window shown with its broadcast connection on the server stand-in; closes all after.
     ''' </summary>
     Private Shared Sub WithSelfTradeStream(ByVal pobjAction As Action(Of frmMDI))
-        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
             Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
                 lobjConnection.Open()
                 Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
