@@ -212,8 +212,7 @@ Partial Public Class frmUserStocks
                     CommonDialog.MyMessage.Show("There is no Stock to Sell", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                     Exit Sub
                 End If
-                ' The checked count only decides whether to go on. GetSelectedRecords builds
-                ' orders from the selected rows, not the checked ones.
+                ' GetSelectedRecords builds the orders from the checked rows.
                 GetSelectedRecords(EX_ZALVITRO_VALUE)
             End If
         Catch ex As Exception
@@ -244,7 +243,7 @@ Partial Public Class frmUserStocks
         Try
             Dim intRecCount As Integer = 0
             Dim intSelectedCount As Integer = Me.ctlInheritedList.SelectedItems.Count
-            Dim objListViewItem As System.Collections.IList = Me.ctlInheritedList.SelectedItems
+            Dim objListViewItem As System.Collections.IList = Me.ctlInheritedList.CheckedItems
             Dim intColumnIndexOfToken As Integer = Me.ctlInheritedList.GetColumnIndex("TOKEN")
             Dim intColumnIndexOfCMP As Integer = Me.ctlInheritedList.GetColumnIndex("CMP")
             Dim intColumnIndexOfNetAvailable As Integer = Me.ctlInheritedList.GetColumnIndex("NET AVAILABLE")
@@ -261,7 +260,7 @@ Partial Public Class frmUserStocks
                 strPrice = CStr(0)
                 strVolume = objListViewItem.Item(intRecCount).SubItems(intColumnIndexOfNetAvailable).Text
                 strUserId = objListViewItem.Item(intRecCount).SubItems(intColumnIndexOfUserId).Text
-                ' One order goes out per selected row, for the row's full NET AVAILABLE quantity,
+                ' One order goes out per checked row, for the row's full NET AVAILABLE quantity,
                 ' under the row's User value as back-office id.
                 SendSellOrder(strToken, CStr(pintExchange), MKT_EQUITY_VALUE, strVolume, strUserId, strPrice)
             Next

@@ -71,7 +71,7 @@ Public Class ItemScreensTests
 
     ''' <summary>
     ''' My Home's User Stocks lists the client's holdings after two delivery buys; its Sell in
-    ''' ZALVITRO At Market asks for a checked stock, then sells a checked one's quantity at market,
+    ''' ZALVITRO At Market asks for a checked stock, then sells the checked one's quantity at market, not the selected row's,
     ''' which the server holds no more.
     ''' </summary>
     <Fact>
@@ -93,18 +93,18 @@ Public Class ItemScreensTests
                 Assert.True(Holding("ALPHA") >= 0 AndAlso Holding("BETA") >= 0)
                 Dim lobjSell As ToolStripItem = lobjStocks.ContextMenuStrip.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Sell in ZALVITRO At Market")
                 Assert.Contains("Please select a Stock to Sell", AdminTests.MessageOf(Sub() lobjSell.PerformClick()))
-                ' As the user checks the row and clicks it.
-                lobjList.CheckObject(lobjList.GetModelObject(Holding("BETA")))
+                ' As the user checks a row and clicks another one: the checked one is sold.
+                lobjList.CheckObject(lobjList.GetModelObject(Holding("ALPHA")))
                 lobjList.SelectedIndices.Add(Holding("BETA"))
                 lobjSell.PerformClick()
                 Dim lstrHoldings As String = ""
                 Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                While (lstrHoldings = "" OrElse lstrHoldings.Contains("BETA")) AndAlso Now < ldteGiveUp
+                While (lstrHoldings = "" OrElse lstrHoldings.Contains("ALPHA")) AndAlso Now < ldteGiveUp
                     Application.DoEvents()
                     lstrHoldings = modMDI.GetDataFromServer(Constants.UserConstants.URL_LIST_USER_STOCKS, {"USBackOfficeId", "", ""}, {"CLIENT1", "", ""})
                 End While
-                Assert.Contains("ALPHA", lstrHoldings)
-                Assert.DoesNotContain("BETA", lstrHoldings)
+                Assert.Contains("BETA", lstrHoldings)
+                Assert.DoesNotContain("ALPHA", lstrHoldings)
             Finally
                 modMDI.gfrmMDIMain = Nothing
                 modMDI.gobjKeyMapController = Nothing
