@@ -494,6 +494,11 @@ Partial Public Class frmOrderSlicing
     End Sub
 
     Private Sub UndetermenisticMessage(ByVal pstrMessage As String)
+        ' The slicing thread's messages are shown on the UI thread, as its rows are.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New del_DisplaySlicedOrder(AddressOf UndetermenisticMessage), pstrMessage)
+            Exit Sub
+        End If
         CheckForIllegalCrossThreadCalls = False
         Call MyMessage.Show("", "Order Slicing", pstrMessage, CustomDialogButtons.OK, CustomDialogIcons.Information)
         If pstrMessage = SlicingStopped Then   ''Generally stop event will be thrown by UI itself but in case of UNLIMITED Slice type, 

@@ -89,10 +89,12 @@ Partial Public Class OrderEntryTests
 
     ''' <summary>
     ''' Order Slicing and Odd Lot, each opened by its item, write the server's answers on the main
-    ''' window's message board: each of two slices refused over the limit, and an odd lot refused.
+    ''' window's message board: each of two slices refused over the limit, in five slicings in a row
+    ''' on a full board, each ending with the window answering; and an odd lot refused.
     ''' </summary>
     <Fact>
     Public Sub TheAnswersToTheSlicesOfOrderSlicingAndToAnOddLotAreShownOnTheBoard()
+        Dim lblnBack As Boolean
         Using lobjFolder As New RunnerFolder()
             ScripChoicesTests.LogInOnMasters("1^1^1^1")
             modMDI.gstrTransactionPwd = "trader1trans"
@@ -126,24 +128,43 @@ Partial Public Class OrderEntryTests
                         For Each lobjField As String() In {({"txtQuantity", "1000"}), ({"txtMaxSliceQuantity", "500"}), ({"txtPrice", "2500"}), ({"txtRounds", "2"})}
                             Find(Of Windows.Forms.Control)(lobjSlicing, lobjField(0)).Text = lobjField(1)
                         Next
-                        Find(Of Windows.Forms.Button)(lobjSlicing, "btnSlice").PerformClick()
-                        Dim lobjPlace As Windows.Forms.Button = Find(Of Windows.Forms.Button)(lobjSlicing, "btnPlace")
-                        Dim ldteGiveUp As Date = Now.AddSeconds(30)
-                        While Not lobjPlace.Enabled AndAlso Now < ldteGiveUp
-                            Windows.Forms.Application.DoEvents()
-                        End While
-                        lobjPlace.PerformClick()
-                        Assert.Equal(2, lobjWait("exceeds the available limit", 2))
-                        ' Its end is told, and Slice is offered again.
-                        Dim lobjSlice As Windows.Forms.Button = Find(Of Windows.Forms.Button)(lobjSlicing, "btnSlice")
-                        ldteGiveUp = Now.AddSeconds(30)
-                        While Not lobjSlice.Enabled AndAlso Now < ldteGiveUp
-                            Dim lobjTold As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.Modal)
-                            If lobjTold IsNot Nothing Then lobjTold.Invoke(New Windows.Forms.MethodInvoker(AddressOf lobjTold.Close))
-                            Windows.Forms.Application.DoEvents()
-                        End While
+                        ' The board already full, five slicings in a row; the user closes each one's told end.
+                        For i As Integer = 1 To 8
+                            lobjMDI.AddMessageToMessageBoard("Earlier answer " & i)
+                        Next
+                        ' A window's thread caught in X's own wait is past an interrupt: the run then ends, failed.
+                        Dim lobjWindowThread As Threading.Thread = Threading.Thread.CurrentThread, lblnHung As Boolean
+                        Using lobjCloser As New Windows.Forms.Timer With {.Interval = 200, .Enabled = True}, lobjWatch As New Threading.Timer(Sub(o)
+                                                                   lblnHung = True
+                                                                   lobjWindowThread.Interrupt()
+                                                                   Threading.Thread.Sleep(10000)
+                                                                   If Not lblnBack Then Console.WriteLine("Order Slicing hangs the terminal") : Diagnostics.Process.GetCurrentProcess.Kill()
+                                                               End Sub, Nothing, 60000, Threading.Timeout.Infinite)
+                            AddHandler lobjCloser.Tick, Sub()
+                                                            Dim lobjTold As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.Modal)
+                                                            If lobjTold IsNot Nothing Then lobjTold.Invoke(New Windows.Forms.MethodInvoker(AddressOf lobjTold.Close))
+                                                        End Sub
+                            For lintRun As Integer = 1 To 5
+                                Find(Of Windows.Forms.Button)(lobjSlicing, "btnSlice").PerformClick()
+                                Dim lobjPlace As Windows.Forms.Button = Find(Of Windows.Forms.Button)(lobjSlicing, "btnPlace")
+                                Dim ldteGiveUp As Date = Now.AddSeconds(30)
+                                While Not lobjPlace.Enabled AndAlso Now < ldteGiveUp
+                                    Windows.Forms.Application.DoEvents()
+                                End While
+                                lobjPlace.PerformClick()
+                                Assert.Equal(2 * lintRun, lobjWait("exceeds the available limit", 2 * lintRun))
+                                ' Its end is told, and Slice is offered again.
+                                Dim lobjSlice As Windows.Forms.Button = Find(Of Windows.Forms.Button)(lobjSlicing, "btnSlice")
+                                ldteGiveUp = Now.AddSeconds(30)
+                                While Not lobjSlice.Enabled AndAlso Now < ldteGiveUp
+                                    Windows.Forms.Application.DoEvents()
+                                End While
+                                Assert.True(lobjSlice.Enabled, "Slicing " & lintRun & " does not end")
+                            Next
+                        End Using
+                        Assert.False(lblnHung, "The terminal hangs at a slicing's end")
                     End Using
-                    Assert.Equal(2, Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")))
+                    Assert.Equal(10, Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")))
                     Dim lobjOddLotRequests As New List(Of String)
                     Using lobjServer As Net.HttpListener = Serve(lobjOddLotRequests, "1|Odd lot refused|0", "0||0|0~~~~")
                         Dim lobjOddLot As Windows.Forms.Form = lobjOpen("OddLots")
@@ -164,6 +185,7 @@ Partial Public Class OrderEntryTests
                         Assert.DoesNotContain(lobjBoard.Text.Split(ControlChars.Lf), Function(l) l.Trim() Like "##:##:##")
                     End Using
                 Finally
+                    lblnBack = True
                     modMDI.gfrmMDIMain = Nothing
                     modMDI.DisConnectSQLLiteMasters()
                 End Try
