@@ -229,8 +229,8 @@ Partial Public Class ColorSettingInfoTemp
     End Sub
 
     ''' <summary>
-    ''' With no rule, only the condition and priority are reset. Description, value, colours and
-    ''' font keep what they had.
+    ''' With no rule, only the condition and priority are reset. Description, value, swatches and
+    ''' font keep what they had, and the colours to save are those the swatches show.
     ''' </summary>
     Private Sub SetValuesToControl()
 
@@ -252,6 +252,8 @@ Partial Public Class ColorSettingInfoTemp
         Else
             SetCompareCondition("")
             SetPriority(1)
+            mobjForeColor = lblForeColor.BackColor
+            mobjBackColor = lblBackColor.BackColor
 
         End If
 

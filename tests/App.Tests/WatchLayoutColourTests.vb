@@ -117,4 +117,64 @@ Public Class WatchLayoutColourTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A first rule of the order book made in its Color Settings (right-click) with only a back
+    ''' colour chosen, Buy/Sell = SELL on yellow, draws its row's text in the fore colour swatch's
+    ''' colour, not a transparent one.
+    ''' </summary>
+    <Fact>
+    Public Sub ARuleSavedWithOnlyABackColourDrawsItsTextInTheForeSwatchsColour()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Const ORDERS As String = "0||1|10~OEID|Exch|Market|Symbol|Buy/Sell|Qty|Pending Qty|Price|Value|Status~N|S|S|S|S|N|N|N|N|S~40|80|80|80|60|40|80|60|60|80~1|2|3|4|5|6|7|8|9|10" &
+            "~2|ZALVITRO|Equity|BETA|Sell|2|2|800|1600|Pending~"
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        Dim lobjSwatch As Color = Color.Empty
+        ' The user fills the rule, picks yellow in the back colour's dialog and saves.
+        AddHandler lobjTimer.Tick, Sub()
+                                       Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                       If lobjDialog Is Nothing Then Return
+                                       If TypeOf lobjDialog IsNot InheritedList.frmListviewColorSettings Then
+                                           Dim lobjColour As ColorDialog = CType(GetType(MyColorConfiguration.ColorSettingInfoTemp).GetProperty("cdlgBackColorDialog", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Application.OpenForms.OfType(Of InheritedList.frmListviewColorSettings).First().Controls.Find("csitMain", True)(0)), ColorDialog)
+                                           lobjColour.Color = Color.Yellow
+                                           StartTests.Buttons(lobjDialog).First(Function(b) b.Text = "OK").PerformClick()
+                                       ElseIf lobjSwatch.IsEmpty Then
+                                           CType(lobjDialog.Controls.Find("cboColumnIdentifier", True)(0), ComboBox).SelectedItem = "Buy/Sell"
+                                           lobjDialog.Controls.Find("txtDescription", True)(0).Text = "Sells"
+                                           CType(lobjDialog.Controls.Find("cboCompareCondition", True)(0), ComboBox).SelectedItem = "="
+                                           lobjDialog.Controls.Find("txtComparisonValue", True)(0).Text = "SELL"
+                                           lobjSwatch = lobjDialog.Controls.Find("lblForeColor", True)(0).BackColor
+                                           lobjDialog.BeginInvoke(Sub()
+                                                                      GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjDialog.Controls.Find("lblBackColor", True)(0), {EventArgs.Empty})
+                                                                      StartTests.Buttons(lobjDialog).First(Function(b) b.Name = "btnSave").PerformClick()
+                                                                      lobjDialog.Close()
+                                                                  End Sub)
+                                       End If
+                                   End Sub
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", Constants.General.DATABASE_USER_SCREEN_FIELDS & ".db"), lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), ORDERS), lobjBook As New frmListOrders
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                ' The terminal's last user, 8, read its colour rules before this user's login: this user's book has none yet.
+                Dim lobjLastUser As New MyColorConfiguration.ColorController(8, Application.StartupPath, False)
+                FasTradeListview.ObjectListView.ListColorController = New MyColorConfiguration.ColorController(7, Application.StartupPath, False)
+                FasTradeListview.ObjectListView.UseColor = True
+                lobjBook.Show()
+                lobjBook.RefreshForm(ORDERS, "")
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                lobjTimer.Start()
+                lobjList.mntListviewColorSettings_Click(Nothing, EventArgs.Empty)
+                lobjTimer.Stop()
+                Assert.Equal(255, lobjSwatch.A)
+                Assert.Equal({Color.Yellow.ToArgb, lobjSwatch.ToArgb}, {lobjList.MakeListViewItem(0).BackColor.ToArgb, lobjList.MakeListViewItem(0).ForeColor.ToArgb})
+            Finally
+                lobjTimer.Stop()
+                FasTradeListview.ObjectListView.ListColorController = Nothing
+                FasTradeListview.ObjectListView.UseColor = False
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
+        End Using
+    End Sub
+
 End Class
