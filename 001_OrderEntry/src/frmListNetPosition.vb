@@ -21,6 +21,9 @@ Partial Public Class frmListNetPosition
     End Sub
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' The MTM thread, a foreground thread, ends with the book (the hidden one's and My Home's
+        ' at a Log Out), or it would keep the program alive.
+        IsStopAutoupdateThread = True
         ' Managed components are released only on an explicit Dispose. On finalization (disposing
         ' False) they are left alone because they may already have been collected.
         If disposing Then

@@ -273,8 +273,6 @@ Public Class frmMDI
         ' A screen that cancels its close to be reused only hides: it goes too, so that no screen
         ' of this user stays for the next; the order windows and the scrip bar, one a session, hide.
         For Each lobjChild As Form In Me.MdiChildren
-            ' The net position book's MTM thread, a foreground thread, stops as at the close.
-            If TypeOf lobjChild Is frmListNetPosition Then CType(lobjChild, frmListNetPosition).IsStopAutoupdateThread = True
             lobjChild.Close()
             If Not lobjChild.IsDisposed Then lobjChild.Dispose()
         Next

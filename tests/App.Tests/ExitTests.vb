@@ -37,25 +37,31 @@ Public Class ExitTests
     End Sub
 
     ''' <summary>
-    ''' A trader's start loads the net position book hidden: after the lock screen's Exit with Yes
-    ''' (the log out that ends the program, as after Log Out the login's Exit does), its MTM thread,
-    ''' a foreground thread, has ended with the main window, so the program ends.
+    ''' A trader's start loads the net position book hidden, and My Home holds another: after the
+    ''' lock screen's Exit with Yes (the log out that ends the program, as after Log Out the login's
+    ''' Exit does), their MTM threads, foreground threads, have ended with the main window, so the
+    ''' program ends.
     ''' </summary>
     <Fact>
     Public Sub ATradersExitStopsTheHiddenNetPositionBooksThread()
         Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
             Try
+                MarketWatchMenuTests.WriteMasters("")
                 LoginTests.StartAs(lobjMDI, "trader1")
-                Dim lobjMTM As Threading.Thread = ThreadOf(lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single(), "mobjCMPThread")
-                Assert.True(lobjMTM.IsAlive)
+                ' My Home, its net position book alone in the layout, has one too.
+                IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, "1", "MyHomePageFormsSeq.txt"), {"", "Net Position,,,,"})
+                lobjMDI.OpenScreen("frmMasters")
+                Dim lobjMTMs As Threading.Thread() = Application.OpenForms.OfType(Of frmListNetPosition).Select(Function(f) ThreadOf(f, "mobjCMPThread")).ToArray()
+                Assert.Equal(2, lobjMTMs.Count(Function(t) t.IsAlive))
                 lobjMDI.LogOut(LogOutType.OnPasswordCancel, "", False)
                 Dim ldteGiveUp As Date = Now.AddSeconds(5)
                 While lobjMDI.Visible AndAlso Now < ldteGiveUp
                     Application.DoEvents()
                 End While
                 Assert.False(lobjMDI.Visible)
-                Assert.True(lobjMTM.Join(2000))
+                Assert.True(lobjMTMs.All(Function(t) t.Join(2000)))
             Finally
+                modMDI.DisConnectSQLLiteMasters()
                 modMDI.gfrmMDIMain = Nothing
                 modMDI.gblnMDIClosing = False
                 modMDI.gobjKeyMapController = Nothing

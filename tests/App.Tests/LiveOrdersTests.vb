@@ -83,13 +83,7 @@ Public Class LiveOrdersTests
                               Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
                               IO.Directory.CreateDirectory(lstrFolder)
                               IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", "Order Book,,,,"})
-                              Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
-                                  lobjConnection.Open()
-                                  Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
-                                      lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
-                                      lobjCommand.ExecuteNonQuery()
-                                  End Using
-                              End Using
+                              MarketWatchMenuTests.WriteMasters("")
                               modMDI.ConnectToSQLLiteMasters()
                               CType(lobjBook.MdiParent, frmMDI).OpenScreen("frmMasters")
                               Dim lobjHome As frmListOrders = CType(lobjBook.MdiParent.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListOrders", True).Single, frmListOrders)
