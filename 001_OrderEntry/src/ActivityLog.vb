@@ -775,21 +775,18 @@ Partial Public Class frmListActivityLog
     ''' <summary>
     ''' A live line's value as the server's list shows it after a Refresh. The trade line carries the
     ''' exchange's and market's ids (Segment reads the market's id as its own), the side's value (1
-    ''' buy) and the price in paise (1/10000 for currencies, and commodities of exchanges 1 and 2), as
-    ''' the trade book's live row reads them; a price then gets the two decimals of
-    ''' AdjustAvgPrcDecimal, but in the currency market.
+    ''' buy) and the price in paise, as the trade book's live row reads them (TradeLinePrice); a
+    ''' price then gets the two decimals of AdjustAvgPrcDecimal, but in the currency market.
     ''' </summary>
     Private Function ListedValue(ByVal pobjRecordHelper As RecordHelper, ByVal pblnTrade As Boolean, ByVal pstrColumn As String, ByVal pstrValue As String) As String
-        Dim lstrMarket As String = pobjRecordHelper.getField(0, 4), lstrExchange As String = pobjRecordHelper.getField(0, 3)
+        Dim lstrMarket As String = pobjRecordHelper.getField(0, 4)
         If pblnTrade Then
             Select Case pstrColumn
                 Case "EXCHANGE" : Return gobjUtilityEMS.GetExchangeString(pstrValue)
                 Case "MARKET" : Return gobjUtilityEMS.GetMarketString(pstrValue)
                 Case "SEGMENT" : Return gobjUtilityEMS.GetSegmentString(pstrValue)
                 Case "B/S" : Return If(pstrValue = CStr(Constants.General.BUY_VALUE), "BUY", "SELL")
-                Case "PRICE"
-                    Dim lblnFourDecimals As Boolean = lstrMarket = CStr(Constants.General.MKT_CURRENCY_VALUE) OrElse (lstrMarket = CStr(Constants.General.MKT_COMMODITIES_VALUE) AndAlso (lstrExchange = CStr(Constants.General.EX_ZALVITRO_VALUE) OrElse lstrExchange = CStr(Constants.General.EX_NSE_VALUE)))
-                    pstrValue = CStr(Val(pstrValue) / If(lblnFourDecimals, 10000, 100))
+                Case "PRICE" : pstrValue = CStr(frmListTrades.TradeLinePrice(pobjRecordHelper))
             End Select
             lstrMarket = gobjUtilityEMS.GetMarketString(lstrMarket)
         End If

@@ -443,6 +443,16 @@ Partial Public Class frmListTrades
     End Sub
 
 
+    ''' <summary>
+    ''' A trade stream line's price (field 10) in rupees: the line carries it in paise, 1/10000 for
+    ''' currencies and for commodities of exchanges 1 and 2 (fields 4 and 3), as the trade ticker reads it.
+    ''' </summary>
+    Friend Shared Function TradeLinePrice(ByVal pobjRecordHelper As RecordSplitter.RecordHelper) As Double
+        Dim lstrMarket As String = pobjRecordHelper.getField(0, 4), lstrExchange As String = pobjRecordHelper.getField(0, 3)
+        Dim lblnFourDecimals As Boolean = lstrMarket = CStr(Constants.General.MKT_CURRENCY_VALUE) OrElse (lstrMarket = CStr(Constants.General.MKT_COMMODITIES_VALUE) AndAlso (lstrExchange = CStr(Constants.General.EX_ZALVITRO_VALUE) OrElse lstrExchange = CStr(Constants.General.EX_NSE_VALUE)))
+        Return Val(pobjRecordHelper.getField(0, 10)) / If(lblnFourDecimals, 10000, 100)
+    End Function
+
     ''This function is Used to get the Records from the BroadcastMessage.
     Private Function GetListViewRecordFromBroadcastMessage(ByRef pobjRecordHelper As RecordSplitter.RecordHelper) As String
         Dim lstrListBookRecord As New System.Text.StringBuilder
@@ -501,9 +511,7 @@ Partial Public Class frmListTrades
                     ElseIf lintLoc = 41 Then
                         lstrListBookRecord.Append(If(pobjRecordHelper.getField(0, 41) = CStr(Constants.General.BUY_VALUE), "BUY", "SELL"))
                     ElseIf lintLoc = 10 Then
-                        Dim lstrMarket As String = pobjRecordHelper.getField(0, 4), lstrExchange As String = pobjRecordHelper.getField(0, 3)
-                        Dim lblnFourDecimals As Boolean = lstrMarket = CStr(Constants.General.MKT_CURRENCY_VALUE) OrElse (lstrMarket = CStr(Constants.General.MKT_COMMODITIES_VALUE) AndAlso (lstrExchange = CStr(Constants.General.EX_ZALVITRO_VALUE) OrElse lstrExchange = CStr(Constants.General.EX_NSE_VALUE)))
-                        lstrListBookRecord.Append(Val(pobjRecordHelper.getField(0, 10)) / If(lblnFourDecimals, 10000, 100))
+                        lstrListBookRecord.Append(TradeLinePrice(pobjRecordHelper))
                     Else
                         lstrListBookRecord.Append(pobjRecordHelper.getField(0, lintLoc))
                     End If
