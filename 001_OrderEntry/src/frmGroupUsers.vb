@@ -412,8 +412,9 @@ Public Class frmGroupUsers
 
         If lstUsers.SelectedItems.Count > 0 Then
 
-            For lintValue = 0 To lstUsers.SelectedItems.Count - 1
-                lobjEmployeeItem = CType(lstUsers.SelectedItems(0), EmployeeItem)
+            Dim lobjSelectedItems As New ArrayList(lstUsers.SelectedItems)
+            For lintValue = 0 To lobjSelectedItems.Count - 1
+                lobjEmployeeItem = CType(lobjSelectedItems(lintValue), EmployeeItem)
                 lintCount = lstUsers.Items.IndexOf(lobjEmployeeItem)
                 lstrUSId = lobjEmployeeItem.USId
                 ' Only the Users to be Added list is checked for this user id.
@@ -456,8 +457,9 @@ Public Class frmGroupUsers
 
         If lstrAddUser.SelectedItems.Count > 0 Then
 
-            For lintValue = 0 To lstrAddUser.SelectedItems.Count - 1
-                lobjEmployeeItem = CType(lstrAddUser.SelectedItems(0), EmployeeItem)
+            Dim lobjSelectedItems As New ArrayList(lstrAddUser.SelectedItems)
+            For lintValue = 0 To lobjSelectedItems.Count - 1
+                lobjEmployeeItem = CType(lobjSelectedItems(lintValue), EmployeeItem)
                 lintCount = lstrAddUser.Items.IndexOf(lobjEmployeeItem)
                 mstrSubUserUSId = lobjEmployeeItem.USId
                 CheckDuplicateSubUsers(mstrSubUserUSId, lstUsers)

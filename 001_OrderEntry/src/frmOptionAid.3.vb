@@ -22,12 +22,13 @@ Partial Public Class frmOptionAid
 
             lobjCalculator.SpotPrice = nudAssetPrice.Value
             lobjCalculator.StrikePrice = CDbl(txtStrikePrice.Text.ToString())
-            lobjCalculator.DividentYield = MarketWatchHelper.mintDividentRate
 
             If rdoManual.Checked Then
                 lobjCalculator.IntrestRate = nudIntRate.Value
+                lobjCalculator.DividentYield = nudDivRate.Value
             Else
                 lobjCalculator.IntrestRate = MarketWatchHelper.mintIntrestRate
+                lobjCalculator.DividentYield = MarketWatchHelper.mintDividentRate
             End If
 
             ' Days come from the expiry date through the same CalculateDay used to fill

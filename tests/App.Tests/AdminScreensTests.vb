@@ -49,6 +49,37 @@ Public Class AdminScreensTests
     End Sub
 
     ''' <summary>
+    ''' The unassigned users of the chosen group come as named fields from record 3: all that are
+    ''' selected go to the users to be added in one click of Add, and back in one click of Remove.
+    ''' </summary>
+    <Fact>
+    Public Sub AllSelectedUsersAreAddedAndRemovedInOneClick()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|~1|~GRID|GRNAME~1|Traders",
+                "0|~3|~USID|USFirstName|USLastName|USLOGINID|USBackOfficeId~1|Ann|Trader|client1|CLIENT1~4|Sam|Self|client4|CLIENT4~3|Dan|Dealer|client3|CLIENT3"),
+              lobjForm As New frmGroupUsers
+            lobjForm.Show()
+            Dim lobjUsers As ListBox = CType(lobjForm.Controls.Find("lstUsers", True)(0), ListBox)
+            Dim lobjToAdd As ListBox = CType(lobjForm.Controls.Find("lstrAddUser", True)(0), ListBox)
+            Dim lobjIds As Func(Of ListBox, IEnumerable(Of String)) = Function(l) l.Items.Cast(Of Object).Select(Function(u) CStr(CallByName(u, "BackOfficeId", CallType.Get)))
+            CType(lobjForm.Controls.Find("btnGroupFind", True)(0), Button).PerformClick()
+            CType(lobjForm.Controls.Find("lstGroups", True)(0), ListBox).SelectedIndex = 0
+            CType(lobjForm.Controls.Find("btnUserFind", True)(0), Button).PerformClick()
+            lobjUsers.SetSelected(1, True)
+            lobjUsers.SetSelected(2, True)
+            CType(lobjForm.Controls.Find("btnAdd", True)(0), Button).PerformClick()
+            Assert.Equal({"CLIENT4", "CLIENT3"}, lobjIds(lobjToAdd))
+            Assert.Equal({"CLIENT1"}, lobjIds(lobjUsers))
+            lobjToAdd.SetSelected(0, True)
+            lobjToAdd.SetSelected(1, True)
+            CType(lobjForm.Controls.Find("btnRemoveUser", True)(0), Button).PerformClick()
+            Assert.Empty(lobjToAdd.Items)
+            Assert.Equal({"CLIENT1", "CLIENT4", "CLIENT3"}, lobjIds(lobjUsers))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The profile search answers a count and then id|name|description rows: the profiles are
     ''' listed; a count of 0 lists none.
     ''' </summary>

@@ -55,7 +55,7 @@ Public Class MarketScreensTests
 
     ''' <summary>
     ''' The calculator builds under Mono's charting, and in manual mode Calculate prices the option
-    ''' from the figures typed: spot, strike, rate and volatility, to the contract's expiry.
+    ''' from the figures typed: spot, strike, rate, dividend yield and volatility, to the contract's expiry.
     ''' </summary>
     <Fact>
     Public Sub TheOptionsCalculatorPricesWhatIsTyped()
@@ -71,10 +71,11 @@ Public Class MarketScreensTests
             lobjForm.Controls.Find("txtExpDays", True)(0).Text = "365"
             CType(lobjForm.Controls.Find("nudAssetPrice", True)(0), NumericUpDown).Value = 2450
             CType(lobjForm.Controls.Find("nudIntRate", True)(0), NumericUpDown).Value = 6
+            CType(lobjForm.Controls.Find("nudDivRate", True)(0), NumericUpDown).Value = 1
             CType(lobjForm.Controls.Find("nudVolatility", True)(0), NumericUpDown).Value = 20
             CType(lobjForm.Controls.Find("btnCalulate", True)(0), Button).PerformClick()
 
-            Dim lobjCalculator As New OptionCalculator With {.SpotPrice = 2450, .StrikePrice = 2500, .DividentYield = MarketWatchHelper.mintDividentRate,
+            Dim lobjCalculator As New OptionCalculator With {.SpotPrice = 2450, .StrikePrice = 2500, .DividentYield = 1,
                                                              .IntrestRate = 6, .TimeToExpiry = 365, .Volatility = 20}
             Assert.NotEqual("0.00", CalculatorUtils.CallPrice(lobjCalculator).ToString("0.00"))
             Assert.Equal(CalculatorUtils.CallPrice(lobjCalculator).ToString("0.00"), lobjForm.Controls.Find("txtCallFairValue", True)(0).Text)
