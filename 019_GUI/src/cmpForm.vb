@@ -730,8 +730,10 @@ Partial Public Class cmpForm
                         ' throws here; it is logged and only that item is skipped. Hashtable
                         ' order is not defined, so the order of menu items is not either.
                         Dim lobjCMenuitem As ToolStripMenuItem = New ToolStripMenuItem(lobjActions.Name, Nothing, AddressOf MyMenuOnClick, CType(CInt(lKeyData), Keys))
-                        ' Mono's constructor drops the keys: they are set again.
-                        lobjCMenuitem.ShortcutKeys = CType(CInt(lKeyData), Keys)
+                        ' Mono's constructor drops the keys, and Mono's real keys act in every screen of
+                        ' the main window: the item only shows them and keeps them in its Tag.
+                        lobjCMenuitem.Tag = CType(CInt(lKeyData), Keys)
+                        lobjCMenuitem.ShortcutKeyDisplayString = New KeysConverter().ConvertToString(lobjCMenuitem.Tag)
                         lobjContextMenu.Items.Add(lobjCMenuitem)
                     Catch ex As Exception
                         Infrastructure.Logger.WriteLog("Context menu Error  " & lobjActions.Name & " .  KeyData is " & lKeyData & ". Exception = >" & ex.Message)
@@ -788,25 +790,25 @@ Partial Public Class cmpForm
         If Not Me.MdiParent Is Nothing Then
             If Not sender Is Nothing Then
                 Try
-                    MdiParent.GetType.InvokeMember("CallKeyMappedFunction", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, MdiParent, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).ShortcutKeys), Me})
+                    MdiParent.GetType.InvokeMember("CallKeyMappedFunction", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, MdiParent, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Tag), Me})
                 Catch ex As Exception
                     Infrastructure.Logger.WriteLog("Error in MyMenuOnClick : " & ex.Message)
                 End Try
             End If
         ElseIf Me.IS_MWLinked AndAlso Me.SetMultiFrmOnwer Is Nothing AndAlso Not Owner Is Nothing Then
             Try
-                Owner.GetType.InvokeMember("CallKeyMappedFunction", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, Owner, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).ShortcutKeys), Me})
+                Owner.GetType.InvokeMember("CallKeyMappedFunction", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, Owner, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Tag), Me})
             Catch ex As Exception
                 Infrastructure.Logger.WriteLog("Error in MyMenuOnClick : " & ex.Message)
             End Try
         ElseIf Not Me.SetMultiFrmOnwer Is Nothing Then
             ' This call has no Try, so an exception raised here is not caught in this method.
-            SetMultiFrmOnwer.GetType.InvokeMember("MenuOnClick", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, SetMultiFrmOnwer, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).ShortcutKeys), Me})
+            SetMultiFrmOnwer.GetType.InvokeMember("MenuOnClick", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, SetMultiFrmOnwer, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Tag), Me})
         Else
             Try
                 ' ApplicationRoot must be set before a click reaches this branch; if it is
                 ' Nothing the error is only logged.
-                ApplicationRoot.GetType.InvokeMember("CallKeyMappedFunction", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, ApplicationRoot, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).ShortcutKeys), Me})
+                ApplicationRoot.GetType.InvokeMember("CallKeyMappedFunction", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.DeclaredOnly, Nothing, ApplicationRoot, New Object() {New KeyEventArgs(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Tag), Me})
             Catch ex As Exception
                 Infrastructure.Logger.WriteLog("Error in MyMenuOnClick : " & ex.Message)
             End Try
