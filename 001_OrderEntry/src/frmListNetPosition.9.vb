@@ -227,6 +227,11 @@ Partial Public Class frmListNetPosition
                         HideColumnsForCFBFSD()
 
                         SetColumnDtlsFrmFile()
+                        ' The totals, as the server's listing sums them, from the indexes of the
+                        ' columns as the settings left them.
+                        mblnIsColResized = True
+                        InitializeColumnIndexes()
+                        ReCalculateTotals()
                         ' Under Mono the list keeps the layout of its fill, its rows' area over its
                         ' column names, until it is laid out again.
                         frmMDI.LayOutLists(Me)

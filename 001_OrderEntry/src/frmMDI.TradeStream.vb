@@ -38,10 +38,11 @@ Partial Class frmMDI
     ''' <summary>
     ''' A trader's net positions are held in memory (gNetPosMap), which My Home's net position lists
     ''' and the live lines keep current: after the login the net position book, loaded hidden as this
-    ''' window's child (which F6 shows), downloads them all (its FullDownload).
+    ''' window's child (which F6 shows), downloads them all (its FullDownload); a ZALRORO user's book
+    ''' lists them from the local store.
     ''' </summary>
     Private Sub DownloadNetPositions()
-        If gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_ADMINISTRATOR OrElse (gblnIsAdminMenu AndAlso Not gbAllInMemory) OrElse gblnZALROROSelf OrElse gblnZALROROAll Then Exit Sub
+        If gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_ADMINISTRATOR OrElse (gblnIsAdminMenu AndAlso Not gbAllInMemory) Then Exit Sub
         Dim lobjNetPosition As frmListNetPosition = CType(GetFormFromString("frmListNetPosition"), frmListNetPosition)
         If lobjNetPosition.MdiParent Is Nothing Then lobjNetPosition.MdiParent = Me : lobjNetPosition.Show() : lobjNetPosition.Hide()
         lobjNetPosition.FullDownload = True

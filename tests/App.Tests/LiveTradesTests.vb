@@ -150,7 +150,8 @@ Public Class LiveTradesTests
     ''' self1's net position, opened by its key, is open on the broadcast connection: after a market
     ''' buy of 3 ALPHA the margin positions are fetched into the local store and the book lists the
     ''' equity ALPHA once, with the buy quantity and value of the server's net position, under its
-    ''' drawn column names (in the order of the user's netpositioncollist.txt).
+    ''' drawn column names (in the order of the user's netpositioncollist.txt), and its status bar
+    ''' counts the rows and sums their buy quantity.
     ''' </summary>
     <Fact>
     Public Sub ASelfUsersTradeIsListedInItsNetPosition()
@@ -165,6 +166,33 @@ Public Class LiveTradesTests
                                     Application.DoEvents()
                                 End While
                                 Assert.Equal({lstrExpected}, AlphaPositions(lobjList))
+                                Assert.True(AdminTests.DrawsItsColumnNames(lobjList))
+                                Dim lobjStrip As StatusStrip = CType(lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.Controls.Find("sbarStatusStrip", True)(0), StatusStrip)
+                                Dim ldblBought As Double = Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Qty"))))
+                                Assert.Equal({"Tot. Recs. =" & lobjList.GetItemCount, "Buy Qty =" & ldblBought}, {lobjStrip.Items("sbarTotal").Text, lobjStrip.Items("sbpBQ").Text})
+                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' self1's positions are in the local store (its trade's margin positions fetched there) when
+    ''' the login ends: F6, first shown after it, lists them, the equity ALPHA once with the server's
+    ''' buy quantity and value, under its drawn column names, with no Refresh.
+    ''' </summary>
+    <Fact>
+    Public Sub ASelfUsersNetPositionListsItsStoredPositionsWhenFirstShownAfterTheLogin()
+        WithSelfTradeStream(Sub(lobjMDI)
+                                IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId)))
+                                modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
+                                modMDI.DownloadZALROROMarginPositions()
+                                ' The trade stream's line of the trade is spent before the login's end.
+                                For lintPass As Integer = 1 To 100
+                                    Application.DoEvents()
+                                    Threading.Thread.Sleep(20)
+                                Next
+                                GetType(frmMDI).GetMethod("DownloadNetPositions", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                                lobjMDI.OpenScreen("frmListNetPosition")
+                                Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
+                                Assert.Equal({ServersAlphaPosition()}, AlphaPositions(lobjList))
                                 Assert.True(AdminTests.DrawsItsColumnNames(lobjList))
                             End Sub)
     End Sub
