@@ -950,7 +950,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                                 For j As Integer = 0 To arrintExistingIndex.Length - 1
                                     If objRecordHelper.getFieldByName(5 + i, "Exchange", 1).Trim.ToUpper = ctlInheritedList.GetItemAt(arrintExistingIndex(j), intExchange).Trim.ToUpper _
                                         AndAlso objRecordHelper.getFieldByName(5 + i, "Market", 1).Trim.ToUpper = ctlInheritedList.GetItemAt(arrintExistingIndex(j), intMarket).Trim.ToUpper Then
-                                        ctlInheritedList.SetModifiedValueToRecord(objRecordHelper, arrintExistingIndex(j))
+                                        ctlInheritedList.SetModifiedValueToRecord(objRecordHelper, arrintExistingIndex(j), 5 + i)
                                         ctlInheritedList.RefreshRow(arrintExistingIndex(j))
                                         ctlInheritedList.SetFocusNSelection(arrintExistingIndex(j), True)
                                     End If

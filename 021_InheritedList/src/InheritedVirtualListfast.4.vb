@@ -133,12 +133,12 @@ Partial Public Class InheritedVirtualListfast
 
         End SyncLock
     End Function
-    Public Sub SetModifiedValueToRecord(ByVal lobjRecordHelper As RecordHelper, ByVal pintIndexOfRecord As Integer)
+    Public Sub SetModifiedValueToRecord(ByVal lobjRecordHelper As RecordHelper, ByVal pintIndexOfRecord As Integer, Optional ByVal pintRecordIndex As Integer = 5)
         Dim lobjInstance As Object
         SyncLock mobjLockObject
 
-            ' Every value is read from records(5), whatever record index the caller used on
-            ' insert.
+            ' Every value is read from the answer's record pintRecordIndex, the first data
+            ' record unless the caller names another.
             lobjInstance = Me.GetModelObject(pintIndexOfRecord)
 
             If Not (lobjInstance Is Nothing) Then
@@ -147,20 +147,20 @@ Partial Public Class InheritedVirtualListfast
                 field = lobjInstance.GetType.GetFields()
                 For lint As Integer = 0 To field.Length - 1
                     Try
-                        If field(lint).FieldType.ToString = lobjRecordHelper.records(5)(lint).GetType.ToString Then
-                            field(lint).SetValue(lobjInstance, lobjRecordHelper.records(5)(lint))
+                        If field(lint).FieldType.ToString = lobjRecordHelper.records(pintRecordIndex)(lint).GetType.ToString Then
+                            field(lint).SetValue(lobjInstance, lobjRecordHelper.records(pintRecordIndex)(lint))
                         Else
-                            If lobjRecordHelper.records(5)(lint).Trim.Length > 0 Then
-                                field(lint).SetValue(lobjInstance, GetTypedObject(Me.Columns(lint).Text, lobjRecordHelper.records(5)(lint)))
+                            If lobjRecordHelper.records(pintRecordIndex)(lint).Trim.Length > 0 Then
+                                field(lint).SetValue(lobjInstance, GetTypedObject(Me.Columns(lint).Text, lobjRecordHelper.records(pintRecordIndex)(lint)))
                             End If
                         End If
                     Catch argEx As ArgumentException
                         ' As in insertItem, a second failure here is outside the Try and
                         ' propagates to the caller.
-                        field(lint).SetValue(lobjInstance, GetTypedObject(Me.Columns(lint).Text, lobjRecordHelper.records(5)(lint)))
+                        field(lint).SetValue(lobjInstance, GetTypedObject(Me.Columns(lint).Text, lobjRecordHelper.records(pintRecordIndex)(lint)))
                     Catch ex As Exception
                         Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast." & ex.Message)
-                        Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast. Field Name " & field(lint).Name.ToString & "  Field Type " & field(lint).FieldType.ToString & "  Actual Value " & lobjRecordHelper.records(5)(lint))
+                        Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast. Field Name " & field(lint).Name.ToString & "  Field Type " & field(lint).FieldType.ToString & "  Actual Value " & lobjRecordHelper.records(pintRecordIndex)(lint))
                     End Try
                 Next
             End If

@@ -324,20 +324,22 @@ namespace BrokerServer
 
         /// <summary>
         /// The limit a user uses: the value of the pending buy orders (but the one being replaced)
-        /// and of the open long positions at their average price.
+        /// and of the open long positions at their average price, of the exchange and market
+        /// given (a blank one: all).
         /// </summary>
-        decimal Used(string pstrUserId, Dictionary<string, string> pobjReplaced)
+        decimal Used(string pstrUserId, Dictionary<string, string> pobjReplaced, string pstrExchange = "", string pstrMarket = "")
         {
             decimal ldecUsed = 0;
+            Func<string, string, bool> lobjIn = (e, m) => (pstrExchange == "" || e == pstrExchange) && (pstrMarket == "" || m == pstrMarket);
             foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order"))
-                if (lobjOrder != pobjReplaced && lobjOrder["OEUSID"] == pstrUserId && lobjOrder["OEStatus"] == PENDING && lobjOrder["OEBuySellIndicator"] == "1")
+                if (lobjOrder != pobjReplaced && lobjOrder["OEUSID"] == pstrUserId && lobjOrder["OEStatus"] == PENDING && lobjOrder["OEBuySellIndicator"] == "1" && lobjIn(lobjOrder["OESource"], Field(lobjOrder, "OEMarket")))
                 {
                     decimal ldecPrice = Number(lobjOrder["OEPrice"]);
                     if (ldecPrice == 0) ldecPrice = Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]);
                     ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * ldecPrice;
                 }
             foreach (Dictionary<string, string> lobjPosition in PositionRows(pstrUserId))
-                if (Number(lobjPosition["C/F Qty"]) > 0) ldecUsed += Number(lobjPosition["C/F Qty"]) * Number(lobjPosition["C/F Av Pr"]);
+                if (Number(lobjPosition["C/F Qty"]) > 0 && lobjIn(lobjPosition["EXCH"], lobjPosition["MKT"])) ldecUsed += Number(lobjPosition["C/F Qty"]) * Number(lobjPosition["C/F Av Pr"]);
             return ldecUsed;
         }
 
@@ -518,7 +520,7 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// Limit, used and available per user with a limit (the user's own row for a trader); the
+        /// Limit, used (of the limit's exchange and market) and available per limit (a trader's own); the
         /// margin summary's (posted) of the client whose login id or back office id it posts
         /// (USLOGINID, USBackOfficeId), all with none. Key (back office id^login id), Exchange and
         /// Market (the limit's) are how the margin summary finds a client's rows again.
@@ -531,7 +533,7 @@ namespace BrokerServer
             {
                 Dictionary<string, string> lobjOwner = mobjStore.Table("User").FirstOrDefault(u => u["USID"] == Field(lobjLimit, "RLUSID")) ?? Store.NewRow();
                 if ((lstrLogin + lstrClient).Length > 0 && !string.Equals(lstrLogin, Field(lobjOwner, "USLoginId"), StringComparison.OrdinalIgnoreCase) && !string.Equals(lstrClient, Field(lobjOwner, "USBackOfficeId"), StringComparison.OrdinalIgnoreCase)) continue;
-                decimal ldecUsed = Used(Field(lobjLimit, "RLUSID"), null);
+                decimal ldecUsed = Used(Field(lobjLimit, "RLUSID"), null, Field(lobjLimit, "RLExchange"), Field(lobjLimit, "RLMarket"));
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["USERID"] = Field(lobjLimit, "RLUSID");
                 lobjRow["Key"] = Field(lobjOwner, "USBackOfficeId") + "^" + Field(lobjOwner, "USLoginId");

@@ -58,15 +58,17 @@ Public Class MarginsTests
     ''' <summary>
     ''' admin1's margin summary, opened by its item and listed by its Auto Refresh, is open while the
     ''' main window's broadcast connection is on the server stand-in: a market buy of trader1's, from
-    ''' trader1's own session, changes trader1's Used and Available to the server's new figures
-    ''' without a Refresh.
+    ''' trader1's own session, changes each of trader1's two limit rows (all exchanges, and the
+    ''' NSE derivative one admin1 adds) to its own row of the server's new figures without a Refresh.
     ''' </summary>
     <Fact>
     Public Sub TheAdministratorsMarginSummaryFollowsAClientsTrade()
         Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI, lobjWeb As New Net.WebClient
+            Dim lstrLimit As String = ""
             Try
                 Dim lstrTraderKey As String = New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")).getFieldByName(5, "LoginKeyValue", 1)
                 LoginTests.StartAs(lobjMDI, "admin1")
+                lstrLimit = New RecordSplitter.RecordHelper(modMDI.GetDataFromServer("AddRightLimit", {"USLOGINID", "USBackOfficeId", "RLUSID", "RLExchange", "RLMarket", "RLLimit", "", ""}, {"trader1", "CLIENT1", "", "1", "2", "500000", "", ""})).getFieldByName(5, "RLID", 1)
                 Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
                 modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
                 GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
@@ -74,23 +76,27 @@ Public Class MarginsTests
                 Dim lobjSummary As frmAdminMarginSummary = lobjMDI.MdiChildren.OfType(Of frmAdminMarginSummary).Single
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjSummary.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                 CType(lobjSummary.Controls.Find("chkAutoRefresh", True)(0), CheckBox).Checked = True
-                Dim Figures As Func(Of String) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("USERID")) = "1").Select(Function(i) CDec(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Used"))) & "|" & CDec(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Available")))).FirstOrDefault
+                Dim Figures As Func(Of String) = Function() String.Join(";", Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("USERID")) = "1").Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Exchange")) & "|" & lobjList.GetItemAt(i, lobjList.GetColumnIndex("Market")) & "|" & CDec(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Used"))) & "|" & CDec(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Available")))))
                 Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                While Figures() Is Nothing AndAlso Now < ldteGiveUp
+                While Figures().Split(";"c).Length < 2 AndAlso Now < ldteGiveUp
                     Application.DoEvents()
                 End While
                 Dim lstrBefore As String = Figures()
                 lobjWeb.UploadString("http://" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER & "/AddOrder", "OEToken=500325&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=3&OEPrice=0&LoginKey=" & lstrTraderKey)
                 Dim lobjServer As New RecordSplitter.RecordHelper(modMDI.GetDataFromServer(Constants.RmsConstants.URL_MARGIN_SUMMARY, {"USBackOfficeId", "", ""}, {"CLIENT1", "", ""}))
-                Dim lintRow As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "USERID", 1) = "1")
-                Dim lstrServer As String = CDec(lobjServer.getFieldByName(lintRow, "Used", 1)) & "|" & CDec(lobjServer.getFieldByName(lintRow, "Available", 1))
+                Dim lstrServer As String = String.Join(";", Enumerable.Range(5, lobjServer.numberOfRecords - 5).Select(Function(r) lobjServer.getFieldByName(r, "Exchange", 1) & "|" & lobjServer.getFieldByName(r, "Market", 1) & "|" & CDec(lobjServer.getFieldByName(r, "Used", 1)) & "|" & CDec(lobjServer.getFieldByName(r, "Available", 1))))
                 Assert.NotEqual(lstrBefore, lstrServer)
                 ldteGiveUp = Now.AddSeconds(15)
                 While Figures() <> lstrServer AndAlso Now < ldteGiveUp
                     Application.DoEvents()
                 End While
-                Assert.Equal(lstrServer, Figures())
+                ' The answer's rows are applied on a worker thread under the form's lock: taken, it
+                ' waits for the last of them.
+                SyncLock lobjSummary
+                    Assert.Equal(lstrServer, Figures())
+                End SyncLock
             Finally
+                modMDI.GetDataFromServer("DeleteRightLimit", {"RLID", "", ""}, {lstrLimit, "", ""})
                 If modMDI.gobjReceiveSocket IsNot Nothing Then modMDI.gobjReceiveSocket.Disconnect()
                 modMDI.gobjReceiveSocket = Nothing
                 modMDI.gfrmMDIMain = Nothing
