@@ -1233,11 +1233,16 @@ Public Class frmChartsExe
 
     ''' <summary>
     ''' GetInputState is non-zero only when mouse or keyboard input is waiting, so DoEvents runs
-    ''' only when the UI has something to process.
+    ''' only when the UI has something to process. Where user32 has none (Mono), no waiting input
+    ''' is known of and nothing is pumped.
     ''' </summary>
     Private Sub check4IpStates()
         Dim lintIntpStatus As Integer
-        lintIntpStatus = GetInputState()
+        Try
+            lintIntpStatus = GetInputState()
+        Catch ex As EntryPointNotFoundException
+            Exit Sub
+        End Try
         If (lintIntpStatus = 0) Then
             Exit Sub
         Else
