@@ -13,7 +13,9 @@ Public Class WindowLayoutTests
         Dim frmMain As New frmChartsExe
         Try
             frmMain.Show()
+            ' A chart as the window opens it from a file when started with no scrip: key empty.
             Dim frmView As New frmChart
+            frmView.Key = ""
             frmView.MdiParent = frmMain
             frmView.Show()
             Dim objClient As MdiClient = frmMain.Controls.OfType(Of MdiClient).Single()
