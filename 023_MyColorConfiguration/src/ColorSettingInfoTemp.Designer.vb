@@ -90,7 +90,6 @@ Partial Class ColorSettingInfoTemp
         'pnlFont
         '
         Me.pnlFont.BackColor = System.Drawing.SystemColors.Window
-        Me.pnlFont.Controls.Add(Me.llblDelete)
         Me.pnlFont.Controls.Add(Me.lblParameterFont)
         Me.pnlFont.Controls.Add(Me.lblFont)
         Me.pnlFont.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
@@ -147,6 +146,7 @@ Partial Class ColorSettingInfoTemp
         Me.pnlBackColor.BackColor = System.Drawing.SystemColors.Window
         Me.pnlBackColor.Controls.Add(Me.lblBackgroundColor)
         Me.pnlBackColor.Controls.Add(Me.lblBackColor)
+        Me.pnlBackColor.Controls.Add(Me.llblDelete)
         Me.pnlBackColor.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
         Me.pnlBackColor.ForeColor = System.Drawing.SystemColors.ControlText
         Me.pnlBackColor.Location = New System.Drawing.Point(0, 162)

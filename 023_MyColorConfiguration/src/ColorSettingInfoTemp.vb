@@ -241,8 +241,9 @@ Partial Public Class ColorSettingInfoTemp
             chkIsListView.Checked = mobjColorInfo.IsListView
             chkColumnId.Checked = mobjColorInfo.ColumnId
             txtDescription.Text = mobjColorInfo.Description
-            ' A column that is not in the list gives IndexOf -1, which leaves nothing selected.
-            cboColumnIdentifier.SelectedIndex = cboColumnIdentifier.Items.IndexOf(mobjColorInfo.ColumnIdentifier)
+            ' The column is matched ignoring case; one that is not in the list gives -1, which leaves
+            ' nothing selected.
+            cboColumnIdentifier.SelectedIndex = cboColumnIdentifier.FindStringExact(mobjColorInfo.ColumnIdentifier)
             txtComparisonValue.Text = mobjColorInfo.CompareValue
             mobjForeColor = mobjColorInfo.ForeColor
             lblForeColor.BackColor = mobjForeColor
@@ -260,12 +261,13 @@ Partial Public Class ColorSettingInfoTemp
     End Sub
 
     ''' <summary>
-    ''' Items are appended, never cleared, so each call adds the whole array again. Selecting index
-    ''' 0 raises SelectedIndexChanged, which may load a stored rule.
+    ''' The list is filled anew from the array. Selecting index 0 raises SelectedIndexChanged, which
+    ''' may load a stored rule.
     ''' </summary>
     Private Sub SetValuesToDropDown()
 
         If marrColumnColl IsNot Nothing AndAlso marrColumnColl.Length > 0 Then
+            cboColumnIdentifier.Items.Clear()
             For lngIndex As Integer = 0 To marrColumnColl.Length - 1
                 cboColumnIdentifier.Items.Add(marrColumnColl(lngIndex).ToString)
             Next
@@ -389,12 +391,12 @@ Partial Public Class ColorSettingInfoTemp
                 Return
             End If
             ' An empty value leaves the form as it is. Otherwise the rule matching both the column
-            ' and this value is loaded, or defaults are applied.
+            ' and this value is loaded; with none, the values chosen stay for a new rule.
             If txtComparisonValue.Text.Trim <> "" AndAlso txtComparisonValue.Text.Length > 0 Then
                 If cboColumnIdentifier.SelectedItem IsNot Nothing AndAlso cboColumnIdentifier.SelectedItem.ToString.Trim <> "" Then
                     If GetColorInfoFromColIDAndComVal(cboColumnIdentifier.SelectedItem.ToString.Trim, txtComparisonValue.Text.Trim) Is Nothing Then
                         mobjColorInfo = Nothing
-                        SetDefaultValue()
+                        llblDelete.Visible = False
                     Else
                         SetValue(GetColorInfoFromColIDAndComVal(cboColumnIdentifier.SelectedItem.ToString.Trim, txtComparisonValue.Text.Trim))
                     End If
@@ -421,7 +423,7 @@ Partial Public Class ColorSettingInfoTemp
             chkIsListView.Checked = pobjColorInfo.IsListView
             chkColumnId.Checked = pobjColorInfo.ColumnId
             txtDescription.Text = pobjColorInfo.Description
-            cboColumnIdentifier.SelectedIndex = cboColumnIdentifier.Items.IndexOf(pobjColorInfo.ColumnIdentifier)
+            cboColumnIdentifier.SelectedIndex = cboColumnIdentifier.FindStringExact(pobjColorInfo.ColumnIdentifier)
             txtComparisonValue.Text = pobjColorInfo.CompareValue
 
             mobjForeColor = pobjColorInfo.ForeColor
@@ -460,13 +462,13 @@ Partial Public Class ColorSettingInfoTemp
     End Sub
 
     ''' <summary>
-    ''' The first match wins. The column must match exactly, and the compare value is matched
-    ''' trimmed and case-insensitively.
+    ''' The first match wins. The column is matched case-insensitively, as it is stored upper-cased,
+    ''' and the compare value trimmed and case-insensitively.
     ''' </summary>
     Public Function GetColorInfoFromColIDAndComVal(ByVal pstrColIdf As String, ByVal pstrCompareVal As String) As ColorInfo
         If mobjColorInfoCollection IsNot Nothing Then
             For Each objColorInfo As ColorInfo In mobjColorInfoCollection
-                If objColorInfo.ColumnIdentifier = pstrColIdf AndAlso objColorInfo.CompareValue.Trim.ToUpper = pstrCompareVal.Trim.ToUpper Then
+                If objColorInfo.ColumnIdentifier.ToUpper = pstrColIdf.ToUpper AndAlso objColorInfo.CompareValue.Trim.ToUpper = pstrCompareVal.Trim.ToUpper Then
                     Return objColorInfo
                 End If
             Next
@@ -477,7 +479,7 @@ Partial Public Class ColorSettingInfoTemp
     Public Function GetColorInfoFromColIDAndComVal(ByVal pstrColIdf As String) As ColorInfo
         If mobjColorInfoCollection IsNot Nothing Then
             For Each objColorInfo As ColorInfo In mobjColorInfoCollection
-                If objColorInfo.ColumnIdentifier = pstrColIdf Then
+                If objColorInfo.ColumnIdentifier.ToUpper = pstrColIdf.ToUpper Then
                     Return objColorInfo
                 End If
             Next
@@ -502,6 +504,12 @@ Partial Public Class ColorSettingInfoTemp
                     If Not mobjColorController.DeleteInfo(mobjColorInfo) Then
                         Logger.WriteLog(txtDescription.Text & " : - Sorry there has been some error while Delete the ColorInfo!! ")
                     Else
+                        ' The rule also leaves the lists that this form and the books read, and the
+                        ' form no longer holds it.
+                        CType(mobjColorController.ColorInfoCollection, IList).Remove(mobjColorInfo)
+                        CType(mobjColorInfoCollection, IList).Remove(mobjColorInfo)
+                        mobjColorInfo = Nothing
+                        SetDefaultValue()
                         SetValuesToDropDown()
                     End If
 

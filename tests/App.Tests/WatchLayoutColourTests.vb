@@ -177,4 +177,139 @@ Public Class WatchLayoutColourTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A rule stored before a new login (its column kept as BUY/SELL) loads when its column is chosen,
+    ''' and a Save changes it instead of adding a second rule.
+    ''' </summary>
+    <Fact>
+    Public Sub AStoredRuleLoadsForEditingAfterANewLogin()
+        Dim lstrShown As String = Nothing
+        Dim lobjStored As MyColorConfiguration.ColorInfoCollection = UseColourSettings({Rule("Buys", "BUY", Color.Navy)},
+            Sub(pobjDialog)
+                CType(pobjDialog.Controls.Find("cboColumnIdentifier", True)(0), ComboBox).SelectedItem = "Buy/Sell"
+                lstrShown = pobjDialog.Controls.Find("txtDescription", True)(0).Text
+                Click(pobjDialog, "lblBackColor", Color.Yellow)
+                StartTests.Buttons(pobjDialog).First(Function(b) b.Name = "btnSave").PerformClick()
+            End Sub, Nothing)
+        Assert.Equal("BUYS", lstrShown)
+        Assert.Equal({Color.Yellow.ToArgb}, lobjStored.Cast(Of MyColorConfiguration.ColorInfo).Select(Function(r) r.BackColor.ToArgb))
+    End Sub
+
+    ''' <summary>
+    ''' A loaded rule shows its Delete link, which, on Yes, removes the rule from the store and from
+    ''' what the book draws.
+    ''' </summary>
+    <Fact>
+    Public Sub TheDeleteLinkOfALoadedRuleShowsAndRemovesIt()
+        Dim lblnShown As Boolean
+        Dim lobjDrawn As Color
+        Dim lobjStored As MyColorConfiguration.ColorInfoCollection = UseColourSettings({Rule("Buys", "BUY", Color.Navy)},
+            Sub(pobjDialog)
+                CType(pobjDialog.Controls.Find("cboColumnIdentifier", True)(0), ComboBox).SelectedItem = "Buy/Sell"
+                Dim lobjDelete As LinkLabel = CType(pobjDialog.Controls.Find("llblDelete", True)(0), LinkLabel)
+                lblnShown = lobjDelete.Visible
+                GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjDelete, {New LinkLabelLinkClickedEventArgs(lobjDelete.Links(0))})
+            End Sub, Sub(pobjList) lobjDrawn = pobjList.MakeListViewItem(0).BackColor)
+        Assert.True(lblnShown)
+        Assert.Equal(0, lobjStored.Count)
+        Assert.NotEqual(Color.Navy.ToArgb, lobjDrawn.ToArgb)
+    End Sub
+
+    ''' <summary>
+    ''' With a rule stored, a new rule whose colours are picked while its value box keeps the focus
+    ''' is saved with those colours when Save takes the focus.
+    ''' </summary>
+    <Fact>
+    Public Sub ANewRuleKeepsTheColoursPickedRightAfterItsValue()
+        Dim lobjStored As MyColorConfiguration.ColorInfoCollection = UseColourSettings({Rule("Sells", "SELL", Color.Yellow)},
+            Sub(pobjDialog)
+                CType(pobjDialog.Controls.Find("cboColumnIdentifier", True)(0), ComboBox).SelectedItem = "Buy/Sell"
+                pobjDialog.Controls.Find("txtDescription", True)(0).Text = "Buys"
+                Dim lobjValue As Control = pobjDialog.Controls.Find("txtComparisonValue", True)(0)
+                lobjValue.Focus()
+                lobjValue.Text = "BUY"
+                Click(pobjDialog, "lblForeColor", Color.Blue)
+                Click(pobjDialog, "lblBackColor", Color.Green)
+                Dim lobjSave As Button = StartTests.Buttons(pobjDialog).First(Function(b) b.Name = "btnSave")
+                lobjSave.Focus()
+                lobjSave.PerformClick()
+            End Sub, Nothing)
+        Dim lobjBuys As MyColorConfiguration.ColorInfo = lobjStored.Cast(Of MyColorConfiguration.ColorInfo).Single(Function(r) r.CompareValue = "BUY")
+        Assert.Equal({Color.Blue.ToArgb, Color.Green.ToArgb}, {lobjBuys.ForeColor.ToArgb, lobjBuys.BackColor.ToArgb})
+    End Sub
+
+    ''' <summary>The colour that the next colour dialog is given before its OK.</summary>
+    Private Shared mobjPick As Color
+
+    Private Shared Function Rule(ByVal pstrDescription As String, ByVal pstrValue As String, ByVal pobjBack As Color) As MyColorConfiguration.ColorInfo
+        Return New MyColorConfiguration.ColorInfo With {.Description = pstrDescription, .ColumnIdentifier = "Buy/Sell", .ComparisonCondition = "=", .CompareValue = pstrValue,
+            .BackColor = pobjBack, .ForeColor = Color.White, .Font = New Font("Tahoma", 8), .Priority = 1, .ShowInfo = True, .IsListView = True}
+    End Function
+
+    ''' <summary>Clicks a colour swatch, whose dialog is answered with pobjColour.</summary>
+    Private Shared Sub Click(ByVal pobjDialog As Form, ByVal pstrSwatch As String, ByVal pobjColour As Color)
+        mobjPick = pobjColour
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pobjDialog.Controls.Find(pstrSwatch, True)(0), {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Stores the rules for user 7's order book, then, after a new login, opens the book's Color
+    ''' Settings (right-click), where pobjUse acts as the user; a colour dialog is answered OK with
+    ''' mobjPick, a question Yes. pobjCheck reads the book after; returns the rules the next login reads.
+    ''' </summary>
+    Private Shared Function UseColourSettings(ByVal pobjRules() As MyColorConfiguration.ColorInfo, ByVal pobjUse As Action(Of Form), ByVal pobjCheck As Action(Of InheritedList.InheritedVirtualListfast)) As MyColorConfiguration.ColorInfoCollection
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Const ORDERS As String = "0||2|10~OEID|Exch|Market|Symbol|Buy/Sell|Qty|Pending Qty|Price|Value|Status~N|S|S|S|S|N|N|N|N|S~40|80|80|80|60|40|80|60|60|80~1|2|3|4|5|6|7|8|9|10" &
+            "~1|ZALVITRO|Equity|ALPHA|Buy|10|10|2400|24000|Pending~2|ZALVITRO|Equity|BETA|Sell|2|0|800|1600|Traded"
+        Dim lblnUsed As Boolean
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                       If lobjDialog Is Nothing Then Return
+                                       If TypeOf lobjDialog IsNot InheritedList.frmListviewColorSettings Then
+                                           Dim lobjSettings As Control = Application.OpenForms.OfType(Of InheritedList.frmListviewColorSettings).First().Controls.Find("csitMain", True)(0)
+                                           For Each lstrColourDialog As String In {"cdlgForeColorDialog", "cdlgBackColorDialog"}
+                                               CType(GetType(MyColorConfiguration.ColorSettingInfoTemp).GetProperty(lstrColourDialog, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjSettings), ColorDialog).Color = mobjPick
+                                           Next
+                                           StartTests.Buttons(lobjDialog).First(Function(b) b.Visible AndAlso (b.Text = "OK" OrElse b.Text = "Yes")).PerformClick()
+                                       ElseIf Not lblnUsed Then
+                                           lblnUsed = True
+                                           lobjDialog.BeginInvoke(Sub()
+                                                                      pobjUse(lobjDialog)
+                                                                      lobjDialog.Close()
+                                                                  End Sub)
+                                       End If
+                                   End Sub
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", Constants.General.DATABASE_USER_SCREEN_FIELDS & ".db"), lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), ORDERS), lobjBook As New frmListOrders
+            modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
+            GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
+            Try
+                ' The terminal's last user, 8, read its colour rules before this user's logins.
+                Dim lobjLastUser As New MyColorConfiguration.ColorController(8, Application.StartupPath, False)
+                Dim lobjColours As New MyColorConfiguration.ColorController(7, Application.StartupPath, False)
+                For Each lobjRule As MyColorConfiguration.ColorInfo In pobjRules
+                    lobjRule.FormId = lobjColours.GetFormID_FromFormName("frmListOrders")
+                    Assert.True(lobjColours.AddInfo(lobjRule, Nothing))
+                Next
+                FasTradeListview.ObjectListView.ListColorController = New MyColorConfiguration.ColorController(7, Application.StartupPath, False)
+                FasTradeListview.ObjectListView.UseColor = True
+                lobjBook.Show()
+                lobjBook.RefreshForm(ORDERS, "")
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                lobjTimer.Start()
+                lobjList.mntListviewColorSettings_Click(Nothing, EventArgs.Empty)
+                lobjTimer.Stop()
+                If pobjCheck IsNot Nothing Then pobjCheck(lobjList)
+                Return New MyColorConfiguration.ColorController(7, Application.StartupPath, False).ColorInfoCollection
+            Finally
+                lobjTimer.Stop()
+                FasTradeListview.ObjectListView.ListColorController = Nothing
+                FasTradeListview.ObjectListView.UseColor = False
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+            End Try
+        End Using
+    End Function
+
 End Class
