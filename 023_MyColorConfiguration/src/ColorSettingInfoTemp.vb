@@ -508,6 +508,8 @@ Partial Public Class ColorSettingInfoTemp
                         ' form no longer holds it.
                         CType(mobjColorController.ColorInfoCollection, IList).Remove(mobjColorInfo)
                         CType(mobjColorInfoCollection, IList).Remove(mobjColorInfo)
+                        txtComparisonValue.Text = ""
+                        txtDescription.Text = ""
                         mobjColorInfo = Nothing
                         SetDefaultValue()
                         SetValuesToDropDown()
