@@ -300,6 +300,8 @@ Public Class frmMDI
         Next
         gfrmPopupWinColl.Clear()
         gfrmSwitchPopupWinColl.Clear()
+        ' Nor its orders kept in memory: the next session's books list what its own downloads and lines bring.
+        gOrderMap.Clear()
         If pstrMessage.Length > 0 Then MessageBox.Show(Me, pstrMessage, gstrMyTitle)
         If pintLogOutType = LogOutType.LogOutShowLogin Then
             ShowLogin()

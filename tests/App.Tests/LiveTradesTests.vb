@@ -174,7 +174,7 @@ Public Class LiveTradesTests
     ''' symbols come from them) and its local store on the SQL Server Express stand-in, and the main
     ''' window shown with its broadcast connection on the server stand-in; closes all after.
     ''' </summary>
-    Private Shared Sub WithSelfTradeStream(ByVal pobjAction As Action(Of frmMDI))
+    Friend Shared Sub WithSelfTradeStream(ByVal pobjAction As Action(Of frmMDI))
         Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
             Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
                 lobjConnection.Open()

@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
@@ -98,6 +99,74 @@ Public Class SelfSessionTests
                 lobjCommand.CommandText = "SELECT OTMMessage FROM OrderTradeMessages"
                 Assert.Contains("ORDER CONFIRMATION: BUY: ZALVITRO ORD NO: 1000000003", CStr(lobjCommand.ExecuteScalar()))
             End Sub, "0|1 orders|1~" & String.Join("|", larrOrder), "0|0 orders|0")
+    End Sub
+
+    ''' <summary>
+    ''' self1's order, listed in My Home's order book, is cancelled; after a Log Out and self1's
+    ''' next login (the login window's answer as LoginTests.StartAs gives it), My Home's order book
+    ''' lists the new session's orders alone, as after a fresh start: not that order, and totals
+    ''' that are the sum of its rows.
+    ''' </summary>
+    <Fact>
+    Public Sub MyHomesOrderBookAfterALogOutAndANewLoginListsNoOrderOfTheLastSession()
+        LiveTradesTests.WithSelfTradeStream(Sub(lobjMDI)
+                                                IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId)))
+                                                IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId), "MyHomePageFormsSeq.txt"), {"", ",,Order Book,,"})
+                                                Dim lobjOrder As RecordSplitter.RecordHelper = PlaceOrder()
+                                                Dim lstrNumber As String = lobjOrder.getFieldByName(5, "OEOrderNumber", 1)
+                                                lobjMDI.OpenScreen("frmMasters")
+                                                modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEID", "", ""}, {lobjOrder.getFieldByName(5, "OEID", 1), "", ""})
+                                                Pause()
+                                                Using lobjTimer As New Timer With {.Interval = 50}
+                                                    AddHandler lobjTimer.Tick, Sub()
+                                                                                   For Each lobjLogin As frmLogin In Application.OpenForms.OfType(Of frmLogin)().Where(Function(f) f.Visible).ToArray()
+                                                                                       frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("self1")))
+                                                                                       modMDI.OpenSQLExpressConnections()
+                                                                                       lobjLogin.Hide()
+                                                                                   Next
+                                                                               End Sub
+                                                    lobjTimer.Start()
+                                                    lobjMDI.LogOut(LogOutType.LogOutShowLogin, "", False)
+                                                End Using
+                                                lobjMDI.OpenScreen("frmMasters")
+                                                Dim lobjBook As frmListOrders = CType(lobjMDI.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListOrders", True).Single, frmListOrders)
+                                                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                                                Dim lobjRows = Enumerable.Range(0, lobjList.GetItemCount)
+                                                Assert.DoesNotContain(lstrNumber, lobjRows.Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No"))))
+                                                Assert.Equal(lobjRows.Sum(Function(i) CInt(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Qty")))), CInt(lobjBook.GetValue(KeyMaps.KeyMapConstants.TOTALQTY)))
+                                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' self1's order, fetched into the local store as the order stream announces it, is listed by
+    ''' the order book (F3) with its Entry Date Time as a date and time: the server's, 5 h 30 min
+    ''' on, as the order's message reads it.
+    ''' </summary>
+    <Fact>
+    Public Sub TheOrderBookListsAStoredOrdersEntryDateTimeAsADateAndTime()
+        LiveTradesTests.WithSelfTradeStream(Sub(lobjMDI)
+                                                Dim lobjOrder As RecordSplitter.RecordHelper = PlaceOrder()
+                                                lobjMDI.OpenScreen("frmListOrders")
+                                                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjMDI.MdiChildren.OfType(Of frmListOrders).Single.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                                                Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lobjOrder.getFieldByName(5, "OEOrderNumber", 1))
+                                                Assert.Equal(Date.ParseExact(lobjOrder.getFieldByName(5, "OEEntryDateTime", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture).AddSeconds(19800).ToString, lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex("Entry Date Time")))
+                                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A pending buy of 2 ALPHA at 1000 placed at the server, left 2 s for its line to be fetched
+    ''' into the store; the server's answer, the order in record 5.
+    ''' </summary>
+    Private Shared Function PlaceOrder() As RecordSplitter.RecordHelper
+        PlaceOrder = New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", "1000", "", ""}))
+        Pause()
+    End Function
+
+    Private Shared Sub Pause()
+        For lintPass As Integer = 1 To 100
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Next
     End Sub
 
     ''' <summary>

@@ -89,7 +89,10 @@ INSERT INTO ScreenFields VALUES (1115, 11, 'OEOrderNumber', 'Ex. Order No', 1, 1
 INSERT INTO ScreenFields VALUES (1121, 11, 'OEOrderNumber', 'Internal Ref. No.', 1, 11, 80, 0, 21, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1116, 11, 'OEBookType', 'Book', 1, 11, 80, 0, 16, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1117, 11, 'OEProClientIndicator', 'Pro Cli', 1, 11, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
-INSERT INTO ScreenFields VALUES (1118, 11, 'OEEntryDateTime', 'Entry Date Time', 1, 11, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
+-- Entry Date Time as a date and time (data type 5: seconds from 1 Jan 1980), as the order's message
+-- reads it (OrderMessageProcessor): exchanges 1 and 7 count from 1 Jan 1970 and show 19800 s (5 h 30 min) on.
+-- An order stored without one (an empty field) shows none.
+INSERT INTO ScreenFields VALUES (1118, 11, 'ISNULL(OEEntryDateTime, 0) - CASE WHEN OESource IN (1, 7) THEN 315532800 - 19800 ELSE 0 END', 'Entry Date Time', 5, 11, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO Screens VALUES (5, 'Trade Book', 0, 'Trades', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
 INSERT INTO ScreenFields VALUES (501, 5, 'TRID', 'TRID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (502, 5, 'TRNumber', 'Trd No.', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1, '');
