@@ -127,11 +127,15 @@ Public Class ColorController
     End Function
 
     Public Function DeleteInfo(ByVal pobjColorInfo As ColorInfo) As Boolean
+        Dim lblnDeleted As Boolean
         If Not mblnIS_ZALRORO Then
-            Return ColorInfo.DeleteInfo(mobjConnection, pobjColorInfo)
+            lblnDeleted = ColorInfo.DeleteInfo(mobjConnection, pobjColorInfo)
         Else
-            Return ColorInfo.DeleteInfo(mobjSQLConnection, pobjColorInfo)
+            lblnDeleted = ColorInfo.DeleteInfo(mobjSQLConnection, pobjColorInfo)
         End If
+        ' As AddInfo adds to the rules that the books draw, a deleted rule leaves them.
+        If lblnDeleted Then CType(mobjColorInfoCollection, IList).Remove(pobjColorInfo)
+        Return lblnDeleted
     End Function
 
     Public Function AddInfo(ByVal pobjColorInfo As ColorInfo, ByRef pobjColorInfoColl As ColorInfoCollection) As Boolean

@@ -504,9 +504,7 @@ Partial Public Class ColorSettingInfoTemp
                     If Not mobjColorController.DeleteInfo(mobjColorInfo) Then
                         Logger.WriteLog(txtDescription.Text & " : - Sorry there has been some error while Delete the ColorInfo!! ")
                     Else
-                        ' The rule also leaves the lists that this form and the books read, and the
-                        ' form no longer holds it.
-                        CType(mobjColorController.ColorInfoCollection, IList).Remove(mobjColorInfo)
+                        ' The rule also leaves this form's list, and the form no longer holds it.
                         CType(mobjColorInfoCollection, IList).Remove(mobjColorInfo)
                         txtComparisonValue.Text = ""
                         txtDescription.Text = ""
