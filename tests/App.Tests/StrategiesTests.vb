@@ -205,6 +205,12 @@ Partial Public Class OrderEntryTests
                     Assert.Equal({"3", "3"}, {lobjEntry.lblBuyExecutedLots.Text, lobjRow.SubItems(frmQuoteStrategies.QuoteStrategyColumns.Executed_Buy_Qty).Text})
                     Assert.Equal("3", lobjKept("Executed_Buy_Qty"))
                     If pblnLogOut Then
+                        ' Once its next round's buy is sent: a round under way as the session ends asks
+                        ' for the transaction password that the Log Out takes away.
+                        ldteGiveUp = Now.AddSeconds(10)
+                        While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) < 3 AndAlso Now < ldteGiveUp
+                            Application.DoEvents()
+                        End While
                         modMDI.gfrmMDIMain = lobjMDI
                         lobjMDI.LogOut(LogOutType.LogOutExit, "", False)
                         modMDI.gfrmMDIMain = Nothing
