@@ -113,7 +113,7 @@ Partial Class frmMDI
                 Try
                     If TypeOf lobjForm Is frmMasters Then
                         CType(lobjForm, frmMasters).GetRefreshData("N", larrFields(4), larrFields(7), larrFields(3), larrFields(6), "", "", "", New RecordSplitter.RecordHelper(lstrMessage), lstrMessage)
-                    ElseIf TypeOf lobjForm Is frmListNetPosition AndAlso Not (lobjForm.Parent IsNot Nothing AndAlso TypeOf lobjForm.Parent.FindForm() Is frmMasters) Then
+                    ElseIf TypeOf lobjForm Is frmListNetPosition AndAlso Not lobjForm.IsDisposed AndAlso Not (lobjForm.Parent IsNot Nothing AndAlso TypeOf lobjForm.Parent.FindForm() Is frmMasters) Then
                         CType(lobjForm, frmListNetPosition).AutoRefreshNetBook(larrFields(4), larrFields(3), larrFields(7), New RecordSplitter.RecordHelper(lstrMessage), lstrMessage)
                     End If
                 Catch ex As Exception
