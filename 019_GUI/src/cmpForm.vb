@@ -731,7 +731,8 @@ Partial Public Class cmpForm
                         ' order is not defined, so the order of menu items is not either.
                         Dim lobjCMenuitem As ToolStripMenuItem = New ToolStripMenuItem(lobjActions.Name, Nothing, AddressOf MyMenuOnClick, CType(CInt(lKeyData), Keys))
                         ' Mono's constructor drops the keys, and Mono's real keys act in every screen of
-                        ' the main window: the item only shows them and keeps them in its Tag.
+                        ' the main window: the item only shows them and keeps them in its Tag, by which
+                        ' ProcessCmdKey runs it in this form alone.
                         lobjCMenuitem.Tag = CType(CInt(lKeyData), Keys)
                         lobjCMenuitem.ShortcutKeyDisplayString = New KeysConverter().ConvertToString(lobjCMenuitem.Tag)
                         lobjContextMenu.Items.Add(lobjCMenuitem)
@@ -814,6 +815,27 @@ Partial Public Class cmpForm
             End Try
         End If
     End Sub
+    ''' <summary>
+    ''' As a form's right-click menu takes its items' keys in Windows Forms: a key that the menu of
+    ''' the focused control, or of a parent of it in this form, shows runs that item before KeyDown
+    ''' (a list that opened its menu holds the form's items merged into its own).
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        Dim lobjControl As Control = Control.FromChildHandle(msg.HWnd)
+        Do While lobjControl IsNot Nothing
+            If lobjControl.ContextMenuStrip IsNot Nothing Then
+                For Each lobjItem As ToolStripMenuItem In lobjControl.ContextMenuStrip.Items.OfType(Of ToolStripMenuItem)()
+                    If TypeOf lobjItem.Tag Is Keys AndAlso CType(lobjItem.Tag, Keys) = keyData AndAlso lobjItem.Enabled Then
+                        lobjItem.PerformClick()
+                        Return True
+                    End If
+                Next
+            End If
+            If lobjControl Is Me Then Exit Do
+            lobjControl = lobjControl.Parent
+        Loop
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
     ''' <summary>
     ''' Column names are matched trimmed and upper-cased, and form names upper-cased. Returns
     ''' Nothing for a blank column name, a missing FormColumnHash or no matching entry.

@@ -65,6 +65,35 @@ Public Class KeyMapMenuTests
     End Sub
 
     ''' <summary>
+    ''' The order book's Market Depth key (F5), which its right-click menu shows, pressed in its list,
+    ''' opens the depth of the book's selected row, a future here, before the book's own F5 (its search).
+    ''' </summary>
+    <Fact>
+    Public Sub TheKeyThatABooksMenuShowsRunsThatItemOnItsRow()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
+            MarketWatchMenuTests.WriteMasters("INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);")
+            Try
+                LoginTests.StartAs(lobjMDI, "trader1")
+                lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F3))
+                Dim lobjBook As frmListOrders = lobjMDI.MdiChildren.OfType(Of frmListOrders)().Single()
+                lobjBook.RefreshForm(OrderEntryTests.FUTURE_BOOK, "")
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                lobjList.SetFocusNSelection(0, True)
+                modMDI.gfrmMarketByPrice = Nothing
+                Dim lobjKey As Message = Message.Create(lobjList.Handle, &H100, New IntPtr(Keys.F5), IntPtr.Zero)
+                If Not lobjList.PreProcessMessage(lobjKey) Then GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjList, {lobjKey})
+                Assert.True(modMDI.gfrmMarketByPrice IsNot Nothing AndAlso modMDI.gfrmMarketByPrice.Is_ScripPresent(1, 2, 600001))
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                GUI.cmpForm.FormsHash = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The trade book's Buy key (F1), pressed in its list, acts on its own selected row, a future of
     ''' BETA, after the order book's right-click menu, whose Buy shows the same key, was shown once.
     ''' </summary>
