@@ -240,6 +240,48 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>A future's market order, its order type chosen in the order window, goes out with no price; a refusal's box is closed.</summary>
+    <Fact>
+    Public Sub AFuturesMarketOrderIsSentWithNoPrice()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Dim lobjTimer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       For Each lobjDialog As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Where(Function(f) f.Modal).ToList
+                                           lobjDialog.Close()
+                                       Next
+                                   End Sub
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES, Function() Future(500325))
+                    modMDI.gstrTransactionPwd = "trader1trans"
+                    modMDI.gfrmMDIMain = New frmMDI
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+                        Dim lobjBookType As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "cboBookType")
+                        lobjBookType.SelectedIndex = lobjBookType.Items.IndexOf(Constants.General.ORDER_TYPE_MKT)
+                        Find(Of Windows.Forms.Control)(lobjForm, "txtVolume").Text = "250"
+                        lobjTimer.Start()
+                        Try
+                            Find(Of Windows.Forms.Button)(lobjForm, "btnSaveOrder").PerformClick()
+                        Catch ex As EntryPointNotFoundException
+                            ' The focus moved back through user32 once the order is sent, missing under Mono.
+                        End Try
+                        Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                        While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) = 0 AndAlso Now < ldteGiveUp
+                            Windows.Forms.Application.DoEvents()
+                        End While
+                    End Using
+                    Assert.Contains("&OEVolume=250&", "&" & lobjRequests.Single(Function(r) r.StartsWith("/AddOrder?")) & "&")
+                End Using
+            Finally
+                lobjTimer.Stop()
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A pending ZALVITRO future of ALPHA in the regular book (Book 1) with its validity, as the order book lists it, and the totals record.</summary>
     Friend Const FUTURE_BOOK As String = "0||2|12~OEID|Exch|Market|OEToken|Book|Use Retn|Symbol|Buy/Sell|Qty|Pending Qty|Price|Client Id~N|S|S|N|S|S|S|S|N|N|N|S" &
         "~40|80|80|60|40|40|80|60|40|80|60|60~1|2|3|4|5|6|7|8|9|10|11|12~4|ZALVITRO|Derivative|600001|1|GFD|ALPHA|Buy|250|250|2000|CLIENT1~||||||||250|250||"

@@ -324,6 +324,7 @@ Partial Public Class BuySellFuturesControl
                 mobjOrderEntry.OrderType = GetOrderTypeId(cboBookType.Text.Trim)
             End If
             mobjOrderEntry.OrderTypeString = cboBookType.Text.Trim
+            mobjOrderEntry.BookType = cboBookType.Text.Trim
             mobjOrderEntry.UserRemarks = txtUserRemarks.Text
 
             If (cboProductType.Text = General.PRODUCT_TYPE_CNC) Then
