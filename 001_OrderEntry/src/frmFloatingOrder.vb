@@ -361,9 +361,12 @@ Public Class frmFloatingOrder
 
         Me.Visible = True
         ctlBuySellControl.SuspendLayout()
+        ' As in Addorder: a row of the other kind is replaced, and its removal shrinks the form to the rows left.
+        Dim lobjSize As System.Drawing.Size = Me.Size
         Try
             ctlBuySellControl.Visible = True
             ctlBuySellControl.EditOrder(pobjOrderInfo)
+            Me.Size = lobjSize
             ctlBuySellControl.ResumeLayout()
         Catch
         End Try

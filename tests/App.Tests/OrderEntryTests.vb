@@ -273,7 +273,8 @@ Public Class OrderEntryTests
 
     ''' <summary>
     ''' Modify in the order book hands the order to the order window: it shows the order's own
-    ''' price, which naming its contract would otherwise reset to 0.
+    ''' price, which naming its contract would otherwise reset to 0, and after an equity's order
+    ''' window the window of the next Modify keeps its height.
     ''' </summary>
     <Fact>
     Public Sub AnOrderOfTheBookOpensForModificationAtItsOwnPrice()
@@ -287,6 +288,12 @@ Public Class OrderEntryTests
                     lobjForm.EditOrder(lobjOrder)
                     Assert.Equal("2390.00", Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text)
                     Assert.Equal("2390.00", OrderOf(lobjForm).Price)
+                    Dim lintHeight As Integer = lobjForm.Height
+                    lobjForm.Hide()
+                    lobjForm.Addorder(New ArrayList From {New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .BackOfficeId = "CLIENT1", .BuySellIndicator = Constants.General.BUY}})
+                    lobjForm.Hide()
+                    lobjForm.EditOrder(lobjOrder)
+                    Assert.Equal(lintHeight, lobjForm.Height)
                 End Using
             Finally
                 modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
