@@ -621,6 +621,9 @@ Partial Public Class frmUserStocks
     ''' this and in that order, because they refer to Qty and to areas 0 and 1.
     ''' </summary>
     Private Sub CreateChart(ByVal Precord As RecordSplitter.RecordHelper)
+        ' As in InitializeComponent: a chart setting that Mono's charting lacks (legends, annotations,
+        ' an area's position) is skipped, and the list's refresh goes on.
+        On Error Resume Next
 
         Chart1.BackColor = Color.FromArgb(1, 223, 233, 245)
 
@@ -689,6 +692,7 @@ Partial Public Class frmUserStocks
     End Sub
 
     Private Sub CreateProfitChart()
+        On Error Resume Next
 
         If ctlInheritedList.GetItemCount = 0 Then
             Exit Sub
@@ -764,6 +768,7 @@ Partial Public Class frmUserStocks
     End Sub
 
     Private Sub CreatelossChart()
+        On Error Resume Next
         If ctlInheritedList.GetItemCount = 0 Then
             Exit Sub
         End If
@@ -1127,7 +1132,8 @@ Partial Public Class frmUserStocks
             Dim intTokenIndex, intPriceIndex, intVolIndex As Integer
             Dim lstOrder As ArrayList
             Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-            strExchangeId = modMDI.gobjUtilityEMS.GetExchangeId(Me.cboExchange)
+            ' cboExchange holds symbols: a holding is sold on ZALVITRO, under which the list subscribes it.
+            strExchangeId = EX_ZALVITRO_VALUE
             intTokenIndex = ctlInheritedList.GetColumnIndex("TOKEN")
             intPriceIndex = ctlInheritedList.GetColumnIndex("CMP")
             intVolIndex = ctlInheritedList.GetColumnIndex("NET AVAILABLE")
@@ -1184,6 +1190,8 @@ Partial Public Class frmUserStocks
             _objCashOrderInfo.Price = pstrPrice
             _objCashOrderInfo.Volume = pstrVolume
             _objCashOrderInfo.BuySellIndicator = SELL_VALUE
+            ' A holding's sell: the order window keeps its quantity and client.
+            _objCashOrderInfo.DPOrder = True
 
             _objCashOrderInfo.Symbol = _objCashOrderInfo.SecurityInfo.Symbol
             _objCashOrderInfo.Series = _objCashOrderInfo.SecurityInfo.Series
@@ -1233,9 +1241,8 @@ Partial Public Class frmUserStocks
                         ' up by one instead. Example with two rows and all four columns: row 0
                         ' fills 0..8, row 1 fills 9..17, and NUMBEROFRECORDS lands at 18.
                         myarr(CounterAsignBuy + _indxCount) = "OEDestination" + CounterAsignBuy.ToString
-                        ' Every row uses the exchange taken from cboExchange; the exchange of each
-                        ' row's token is not looked at.
-                        myarr1(CounterAsignBuy + _indxCount) = modMDI.gobjUtilityEMS.GetExchangeId(cboExchange)
+                        ' Every row is sold on ZALVITRO, as the Sell button sells it.
+                        myarr1(CounterAsignBuy + _indxCount) = EX_ZALVITRO_VALUE
                         _indxCount = _indxCount + 1
 
                         myarr(CounterAsignBuy + _indxCount) = "OEMarket" + CounterAsignBuy.ToString

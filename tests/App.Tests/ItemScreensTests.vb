@@ -70,9 +70,11 @@ Public Class ItemScreensTests
     End Sub
 
     ''' <summary>
-    ''' My Home's User Stocks lists the client's holdings after two delivery buys; its Sell in
-    ''' ZALVITRO At Market asks for a checked stock, then sells the checked one's quantity at market, not the selected row's,
-    ''' which the server holds no more.
+    ''' My Home's User Stocks lists the client's holdings after two delivery buys, and My Margins
+    ''' beside it lists its rows (the holdings' chart, which Mono's charting half builds, stopped
+    ''' the page's refresh before); its Sell button opens the sell of the checked holding for its Net
+    ''' Available; its Sell in ZALVITRO At Market asks for a checked stock, then sells the checked
+    ''' one's quantity at market, not the selected row's, which the server holds no more.
     ''' </summary>
     <Fact>
     Public Sub MyHomesUserStocksListsTheHoldingsAndSellsACheckedOneAtMarket()
@@ -84,13 +86,23 @@ Public Class ItemScreensTests
                 For Each lstrToken As String In {"500325", "500112"}
                     modMDI.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {lstrToken, "1", "1", "5", "0", "", ""})
                 Next
-                ' The user's layout: User Stocks alone.
-                IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, "1", "MyHomePageFormsSeq.txt"), {"", ",,,User Stocks,"})
+                ' The user's layout: User Stocks and My Margins.
+                IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, "1", "MyHomePageFormsSeq.txt"), {"", ",,,User Stocks,User Margin"})
                 Dim lobjHome As Form = Item(lobjMDI, "Myhome")
                 Dim lobjStocks As frmUserStocks = CType(lobjHome.Controls.Find("frmUserStocks", True).Single(), frmUserStocks)
                 Dim lobjList As InheritedList.InheritedVirtualListfast = lobjStocks.ctlInheritedList
                 Dim Holding As Func(Of String, Integer) = Function(pstrSymbol) Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItem(i).SubItems(lobjList.GetColumnIndex("Stock Name")).Text = pstrSymbol).DefaultIfEmpty(-1).Single()
                 Assert.True(Holding("ALPHA") >= 0 AndAlso Holding("BETA") >= 0)
+                Dim lobjMargins As ListView = Find(Of ListView)(lobjHome, "lvwMarginDetails")
+                Dim ldteListed As Date = Now.AddSeconds(10)
+                While lobjMargins.Items.Count = 0 AndAlso Now < ldteListed
+                    Application.DoEvents()
+                End While
+                Assert.NotEmpty(lobjMargins.Items)
+                lobjList.CheckObject(lobjList.GetModelObject(Holding("BETA")))
+                Assert.Null(AdminTests.MessageOf(Sub() lobjStocks.btnSquareOff.PerformClick()))
+                Assert.Equal({"BETA", CStr(lobjList.GetItemAt(Holding("BETA"), lobjList.GetColumnIndex("Net Available")))}, {"txtSymbol", "txtVolume"}.Select(Function(n) modMDI.gfrmFloatingOrder.Controls.Find(n, True)(0).Text))
+                lobjList.UncheckObject(lobjList.GetModelObject(Holding("BETA")))
                 Dim lobjSell As ToolStripItem = lobjStocks.ContextMenuStrip.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Sell in ZALVITRO At Market")
                 Assert.Contains("Please select a Stock to Sell", AdminTests.MessageOf(Sub() lobjSell.PerformClick()))
                 ' As the user checks a row and clicks another one: the checked one is sold.
@@ -106,6 +118,8 @@ Public Class ItemScreensTests
                 Assert.Contains("BETA", lstrHoldings)
                 Assert.DoesNotContain("ALPHA", lstrHoldings)
             Finally
+                If modMDI.gfrmFloatingOrder IsNot Nothing Then modMDI.gfrmFloatingOrder.Dispose()
+                modMDI.gfrmFloatingOrder = Nothing
                 modMDI.gfrmMDIMain = Nothing
                 modMDI.gobjKeyMapController = Nothing
                 GUI.cmpForm.FormColumnHash = Nothing
