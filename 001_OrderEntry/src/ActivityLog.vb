@@ -542,7 +542,7 @@ Partial Public Class frmListActivityLog
     Private Sub PopulateOrderNameLocationMapColl()
         mobjOrderNameLocationMap = New Hashtable
         mobjOrderNameLocationMap.Add("Exchange".ToUpper(), 3)
-        mobjOrderNameLocationMap.Add("Market".ToUpper(), 4)
+        mobjOrderNameLocationMap.Add("Market".ToUpper(), 71)
         mobjOrderNameLocationMap.Add("Book Type".ToUpper(), 9)
         mobjOrderNameLocationMap.Add("Duration".ToUpper(), 66)
         mobjOrderNameLocationMap.Add("Symbol".ToUpper(), 55)
@@ -775,11 +775,12 @@ Partial Public Class frmListActivityLog
     ''' <summary>
     ''' A live line's value as the server's list shows it after a Refresh. The trade line carries the
     ''' exchange's and market's ids (Segment reads the market's id as its own), the side's value (1
-    ''' buy) and the price in paise, as the trade book's live row reads them (TradeLinePrice); a
-    ''' price then gets the two decimals of AdjustAvgPrcDecimal, but in the currency market.
+    ''' buy) and the price in paise, as the trade book's live row reads them (TradeLinePrice); an
+    ''' order line its market's name in field 71, as the order book reads it. A price then gets the
+    ''' two decimals of AdjustAvgPrcDecimal, but in the currency market.
     ''' </summary>
     Private Function ListedValue(ByVal pobjRecordHelper As RecordHelper, ByVal pblnTrade As Boolean, ByVal pstrColumn As String, ByVal pstrValue As String) As String
-        Dim lstrMarket As String = pobjRecordHelper.getField(0, 4)
+        Dim lstrMarket As String = pobjRecordHelper.getField(0, If(pblnTrade, 4, 71))
         If pblnTrade Then
             Select Case pstrColumn
                 Case "EXCHANGE" : Return gobjUtilityEMS.GetExchangeString(pstrValue)

@@ -109,9 +109,10 @@ Public Class LiveOrdersTests
 
     ''' <summary>
     ''' The Activity Log, opened by the main window beside the live order book and listing an order,
-    ''' lists a market buy's order and trade lines as the server lists them after its Refresh: the
-    ''' exchange, market and segment by name, BUY, the price in rupees with two decimals, and the
-    ''' back-office id as the User.
+    ''' lists a market buy's order and trade lines, and a currency future's resting buy, as the server
+    ''' lists them after its Refresh: the exchange, market and segment by name, BUY, the price in
+    ''' rupees with two decimals (the currency market's as the server gives it), and the back-office
+    ''' id as the User.
     ''' </summary>
     <Fact>
     Public Sub TheActivityLogsLiveRowsReadAsAfterARefresh()
@@ -120,8 +121,8 @@ Public Class LiveOrdersTests
             ScripChoicesTests.LogInOnMasters("1^1^1^1")
             frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
             modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
-            Dim Place As Func(Of String, String) = Function(pstrPrice) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", pstrPrice, "", ""})).getFieldByName(5, "OEOrderNumber", 1)
-            Dim lstrListed As String = Place("100")
+            Dim Place As Func(Of String, String, String, String) = Function(pstrToken, pstrVolume, pstrPrice) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {pstrToken, "1", "1", pstrVolume, pstrPrice, "", ""})).getFieldByName(5, "OEOrderNumber", 1)
+            Dim lstrListed As String = Place("500325", "3", "100"), lstrFuture As String = ""
             Try
                 WithLiveOrderBook(Sub(lobjBook, lobjOrders, Listed)
                                       modMDI.gfrmMDIMain.OpenScreen("frmListActivityLog")
@@ -129,16 +130,17 @@ Public Class LiveOrdersTests
                                       Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjLog.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                                       Dim lobjRefresh As Button = CType(lobjLog.Controls.Find("btnFind", True)(0), Button)
                                       Listed(Function() lobjRefresh.Enabled AndAlso lobjList.GetItemCount > 0)
-                                      Dim lstrOrderNumber As String = Place("0")
-                                      Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Order No")) = lstrOrderNumber).Select(Function(i) String.Join("|", Enumerable.Range(0, lobjList.Columns.Count).Select(Function(c) (lobjList.GetItemAt(i, c) & "").Trim))).OrderBy(Function(r) r).ToArray
-                                      Assert.True(Listed(Function() Rows().Length = 2), "The order's and trade's lines are not listed")
+                                      Dim lstrOrderNumber As String = Place("500325", "3", "0")
+                                      lstrFuture = Place("420003", "1000", "80")
+                                      Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) {lstrOrderNumber, lstrFuture}.Contains(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Order No")))).Select(Function(i) String.Join("|", Enumerable.Range(0, lobjList.Columns.Count).Select(Function(c) (lobjList.GetItemAt(i, c) & "").Trim))).OrderBy(Function(r) r).ToArray
+                                      Assert.True(Listed(Function() Rows().Length = 3), "The orders' and trade's lines are not listed")
                                       Dim larrLive() As String = Rows()
                                       lobjRefresh.PerformClick()
                                       Listed(Function() lobjRefresh.Enabled)
                                       Assert.Equal(Rows(), larrLive)
                                   End Sub)
             Finally
-                modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrListed, "", ""})
+                modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEOrderNumber", "", ""}, {lstrListed & "," & lstrFuture, "", ""})
                 modMDI.DisConnectSQLLiteMasters()
             End Try
         End Using
