@@ -241,11 +241,9 @@ Public Class frmGroupUsers
 
             If lstSubUsers.SelectedItems.Count > 0 Then
 
-                For lintValue = 0 To lstSubUsers.SelectedItems.Count - 1
-                    ' Always index 0, because RemoveAt below also takes the item out of
-                    ' SelectedItems, so the next pass sees the next selected item. The loop bound
-                    ' is fixed at the start to the original selection count.
-                    lobjEmployeeItem = CType(lstSubUsers.SelectedItems(0), EmployeeItem)
+                Dim lobjSelectedItems As New ArrayList(lstSubUsers.SelectedItems)
+                For lintValue = 0 To lobjSelectedItems.Count - 1
+                    lobjEmployeeItem = CType(lobjSelectedItems(lintValue), EmployeeItem)
                     lintCount = lstSubUsers.Items.IndexOf(lobjEmployeeItem)
                     mstrSubUserUSId = lobjEmployeeItem.USId
                     ' On a duplicate the sub exits mid-loop. Items moved in earlier passes stay
@@ -290,8 +288,9 @@ Public Class frmGroupUsers
         lstSubUsers.DisplayMember = "Text"
         If lstRemoveSubUsers.SelectedItems.Count > 0 Then
 
-            For lintValue = 0 To lstRemoveSubUsers.SelectedItems.Count - 1
-                lobjEmployeeItem = CType(lstRemoveSubUsers.SelectedItems(0), EmployeeItem)
+            Dim lobjSelectedItems As New ArrayList(lstRemoveSubUsers.SelectedItems)
+            For lintValue = 0 To lobjSelectedItems.Count - 1
+                lobjEmployeeItem = CType(lobjSelectedItems(lintValue), EmployeeItem)
                 lintCount = lstRemoveSubUsers.Items.IndexOf(lobjEmployeeItem)
                 mstrSubUserUSId = lobjEmployeeItem.USId 'gets the user id.
                 ' Moving back checks lstSubUsers, so a user already shown as a member is not

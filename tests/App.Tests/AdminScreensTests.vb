@@ -50,7 +50,8 @@ Public Class AdminScreensTests
 
     ''' <summary>
     ''' The unassigned users of the chosen group come as named fields from record 3: all that are
-    ''' selected go to the users to be added in one click of Add, and back in one click of Remove.
+    ''' selected go to the users to be added in one click of Add, and back in one click of Remove;
+    ''' so do the selected members to the members to be removed with Remove and back with Back.
     ''' </summary>
     <Fact>
     Public Sub AllSelectedUsersAreAddedAndRemovedInOneClick()
@@ -76,6 +77,19 @@ Public Class AdminScreensTests
             CType(lobjForm.Controls.Find("btnRemoveUser", True)(0), Button).PerformClick()
             Assert.Empty(lobjToAdd.Items)
             Assert.Equal({"CLIENT1", "CLIENT4", "CLIENT3"}, lobjIds(lobjUsers))
+            Dim lobjMembers As ListBox = CType(lobjForm.Controls.Find("lstSubUsers", True)(0), ListBox)
+            Dim lobjToRemove As ListBox = CType(lobjForm.Controls.Find("lstRemoveSubUsers", True)(0), ListBox)
+            CType(lobjForm.Controls.Find("btnSubUsersFind", True)(0), Button).PerformClick()
+            lobjMembers.SetSelected(0, True)
+            lobjMembers.SetSelected(1, True)
+            CType(lobjForm.Controls.Find("btnRemove", True)(0), Button).PerformClick()
+            Assert.Equal({"CLIENT1", "CLIENT4"}, lobjIds(lobjToRemove))
+            Assert.Equal({"CLIENT3"}, lobjIds(lobjMembers))
+            lobjToRemove.SetSelected(0, True)
+            lobjToRemove.SetSelected(1, True)
+            CType(lobjForm.Controls.Find("btnBack", True)(0), Button).PerformClick()
+            Assert.Empty(lobjToRemove.Items)
+            Assert.Equal({"CLIENT3", "CLIENT1", "CLIENT4"}, lobjIds(lobjMembers))
         End Using
     End Sub
 
