@@ -83,7 +83,7 @@ namespace BrokerServer
             List<Dictionary<string, string>> lobjPositions = PositionRows(lstrUser);
             decimal ldecExposureTrades = lobjPositions.Sum(p => Math.Abs(Number(p["C/F Qty"])) * Number(p["CMP"])), ldecExposureOrders = larrPending.Sum();
             decimal ldecRealised = lobjPositions.Sum(p => Number(p["P/L"])), ldecUnrealised = lobjPositions.Sum(p => Number(p["M2M"]));
-            decimal ldecUsed = Used(lstrUser, null), ldecLimit = Number(Field(mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == lstrUser) ?? Store.NewRow(), "RLLimit"));
+            decimal ldecUsed = Used(lstrUser, null), ldecLimit = LimitOf(mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == lstrUser) ?? Store.NewRow());
             decimal[] larrFigures = {
                 larrTraded[0], larrTraded[1], larrTraded[2], larrTraded[3], larrPending[0], larrPending[1], larrPending[2], larrPending[3], ldecUsed,
                 ldecExposureTrades + ldecExposureOrders, ldecExposureTrades, ldecExposureOrders,
@@ -344,9 +344,9 @@ namespace BrokerServer
                 lobjRow["Trading Member"] = Field(lobjMember, "USBackOfficeId");
                 lobjRow["Name"] = (Field(lobjMember, "USFirstName") + " " + Field(lobjMember, "USLastName")).Trim();
                 lobjRow["Collateral"] = Text(mobjStore.Table("UserDeposit").Where(d => Field(d, "UDUSID") == Field(lobjLimit, "RLUSID")).Sum(d => Number(Field(d, "UDDeposit"))));
-                lobjRow["Limit"] = Field(lobjLimit, "RLLimit");
+                lobjRow["Limit"] = Text(LimitOf(lobjLimit));
                 lobjRow["Used"] = Text(ldecUsed);
-                lobjRow["Available"] = Text(Number(Field(lobjLimit, "RLLimit")) - ldecUsed);
+                lobjRow["Available"] = Text(LimitOf(lobjLimit) - ldecUsed);
                 lobjRows.Add(lobjRow);
             }
             return BrokerServer.Answer.Table("", new[] { "Member Type", "Group", "Trading Member", "Name", "Collateral", "Limit", "Used", "Available" }, lobjRows);

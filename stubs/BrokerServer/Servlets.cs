@@ -318,8 +318,18 @@ namespace BrokerServer
             Dictionary<string, string> lobjLimit = mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == pobjUser["USID"]);
             if (lobjLimit == null || pstrSide != "1") return null;
             decimal ldecValue = pdecVolume * (pdecPrice > 0 ? pdecPrice : Number(pobjContract["LastPrice"]));
-            decimal ldecAvailable = Number(Field(lobjLimit, "RLLimit")) - Used(pobjUser["USID"], pobjReplaced);
+            decimal ldecAvailable = LimitOf(lobjLimit) - Used(pobjUser["USID"], pobjReplaced);
             return ldecValue > ldecAvailable ? "Order value " + Text(ldecValue) + " exceeds the available limit " + Text(ldecAvailable) : null;
+        }
+
+        /// <summary>
+        /// A limit's amount: the Total Turnover Limit that Add Limits posts (RLTurnoverLimit, in
+        /// hundredths, the screen's AMOUNT_FACTOR), else (none, or the screen's zero) the seed's RLLimit.
+        /// </summary>
+        static decimal LimitOf(Dictionary<string, string> pobjLimit)
+        {
+            decimal ldecTurnover = Number(Field(pobjLimit, "RLTurnoverLimit")) / 100;
+            return ldecTurnover > 0 ? ldecTurnover : Number(Field(pobjLimit, "RLLimit"));
         }
 
         /// <summary>
@@ -539,9 +549,9 @@ namespace BrokerServer
                 lobjRow["Key"] = Field(lobjOwner, "USBackOfficeId") + "^" + Field(lobjOwner, "USLoginId");
                 lobjRow["Exchange"] = Field(lobjLimit, "RLExchange");
                 lobjRow["Market"] = Field(lobjLimit, "RLMarket");
-                lobjRow["Limit"] = Field(lobjLimit, "RLLimit");
+                lobjRow["Limit"] = Text(LimitOf(lobjLimit));
                 lobjRow["Used"] = Text(ldecUsed);
-                lobjRow["Available"] = Text(Number(Field(lobjLimit, "RLLimit")) - ldecUsed);
+                lobjRow["Available"] = Text(LimitOf(lobjLimit) - ldecUsed);
                 lobjRows.Add(lobjRow);
             }
             return BrokerServer.Answer.Table("", new[] { "USERID", "Key", "Exchange", "Market", "Limit", "Used", "Available" }, lobjRows);

@@ -1,8 +1,8 @@
 // Stand-in for the broker's server (not part of the product): the market statistics, computed from
 // the contracts and the trades. A contract's ClosePrice, HighPrice and LowPrice are the previous day's,
 // its OpenPrice today's opening price unless a trade came first today; today's high and low span the
-// open, today's trades and the last price; volume and value are the sums of today's trades; the 52
-// weeks before today are the earlier days' trades and the previous day's high and low. Top gainers (losers): last price
+// open, today's trades and the last price; volume and value are those of today's trades bought or
+// sold, whichever is the larger, so that a trade counts once; the 52 weeks before today are the earlier days' trades and the previous day's high and low. Top gainers (losers): last price
 // above (below) the previous close, by the change in per cent; most active by volume (value): today's
 // trades; gapping up (down) today: the open above the previous high (below the previous low); stocks
 // gaining (losing) momentum: the last price above (below) today's open, by the change from it; bullish
@@ -83,9 +83,11 @@ namespace BrokerServer
                 List<Dictionary<string, string>> lobjTrades = mobjStore.Table("Trade")
                     .Where(t => t["TRToken"] == lobjContract["Token"] && t["TRSource"] == lobjContract["Exchange"] && Field(t, "TRMarket") == lobjContract["Market"]).OrderBy(t => TradeTime(t)).ToList();
                 List<Dictionary<string, string>> lobjToday = lobjTrades.Where(t => TradeTime(t).Date == DateTime.Today).ToList();
+                // A row a side: a trade between two users is a buy and a sell, counted once as the larger side.
+                ILookup<bool, Dictionary<string, string>> lobjSides = lobjToday.ToLookup(t => t["TRBuySellIndicator"] == "1");
                 Day lobjDay = new Day { Contract = lobjContract, Last = Number(lobjContract["LastPrice"]), Close = Number(Field(lobjContract, "ClosePrice")),
                     PreviousHigh = Number(Field(lobjContract, "HighPrice")), PreviousLow = Number(Field(lobjContract, "LowPrice")),
-                    Volume = lobjToday.Sum(t => Number(t["TRVolume"])), Value = lobjToday.Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"])) };
+                    Volume = new[] { true, false }.Max(b => lobjSides[b].Sum(t => Number(t["TRVolume"]))), Value = new[] { true, false }.Max(b => lobjSides[b].Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]))) };
                 lobjDay.Open = lobjToday.Count > 0 ? Number(lobjToday[0]["TRPrice"]) : Number(Field(lobjContract, "OpenPrice"));
                 List<decimal> lobjPrices = lobjToday.Select(t => Number(t["TRPrice"])).Concat(new[] { lobjDay.Open, lobjDay.Last }).Where(p => p > 0).ToList();
                 lobjDay.High = lobjPrices.DefaultIfEmpty().Max();

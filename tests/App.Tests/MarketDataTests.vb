@@ -143,10 +143,10 @@ Public Class MarketDataTests
     ''' <summary>
     ''' Most Active by Volume, opened by its item on the server stand-in, lists of ZALVITRO's equities
     ''' traded today (ALPHA at 2450, BETA at 810.5, GAMMA at 3980.75) only those whose last price lies
-    ''' within the price band it posts: 500 to 1000 is BETA alone.
+    ''' within the price band it posts: 500 to 1000 is BETA alone. A trade, bought and sold, counts once.
     ''' </summary>
     <Fact>
-    Public Sub MostActiveByVolumeListsOnlyTheScripsWithinItsPriceBand()
+    Public Sub MostActiveByVolumeCountsATradeOnceAndListsOnlyTheScripsWithinItsPriceBand()
         Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db")
             AdminTests.OnStandInsMastersAsAdmin(Sub(lobjMDI)
                     For Each lstrToken As String In {"500325", "500112", "532540"}
@@ -173,6 +173,18 @@ Public Class MarketDataTests
                     CType(Box("cboMarket"), ComboBox).SelectedIndex = CType(Box("cboMarket"), ComboBox).FindStringExact("Equity")
                     CType(Box("btnFind"), Button).PerformClick()
                     Assert.Equal({"ALPHA", "BETA", "GAMMA"}, Listed(3).OrderBy(Function(s) s))
+                    ' A trade of 2 ALPHA, a buy and a sell, adds 2 to its volume, not 4.
+                    Dim Volume As Func(Of Decimal) = Function() CDec(lobjRows.GetItemAt(Array.IndexOf(Listed(3), "ALPHA"), Array.IndexOf(lobjRows.GetColumnHeaders(), "MVOVolumeTradedToday")))
+                    Dim ldecBefore As Decimal = Volume()
+                    For Each lstrSide As String In {"1", "2"}
+                        DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", lstrSide, "2", "0", "", ""})
+                    Next
+                    CType(Box("btnFind"), Button).PerformClick()
+                    Dim ldteCounted As Date = Now.AddSeconds(10)
+                    While Volume() = ldecBefore AndAlso Now < ldteCounted
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal(ldecBefore + 2, Volume())
                     Box("tbLow").Text = "500"
                     Box("tbhigh").Text = "1000"
                     CType(Box("btnFind"), Button).PerformClick()
