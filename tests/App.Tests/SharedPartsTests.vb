@@ -98,4 +98,43 @@ Public Class SharedPartsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The Contracts and ZALVITRO Contracts items' screens show a future's expiry, which the server
+    ''' answers in seconds, as the date the masters give it, in the list their search fills and in the
+    ''' details of the contract picked there.
+    ''' </summary>
+    <Fact>
+    Public Sub TheContractsScreensShowTheExpiryAsADate()
+        Using lobjFolder As New RunnerFolder()
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
+                        "INSERT INTO Contracts VALUES (500325, 500325, 'FUTSTK', 'ALPHA', 1830124800, '30 Dec 2027', -1, 'XX', 250, 5, 'ALPHA', 0, 0, 1, 1);" &
+                        "INSERT INTO ZALVITROContracts VALUES (600011, 600011, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600011', 1, 1, 5, 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+            Using lobjMDI As New frmMDI
+                Try
+                    LoginTests.ShowWithoutLogin(lobjMDI)
+                    For Each larrItem() As String In {({"Contracts", "txtNCNExpiryDate"}), ({"ZALVITROContracts", "txtBCNExpiryDate"})}
+                        GetType(frmMDI).GetMethod("mnu_" & larrItem(0) & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                        Using lobjForm As Form = lobjMDI.MdiChildren.Single()
+                            lobjForm.Controls.Find("txtSymbol", True).Single().Text = "ALPHA"
+                            CType(lobjForm.Controls.Find("btnFind", True).Single(), Button).PerformClick()
+                            Dim lobjItem As ListViewItem = CType(lobjForm.Controls.Find("lstContract", True).Single(), ListView).Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(2).Text = "FUTSTK")
+                            lobjItem.Selected = True
+                            CType(lobjForm.Controls.Find("btnGetSelectedContract", True).Single(), Button).PerformClick()
+                            Assert.Equal({"30 Dec 2027", "30 Dec 2027"}, {lobjItem.SubItems(3).Text, lobjForm.Controls.Find(larrItem(1), True).Single().Text})
+                        End Using
+                    Next
+                Finally
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
 End Class
