@@ -145,6 +145,10 @@ Partial Class frmMDI
                             End If
                         Next
                     End If
+                    ' My Home's User Stocks subscribe to their holdings' depth themselves: their CMP follows it, Refresh MTM or not.
+                    For Each lobjHome As frmMasters In Application.OpenForms.OfType(Of frmMasters)().ToArray()
+                        lobjHome.RefreshCMPInUserStocks(pstrMessage)
+                    Next
                 Case MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT, MessageIdentifiers.MESSAGE_OPEN_INTEREST_TEXT
                     If gfrmMarketWatch IsNot Nothing Then
                         For Each lobjWatch As frmMultiLegMW In gfrmMarketWatch.ToArray()

@@ -1099,6 +1099,10 @@ Public Class frmMasters
 
         End Try
     End Sub
+
+    Public Sub RefreshCMPInUserStocks(ByVal pstrMessage As String)
+        If Not Me.mobjfrmDP Is Nothing Then Me.mobjfrmDP.UpdateCMP(pstrMessage)
+    End Sub
 #End Region
 
 #Region "Form Configuration"

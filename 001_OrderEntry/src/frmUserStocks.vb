@@ -1105,6 +1105,30 @@ Partial Public Class frmUserStocks
     End Sub
 
     ''' <summary>
+    ''' A depth message (code 60) of a key that ListMargin opened, Token^Exchange^Market (fields 4,
+    ''' 2, 3), sets its holdings' CMP to the last price (field 8), their CURR. VALUE and P/L as
+    ''' ReadFileAndSetValues computes them, and the totals row's P/L.
+    ''' </summary>
+    Public Sub UpdateCMP(ByVal pstrBroadCastMsg As String)
+        Try
+            Dim larrFields() As String = pstrBroadCastMsg.Split("|"c)
+            If mobjTotalTokenColl Is Nothing OrElse Not mobjTotalTokenColl.Contains(larrFields(4) & "^" & modMDI.gobjUtilityEMS.GetExchangeString(larrFields(2)) & "^" & larrFields(3)) Then Exit Sub
+            For intRowIndex As Integer = 0 To ctlInheritedList.GetItemCount - If(ctlInheritedList.IsTotalIncluded, 2, 1)
+                If ctlInheritedList.GetItemAt(intRowIndex, ctlInheritedList.GetColumnIndex("Token")) = larrFields(4) Then
+                    Dim _decQty As Decimal = CDec(ctlInheritedList.GetItemAt(intRowIndex, ctlInheritedList.GetColumnIndex("Net Available")))
+                    ctlInheritedList.SetModifiedValueToRecord(larrFields(8), intRowIndex, ctlInheritedList.GetColumnIndex("CMP"), False, True)
+                    ctlInheritedList.SetModifiedValueToRecord(CDec(larrFields(8)) * _decQty, intRowIndex, ctlInheritedList.GetColumnIndex("CURR. VALUE"), False, True)
+                    ctlInheritedList.SetModifiedValueToRecord(CDec(larrFields(8)) * _decQty - CDec(ctlInheritedList.GetItemAt(intRowIndex, ctlInheritedList.GetColumnIndex("Bought Price"))) * _decQty, intRowIndex, ctlInheritedList.GetColumnIndex("P/L"), False, True)
+                    ctlInheritedList.RefreshRow(intRowIndex)
+                End If
+            Next
+            CalculateAndSetTotalofProfitLoss()
+        Catch ex As Exception
+            Logger.WriteLog("Error in frmUserStocks UpdateCMP " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Every name returns Nothing.
     ''' </summary>
     Public Function GetValue(ByVal pstrName As String) As Object Implements IBaseForm.GetValue
