@@ -1013,8 +1013,8 @@ Partial Public Class frmUserStocks
     End Sub
 
     ''' <summary>
-    ''' A key is "token^exchangeId^market". It is turned into "token^exchangeName^market" before
-    ''' use, and fewer than three parts throws and is logged.
+    ''' A key is "token^exchangeId^market", as the depth messages key their scrips; fewer than
+    ''' three parts throws and is logged.
     ''' </summary>
     Private Sub SendOpenMsgForNewRecord(ByVal pstrKey As String, Optional ByVal pstrNSEToken As String = "", Optional ByVal pstrZALVITROToken As String = "")
         Try
@@ -1028,7 +1028,7 @@ Partial Public Class frmUserStocks
                 Exit Sub
             End If
 
-            strActualKey = strToken & "^" & modMDI.gobjUtilityEMS.GetExchangeString(strExchangeId) & "^" & strMarketId
+            strActualKey = strToken & "^" & strExchangeId & "^" & strMarketId
 
             If mobjTokenColl_For_OPENMBP Is Nothing Then
                 mobjTokenColl_For_OPENMBP = New Collections.ArrayList
@@ -1112,7 +1112,7 @@ Partial Public Class frmUserStocks
     Public Sub UpdateCMP(ByVal pstrBroadCastMsg As String)
         Try
             Dim larrFields() As String = pstrBroadCastMsg.Split("|"c)
-            If mobjTotalTokenColl Is Nothing OrElse Not mobjTotalTokenColl.Contains(larrFields(4) & "^" & modMDI.gobjUtilityEMS.GetExchangeString(larrFields(2)) & "^" & larrFields(3)) Then Exit Sub
+            If mobjTotalTokenColl Is Nothing OrElse Not mobjTotalTokenColl.Contains(larrFields(4) & "^" & larrFields(2) & "^" & larrFields(3)) Then Exit Sub
             For intRowIndex As Integer = 0 To ctlInheritedList.GetItemCount - If(ctlInheritedList.IsTotalIncluded, 2, 1)
                 If ctlInheritedList.GetItemAt(intRowIndex, ctlInheritedList.GetColumnIndex("Token")) = larrFields(4) Then
                     Dim _decQty As Decimal = CDec(ctlInheritedList.GetItemAt(intRowIndex, ctlInheritedList.GetColumnIndex("Net Available")))
