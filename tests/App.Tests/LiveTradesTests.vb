@@ -109,10 +109,7 @@ Public Class LiveTradesTests
                                     Application.DoEvents()
                                 End While
                                 ' The trade stream's line comes to the page with the download's relisting.
-                                For lintPass As Integer = 1 To 100
-                                    Application.DoEvents()
-                                    Threading.Thread.Sleep(20)
-                                Next
+                                WaitForTheTickersTrade(lobjMDI)
                                 Assert.Equal(1, Rows())
                                 Dim lstrExpected As String = ServersAlphaPosition()
                                 CType(lobjPage.Controls.Find("btnRefresh", True).Single, Button).PerformClick()
@@ -127,14 +124,12 @@ Public Class LiveTradesTests
     <Fact>
     Public Sub ASelfUsersPendingOrdersAreListedInMyHomesOrderBook()
         WithSelfTradeStream(Sub(lobjMDI)
-                                Dim lobjNumbers As New List(Of String)
+                                Dim lobjNumbers As New List(Of String), lobjOrder As RecordSplitter.RecordHelper = Nothing
                                 For Each lstrPrice As String In {"1000", "1100"}
-                                    lobjNumbers.Add(New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", lstrPrice, "", ""})).getFieldByName(5, "OEOrderNumber", 1))
+                                    lobjOrder = New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", lstrPrice, "", ""}))
+                                    lobjNumbers.Add(lobjOrder.getFieldByName(5, "OEOrderNumber", 1))
                                 Next
-                                For lintPass As Integer = 1 To 100
-                                    Application.DoEvents()
-                                    Threading.Thread.Sleep(20)
-                                Next
+                                WaitUntilStored(CLng(lobjOrder.getFieldByName(5, "OEID", 1)))
                                 Dim lstrFolder As String = IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId))
                                 IO.Directory.CreateDirectory(lstrFolder)
                                 IO.File.WriteAllLines(IO.Path.Combine(lstrFolder, "MyHomePageFormsSeq.txt"), {"", ",,Order Book,,"})
@@ -185,10 +180,7 @@ Public Class LiveTradesTests
                                 modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
                                 modMDI.DownloadZALROROMarginPositions()
                                 ' The trade stream's line of the trade is spent before the login's end.
-                                For lintPass As Integer = 1 To 100
-                                    Application.DoEvents()
-                                    Threading.Thread.Sleep(20)
-                                Next
+                                WaitForTheTickersTrade(lobjMDI)
                                 GetType(frmMDI).GetMethod("DownloadNetPositions", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                                 lobjMDI.OpenScreen("frmListNetPosition")
                                 Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
@@ -234,6 +226,33 @@ Public Class LiveTradesTests
                 End Try
             End Sub)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Waits, 10 s at most, until the local store holds the user's orders up to OEID plngId, as the
+    ''' order stream's lines have them fetched there.
+    ''' </summary>
+    Friend Shared Sub WaitUntilStored(ByVal plngId As Long)
+        Dim ldteGiveUp As Date = Now.AddSeconds(10)
+        While Now < ldteGiveUp
+            SyncLock modMDI.gobjTransactionConn
+                If ZALRORO.Order.GetMAXId(modMDI.gobjTransactionConn) >= plngId Then Exit While
+            End SyncLock
+            Application.DoEvents()
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Waits, 10 s at most, until the main window's trade stream has spent a trade's line: its trade
+    ''' ticker shows the trade, after the line's downloads and the books' relisting.
+    ''' </summary>
+    Private Shared Sub WaitForTheTickersTrade(ByVal pobjMDI As frmMDI)
+        Dim lobjTicker As StatusStrip = CType(pobjMDI.Controls("sbarTradeTicker"), StatusStrip)
+        Dim ldteGiveUp As Date = Now.AddSeconds(10)
+        While lobjTicker.Items.Count = 0 AndAlso Now < ldteGiveUp
+            Application.DoEvents()
+        End While
+        Application.DoEvents()
     End Sub
 
     ''' <summary>

@@ -116,7 +116,8 @@ Public Class SelfSessionTests
                                                 Dim lstrNumber As String = lobjOrder.getFieldByName(5, "OEOrderNumber", 1)
                                                 lobjMDI.OpenScreen("frmMasters")
                                                 modMDI.gobjGetDataForStocks.GetDataFromServer("DeleteOrder", {"OEID", "", ""}, {lobjOrder.getFieldByName(5, "OEID", 1), "", ""})
-                                                Pause()
+                                                ' The cancelled order comes under a new OEID.
+                                                LiveTradesTests.WaitUntilStored(CLng(lobjOrder.getFieldByName(5, "OEID", 1)) + 1)
                                                 Using lobjTimer As New Timer With {.Interval = 50}
                                                     AddHandler lobjTimer.Tick, Sub()
                                                                                    For Each lobjLogin As frmLogin In Application.OpenForms.OfType(Of frmLogin)().Where(Function(f) f.Visible).ToArray()
@@ -154,20 +155,13 @@ Public Class SelfSessionTests
     End Sub
 
     ''' <summary>
-    ''' A pending buy of 2 ALPHA at 1000 placed at the server, left 2 s for its line to be fetched
-    ''' into the store; the server's answer, the order in record 5.
+    ''' A pending buy of 2 ALPHA at 1000 placed at the server, waited for until its line has it
+    ''' fetched into the store; the server's answer, the order in record 5.
     ''' </summary>
     Private Shared Function PlaceOrder() As RecordSplitter.RecordHelper
         PlaceOrder = New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", "1000", "", ""}))
-        Pause()
+        LiveTradesTests.WaitUntilStored(CLng(PlaceOrder.getFieldByName(5, "OEID", 1)))
     End Function
-
-    Private Shared Sub Pause()
-        For lintPass As Integer = 1 To 100
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Next
-    End Sub
 
     ''' <summary>
     ''' The test user's session on a new transaction database of the stand-in, its tables made by
