@@ -161,6 +161,7 @@ Public Class LiveOrdersTests
                 modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
                 GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                 Try
+                    LiveTradesTests.WaitUntilTheTradeStreamServes()
                     lobjMDI.OpenScreen("frmListOrders")
                     Dim lobjBook As frmListOrders = lobjMDI.MdiChildren.OfType(Of frmListOrders).Single
                     pobjAction(lobjBook, CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast),

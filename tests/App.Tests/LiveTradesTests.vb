@@ -190,6 +190,24 @@ Public Class LiveTradesTests
     End Sub
 
     ''' <summary>
+    ''' The server sends the session's orders and trades from the moment it has read the broadcast
+    ''' connection's heartbeat: a depth asked for on the connection comes back from then on.
+    ''' </summary>
+    Friend Shared Sub WaitUntilTheTradeStreamServes()
+        Dim lblnServed As Boolean
+        Dim Served As SocketConnection.SocketHelper.MessageReceivedEventHandler = Sub(pstrLine) lblnServed = True
+        Dim lstrDepth As String = "|" & modMDI.gobjUtilityLoginDetails.UserId & "|" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.LoginKeyValue & "|500325^1^1~"
+        AddHandler modMDI.gobjReceiveSocket.MessageReceived, Served
+        modMDI.gobjReceiveSocket.send("OPENMBP" & lstrDepth, True)
+        Dim ldteGiveUp As Date = Now.AddSeconds(10)
+        While Not lblnServed AndAlso Now < ldteGiveUp
+            Application.DoEvents()
+        End While
+        modMDI.gobjReceiveSocket.send("CLOSEMBP" & lstrDepth, True)
+        RemoveHandler modMDI.gobjReceiveSocket.MessageReceived, Served
+    End Sub
+
+    ''' <summary>
     ''' self1 logged in, with the masters beside the program (which the login connects; My Home's
     ''' symbols come from them) and its local store on the SQL Server Express stand-in, and the main
     ''' window shown with its broadcast connection on the server stand-in; closes all after.
@@ -213,19 +231,7 @@ Public Class LiveTradesTests
                 modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
                 GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                 Try
-                    ' The server sends the session's orders and trades from the moment it has read the
-                    ' connection's heartbeat: a depth asked for on the connection comes back from then on.
-                    Dim lblnServed As Boolean
-                    Dim Served As SocketConnection.SocketHelper.MessageReceivedEventHandler = Sub(pstrLine) lblnServed = True
-                    Dim lstrDepth As String = "|" & modMDI.gobjUtilityLoginDetails.UserId & "|" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.LoginKeyValue & "|500325^1^1~"
-                    AddHandler modMDI.gobjReceiveSocket.MessageReceived, Served
-                    modMDI.gobjReceiveSocket.send("OPENMBP" & lstrDepth, True)
-                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                    While Not lblnServed AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                    End While
-                    modMDI.gobjReceiveSocket.send("CLOSEMBP" & lstrDepth, True)
-                    RemoveHandler modMDI.gobjReceiveSocket.MessageReceived, Served
+                    WaitUntilTheTradeStreamServes()
                     pobjAction(lobjMDI)
                 Finally
                     OrderEntryTests.EndSQLExpressSession()
