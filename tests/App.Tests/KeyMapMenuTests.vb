@@ -34,8 +34,9 @@ Public Class KeyMapMenuTests
     End Sub
 
     ''' <summary>
-    ''' The order book's Market Depth item and its Buy key (F1) act on the book's selected row, a
-    ''' future here, as the book hands itself on: the depth and the order window show that future.
+    ''' The order book's Market Depth item, its key (F5) and its Buy key (F1) act on the book's
+    ''' selected row, a future here, as the book hands itself on: the depth and the order window
+    ''' show that future.
     ''' </summary>
     <Fact>
     Public Sub TheOrderBooksMarketDepthAndBuyKeyOpenTheSelectedRowsScrip()
@@ -46,44 +47,21 @@ Public Class KeyMapMenuTests
                 lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F3))
                 Dim lobjBook As frmListOrders = lobjMDI.MdiChildren.OfType(Of frmListOrders)().Single()
                 lobjBook.RefreshForm(OrderEntryTests.FUTURE_BOOK, "")
-                CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast).SetFocusNSelection(0, True)
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                lobjList.SetFocusNSelection(0, True)
                 lobjBook.ContextMenuStrip.Items.OfType(Of ToolStripMenuItem)().Single(Function(i) i.Text = "Market Depth").PerformClick()
                 Assert.True(modMDI.gfrmMarketByPrice.Is_ScripPresent(1, 2, 600001))
+                ' The item's key (F5), pressed in the list, runs it before the book's own F5 (its search).
+                modMDI.gfrmMarketByPrice = Nothing
+                Dim lobjKey As Message = Message.Create(lobjList.Handle, &H100, New IntPtr(Keys.F5), IntPtr.Zero)
+                If Not lobjList.PreProcessMessage(lobjKey) Then GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjList, {lobjKey})
+                Assert.True(modMDI.gfrmMarketByPrice IsNot Nothing AndAlso modMDI.gfrmMarketByPrice.Is_ScripPresent(1, 2, 600001))
                 GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjBook, {New KeyEventArgs(Keys.F1)})
                 Dim lobjOrder As OrderEntry.OrderInfo = CType(modMDI.gfrmFloatingOrder.Controls.Find("ctlBuySellControl", True)(0), OrderEntry.BuySellControl).GetOrdersInfo()(0)
                 Assert.Equal({"600001", "ALPHA"}, {CStr(lobjOrder.Token), CType(lobjOrder, OrderEntry.DerivativesOrderEntry).Symbol})
             Finally
                 If modMDI.gfrmFloatingOrder IsNot Nothing Then modMDI.gfrmFloatingOrder.Dispose()
                 modMDI.gfrmFloatingOrder = Nothing
-                modMDI.gfrmMDIMain = Nothing
-                modMDI.gobjKeyMapController = Nothing
-                GUI.cmpForm.FormColumnHash = Nothing
-                GUI.cmpForm.FormsHash = Nothing
-                modMDI.DisConnectSQLLiteMasters()
-            End Try
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' The order book's Market Depth key (F5), which its right-click menu shows, pressed in its list,
-    ''' opens the depth of the book's selected row, a future here, before the book's own F5 (its search).
-    ''' </summary>
-    <Fact>
-    Public Sub TheKeyThatABooksMenuShowsRunsThatItemOnItsRow()
-        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
-            MarketWatchMenuTests.WriteMasters("INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);")
-            Try
-                LoginTests.StartAs(lobjMDI, "trader1")
-                lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F3))
-                Dim lobjBook As frmListOrders = lobjMDI.MdiChildren.OfType(Of frmListOrders)().Single()
-                lobjBook.RefreshForm(OrderEntryTests.FUTURE_BOOK, "")
-                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                lobjList.SetFocusNSelection(0, True)
-                modMDI.gfrmMarketByPrice = Nothing
-                Dim lobjKey As Message = Message.Create(lobjList.Handle, &H100, New IntPtr(Keys.F5), IntPtr.Zero)
-                If Not lobjList.PreProcessMessage(lobjKey) Then GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjList, {lobjKey})
-                Assert.True(modMDI.gfrmMarketByPrice IsNot Nothing AndAlso modMDI.gfrmMarketByPrice.Is_ScripPresent(1, 2, 600001))
-            Finally
                 modMDI.gfrmMDIMain = Nothing
                 modMDI.gobjKeyMapController = Nothing
                 GUI.cmpForm.FormColumnHash = Nothing
