@@ -199,10 +199,7 @@ Public Class LiveTradesTests
         Dim lstrDepth As String = "|" & modMDI.gobjUtilityLoginDetails.UserId & "|" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.LoginKeyValue & "|500325^1^1~"
         AddHandler modMDI.gobjReceiveSocket.MessageReceived, Served
         modMDI.gobjReceiveSocket.send("OPENMBP" & lstrDepth, True)
-        Dim ldteGiveUp As Date = Now.AddSeconds(10)
-        While Not lblnServed AndAlso Now < ldteGiveUp
-            Application.DoEvents()
-        End While
+        OFSTests.WaitFor(Function() lblnServed)
         modMDI.gobjReceiveSocket.send("CLOSEMBP" & lstrDepth, True)
         RemoveHandler modMDI.gobjReceiveSocket.MessageReceived, Served
     End Sub
@@ -252,13 +249,11 @@ Public Class LiveTradesTests
     ''' order stream's lines have them fetched there.
     ''' </summary>
     Friend Shared Sub WaitUntilStored(ByVal plngId As Long)
-        Dim ldteGiveUp As Date = Now.AddSeconds(10)
-        While Now < ldteGiveUp
-            SyncLock modMDI.gobjTransactionConn
-                If ZALRORO.Order.GetMAXId(modMDI.gobjTransactionConn) >= plngId Then Exit While
-            End SyncLock
-            Application.DoEvents()
-        End While
+        OFSTests.WaitFor(Function()
+                             SyncLock modMDI.gobjTransactionConn
+                                 Return ZALRORO.Order.GetMAXId(modMDI.gobjTransactionConn) >= plngId
+                             End SyncLock
+                         End Function)
     End Sub
 
     ''' <summary>
@@ -267,10 +262,7 @@ Public Class LiveTradesTests
     ''' </summary>
     Private Shared Sub WaitForTheTickersTrade(ByVal pobjMDI As frmMDI)
         Dim lobjTicker As StatusStrip = CType(pobjMDI.Controls("sbarTradeTicker"), StatusStrip)
-        Dim ldteGiveUp As Date = Now.AddSeconds(10)
-        While lobjTicker.Items.Count = 0 AndAlso Now < ldteGiveUp
-            Application.DoEvents()
-        End While
+        OFSTests.WaitFor(Function() lobjTicker.Items.Count > 0)
         Application.DoEvents()
     End Sub
 

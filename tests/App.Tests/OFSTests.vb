@@ -10,7 +10,8 @@ Public Class OFSTests
 
     Private Const OFFERS As String = "0||1|6~ScripCode|Symbol|FLOORPRICE|TICKPRICE|MIN_BID_QTY|OpenDateTime~SRN|SLA|SRN|SRN|SRN|SLA~88|64|96|88|104|168~1|2|3|4|5|6~532540|GAMMA|3850|5|10|15-Dec-2026 09:15:00"
 
-    Private Shared Sub WaitFor(ByVal pobjDone As Func(Of Boolean))
+    ''' <summary>Waits, 10 s at most, until pobjDone holds.</summary>
+    Friend Shared Sub WaitFor(ByVal pobjDone As Func(Of Boolean))
         Dim ldtmUntil As Date = Now.AddSeconds(10)
         While Not pobjDone() AndAlso Now < ldtmUntil
             Application.DoEvents()
