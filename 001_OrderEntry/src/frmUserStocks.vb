@@ -621,144 +621,148 @@ Partial Public Class frmUserStocks
     ''' this and in that order, because they refer to Qty and to areas 0 and 1.
     ''' </summary>
     Private Sub CreateChart(ByVal Precord As RecordSplitter.RecordHelper)
-        ' As in InitializeComponent: a chart setting that Mono's charting lacks (legends, annotations,
-        ' an area's position) is skipped, and the list's refresh goes on.
-        On Error Resume Next
+        Try
 
-        Chart1.BackColor = Color.FromArgb(1, 223, 233, 245)
+            Chart1.BackColor = Color.FromArgb(1, 223, 233, 245)
 
-        Chart1.ChartAreas.Clear()
-        Chart1.Series.Clear()
-        Chart1.Legends.Clear()
+            Chart1.ChartAreas.Clear()
+            Chart1.Series.Clear()
+            Chart1.Legends.Clear()
 
-        CreateChartArea(0, "Area1", True)
+            CreateChartArea(0, "Area1", True)
 
-        Chart1.Series.Add("Qty")
-        Chart1.Series("Qty").ChartType = SeriesChartType.Doughnut
-        Chart1.Series("Qty").ChartArea = "Area1"
+            Chart1.Series.Add("Qty")
+            Chart1.Series("Qty").ChartType = SeriesChartType.Doughnut
+            Chart1.Series("Qty").ChartArea = "Area1"
 
-        ' CollectedThresholdUsePercent makes this a percentage. With 1, a holding of 8 out of 1000
-        ' shares (0.8%) is merged into Other.
-        Chart1.Series("Qty")("CollectedThreshold") = cboThreshold.Text
-        Chart1.Series("Qty")("CollectedLabel") = "Other"
+            ' CollectedThresholdUsePercent makes this a percentage. With 1, a holding of 8 out of 1000
+            ' shares (0.8%) is merged into Other.
+            Chart1.Series("Qty")("CollectedThreshold") = cboThreshold.Text
+            Chart1.Series("Qty")("CollectedLabel") = "Other"
 
-        Chart1.ChartAreas(0).Area3DStyle.Enable3D = True
+            Chart1.ChartAreas(0).Area3DStyle.Enable3D = True
 
-        Chart1.Series("Qty")("DoughnutRadius") = "30"
-        Chart1.Series("Qty").Palette = ChartColorPalette.EarthTones
-        Chart1.Series("Qty").ToolTip = "Percent: #PERCENT"
-        Chart1.Series("Qty")("CollectedLegendText") = "Other"
-        Chart1.Series("Qty")("CollectedThresholdUsePercent") = "True"
-        Chart1.Series("Qty")("CollectedColor") = "White"
-        Chart1.Series("Qty")("CollectedToolTip") = "Percent: #PERCENT"
+            Chart1.Series("Qty")("DoughnutRadius") = "30"
+            Chart1.Series("Qty").Palette = ChartColorPalette.EarthTones
+            Chart1.Series("Qty").ToolTip = "Percent: #PERCENT"
+            Chart1.Series("Qty")("CollectedLegendText") = "Other"
+            Chart1.Series("Qty")("CollectedThresholdUsePercent") = "True"
+            Chart1.Series("Qty")("CollectedColor") = "White"
+            Chart1.Series("Qty")("CollectedToolTip") = "Percent: #PERCENT"
 
-        Dim decValueArr(1) As Decimal
-        Dim strPointLabel(1) As String
-        mintTotalQty = 0
+            Dim decValueArr(1) As Decimal
+            Dim strPointLabel(1) As String
+            mintTotalQty = 0
 
 
-        ' The totals row is the last item and is left out of the slices.
-        If ctlInheritedList.IsTotalIncluded Then
-            Array.Resize(decValueArr, ctlInheritedList.GetItemCount - 1)
-            Array.Resize(strPointLabel, ctlInheritedList.GetItemCount - 1)
+            ' The totals row is the last item and is left out of the slices.
+            If ctlInheritedList.IsTotalIncluded Then
+                Array.Resize(decValueArr, ctlInheritedList.GetItemCount - 1)
+                Array.Resize(strPointLabel, ctlInheritedList.GetItemCount - 1)
 
-            For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 2
-                If ctlInheritedList.GetColumnIndex("Net Available") >= 0 Then
-                    Dim _Qty As Decimal = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Net Available"))
+                For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 2
+                    If ctlInheritedList.GetColumnIndex("Net Available") >= 0 Then
+                        Dim _Qty As Decimal = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Net Available"))
 
+                        mintTotalQty += _Qty
+
+                        ' Every quantity is divided by 100, so each slice keeps the same share.
+                        decValueArr(intCnt) = _Qty / 100
+                        strPointLabel(intCnt) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _Qty & ")"
+                    End If
+                Next
+            Else
+                Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
+                Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
+
+                For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
+                    Dim _Qty As Integer = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Net Available"))
                     mintTotalQty += _Qty
 
-                    ' Every quantity is divided by 100, so each slice keeps the same share.
-                    decValueArr(intCnt) = _Qty / 100
+                    decValueArr(intCnt) = _Qty
                     strPointLabel(intCnt) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _Qty & ")"
-                End If
-            Next
-        Else
-            Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
-            Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
-
-            For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
-                Dim _Qty As Integer = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Net Available"))
-                mintTotalQty += _Qty
-
-                decValueArr(intCnt) = _Qty
-                strPointLabel(intCnt) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _Qty & ")"
-            Next
-        End If
-        Chart1.Series("Qty").Points.DataBindXY(strPointLabel, decValueArr)
-        Chart1.Annotations.Clear()
-        ' Index 0 gives an unanchored callout.
-        AddannotationCallout(0, 0, "Net Available" & " (" & mintTotalQty.ToString & " )")
+                Next
+            End If
+            Chart1.Series("Qty").Points.DataBindXY(strPointLabel, decValueArr)
+            Chart1.Annotations.Clear()
+            ' Index 0 gives an unanchored callout.
+            AddannotationCallout(0, 0, "Net Available" & " (" & mintTotalQty.ToString & " )")
+        Catch ex As Exception
+            Logger.WriteLog("Error in frmUserStocks CreateChart " & ex.Message)
+        End Try
     End Sub
 
     Private Sub CreateProfitChart()
-        On Error Resume Next
+        Try
 
-        If ctlInheritedList.GetItemCount = 0 Then
-            Exit Sub
-        End If
+            If ctlInheritedList.GetItemCount = 0 Then
+                Exit Sub
+            End If
 
-        CreateChartArea(1, "PArea1", True)
+            CreateChartArea(1, "PArea1", True)
 
 
-        Chart1.Series.Add("Level1")
-        Chart1.Series("Level1").Palette = ChartColorPalette.Pastel
-        Chart1.Series("Level1").ChartType = SeriesChartType.Doughnut
-        Chart1.Series("Level1").ChartArea = "PArea1"
-        Chart1.Series("Level1")("CollectedThreshold") = cboThreshold.Text
-        Chart1.Series("Level1")("CollectedLabel") = "Other"
-        ' 3D is turned off for area 0 as well, so all three rings draw flat once profit and loss
-        ' are shown.
-        Chart1.ChartAreas(1).Area3DStyle.Enable3D = False
-        Chart1.ChartAreas(0).Area3DStyle.Enable3D = False
-        Chart1.Series("Level1")("DoughnutRadius") = "30"
-        Chart1.Series("Level1")("CollectedLegendText") = "Other"
-        Chart1.Series("Level1")("CollectedThresholdUsePercent") = "true"
-        Chart1.Series("Level1").ToolTip = "Percent: #PERCENT"
-        Chart1.Series("Level1")("CollectedSliceExploded") = "False"
-        Chart1.Series("Qty")("CollectedSliceExploded") = "False"
-        Chart1.Series("Level1")("CollectedColor") = "Green"
-        Chart1.Series("Level1")("CollectedToolTip") = "Other"
+            Chart1.Series.Add("Level1")
+            Chart1.Series("Level1").Palette = ChartColorPalette.Pastel
+            Chart1.Series("Level1").ChartType = SeriesChartType.Doughnut
+            Chart1.Series("Level1").ChartArea = "PArea1"
+            Chart1.Series("Level1")("CollectedThreshold") = cboThreshold.Text
+            Chart1.Series("Level1")("CollectedLabel") = "Other"
+            ' 3D is turned off for area 0 as well, so all three rings draw flat once profit and loss
+            ' are shown.
+            Chart1.ChartAreas(1).Area3DStyle.Enable3D = False
+            Chart1.ChartAreas(0).Area3DStyle.Enable3D = False
+            Chart1.Series("Level1")("DoughnutRadius") = "30"
+            Chart1.Series("Level1")("CollectedLegendText") = "Other"
+            Chart1.Series("Level1")("CollectedThresholdUsePercent") = "true"
+            Chart1.Series("Level1").ToolTip = "Percent: #PERCENT"
+            Chart1.Series("Level1")("CollectedSliceExploded") = "False"
+            Chart1.Series("Qty")("CollectedSliceExploded") = "False"
+            Chart1.Series("Level1")("CollectedColor") = "Green"
+            Chart1.Series("Level1")("CollectedToolTip") = "Other"
 
-        mdecProfit = 0.0
-        Dim decValueArr(1) As Decimal
-        Dim strPointLabel(1) As String
-        Dim _DecRowValue As Decimal
-        Dim intIndex As Integer = 0
+            mdecProfit = 0.0
+            Dim decValueArr(1) As Decimal
+            Dim strPointLabel(1) As String
+            Dim _DecRowValue As Decimal
+            Dim intIndex As Integer = 0
 
-        ' Only rows with a positive P/L become slices. The arrays are sized for all rows, so
-        ' unused trailing slots stay zero with no label.
-        If ctlInheritedList.IsTotalIncluded Then
-            Array.Resize(decValueArr, ctlInheritedList.GetItemCount - 1)
-            Array.Resize(strPointLabel, ctlInheritedList.GetItemCount - 1)
+            ' Only rows with a positive P/L become slices. The arrays are sized for all rows, so
+            ' unused trailing slots stay zero with no label.
+            If ctlInheritedList.IsTotalIncluded Then
+                Array.Resize(decValueArr, ctlInheritedList.GetItemCount - 1)
+                Array.Resize(strPointLabel, ctlInheritedList.GetItemCount - 1)
 
-            For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 2
-                _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
-                If _DecRowValue > 0 Then
-                    mdecProfit += _DecRowValue
-                    decValueArr(intIndex) = _DecRowValue
-                    strPointLabel(intIndex) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _DecRowValue & ")"
-                    intIndex += 1
-                End If
-            Next
-        Else
-            Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
-            Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
+                For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 2
+                    _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
+                    If _DecRowValue > 0 Then
+                        mdecProfit += _DecRowValue
+                        decValueArr(intIndex) = _DecRowValue
+                        strPointLabel(intIndex) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _DecRowValue & ")"
+                        intIndex += 1
+                    End If
+                Next
+            Else
+                Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
+                Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
 
-            For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
-                _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
-                If _DecRowValue > 0 Then
-                    mdecProfit += _DecRowValue
-                    decValueArr(intIndex) = _DecRowValue
-                    strPointLabel(intIndex) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _DecRowValue & ")"
-                    intIndex += 1
-                End If
-            Next
-        End If
+                For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
+                    _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
+                    If _DecRowValue > 0 Then
+                        mdecProfit += _DecRowValue
+                        decValueArr(intIndex) = _DecRowValue
+                        strPointLabel(intIndex) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _DecRowValue & ")"
+                        intIndex += 1
+                    End If
+                Next
+            End If
 
-        Chart1.Series("Level1").Points.DataBindXY(strPointLabel, decValueArr)
-        AddannotationCallout(1, 0, "Profit")
+            Chart1.Series("Level1").Points.DataBindXY(strPointLabel, decValueArr)
+            AddannotationCallout(1, 0, "Profit")
 
+        Catch ex As Exception
+            Logger.WriteLog("Error in frmUserStocks CreateProfitChart " & ex.Message)
+        End Try
     End Sub
     ''' <summary>
     ''' Resizing or moving a column reloads the whole list from the server.
@@ -768,84 +772,87 @@ Partial Public Class frmUserStocks
     End Sub
 
     Private Sub CreatelossChart()
-        On Error Resume Next
-        If ctlInheritedList.GetItemCount = 0 Then
-            Exit Sub
-        End If
-        CreateChartArea(2, "PArea2", True)
+        Try
+            If ctlInheritedList.GetItemCount = 0 Then
+                Exit Sub
+            End If
+            CreateChartArea(2, "PArea2", True)
 
 
-        Chart1.Series.Add("Level2")
+            Chart1.Series.Add("Level2")
 
-        Dim rtnLegend As New Legend()
-        rtnLegend.Alignment = StringAlignment.Center
-        rtnLegend.BackColor = Color.Transparent
-        rtnLegend.Docking = Docking.Bottom
-        rtnLegend.Enabled = False
-        rtnLegend.Font = New Font("Tahoma", 9.25, FontStyle.Bold)
-        rtnLegend.IsTextAutoFit = False
-        rtnLegend.Name = "Level2"
-        Chart1.Legends.Add(rtnLegend)
+            Dim rtnLegend As New Legend()
+            rtnLegend.Alignment = StringAlignment.Center
+            rtnLegend.BackColor = Color.Transparent
+            rtnLegend.Docking = Docking.Bottom
+            rtnLegend.Enabled = False
+            rtnLegend.Font = New Font("Tahoma", 9.25, FontStyle.Bold)
+            rtnLegend.IsTextAutoFit = False
+            rtnLegend.Name = "Level2"
+            Chart1.Legends.Add(rtnLegend)
 
-        Chart1.Series("Level2").Palette = ChartColorPalette.Fire
-        Chart1.Series("Level2").ChartType = SeriesChartType.Doughnut
-        Chart1.Series("Level2").ChartArea = "PArea2"
-        Chart1.Series("Level2")("CollectedThreshold") = cboThreshold.Text
-        Chart1.Series("Level2")("CollectedLabel") = "Other"
-        Chart1.ChartAreas(1).Area3DStyle.Enable3D = False
-        Chart1.ChartAreas(0).Area3DStyle.Enable3D = False
-        Chart1.Series("Level2")("DoughnutRadius") = "30"
-        Chart1.Series("Level2")("CollectedLegendText") = "Other"
-        Chart1.Series("Level2").IsVisibleInLegend = True
-        Chart1.Series("Level2")("CollectedThresholdUsePercent") = "true"
-        Chart1.Series("Level2").ToolTip = "Percent: #PERCENT"
-        Chart1.Series("Level2")("CollectedSliceExploded") = "True"
-        Chart1.Series("Level2")("CollectedColor") = "Green"
-        Chart1.Series("Level2")("CollectedToolTip") = "Other"
+            Chart1.Series("Level2").Palette = ChartColorPalette.Fire
+            Chart1.Series("Level2").ChartType = SeriesChartType.Doughnut
+            Chart1.Series("Level2").ChartArea = "PArea2"
+            Chart1.Series("Level2")("CollectedThreshold") = cboThreshold.Text
+            Chart1.Series("Level2")("CollectedLabel") = "Other"
+            Chart1.ChartAreas(1).Area3DStyle.Enable3D = False
+            Chart1.ChartAreas(0).Area3DStyle.Enable3D = False
+            Chart1.Series("Level2")("DoughnutRadius") = "30"
+            Chart1.Series("Level2")("CollectedLegendText") = "Other"
+            Chart1.Series("Level2").IsVisibleInLegend = True
+            Chart1.Series("Level2")("CollectedThresholdUsePercent") = "true"
+            Chart1.Series("Level2").ToolTip = "Percent: #PERCENT"
+            Chart1.Series("Level2")("CollectedSliceExploded") = "True"
+            Chart1.Series("Level2")("CollectedColor") = "Green"
+            Chart1.Series("Level2")("CollectedToolTip") = "Other"
 
-        mdecLoss = 0.0
-        Dim decValueArr(1) As Decimal
-        Dim strPointLabel(1) As String
-        Dim _DecRowValue As Decimal
-        Dim intIndex As Integer = 0
-        If ctlInheritedList.IsTotalIncluded Then
-            Array.Resize(decValueArr, ctlInheritedList.GetItemCount - 1)
-            Array.Resize(strPointLabel, ctlInheritedList.GetItemCount - 1)
+            mdecLoss = 0.0
+            Dim decValueArr(1) As Decimal
+            Dim strPointLabel(1) As String
+            Dim _DecRowValue As Decimal
+            Dim intIndex As Integer = 0
+            If ctlInheritedList.IsTotalIncluded Then
+                Array.Resize(decValueArr, ctlInheritedList.GetItemCount - 1)
+                Array.Resize(strPointLabel, ctlInheritedList.GetItemCount - 1)
 
-            For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 2
-                _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
-                ' Only rows with a negative P/L become slices.
-                If _DecRowValue < 0 Then
+                For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 2
+                    _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
+                    ' Only rows with a negative P/L become slices.
+                    If _DecRowValue < 0 Then
 
-                    mdecLoss += _DecRowValue
+                        mdecLoss += _DecRowValue
 
-                    decValueArr(intIndex) = _DecRowValue
-                    strPointLabel(intIndex) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _DecRowValue & ")"
-                    intIndex += 1
+                        decValueArr(intIndex) = _DecRowValue
+                        strPointLabel(intIndex) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _DecRowValue & ")"
+                        intIndex += 1
 
-                End If
-            Next
-        Else
-            Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
-            Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
+                    End If
+                Next
+            Else
+                Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
+                Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
 
-            For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
-                _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
-                If _DecRowValue < 0 Then
+                For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
+                    _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
+                    If _DecRowValue < 0 Then
 
-                    mdecLoss += _DecRowValue
+                        mdecLoss += _DecRowValue
 
 
-                    decValueArr(intIndex) = _DecRowValue
-                    strPointLabel(intIndex) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _DecRowValue & ")"
-                    intIndex += 1
-                End If
-            Next
-        End If
+                        decValueArr(intIndex) = _DecRowValue
+                        strPointLabel(intIndex) = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Stock Name")) & " (" & _DecRowValue & ")"
+                        intIndex += 1
+                    End If
+                Next
+            End If
 
-        Chart1.Series("Level2").Points.DataBindXY(strPointLabel, decValueArr)
-        AddannotationCallout(2, 0, "Loss")
+            Chart1.Series("Level2").Points.DataBindXY(strPointLabel, decValueArr)
+            AddannotationCallout(2, 0, "Loss")
 
+        Catch ex As Exception
+            Logger.WriteLog("Error in frmUserStocks CreatelossChart " & ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -1573,7 +1580,7 @@ Partial Public Class frmUserStocks
                     _decTotalVolume += CDec(ctlInheritedList.GetItemAt(intRowIndex, ctlInheritedList.GetColumnIndex("P/L")))
                 End If
             Next
-            ctlInheritedList.SetModifiedValueToRecord(_decTotalVolume, ctlInheritedList.GetItemCount - 1, ctlInheritedList.GetColumnIndex("P/L"), False, True)
+            ctlInheritedList.SetModifiedValueToRecord(_decTotalVolume, ctlInheritedList.GetItemCount - 1, ctlInheritedList.GetColumnIndex("P/L"), True, True)
             ctlInheritedList.RefreshRow(ctlInheritedList.GetItemCount - 1)
         End If
 

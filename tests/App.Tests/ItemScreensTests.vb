@@ -72,7 +72,8 @@ Public Class ItemScreensTests
     ''' <summary>
     ''' My Home's User Stocks lists the client's holdings after two delivery buys, and My Margins
     ''' beside it lists its rows (the holdings' chart, which Mono's charting half builds, stopped
-    ''' the page's refresh before); a depth line of a holding moves its CMP and P/L; its Sell button opens the sell of the checked holding for its Net
+    ''' the page's refresh before); a depth line of a holding moves its CMP and P/L, and the page's
+    ''' Refresh lists the holdings again after it (its totals row emptied the next load); its Sell button opens the sell of the checked holding for its Net
     ''' Available; its Sell in ZALVITRO At Market asks for a checked stock, then sells the checked
     ''' one's quantity at market, not the selected row's, which the server holds no more.
     ''' </summary>
@@ -99,12 +100,17 @@ Public Class ItemScreensTests
                     Application.DoEvents()
                 End While
                 Assert.NotEmpty(lobjMargins.Items)
-                ' A depth line of a holding moves its CMP and P/L, and the totals row's P/L.
+                ' A depth line of a holding moves its CMP and P/L, and the totals row's P/L; My Home's
+                ' Refresh then lists the holdings again, whose next line moves them as well.
                 Dim Cell As Func(Of Integer, String, Decimal) = Function(i, c) CDec(lobjList.GetItem(i).SubItems(lobjList.GetColumnIndex(c)).Text)
-                Dim ldecCMP As Decimal = Cell(Holding("ALPHA"), "CMP") + 7.5D
-                GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"60|09:15:30|1|1|500325||500325|1200|" & ldecCMP.ToString("0.00", Globalization.CultureInfo.InvariantCulture) & New String("|"c, 48)})
-                Assert.Equal({ldecCMP, (ldecCMP - Cell(Holding("ALPHA"), "Bought Price")) * Cell(Holding("ALPHA"), "Net Available")}, {Cell(Holding("ALPHA"), "CMP"), Cell(Holding("ALPHA"), "P/L")})
-                Assert.Equal(Enumerable.Range(0, lobjList.GetItemCount - 1).Sum(Function(i) Cell(i, "P/L")), Cell(lobjList.GetItemCount - 1, "P/L"))
+                For Each ldecMove As Decimal In {7.5D, 2.5D}
+                    Dim ldecCMP As Decimal = Cell(Holding("ALPHA"), "CMP") + ldecMove
+                    GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"60|09:15:30|1|1|500325||500325|1200|" & ldecCMP.ToString("0.00", Globalization.CultureInfo.InvariantCulture) & New String("|"c, 48)})
+                    Assert.Equal({ldecCMP, (ldecCMP - Cell(Holding("ALPHA"), "Bought Price")) * Cell(Holding("ALPHA"), "Net Available")}, {Cell(Holding("ALPHA"), "CMP"), Cell(Holding("ALPHA"), "P/L")})
+                    Assert.Equal(Enumerable.Range(0, lobjList.GetItemCount - 1).Sum(Function(i) Cell(i, "P/L")), Cell(lobjList.GetItemCount - 1, "P/L"))
+                    Assert.Null(Press(lobjHome, "btnRefresh"))
+                    Assert.True(Holding("ALPHA") >= 0 AndAlso Holding("BETA") >= 0)
+                Next
                 lobjList.CheckObject(lobjList.GetModelObject(Holding("BETA")))
                 Assert.Null(AdminTests.MessageOf(Sub() lobjStocks.btnSquareOff.PerformClick()))
                 Assert.Equal({"BETA", CStr(lobjList.GetItemAt(Holding("BETA"), lobjList.GetColumnIndex("Net Available")))}, {"txtSymbol", "txtVolume"}.Select(Function(n) modMDI.gfrmFloatingOrder.Controls.Find(n, True)(0).Text))
