@@ -147,9 +147,10 @@ Public Class frmStatus
         lbxStatus.BorderStyle = BorderStyle.FixedSingle
         lbxStatus.Name = "lbxStatus"
         ctlInheritedList.FullRowSelect = False
-        ' Because the list box is a child of the list view, its location uses the same coordinates
-        ' as the mouse position in MouseDown.
-        ctlInheritedList.Controls.Add(lbxStatus)
+        ' The list box is a child of the form, in front of the list view: Mono keeps a list view's own
+        ' children (its item area) in front of any control added to it.
+        Me.Controls.Add(lbxStatus)
+        lbxStatus.BringToFront()
         lbxStatus.Visible = False
     End Sub
     Private Sub FillListBoxStatus()
@@ -206,7 +207,7 @@ Public Class frmStatus
         intXMax = intXMin + ctlInheritedList.Columns(3).Width
         lbxStatus.Width = intXMax - intXMin
         lbxStatus.Height = 100
-        lbxStatus.Location = New Point(intXMin, lvSelected.Bounds.Bottom)
+        lbxStatus.Location = Me.PointToClient(ctlInheritedList.PointToScreen(New Point(intXMin, lvSelected.Bounds.Bottom)))
 
         ' Only a click strictly inside the checked row's status cell opens the list. A click
         ' anywhere else in the list view hides it.

@@ -134,6 +134,51 @@ Public Class AdminScreensTests
     End Sub
 
     ''' <summary>
+    ''' Status, as admin1 on the server stand-in: a click into the checked NSE Derivative row's
+    ''' status cell draws the list of statuses over the list view, Close picked there is sent by
+    ''' Update, and the screen opened again lists it.
+    ''' </summary>
+    <Fact>
+    Public Sub AMarketsStatusPickedFromItsListIsStored()
+        AdminTests.OnStandInsMastersAsAdmin(Sub(lobjMDI)
+                AdminTests.MessageOf(Sub() Invoke(lobjMDI, "mnu_Status_Clicked"))
+                Dim lobjForm As Form = lobjMDI.MdiChildren.Single()
+                Dim NSEDerivative As Func(Of ListView, ListViewItem) = Function(l) l.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text & " " & i.SubItems(2).Text = "NSE Derivative")
+                Dim lobjList As ListView = CType(lobjForm.Controls.Find("ctlInheritedList", True)(0), ListView)
+                Dim lobjRow As ListViewItem = NSEDerivative(lobjList)
+                lobjRow.Checked = True
+                Dim lobjArea As Drawing.Rectangle = Drawing.Rectangle.Intersect(lobjList.RectangleToScreen(lobjList.ClientRectangle), Screen.PrimaryScreen.Bounds)
+                Dim Shot As Func(Of Drawing.Bitmap) = Function()
+                                                          Dim ldteDrawn As Date = Now.AddSeconds(1)
+                                                          While Now < ldteDrawn
+                                                              Application.DoEvents()
+                                                          End While
+                                                          Dim lobjShot As New Drawing.Bitmap(lobjArea.Width, lobjArea.Height)
+                                                          Using lobjGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(lobjShot)
+                                                              lobjGraphics.CopyFromScreen(lobjArea.Location, Drawing.Point.Empty, lobjArea.Size)
+                                                          End Using
+                                                          Return lobjShot
+                                                      End Function
+                Dim lobjBefore As Drawing.Bitmap = Shot()
+                Dim lintCellX As Integer = lobjList.Columns(0).Width + lobjList.Columns(1).Width + lobjList.Columns(2).Width + lobjList.Columns(3).Width \ 2
+                Invoke(lobjList, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, lintCellX, lobjRow.Bounds.Y + lobjRow.Bounds.Height \ 2, 0))
+                ' Where the list's Close item stands, the screen no longer shows the list view alone.
+                Dim lobjStatuses As ListBox = CType(lobjForm.Controls.Find("lbxStatus", True)(0), ListBox)
+                Dim lobjClose As Drawing.Rectangle = Drawing.Rectangle.Intersect(lobjStatuses.RectangleToScreen(lobjStatuses.GetItemRectangle(lobjStatuses.Items.IndexOf("Close"))), lobjArea)
+                Dim lobjAfter As Drawing.Bitmap = Shot()
+                Assert.Contains(Enumerable.Range(0, lobjClose.Width * lobjClose.Height), Function(i) lobjBefore.GetPixel(lobjClose.X - lobjArea.X + i Mod lobjClose.Width, lobjClose.Y - lobjArea.Y + i \ lobjClose.Width) <> lobjAfter.GetPixel(lobjClose.X - lobjArea.X + i Mod lobjClose.Width, lobjClose.Y - lobjArea.Y + i \ lobjClose.Width))
+                Dim lobjPoint As Drawing.Point = lobjStatuses.PointToClient(New Drawing.Point(lobjClose.X + 2, lobjClose.Y + lobjClose.Height \ 2))
+                For Each lstrClick As String In {"OnMouseDown", "OnMouseUp"}
+                    Invoke(lobjStatuses, lstrClick, New MouseEventArgs(MouseButtons.Left, 1, lobjPoint.X, lobjPoint.Y, 0))
+                Next
+                Assert.Contains("Status of NSE Derivative is Close", AdminTests.MessageOf(Sub() CType(lobjForm.Controls.Find("btnEdit", True)(0), Button).PerformClick()))
+                lobjForm.Dispose()
+                AdminTests.MessageOf(Sub() Invoke(lobjMDI, "mnu_Status_Clicked"))
+                Assert.Equal("Close", NSEDerivative(CType(lobjMDI.MdiChildren.Single().Controls.Find("ctlInheritedList", True)(0), ListView)).SubItems(3).Text)
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Add and Edit of the user configurations open the details form of 015, which saves through
     ''' EditUserConfiguration and is only hidden afterwards; the next Edit shows it again.
     ''' </summary>
