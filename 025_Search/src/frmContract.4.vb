@@ -186,7 +186,7 @@ Partial Public Class frmContract
                     strToken = pobjRecordHelper.getFieldByName(intI, Constants.NSEContractBean.f_Token)
                     strInstrumentType = pobjRecordHelper.getFieldByName(intI, Constants.NSEContractBean.f_InstrumentType)
                     strSymbol = pobjRecordHelper.getFieldByName(intI, Constants.NSEContractBean.f_Symbol)
-                    strExpiryDate = mobjUtiliytScrip.GetStringExpiryDate(Constants.General.EX_NSE_VALUE, CLng(pobjRecordHelper.getFieldByName(intI, Constants.NSEContractBean.f_ExpiryDate)), Constants.General.MKT_DERIVATIVE_VALUE)
+                    strExpiryDate = pobjRecordHelper.getFieldByName(intI, Constants.NSEContractBean.f_ExpiryDate)
                     strStrikePrice = pobjRecordHelper.getFieldByName(intI, Constants.NSEContractBean.f_StrikePrice)
                     strOptionType = pobjRecordHelper.getFieldByName(intI, Constants.NSEContractBean.f_OptionType)
                     ' Each ContractItem keeps the row's Id, and the details lookup later reads it
@@ -229,7 +229,6 @@ Partial Public Class frmContract
                     ' Fills the details controls from row ROW_DATA_START, matching fields by the
                     ' names in the ROW_COLUMN_NAME row.
                     FillConrolsWithValues(Me.tapNSEContract.Controls(), Constants.General.ROW_DATA_START, Constants.General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
-                    txtNCNExpiryDate.Text = mobjUtiliytScrip.GetStringExpiryDate(Constants.General.EX_NSE_VALUE, CLng(txtNCNExpiryDate.Text), Constants.General.MKT_DERIVATIVE_VALUE)
                 End If
             End If
         Catch ex

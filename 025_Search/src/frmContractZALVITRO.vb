@@ -144,7 +144,7 @@ Public Class frmContractZALVITRO
                     strToken = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_Token)
                     intInstrumentType = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_InstrumentType)
                     strSeriesCode = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_SeriesCode)
-                    strExpiryDate = mobjUtilityScrip.GetStringExpiryDate(Constants.General.EX_ZALVITRO_VALUE, CLng(pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_ExpiryDate)), Constants.General.MKT_DERIVATIVE_VALUE)
+                    strExpiryDate = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_ExpiryDate)
                     strStrikePrice = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_StrikePrice)
                     strOptionType = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_OptionStyle)
                     lstContract.Items.Add(New ContractItem(strId, strSeriesCode, intInstrumentType, strExpiryDate, strStrikePrice, strOptionType, strToken))
@@ -180,7 +180,6 @@ Public Class frmContractZALVITRO
                     ' Field names are taken from row ROW_COLUMN_NAME and values from row
                     ' ROW_DATA_START of the fetched record.
                     FillConrolsWithValues(tapZALVITROContract.Controls, Constants.General.ROW_DATA_START, Constants.General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
-                    txtBCNExpiryDate.Text = mobjUtilityScrip.GetStringExpiryDate(Constants.General.EX_ZALVITRO_VALUE, CLng(txtBCNExpiryDate.Text), Constants.General.MKT_DERIVATIVE_VALUE)
                 End If
 
             End If

@@ -1,5 +1,5 @@
 // Stand-in for the broker's server (not part of the product): the servlets that read the contracts
-// and users without changing them. Contract lists answer the masters rows as a record answer (the column
+// and users without changing them. Contract lists answer the masters rows, the expiry as its date ("dd MMM yyyy"), as a record answer (the column
 // names of Masters.sql, as the terminal's contract beans name them, in record 2, the rows from record 3,
 // where the contract screens read them), searches the same rows bare, in the
 // order of the names the screens insert; the arbitrage screens get a
@@ -44,10 +44,12 @@ namespace BrokerServer
             List<string> lobjColumns = Masters.TABLES.First(t => t[0] == lstrTable).Skip(2).ToList();
             if (pobjParameters["DGCXID"] != null) pobjParameters["GBID"] = pobjParameters["DGCXID"]; // the DGCX screen posts a GBOT contract's GBID as DGCXID
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            int lintDisplayExpiry = lobjColumns.FindIndex(c => c.EndsWith("DisplayExpiryDate"));
             foreach (string[] larrRow in Masters.Rows(mobjStore)[lstrTable])
             {
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 for (int i = 0; i < larrRow.Length; i++) lobjRow[lobjColumns[i]] = larrRow[i];
+                if (lintDisplayExpiry > 0) lobjRow[lobjColumns[lintDisplayExpiry - 1]] = larrRow[lintDisplayExpiry];
                 if (lstrTable == "Securities") lobjRow["BSCID"] = larrRow[0];
                 lobjRows.Add(lobjRow);
             }

@@ -99,9 +99,8 @@ Public Class SharedPartsTests
     End Sub
 
     ''' <summary>
-    ''' The Contracts and ZALVITRO Contracts items' screens show a future's expiry, which the server
-    ''' answers in seconds, as the date the masters give it, in the list their search fills and in the
-    ''' details of the contract picked there.
+    ''' The contract screens that the menu's items open show a contract's expiry as the date the server
+    ''' answers, in the list their search fills and in the details of the contract picked there.
     ''' </summary>
     <Fact>
     Public Sub TheContractsScreensShowTheExpiryAsADate()
@@ -109,9 +108,7 @@ Public Class SharedPartsTests
             Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
                 lobjConnection.Open()
                 Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
-                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
-                        "INSERT INTO Contracts VALUES (500325, 500325, 'FUTSTK', 'ALPHA', 1830124800, '30 Dec 2027', -1, 'XX', 250, 5, 'ALPHA', 0, 0, 1, 1);" &
-                        "INSERT INTO ZALVITROContracts VALUES (600011, 600011, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600011', 1, 1, 5, 1);"
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
                     lobjCommand.ExecuteNonQuery()
                 End Using
             End Using
@@ -119,15 +116,18 @@ Public Class SharedPartsTests
             Using lobjMDI As New frmMDI
                 Try
                     LoginTests.ShowWithoutLogin(lobjMDI)
-                    For Each larrItem() As String In {({"Contracts", "txtNCNExpiryDate"}), ({"ZALVITROContracts", "txtBCNExpiryDate"})}
+                    For Each larrItem() As String In {({"Contracts", "ALPHA", "txtNCNExpiryDate", "30 Dec 2027"}), ({"ZALVITROContracts", "ALPHA", "txtBCNExpiryDate", "30 Dec 2027"}),
+                            ({"NseCurrencyContracts", "USDINR", "txtNCCExpiryDate", "29 Dec 2027"}), ({"ZALVITROCurrencyContracts", "USDINR", "txtBCCExpiryDate", "29 Dec 2027"}),
+                            ({"NCDEXContracts", "SOYBEAN", "txtNCDExpiryDate", "20 Dec 2027"}), ({"NMCEContracts", "PEPPER", "txtNMExpiryDate", "20 Dec 2027"}),
+                            ({"MCXContracts", "CRUDEOIL", "txtMCExpiryDate", "18 Dec 2027"}), ({"GBOTContracts", "GOLD", "txtGBExpiryDate", "28 Dec 2027"})}
                         GetType(frmMDI).GetMethod("mnu_" & larrItem(0) & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                         Using lobjForm As Form = lobjMDI.MdiChildren.Single()
-                            lobjForm.Controls.Find("txtSymbol", True).Single().Text = "ALPHA"
+                            lobjForm.Controls.Find("txtSymbol", True).Single().Text = larrItem(1)
                             CType(lobjForm.Controls.Find("btnFind", True).Single(), Button).PerformClick()
-                            Dim lobjItem As ListViewItem = CType(lobjForm.Controls.Find("lstContract", True).Single(), ListView).Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(2).Text = "FUTSTK")
+                            Dim lobjItem As ListViewItem = CType(lobjForm.Controls.Find("lstContract", True).Single(), ListView).Items(0)
                             lobjItem.Selected = True
                             CType(lobjForm.Controls.Find("btnGetSelectedContract", True).Single(), Button).PerformClick()
-                            Assert.Equal({"30 Dec 2027", "30 Dec 2027"}, {lobjItem.SubItems(3).Text, lobjForm.Controls.Find(larrItem(1), True).Single().Text})
+                            Assert.Equal({larrItem(0), larrItem(3), larrItem(3)}, {larrItem(0), lobjItem.SubItems(3).Text, lobjForm.Controls.Find(larrItem(2), True).Single().Text})
                         End Using
                     Next
                 Finally
