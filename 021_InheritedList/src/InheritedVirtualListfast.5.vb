@@ -65,13 +65,13 @@ Partial Public Class InheritedVirtualListfast
                 SyncLock myListViewItemHash
                     If myListViewItemHash.Count > lintIndexOfItemToBeReplaced Then
                         myListViewItemHash(lintIndexOfItemToBeReplaced) = Me.MakeListViewItem(pintIndex)
-                        ' Keeps lastRetrieveVirtualItem pointing at the rebuilt item rather than the
-                        ' one just replaced in the cache; a row served but not cached has no slot.
-                        If pintIndex = lastRetrieveVirtualItemIndex Then
-                            lastRetrieveVirtualItem = myListViewItemHash(lintIndexOfItemToBeReplaced)
-                        End If
                     End If
                 End SyncLock
+                ' Keeps lastRetrieveVirtualItem pointing at the rebuilt item rather than the
+                ' one just replaced in the cache.
+                If pintIndex = lastRetrieveVirtualItemIndex Then
+                    lastRetrieveVirtualItem = myListViewItemHash(lintIndexOfItemToBeReplaced)
+                End If
                 ' Redraw the item
                 If Not Me.ShowGroups Then
                     Me.RedrawItems(pintIndex, pintIndex, False)

@@ -275,8 +275,10 @@ namespace FasTradeListview
             lock (myListViewItemHash)
                 if (slot >= 0 && slot < myListViewItemHash.Count && myListViewItemHash[slot].RowObject == GetModelObject(e.ItemIndex)) item = myListViewItemHash[slot];
             e.Item = item ?? MakeListViewItem(e.ItemIndex);
+            // Only a row served from the cache is the last one retrieved: the list refreshes it through its cache slot.
+            if (item == null) return;
             lastRetrieveVirtualItemIndex = e.ItemIndex;
-            lastRetrieveVirtualItem = (OLVListItem)e.Item;
+            lastRetrieveVirtualItem = item;
         }
 
         /// <summary>A search of the list (FindItemWithText): the first shown row from the start whose text in a column starts with the text.</summary>
