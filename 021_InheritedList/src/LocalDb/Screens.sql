@@ -109,7 +109,9 @@ INSERT INTO ScreenFields VALUES (512, 5, 'TRPrice', 'Price', 3, 1011, 80, 2, 12,
 INSERT INTO ScreenFields VALUES (516, 5, 'TRVolume * TRPrice', 'Value', 3, 1011, 80, 2, 16, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (513, 5, 'TRUSBackOfficeId', 'ClientId', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (514, 5, 'TRCreatedByLoginId', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
-INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime', 'Time', 1, 11, 80, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
+-- Time as a date and time (data type 5: seconds from 1 Jan 1980), counted as the order's Entry Date Time (1118):
+-- exchanges 1 and 7 from 1 Jan 1970 and 19800 s (5 h 30 min) on, as the trade books' time filters count it; wide enough for both.
+INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime - CASE WHEN TRSource IN (1, 7) THEN 315532800 - 19800 ELSE 0 END', 'Time', 5, 11, 140, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (517, 5, 'TRInstrumentType', 'Inst Type', 1, 111, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (518, 5, '''''', 'MarketLot', 1, 111, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
 -- The net position (screen 101, General.VIEW_VVNETPOSITON_ID) of a ZALRORO user, read from the VVNetPosition view of
