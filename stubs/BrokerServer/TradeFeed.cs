@@ -197,7 +197,7 @@ namespace BrokerServer
         /// The user's trades after the TRID asked for (up to "ToTRID" when given), for the ZALRORO
         /// users' own trade store (Trade.PerformDeltaDownload): the header "0|message|count", then
         /// each trade as a message 51 record, its 54 values in the order of that store's columns
-        /// (ZALRORO.Trade.TRADES), prices in paise as the trade stream's.
+        /// (ZALRORO.Trade.TRADES), prices in paise as the trade stream's, times in seconds since 1970.
         /// </summary>
         string DeltaTrades(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
         {
@@ -215,7 +215,7 @@ namespace BrokerServer
                     Field(lobjContract, "InstrumentName"), lstrSymbol, Field(lobjTrade, "TRSeries"), "", "", "", "",
                     Seconds(lstrTime), lstrSymbol.Substring(0, Math.Min(2, lstrSymbol.Length)),
                     "2222", "0", lobjTrade["TRUSID"], Field(lobjTrade, "TRUSBackOfficeId"), lobjTrade["TRNumber"], lobjTrade["TRBuySellIndicator"], lobjTrade["TRVolume"], lstrPrice,
-                    lobjTrade["TROrderNumber"], Field(pobjUser, "BrokerId"), "", lobjTrade["TRVolume"], "0", "0", "0", lobjTrade["TRVolume"], lstrTime, "0", "", "", "",
+                    lobjTrade["TROrderNumber"], Field(pobjUser, "BrokerId"), "", lobjTrade["TRVolume"], "0", "0", "0", lobjTrade["TRVolume"], Seconds(lstrTime), "0", "", "", "",
                     lobjTrade["TRUSID"], lstrLogin, lstrAt, lobjTrade["TRUSID"], lstrLogin, lstrAt, "", "", "", "", "1", "", "", "", ""));
             }
             return "0|" + lobjRecords.Count + " trades|" + lobjRecords.Count + (lobjRecords.Count > 0 ? "~" + string.Join("~", lobjRecords) : "");

@@ -115,14 +115,15 @@ Public Class SelfBooksTests
     ''' <summary>
     ''' A trade of the session in a ZALVITRO future (the server stand-in's ALPHA future, bought at its
     ''' last price) is fetched into the store as the trade stream's announcement fetches it, and the
-    ''' trade book, opened by its key, lists it under the segment Futures.
+    ''' trade book, opened by its key, lists it under the segment Futures with its date and time: the
+    ''' server's, 5 h 30 min on, as the order book reads its orders' (SelfSessionTests).
     ''' </summary>
     <Fact>
     Public Sub TheSessionsFutureTradeIsListedAsAFuture()
         LoginTests.LogIn()
         BrokerStandIn.LogIn("self1")
         modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
-        Assert.StartsWith("0|", modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"600011", "1", "2", "1", "250", "2450", "", ""}))
+        Dim lobjOrder As New RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"600011", "1", "2", "1", "250", "2450", "", ""}))
         Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
         modMDI.gobjTransactionConn = Nothing
         Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfBooks" & Now.Ticks, ""))
@@ -140,8 +141,12 @@ Public Class SelfBooksTests
                 GetType(frmListTrades).GetField("mstrFormattedtFortime", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
                 lobjBook.FindTrade()
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                ' Other tests of the run may have traded ALPHA's equity for self1 the same day.
-                Assert.Contains("ALPHA|Futures", Enumerable.Range(0, lobjList.GetItemCount).Select(Function(r) String.Join("|", {"Symbol", "Segment"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(r), lobjList.GetColumnIndex(c))))))
+                ' Other tests of the run may have traded for self1 the same day.
+                Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(r) lobjList.GetItemAt(r, lobjList.GetColumnIndex("Ord. No")) = lobjOrder.getFieldByName(5, "OEOrderNumber", 1))
+                Assert.Equal("ALPHA|Futures", String.Join("|", {"Symbol", "Segment"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(lintRow), lobjList.GetColumnIndex(c)))))
+                ' The order is filled as it is placed: its trade's time is its entry time, or the next second.
+                Dim ldtmEntered As Date = Date.ParseExact(lobjOrder.getFieldByName(5, "OEEntryDateTime", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture).AddSeconds(19800)
+                Assert.InRange(Date.Parse(lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex("Time"))), ldtmEntered, ldtmEntered.AddSeconds(1))
             Finally
                 For Each lobjChild As Windows.Forms.Form In lobjMDI.MdiChildren
                     lobjChild.Close()
