@@ -294,6 +294,9 @@ Namespace OrderEntry
             ' contract and prices are kept across both.
             Dim lstrPrice As String = mobjOrderEntry.Price, lstrTriggerPrice As String = mobjOrderEntry.TriggerPrice
             Dim lstrSymbol As String = mobjOrderEntry.Symbol, lstrExpiryDate As String = mobjOrderEntry.ExpiryDate
+            ' An order of the book comes with the contract of its token; a book without the expiry
+            ' column leaves the expiry to that contract, as a new order takes it.
+            If lstrExpiryDate = "" AndAlso mobjOrderEntry.ContractInfo IsNot Nothing Then lstrExpiryDate = mobjOrderEntry.ContractInfo.DisplayExpiryDate
             Dim lstrStrikePrice As String = mobjOrderEntry.StrikePrice, lstrOptionType As String = mobjOrderEntry.OptionType
             ctlContractSelector.InstrumentName = mobjOrderEntry.InstrumentName
             ctlContractSelector.Symbol = lstrSymbol
@@ -404,6 +407,10 @@ Namespace OrderEntry
                 cboCPCode.Enabled = False
             End If
 
+            ' A modification is loaded before its row is added (BuySellControl.EditOrder), and the
+            ' contract selector, loading with the row, refilled its instruments: the order's
+            ' contract is shown again.
+            If mobjOrderEntry.Mode = MODES.Edit Then SetValuesToControl(False)
         End Sub
         'Handling like a decimal control; the minus sign is allowed only for spread contracts and negative-price commodities.
         Private Sub TextBox_Numeric_KeyPress_withMinusPlus(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
