@@ -10,13 +10,14 @@
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
+using System.Globalization;
 using System.Linq;
 
 namespace BrokerServer
 {
     public partial class Servlets
     {
-        static readonly string[] ORDER_BOOK_FIELDS = { "OEID", "Exch", "Market", "Segment", "OEToken", "Inst Type", "Symbol", "Ser", "Buy/Sell", "Qty", "Pending Qty", "OEVolumeFilledToday", "Price", "Value", "Status", "Client Id", "User/Admin", "Ex. Order No", "Internal Ref. No.", "Book", "Use Retn", "Pro Cli", "Entry Date Time", "Last Modified" };
+        static readonly string[] ORDER_BOOK_FIELDS = { "OEID", "Exch", "Market", "Segment", "OEToken", "Inst Type", "Expiry Dt", "Symbol", "Ser", "Buy/Sell", "Qty", "Pending Qty", "OEVolumeFilledToday", "Price", "Value", "Status", "Client Id", "User/Admin", "Ex. Order No", "Internal Ref. No.", "Book", "Use Retn", "Pro Cli", "Entry Date Time", "Last Modified" };
         static readonly string[] TRADE_BOOK_FIELDS = { "TRID", "Trd No.", "Ord. No", "Exch", "Market", "Segment", "Token", "Symbol", "Series", "Buy/Sell", "Qty", "Price", "Value", "ClientId", "User/Admin", "Time", "Inst Type", "MarketLot" };
         static readonly string[] EXCHANGE_NAMES = { "All", "ZALVITRO", "NSE", "NCDEX", "NMCE", "MCX", "DGCX", "USE" };
         static readonly string[] MARKET_NAMES = { "All", "Equity", "Derivative", "Commodities", "Currency" };
@@ -268,6 +269,8 @@ namespace BrokerServer
             lobjRow["Symbol"] = pobjRow[pstrPrefix + "Symbol"];
             lobjRow["Buy/Sell"] = pobjRow[pstrPrefix + "BuySellIndicator"] == "1" ? "BUY" : "SELL";
             lobjRow["Inst Type"] = Field(lobjContract, "InstrumentName");
+            DateTime ldtExpiry;
+            lobjRow["Expiry Dt"] = DateTime.TryParse(Field(lobjContract, "ExpiryDate"), INVARIANT, DateTimeStyles.None, out ldtExpiry) ? ldtExpiry.ToString("dd MMM yyyy", INVARIANT) : "";
             lobjRow["MarketLot"] = Field(lobjContract, "LotSize");
             return lobjRow;
         }

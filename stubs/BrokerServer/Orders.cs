@@ -22,7 +22,7 @@ namespace BrokerServer
         /// <summary>Where the terminal's order stream readers take each column of the order book's row.</summary>
         static readonly Dictionary<string, int> ORDER_STREAM_FIELDS = new Dictionary<string, int> { { "OEID", 2 }, { "Exch", 3 }, { "Segment", 4 }, { "OEToken", 5 },
             { "Ex. Order No", 8 }, { "Book", 9 }, { "Qty", 10 }, { "Pending Qty", 11 }, { "OEVolumeFilledToday", 14 }, { "Price", 15 }, { "Pro Cli", 28 }, { "User/Admin", 30 },
-            { "Status", 32 }, { "Client Id", 53 }, { "Inst Type", 54 }, { "Symbol", 55 }, { "Ser", 56 }, { "Buy/Sell", 60 }, { "Internal Ref. No.", 61 }, { "Value", 64 },
+            { "Status", 32 }, { "Client Id", 53 }, { "Inst Type", 54 }, { "Symbol", 55 }, { "Ser", 56 }, { "Expiry Dt", 57 }, { "Buy/Sell", 60 }, { "Internal Ref. No.", 61 }, { "Value", 64 },
             { "Use Retn", 66 }, { "Entry Date Time", 68 }, { "Last Modified", 69 }, { "Market", 71 } };
 
         string ValidateTransactionPassword(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)

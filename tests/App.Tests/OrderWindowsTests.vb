@@ -282,13 +282,13 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
-    ''' <summary>A pending ZALVITRO future of ALPHA in the regular book (Book 1) with its validity, as the order book lists it (no expiry column), and the totals record.</summary>
-    Friend Const FUTURE_BOOK As String = "0||2|13~OEID|Exch|Market|OEToken|Inst Type|Book|Use Retn|Symbol|Buy/Sell|Qty|Pending Qty|Price|Client Id~N|S|S|N|S|S|S|S|S|N|N|N|S" &
-        "~40|80|80|60|60|40|40|80|60|40|80|60|60~1|2|3|4|5|6|7|8|9|10|11|12|13~4|ZALVITRO|Derivative|600001|FUTSTK|1|GFD|ALPHA|Buy|250|250|2000|CLIENT1~|||||||||250|250||"
+    ''' <summary>A pending ZALVITRO future of ALPHA in the regular book (Book 1) with its validity, as the order book lists it, and the totals record.</summary>
+    Friend Const FUTURE_BOOK As String = "0||2|14~OEID|Exch|Market|OEToken|Inst Type|Expiry Dt|Book|Use Retn|Symbol|Buy/Sell|Qty|Pending Qty|Price|Client Id~N|S|S|N|S|S|S|S|S|S|N|N|N|S" &
+        "~40|80|80|60|60|80|40|40|80|60|40|80|60|60~1|2|3|4|5|6|7|8|9|10|11|12|13|14~4|ZALVITRO|Derivative|600001|FUTSTK|30 Dec 2027|1|GFD|ALPHA|Buy|250|250|2000|CLIENT1~||||||||||250|250||"
 
     ''' <summary>
-    ''' Modify in the order book on a pending future: its window shows the order's own contract
-    ''' (the expiry that of its token), order type, validity and price, and the new price goes out as the order's modification, which closes it.
+    ''' Modify in the order book on a pending future: its window shows the order's own contract,
+    ''' order type, validity and price, and the new price goes out as the order's modification, which closes it.
     ''' </summary>
     <Fact>
     Public Sub AFutureOfTheBookOpensForModificationAtItsOrderTypeAndValidityAndIsModified()

@@ -294,9 +294,6 @@ Namespace OrderEntry
             ' contract and prices are kept across both.
             Dim lstrPrice As String = mobjOrderEntry.Price, lstrTriggerPrice As String = mobjOrderEntry.TriggerPrice
             Dim lstrSymbol As String = mobjOrderEntry.Symbol, lstrExpiryDate As String = mobjOrderEntry.ExpiryDate
-            ' An order of the book comes with the contract of its token; a book without the expiry
-            ' column leaves the expiry to that contract, as a new order takes it.
-            If lstrExpiryDate = "" AndAlso mobjOrderEntry.ContractInfo IsNot Nothing Then lstrExpiryDate = mobjOrderEntry.ContractInfo.DisplayExpiryDate
             Dim lstrStrikePrice As String = mobjOrderEntry.StrikePrice, lstrOptionType As String = mobjOrderEntry.OptionType
             ctlContractSelector.InstrumentName = mobjOrderEntry.InstrumentName
             ctlContractSelector.Symbol = lstrSymbol
