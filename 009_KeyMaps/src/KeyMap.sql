@@ -4,6 +4,8 @@
 -- each of them to an action of the same Id whose FunctionName is the event's name. The book screens
 -- (FormMaster 2-5) offer the main window's default-keyed actions in their context menus under the
 -- same keys, which the main window runs; frmUserStocks has its row, with no actions of its own.
+-- The statistics screens (FormMaster 7-13) name the columns of their answers that hold a row's
+-- exchange, market and token, from which Create Market Watch makes its scrips.
 CREATE TABLE FormMaster (Id INTEGER PRIMARY KEY, Name VARCHAR(64), Description VARCHAR(128));
 CREATE TABLE ActionMaster (ActionId INTEGER PRIMARY KEY, Name VARCHAR(128), FunctionName VARCHAR(64));
 CREATE TABLE FormKeyMappings (FormID INTEGER, ActionCode INTEGER, KeyCode VARCHAR(64), KeyData INTEGER, Modifiable VARCHAR(8), MenuID INTEGER, Show VARCHAR(8), PRIMARY KEY (FormID, ActionCode));
@@ -13,10 +15,15 @@ INSERT INTO FormMaster VALUES (1, 'frmMDI', 'Main Window');
 INSERT INTO FormMaster VALUES (2, 'frmListOrders', 'Order Book'), (3, 'frmListTrades', 'Trade Book'), (4, 'frmListNetPosition', 'Net Position');
 INSERT INTO FormMaster VALUES (5, 'frmOFSBulkOrderModificationBook', 'OFS Order Book');
 INSERT INTO FormMaster VALUES (6, 'frmUserStocks', 'User Stocks');
+INSERT INTO FormMaster VALUES (7, 'frmListMostActiveByVolume', 'Most Active By Volume'), (8, 'frmListMostActiveByValue', 'Most Active By Value'), (9, 'frmListTopGainers', 'Top Gainers'), (10, 'frmListTopLosers', 'Top Losers'),
+(11, 'frmListGappingUpToday', 'Gapping Up/Down Today'), (12, 'frmBullish', 'Bullish Bar Reversal'), (13, 'frmBearish', 'Bearish Bar Reversal');
 INSERT INTO FormColumnMap VALUES (2, 'TOTAL QUANTITY', 'Qty'), (2, 'TOTAL PENDING QTY', 'Pending Qty'), (2, 'TOTAL VALUE', 'Value'),
 (3, 'TOTAL QUANTITY', 'Qty'), (3, 'TOTAL VALUE', 'Value'),
 (4, 'TOKEN', 'Token'), (4, 'EXCHANGE', 'EXCH'), (4, 'MARKET', 'MKT'), (4, 'USERID', 'USERID'), (4, 'DELINTRA', 'Intra/CNC'), (4, 'BFQTY', 'B/F Qty'), (4, 'BFVAL', 'B/F Val'), (4, 'BFAVPR', 'B/F Av Pr'), (4, 'CFQTY', 'C/F Qty'), (4, 'CFVAL', 'C/F Val'), (4, 'CFAVPR', 'C/F Av Pr'), (4, 'CMP', 'CMP'), (4, 'LT Repo Rate', 'LT Repo Rate'), (4, 'BQTY', 'B. Qty'), (4, 'BVAL', 'B. Val'), (4, 'SQTY', 'S. Qty.'), (4, 'SVAL', 'S. Val'), (4, 'P/L', 'P/L'), (4, 'M2M', 'M2M');
 INSERT INTO FormColumnMap VALUES (5, 'TOTAL QUANTITY', 'Qty'), (5, 'TOTAL PENDING QTY', 'Pending Qty'), (5, 'TOTAL VALUE', 'Value');
+INSERT INTO FormColumnMap VALUES (7, 'EXCHANGE', 'Exchange'), (7, 'TOKEN', 'MVOToken'), (8, 'EXCHANGE', 'Exchange'), (8, 'TOKEN', 'MVAToken'),
+(9, 'EXCHANGE', 'Exchange'), (9, 'MARKET', 'Market'), (9, 'TOKEN', 'TGToken'), (10, 'EXCHANGE', 'Exchange'), (10, 'MARKET', 'Market'), (10, 'TOKEN', 'TLToken'),
+(11, 'EXCHANGE', 'Exchange'), (11, 'TOKEN', 'Token'), (12, 'EXCHANGE', 'Exchange'), (12, 'TOKEN', 'Token'), (13, 'EXCHANGE', 'Exchange'), (13, 'TOKEN', 'Token');
 INSERT INTO MYMenuItem VALUES
 (1, 0, 1, 'ProductHelp_Clicked'),
 (2, 0, 2, 'DealerTerminalHelp_Clicked'),

@@ -1,8 +1,8 @@
 // Stand-in for the broker's server (not part of the product): the market statistics, computed from
 // the contracts and the trades. A contract's ClosePrice, HighPrice and LowPrice are the previous day's,
 // its OpenPrice today's opening price unless a trade came first today; today's high and low span the
-// open, today's trades and the last price; volume and value are those of today's trades bought or
-// sold, whichever is the larger, so that a trade counts once; the 52 weeks before today are the earlier days' trades and the previous day's high and low. Top gainers (losers): last price
+// open, today's trades and the last price; volume and value are the sums of today's trade rows (each
+// fill, bought or sold, is a trade of its own, with its own number); the 52 weeks before today are the earlier days' trades and the previous day's high and low. Top gainers (losers): last price
 // above (below) the previous close, by the change in per cent; most active by volume (value): today's
 // trades; gapping up (down) today: the open above the previous high (below the previous low); stocks
 // gaining (losing) momentum: the last price above (below) today's open, by the change from it; bullish
@@ -20,7 +20,7 @@ namespace BrokerServer
 {
     public partial class Servlets
     {
-        static readonly string[] PRICE_FIELDS = { "EXID", "Market", "Token", "Symbol", "Series", "InstrumentName", "LastTradePrice", "OpenPrice", "HighPrice", "LowPrice", "ClosePrice", "PercentageChangeInPrice", "VolumeTradedToday", "ValueTradedToday" };
+        static readonly string[] PRICE_FIELDS = { "Exchange", "Market", "Token", "Symbol", "Series", "InstrumentName", "LastTradePrice", "OpenPrice", "HighPrice", "LowPrice", "ClosePrice", "PercentageChangeInPrice", "VolumeTradedToday", "ValueTradedToday" };
 
         class Day
         {
@@ -56,7 +56,8 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// The rows (their fields named pstrPrefix and PRICE_FIELDS) of the days that pobjWhere picks,
+        /// The rows (their fields named pstrPrefix and PRICE_FIELDS, but for the exchange's and market's
+        /// names, which the screens read under "Exchange" and "Market") of the days that pobjWhere picks,
         /// their change in per cent from the price of pobjBase, by pobjOrder the greatest first.
         /// </summary>
         string Ranked(string pstrPrefix, NameValueCollection pobjParameters, string pstrExchange, string pstrMarket, Func<Day, decimal> pobjBase, Func<Day, bool> pobjWhere, Func<Day, decimal> pobjOrder)
@@ -64,16 +65,17 @@ namespace BrokerServer
             int lintTop = (int)Number(pobjParameters["Top"]);
             decimal ldecHigh = Number(pobjParameters["High"]), ldecLow = Number(pobjParameters["Low"]);
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
+            string[] larrFields = PRICE_FIELDS.Select((f, i) => (i < 2 ? "" : pstrPrefix) + f).ToArray();
             foreach (Day lobjDay in Days(pobjParameters[pstrExchange], pobjParameters[pstrMarket], pobjBase).Where(pobjWhere)
                 .Where(d => (ldecHigh <= 0 || d.Last <= ldecHigh) && (ldecLow <= 0 || d.Last >= ldecLow)).OrderByDescending(pobjOrder).Take(lintTop > 0 ? lintTop : int.MaxValue))
             {
                 Dictionary<string, string> lobjContract = lobjDay.Contract, lobjRow = Store.NewRow();
-                string[] larrValues = { lobjContract["Exchange"], lobjContract["Market"], lobjContract["Token"], lobjContract["Symbol"], lobjContract["Series"], lobjContract["InstrumentName"], Text(lobjDay.Last),
+                string[] larrValues = { EXCHANGE_NAMES[(int)Number(lobjContract["Exchange"]) % EXCHANGE_NAMES.Length], MARKET_NAMES[(int)Number(lobjContract["Market"]) % MARKET_NAMES.Length], lobjContract["Token"], lobjContract["Symbol"], lobjContract["Series"], lobjContract["InstrumentName"], Text(lobjDay.Last),
                     Text(lobjDay.Open), Text(lobjDay.High), Text(lobjDay.Low), Text(lobjDay.Close), Text(decimal.Round(lobjDay.Change, 2)), Text(lobjDay.Volume), Text(lobjDay.Value) };
-                for (int lintField = 0; lintField < PRICE_FIELDS.Length; lintField++) lobjRow[pstrPrefix + PRICE_FIELDS[lintField]] = larrValues[lintField];
+                for (int lintField = 0; lintField < PRICE_FIELDS.Length; lintField++) lobjRow[larrFields[lintField]] = larrValues[lintField];
                 lobjRows.Add(lobjRow);
             }
-            return BrokerServer.Answer.Table("", PRICE_FIELDS.Select(f => pstrPrefix + f).ToList(), lobjRows);
+            return BrokerServer.Answer.Table("", larrFields, lobjRows);
         }
 
         IEnumerable<Day> Days(string pstrExchange, string pstrMarket, Func<Day, decimal> pobjBase)
@@ -83,11 +85,9 @@ namespace BrokerServer
                 List<Dictionary<string, string>> lobjTrades = mobjStore.Table("Trade")
                     .Where(t => t["TRToken"] == lobjContract["Token"] && t["TRSource"] == lobjContract["Exchange"] && Field(t, "TRMarket") == lobjContract["Market"]).OrderBy(t => TradeTime(t)).ToList();
                 List<Dictionary<string, string>> lobjToday = lobjTrades.Where(t => TradeTime(t).Date == DateTime.Today).ToList();
-                // A row a side: a trade between two users is a buy and a sell, counted once as the larger side.
-                ILookup<bool, Dictionary<string, string>> lobjSides = lobjToday.ToLookup(t => t["TRBuySellIndicator"] == "1");
                 Day lobjDay = new Day { Contract = lobjContract, Last = Number(lobjContract["LastPrice"]), Close = Number(Field(lobjContract, "ClosePrice")),
                     PreviousHigh = Number(Field(lobjContract, "HighPrice")), PreviousLow = Number(Field(lobjContract, "LowPrice")),
-                    Volume = new[] { true, false }.Max(b => lobjSides[b].Sum(t => Number(t["TRVolume"]))), Value = new[] { true, false }.Max(b => lobjSides[b].Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]))) };
+                    Volume = lobjToday.Sum(t => Number(t["TRVolume"])), Value = lobjToday.Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"])) };
                 lobjDay.Open = lobjToday.Count > 0 ? Number(lobjToday[0]["TRPrice"]) : Number(Field(lobjContract, "OpenPrice"));
                 List<decimal> lobjPrices = lobjToday.Select(t => Number(t["TRPrice"])).Concat(new[] { lobjDay.Open, lobjDay.Last }).Where(p => p > 0).ToList();
                 lobjDay.High = lobjPrices.DefaultIfEmpty().Max();

@@ -143,10 +143,11 @@ Public Class MarketDataTests
     ''' <summary>
     ''' Most Active by Volume, opened by its item on the server stand-in, lists of ZALVITRO's equities
     ''' traded today (ALPHA at 2450, BETA at 810.5, GAMMA at 3980.75) only those whose last price lies
-    ''' within the price band it posts: 500 to 1000 is BETA alone. A trade, bought and sold, counts once.
+    ''' within the price band it posts: 500 to 1000 is BETA alone. Its volume and value are the sums of
+    ''' the day's trade rows: a buy and a sell of 2 are two trades.
     ''' </summary>
     <Fact>
-    Public Sub MostActiveByVolumeCountsATradeOnceAndListsOnlyTheScripsWithinItsPriceBand()
+    Public Sub MostActiveByVolumeSumsTheDaysTradesAndListsOnlyTheScripsWithinItsPriceBand()
         Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db")
             AdminTests.OnStandInsMastersAsAdmin(Sub(lobjMDI)
                     For Each lstrToken As String In {"500325", "500112", "532540"}
@@ -173,23 +174,75 @@ Public Class MarketDataTests
                     CType(Box("cboMarket"), ComboBox).SelectedIndex = CType(Box("cboMarket"), ComboBox).FindStringExact("Equity")
                     CType(Box("btnFind"), Button).PerformClick()
                     Assert.Equal({"ALPHA", "BETA", "GAMMA"}, Listed(3).OrderBy(Function(s) s))
-                    ' A trade of 2 ALPHA, a buy and a sell, adds 2 to its volume, not 4.
-                    Dim Volume As Func(Of Decimal) = Function() CDec(lobjRows.GetItemAt(Array.IndexOf(Listed(3), "ALPHA"), Array.IndexOf(lobjRows.GetColumnHeaders(), "MVOVolumeTradedToday")))
-                    Dim ldecBefore As Decimal = Volume()
+                    ' A buy and a sell of 2 ALPHA at market, each filled at its last price, add 4 to its volume and 4 times that price to its value.
+                    Dim ALPHA As Func(Of String, Decimal) = Function(c) CDec(lobjRows.GetItemAt(Array.IndexOf(Listed(3), "ALPHA"), Array.IndexOf(lobjRows.GetColumnHeaders(), "MVO" & c)))
+                    Dim ldecBefore() As Decimal = {ALPHA("VolumeTradedToday"), ALPHA("ValueTradedToday")}
                     For Each lstrSide As String In {"1", "2"}
                         DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", lstrSide, "2", "0", "", ""})
                     Next
                     CType(Box("btnFind"), Button).PerformClick()
                     Dim ldteCounted As Date = Now.AddSeconds(10)
-                    While Volume() = ldecBefore AndAlso Now < ldteCounted
+                    While ALPHA("VolumeTradedToday") = ldecBefore(0) AndAlso Now < ldteCounted
                         Application.DoEvents()
                     End While
-                    Assert.Equal(ldecBefore + 2, Volume())
+                    Assert.Equal({ldecBefore(0) + 4, ldecBefore(1) + 4 * ALPHA("LastTradePrice")}, {ALPHA("VolumeTradedToday"), ALPHA("ValueTradedToday")})
                     Box("tbLow").Text = "500"
                     Box("tbhigh").Text = "1000"
                     CType(Box("btnFind"), Button).PerformClick()
                     Assert.Equal({"BETA"}, Listed(1))
                 End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Each statistics screen with a Create Market Watch button, opened by its item in the trader's
+    ''' main window on the server stand-in, with trades that fill its list (BETA bought over its
+    ''' previous high and sold under its previous close is a bearish bar reversal): a row selected,
+    ''' the button opens a watch of the scrips that the list holds.
+    ''' </summary>
+    <Fact>
+    Public Sub CreateMarketWatchOpensAWatchOfTheListsScripsOnEachStatisticsScreen()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
+            Try
+                BrokerStandIn.LogIn("trader1")
+                AdminTests.DownloadStandInsMasters()
+                For Each larrOrder As String() In {({"500325", "1", "0"}), ({"500112", "1", "835"}), ({"500112", "2", "815"})}
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), "1", larrOrder(1), "1", larrOrder(2), "", ""})
+                Next
+                LoginTests.StartAs(lobjMDI, "trader1")
+                For Each lstrItem As String In {"MostActiveByVolume", "MostActiveByValue", "TopGainers", "TopLosers", "GappingUpToday", "BullishBarReversal", "BearishBarReversal"}
+                    Dim lobjOpen() As Form = lobjMDI.MdiChildren
+                    AdminTests.MessageOf(Sub() GetType(frmMDI).GetMethod("mnu_" & lstrItem & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing))
+                    Dim lobjList As Form = lobjMDI.MdiChildren.Except(lobjOpen).Single()
+                    Dim lobjRows As InheritedList.InheritedVirtualListfast = CType(lobjList.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While lobjRows.Items.Count = 0 AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Dim lintToken As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Token"))
+                    Dim lstrListed As String = lstrItem & ": " & String.Join(",", Enumerable.Range(0, lobjRows.GetItemCount()).Select(Function(i) CInt(lobjRows.GetItemAt(i, lintToken))).OrderBy(Function(t) t))
+                    Assert.NotEqual(lstrItem & ": ", lstrListed)
+                    lobjRows.Items(0).Selected = True
+                    lobjOpen = lobjMDI.MdiChildren
+                    Dim lstrMessage As String = AdminTests.MessageOf(Sub() CType(lobjList.Controls.Find("btnCreateMW", True)(0), Button).PerformClick())
+                    Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
+                    ldteGiveUp = Now.AddSeconds(10)
+                    While lobjWatch IsNot Nothing AndAlso lobjWatch.ctlMarketWatchControl.MaxRow < lobjRows.GetItemCount() AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal(lstrListed, lstrItem & ": " & If(lobjWatch Is Nothing, lstrMessage, String.Join(",", Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0)).OrderBy(Function(t) t))))
+                Next
+            Finally
+                For Each lobjChild As Form In lobjMDI.MdiChildren
+                    lobjChild.Dispose()
+                Next
+                modMDI.gfrmMarketWatch.Clear()
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                GUI.cmpForm.FormsHash = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
         End Using
     End Sub
 
