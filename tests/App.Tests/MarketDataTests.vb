@@ -202,6 +202,9 @@ Public Class MarketDataTests
     ''' </summary>
     <Fact>
     Public Sub CreateMarketWatchOpensAWatchOfTheListsScripsOnEachStatisticsScreen()
+        ' The watches are saved in the user's screen fields database, opened anew in this test's folder.
+        If modMDI.gobjSQLLiteUserScreenFieldsCon IsNot Nothing Then modMDI.gobjSQLLiteUserScreenFieldsCon.Close()
+        modMDI.gobjSQLLiteUserScreenFieldsCon = Nothing
         Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
             Try
                 BrokerStandIn.LogIn("trader1")
