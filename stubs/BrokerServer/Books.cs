@@ -10,7 +10,6 @@
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
-using System.Globalization;
 using System.Linq;
 
 namespace BrokerServer
@@ -269,8 +268,7 @@ namespace BrokerServer
             lobjRow["Symbol"] = pobjRow[pstrPrefix + "Symbol"];
             lobjRow["Buy/Sell"] = pobjRow[pstrPrefix + "BuySellIndicator"] == "1" ? "BUY" : "SELL";
             lobjRow["Inst Type"] = Field(lobjContract, "InstrumentName");
-            DateTime ldtExpiry;
-            lobjRow["Expiry Dt"] = DateTime.TryParse(Field(lobjContract, "ExpiryDate"), INVARIANT, DateTimeStyles.None, out ldtExpiry) ? ldtExpiry.ToString("dd MMM yyyy", INVARIANT) : "";
+            lobjRow["Expiry Dt"] = Expiry(lobjContract) == DateTime.MaxValue ? "" : Expiry(lobjContract).ToString("dd MMM yyyy", INVARIANT);
             lobjRow["MarketLot"] = Field(lobjContract, "LotSize");
             return lobjRow;
         }
