@@ -181,10 +181,16 @@ namespace BrokerServer
             return pstrMarket == "1" ? "1" : Field(pobjContract, "OptionType") == "CE" || Field(pobjContract, "OptionType") == "PE" ? "3" : "2";
         }
 
-        /// <summary>A stored time in seconds since 1970, as the records' time fields carry it.</summary>
-        static string Seconds(string pstrTime)
+        /// <summary>
+        /// A stored time in seconds, as the terminal reads an exchange's time fields: those of
+        /// exchanges 1 and 7 from 1 Jan 1970 UTC (it adds 19800 s), every other exchange's from
+        /// 1 Jan 1980 at the exchange's time (UTC + 19800 s).
+        /// </summary>
+        static string Seconds(string pstrTime, string pstrSource)
         {
-            return ((long)(DateTime.ParseExact(pstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT) - new DateTime(1970, 1, 1)).TotalSeconds).ToString();
+            DateTime ldtTime = DateTime.ParseExact(pstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT);
+            TimeSpan ltsSince = pstrSource == "1" || pstrSource == "7" ? ldtTime - new DateTime(1970, 1, 1) : ldtTime.AddSeconds(19800) - new DateTime(1980, 1, 1);
+            return ((long)ltsSince.TotalSeconds).ToString();
         }
 
         /// <summary>A stored time as the local store's date columns are read (dd-MM-yyyy HH:mm:ss).</summary>
@@ -197,7 +203,7 @@ namespace BrokerServer
         /// The user's trades after the TRID asked for (up to "ToTRID" when given), for the ZALRORO
         /// users' own trade store (Trade.PerformDeltaDownload): the header "0|message|count", then
         /// each trade as a message 51 record, its 54 values in the order of that store's columns
-        /// (ZALRORO.Trade.TRADES), prices in paise as the trade stream's, times in seconds since 1970.
+        /// (ZALRORO.Trade.TRADES), prices in paise as the trade stream's, times in seconds (Seconds).
         /// </summary>
         string DeltaTrades(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
         {
@@ -213,9 +219,9 @@ namespace BrokerServer
                 string lstrPrice = Paise(lobjTrade["TRPrice"], lobjTrade["TRMarket"], lobjTrade["TRSource"]), lstrSymbol = lobjTrade["TRSymbol"];
                 lobjRecords.Add(string.Join("|", "51", lobjTrade["TRID"], lobjTrade["TRSource"], lobjTrade["TRMarket"], Segment(lobjTrade["TRMarket"], lobjContract), "0", "0", lobjTrade["TRToken"], "", "",
                     Field(lobjContract, "InstrumentName"), lstrSymbol, Field(lobjTrade, "TRSeries"), "", "", "", "",
-                    Seconds(lstrTime), lstrSymbol.Substring(0, Math.Min(2, lstrSymbol.Length)),
+                    Seconds(lstrTime, lobjTrade["TRSource"]), lstrSymbol.Substring(0, Math.Min(2, lstrSymbol.Length)),
                     "2222", "0", lobjTrade["TRUSID"], Field(lobjTrade, "TRUSBackOfficeId"), lobjTrade["TRNumber"], lobjTrade["TRBuySellIndicator"], lobjTrade["TRVolume"], lstrPrice,
-                    lobjTrade["TROrderNumber"], Field(pobjUser, "BrokerId"), "", lobjTrade["TRVolume"], "0", "0", "0", lobjTrade["TRVolume"], Seconds(lstrTime), "0", "", "", "",
+                    lobjTrade["TROrderNumber"], Field(pobjUser, "BrokerId"), "", lobjTrade["TRVolume"], "0", "0", "0", lobjTrade["TRVolume"], Seconds(lstrTime, lobjTrade["TRSource"]), "0", "", "", "",
                     lobjTrade["TRUSID"], lstrLogin, lstrAt, lobjTrade["TRUSID"], lstrLogin, lstrAt, "", "", "", "", "1", "", "", "", ""));
             }
             return "0|" + lobjRecords.Count + " trades|" + lobjRecords.Count + (lobjRecords.Count > 0 ? "~" + string.Join("~", lobjRecords) : "");
@@ -248,7 +254,7 @@ namespace BrokerServer
                 larrFields[10] = Field(lobjContract, "InstrumentName");
                 larrFields[11] = lobjOrder["OESymbol"];
                 larrFields[12] = Field(lobjOrder, "OESeries");
-                larrFields[16] = Seconds(lobjOrder["OELastModifiedDateTime"]);
+                larrFields[16] = Seconds(lobjOrder["OELastModifiedDateTime"], lobjOrder["OESource"]);
                 larrFields[17] = lobjOrder["OESymbol"].Substring(0, Math.Min(2, lobjOrder["OESymbol"].Length));
                 larrFields[18] = lstrStatus == "1" ? "2073" : lstrStatus == "2" ? "2222" : "2075";
                 larrFields[19] = "0";
@@ -263,7 +269,7 @@ namespace BrokerServer
                 larrFields[32] = Field(lobjOrder, "OEVolumeFilledToday");
                 larrFields[33] = Paise(lobjOrder["OEPrice"], lobjOrder["OEMarket"], lobjOrder["OESource"]);
                 larrFields[36] = Field(pobjUser, "BrokerId");
-                larrFields[40] = Seconds(lobjOrder["OEEntryDateTime"]);
+                larrFields[40] = Seconds(lobjOrder["OEEntryDateTime"], lobjOrder["OESource"]);
                 larrFields[41] = larrFields[16];
                 larrFields[54] = Field(lobjOrder, "OEProClientIndicator");
                 larrFields[63] = lstrStatus;

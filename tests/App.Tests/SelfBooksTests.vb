@@ -116,14 +116,15 @@ Public Class SelfBooksTests
     ''' A trade of the session in a ZALVITRO future (the server stand-in's ALPHA future, bought at its
     ''' last price) is fetched into the store as the trade stream's announcement fetches it, and the
     ''' trade book, opened by its key, lists it under the segment Futures with its date and time: the
-    ''' server's, 5 h 30 min on, as the order book reads its orders' (SelfSessionTests).
+    ''' server's, 5 h 30 min on, as the order book reads its orders' (SelfSessionTests). So is a trade
+    ''' in an NSE option, whose time the terminal counts from 1980, not from 1970.
     ''' </summary>
     <Fact>
     Public Sub TheSessionsFutureTradeIsListedAsAFuture()
         LoginTests.LogIn()
         BrokerStandIn.LogIn("self1")
         modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
-        Dim lobjOrder As New RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"600011", "1", "2", "1", "250", "2450", "", ""}))
+        Dim lobjOrders() As RecordHelper = {({"600011", "1", "2450"}), ({"500401", "2", "63"})}.Select(Function(c) New RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {c(0), c(1), "2", "1", "250", c(2), "", ""}))).ToArray
         Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
         modMDI.gobjTransactionConn = Nothing
         Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfBooks" & Now.Ticks, ""))
@@ -142,11 +143,13 @@ Public Class SelfBooksTests
                 lobjBook.FindTrade()
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                 ' Other tests of the run may have traded for self1 the same day.
-                Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(r) lobjList.GetItemAt(r, lobjList.GetColumnIndex("Ord. No")) = lobjOrder.getFieldByName(5, "OEOrderNumber", 1))
-                Assert.Equal("ALPHA|Futures", String.Join("|", {"Symbol", "Segment"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(lintRow), lobjList.GetColumnIndex(c)))))
-                ' The order is filled as it is placed: its trade's time is its entry time, or the next second.
-                Dim ldtmEntered As Date = Date.ParseExact(lobjOrder.getFieldByName(5, "OEEntryDateTime", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture).AddSeconds(19800)
-                Assert.InRange(Date.Parse(lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex("Time"))), ldtmEntered, ldtmEntered.AddSeconds(1))
+                Dim lintRows() As Integer = lobjOrders.Select(Function(o) Enumerable.Range(0, lobjList.GetItemCount).Single(Function(r) lobjList.GetItemAt(r, lobjList.GetColumnIndex("Ord. No")) = o.getFieldByName(5, "OEOrderNumber", 1))).ToArray
+                Assert.Equal("ALPHA|Futures", String.Join("|", {"Symbol", "Segment"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(lintRows(0)), lobjList.GetColumnIndex(c)))))
+                ' Each order is filled as it is placed: its trade's time is its entry time, or the next second.
+                For lintOrder As Integer = 0 To 1
+                    Dim ldtmEntered As Date = Date.ParseExact(lobjOrders(lintOrder).getFieldByName(5, "OEEntryDateTime", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture).AddSeconds(19800)
+                    Assert.InRange(Date.Parse(lobjList.GetItemAt(lintRows(lintOrder), lobjList.GetColumnIndex("Time"))), ldtmEntered, ldtmEntered.AddSeconds(1))
+                Next
             Finally
                 For Each lobjChild As Windows.Forms.Form In lobjMDI.MdiChildren
                     lobjChild.Close()
