@@ -270,7 +270,7 @@ Public Class frmContractNMCE
                 ' name. For example, "0~rows" becomes "0~7|~NMID|...|NMOptionType~rows". These
                 ' names and their count must stay in step with the fields FillContractListBox
                 ' reads.
-                strData = strWorkaroundData.Substring(0, strWorkaroundData.IndexOf("~")) & "~7|~NMID|NMToken|NMInstrumentType|NMSeriesCode|NMExpiryDate|NMStrikePrice|NMOptionType" & strWorkaroundData.Substring(strWorkaroundData.IndexOf("~"))
+                strData = strWorkaroundData.Substring(0, strWorkaroundData.IndexOf("~")) & "~7|~NMID|NMToken|NMInstrumentType|NMSeriesCode|NMExpiryDate|NMStrikePrice|NMOptionStyle" & strWorkaroundData.Substring(strWorkaroundData.IndexOf("~"))
 
 
                 objRecHelper = New RecordSplitter.RecordHelper(strData)

@@ -29,6 +29,9 @@ namespace BrokerServer
             { "ZALVITROCurrencyContracts", new[] { "BCCID", "BCCToken", "BCCInstrumentType", "BCCSeriesCode", "BCCExpiryDate", "BCCStrikePrice", "BCCOptionStyle" } },
             { "NSECurrencyContracts", new[] { "NCCID", "NCCContractToken", "NCCInstrument", "NCCSymbol", "NCCExpiryDate", "NCCStrikePrice", "NCCOptionType" } },
             { "GBOTContracts", new[] { "GBID", "GBToken", "GBInstrumentName", "GBContractCode", "GBExpiryDate", "GBStrikePrice", "GBOptionType" } },
+            { "NCDEXContracts", new[] { "NCDID", "NCDToken", "NCDInstrumentName", "NCDSymbol", "NCDExpiryDate", "NCDStrikePrice", "NCDOptionType" } },
+            { "NMCEContracts", new[] { "NMID", "NMToken", "NMInstrumentType", "NMSeriesCode", "NMExpiryDate", "NMStrikePrice", "NMOptionStyle" } },
+            { "MCXContracts", new[] { "MCID", "MCToken", "MCInstrumentName", "MCContractCode", "MCExpiryDate", "MCStrikePrice", "MCOptionType" } },
         };
 
         /// <summary>

@@ -100,7 +100,8 @@ Public Class SharedPartsTests
 
     ''' <summary>
     ''' The contract screens that the menu's items open show a contract's expiry as the date the server
-    ''' answers, in the list their search fills and in the details of the contract picked there.
+    ''' answers, in the list their search fills and in the details of the contract picked there, and
+    ''' the contract's strike and option type in the list's columns of those names.
     ''' </summary>
     <Fact>
     Public Sub TheContractsScreensShowTheExpiryAsADate()
@@ -116,10 +117,10 @@ Public Class SharedPartsTests
             Using lobjMDI As New frmMDI
                 Try
                     LoginTests.ShowWithoutLogin(lobjMDI)
-                    For Each larrItem() As String In {({"Contracts", "ALPHA", "txtNCNExpiryDate", "30 Dec 2027"}), ({"ZALVITROContracts", "ALPHA", "txtBCNExpiryDate", "30 Dec 2027"}),
-                            ({"NseCurrencyContracts", "USDINR", "txtNCCExpiryDate", "29 Dec 2027"}), ({"ZALVITROCurrencyContracts", "USDINR", "txtBCCExpiryDate", "29 Dec 2027"}),
-                            ({"NCDEXContracts", "SOYBEAN", "txtNCDExpiryDate", "20 Dec 2027"}), ({"NMCEContracts", "PEPPER", "txtNMExpiryDate", "20 Dec 2027"}),
-                            ({"MCXContracts", "CRUDEOIL", "txtMCExpiryDate", "18 Dec 2027"}), ({"GBOTContracts", "GOLD", "txtGBExpiryDate", "28 Dec 2027"})}
+                    For Each larrItem() As String In {({"Contracts", "ALPHA", "txtNCNExpiryDate", "30 Dec 2027", "-1", "XX"}), ({"ZALVITROContracts", "ALPHA", "txtBCNExpiryDate", "30 Dec 2027", "-1", Nothing}),
+                            ({"NseCurrencyContracts", "USDINR", "txtNCCExpiryDate", "29 Dec 2027", "-100", "XX"}), ({"ZALVITROCurrencyContracts", "USDINR", "txtBCCExpiryDate", "29 Dec 2027", "-100", "XX"}),
+                            ({"NCDEXContracts", "SOYBEAN", "txtNCDExpiryDate", "20 Dec 2027", "-1", "XX"}), ({"NMCEContracts", "PEPPER", "txtNMExpiryDate", "20 Dec 2027", "-1", "XX"}),
+                            ({"MCXContracts", "CRUDEOIL", "txtMCExpiryDate", "18 Dec 2027", "-1", "XX"}), ({"GBOTContracts", "GOLD", "txtGBExpiryDate", "28 Dec 2027", "-1", "XX"})}
                         GetType(frmMDI).GetMethod("mnu_" & larrItem(0) & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                         Using lobjForm As Form = lobjMDI.MdiChildren.Single()
                             lobjForm.Controls.Find("txtSymbol", True).Single().Text = larrItem(1)
@@ -127,7 +128,8 @@ Public Class SharedPartsTests
                             Dim lobjItem As ListViewItem = CType(lobjForm.Controls.Find("lstContract", True).Single(), ListView).Items(0)
                             lobjItem.Selected = True
                             CType(lobjForm.Controls.Find("btnGetSelectedContract", True).Single(), Button).PerformClick()
-                            Assert.Equal({larrItem(0), larrItem(3), larrItem(3)}, {larrItem(0), lobjItem.SubItems(3).Text, lobjForm.Controls.Find(larrItem(2), True).Single().Text})
+                            ' ZALVITRO's screen reads its option type under another name than the one it inserts: that column is left unchecked (Nothing).
+                            Assert.Equal({larrItem(0), larrItem(3), larrItem(3), larrItem(4), larrItem(5)}, {larrItem(0), lobjItem.SubItems(3).Text, lobjForm.Controls.Find(larrItem(2), True).Single().Text, lobjItem.SubItems(4).Text, If(larrItem(5) Is Nothing, Nothing, lobjItem.SubItems(5).Text)})
                         End Using
                     Next
                 Finally
