@@ -267,7 +267,7 @@ Public Class frmContractNMCE
             If intCount Then
                 ' The search reply carries no column names, so a header row naming seven fields is
                 ' spliced in after the first "~" segment. This lets RecordHelper resolve fields by
-                ' name. For example, "0~rows" becomes "0~7|~NMID|...|NMOptionType~rows". These
+                ' name. For example, "0~rows" becomes "0~7|~NMID|...|NMOptionStyle~rows". These
                 ' names and their count must stay in step with the fields FillContractListBox
                 ' reads.
                 strData = strWorkaroundData.Substring(0, strWorkaroundData.IndexOf("~")) & "~7|~NMID|NMToken|NMInstrumentType|NMSeriesCode|NMExpiryDate|NMStrikePrice|NMOptionStyle" & strWorkaroundData.Substring(strWorkaroundData.IndexOf("~"))

@@ -256,7 +256,7 @@ Public Class frmContractZALVITRO
                 ' The header spliced in after the first segment makes the reply readable by column
                 ' name. The 7 must equal the count of names that follow it. The getFieldByName
                 ' lookups in FillContractListBox only find fields this header declares.
-                mstrTrimData = mstrData.Substring(0, mstrData.IndexOf("~")) & "~7|~BCNID|BCNToken|BCNInstrumentType|BCNSeriesCode|BCNExpiryDate|BCNStrikePrice|BCNOptionType" & mstrData.Substring(mstrData.IndexOf("~"))
+                mstrTrimData = mstrData.Substring(0, mstrData.IndexOf("~")) & "~7|~BCNID|BCNToken|BCNInstrumentType|BCNSeriesCode|BCNExpiryDate|BCNStrikePrice|BCNOptionStyle" & mstrData.Substring(mstrData.IndexOf("~"))
                 preqRecordHelper = New RecordHelper(mstrTrimData)
                 FillContractListBox(preqRecordHelper)
                 ' Get Selected Contract stays disabled from Load until a search returns rows.

@@ -117,7 +117,7 @@ Public Class SharedPartsTests
             Using lobjMDI As New frmMDI
                 Try
                     LoginTests.ShowWithoutLogin(lobjMDI)
-                    For Each larrItem() As String In {({"Contracts", "ALPHA", "txtNCNExpiryDate", "30 Dec 2027", "-1", "XX"}), ({"ZALVITROContracts", "ALPHA", "txtBCNExpiryDate", "30 Dec 2027", "-1", Nothing}),
+                    For Each larrItem() As String In {({"Contracts", "ALPHA", "txtNCNExpiryDate", "30 Dec 2027", "-1", "XX"}), ({"ZALVITROContracts", "ALPHA", "txtBCNExpiryDate", "30 Dec 2027", "-1", "XX"}),
                             ({"NseCurrencyContracts", "USDINR", "txtNCCExpiryDate", "29 Dec 2027", "-100", "XX"}), ({"ZALVITROCurrencyContracts", "USDINR", "txtBCCExpiryDate", "29 Dec 2027", "-100", "XX"}),
                             ({"NCDEXContracts", "SOYBEAN", "txtNCDExpiryDate", "20 Dec 2027", "-1", "XX"}), ({"NMCEContracts", "PEPPER", "txtNMExpiryDate", "20 Dec 2027", "-1", "XX"}),
                             ({"MCXContracts", "CRUDEOIL", "txtMCExpiryDate", "18 Dec 2027", "-1", "XX"}), ({"GBOTContracts", "GOLD", "txtGBExpiryDate", "28 Dec 2027", "-1", "XX"})}
@@ -128,8 +128,7 @@ Public Class SharedPartsTests
                             Dim lobjItem As ListViewItem = CType(lobjForm.Controls.Find("lstContract", True).Single(), ListView).Items(0)
                             lobjItem.Selected = True
                             CType(lobjForm.Controls.Find("btnGetSelectedContract", True).Single(), Button).PerformClick()
-                            ' ZALVITRO's screen reads its option type under another name than the one it inserts: that column is left unchecked (Nothing).
-                            Assert.Equal({larrItem(0), larrItem(3), larrItem(3), larrItem(4), larrItem(5)}, {larrItem(0), lobjItem.SubItems(3).Text, lobjForm.Controls.Find(larrItem(2), True).Single().Text, lobjItem.SubItems(4).Text, If(larrItem(5) Is Nothing, Nothing, lobjItem.SubItems(5).Text)})
+                            Assert.Equal({larrItem(0), larrItem(3), larrItem(3), larrItem(4), larrItem(5)}, {larrItem(0), lobjItem.SubItems(3).Text, lobjForm.Controls.Find(larrItem(2), True).Single().Text, lobjItem.SubItems(4).Text, lobjItem.SubItems(5).Text})
                         End Using
                     Next
                 Finally
