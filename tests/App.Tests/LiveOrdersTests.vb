@@ -109,8 +109,9 @@ Public Class LiveOrdersTests
 
     ''' <summary>
     ''' The Activity Log, opened by the main window beside the live order book and listing an order,
-    ''' lists a market buy's order and trade lines, and a currency future's resting buy, as the server
-    ''' lists them after its Refresh: the exchange, market and segment by name, BUY, the price in
+    ''' lists the order and trade lines of market buys of an equity, a future, a currency future and
+    ''' an option, and a currency future's resting buy, as the server lists them after its Refresh:
+    ''' the exchange, market and segment (the trade's from its instrument) by name, BUY, the price in
     ''' rupees with two decimals (the currency market's as the server gives it), and the back-office
     ''' id as the User.
     ''' </summary>
@@ -132,8 +133,10 @@ Public Class LiveOrdersTests
                                       Listed(Function() lobjRefresh.Enabled AndAlso lobjList.GetItemCount > 0)
                                       Dim lstrOrderNumber As String = Place("500325", "3", "0")
                                       lstrFuture = Place("420003", "1000", "80")
-                                      Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) {lstrOrderNumber, lstrFuture}.Contains(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Order No")))).Select(Function(i) String.Join("|", Enumerable.Range(0, lobjList.Columns.Count).Select(Function(c) (lobjList.GetItemAt(i, c) & "").Trim))).OrderBy(Function(r) r).ToArray
-                                      Assert.True(Listed(Function() Rows().Length = 3), "The orders' and trade's lines are not listed")
+                                      ' Market buys of ALPHA FUT, NSE USDINR FUT and NSE ALPHA 2500 CE.
+                                      Dim larrOrders() As String = {lstrOrderNumber, lstrFuture, Place("600011", "250", "0"), Place("420001", "1000", "0"), Place("500401", "250", "0")}
+                                      Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) larrOrders.Contains(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Order No")))).Select(Function(i) String.Join("|", Enumerable.Range(0, lobjList.Columns.Count).Select(Function(c) (lobjList.GetItemAt(i, c) & "").Trim))).OrderBy(Function(r) r).ToArray
+                                      Assert.True(Listed(Function() Rows().Length = 9), "The orders' and trades' lines are not listed")
                                       Dim larrLive() As String = Rows()
                                       lobjRefresh.PerformClick()
                                       Listed(Function() lobjRefresh.Enabled)
