@@ -774,8 +774,9 @@ Partial Public Class frmListActivityLog
 
     ''' <summary>
     ''' A live line's value as the server's list shows it after a Refresh. The trade line carries the
-    ''' exchange's and market's ids (Segment reads the market's id as its own), the side's value (1
-    ''' buy) and the price in paise, as the trade book's live row reads them (TradeLinePrice); an
+    ''' exchange's and market's ids, the side's value (1 buy) and the price in paise, as the trade
+    ''' book's live row reads them (TradeLinePrice); its segment is that of its instrument (field 35)
+    ''' as the books take it (Equity in the equity market); an
     ''' order line its market's name in field 71, as the order book reads it. A price then gets the
     ''' two decimals of AdjustAvgPrcDecimal, but in the currency market.
     ''' </summary>
@@ -785,7 +786,7 @@ Partial Public Class frmListActivityLog
             Select Case pstrColumn
                 Case "EXCHANGE" : Return gobjUtilityEMS.GetExchangeString(pstrValue)
                 Case "MARKET" : Return gobjUtilityEMS.GetMarketString(pstrValue)
-                Case "SEGMENT" : Return gobjUtilityEMS.GetSegmentString(pstrValue)
+                Case "SEGMENT" : Return gobjUtilityEMS.GetSegmentString(If(lstrMarket = CStr(Constants.General.MKT_EQUITY_VALUE), CStr(Constants.General.SGT_EQUITY_VALUE), CStr(gobjUtilityEMS.GetSegmentIDBasedonInstrument(pobjRecordHelper.getField(0, 35), "N", pobjRecordHelper.getField(0, 3)))))
                 Case "B/S" : Return If(pstrValue = CStr(Constants.General.BUY_VALUE), "BUY", "SELL")
                 Case "PRICE" : pstrValue = CStr(frmListTrades.TradeLinePrice(pobjRecordHelper))
             End Select
