@@ -75,8 +75,11 @@ Public Class ServerSocket
         lobjThread.Start()
     End Sub
 
+    ''' <summary>
+    ''' Sends to the client at the place; a client that has left keeps its place and gets nothing.
+    ''' </summary>
     Public Sub Send(ByVal pstrData As String, ByVal pintIndex As Integer)
-        gobjList(pintIndex).objSocket.Send(Encoding.ASCII.GetBytes(pstrData))
+        If gobjList(pintIndex).objSocket.Connected Then gobjList(pintIndex).objSocket.Send(Encoding.ASCII.GetBytes(pstrData))
     End Sub
 
     ''' <summary>

@@ -1,7 +1,6 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
-Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
@@ -10,45 +9,74 @@ Imports Xunit
 ''' </summary>
 Public Class ChartFeedTests
 
+    Private Const DEPTH As String = "60|09:20:00|1|1|500325||500325|250400|2447.70|+|15.00|0.62|100|9:20:0|2444.70"
+
     ''' <summary>
     ''' A chart that names its scrip (CHART~OPENMBP) gets the receiver's depth line of it as it
     ''' came, with its last price at 8, ended by "/z".
     ''' </summary>
     <Fact>
     Public Sub ADepthLineOfTheReceiverReachesTheChartThatOpenedItsScrip()
+        Assert.Contains("/z" & DEPTH & "/z", "/z" & FedToTheLastChart(1))
+    End Sub
+
+    ''' <summary>
+    ''' The terminal keeps a chart that has gone in its place among its clients: the chart opened
+    ''' after it still gets the depth lines.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingAChartLeavesTheDepthLinesComingToTheChartOpenedAfterIt()
+        Assert.Contains("/z" & DEPTH & "/z", "/z" & FedToTheLastChart(2))
+    End Sub
+
+    ''' <summary>
+    ''' Opens pintCharts charts of the scrip on the terminal's chart socket, closes all but the last,
+    ''' hands the receiver a depth line of the scrip and gives what the last chart read until that
+    ''' line came (a depth line of the server stand-in's feed, through a broadcast connection that an
+    ''' earlier login left open, can come first).
+    ''' </summary>
+    Private Shared Function FedToTheLastChart(ByVal pintCharts As Integer) As String
         LoginTests.LogIn()
         Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
         lobjListener.Start()
         modMDI.gstrDirectBroadcastIP = "127.0.0.1"
         modMDI.gstrDirectBroadcastPort = CStr(CType(lobjListener.LocalEndpoint, IPEndPoint).Port)
+        Dim lobjCharts As New List(Of TcpClient)
         Try
             Using lobjMDI As New frmMDI
                 GetType(frmMDI).GetMethod("ConnectDirectBroadcast", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                 modMDI.InitializeServerSocket()
-                Using lobjReceiver As TcpClient = lobjListener.AcceptTcpClient(), lobjChart As New TcpClient(modMDI.gstrServerSocketIP, modMDI.gstrServerSocketPort)
-                    Dim lbytOpen() As Byte = Encoding.ASCII.GetBytes("CHART~OPENMBP|7|abc123|500325^1^1")
-                    lobjChart.GetStream().Write(lbytOpen, 0, lbytOpen.Length)
-                    Dim ldteGiveUp As Date = Now.AddSeconds(5)
-                    While Not modMDI.Is_ChartsOpen() AndAlso Now < ldteGiveUp
-                        Threading.Thread.Sleep(10)
-                    End While
+                Using lobjReceiver As TcpClient = lobjListener.AcceptTcpClient()
+                    For lintChart As Integer = 1 To pintCharts
+                        lobjCharts.Add(New TcpClient(modMDI.gstrServerSocketIP, modMDI.gstrServerSocketPort))
+                        Dim lbytOpen() As Byte = Encoding.ASCII.GetBytes("CHART~OPENMBP|7|abc123|500325^1^1")
+                        lobjCharts(lintChart - 1).GetStream().Write(lbytOpen, 0, lbytOpen.Length)
+                        OFSTests.WaitFor(Function() ConnectedCharts() = lintChart)
+                    Next
+                    ' The charts opened first close, and the terminal closes its end of each.
+                    For lintChart As Integer = 0 To pintCharts - 2
+                        lobjCharts(lintChart).Close()
+                    Next
+                    OFSTests.WaitFor(Function() ConnectedCharts() = 1)
 
-                    Dim lstrDepth As String = "60|09:20:00|1|1|500325||500325|250400|2447.70|+|15.00|0.62|100|9:20:0|2444.70"
-                    Dim lbytLine() As Byte = Encoding.ASCII.GetBytes(lstrDepth & vbLf)
+                    Dim lbytLine() As Byte = Encoding.ASCII.GetBytes(DEPTH & vbLf)
                     lobjReceiver.GetStream().Write(lbytLine, 0, lbytLine.Length)
+                    Dim lobjChart As TcpClient = lobjCharts(pintCharts - 1)
                     Dim lstrFed As String = ""
-                    ldteGiveUp = Now.AddSeconds(5)
-                    While Not lstrFed.EndsWith("/z") AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                        If lobjChart.Available > 0 Then
-                            Dim lbytFed(lobjChart.Available - 1) As Byte
-                            lstrFed &= Encoding.ASCII.GetString(lbytFed, 0, lobjChart.GetStream().Read(lbytFed, 0, lbytFed.Length))
-                        End If
-                    End While
-                    Assert.Equal(lstrDepth & "/z", lstrFed)
+                    OFSTests.WaitFor(Function()
+                                         If lobjChart.Available > 0 Then
+                                             Dim lbytFed(lobjChart.Available - 1) As Byte
+                                             lstrFed &= Encoding.ASCII.GetString(lbytFed, 0, lobjChart.GetStream().Read(lbytFed, 0, lbytFed.Length))
+                                         End If
+                                         Return ("/z" & lstrFed).Contains("/z" & DEPTH & "/z")
+                                     End Function)
+                    Return lstrFed
                 End Using
             End Using
         Finally
+            For Each lobjChart As TcpClient In lobjCharts
+                lobjChart.Close()
+            Next
             ' The terminal closes its chart socket itself once the last chart has gone.
             Dim ldteClosed As Date = Now.AddSeconds(5)
             While modMDI.gobjServerSocket IsNot Nothing AndAlso Now < ldteClosed
@@ -57,6 +85,16 @@ Public Class ChartFeedTests
             If modMDI.gobjReceiveDirectBroadcastSocket IsNot Nothing Then modMDI.gobjReceiveDirectBroadcastSocket.Disconnect()
             lobjListener.Stop()
         End Try
-    End Sub
+    End Function
+
+    ''' <summary>The clients of the terminal's chart socket tagged CHART and still connected.</summary>
+    Private Shared Function ConnectedCharts() As Integer
+        Dim lintCharts As Integer = 0
+        Dim lobjServer As SocketConnection.ServerSocket = modMDI.gobjServerSocket
+        For lintIndex As Integer = 0 To If(lobjServer Is Nothing, -1, lobjServer.gobjList.Count - 1)
+            If lobjServer.gobjList(lintIndex).sTag = "CHART" AndAlso lobjServer.gobjList(lintIndex).objSocket.Connected Then lintCharts += 1
+        Next
+        Return lintCharts
+    End Function
 
 End Class
