@@ -13,29 +13,13 @@ Public Class ChartFeedTests
 
     ''' <summary>
     ''' A chart that names its scrip (CHART~OPENMBP) gets the receiver's depth line of it as it
-    ''' came, with its last price at 8, ended by "/z".
+    ''' came, with its last price at 8, ended by "/z", also when a chart opened before it has gone
+    ''' (the terminal keeps that one in its place among its clients). A depth line of the server
+    ''' stand-in's feed, through a broadcast connection that an earlier login left open, can come first.
     ''' </summary>
     <Fact>
     Public Sub ADepthLineOfTheReceiverReachesTheChartThatOpenedItsScrip()
-        Assert.Contains("/z" & DEPTH & "/z", "/z" & FedToTheLastChart(1))
-    End Sub
-
-    ''' <summary>
-    ''' The terminal keeps a chart that has gone in its place among its clients: the chart opened
-    ''' after it still gets the depth lines.
-    ''' </summary>
-    <Fact>
-    Public Sub ClosingAChartLeavesTheDepthLinesComingToTheChartOpenedAfterIt()
-        Assert.Contains("/z" & DEPTH & "/z", "/z" & FedToTheLastChart(2))
-    End Sub
-
-    ''' <summary>
-    ''' Opens pintCharts charts of the scrip on the terminal's chart socket, closes all but the last,
-    ''' hands the receiver a depth line of the scrip and gives what the last chart read until that
-    ''' line came (a depth line of the server stand-in's feed, through a broadcast connection that an
-    ''' earlier login left open, can come first).
-    ''' </summary>
-    Private Shared Function FedToTheLastChart(ByVal pintCharts As Integer) As String
+        Const CHARTS As Integer = 2
         LoginTests.LogIn()
         Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
         lobjListener.Start()
@@ -47,21 +31,21 @@ Public Class ChartFeedTests
                 GetType(frmMDI).GetMethod("ConnectDirectBroadcast", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                 modMDI.InitializeServerSocket()
                 Using lobjReceiver As TcpClient = lobjListener.AcceptTcpClient()
-                    For lintChart As Integer = 1 To pintCharts
+                    For lintChart As Integer = 1 To CHARTS
                         lobjCharts.Add(New TcpClient(modMDI.gstrServerSocketIP, modMDI.gstrServerSocketPort))
                         Dim lbytOpen() As Byte = Encoding.ASCII.GetBytes("CHART~OPENMBP|7|abc123|500325^1^1")
                         lobjCharts(lintChart - 1).GetStream().Write(lbytOpen, 0, lbytOpen.Length)
                         OFSTests.WaitFor(Function() ConnectedCharts() = lintChart)
                     Next
                     ' The charts opened first close, and the terminal closes its end of each.
-                    For lintChart As Integer = 0 To pintCharts - 2
+                    For lintChart As Integer = 0 To CHARTS - 2
                         lobjCharts(lintChart).Close()
                     Next
                     OFSTests.WaitFor(Function() ConnectedCharts() = 1)
 
                     Dim lbytLine() As Byte = Encoding.ASCII.GetBytes(DEPTH & vbLf)
                     lobjReceiver.GetStream().Write(lbytLine, 0, lbytLine.Length)
-                    Dim lobjChart As TcpClient = lobjCharts(pintCharts - 1)
+                    Dim lobjChart As TcpClient = lobjCharts(CHARTS - 1)
                     Dim lstrFed As String = ""
                     OFSTests.WaitFor(Function()
                                          If lobjChart.Available > 0 Then
@@ -70,7 +54,7 @@ Public Class ChartFeedTests
                                          End If
                                          Return ("/z" & lstrFed).Contains("/z" & DEPTH & "/z")
                                      End Function)
-                    Return lstrFed
+                    Assert.Contains("/z" & DEPTH & "/z", "/z" & lstrFed)
                 End Using
             End Using
         Finally
@@ -85,7 +69,7 @@ Public Class ChartFeedTests
             If modMDI.gobjReceiveDirectBroadcastSocket IsNot Nothing Then modMDI.gobjReceiveDirectBroadcastSocket.Disconnect()
             lobjListener.Stop()
         End Try
-    End Function
+    End Sub
 
     ''' <summary>The clients of the terminal's chart socket tagged CHART and still connected.</summary>
     Private Shared Function ConnectedCharts() As Integer
