@@ -1,8 +1,9 @@
 // Stand-in for the broker's server (not part of the product): the order and trade books as the
 // terminal's books read them. The orders and trades go out under the column names of the books'
 // lists (exchange, market and segment by name, Buy/Sell), filtered by the posted status code
-// (-1 all, 1 pending, 2 traded, 3 cancelled), exchange, market, token and side (0, -1 or empty for all), and
-// followed by one totals record, which the books cut off before they list the rest. A modification
+// (-1 all, 1 pending, 2 traded, 3 cancelled), exchange, market, token and side (0, -1 or empty for all),
+// the trades also by their time of day (TradeTime to ToTradeTime), and followed by one totals
+// record, which the books cut off before they list the rest. A modification
 // may name several orders (OEID comma separated); each is modified as EditOrder does it alone. The
 // net position's square-off names its rows by number. A position conversion moves quantity of the
 // user's trades between intraday and CNC (TRCNCVolume, the CNC part of a trade), up to the open
@@ -62,7 +63,7 @@ namespace BrokerServer
         string TradeBook(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
-            foreach (Dictionary<string, string> lobjTrade in BookRows(Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin), "TR", pobjParameters))
+            foreach (Dictionary<string, string> lobjTrade in BookRows(Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin), "TR", pobjParameters).Where(t => InTimeRange(t, pobjParameters)))
             {
                 Dictionary<string, string> lobjRow = BookRow(lobjTrade, "TR");
                 lobjRow["TRID"] = lobjTrade["TRID"];
@@ -79,6 +80,19 @@ namespace BrokerServer
                 lobjRows.Add(lobjRow);
             }
             return BrokerServer.Answer.Table("", TRADE_BOOK_FIELDS, WithTotals(lobjRows, "Qty", "Value"));
+        }
+
+        /// <summary>
+        /// Whether the trade's time of day lies from the posted TradeTime to the posted ToTradeTime
+        /// (the book's From and To, as the pickers' long time strings), both inclusive; either alone
+        /// bounds one side.
+        /// </summary>
+        static bool InTimeRange(Dictionary<string, string> pobjTrade, NameValueCollection pobjParameters)
+        {
+            TimeSpan ltsTime = DateTime.ParseExact(pobjTrade["TRTradeTime"], "dd-MMM-yyyy HH:mm:ss", INVARIANT).TimeOfDay;
+            DateTime ldtmBound;
+            if (DateTime.TryParse(pobjParameters["TradeTime"], INVARIANT, System.Globalization.DateTimeStyles.None, out ldtmBound) && ltsTime < ldtmBound.TimeOfDay) return false;
+            return !DateTime.TryParse(pobjParameters["ToTradeTime"], INVARIANT, System.Globalization.DateTimeStyles.None, out ldtmBound) || ltsTime <= ldtmBound.TimeOfDay;
         }
 
         static readonly string[] ORDER_TRADE_SUMMARY_FIELDS = { "Exch", "Market", "Segment", "Symbol", "Ser", "Buy/Sell", "Price", "ORDER QTY", "EXECUTED QTY", "PENDING QTY", "Status", "Order No" };

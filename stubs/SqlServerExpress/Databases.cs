@@ -194,7 +194,7 @@ namespace SqlServerExpress
                     lobjResult.Rows = new List<object[]>();
                     for (int i = 0; i < lobjReader.FieldCount; i++)
                     {
-                        Column lobjColumn = new Column { Name = lobjReader.GetName(i) };
+                        Column lobjColumn = new Column { Name = ColumnName(lobjReader.GetName(i), pstrSql) };
                         Declared(lobjReader.GetDataTypeName(i), lobjColumn);
                         lobjResult.Columns.Add(lobjColumn);
                     }
@@ -214,6 +214,15 @@ namespace SqlServerExpress
             }
             lobjResult.Count = lobjResult.Rows.Count;
             return lobjResult;
+        }
+
+        /// <summary>
+        /// The column's name as SQL Server gives it: a column's or alias's name, and none for an
+        /// expression without an alias, which SQLite names by its text.
+        /// </summary>
+        static string ColumnName(string pstrName, string pstrSql)
+        {
+            return Regex.IsMatch(pstrName, @"^[A-Za-z_][\w$#@]*$") || Regex.IsMatch(pstrSql, @"\bas\s+[\[""']?" + Regex.Escape(pstrName) + @"[\]""']?", RegexOptions.IgnoreCase) ? pstrName : "";
         }
 
         static object Bind(object pobjValue)
@@ -310,7 +319,7 @@ namespace SqlServerExpress
 
         /// <summary>
         /// The T-SQL that the terminal's statements use and SQLite spells otherwise: TOP, GETDATE,
-        /// ISNULL, LEN, DATEDIFF, CONVERT to text, N'' literals, (max) lengths, CLUSTERED keys, dbo., NOLOCK,
+        /// ISNULL, LEN, DATEDIFF, DATEADD, CONVERT to text, N'' literals, (max) lengths, CLUSTERED keys, dbo., NOLOCK,
         /// the select list's "alias = expression" and the calls of the database's functions (their
         /// bodies with the arguments in place of the parameters). String literals are kept aside
         /// while the rest is rewritten.
@@ -338,6 +347,12 @@ namespace SqlServerExpress
                     ? "CAST(julianday(date(" + a[2] + ")) - julianday(date(" + a[1] + ")) AS INTEGER)"
                     : "CAST((julianday(" + a[2] + ") - julianday(" + a[1] + ")) * " + lstrFactor + " AS INTEGER)";
             });
+            lstrSql = Function(lstrSql, "dateadd", a =>
+            {
+                string lstrUnit = a[0].Trim().ToLowerInvariant();
+                string lstrName = lstrUnit.StartsWith("h") ? "hours" : lstrUnit.StartsWith("mi") || lstrUnit == "n" ? "minutes" : lstrUnit.StartsWith("s") ? "seconds" : "days";
+                return "datetime(" + a[2] + ", (" + a[1] + ") || ' " + lstrName + "')";
+            });
             lstrSql = Function(lstrSql, "convert", a =>
             {
                 // CONVERT(varchar(n), date, 100 or 109): "Mon dd yyyy hh:mi:ss", cut to n characters.
@@ -354,14 +369,16 @@ namespace SqlServerExpress
 
         /// <summary>
         /// A date literal written day or month first (as the server's language reads it: this
-        /// machine's culture, as a SQL Server Express installed here takes it) is kept as
-        /// yyyy-MM-dd HH:mm:ss, so that SQLite's date functions and comparisons read it.
+        /// machine's culture, as a SQL Server Express installed here takes it), or with the month's
+        /// English abbreviation first ("Jan  1 1970", "Dec 16 2026 19:03:50", as CONVERT's style 109
+        /// writes it), is kept as yyyy-MM-dd HH:mm:ss, so that SQLite's date functions and comparisons read it.
         /// </summary>
         static string DateLiteral(string pstrLiteral)
         {
             DateTime ldtmValue;
             string lstrValue = pstrLiteral.Substring(1, pstrLiteral.Length - 2).Trim();
-            if (!Regex.IsMatch(lstrValue, @"^\d{1,2}[/.-]\d{1,2}[/.-]\d{4}\b") || !DateTime.TryParse(lstrValue, CultureInfo.CurrentCulture, DateTimeStyles.None, out ldtmValue)) return pstrLiteral;
+            bool lblnMonthName = Regex.IsMatch(lstrValue, @"^[A-Za-z]{3}\s+\d{1,2}\s+\d{4}\b");
+            if (!lblnMonthName && !Regex.IsMatch(lstrValue, @"^\d{1,2}[/.-]\d{1,2}[/.-]\d{4}\b") || !DateTime.TryParse(lstrValue, lblnMonthName ? CultureInfo.InvariantCulture : CultureInfo.CurrentCulture, DateTimeStyles.None, out ldtmValue)) return pstrLiteral;
             return "'" + ldtmValue.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) + "'";
         }
 

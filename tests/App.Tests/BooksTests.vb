@@ -422,4 +422,84 @@ Public Class BooksTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The trade book's From and To, opened by F8 and refreshed, list only the trades of the times
+    ''' between them, both included, and either alone bounds its own side: trader1's three trades on
+    ''' the server stand-in, placed a second apart, and a ZALRORO user's three in its store on the
+    ''' SQL Server Express stand-in (the day from there too), at 10:00, 11:00 and 12:00 as the book
+    ''' shows them: ZALVITRO's stored from 1970 and shown 5 h 30 min on, NSE's (the second) from 1980.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTradeBooksFromAndToListOnlyTheTradesBetweenThem()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+        Dim larrOrders(2) As String
+        For lintTrade As Integer = 0 To 2
+            Threading.Thread.Sleep(1100)
+            larrOrders(lintTrade) = New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "1", "0", "", ""})).getFieldByName(5, "OEOrderNumber", 1)
+        Next
+        Dim lobjTrades As New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"", ""}, {"", ""}))
+        Dim lintMiddle As Integer = Enumerable.Range(5, lobjTrades.numberOfRecords - 5).Single(Function(r) lobjTrades.getFieldByName(r, "Ord. No", 1) = larrOrders(1))
+        Dim ltsMiddle As TimeSpan = Date.ParseExact(lobjTrades.getFieldByName(lintMiddle, "Time", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture).TimeOfDay
+        ListsOnlyTheTradesBetween(larrOrders, ltsMiddle, ltsMiddle)
+
+        LoginTests.LogIn()
+        Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
+        modMDI.gobjTransactionConn = Nothing
+        Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfBooks" & Now.Ticks, ""))
+        Try
+            ZALRORO.Trade.OpenTable(modMDI.gobjTransactionConn, 7, True)
+            Using lobjCommand As SqlClient.SqlCommand = modMDI.gobjTransactionConn.CreateCommand()
+                lobjCommand.CommandText = "INSERT INTO Trades (TRID, TRSource, TRMarket, TRSegment, TRNSEToken, TRBSEToken, TRToken, TRSymbol, TRLogTime, TRAlphaChar, TRTransactionCode, TRErrorCode, TRUSID, TRUSBackOfficeId, TRNumber, TRBuySellIndicator, TRVolume, TRPrice, TROrderNumber, TRBrokerId, " &
+                    "TROrginalVolume, TROriginalDisclosedVolume, TRRemainingVolume, TRDisclosedVolumeRemaining, TRVolumeFilledToday, TRTradeTime, TRCounterOrderNumber, TRCreatedBy, TRCreatedByLoginId, TRROWSTATE) VALUES " &
+                    String.Join(", ", {1, 2, 3}.Select(Function(i) String.Format("({0}, {1}, 1, 1, 0, 0, 500325, 'ALPHA', 0, 'AL', 2222, 0, 7, 'BROKER', 2{0}, 1, 4, 250000, 1{0}, 'BROKER', 4, 0, 0, 0, 4, {2}, 0, 7, 'admin1', 1)",
+                        i, If(i = 2, 2, 1), CLng((Today.AddHours(9 + i) - If(i = 2, #1/1/1980#, #1/1/1970#)).TotalSeconds) - If(i = 2, 0, 19800))))
+                lobjCommand.ExecuteNonQuery()
+            End Using
+            ListsOnlyTheTradesBetween({"11", "12", "13"}, New TimeSpan(10, 30, 0), New TimeSpan(11, 30, 0))
+        Finally
+            modMDI.gobjTransactionConn.Close()
+            modMDI.gobjTransactionConn = lobjOldConnection
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Of three trades (by order number) in time order, the trade book, opened by F8 in the
+    ''' logged-in user's main window, lists the second from ptsFrom to ptsTo, the last two from
+    ''' ptsFrom alone and the first two to ptsTo alone, each on Refresh.
+    ''' </summary>
+    Private Shared Sub ListsOnlyTheTradesBetween(ByVal parrOrders() As String, ByVal ptsFrom As TimeSpan, ByVal ptsTo As TimeSpan)
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
+            WithBookColumns(Sub()
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                ' The user's keys, as the window's Load gives them after the login.
+                GetType(frmMDI).GetMethod("AssignShortCuts", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {True})
+                lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F8))
+                Dim lobjBook As frmListTrades = lobjMDI.MdiChildren.OfType(Of frmListTrades).Single
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Dim Listed As Func(Of Boolean, Boolean, String()) = Function(pblnFrom, pblnTo)
+                    For Each lobjBound As Object() In {New Object() {"dtpTradeTime", ptsFrom, pblnFrom}, New Object() {"dtpToTradeTime", ptsTo, pblnTo}}
+                        Dim lobjPicker As DateTimePicker = CType(lobjBook.Controls.Find(CStr(lobjBound(0)), True)(0), DateTimePicker)
+                        lobjPicker.Value = Today + CType(lobjBound(1), TimeSpan)
+                        lobjPicker.Checked = CBool(lobjBound(2))
+                    Next
+                    Dim lobjRefresh As Button = CType(lobjBook.Controls.Find("cmdFind", True)(0), Button)
+                    lobjRefresh.PerformClick()
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While Not lobjRefresh.Enabled AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Return parrOrders.Where(Function(o) Enumerable.Range(0, lobjList.GetItemCount).Any(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ord. No")) = o)).ToArray
+                End Function
+                Try
+                    Assert.Equal({parrOrders(1)}, Listed(True, True))
+                    Assert.Equal(parrOrders.Skip(1).ToArray, Listed(True, False))
+                    Assert.Equal(parrOrders.Take(2).ToArray, Listed(False, True))
+                Finally
+                    lobjBook.Close()
+                End Try
+            End Sub)
+        End Using
+    End Sub
+
 End Class
