@@ -443,12 +443,12 @@ Public Class BooksTests
         ListsOnlyTheTradesBetween(larrOrders, ltsMiddle, ltsMiddle)
 
         LoginTests.LogIn()
-        Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
-        modMDI.gobjTransactionConn = Nothing
-        Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfBooks" & Now.Ticks, ""))
+        Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn, lobjConnection As SqlClient.SqlConnection = Nothing
+        Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjConnection, "SelfBooks" & Now.Ticks, ""))
+        modMDI.gobjTransactionConn = lobjConnection
         Try
-            ZALRORO.Trade.OpenTable(modMDI.gobjTransactionConn, 7, True)
-            Using lobjCommand As SqlClient.SqlCommand = modMDI.gobjTransactionConn.CreateCommand()
+            ZALRORO.Trade.OpenTable(lobjConnection, 7, True)
+            Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
                 lobjCommand.CommandText = "INSERT INTO Trades (TRID, TRSource, TRMarket, TRSegment, TRNSEToken, TRBSEToken, TRToken, TRSymbol, TRLogTime, TRAlphaChar, TRTransactionCode, TRErrorCode, TRUSID, TRUSBackOfficeId, TRNumber, TRBuySellIndicator, TRVolume, TRPrice, TROrderNumber, TRBrokerId, " &
                     "TROrginalVolume, TROriginalDisclosedVolume, TRRemainingVolume, TRDisclosedVolumeRemaining, TRVolumeFilledToday, TRTradeTime, TRCounterOrderNumber, TRCreatedBy, TRCreatedByLoginId, TRROWSTATE) VALUES " &
                     String.Join(", ", {1, 2, 3}.Select(Function(i) String.Format("({0}, {1}, 1, 1, 0, 0, 500325, 'ALPHA', 0, 'AL', 2222, 0, 7, 'BROKER', 2{0}, 1, 4, 250000, 1{0}, 'BROKER', 4, 0, 0, 0, 4, {2}, 0, 7, 'admin1', 1)",
@@ -457,7 +457,7 @@ Public Class BooksTests
             End Using
             ListsOnlyTheTradesBetween({"11", "12", "13"}, New TimeSpan(10, 30, 0), New TimeSpan(11, 30, 0))
         Finally
-            modMDI.gobjTransactionConn.Close()
+            lobjConnection.Close()
             modMDI.gobjTransactionConn = lobjOldConnection
         End Try
     End Sub
