@@ -448,11 +448,12 @@ Public Class BooksTests
         modMDI.gobjTransactionConn = lobjConnection
         Try
             ZALRORO.Trade.OpenTable(lobjConnection, 7, True)
+            Dim ldtmDay As Date = Date.Parse(modMDI.getformattedDate(), Globalization.CultureInfo.InvariantCulture)
             Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
                 lobjCommand.CommandText = "INSERT INTO Trades (TRID, TRSource, TRMarket, TRSegment, TRNSEToken, TRBSEToken, TRToken, TRSymbol, TRLogTime, TRAlphaChar, TRTransactionCode, TRErrorCode, TRUSID, TRUSBackOfficeId, TRNumber, TRBuySellIndicator, TRVolume, TRPrice, TROrderNumber, TRBrokerId, " &
                     "TROrginalVolume, TROriginalDisclosedVolume, TRRemainingVolume, TRDisclosedVolumeRemaining, TRVolumeFilledToday, TRTradeTime, TRCounterOrderNumber, TRCreatedBy, TRCreatedByLoginId, TRROWSTATE) VALUES " &
                     String.Join(", ", {1, 2, 3}.Select(Function(i) String.Format("({0}, {1}, 1, 1, 0, 0, 500325, 'ALPHA', 0, 'AL', 2222, 0, 7, 'BROKER', 2{0}, 1, 4, 250000, 1{0}, 'BROKER', 4, 0, 0, 0, 4, {2}, 0, 7, 'admin1', 1)",
-                        i, If(i = 2, 2, 1), CLng((Today.AddHours(9 + i) - If(i = 2, #1/1/1980#, #1/1/1970#)).TotalSeconds) - If(i = 2, 0, 19800))))
+                        i, If(i = 2, 2, 1), CLng((ldtmDay.AddHours(9 + i) - If(i = 2, #1/1/1980#, #1/1/1970#)).TotalSeconds) - If(i = 2, 0, 19800))))
                 lobjCommand.ExecuteNonQuery()
             End Using
             ListsOnlyTheTradesBetween({"11", "12", "13"}, New TimeSpan(10, 30, 0), New TimeSpan(11, 30, 0))
