@@ -99,7 +99,6 @@ Public Class LiveTradesTests
                                 lobjMDI.OpenScreen("frmMasters")
                                 Dim lobjPage As frmMasters = lobjMDI.MdiChildren.OfType(Of frmMasters).Single
                                 Dim lobjBook As frmListTrades = CType(lobjPage.Controls.Find("frmListTrades", True).Single, frmListTrades)
-                                GetType(frmListTrades).GetField("mstrFormattedtFortime", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
                                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                                 Dim lobjAnswer As New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "2", "0", "", ""}))
                                 Dim lstrOrderNumber As String = lobjAnswer.getFieldByName(5, "OEOrderNumber", 1)

@@ -91,9 +91,6 @@ Public Class SelfBooksTests
                 lobjMDI.OpenScreen("frmListTrades")
                 Dim lobjBook As frmListTrades = lobjMDI.MdiChildren.OfType(Of frmListTrades).Single
                 modMDI.gobjTransactionConn = lobjConnection
-                ' The day the book's time filters read from the server (getformattedDate): the stand-in
-                ' under the test runner breaks the connection on that query, which the terminal's does not.
-                GetType(frmListTrades).GetField("mstrFormattedtFortime", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
                 lobjBook.FindTrade()
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                 Assert.Equal(1, lobjList.GetItemCount)
@@ -139,7 +136,6 @@ Public Class SelfBooksTests
                 GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
                 lobjMDI.OpenScreen("frmListTrades")
                 Dim lobjBook As frmListTrades = lobjMDI.MdiChildren.OfType(Of frmListTrades).Single
-                GetType(frmListTrades).GetField("mstrFormattedtFortime", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lobjBook, Now.ToString("MMM dd yyyy"))
                 lobjBook.FindTrade()
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                 ' Other tests of the run may have traded for self1 the same day.
