@@ -182,14 +182,14 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// A stored time in seconds, as the terminal reads an exchange's time fields: those of
-        /// exchanges 1 and 7 from 1 Jan 1970 UTC (it adds 19800 s), every other exchange's from
-        /// 1 Jan 1980 at the exchange's time (UTC + 19800 s).
+        /// A stored time (this server's clock, the exchange's time) in seconds, as the terminal reads
+        /// an exchange's time fields: those of exchanges 1 and 7 from 1 Jan 1970 UTC (it adds 19800 s,
+        /// the exchange's 5 h 30 min), every other exchange's from 1 Jan 1980 at the exchange's time.
         /// </summary>
         static string Seconds(string pstrTime, string pstrSource)
         {
             DateTime ldtTime = DateTime.ParseExact(pstrTime, "dd-MMM-yyyy HH:mm:ss", INVARIANT);
-            TimeSpan ltsSince = pstrSource == "1" || pstrSource == "7" ? ldtTime - new DateTime(1970, 1, 1) : ldtTime.AddSeconds(19800) - new DateTime(1980, 1, 1);
+            TimeSpan ltsSince = pstrSource == "1" || pstrSource == "7" ? ldtTime.AddSeconds(-19800) - new DateTime(1970, 1, 1) : ldtTime - new DateTime(1980, 1, 1);
             return ((long)ltsSince.TotalSeconds).ToString();
         }
 

@@ -334,8 +334,7 @@ namespace SqlServerExpress
                 lstrSql = Function(lstrSql, lobjFunction.Key, a => "(" + lobjFunction.Value[0].Split(',').Select((p, i) => new { p, i }).Aggregate(lobjFunction.Value[1], (b, p) => Regex.Replace(b, Regex.Escape(p.p) + @"\b", "(" + a[p.i] + ")", RegexOptions.IgnoreCase)) + ")");
             lstrSql = SelectAliases(lstrSql);
             lstrSql = Regex.Replace(lstrSql, @"\bwith\s*\(\s*nolock\s*\)", "", RegexOptions.IgnoreCase);
-            // GETDATE at the exchange's time (UTC + 5 h 30 min), as the terminal reads its trade times.
-            lstrSql = Regex.Replace(lstrSql, @"\bgetdate\s*\(\s*\)", "strftime('%Y-%m-%d %H:%M:%f','now','+330 minutes')", RegexOptions.IgnoreCase);
+            lstrSql = Regex.Replace(lstrSql, @"\bgetdate\s*\(\s*\)", "strftime('%Y-%m-%d %H:%M:%f','now','localtime')", RegexOptions.IgnoreCase);
             lstrSql = Regex.Replace(lstrSql, @"\bisnull\s*\(", "ifnull(", RegexOptions.IgnoreCase);
             lstrSql = Regex.Replace(lstrSql, @"\blen\s*\(", "length(", RegexOptions.IgnoreCase);
             lstrSql = Regex.Replace(lstrSql, @"\(\s*max\s*\)", "", RegexOptions.IgnoreCase);

@@ -113,8 +113,8 @@ Public Class SelfBooksTests
     ''' A trade of the session in a ZALVITRO future (the server stand-in's ALPHA future, bought at its
     ''' last price) is fetched into the store as the trade stream's announcement fetches it, and the
     ''' trade book, opened by its key, lists it under the segment Futures with its date and time: the
-    ''' server's, 5 h 30 min on, as the order book reads its orders' (SelfSessionTests). So is a trade
-    ''' in an NSE option, whose time the terminal counts from 1980, not from 1970.
+    ''' server's, as the order book reads its orders' (SelfSessionTests). So is a trade in an NSE
+    ''' option, whose time the terminal counts from 1980, not from 1970.
     ''' </summary>
     <Fact>
     Public Sub TheSessionsFutureTradeIsListedAsAFuture()
@@ -143,7 +143,7 @@ Public Class SelfBooksTests
                 Assert.Equal("ALPHA|Futures", String.Join("|", {"Symbol", "Segment"}.Select(Function(c) lobjList.GetValueOfObjectAt(lobjList.GetModelObject(lintRows(0)), lobjList.GetColumnIndex(c)))))
                 ' Each order is filled as it is placed: its trade's time is its entry time, or the next second.
                 For lintOrder As Integer = 0 To 1
-                    Dim ldtmEntered As Date = Date.ParseExact(lobjOrders(lintOrder).getFieldByName(5, "OEEntryDateTime", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture).AddSeconds(19800)
+                    Dim ldtmEntered As Date = Date.ParseExact(lobjOrders(lintOrder).getFieldByName(5, "OEEntryDateTime", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
                     Assert.InRange(Date.Parse(lobjList.GetItemAt(lintRows(lintOrder), lobjList.GetColumnIndex("Time"))), ldtmEntered, ldtmEntered.AddSeconds(1))
                 Next
             Finally

@@ -140,8 +140,8 @@ Public Class SelfSessionTests
 
     ''' <summary>
     ''' self1's order, fetched into the local store as the order stream announces it, is listed by
-    ''' the order book (F3) with its Entry Date Time as a date and time: the server's, 5 h 30 min
-    ''' on, as the order's message reads it.
+    ''' the order book (F3) with its Entry Date Time as a date and time: the server's, as the
+    ''' order's message reads it.
     ''' </summary>
     <Fact>
     Public Sub TheOrderBookListsAStoredOrdersEntryDateTimeAsADateAndTime()
@@ -150,7 +150,7 @@ Public Class SelfSessionTests
                                                 lobjMDI.OpenScreen("frmListOrders")
                                                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjMDI.MdiChildren.OfType(Of frmListOrders).Single.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
                                                 Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ex. Order No")) = lobjOrder.getFieldByName(5, "OEOrderNumber", 1))
-                                                Assert.Equal(Date.ParseExact(lobjOrder.getFieldByName(5, "OEEntryDateTime", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture).AddSeconds(19800).ToString, lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex("Entry Date Time")))
+                                                Assert.Equal(Date.ParseExact(lobjOrder.getFieldByName(5, "OEEntryDateTime", 1), "dd-MMM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture).ToString, lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex("Entry Date Time")))
                                             End Sub)
     End Sub
 
