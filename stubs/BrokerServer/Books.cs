@@ -89,7 +89,7 @@ namespace BrokerServer
         /// </summary>
         static bool InTimeRange(Dictionary<string, string> pobjTrade, NameValueCollection pobjParameters)
         {
-            TimeSpan ltsTime = DateTime.ParseExact(pobjTrade["TRTradeTime"], "dd-MMM-yyyy HH:mm:ss", INVARIANT).TimeOfDay;
+            TimeSpan ltsTime = TradeTime(pobjTrade).TimeOfDay;
             DateTime ldtmBound;
             if (DateTime.TryParse(pobjParameters["TradeTime"], INVARIANT, System.Globalization.DateTimeStyles.None, out ldtmBound) && ltsTime < ldtmBound.TimeOfDay) return false;
             return !DateTime.TryParse(pobjParameters["ToTradeTime"], INVARIANT, System.Globalization.DateTimeStyles.None, out ldtmBound) || ltsTime <= ldtmBound.TimeOfDay;

@@ -347,12 +347,8 @@ namespace SqlServerExpress
                     ? "CAST(julianday(date(" + a[2] + ")) - julianday(date(" + a[1] + ")) AS INTEGER)"
                     : "CAST((julianday(" + a[2] + ") - julianday(" + a[1] + ")) * " + lstrFactor + " AS INTEGER)";
             });
-            lstrSql = Function(lstrSql, "dateadd", a =>
-            {
-                string lstrUnit = a[0].Trim().ToLowerInvariant();
-                string lstrName = lstrUnit.StartsWith("h") ? "hours" : lstrUnit.StartsWith("mi") || lstrUnit == "n" ? "minutes" : lstrUnit.StartsWith("s") ? "seconds" : "days";
-                return "datetime(" + a[2] + ", (" + a[1] + ") || ' " + lstrName + "')";
-            });
+            // DATEADD(s, n, date): seconds are the one unit that the terminal's SQL adds.
+            lstrSql = Function(lstrSql, "dateadd", a => "datetime(" + a[2] + ", (" + a[1] + ") || ' seconds')");
             lstrSql = Function(lstrSql, "convert", a =>
             {
                 // CONVERT(varchar(n), date, 100 or 109): "Mon dd yyyy hh:mi:ss", cut to n characters.
