@@ -29,12 +29,13 @@ namespace BroadcastSender
                 lobjSettings[lobjAdd.GetAttribute("key")] = lobjAdd.GetAttribute("value");
 
             Dictionary<string, Dictionary<int, int[]>> lobjPrices = Contracts(args.Length > 1 ? Path.Combine(args[1], "state.json") : null);
-            int lintIndex = 7250000;
+            int lintIndex = 7250000, lintIndexHigh = 0, lintIndexLow = int.MaxValue;
             using (UdpClient lobjClient = new UdpClient())
             {
                 while (true)
                 {
                     lintIndex += mobjRandom.Next(-2000, 2001);
+                    lintIndexHigh = Math.Max(lintIndexHigh, lintIndex); lintIndexLow = Math.Min(lintIndexLow, lintIndex);
                     foreach (KeyValuePair<string, Dictionary<int, int[]>> lobjSegment in lobjPrices)
                     {
                         string lstrHost = lobjSettings[lobjSegment.Key + "MultiCastInterfaceIP"];
@@ -49,7 +50,7 @@ namespace BroadcastSender
                             lobjPackets.Add(MarketPicture(lintCode, larrDay));
                         }
                         if (lobjSegment.Key == "BSEEQ")
-                            lobjPackets.Add(Index(lintIndex));
+                            lobjPackets.Add(Index(lintIndex, lintIndexHigh, lintIndexLow));
                         foreach (byte[] larrPacket in lobjPackets)
                             lobjClient.Send(larrPacket, larrPacket.Length, lstrHost, lintPort);
                     }
@@ -143,12 +144,12 @@ namespace BroadcastSender
             return lobjStream.ToArray();
         }
 
-        static byte[] Index(int pintValue)
+        static byte[] Index(int pintValue, int pintHigh, int pintLow)
         {
             MemoryStream lobjStream = new MemoryStream();
             BinaryWriter lobjWriter = Header(lobjStream, 2011);
             Short(lobjWriter, 0); Short(lobjWriter, 3); Short(lobjWriter, 1);
-            Long(lobjWriter, 1); Long(lobjWriter, pintValue + 40000); Long(lobjWriter, pintValue - 40000); Long(lobjWriter, 7240000); Long(lobjWriter, 7230000); Long(lobjWriter, pintValue);
+            Long(lobjWriter, 1); Long(lobjWriter, pintHigh); Long(lobjWriter, pintLow); Long(lobjWriter, 7240000); Long(lobjWriter, 7230000); Long(lobjWriter, pintValue);
             lobjWriter.Write(System.Text.Encoding.ASCII.GetBytes("SENSEX"));
             lobjWriter.Write(new byte[6]); Short(lobjWriter, 0); Short(lobjWriter, 0);
             return lobjStream.ToArray();

@@ -1,6 +1,7 @@
 // Stand-in for the broker's server (not part of the product): builds the plain-text answers that
 // RecordSplitter.RecordHelper reads. Records are split on "~" and fields on "|"; record 0 is the
-// header (status "0" success or "1" failure, message, number of data records, number of fields).
+// header (status "0" success or "1" failure, message, number of data records, number of fields);
+// a failure is the status and message alone, since the screens show it from its third character.
 // A list answer (Table) has records 1..4 the field names, types, lengths (the lists' column widths
 // in pixels: 8 a character of the longest value or name and 16 more) and positions, and the
 // data records follow from 5. A record answer (Record: PreEdit, GetUserDetails) has record 1
@@ -18,7 +19,7 @@ namespace BrokerServer
     {
         public static string Failure(string pstrMessage)
         {
-            return "1|" + Clean(pstrMessage) + "|0";
+            return "1|" + Clean(pstrMessage);
         }
 
         public static string Success(string pstrMessage)
