@@ -18,7 +18,7 @@ namespace BrokerServer
         /// <summary>
         /// The users whose first name, login id and back office id begin with the posted ones (any
         /// case), of the posted id, status (1 active, 2 inactive, 3 suspended, as frmUser stores it)
-        /// and owner when given; the header gives their count, which the user search screen reads.
+        /// and owner when given; the header gives their count, which the user search screen reads (none: the failure and a count of 0).
         /// </summary>
         string UserSearch(NameValueCollection pobjParameters)
         {
@@ -29,7 +29,7 @@ namespace BrokerServer
                 && (string.IsNullOrEmpty(pobjParameters["userstatus"]) || Field(u, "USStatus") == pobjParameters["userstatus"])
                 && (string.IsNullOrEmpty(pobjParameters["userownerid"]) || string.Equals(Field(u, "USOWNERLOGINID"), pobjParameters["userownerid"], StringComparison.OrdinalIgnoreCase))).ToList();
             string lstrAnswer = BrokerServer.Answer.Rows(USER_SEARCH_FIELDS, lobjUsers);
-            return lobjUsers.Count == 0 ? lstrAnswer : "0||" + lobjUsers.Count + lstrAnswer.Substring(3);
+            return lobjUsers.Count == 0 ? lstrAnswer + "|0" : "0||" + lobjUsers.Count + lstrAnswer.Substring(3);
         }
 
         static readonly string[] ADDRESS_FIELDS = { "ADID", "ADType", "ADEntityId", "ADEntityType", "ADLine1", "ADLine2", "ADLine3", "ADCity", "ADState", "ADCountry", "ADPinCode", "ADPhoneNumber", "ADFaxNumber", "ADEmail", "ADCreatedBy", "ADCreatedAt", "ADLastUpdatedBy", "ADLastUpdatedAt", "ADFIELD1", "ADFIELD2", "ADFIELD3", "ADFIELD4", "ADROWSTATE" };
