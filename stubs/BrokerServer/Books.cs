@@ -47,7 +47,7 @@ namespace BrokerServer
             lobjRow["Pending Qty"] = pobjOrder["OEVolumeRemaining"];
             lobjRow["OEVolumeFilledToday"] = pobjOrder["OEVolumeFilledToday"];
             lobjRow["Price"] = pobjOrder["OEPrice"];
-            lobjRow["Value"] = Text(Number(pobjOrder["OEVolume"]) * Number(pobjOrder["OEPrice"]));
+            lobjRow["Value"] = Text(Number(pobjOrder["OEVolume"]) * Units(Contract(pobjOrder["OEToken"], pobjOrder["OESource"])) * Number(pobjOrder["OEPrice"]));
             lobjRow["Status"] = pobjOrder["OEStatus"];
             lobjRow["Client Id"] = pobjOrder["OEUSBackOfficeId"];
             lobjRow["User/Admin"] = pobjOrder["OEUSLOGINID"];
@@ -73,7 +73,7 @@ namespace BrokerServer
                 lobjRow["Series"] = lobjTrade["TRSeries"];
                 lobjRow["Qty"] = lobjTrade["TRVolume"];
                 lobjRow["Price"] = lobjTrade["TRPrice"];
-                lobjRow["Value"] = Text(Number(lobjTrade["TRVolume"]) * Number(lobjTrade["TRPrice"]));
+                lobjRow["Value"] = Text(Number(lobjTrade["TRVolume"]) * Units(Contract(lobjTrade["TRToken"], lobjTrade["TRSource"])) * Number(lobjTrade["TRPrice"]));
                 lobjRow["ClientId"] = lobjTrade["TRUSBackOfficeId"];
                 lobjRow["User/Admin"] = Field(mobjStore.Table("User").FirstOrDefault(u => u["USID"] == lobjTrade["TRUSID"]) ?? Store.NewRow(), "USLoginId");
                 lobjRow["Time"] = lobjTrade["TRTradeTime"];

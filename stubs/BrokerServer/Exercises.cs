@@ -17,7 +17,7 @@ namespace BrokerServer
             bool lblnDelivery = pobjParameters["EXFlag"] == "3"; // the NCDEX screen's delivery of a future
             if (lobjContract == null || (!lblnDelivery && lobjContract["OptionType"] != "CE" && lobjContract["OptionType"] != "PE")) return BrokerServer.Answer.Failure((lblnDelivery ? "Contract " : "Option contract ") + pobjParameters["EXToken"] + " not found");
             long llngQuantity, llngLot;
-            if (!long.TryParse(pobjParameters["EXQuantity"], out llngQuantity) || llngQuantity <= 0 || !long.TryParse(lobjContract["LotSize"], out llngLot) || llngQuantity % llngLot != 0)
+            if (!long.TryParse(pobjParameters["EXQuantity"], out llngQuantity) || llngQuantity <= 0 || !long.TryParse(lobjContract["LotSize"], out llngLot) || llngQuantity % (llngLot / (long)Units(lobjContract)) != 0)
                 return BrokerServer.Answer.Failure("Quantity should be in multiples of lot size " + lobjContract["LotSize"]);
             Dictionary<string, string> lobjExercise;
             if (pblnEdit)

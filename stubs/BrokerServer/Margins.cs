@@ -156,10 +156,10 @@ namespace BrokerServer
                 && (pstrExchange == null || o["OESource"] == pstrExchange) && (pstrMarket == null || o["OEMarket"] == pstrMarket)))
             {
                 decimal ldecPrice = Number(lobjOrder["OEPrice"]);
-                ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * (ldecPrice > 0 ? ldecPrice : Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]));
+                ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * Units(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])) * (ldecPrice > 0 ? ldecPrice : Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]));
             }
             foreach (Dictionary<string, string> lobjPosition in PositionRows(pstrUserId).Where(p => (pstrExchange == null || p["EXCH"] == pstrExchange) && (pstrMarket == null || p["MKT"] == pstrMarket)))
-                if (Number(lobjPosition["C/F Qty"]) > 0) ldecUsed += Number(lobjPosition["C/F Qty"]) * Number(lobjPosition["C/F Av Pr"]);
+                if (Number(lobjPosition["C/F Qty"]) > 0) ldecUsed += Number(lobjPosition["C/F Qty"]) * Units(Contract(lobjPosition["Token"], lobjPosition["EXCH"])) * Number(lobjPosition["C/F Av Pr"]);
             return ldecUsed;
         }
 
@@ -293,7 +293,7 @@ namespace BrokerServer
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["Key"] = lstrKey + "^";
                 foreach (string lstrField in new[] { "EXCH", "MKT", "Symbol", "Series", "C/F Qty", "C/F Av Pr", "CMP", "M2M" }) lobjRow[lstrField] = lobjPosition[lstrField];
-                lobjRow["Margin"] = Text(Math.Abs(Number(lobjPosition["C/F Qty"])) * Number(lobjPosition["C/F Av Pr"]));
+                lobjRow["Margin"] = Text(Math.Abs(Number(lobjPosition["C/F Qty"])) * Units(Contract(lobjPosition["Token"], lobjPosition["EXCH"])) * Number(lobjPosition["C/F Av Pr"]));
                 lobjMargins.Add(lobjRow);
             }
             return BrokerServer.Answer.Table("", new[] { "Account", "Identifier", "Key", "Exchange", "Market", "Deposit", "Margin Used", "Free Balance" }, lobjDeposits)
@@ -313,15 +313,16 @@ namespace BrokerServer
             {
                 Dictionary<string, string> lobjContract = Contract(lobjPosition["Token"], lobjPosition["EXCH"]);
                 decimal ldecLot = Math.Max(1, Number(Field(lobjContract, "LotSize"))), ldecLotValue = ldecLot * Number(lobjPosition["CMP"]);
+                decimal ldecLots = Math.Abs(Number(lobjPosition["C/F Qty"])) * Units(lobjContract) / ldecLot;
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 foreach (string lstrField in new[] { "Client", "Symbol", "C/F Qty", "CMP" }) lobjRow[lstrField] = lobjPosition[lstrField];
                 lobjRow["Instrument"] = Field(lobjContract, "InstrumentName");
                 lobjRow["Expiry"] = Field(lobjContract, "ExpiryDate");
-                lobjRow["Lots"] = Text(Math.Abs(Number(lobjPosition["C/F Qty"])) / ldecLot);
+                lobjRow["Lots"] = Text(ldecLots);
                 lobjRow["Lot Value"] = Text(ldecLotValue);
                 lobjRow["Span Margin"] = Text(Math.Round(ldecLotValue * SPAN_RATE, 2));
                 lobjRow["Exposure Margin"] = Text(Math.Round(ldecLotValue * EXPOSURE_RATE, 2));
-                lobjRow["Total Margin"] = Text(Math.Round(Math.Abs(Number(lobjPosition["C/F Qty"])) / ldecLot * ldecLotValue * (SPAN_RATE + EXPOSURE_RATE), 2));
+                lobjRow["Total Margin"] = Text(Math.Round(ldecLots * ldecLotValue * (SPAN_RATE + EXPOSURE_RATE), 2));
                 lobjRows.Add(lobjRow);
             }
             return BrokerServer.Answer.Table("", new[] { "Client", "Instrument", "Symbol", "Expiry", "C/F Qty", "Lots", "CMP", "Lot Value", "Span Margin", "Exposure Margin", "Total Margin" }, lobjRows);

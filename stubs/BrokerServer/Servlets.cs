@@ -312,12 +312,12 @@ namespace BrokerServer
         /// </summary>
         string CheckOrder(Dictionary<string, string> pobjUser, Dictionary<string, string> pobjContract, string pstrSide, decimal pdecVolume, decimal pdecPrice, Dictionary<string, string> pobjReplaced)
         {
-            decimal ldecLot = Math.Max(1, Number(Field(pobjContract, "LotSize"))), ldecTick = Number(Field(pobjContract, "TickSize"));
+            decimal ldecLot = Math.Max(1, Number(Field(pobjContract, "LotSize"))) / Units(pobjContract), ldecTick = Number(Field(pobjContract, "TickSize"));
             if (pdecVolume <= 0 || pdecVolume % ldecLot != 0) return "Quantity must be a positive multiple of " + Text(ldecLot);
             if (pdecPrice < 0 || (ldecTick > 0 && pdecPrice % ldecTick != 0)) return "Price must be a multiple of " + Text(ldecTick);
             Dictionary<string, string> lobjLimit = mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == pobjUser["USID"]);
             if (lobjLimit == null || pstrSide != "1") return null;
-            decimal ldecValue = pdecVolume * (pdecPrice > 0 ? pdecPrice : Number(pobjContract["LastPrice"]));
+            decimal ldecValue = pdecVolume * Units(pobjContract) * (pdecPrice > 0 ? pdecPrice : Number(pobjContract["LastPrice"]));
             decimal ldecAvailable = LimitOf(lobjLimit) - Used(pobjUser["USID"], pobjReplaced);
             return ldecValue > ldecAvailable ? "Order value " + Text(ldecValue) + " exceeds the available limit " + Text(ldecAvailable) : null;
         }
@@ -346,10 +346,10 @@ namespace BrokerServer
                 {
                     decimal ldecPrice = Number(lobjOrder["OEPrice"]);
                     if (ldecPrice == 0) ldecPrice = Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]);
-                    ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * ldecPrice;
+                    ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * Units(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])) * ldecPrice;
                 }
             foreach (Dictionary<string, string> lobjPosition in PositionRows(pstrUserId))
-                if (Number(lobjPosition["C/F Qty"]) > 0 && lobjIn(lobjPosition["EXCH"], lobjPosition["MKT"])) ldecUsed += Number(lobjPosition["C/F Qty"]) * Number(lobjPosition["C/F Av Pr"]);
+                if (Number(lobjPosition["C/F Qty"]) > 0 && lobjIn(lobjPosition["EXCH"], lobjPosition["MKT"])) ldecUsed += Number(lobjPosition["C/F Qty"]) * Units(Contract(lobjPosition["Token"], lobjPosition["EXCH"])) * Number(lobjPosition["C/F Av Pr"]);
             return ldecUsed;
         }
 
@@ -429,6 +429,15 @@ namespace BrokerServer
             List<Dictionary<string, string>> lobjContracts = mobjStore.Table("Contract").Where(r => r["Token"] == (pstrToken ?? "").Trim()).ToList();
             return lobjContracts.FirstOrDefault(r => r["Exchange"] == pstrExchange) ?? lobjContracts.FirstOrDefault();
         }
+
+        /// <summary>
+        /// The units that one of a volume's counts stands for: a lot of a currency contract (market 4,
+        /// whose volumes the terminal counts in lots), a unit of any other. Values are volume x this x price.
+        /// </summary>
+        static decimal Units(Dictionary<string, string> pobjContract)
+        {
+            return pobjContract != null && Field(pobjContract, "Market") == "4" ? Math.Max(1, Number(Field(pobjContract, "LotSize"))) : 1;
+        }
         #endregion
 
         #region Positions, limits, market by price
@@ -458,19 +467,19 @@ namespace BrokerServer
             {
                 Dictionary<string, string> lobjFirst = lobjGroup.First().Trade;
                 bool lblnCnc = lobjGroup.First().Cnc == "Y";
-                decimal ldecBuyQty = 0, ldecBuyValue = 0, ldecSellQty = 0, ldecSellValue = 0;
+                Dictionary<string, string> lobjContract = Contract(lobjFirst["TRToken"], lobjFirst["TRSource"]);
+                decimal ldecUnits = Units(lobjContract), ldecBuyQty = 0, ldecBuyValue = 0, ldecSellQty = 0, ldecSellValue = 0;
                 foreach (var lobjPart in lobjGroup)
                 {
-                    decimal ldecQty = lobjPart.Qty, ldecValue = ldecQty * Number(lobjPart.Trade["TRPrice"]);
+                    decimal ldecQty = lobjPart.Qty, ldecValue = ldecQty * ldecUnits * Number(lobjPart.Trade["TRPrice"]);
                     if (lobjPart.Trade["TRBuySellIndicator"] == "1") { ldecBuyQty += ldecQty; ldecBuyValue += ldecValue; }
                     else { ldecSellQty += ldecQty; ldecSellValue += ldecValue; }
                 }
                 decimal ldecNet = ldecBuyQty - ldecSellQty;
-                Dictionary<string, string> lobjContract = Contract(lobjFirst["TRToken"], lobjFirst["TRSource"]);
                 decimal ldecLast = Number(lobjContract["LastPrice"]);
                 decimal ldecClosed = Math.Min(ldecBuyQty, ldecSellQty);
                 decimal ldecBooked = ldecClosed == 0 ? 0 : ldecClosed * (ldecSellValue / ldecSellQty - ldecBuyValue / ldecBuyQty);
-                decimal ldecTotal = ldecSellValue - ldecBuyValue + ldecNet * ldecLast;
+                decimal ldecTotal = ldecSellValue - ldecBuyValue + ldecNet * ldecUnits * ldecLast;
                 int lintSegment = lobjFirst["TRMarket"] == "1" ? 1 : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? 3 : 2;
                 if (lblnCnc && lintSegment > 1) lintSegment += 5;
                 Dictionary<string, string> lobjRow = Store.NewRow();
@@ -489,7 +498,7 @@ namespace BrokerServer
                 lobjRow["S. Val"] = Text(ldecSellValue);
                 lobjRow["B/F Qty"] = "0";
                 lobjRow["C/F Qty"] = Text(ldecNet);
-                lobjRow["C/F Av Pr"] = Text(ldecNet == 0 ? 0 : Math.Round((ldecBuyValue - ldecSellValue) / ldecNet, 2));
+                lobjRow["C/F Av Pr"] = Text(ldecNet == 0 ? 0 : Math.Round((ldecBuyValue - ldecSellValue) / ldecNet / ldecUnits, 2));
                 lobjRow["CMP"] = Text(ldecLast);
                 lobjRow["P/L"] = Text(Math.Round(ldecBooked, 2));
                 lobjRow["M2M"] = Text(Math.Round(ldecTotal - ldecBooked, 2));

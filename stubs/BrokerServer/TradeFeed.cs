@@ -121,7 +121,7 @@ namespace BrokerServer
             larrFields[39] = Field(lobjContract, "StrikePrice");
             larrFields[40] = Field(lobjContract, "OptionType");
             larrFields[41] = pobjTrade["TRBuySellIndicator"];
-            larrFields[43] = Text(Number(pobjTrade["TRVolume"]) * Number(pobjTrade["TRPrice"]));
+            larrFields[43] = Text(Number(pobjTrade["TRVolume"]) * Units(lobjContract) * Number(pobjTrade["TRPrice"]));
             larrFields[44] = Field(lobjContract, "LotSize");
             larrFields[45] = pobjTrade["TRTradeTime"];
             return string.Join("|", larrFields);
