@@ -132,9 +132,9 @@ Public Class LiveOrdersTests
                                       Dim lobjRefresh As Button = CType(lobjLog.Controls.Find("btnFind", True)(0), Button)
                                       Listed(Function() lobjRefresh.Enabled AndAlso lobjList.GetItemCount > 0)
                                       Dim lstrOrderNumber As String = Place("500325", "3", "0")
-                                      lstrFuture = Place("420003", "1000", "80")
+                                      lstrFuture = Place("420003", "1", "80")
                                       ' Market buys of ALPHA FUT, NSE USDINR FUT and NSE ALPHA 2500 CE.
-                                      Dim larrOrders() As String = {lstrOrderNumber, lstrFuture, Place("600011", "250", "0"), Place("420001", "1000", "0"), Place("500401", "250", "0")}
+                                      Dim larrOrders() As String = {lstrOrderNumber, lstrFuture, Place("600011", "250", "0"), Place("420001", "1", "0"), Place("500401", "250", "0")}
                                       Dim Rows As Func(Of String()) = Function() Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) larrOrders.Contains(lobjList.GetItemAt(i, lobjList.GetColumnIndex("Order No")))).Select(Function(i) String.Join("|", Enumerable.Range(0, lobjList.Columns.Count).Select(Function(c) (lobjList.GetItemAt(i, c) & "").Trim))).OrderBy(Function(r) r).ToArray
                                       Assert.True(Listed(Function() Rows().Length = 9), "The orders' and trades' lines are not listed")
                                       Dim larrLive() As String = Rows()

@@ -63,6 +63,12 @@ Public Class OrderEntryTests
         Dim lobjMarket As OrderEntry.DerivativesOrderEntry = FutureOrder("100", "")
         lobjMarket.BookType = Constants.General.ORDER_TYPE_MKT
         Assert.True(lobjMarket.ValidateOrder(lstrMessage, 0))
+        ' A currency future's quantity is in lots, each worth the board lot at the price.
+        Dim lobjCurrency As OrderEntry.DerivativesOrderEntry = FutureOrder("3", "100")
+        lobjCurrency.Market = "4"
+        lobjCurrency.OrderPrefSettings(Constants.General.OrdSettingParamsCode.MaxOrderValue) = "10000"
+        Assert.False(lobjCurrency.ValidateOrder(lstrMessage, 0))
+        Assert.Equal("Order value 15000 is above the MAX order value 10000", lstrMessage)
     End Sub
 
     <Fact>
@@ -589,9 +595,9 @@ Public Class OrderEntryTests
                     modMDI.gstrTransactionPwd = "trader1trans"
                     Dim lobjRow As OrderEntry.BuySellFuturesControl = CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellFuturesControl)
                     Dim lobjVolume As Windows.Forms.Control = Find(Of Windows.Forms.Control)(lobjForm, "txtVolume")
-                    lobjVolume.Text = "2000"
+                    lobjVolume.Text = "2"
                     ' The key typed last is let go in the quantity box.
-                    GetType(OrderEntry.BuySellFuturesControl).GetMethod("txtVolume_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjRow, {lobjVolume, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D0)})
+                    GetType(OrderEntry.BuySellFuturesControl).GetMethod("txtVolume_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjRow, {lobjVolume, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D2)})
                     Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "83.25"
                     Dim lobjRequests As New List(Of String)
                     Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|Order refused")
@@ -608,7 +614,7 @@ Public Class OrderEntryTests
                         Next
                     End Using
                     Dim lstrRequest As String = lobjRequests.Single() & "&"
-                    For Each lstrField As String In {"OEToken=420003&", "OEBuySellIndicator=" & Constants.General.BUY_VALUE & "&", "OEVolume=2000&", "OEPrice=83.25&"}
+                    For Each lstrField As String In {"OEToken=420003&", "OEBuySellIndicator=" & Constants.General.BUY_VALUE & "&", "OEVolume=2&", "OEPrice=83.25&"}
                         Assert.Contains(lstrField, lstrRequest)
                     Next
                 End Using

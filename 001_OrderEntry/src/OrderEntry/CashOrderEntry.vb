@@ -119,9 +119,9 @@ Namespace OrderEntry
             Return ""
         End Function
 
-        ''' <summary>The order value against the maximum order value of the settings (0 or blank is none).</summary>
-        Public Function ValidateOrderValue(ByVal pstrVolume As String, ByVal pstrPrice As String, ByVal pstrLtp As String, ByVal pstrMaxValue As String) As String
-            Dim ldblPrice As Double = If(Val(pstrPrice) > 0, Val(pstrPrice), Val(pstrLtp))
+        ''' <summary>The order value (volume x lot x price) against the maximum order value of the settings (0 or blank is none).</summary>
+        Public Function ValidateOrderValue(ByVal pstrVolume As String, ByVal pstrPrice As String, ByVal pstrLtp As String, ByVal pstrMaxValue As String, Optional ByVal plngLot As Long = 1) As String
+            Dim ldblPrice As Double = If(Val(pstrPrice) > 0, Val(pstrPrice), Val(pstrLtp)) * plngLot
             If Val(pstrMaxValue) > 0 AndAlso Val(pstrVolume) * ldblPrice > Val(pstrMaxValue) Then
                 Return "Order value " & Val(pstrVolume) * ldblPrice & " is above the MAX order value " & Val(pstrMaxValue)
             End If
@@ -135,7 +135,7 @@ Namespace OrderEntry
         ''' </summary>
         Friend Function ValidateCommon(ByVal pobjOrder As OrderInfo, ByVal pstrSymbol As String, ByVal plngLot As Long, ByVal pdblTick As Double, ByVal pstrSettings() As String,
                                        ByRef pstrMessage As String, ByRef pintPropertyId As Integer, ByVal pblnAllowQtyAboveMaxQty As Boolean,
-                                       ByVal pblnAllowValueAboveMaxValue As Boolean, ByVal pblnCheckProtPer As Boolean) As Boolean
+                                       ByVal pblnAllowValueAboveMaxValue As Boolean, ByVal pblnCheckProtPer As Boolean, Optional ByVal plngValueLot As Long = 1) As Boolean
             Dim lblnMarket As Boolean = pobjOrder.BookType.Trim.ToUpper = General.ORDER_TYPE_MKT.ToUpper OrElse pobjOrder.BookType.Trim.ToUpper = General.ORDER_TYPE_SLM.ToUpper
             Dim lblnStopLoss As Boolean = pobjOrder.BookType.Trim.ToUpper = General.ORDER_TYPE_SL.ToUpper OrElse pobjOrder.BookType.Trim.ToUpper = General.ORDER_TYPE_SLM.ToUpper
             pstrMessage = ""
@@ -169,7 +169,7 @@ Namespace OrderEntry
                     pintPropertyId = PROTECTION_ERROR
                 End If
                 If pstrMessage = "" AndAlso Not pblnAllowValueAboveMaxValue Then
-                    pstrMessage = ValidateOrderValue(pobjOrder.Volume, pobjOrder.Price, pobjOrder.LTP, Setting(pstrSettings, General.OrdSettingParamsCode.MaxOrderValue))
+                    pstrMessage = ValidateOrderValue(pobjOrder.Volume, pobjOrder.Price, pobjOrder.LTP, Setting(pstrSettings, General.OrdSettingParamsCode.MaxOrderValue), plngValueLot)
                     pintPropertyId = MAX_VALUE_ERROR
                 End If
                 If pstrMessage = "" AndAlso pobjOrder.BackOfficeId.Trim = "" Then

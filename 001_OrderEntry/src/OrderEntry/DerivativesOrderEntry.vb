@@ -84,8 +84,10 @@ Namespace OrderEntry
         Public Function ValidateOrder(ByRef pstrMessage As String, ByRef pintPropertyId As Integer, Optional ByVal pblnAllowQtyAboveMaxQty As Boolean = False,
                                       Optional ByVal pblnAllowValueAboveMaxValue As Boolean = False, Optional ByVal pblnCheckProtPer As Boolean = True) As Boolean
             If ContractInfo Is Nothing OrElse Token <= 0 Then SetScriptInfoDetails()
-            Return ValidateCommon(Me, Symbol, If(ContractInfo Is Nothing, 1, ContractInfo.BoardLotQuantity), TickSize(), OrderPrefSettings, pstrMessage, pintPropertyId,
-                                  pblnAllowQtyAboveMaxQty, pblnAllowValueAboveMaxValue, pblnCheckProtPer)
+            ' A currency quantity is in lots (the order window's "Lot"): any whole number, each worth the board lot at the price.
+            Dim llngLot As Long = If(ContractInfo Is Nothing, 1, ContractInfo.BoardLotQuantity), lblnLots As Boolean = MarketID = General.MKT_CURRENCY_VALUE
+            Return ValidateCommon(Me, Symbol, If(lblnLots, 1, llngLot), TickSize(), OrderPrefSettings, pstrMessage, pintPropertyId,
+                                  pblnAllowQtyAboveMaxQty, pblnAllowValueAboveMaxValue, pblnCheckProtPer, If(lblnLots, llngLot, 1))
         End Function
 
         ''' <summary>
