@@ -64,8 +64,11 @@ namespace BrokerServer
                 decimal ldecTick = Number(Field(lobjContract, "TickSize"));
                 if (ldecTick <= 0) ldecTick = 0.05m;
                 decimal ldecPrice;
-                if (!mobjFeedPrices.TryGetValue(lstrKey, out ldecPrice)) ldecPrice = Number(Field(lobjContract, "LastPrice"));
-                ldecPrice = mobjFeedPrices[lstrKey] = Math.Max(ldecTick, ldecPrice + mobjFeedRandom.Next(-5, 6) * ldecTick);
+                lock (mobjFeedPrices)
+                {
+                    if (!mobjFeedPrices.TryGetValue(lstrKey, out ldecPrice)) ldecPrice = Number(Field(lobjContract, "LastPrice"));
+                    ldecPrice = mobjFeedPrices[lstrKey] = Math.Max(ldecTick, ldecPrice + mobjFeedRandom.Next(-5, 6) * ldecTick);
+                }
                 decimal[] larrHighLow;
                 if (!mobjFeedHighLows.TryGetValue(lstrKey, out larrHighLow)) larrHighLow = mobjFeedHighLows[lstrKey] = new[] { ldecPrice, ldecPrice };
                 larrHighLow[0] = Math.Max(larrHighLow[0], ldecPrice); larrHighLow[1] = Math.Min(larrHighLow[1], ldecPrice);

@@ -455,7 +455,8 @@ namespace BrokerServer
         /// One row per user, client, exchange, market, token and product: the part of each trade
         /// that a conversion made CNC (TRCNCVolume) counts in the CNC row, the rest in the intraday
         /// row. C/F Av Pr is the break-even price (B. Val - S. Val) / C/F Qty, as the screens work it
-        /// out; P/L is booked on the closed quantity, M2M is the rest of the value at the last price.
+        /// out; P/L is booked on the closed quantity, M2M is the rest of the value at the last price
+        /// (the price feed's last one for a scrip that it sends, PriceFeed.cs).
         /// </summary>
         List<Dictionary<string, string>> PositionRows(string pstrUserId)
         {
@@ -476,7 +477,8 @@ namespace BrokerServer
                     else { ldecSellQty += ldecQty; ldecSellValue += ldecValue; }
                 }
                 decimal ldecNet = ldecBuyQty - ldecSellQty;
-                decimal ldecLast = Number(lobjContract["LastPrice"]);
+                decimal ldecLast;
+                lock (mobjFeedPrices) if (!mobjFeedPrices.TryGetValue(lobjFirst["TRToken"] + "^" + lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"], out ldecLast)) ldecLast = Number(lobjContract["LastPrice"]);
                 decimal ldecClosed = Math.Min(ldecBuyQty, ldecSellQty);
                 decimal ldecBooked = ldecClosed == 0 ? 0 : ldecClosed * (ldecSellValue / ldecSellQty - ldecBuyValue / ldecBuyQty);
                 decimal ldecTotal = ldecSellValue - ldecBuyValue + ldecNet * ldecUnits * ldecLast;
