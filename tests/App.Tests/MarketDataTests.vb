@@ -182,7 +182,8 @@ Public Class MarketDataTests
                     Next
                     CType(Box("btnFind"), Button).PerformClick()
                     Dim ldteCounted As Date = Now.AddSeconds(10)
-                    While ALPHA("VolumeTradedToday") = ldecBefore(0) AndAlso Now < ldteCounted
+                    ' An earlier Find's answer, sent while the orders went in, can come first: the answer that counts both is waited for.
+                    While ALPHA("VolumeTradedToday") <> ldecBefore(0) + 4 AndAlso Now < ldteCounted
                         Application.DoEvents()
                     End While
                     Assert.Equal({ldecBefore(0) + 4, ldecBefore(1) + 4 * ALPHA("LastTradePrice")}, {ALPHA("VolumeTradedToday"), ALPHA("ValueTradedToday")})
