@@ -121,9 +121,9 @@ Namespace OrderEntry
 
         ''' <summary>The order value (volume x lot x price) against the maximum order value of the settings (0 or blank is none).</summary>
         Public Function ValidateOrderValue(ByVal pstrVolume As String, ByVal pstrPrice As String, ByVal pstrLtp As String, ByVal pstrMaxValue As String, Optional ByVal plngLot As Long = 1) As String
-            Dim ldblPrice As Double = If(Val(pstrPrice) > 0, Val(pstrPrice), Val(pstrLtp)) * plngLot
-            If Val(pstrMaxValue) > 0 AndAlso Val(pstrVolume) * ldblPrice > Val(pstrMaxValue) Then
-                Return "Order value " & Val(pstrVolume) * ldblPrice & " is above the MAX order value " & Val(pstrMaxValue)
+            Dim ldblValue As Double = Val(pstrVolume) * plngLot * If(Val(pstrPrice) > 0, Val(pstrPrice), Val(pstrLtp))
+            If Val(pstrMaxValue) > 0 AndAlso ldblValue > Val(pstrMaxValue) Then
+                Return "Order value " & ldblValue & " is above the MAX order value " & Val(pstrMaxValue)
             End If
             Return ""
         End Function
