@@ -1,7 +1,7 @@
 // Stand-in for the broker's server (not part of the product): the user search of the
 // administration screen (frmUser), whose rows the terminal reads by the names it inserts after
 // the header: USID, USFirstName, USLastName, USLOGINID, USBackOfficeId, USStatus, four unused
-// fields and the MTM administrator flag; a user's details with the addresses; and the answers
+// fields and the MTM administrator flag, which SetMTMAdmin gives one user; a user's details with the addresses; and the answers
 // that the administration screens read by position: a row count in the header, then bare rows.
 using System;
 using System.Collections.Generic;
@@ -80,11 +80,25 @@ namespace BrokerServer
                     Dictionary<string, string> lobjUser = User(pobjParameters["USBackOfficeId"] ?? pobjParameters["USLOGINID"]);
                     if (!pblnAdmin || lobjUser == null) return BrokerServer.Answer.Failure(pblnAdmin ? "User not found" : "Only an administrator may change UserRole");
                     return SaveUserRoles(Ids(pobjParameters["useraddroles"]).Select(r => new[] { lobjUser["USID"], r }), Ids(pobjParameters["userdeleteroles"]).Select(r => new[] { lobjUser["USID"], r }));
+                case "setmtmadmin": return pblnAdmin ? SetMTMAdmin(pobjParameters["mtmadminuserid"]) : BrokerServer.Answer.Failure("Only an administrator may change User");
+                case "getmtmadmin": return BrokerServer.Answer.Success(Field(mobjStore.Table("User").FirstOrDefault(u => Field(u, "MTMADMIN") == "1") ?? Store.NewRow(), "USLOGINID"));
                 case "editroleusers":
                     if (!pblnAdmin) return BrokerServer.Answer.Failure("Only an administrator may change UserRole");
                     return SaveUserRoles(Ids(pobjParameters["roleaddusers"]).Select(u => new[] { u, pobjParameters["ROID"] }), Ids(pobjParameters["roledeleteusers"]).Select(u => new[] { u, pobjParameters["ROID"] }));
             }
             return null;
+        }
+
+        /// <summary>
+        /// Makes the user of the login id the one MTM administrator (MTMADMIN "1", the others "0").
+        /// </summary>
+        string SetMTMAdmin(string pstrLoginId)
+        {
+            Dictionary<string, string> lobjUser = mobjStore.Table("User").FirstOrDefault(u => string.Equals(Field(u, "USLOGINID"), (pstrLoginId ?? "").Trim(), StringComparison.OrdinalIgnoreCase));
+            if (lobjUser == null) return BrokerServer.Answer.Failure("User " + pstrLoginId + " not found");
+            foreach (Dictionary<string, string> lobjOther in mobjStore.Table("User")) lobjOther["MTMADMIN"] = lobjOther == lobjUser ? "1" : "0";
+            mobjStore.Save();
+            return BrokerServer.Answer.Success(lobjUser["USLOGINID"] + " is the MTM admin");
         }
 
         /// <summary>

@@ -16,6 +16,8 @@ namespace BrokerServer
     {
         const string MARKET_WATCH = "MarketWatch", MARKET_WATCH_FIELD = "MarketWatchField", MARKET_WATCH_TOKEN = "MarketWatchToken";
         const int MESSAGE_SIZE = 78;
+        /// <summary>The field of a user's row that keeps the user's default watch.</summary>
+        const string DEFAULT_WATCH = "USDefaultMWID";
         static readonly string[] WATCH_FIELDS = { "MWID", "MWUSID", "MWName", "MWSegmentId", "MWFormat", "MWCreatedBy", "MWCreatedAt", "MWLastUpdatedBy", "MWLastUpdatedAt", "MWFIELD1", "MWFIELD2", "MWFIELD3", "MWFIELD4", "MWROWSTATE", "MWType", "MWAdmin", "MWNoOfLegs", "MWSortType", "MWSortFrequency" };
         static readonly string[] COLUMN_FIELDS = { "MWFFieldId", "MWFLegId", "MWFFMId", "MWFPosition", "MWFSortOrder", "MWFSortSequence", "MWFFIELD1", "MWFFIELD2", "MWFFIELD3", "MWFFIELD4", "MWFROWSTATE" };
         /// <summary>
@@ -128,6 +130,57 @@ namespace BrokerServer
             mobjStore.Table(MARKET_WATCH_TOKEN).RemoveAll(t => t["MWTMWID"] == lobjWatch["MWID"]);
             mobjStore.Save();
             return BrokerServer.Answer.Success("MarketWatch " + lobjWatch["MWName"] + " deleted");
+        }
+
+        /// <summary>
+        /// Keeps the posted watch of the user (marketwatchid; 0 clears it) as the user's default,
+        /// in the user's row.
+        /// </summary>
+        string SetDefaultMarketWatch(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            string lstrId = (pobjParameters["marketwatchid"] ?? "").Trim();
+            Dictionary<string, string> lobjWatch = Watch(pobjUser, lstrId);
+            if (lobjWatch == null && lstrId != "0") return BrokerServer.Answer.Failure("MarketWatch " + lstrId + " not found");
+            pobjUser[DEFAULT_WATCH] = lobjWatch == null ? "0" : lobjWatch["MWID"];
+            mobjStore.Save();
+            return BrokerServer.Answer.Success(lobjWatch == null ? "Default MarketWatch cleared" : "MarketWatch " + lobjWatch["MWName"] + " set as your default MarketWatch");
+        }
+
+        /// <summary>
+        /// Gives the posted user (USID) a copy of each other user's default watch, with its columns
+        /// and scrips, but for one of a name that the user has already; the message in field 2.
+        /// </summary>
+        string AddDefaultMarketWatches(NameValueCollection pobjParameters)
+        {
+            Dictionary<string, string> lobjUser = mobjStore.Table("User").FirstOrDefault(u => u["USID"] == (pobjParameters["USID"] ?? "").Trim());
+            if (lobjUser == null) return BrokerServer.Answer.Failure("User " + pobjParameters["USID"] + " not found");
+            List<Dictionary<string, string>> lobjWatches = mobjStore.Table(MARKET_WATCH);
+            HashSet<string> lobjDefaults = new HashSet<string>(mobjStore.Table("User").Where(u => u != lobjUser).Select(u => Field(u, DEFAULT_WATCH)));
+            List<string> lobjGiven = new List<string>(), lobjHeld = new List<string>();
+            foreach (Dictionary<string, string> lobjWatch in lobjWatches.Where(w => lobjDefaults.Contains(w["MWID"])).ToList())
+            {
+                if (lobjWatches.Any(w => w["MWUSID"] == lobjUser["USID"] && string.Equals(w["MWName"], lobjWatch["MWName"], StringComparison.OrdinalIgnoreCase)))
+                {
+                    lobjHeld.Add(lobjWatch["MWName"]);
+                    continue;
+                }
+                Dictionary<string, string> lobjCopy = new Dictionary<string, string>(lobjWatch, StringComparer.OrdinalIgnoreCase);
+                lobjCopy["MWID"] = mobjStore.NextId(MARKET_WATCH, "MWID").ToString();
+                lobjCopy["MWUSID"] = lobjUser["USID"];
+                lobjWatches.Add(lobjCopy);
+                foreach (string[] larrTable in new[] { new[] { MARKET_WATCH_FIELD, "MWFMWID", "MWFID" }, new[] { MARKET_WATCH_TOKEN, "MWTMWID", "MWTID" } })
+                    foreach (Dictionary<string, string> lobjRow in mobjStore.Table(larrTable[0]).Where(r => r[larrTable[1]] == lobjWatch["MWID"]).ToList())
+                    {
+                        Dictionary<string, string> lobjNew = new Dictionary<string, string>(lobjRow, StringComparer.OrdinalIgnoreCase);
+                        lobjNew[larrTable[2]] = mobjStore.NextId(larrTable[0], larrTable[2]).ToString();
+                        lobjNew[larrTable[1]] = lobjCopy["MWID"];
+                        mobjStore.Table(larrTable[0]).Add(lobjNew);
+                    }
+                lobjGiven.Add(lobjWatch["MWName"]);
+            }
+            if (lobjGiven.Count == 0) return BrokerServer.Answer.Failure(lobjHeld.Count > 0 ? lobjUser["USLoginId"] + " has the default MarketWatch already: " + string.Join(", ", lobjHeld) : "No default MarketWatch is set");
+            mobjStore.Save();
+            return "0||" + Join("Default MarketWatch given to " + lobjUser["USLoginId"] + ": " + string.Join(", ", lobjGiven));
         }
 
         /// <summary>

@@ -116,6 +116,8 @@ namespace BrokerServer
                     case "deletemarketwatch": return DeleteMarketWatch(lobjUser, pobjParameters);
                     case "listarbitragemarketwatch": return ListMarketWatch(lobjUser, pobjParameters);
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
+                    case "setdefaultmarketwatchforuser": return SetDefaultMarketWatch(lobjUser, pobjParameters);
+                    case "adddefaultmarketwatchsforuser": return AddDefaultMarketWatches(pobjParameters);
                     case "usersearch" when pobjParameters["MAXUSID"] != null: return ClientMasters(pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
                     case "downloadcpmaster": return CPMaster();
