@@ -4,7 +4,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Menu items whose screens stand in other parts, opened by their items and run on the server
-''' stand-in: the arbitrage portfolios and their mapping (006), the security groups (025).
+''' stand-in: the arbitrage portfolios and their mapping (006), the security groups (025); and the
+''' defaults that My Market Watch and Users keep at the server.
 ''' </summary>
 Public Class ItemScreensTests
 
@@ -291,6 +292,74 @@ Public Class ItemScreensTests
             Press(lobjForm, "btnSaveSecurityGroupDetails")
             Assert.Equal({"BETA"}, Listed())
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The screen that the item opens, which stands beside the main window.
+    ''' </summary>
+    Private Shared Function Screen(Of T As Form)(ByVal pobjMDI As frmMDI, ByVal pstrItem As String) As T
+        GetType(frmMDI).GetMethod("mnu_" & pstrItem & "_Clicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pobjMDI, Nothing)
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>
+    ''' My Market Watch's Set Default keeps the chosen watch as admin1's default (its box ticked for
+    ''' that watch when the screen opens again), and the Users screen's Set Default MarketWatch on
+    ''' trader1 gives trader1 a copy of it with its scrip, listed at trader1's next login.
+    ''' </summary>
+    <Fact>
+    Public Sub ADefaultMarketWatchIsKeptAndGivenToAUser()
+        AdminTests.OnStandInsMastersAsAdmin(Sub(lobjMDI)
+                Dim lobjServer As DataForStocks.GetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+                Dim lstrId As String = New RecordSplitter.RecordHelper(lobjServer.GetDataFromServer("AddArbitrageMarketWatch", {"MWName", "MWNoOfLegs", "MWType", "MWFFieldId0", "", ""}, {"Desk Watch", "1", "1", "37", "", ""})).getField(1, 0)
+                lobjServer.GetDataFromServer("AddArbitrageMarketWatchTokens", {"MWTMWID0", "MWTEXID0", "MWTSegmentId0", "MWTToken0", "", ""}, {lstrId, "1", "1", "500325", "", ""})
+                Dim ListWatches As Action(Of frmMDI) = Sub(m) GetType(frmMDI).GetMethod("ListMarketWatches", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(m, Nothing)
+                ListWatches(lobjMDI)
+                Dim Choose As Func(Of frmListMarketWatch) = Function()
+                                                                Dim lobjList As frmListMarketWatch = Screen(Of frmListMarketWatch)(lobjMDI, "MyMarketWatch")
+                                                                Dim lobjWatches As ComboBox = Find(Of ComboBox)(lobjList, "cmbMarketWatch")
+                                                                lobjWatches.SelectedIndex = lobjWatches.FindStringExact("Desk Watch")
+                                                                Return lobjList
+                                                            End Function
+                Using lobjList As frmListMarketWatch = Choose()
+                    Find(Of CheckBox)(lobjList, "chkSetDefault").Checked = True
+                    Assert.Contains("MarketWatch Desk Watch set as your default MarketWatch", Press(lobjList, "btnSaveDefaultMW"))
+                End Using
+                Using lobjList As frmListMarketWatch = Choose()
+                    Assert.True(Find(Of CheckBox)(lobjList, "chkSetDefault").Checked)
+                End Using
+
+                Using lobjUser As frmUser = Screen(Of frmUser)(lobjMDI, "Users")
+                    Press(lobjUser, "btnFind")
+                    Find(Of ListView)(lobjUser, "lstUsers").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "trader1").Selected = True
+                    Press(lobjUser, "btnGetSelectedUser")
+                    Assert.Contains("Default MarketWatch given to trader1: Desk Watch", Press(lobjUser, "btnSetDefaultMW"))
+                End Using
+                frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+                ListWatches(lobjMDI)
+                Dim lobjCopy As ZALRORO.LocalMarketWatch.MarketWatch = modMDI.gobjMarketWatchColl.Cast(Of ZALRORO.LocalMarketWatch.MarketWatch).Single(Function(w) w.Name = "Desk Watch")
+                Assert.Contains("500325^1^1", lobjServer.GetDataFromServer("ListArbitrageMarketWatch", {"MWID", "", ""}, {CStr(lobjCopy.Id), "", ""}))
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Users' Set MTM Admin refuses a login id that no user has and makes trader1 the MTM admin,
+    ''' whom the Users screen of a user who is no administrator then shows.
+    ''' </summary>
+    <Fact>
+    Public Sub TheMTMAdminSetOnUsersIsShownToAUserWhoIsNoAdministrator()
+        AdminTests.OnStandInsMastersAsAdmin(Sub(lobjMDI)
+                Using lobjUser As frmUser = Screen(Of frmUser)(lobjMDI, "Users")
+                    For Each larrLogin As String() In {({"nobody", "User nobody not found"}), ({"trader1", "MTM Admin set Successfully"})}
+                        Find(Of TextBox)(lobjUser, "txtMTMUser").Text = larrLogin(0)
+                        Assert.Contains(larrLogin(1), Press(lobjUser, "btnSetMTMAdmin"))
+                    Next
+                End Using
+                frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+                Using lobjUser As frmUser = Screen(Of frmUser)(lobjMDI, "Users")
+                    Assert.Equal("trader1", Find(Of TextBox)(lobjUser, "txtMTMUser").Text)
+                End Using
+            End Sub)
     End Sub
 
 End Class
