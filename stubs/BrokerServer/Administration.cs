@@ -1,8 +1,9 @@
 // Stand-in for the broker's server (not part of the product): the user search of the
 // administration screen (frmUser), whose rows the terminal reads by the names it inserts after
 // the header: USID, USFirstName, USLastName, USLOGINID, USBackOfficeId, USStatus, four unused
-// fields and the MTM administrator flag, which SetMTMAdmin gives one user; a user's details with the addresses; and the answers
-// that the administration screens read by position: a row count in the header, then bare rows.
+// fields and the MTM administrator flag, which SetMTMAdmin gives one user; a user's details with
+// the addresses; and the answers that the administration screens read by position: a row count in
+// the header, then bare rows.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
