@@ -94,7 +94,7 @@ Public Class CPCode
             ' Before InitializeComponent has created the login control, the value is dropped.
             ' Otherwise the login is fixed and disabled for the life of the control.
             If Not ctlBackOfficeId Is Nothing Then
-                ctlBackOfficeId.SetBackOfficeText = Value
+                ctlBackOfficeId.SetTxtBackOfficeId = Value
                 ctlBackOfficeId.Enabled = False
                 mblnCalledFromTab = True
             End If
@@ -159,7 +159,7 @@ Public Class CPCode
             cboMarket.SelectedIndex = 0
             mobjUtilityLoginDetails = Utilities.UtilitiesHelper.UtilityLoginDetails.GETInstance
             ctlBackOfficeId.LoginDetails = mobjUtilityLoginDetails
-            ctlBackOfficeId.SetBackOfficeText = strUSLoginID
+            ctlBackOfficeId.SetTxtBackOfficeId = strUSLoginID
         End If
     End Sub
 #End Region

@@ -328,11 +328,11 @@ Partial Public Class ColorSettingInfoTemp
 
 
         ' Runs after GetValuesFromControl, so the compared Priority is the one picked in
-        ' cboPriority. Every rule at or below that number moves up by one; with 2 chosen, existing
-        ' 1, 2, 3 become 2, 3, 3.
+        ' cboPriority. Every other rule at or below that number moves up by one; with 2 chosen,
+        ' existing 1, 2, 3 become 2, 3, 3.
         For Each objColorInfo As ColorInfo In mobjColorInfoCollection
 
-            If mobjColorInfo.Priority >= objColorInfo.Priority Then
+            If objColorInfo IsNot mobjColorInfo AndAlso mobjColorInfo.Priority >= objColorInfo.Priority Then
                 objColorInfo.Priority += 1
             End If
         Next

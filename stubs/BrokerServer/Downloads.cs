@@ -2,7 +2,9 @@
 // Downloads menu. The client master (UserSearch with MAXUSID: the users past that id, of the
 // posted status, in the columns of the client's Users.txt) with the counterparty codes
 // (DownloadCPMaster, from a CPCode table), and the touch line of a market watch's scrips
-// (DownloadTouchLine).
+// (DownloadTouchLine). The Users screen's CP Code Mapping keeps that CPCode table: ViewCPCode
+// lists the participant codes (a Participant table) and a user's mapped ones, SaveCPCode
+// replaces them.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -33,6 +35,52 @@ namespace BrokerServer
         string CPMaster()
         {
             return "0|" + string.Concat(mobjStore.Table("CPCode").Select(c => "~" + Join(CP_CODE_FIELDS.Select(f => Field(c, f)).ToArray())));
+        }
+
+        /// <summary>
+        /// Record 1 the participant codes ("code^name|..."), record 2, when there are any, the codes
+        /// mapped to the back office id for that exchange and market ("code^name^Y|...", Y the default).
+        /// </summary>
+        string ViewCPCode(NameValueCollection pobjParameters)
+        {
+            if (!mobjStore.Table("User").Any(u => string.Equals(Field(u, "USBackOfficeId"), pobjParameters["BackOfficeId"], StringComparison.OrdinalIgnoreCase)))
+                return BrokerServer.Answer.Failure("Login ID " + pobjParameters["BackOfficeId"] + " not found");
+            Dictionary<string, string> lobjNames = mobjStore.Table("Participant").ToDictionary(p => p["CPCode"], p => Field(p, "CPName"));
+            string lstrMapped = string.Join("|", MappedCPCodes(pobjParameters).Select(c => c["CPCode"] + "^" + (lobjNames.ContainsKey(c["CPCode"]) ? lobjNames[c["CPCode"]] : "") + "^" + Field(c, "CPCodeSetDefault")));
+            return "0|~" + string.Join("|", lobjNames.Select(p => p.Key + "^" + p.Value)) + (lstrMapped.Length > 0 ? "~" + lstrMapped : "");
+        }
+
+        /// <summary>
+        /// The posted codes ("code ^ name|...") become the back office id's mappings for that exchange
+        /// and market, PUField3 its default.
+        /// </summary>
+        string SaveCPCode(NameValueCollection pobjParameters)
+        {
+            string lstrUser = pobjParameters["BackOfficeId"];
+            if (!mobjStore.Table("User").Any(u => string.Equals(Field(u, "USBackOfficeId"), lstrUser, StringComparison.OrdinalIgnoreCase)))
+                return BrokerServer.Answer.Failure("Login ID " + lstrUser + " not found");
+            string[] larrCodes = (pobjParameters["CPCode"] ?? "").Split(new[] { '|' }, StringSplitOptions.RemoveEmptyEntries).Select(c => c.Split('^')[0].Trim()).ToArray();
+            string lstrUnknown = larrCodes.FirstOrDefault(c => !mobjStore.Table("Participant").Any(p => p["CPCode"] == c));
+            if (lstrUnknown != null) return BrokerServer.Answer.Failure("Participant Code " + lstrUnknown + " not found");
+            foreach (Dictionary<string, string> lobjOld in MappedCPCodes(pobjParameters).ToList()) mobjStore.Table("CPCode").Remove(lobjOld);
+            foreach (string lstrCode in larrCodes)
+            {
+                Dictionary<string, string> lobjRow = Store.NewRow();
+                lobjRow["CPCode"] = lstrCode;
+                lobjRow["CPCodeEX"] = pobjParameters["ExchangeId"];
+                lobjRow["CPCodeMKT"] = pobjParameters["MarketId"];
+                lobjRow["CPCodeMappedUser"] = lstrUser;
+                lobjRow["CPCodeSetDefault"] = lstrCode == (pobjParameters["PUField3"] ?? "").Trim() ? "Y" : "N";
+                mobjStore.Table("CPCode").Add(lobjRow);
+            }
+            mobjStore.Save();
+            return "0|" + larrCodes.Length + " Participant Code(s) mapped to " + lstrUser;
+        }
+
+        IEnumerable<Dictionary<string, string>> MappedCPCodes(NameValueCollection pobjParameters)
+        {
+            return mobjStore.Table("CPCode").Where(c => string.Equals(Field(c, "CPCodeMappedUser"), pobjParameters["BackOfficeId"], StringComparison.OrdinalIgnoreCase)
+                && Field(c, "CPCodeEX") == pobjParameters["ExchangeId"] && Field(c, "CPCodeMKT") == pobjParameters["MarketId"]);
         }
 
         /// <summary>

@@ -119,6 +119,8 @@ namespace BrokerServer
                     case "usersearch" when pobjParameters["MAXUSID"] != null: return ClientMasters(pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
                     case "downloadcpmaster": return CPMaster();
+                    case "viewcpcode": return ViewCPCode(pobjParameters);
+                    case "savecpcode": return SaveCPCode(pobjParameters);
                     case "downloadtouchline": return TouchLine(lobjUser, pobjParameters);
                     case "feedback": return Feedback(lobjUser, pobjParameters);
                     case "adduseralertmessage": return AddUserAlertMessage(lobjUser, pobjParameters);

@@ -179,7 +179,7 @@ Public Class WatchLayoutColourTests
 
     ''' <summary>
     ''' A rule stored before a new login (its column kept as BUY/SELL) loads when its column is chosen,
-    ''' and a Save changes it instead of adding a second rule.
+    ''' and a Save changes it instead of adding a second rule, at its own priority.
     ''' </summary>
     <Fact>
     Public Sub AStoredRuleLoadsForEditingAfterANewLogin()
@@ -193,6 +193,8 @@ Public Class WatchLayoutColourTests
             End Sub, Nothing)
         Assert.Equal("BUYS", lstrShown)
         Assert.Equal({Color.Yellow.ToArgb}, lobjStored.Cast(Of MyColorConfiguration.ColorInfo).Select(Function(r) r.BackColor.ToArgb))
+        ' The lone rule keeps its priority 1, the only one its priority list then offers.
+        Assert.Equal({1}, lobjStored.Cast(Of MyColorConfiguration.ColorInfo).Select(Function(r) r.Priority))
     End Sub
 
     ''' <summary>
