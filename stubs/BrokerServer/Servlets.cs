@@ -94,6 +94,9 @@ namespace BrokerServer
                     case "transferuserdeposit": return TransferDeposit(lobjUser, lblnAdmin, pobjParameters);
                     case "viewmtmpercentage": return MarkToMarketSettings(pobjParameters);
                     case "addmtmpercentage": case "editmtmpercentage": return SaveMarkToMarket(pobjParameters, lstrKey, pstrServlet.StartsWith("Add", StringComparison.OrdinalIgnoreCase));
+                    case "listmtmblockusers": return ListMtmBlockUsers(lobjUser, lblnAdmin);
+                    case "deletemtmtradingright": return UnblockMtm(lblnAdmin, pobjParameters);
+                    case "mtmsquareoffnew": return MtmSquareOff(lobjUser, lblnAdmin, pobjParameters);
                     case "editdp": if (lblnAdmin || ClientUser(lobjUser, false, pobjParameters) == lobjUser) return SaveAccount("UserDP", "UDPDPId", pobjParameters); break;
                     case "listuserloginmessages": return Generic("ListBroadcastMessage", lobjUser, lblnAdmin, pobjParameters, lstrKey);
                     case "deltadownload": return Masters.Delta(mobjStore, pobjParameters);
@@ -315,6 +318,8 @@ namespace BrokerServer
             decimal ldecLot = Math.Max(1, Number(Field(pobjContract, "LotSize"))) / Units(pobjContract), ldecTick = Number(Field(pobjContract, "TickSize"));
             if (pdecVolume <= 0 || pdecVolume % ldecLot != 0) return "Quantity must be a positive multiple of " + Text(ldecLot);
             if (pdecPrice < 0 || (ldecTick > 0 && pdecPrice % ldecTick != 0)) return "Price must be a multiple of " + Text(ldecTick);
+            string lstrBlocked = pobjReplaced == null ? MtmRefusal(pobjUser, pobjContract, pstrSide, pdecVolume) : null;
+            if (lstrBlocked != null) return lstrBlocked;
             Dictionary<string, string> lobjLimit = mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == pobjUser["USID"]);
             if (lobjLimit == null || pstrSide != "1") return null;
             decimal ldecValue = pdecVolume * Units(pobjContract) * (pdecPrice > 0 ? pdecPrice : Number(pobjContract["LastPrice"]));
