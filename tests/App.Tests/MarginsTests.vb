@@ -125,6 +125,58 @@ Public Class MarginsTests
     End Sub
 
     ''' <summary>
+    ''' MTM Blocked Users, on the server stand-in: trader1, with the MTM cut-off flag (USFlags bit 25),
+    ''' loses about 25% of its GAMMA buy's value; a 30% setting does not list it, a 5% one does, with
+    ''' the back office id, exchange, market and USID that SquareOff sends. Its next order is refused,
+    ''' SquareOff closes its position, and UnBlock (the row's id) lets it trade again.
+    ''' </summary>
+    <Fact>
+    Public Sub MtmBlockedUsersListsAUserPastItsCutOffUntilUnblocked()
+        Dim lstrTrader As String = New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")).getFieldByName(5, "LoginKeyValue", 1)
+        Dim lstrDealer As String = New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("dealer1")).getFieldByName(5, "LoginKeyValue", 1)
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
+        Dim lstrServer As String = "http://" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER & "/AddOrder"
+        Dim lstrSetting As String = ""
+        Using lobjWeb As New Net.WebClient, lobjForm As New FrmMTMBlockedUser
+            Dim Order As Func(Of String, String, String) = Function(pstrOrder, pstrKey) lobjWeb.UploadString(lstrServer, pstrOrder & "&LoginKey=" & pstrKey)
+            Dim lobjList As InheritedList.InheritedList = CType(lobjForm.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedList)
+            ' The list as the answer to the last request fills it (the form's opening asks too).
+            Dim List As Func(Of String, Integer) = Function(pstrHandler)
+                                                       lobjList.Clear()
+                                                       If pstrHandler Is Nothing Then lobjForm.Show() Else Click(lobjForm, pstrHandler)
+                                                       Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                                       While lobjList.Columns.Count = 0 AndAlso Now < ldteGiveUp
+                                                           Application.DoEvents()
+                                                       End While
+                                                       Return lobjList.Items.Count
+                                                   End Function
+            Try
+                modMDI.GetDataFromServer("EditUser", {"USID", "USFlags", "", ""}, {"1", "33554432", "", ""})
+                lstrSetting = New RecordSplitter.RecordHelper(modMDI.GetDataFromServer("AddMTMPercentage", {"USBackOfficeId", "MTMPExchangeId", "MTMPMarketId", "MTMPCutOffPercent", "MTMPWarningCategory", "", ""}, {"CLIENT1", "1", "1", "300000", "0", "", ""})).getField(0, 1).Split(" "c)(4)
+                Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=10&OEPrice=0", lstrTrader)
+                Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=2&OEVolume=1&OEPrice=3000", lstrDealer)
+                Assert.Equal(0, List(Nothing))
+                modMDI.GetDataFromServer("EditMTMPercentage", {"MTMPID", "MTMPCutOffPercent", "", ""}, {lstrSetting, "50000", "", ""})
+                Assert.Equal(1, List("btnBlockedUsers_Click"))
+                Dim lobjRow As ListViewItem = lobjList.Items(0)
+                Assert.Equal({"CLIENT1", "ZALVITRO", "Equity", "1"}, {lobjRow.SubItems(2).Text, lobjRow.SubItems(6).Text, lobjRow.SubItems(7).Text, lobjRow.SubItems(8).Text})
+                Assert.StartsWith("1|Trading is blocked", Order("OEToken=500325&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=1&OEPrice=0", lstrTrader))
+                lobjRow.Checked = True
+                Click(lobjForm, "btnSquareOff_Click")
+                Dim lobjPositions As New RecordSplitter.RecordHelper(modMDI.GetDataFromServer("ListNetPosition", {"USID", "", ""}, {"1", "", ""}))
+                Assert.Equal("0", Enumerable.Range(5, lobjPositions.numberOfRecords - 5).Where(Function(r) lobjPositions.getFieldByName(r, "Symbol", 1) = "GAMMA").Select(Function(r) lobjPositions.getFieldByName(r, "C/F Qty", 1)).Single)
+                Assert.StartsWith("0|", modMDI.GetDataFromServer("DeleteMtmTradingRight", {"TRGID", "", ""}, {lobjRow.SubItems(1).Text, "", ""}))
+                Assert.StartsWith("0|", Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=1&OEPrice=0", lstrTrader))
+                Assert.Equal(0, List("btnBlockedUsers_Click"))
+            Finally
+                modMDI.GetDataFromServer("EditUser", {"USID", "USFlags", "", ""}, {"1", "0", "", ""})
+                modMDI.GetDataFromServer("DeleteMTMPercentage", {"MTMPID", "", ""}, {lstrSetting, "", ""})
+                Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=1&OEPrice=3980.75", lstrDealer)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The trade-wise net position lists a row a trade and takes its totals from the closing record,
     ''' labelled Total in its fourth field.
     ''' </summary>
