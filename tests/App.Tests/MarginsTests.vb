@@ -126,14 +126,13 @@ Public Class MarginsTests
 
     ''' <summary>
     ''' MTM Blocked Users, on the server stand-in: trader1, with the MTM cut-off flag (USFlags bit 25),
-    ''' loses about 25% of its GAMMA buy's value; a 30% setting does not list it, a 5% one does, with
+    ''' loses 15000 on its GAMMA trades worth 48000; a 50% setting does not list it, a 5% one does, with
     ''' the back office id, exchange, market and USID that SquareOff sends. Its next order is refused,
     ''' SquareOff closes its position, and UnBlock (the row's id) lets it trade again.
     ''' </summary>
     <Fact>
     Public Sub MtmBlockedUsersListsAUserPastItsCutOffUntilUnblocked()
         Dim lstrTrader As String = New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")).getFieldByName(5, "LoginKeyValue", 1)
-        Dim lstrDealer As String = New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("dealer1")).getFieldByName(5, "LoginKeyValue", 1)
         frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
         Dim lstrServer As String = "http://" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER & "/AddOrder"
         Dim lstrSetting As String = ""
@@ -152,9 +151,9 @@ Public Class MarginsTests
                                                    End Function
             Try
                 modMDI.GetDataFromServer("EditUser", {"USID", "USFlags", "", ""}, {"1", "33554432", "", ""})
-                lstrSetting = New RecordSplitter.RecordHelper(modMDI.GetDataFromServer("AddMTMPercentage", {"USBackOfficeId", "MTMPExchangeId", "MTMPMarketId", "MTMPCutOffPercent", "MTMPWarningCategory", "", ""}, {"CLIENT1", "1", "1", "300000", "0", "", ""})).getField(0, 1).Split(" "c)(4)
-                Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=10&OEPrice=0", lstrTrader)
-                Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=2&OEVolume=1&OEPrice=3000", lstrDealer)
+                lstrSetting = New RecordSplitter.RecordHelper(modMDI.GetDataFromServer("AddMTMPercentage", {"USBackOfficeId", "MTMPExchangeId", "MTMPMarketId", "MTMPCutOffPercent", "MTMPWarningCategory", "", ""}, {"CLIENT1", "1", "1", "500000", "0", "", ""})).getField(0, 1).Split(" "c)(4)
+                Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=10&OEPrice=4500", lstrTrader)
+                Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=2&OEVolume=1&OEPrice=3000", lstrTrader)
                 Assert.Equal(0, List(Nothing))
                 modMDI.GetDataFromServer("EditMTMPercentage", {"MTMPID", "MTMPCutOffPercent", "", ""}, {lstrSetting, "50000", "", ""})
                 Assert.Equal(1, List("btnBlockedUsers_Click"))
@@ -166,12 +165,11 @@ Public Class MarginsTests
                 Dim lobjPositions As New RecordSplitter.RecordHelper(modMDI.GetDataFromServer("ListNetPosition", {"USID", "", ""}, {"1", "", ""}))
                 Assert.Equal("0", Enumerable.Range(5, lobjPositions.numberOfRecords - 5).Where(Function(r) lobjPositions.getFieldByName(r, "Symbol", 1) = "GAMMA").Select(Function(r) lobjPositions.getFieldByName(r, "C/F Qty", 1)).Single)
                 Assert.StartsWith("0|", modMDI.GetDataFromServer("DeleteMtmTradingRight", {"TRGID", "", ""}, {lobjRow.SubItems(1).Text, "", ""}))
-                Assert.StartsWith("0|", Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=1&OEPrice=0", lstrTrader))
+                Assert.StartsWith("0|", Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=1&OEPrice=3980.75", lstrTrader))
                 Assert.Equal(0, List("btnBlockedUsers_Click"))
             Finally
                 modMDI.GetDataFromServer("EditUser", {"USID", "USFlags", "", ""}, {"1", "0", "", ""})
                 modMDI.GetDataFromServer("DeleteMTMPercentage", {"MTMPID", "", ""}, {lstrSetting, "", ""})
-                Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=1&OEPrice=3980.75", lstrDealer)
             End Try
         End Using
     End Sub
