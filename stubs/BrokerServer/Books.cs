@@ -62,8 +62,14 @@ namespace BrokerServer
 
         string TradeBook(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
+            return BrokerServer.Answer.Table("", TRADE_BOOK_FIELDS, WithTotals(TradeRows(pobjUser, pblnAdmin, pobjParameters, t => true), "Qty", "Value"));
+        }
+
+        /// <summary>The trades of the book's filters that pobjOnly takes, as the trade book lists them.</summary>
+        List<Dictionary<string, string>> TradeRows(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters, Func<Dictionary<string, string>, bool> pobjOnly)
+        {
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
-            foreach (Dictionary<string, string> lobjTrade in BookRows(Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin), "TR", pobjParameters).Where(t => InTimeRange(t, pobjParameters)))
+            foreach (Dictionary<string, string> lobjTrade in BookRows(Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin), "TR", pobjParameters).Where(t => InTimeRange(t, pobjParameters) && pobjOnly(t)))
             {
                 Dictionary<string, string> lobjRow = BookRow(lobjTrade, "TR");
                 lobjRow["TRID"] = lobjTrade["TRID"];
@@ -79,7 +85,7 @@ namespace BrokerServer
                 lobjRow["Time"] = lobjTrade["TRTradeTime"];
                 lobjRows.Add(lobjRow);
             }
-            return BrokerServer.Answer.Table("", TRADE_BOOK_FIELDS, WithTotals(lobjRows, "Qty", "Value"));
+            return lobjRows;
         }
 
         /// <summary>

@@ -1,6 +1,7 @@
 // Stand-in for the broker's server (not part of the product): the downloads of the terminal's
 // Downloads menu. The client master (UserSearch with MAXUSID: the users past that id, of the
-// posted status, in the columns of the client's Users.txt) with the counterparty codes
+// posted status, in the columns of the client's Users.txt, IS_InstitutionClient "Y" for an
+// institutional client) with the counterparty codes
 // (DownloadCPMaster, from a CPCode table), and the touch line of a market watch's scrips
 // (DownloadTouchLine).
 using System;
@@ -24,7 +25,14 @@ namespace BrokerServer
         {
             List<Dictionary<string, string>> lobjUsers = mobjStore.Table("User").Where(u => Number(u["USID"]) > Number(pobjParameters["MAXUSID"])
                 && (string.IsNullOrEmpty(pobjParameters["userstatus"]) || Field(u, "USStatus") == pobjParameters["userstatus"])).ToList();
-            return "0|0|" + lobjUsers.Count + string.Concat(lobjUsers.Select(u => "~" + Join(CLIENT_MASTER_FIELDS.Select(f => Field(u, f)).ToArray())));
+            return "0|0|" + lobjUsers.Count + string.Concat(lobjUsers.Select(u => "~" + Join(CLIENT_MASTER_FIELDS.Select(f => f == "IS_InstitutionClient" ? InstitutionClient(u) : Field(u, f)).ToArray())));
+        }
+
+        /// <summary>"Y" for a user whose USFlags hold bit 30, the Users screen's "Institutional Client" box.</summary>
+        static string InstitutionClient(Dictionary<string, string> pobjUser)
+        {
+            long llngFlags;
+            return long.TryParse(Field(pobjUser, "USFlags"), out llngFlags) && (llngFlags & (1L << 30)) != 0 ? "Y" : "N";
         }
 
         /// <summary>

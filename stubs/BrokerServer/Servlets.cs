@@ -67,6 +67,9 @@ namespace BrokerServer
                     case "listorder": return OrderBook(lobjUser, lblnAdmin, pobjParameters);
                     case "listordertradesummary": return OrderTradeSummary(lobjUser, lblnAdmin, pobjParameters);
                     case "listtrade": case "tradelistservlet": return TradeBook(lobjUser, lblnAdmin, pobjParameters);
+                    case "listinstitutionaltrades": return InstitutionalTrades(lobjUser, lblnAdmin, pobjParameters);
+                    case "insttrades_apprej": return ApproveInstitutionalTrades(lobjUser, lblnAdmin, pobjParameters);
+                    case "downloadinstitutionaltradefile": return InstitutionalTradeFile(lobjUser, lblnAdmin, pobjParameters);
                     case "vieworder":
                         return BrokerServer.Answer.Table("", ORDER_FIELDS, Filter(Own(mobjStore.Table("Order"), "OEUSID", lobjUser, lblnAdmin), pobjParameters, lstrKey));
                     case "preeditorder":
@@ -254,6 +257,7 @@ namespace BrokerServer
             lobjOrder["OEStatus"] = PENDING;
             lobjOrder["OEProClientIndicator"] = pobjParameters["OEProClientIndicator"] ?? "1";
             lobjOrder["OEGTC"] = pobjParameters["GTC"] ?? "";
+            KeepInstitutional(lobjOrder, pobjParameters);
             lobjOrder["OEEntryDateTime"] = lobjOrder["OELastModifiedDateTime"] = Now();
             mobjStore.Table("Order").Add(lobjOrder);
             return lobjOrder;
@@ -391,6 +395,7 @@ namespace BrokerServer
                     lobjTrade["TRVolume"] = lobjOrder["OEVolumeRemaining"];
                     lobjTrade["TRPrice"] = Text(ldecFill);
                     lobjTrade["TRTradeTime"] = Now();
+                    KeepInstitutional(lobjOrder, lobjTrade);
                     mobjStore.Table("Trade").Add(lobjTrade);
                     lobjOrder["OEVolumeFilledToday"] = lobjOrder["OEVolume"];
                     lobjOrder["OEVolumeRemaining"] = "0";
