@@ -363,6 +363,42 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' admin1's INSTITUTION order for the seed's NSE equity trades and waits for approval: the
+    ''' Institutional Trade Book's Refresh lists its trade under Pending Approval; once its row is
+    ''' ticked and Approve Trade sent, the trade is listed under Approved and no longer as pending.
+    ''' </summary>
+    <Fact>
+    Public Sub TheInstitutionalTradeBookListsAnInstitutionTradeUntilItIsApproved()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("admin1")))
+        Dim lstrOrder As String = New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "USBackOfficeId", "OEIntuitionalClient", "OESettlor", "", ""},
+            {"700101", "2", "1", "1", "10", "0", "CLIENT1", "INSTITUTION", "", "", ""})).getFieldByName(5, "OEOrderNumber", 1)
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmInstitutionalClients
+            modMDI.gfrmMDIMain = lobjMDI
+            WithBookColumns(Sub()
+                lobjBook.Show()
+                Dim lobjList As ListView = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), ListView)
+                Dim lobjRefresh As Control = lobjBook.Controls.Find("cmdFind", True)(0)
+                ' The rows of the order's trade that Refresh lists, once the answer has been listed.
+                Dim lobjListed As Func(Of ListViewItem()) = Function()
+                                                               CType(lobjRefresh, Button).PerformClick()
+                                                               Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                                               Do
+                                                                   Application.DoEvents()
+                                                               Loop While Not lobjRefresh.Enabled AndAlso Now < ldteGiveUp
+                                                               Return lobjList.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Any(Function(s) s.Text = lstrOrder)).ToArray
+                                                           End Function
+                Dim lobjPending() As ListViewItem = lobjListed()
+                Assert.Single(lobjPending)
+                lobjPending(0).Checked = True
+                CType(lobjBook.Controls.Find("btnAllowTrade", True)(0), Button).PerformClick()
+                Assert.Empty(lobjListed())
+                CType(lobjBook.Controls.Find("cboPermission", True)(0), ComboBox).SelectedIndex = 1
+                Assert.Equal(lobjPending(0).Text, Assert.Single(lobjListed()).Text)
+            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The trade book cuts each price to two decimals without losing its last one: a trade at
     ''' 2460.45 (246044.99999999997 hundredths as a Double) is listed at 2460.45.
     ''' </summary>
