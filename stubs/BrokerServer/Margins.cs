@@ -69,7 +69,7 @@ namespace BrokerServer
             decimal[] larrTraded = new decimal[4], larrPending = new decimal[4];
             foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => t["TRUSID"] == lstrUser))
             {
-                decimal ldecCnc = Number(Field(lobjTrade, "TRCNCVolume")), ldecPrice = Number(lobjTrade["TRPrice"]);
+                decimal ldecCnc = Number(Field(lobjTrade, "TRCNCVolume")), ldecPrice = Number(lobjTrade["TRPrice"]) * Units(Contract(lobjTrade["TRToken"], lobjTrade["TRSource"]));
                 int lintSide = lobjTrade["TRBuySellIndicator"] == "1" ? 0 : 2;
                 larrTraded[lintSide] += (Number(lobjTrade["TRVolume"]) - ldecCnc) * ldecPrice;
                 larrTraded[lintSide + 1] += ldecCnc * ldecPrice;
@@ -78,10 +78,10 @@ namespace BrokerServer
             {
                 decimal ldecPrice = Number(lobjOrder["OEPrice"]);
                 if (ldecPrice == 0) ldecPrice = Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]);
-                larrPending[lobjOrder["OEBuySellIndicator"] == "1" ? 0 : 2] += Number(lobjOrder["OEVolumeRemaining"]) * ldecPrice;
+                larrPending[lobjOrder["OEBuySellIndicator"] == "1" ? 0 : 2] += Number(lobjOrder["OEVolumeRemaining"]) * Units(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])) * ldecPrice;
             }
             List<Dictionary<string, string>> lobjPositions = PositionRows(lstrUser);
-            decimal ldecExposureTrades = lobjPositions.Sum(p => Math.Abs(Number(p["C/F Qty"])) * Number(p["CMP"])), ldecExposureOrders = larrPending.Sum();
+            decimal ldecExposureTrades = lobjPositions.Sum(p => Math.Abs(Number(p["C/F Qty"])) * Units(Contract(p["Token"], p["EXCH"])) * Number(p["CMP"])), ldecExposureOrders = larrPending.Sum();
             decimal ldecRealised = lobjPositions.Sum(p => Number(p["P/L"])), ldecUnrealised = lobjPositions.Sum(p => Number(p["M2M"]));
             decimal ldecUsed = Used(lstrUser, null), ldecLimit = LimitOf(mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == lstrUser) ?? Store.NewRow());
             decimal[] larrFigures = {
@@ -180,7 +180,8 @@ namespace BrokerServer
 
         /// <summary>
         /// ListTradeNetPosition: each of the user's trades as a position of its own, valued at the
-        /// last price, and a closing totals record labelled Total in field 3.
+        /// last price (the price feed's, as for the net position), and a closing totals record
+        /// labelled Total in field 3.
         /// </summary>
         string TradeNetPosition(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
@@ -188,9 +189,11 @@ namespace BrokerServer
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
             foreach (Dictionary<string, string> lobjTrade in BookRows(Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin), "TR", pobjParameters))
             {
-                decimal ldecQty = Number(lobjTrade["TRVolume"]), ldecPrice = Number(lobjTrade["TRPrice"]), ldecLast = Number(Contract(lobjTrade["TRToken"], lobjTrade["TRSource"])["LastPrice"]);
+                Dictionary<string, string> lobjContract = Contract(lobjTrade["TRToken"], lobjTrade["TRSource"]);
+                decimal ldecQty = Number(lobjTrade["TRVolume"]), ldecPrice = Number(lobjTrade["TRPrice"]), ldecUnits = Units(lobjContract), ldecLast;
+                lock (mobjFeedPrices) if (!mobjFeedPrices.TryGetValue(lobjTrade["TRToken"] + "^" + lobjTrade["TRSource"] + "^" + lobjTrade["TRMarket"], out ldecLast)) ldecLast = Number(lobjContract["LastPrice"]);
                 bool lblnBuy = lobjTrade["TRBuySellIndicator"] == "1", lblnCnc = Number(Field(lobjTrade, "TRCNCVolume")) > 0;
-                decimal ldecNet = lblnBuy ? ldecQty : -ldecQty, ldecM2M = Math.Round(ldecNet * (ldecLast - ldecPrice), 2);
+                decimal ldecNet = lblnBuy ? ldecQty : -ldecQty, ldecM2M = Math.Round(ldecNet * ldecUnits * (ldecLast - ldecPrice), 2);
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["Token"] = lobjTrade["TRToken"];
                 lobjRow["Exchange"] = lobjTrade["TRSource"];
@@ -201,11 +204,11 @@ namespace BrokerServer
                 lobjRow["Trd No."] = lobjTrade["TRNumber"];
                 lobjRow[lblnBuy ? "B. Qty" : "S. Qty."] = Text(ldecQty);
                 lobjRow[lblnBuy ? "Av B. Pr" : "Av S. Pr"] = Text(ldecPrice);
-                lobjRow[lblnBuy ? "Buy Value" : "Sell Value"] = Text(ldecQty * ldecPrice);
+                lobjRow[lblnBuy ? "Buy Value" : "Sell Value"] = Text(ldecQty * ldecUnits * ldecPrice);
                 lobjRow[lblnBuy ? "S. Qty." : "B. Qty"] = lobjRow[lblnBuy ? "Sell Value" : "Buy Value"] = "0";
                 lobjRow["Day Net Qty"] = lobjRow["C/F Qty"] = Text(ldecNet);
                 lobjRow["Day Net Av Pr"] = lobjRow["C/F Av Pr"] = Text(ldecPrice);
-                lobjRow["Day Net Value"] = lobjRow["C/F Val"] = Text(ldecNet * ldecPrice);
+                lobjRow["Day Net Value"] = lobjRow["C/F Val"] = Text(ldecNet * ldecUnits * ldecPrice);
                 lobjRow["CMP"] = Text(ldecLast);
                 lobjRow["Day M2M"] = lobjRow["M2M"] = Text(ldecM2M);
                 lobjRow["UserId"] = lobjTrade["TRUSID"];

@@ -93,7 +93,7 @@ namespace BrokerServer
                 List<Dictionary<string, string>> lobjTrades = mobjStore.Table("Trade").Where(t => t["TRToken"] == lobjDay.Contract["Token"] && t["TRSource"] == lobjDay.Contract["Exchange"] && TradeTime(t) >= ldteFrom).OrderBy(t => TradeTime(t)).ToList();
                 decimal ldecFirst = lobjTrades.Count > 0 ? Number(lobjTrades[0]["TRPrice"]) : lobjDay.Close;
                 lobjDay.Volume = lobjTrades.Sum(t => Number(t["TRVolume"]));
-                lobjDay.Value = lobjTrades.Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]));
+                lobjDay.Value = lobjTrades.Sum(t => Number(t["TRVolume"]) * Units(lobjDay.Contract) * Number(t["TRPrice"]));
                 lobjDay.Change = ldecFirst > 0 ? (lobjDay.Last - ldecFirst) * 100 / ldecFirst : 0;
                 if ((ldecUpper <= 0 || lobjDay.Last <= ldecUpper) && (ldecLower <= 0 || lobjDay.Last >= ldecLower)) lobjDays.Add(lobjDay);
             }

@@ -87,7 +87,7 @@ namespace BrokerServer
                 List<Dictionary<string, string>> lobjToday = lobjTrades.Where(t => TradeTime(t).Date == DateTime.Today).ToList();
                 Day lobjDay = new Day { Contract = lobjContract, Last = Number(lobjContract["LastPrice"]), Close = Number(Field(lobjContract, "ClosePrice")),
                     PreviousHigh = Number(Field(lobjContract, "HighPrice")), PreviousLow = Number(Field(lobjContract, "LowPrice")),
-                    Volume = lobjToday.Sum(t => Number(t["TRVolume"])), Value = lobjToday.Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"])) };
+                    Volume = lobjToday.Sum(t => Number(t["TRVolume"])), Value = lobjToday.Sum(t => Number(t["TRVolume"]) * Units(lobjContract) * Number(t["TRPrice"])) };
                 lobjDay.Open = lobjToday.Count > 0 ? Number(lobjToday[0]["TRPrice"]) : Number(Field(lobjContract, "OpenPrice"));
                 List<decimal> lobjPrices = lobjToday.Select(t => Number(t["TRPrice"])).Concat(new[] { lobjDay.Open, lobjDay.Last }).Where(p => p > 0).ToList();
                 lobjDay.High = lobjPrices.DefaultIfEmpty().Max();

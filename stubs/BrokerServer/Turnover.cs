@@ -24,8 +24,8 @@ namespace BrokerServer
             {
                 Dictionary<string, string> lobjFirst = lobjTrades.First();
                 Dictionary<string, string> lobjTrader = mobjStore.Table("User").FirstOrDefault(u => u["USID"] == lobjFirst["TRUSID"]) ?? Store.NewRow();
-                decimal ldecBuy = lobjTrades.Where(t => t["TRBuySellIndicator"] == "1").Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]));
-                decimal ldecSell = lobjTrades.Where(t => t["TRBuySellIndicator"] != "1").Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]));
+                decimal ldecBuy = lobjTrades.Where(t => t["TRBuySellIndicator"] == "1").Sum(t => Number(t["TRVolume"]) * Units(Contract(t["TRToken"], t["TRSource"])) * Number(t["TRPrice"]));
+                decimal ldecSell = lobjTrades.Where(t => t["TRBuySellIndicator"] != "1").Sum(t => Number(t["TRVolume"]) * Units(Contract(t["TRToken"], t["TRSource"])) * Number(t["TRPrice"]));
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["Key"] = lobjTrades.Key;
                 lobjRow["Login Id"] = Field(lobjTrader, "USLoginId");

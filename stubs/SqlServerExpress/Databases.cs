@@ -133,7 +133,9 @@ namespace SqlServerExpress
                     else
                     {
                         SqliteConnection lobjConnection = Open(pstrDatabase);
-                        lobjResults.Add(Statement(lobjConnection, Translate(lstrStatement, Functions(lobjConnection)), pobjParams));
+                        string lstrSql = Translate(lstrStatement, Functions(lobjConnection));
+                        Attach(lobjConnection, pstrDatabase, lstrSql);
+                        lobjResults.Add(Statement(lobjConnection, lstrSql, pobjParams));
                     }
                 }
             }
@@ -171,6 +173,29 @@ namespace SqlServerExpress
                     while (lobjReader.Read()) lobjFunctions[lobjReader.GetString(0)] = new[] { lobjReader.GetString(1), lobjReader.GetString(2) };
             }
             return lobjFunctions;
+        }
+
+        /// <summary>
+        /// Attaches to the connection each other database that the statement names (Masters_Express.dbo.T,
+        /// as a store's screen reads a contract's lot), under its name.
+        /// </summary>
+        void Attach(SqliteConnection pobjConnection, string pstrDatabase, string pstrSql)
+        {
+            foreach (string lstrName in Regex.Matches(pstrSql, @"\b(\w+_Express)\.", RegexOptions.IgnoreCase).Cast<Match>().Select(m => m.Groups[1].Value).Distinct(StringComparer.OrdinalIgnoreCase))
+            {
+                if (string.Equals(lstrName, pstrDatabase, StringComparison.OrdinalIgnoreCase)) continue;
+                Open(lstrName);
+                using (SqliteCommand lobjCommand = pobjConnection.CreateCommand())
+                {
+                    lobjCommand.CommandText = "SELECT COUNT(*) FROM pragma_database_list WHERE name = @name";
+                    lobjCommand.Parameters.AddWithValue("@name", lstrName);
+                    if (Convert.ToInt64(lobjCommand.ExecuteScalar()) > 0) continue;
+                    lobjCommand.Parameters.Clear();
+                    lobjCommand.CommandText = "ATTACH DATABASE @file AS " + lstrName;
+                    lobjCommand.Parameters.AddWithValue("@file", Path.Combine(mstrFolder, lstrName + ".db"));
+                    lobjCommand.ExecuteNonQuery();
+                }
+            }
         }
 
         static Result Statement(SqliteConnection pobjConnection, string pstrSql, Dictionary<string, object> pobjParams)

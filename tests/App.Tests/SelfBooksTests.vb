@@ -9,22 +9,28 @@ Imports Xunit
 Public Class SelfBooksTests
 
     ''' <summary>
-    ''' The book's screen lists two stored orders, ids and prices in paise as the session keeps
-    ''' them, with their exchange, market and side by name, prices and values in rupees, and ends in
-    ''' a totals row under the columns it sums.
+    ''' The book's screen lists three stored orders, ids and prices in paise as the session keeps
+    ''' them (a currency one's in 1/10000 rupee, its volume in lots), with their exchange, market and
+    ''' side by name, prices and values in rupees (a currency one's lots x its contract's lot x price),
+    ''' and ends in a totals row under the columns it sums.
     ''' </summary>
     <Fact>
     Public Sub TheOrderBooksScreenNamesTheStoredIdsAndTotalsItsRows()
         LoginTests.LogIn()
         Dim lobjConnection As SqlClient.SqlConnection = StoreWithTwoOrders()
         Try
+            Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = "INSERT INTO Orders (OEID, OESource, OEMarket, OESegment, OEToken, OEInstrumentType, OESymbol, OESeries, OEBuySellIndicator, OEVolume, OEVolumeRemaining, OEPrice, OETransactionCode, OEErrorCode, OEUSID, OEOrderNumber, OEROWSTATE) VALUES " &
+                    "(3, 1, 4, 2, 420003, 'FUTCUR', 'USDINR', 'FUT', 1, 2, 2, 832500, 2073, 0, 7, 13, 1)"
+                lobjCommand.ExecuteNonQuery()
+            End Using
             Dim lobjScreen As New LocalDb.ScreenSQL(7, CInt(Constants.ScreenConstants.SCREEN_LIST_ORDER), Nothing, Nothing)
             AddHandler lobjScreen.GetDatabaseConnection, Sub(ByRef pobjConnection As SqlClient.SqlConnection, pintScreenId As Integer) pobjConnection = lobjConnection
             lobjScreen.ProcessHeaderData("", Nothing)
             Dim lobjBook As New RecordHelper(lobjScreen.FullData)
             Dim larrColumns() As String = {"Exch", "Market", "Buy/Sell", "Qty", "Pending Qty", "Price", "Value"}
-            Dim lobjRows = Enumerable.Range(5, 3).Select(Function(r) String.Join("|", larrColumns.Select(Function(c) lobjBook.getFieldByName(r, c, 1))))
-            Assert.Equal({"ZALVITRO|Equity|BUY|2|2|2300.00|4600.00", "ZALVITRO|Equity|SELL|3|1|2310.50|6931.50", "|||5|3||11531.5"}, lobjRows.ToArray)
+            Dim lobjRows = Enumerable.Range(5, 4).Select(Function(r) String.Join("|", larrColumns.Select(Function(c) lobjBook.getFieldByName(r, c, 1))))
+            Assert.Equal({"ZALVITRO|Equity|BUY|2|2|2300.00|4600.00", "ZALVITRO|Equity|SELL|3|1|2310.50|6931.50", "ZALVITRO|Currency|BUY|2|2|83.25|166500.00", "|||7|5||178031.5"}, lobjRows.ToArray)
         Finally
             lobjConnection.Close()
         End Try
@@ -196,6 +202,7 @@ Public Class SelfBooksTests
     ''' The stand-in's Trades of the user, as the session stores them: a buy of 4 ALPHA at 2500.00.
     ''' </summary>
     Private Shared Sub StoreTrade(ByVal pobjConnection As SqlClient.SqlConnection)
+        StoreCurrencyContract()
         ZALRORO.Trade.OpenTable(pobjConnection, 7, True)
         Using lobjCommand As SqlClient.SqlCommand = pobjConnection.CreateCommand()
             lobjCommand.CommandText = "INSERT INTO Trades (TRID, TRSource, TRMarket, TRSegment, TRNSEToken, TRBSEToken, TRToken, TRSymbol, TRLogTime, TRAlphaChar, TRTransactionCode, TRErrorCode, TRUSID, TRUSBackOfficeId, TRNumber, TRBuySellIndicator, TRVolume, TRPrice, TROrderNumber, TRBrokerId, " &
@@ -212,6 +219,7 @@ Public Class SelfBooksTests
     ''' </summary>
     Private Shared Function StoreWithTwoOrders() As SqlClient.SqlConnection
         Dim lobjConnection As SqlClient.SqlConnection = Nothing
+        StoreCurrencyContract()
         Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjConnection, "SelfBooks" & Now.Ticks, ""))
         ZALRORO.Order.OpenTable(lobjConnection, 7, "", True)
         Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
@@ -221,5 +229,29 @@ Public Class SelfBooksTests
         End Using
         Return lobjConnection
     End Function
+
+    ''' <summary>
+    ''' The stand-in's masters (Masters_Express, whose contracts the books' screens read a currency
+    ''' lot from) with the ZALVITRO USDINR future of lot 1000, as the masters download stores it.
+    ''' </summary>
+    Friend Shared Sub StoreCurrencyContract()
+        Dim lobjConnection As SqlClient.SqlConnection = Nothing
+        Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjConnection, "Masters_Express", ""))
+        Try
+            Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = "SELECT COUNT(*) FROM sysobjects WHERE name = 'MYCONTRACTS'"
+                If CInt(lobjCommand.ExecuteScalar()) = 0 Then
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                    lobjCommand.ExecuteNonQuery()
+                End If
+                lobjCommand.CommandText = "DELETE FROM ZALVITROCurrencyContracts WHERE BCCToken = 420003"
+                lobjCommand.ExecuteNonQuery()
+                lobjCommand.CommandText = "INSERT INTO ZALVITROCurrencyContracts (BCCToken, BCCInstrumentType, BCCAssetCode, BCCMarketLot) VALUES (420003, 'FUTCUR', 'USDINR', 1000)"
+                lobjCommand.ExecuteNonQuery()
+            End Using
+        Finally
+            lobjConnection.Close()
+        End Try
+    End Sub
 
 End Class

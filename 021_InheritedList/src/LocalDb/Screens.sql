@@ -63,11 +63,13 @@ INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1,
 -- (LocalDb.ScreenSQL), the columns under the names the books look them up by: exchange, market and segment by
 -- name (the special fields, their column in SFFIELD3), Buy/Sell and Status by name (data type 11, the names by id
 -- in SFFIELD3, the book's status filter's),
--- prices and values in rupees (stored in paise: data type 3, precision 2); Qty, Pending Qty and Value are summed
+-- prices and values in rupees (stored in paise: data type 3, precision 2; a currency price, market 4, in 1/10000 rupee,
+-- its Qty in lots and its value lots x the contract's lot of the masters x price); Qty, Pending Qty and Value are summed
 -- (SCRSUMMARYTYPE, SFAggregateFunction) in the totals row that the books read apart.
 -- The order book finds an order's row by its number, exchange, segment and Inst Type; its rows are kept in
 -- memory by Client Id and Internal Ref. No. (the order's number, as the server's book gives it).
--- The trade book's totals read Inst Type and MarketLot: the store keeps no lot, and an empty one counts as 1.
+-- The trade book's totals read Inst Type and MarketLot: the store keeps no lot; a currency trade's is its contract's
+-- (Masters_Express), any other's is empty and counts as 1.
 INSERT INTO Screens VALUES (11, 'Order Book', 0, 'Orders', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
 INSERT INTO ScreenFields VALUES (1101, 11, 'OEID', 'OEID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1102, 11, '$Exchange$', 'Exch', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', 'OESource', '', 1, '');
@@ -80,8 +82,8 @@ INSERT INTO ScreenFields VALUES (1107, 11, 'OESeries', 'Ser', 1, 11, 80, 0, 7, 0
 INSERT INTO ScreenFields VALUES (1108, 11, 'OEBuySellIndicator', 'Buy/Sell', 11, 11, 80, 0, 8, 0, '', 0, '', '', '', '|BUY|SELL', '', 1, '');
 INSERT INTO ScreenFields VALUES (1109, 11, 'OEVolume', 'Qty', 1, 1011, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (1110, 11, 'OEVolumeRemaining', 'Pending Qty', 1, 1011, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1, 'SUM');
-INSERT INTO ScreenFields VALUES (1111, 11, 'OEPrice', 'Price', 3, 1011, 80, 2, 11, 0, '', 0, '', '', '', '', '', 1, '');
-INSERT INTO ScreenFields VALUES (1119, 11, 'OEVolume * OEPrice', 'Value', 3, 1011, 80, 2, 19, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (1111, 11, 'CASE WHEN OEMarket = 4 THEN OEPrice / 100.0 ELSE OEPrice END', 'Price', 3, 1011, 80, 2, 11, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (1119, 11, 'CASE WHEN OEMarket = 4 THEN OEVolume * OEPrice / 100.0 * (SELECT BoardLotQuantity FROM Masters_Express.dbo.MYCONTRACTS WHERE Token = OEToken AND Exchange = OESource AND Market = OEMarket) ELSE OEVolume * OEPrice END', 'Value', 3, 1011, 80, 2, 19, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (1112, 11, 'OEStatus', 'Status', 11, 11, 80, 0, 12, 0, '', 0, '', '', '', '|Pending|Traded|Cancelled|||Unsent Orders', '', 1, '');
 INSERT INTO ScreenFields VALUES (1113, 11, 'OEUSBackOfficeId', 'Client Id', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1114, 11, 'OEUSLOGINID', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
@@ -105,15 +107,15 @@ INSERT INTO ScreenFields VALUES (508, 5, 'TRSymbol', 'Symbol', 1, 11, 80, 0, 8, 
 INSERT INTO ScreenFields VALUES (509, 5, 'TRSeries', 'Series', 1, 11, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (510, 5, 'TRBuySellIndicator', 'Buy/Sell', 11, 11, 80, 0, 10, 0, '', 0, '', '', '', '|BUY|SELL', '', 1, '');
 INSERT INTO ScreenFields VALUES (511, 5, 'TRVolume', 'Qty', 1, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1, 'SUM');
-INSERT INTO ScreenFields VALUES (512, 5, 'TRPrice', 'Price', 3, 1011, 80, 2, 12, 0, '', 0, '', '', '', '', '', 1, '');
-INSERT INTO ScreenFields VALUES (516, 5, 'TRVolume * TRPrice', 'Value', 3, 1011, 80, 2, 16, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (512, 5, 'CASE WHEN TRMarket = 4 THEN TRPrice / 100.0 ELSE TRPrice END', 'Price', 3, 1011, 80, 2, 12, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (516, 5, 'CASE WHEN TRMarket = 4 THEN TRVolume * TRPrice / 100.0 * (SELECT BoardLotQuantity FROM Masters_Express.dbo.MYCONTRACTS WHERE Token = TRToken AND Exchange = TRSource AND Market = TRMarket) ELSE TRVolume * TRPrice END', 'Value', 3, 1011, 80, 2, 16, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (513, 5, 'TRUSBackOfficeId', 'ClientId', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (514, 5, 'TRCreatedByLoginId', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
 -- Time as a date and time (data type 5: seconds from 1 Jan 1980), counted as the order's Entry Date Time (1118):
 -- exchanges 1 and 7 from 1 Jan 1970 and 19800 s (5 h 30 min) on, as the trade books' time filters count it; wide enough for both.
 INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime - CASE WHEN TRSource IN (1, 7) THEN 315532800 - 19800 ELSE 0 END', 'Time', 5, 11, 140, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (517, 5, 'TRInstrumentType', 'Inst Type', 1, 111, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
-INSERT INTO ScreenFields VALUES (518, 5, '''''', 'MarketLot', 1, 111, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (518, 5, 'CASE WHEN TRMarket = 4 THEN (SELECT BoardLotQuantity FROM Masters_Express.dbo.MYCONTRACTS WHERE Token = TRToken AND Exchange = TRSource AND Market = TRMarket) ELSE '''' END', 'MarketLot', 1, 111, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
 -- The net position (screen 101, General.VIEW_VVNETPOSITON_ID) of a ZALRORO user, read from the VVNetPosition view of
 -- the margin positions in the user's transaction database, under the names the net position screen looks its columns
 -- up by (SELECT, USERID, EXCH and MKT the token, user, exchange and market ids); amounts in rupees (kept in paise).
