@@ -452,6 +452,7 @@ Public Class BooksTests
         LoginTests.LogIn()
         Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn, lobjConnection As SqlClient.SqlConnection = Nothing
         Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjConnection, "SelfBooks" & Now.Ticks, ""))
+        SelfBooksTests.StoreCurrencyContract()
         modMDI.gobjTransactionConn = lobjConnection
         Try
             ZALRORO.Trade.OpenTable(lobjConnection, 7, True)

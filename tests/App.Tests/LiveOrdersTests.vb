@@ -23,7 +23,7 @@ Public Class LiveOrdersTests
         modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
         Dim Place As Func(Of String, String, RecordSplitter.RecordHelper) = Function(pstrSide, pstrPrice) New RecordSplitter.RecordHelper(modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", pstrSide, "5", pstrPrice, "", ""}))
         Dim lobjListed As RecordSplitter.RecordHelper = Place("2", "99000")
-        If modMDI.gblnZALROROSelf Then modMDI.OpenSQLExpressConnections() : modMDI.DownloadZALROROOrders()
+        If modMDI.gblnZALROROSelf Then modMDI.OpenSQLExpressConnections() : SelfBooksTests.StoreCurrencyContract() : modMDI.DownloadZALROROOrders()
         WithLiveOrderBook(Sub(lobjBook, lobjList, Listed)
                               Listed(Function() lobjList.GetItemCount > 0)
                               Dim lintBefore As Integer = lobjList.GetItemCount
@@ -67,6 +67,7 @@ Public Class LiveOrdersTests
         Dim lobjListed As RecordSplitter.RecordHelper = Place("2")
         If modMDI.gblnZALROROSelf Then
             modMDI.OpenSQLExpressConnections()
+            SelfBooksTests.StoreCurrencyContract()
             modMDI.gobjTransactionConn = Nothing
             Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "LiveOrders" & Now.Ticks, ""))
             modMDI.gobjOrdTransactionConn = modMDI.gobjTransactionConn

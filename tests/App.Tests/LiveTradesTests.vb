@@ -220,6 +220,7 @@ Public Class LiveTradesTests
             frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("self1")))
             modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
             modMDI.OpenSQLExpressConnections()
+            SelfBooksTests.StoreCurrencyContract()
             BooksTests.WithBookColumns(Sub()
                 LoginTests.ShowWithoutLogin(lobjMDI)
                 modMDI.gfrmMDIMain = lobjMDI

@@ -131,6 +131,7 @@ Public Class SelfBooksTests
         Dim lobjOldConnection As SqlClient.SqlConnection = modMDI.gobjTransactionConn
         modMDI.gobjTransactionConn = Nothing
         Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(modMDI.gobjTransactionConn, "SelfBooks" & Now.Ticks, ""))
+        StoreCurrencyContract()
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
             Try
                 ZALRORO.Trade.OpenTable(modMDI.gobjTransactionConn, 7, True)
@@ -231,19 +232,20 @@ Public Class SelfBooksTests
     End Function
 
     ''' <summary>
-    ''' The stand-in's masters (Masters_Express, whose contracts the books' screens read a currency
-    ''' lot from) with the ZALVITRO USDINR future of lot 1000, as the masters download stores it.
+    ''' The stand-in's masters (Masters_Express), whose currency contracts the books' screens read a
+    ''' lot from: their tables, as the masters download makes them, with the ZALVITRO USDINR future of lot 1000.
     ''' </summary>
     Friend Shared Sub StoreCurrencyContract()
         Dim lobjConnection As SqlClient.SqlConnection = Nothing
         Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjConnection, "Masters_Express", ""))
         Try
             Using lobjCommand As SqlClient.SqlCommand = lobjConnection.CreateCommand()
-                lobjCommand.CommandText = "SELECT COUNT(*) FROM sysobjects WHERE name = 'MYCONTRACTS'"
-                If CInt(lobjCommand.ExecuteScalar()) = 0 Then
-                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                For Each lobjTable As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")), "CREATE TABLE (\w+CurrencyContracts) \([^;]*;")
+                    lobjCommand.CommandText = "SELECT COUNT(*) FROM sysobjects WHERE name = '" & lobjTable.Groups(1).Value & "'"
+                    If CInt(lobjCommand.ExecuteScalar()) > 0 Then Continue For
+                    lobjCommand.CommandText = lobjTable.Value
                     lobjCommand.ExecuteNonQuery()
-                End If
+                Next
                 lobjCommand.CommandText = "DELETE FROM ZALVITROCurrencyContracts WHERE BCCToken = 420003"
                 lobjCommand.ExecuteNonQuery()
                 lobjCommand.CommandText = "INSERT INTO ZALVITROCurrencyContracts (BCCToken, BCCInstrumentType, BCCAssetCode, BCCMarketLot) VALUES (420003, 'FUTCUR', 'USDINR', 1000)"

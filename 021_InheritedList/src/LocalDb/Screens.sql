@@ -68,8 +68,8 @@ INSERT INTO ScreenFields VALUES (100634, 1006, 'IsAutoUpdate', 'Auto Update', 1,
 -- (SCRSUMMARYTYPE, SFAggregateFunction) in the totals row that the books read apart.
 -- The order book finds an order's row by its number, exchange, segment and Inst Type; its rows are kept in
 -- memory by Client Id and Internal Ref. No. (the order's number, as the server's book gives it).
--- The trade book's totals read Inst Type and MarketLot: the store keeps no lot; a currency trade's is its contract's
--- (Masters_Express), any other's is empty and counts as 1.
+-- The trade book's totals read Inst Type and MarketLot: the store keeps no lot; a currency trade's is its contract's,
+-- from the currency contracts of its exchange (1, 2, 5) in Masters_Express; any other's is empty and counts as 1.
 INSERT INTO Screens VALUES (11, 'Order Book', 0, 'Orders', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
 INSERT INTO ScreenFields VALUES (1101, 11, 'OEID', 'OEID', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1102, 11, '$Exchange$', 'Exch', 1, 11, 80, 0, 2, 0, '', 0, '', '', '', 'OESource', '', 1, '');
@@ -83,7 +83,7 @@ INSERT INTO ScreenFields VALUES (1108, 11, 'OEBuySellIndicator', 'Buy/Sell', 11,
 INSERT INTO ScreenFields VALUES (1109, 11, 'OEVolume', 'Qty', 1, 1011, 80, 0, 9, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (1110, 11, 'OEVolumeRemaining', 'Pending Qty', 1, 1011, 80, 0, 10, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (1111, 11, 'CASE WHEN OEMarket = 4 THEN OEPrice / 100.0 ELSE OEPrice END', 'Price', 3, 1011, 80, 2, 11, 0, '', 0, '', '', '', '', '', 1, '');
-INSERT INTO ScreenFields VALUES (1119, 11, 'CASE WHEN OEMarket = 4 THEN OEVolume * OEPrice / 100.0 * (SELECT BoardLotQuantity FROM Masters_Express.dbo.MYCONTRACTS WHERE Token = OEToken AND Exchange = OESource AND Market = OEMarket) ELSE OEVolume * OEPrice END', 'Value', 3, 1011, 80, 2, 19, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (1119, 11, 'CASE WHEN OEMarket = 4 THEN OEVolume * OEPrice / 100.0 * (SELECT BCCMarketLot FROM Masters_Express.dbo.ZALVITROCurrencyContracts WHERE BCCToken = OEToken AND OESource = 1 UNION ALL SELECT NCCBoardLotQty FROM Masters_Express.dbo.NSECurrencyContracts WHERE NCCContractToken = OEToken AND OESource = 2 UNION ALL SELECT MCCBoardLot FROM Masters_Express.dbo.MCXCurrencyContracts WHERE MCCToken = OEToken AND OESource = 5) ELSE OEVolume * OEPrice END', 'Value', 3, 1011, 80, 2, 19, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (1112, 11, 'OEStatus', 'Status', 11, 11, 80, 0, 12, 0, '', 0, '', '', '', '|Pending|Traded|Cancelled|||Unsent Orders', '', 1, '');
 INSERT INTO ScreenFields VALUES (1113, 11, 'OEUSBackOfficeId', 'Client Id', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (1114, 11, 'OEUSLOGINID', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
@@ -108,14 +108,14 @@ INSERT INTO ScreenFields VALUES (509, 5, 'TRSeries', 'Series', 1, 11, 80, 0, 9, 
 INSERT INTO ScreenFields VALUES (510, 5, 'TRBuySellIndicator', 'Buy/Sell', 11, 11, 80, 0, 10, 0, '', 0, '', '', '', '|BUY|SELL', '', 1, '');
 INSERT INTO ScreenFields VALUES (511, 5, 'TRVolume', 'Qty', 1, 1011, 80, 0, 11, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (512, 5, 'CASE WHEN TRMarket = 4 THEN TRPrice / 100.0 ELSE TRPrice END', 'Price', 3, 1011, 80, 2, 12, 0, '', 0, '', '', '', '', '', 1, '');
-INSERT INTO ScreenFields VALUES (516, 5, 'CASE WHEN TRMarket = 4 THEN TRVolume * TRPrice / 100.0 * (SELECT BoardLotQuantity FROM Masters_Express.dbo.MYCONTRACTS WHERE Token = TRToken AND Exchange = TRSource AND Market = TRMarket) ELSE TRVolume * TRPrice END', 'Value', 3, 1011, 80, 2, 16, 0, '', 0, '', '', '', '', '', 1, 'SUM');
+INSERT INTO ScreenFields VALUES (516, 5, 'CASE WHEN TRMarket = 4 THEN TRVolume * TRPrice / 100.0 * (SELECT BCCMarketLot FROM Masters_Express.dbo.ZALVITROCurrencyContracts WHERE BCCToken = TRToken AND TRSource = 1 UNION ALL SELECT NCCBoardLotQty FROM Masters_Express.dbo.NSECurrencyContracts WHERE NCCContractToken = TRToken AND TRSource = 2 UNION ALL SELECT MCCBoardLot FROM Masters_Express.dbo.MCXCurrencyContracts WHERE MCCToken = TRToken AND TRSource = 5) ELSE TRVolume * TRPrice END', 'Value', 3, 1011, 80, 2, 16, 0, '', 0, '', '', '', '', '', 1, 'SUM');
 INSERT INTO ScreenFields VALUES (513, 5, 'TRUSBackOfficeId', 'ClientId', 1, 11, 80, 0, 13, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (514, 5, 'TRCreatedByLoginId', 'User/Admin', 1, 11, 80, 0, 14, 0, '', 0, '', '', '', '', '', 1, '');
 -- Time as a date and time (data type 5: seconds from 1 Jan 1980), counted as the order's Entry Date Time (1118):
 -- exchanges 1 and 7 from 1 Jan 1970 and 19800 s (5 h 30 min) on, as the trade books' time filters count it; wide enough for both.
 INSERT INTO ScreenFields VALUES (515, 5, 'TRTradeTime - CASE WHEN TRSource IN (1, 7) THEN 315532800 - 19800 ELSE 0 END', 'Time', 5, 11, 140, 0, 15, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (517, 5, 'TRInstrumentType', 'Inst Type', 1, 111, 80, 0, 17, 0, '', 0, '', '', '', '', '', 1, '');
-INSERT INTO ScreenFields VALUES (518, 5, 'CASE WHEN TRMarket = 4 THEN (SELECT BoardLotQuantity FROM Masters_Express.dbo.MYCONTRACTS WHERE Token = TRToken AND Exchange = TRSource AND Market = TRMarket) ELSE '''' END', 'MarketLot', 1, 111, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (518, 5, 'CASE WHEN TRMarket = 4 THEN (SELECT BCCMarketLot FROM Masters_Express.dbo.ZALVITROCurrencyContracts WHERE BCCToken = TRToken AND TRSource = 1 UNION ALL SELECT NCCBoardLotQty FROM Masters_Express.dbo.NSECurrencyContracts WHERE NCCContractToken = TRToken AND TRSource = 2 UNION ALL SELECT MCCBoardLot FROM Masters_Express.dbo.MCXCurrencyContracts WHERE MCCToken = TRToken AND TRSource = 5) ELSE '''' END', 'MarketLot', 1, 111, 80, 0, 18, 0, '', 0, '', '', '', '', '', 1, '');
 -- The net position (screen 101, General.VIEW_VVNETPOSITON_ID) of a ZALRORO user, read from the VVNetPosition view of
 -- the margin positions in the user's transaction database, under the names the net position screen looks its columns
 -- up by (SELECT, USERID, EXCH and MKT the token, user, exchange and market ids); amounts in rupees (kept in paise).
