@@ -106,6 +106,11 @@ Public Class FrmMTMBlockedUser
 
 
     Public Sub RefreshForm(ByVal lstrResult As String)
+        ' The answer arrives on the request's thread: the list is filled on the form's own.
+        If InvokeRequired Then
+            BeginInvoke(New ResponseReturned(AddressOf RefreshForm), lstrResult)
+            Return
+        End If
         Me.Cursor = Cursors.WaitCursor
         Try
 
