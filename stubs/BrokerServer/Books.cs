@@ -8,6 +8,7 @@
 // net position's square-off names its rows by number. A position conversion moves quantity of the
 // user's trades between intraday and CNC (TRCNCVolume, the CNC part of a trade), up to the open
 // position of the product it leaves: a posted side and quantity, or in bulk each row's whole position.
+// Trades of earlier days are brought forward: a conversion moves today's, ChangeMarginForSODDelivery those.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -169,25 +170,35 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// The quantities a position conversion may move, as one record after the header:
-        /// intraday long, intraday short, CNC long, CNC short of the posted user's token.
+        /// The quantities a position conversion may move, as one record after the header: today's
+        /// intraday long, intraday short, CNC long, CNC short of the posted user's token; where the
+        /// product of the posted row (MarginToDelivery Y: CNC) has a position brought forward, one more:
+        /// the id of the oldest trade brought forward, that product's long and short brought forward,
+        /// segment, token, exchange and market.
         /// </summary>
         string PreEditConversion(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
-            return "0|~" + string.Join("|", Convertible(ConversionUser(pobjUser, pblnAdmin, pobjParameters), pobjParameters).Select(Text));
+            string lstrUser = ConversionUser(pobjUser, pblnAdmin, pobjParameters), lstrAnswer = "0|~" + string.Join("|", Convertible(lstrUser, pobjParameters, false).Select(Text));
+            int lintCnc = pobjParameters["MarginToDelivery"] == "Y" ? 2 : 0;
+            decimal[] larrBroughtForward = Convertible(lstrUser, pobjParameters, true);
+            Dictionary<string, string> lobjRow = PositionRows(lstrUser).FirstOrDefault(r => r["CMP Identifier"] == pobjParameters["OEToken"] + "^" + pobjParameters["OEDestination"] + "^" + pobjParameters["OEMarket"] && r["Intra/CNC Flag"] == (lintCnc == 2 ? "Y" : "N"));
+            if (lobjRow == null || larrBroughtForward[lintCnc] + larrBroughtForward[lintCnc + 1] == 0) return lstrAnswer;
+            return lstrAnswer + "~" + string.Join("|", ProductTrades(lstrUser, pobjParameters, null, true).First()["TRID"], Text(larrBroughtForward[lintCnc]), Text(larrBroughtForward[lintCnc + 1]),
+                lobjRow["Unique Identifier"].Split('^')[3], pobjParameters["OEToken"], pobjParameters["OEDestination"], pobjParameters["OEMarket"]);
         }
 
         /// <summary>
         /// Moves Qty of the posted side (BuySellIndicator) from intraday to CNC (MarginToDelivery 2,
-        /// the value the screen sends when the target is CNC) or back (1), oldest trades first.
+        /// the value the screen sends when the target is CNC) or back (1), oldest trades first: of
+        /// today's trades, or of earlier days' (brought forward, ChangeMarginForSODDelivery).
         /// </summary>
-        string ConvertPosition(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
+        string ConvertPosition(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters, bool pblnBroughtForward)
         {
             string lstrUser = ConversionUser(pobjUser, pblnAdmin, pobjParameters), lstrSide = Side(pobjParameters["BuySellIndicator"]);
             bool lblnToCnc = pobjParameters["MarginToDelivery"] == "2";
-            decimal ldecQty = Number(pobjParameters["Qty"]), ldecAvailable = Convertible(lstrUser, pobjParameters)[(lblnToCnc ? 0 : 2) + (lstrSide == "1" ? 0 : 1)];
+            decimal ldecQty = Number(pobjParameters["Qty"]), ldecAvailable = Convertible(lstrUser, pobjParameters, pblnBroughtForward)[(lblnToCnc ? 0 : 2) + (lstrSide == "1" ? 0 : 1)];
             if (ldecQty <= 0 || ldecQty > ldecAvailable) return BrokerServer.Answer.Failure("Quantity must be between 1 and " + Text(ldecAvailable));
-            MoveProduct(lstrUser, pobjParameters, lstrSide, lblnToCnc, ldecQty);
+            MoveProduct(lstrUser, pobjParameters, lstrSide, lblnToCnc, ldecQty, pblnBroughtForward);
             return BrokerServer.Answer.Success(Text(ldecQty) + " converted to " + (lblnToCnc ? "CNC" : "intraday"));
         }
 
@@ -213,10 +224,9 @@ namespace BrokerServer
             return BrokerServer.Answer.Success(lobjDone.Count + " positions converted to " + (lblnToCnc ? "CNC" : "intraday"));
         }
 
-        void MoveProduct(string pstrUserId, NameValueCollection pobjParameters, string pstrSide, bool pblnToCnc, decimal pdecQty)
+        void MoveProduct(string pstrUserId, NameValueCollection pobjParameters, string pstrSide, bool pblnToCnc, decimal pdecQty, bool? pblnBroughtForward = null)
         {
-            foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => t["TRUSID"] == pstrUserId && t["TRToken"] == pobjParameters["OEToken"]
-                && t["TRSource"] == pobjParameters["OEDestination"] && t["TRMarket"] == pobjParameters["OEMarket"] && t["TRBuySellIndicator"] == pstrSide))
+            foreach (Dictionary<string, string> lobjTrade in ProductTrades(pstrUserId, pobjParameters, pstrSide, pblnBroughtForward))
             {
                 decimal ldecCnc = Number(Field(lobjTrade, "TRCNCVolume")), ldecMove = Math.Min(pdecQty, pblnToCnc ? Number(lobjTrade["TRVolume"]) - ldecCnc : ldecCnc);
                 lobjTrade["TRCNCVolume"] = Text(ldecCnc + (pblnToCnc ? ldecMove : -ldecMove));
@@ -241,12 +251,32 @@ namespace BrokerServer
             return pblnAdmin && !string.IsNullOrEmpty(pobjParameters["USID"]) ? pobjParameters["USID"] : pobjUser["USID"];
         }
 
-        decimal[] Convertible(string pstrUserId, NameValueCollection pobjParameters)
+        /// <summary>
+        /// The user's trades of the posted token, exchange and market, of the side (any when null),
+        /// of earlier days or today's (either when null).
+        /// </summary>
+        IEnumerable<Dictionary<string, string>> ProductTrades(string pstrUserId, NameValueCollection pobjParameters, string pstrSide, bool? pblnBroughtForward)
+        {
+            return mobjStore.Table("Trade").Where(t => t["TRUSID"] == pstrUserId && t["TRToken"] == pobjParameters["OEToken"] && t["TRSource"] == pobjParameters["OEDestination"]
+                && t["TRMarket"] == pobjParameters["OEMarket"] && (pstrSide == null || t["TRBuySellIndicator"] == pstrSide) && (pblnBroughtForward == null || BroughtForward(t) == pblnBroughtForward));
+        }
+
+        /// <summary>Whether the trade is of an earlier day than today.</summary>
+        static bool BroughtForward(Dictionary<string, string> pobjTrade)
+        {
+            return TradeTime(pobjTrade).Date < DateTime.Today;
+        }
+
+        /// <summary>
+        /// The open long and short of each product (intraday long, short, CNC long, short): of the
+        /// whole position, of the part brought forward (B/F Qty) or of today's (the rest).
+        /// </summary>
+        decimal[] Convertible(string pstrUserId, NameValueCollection pobjParameters, bool? pblnBroughtForward = null)
         {
             decimal[] larrQty = new decimal[4];
             foreach (Dictionary<string, string> lobjRow in PositionRows(pstrUserId).Where(r => r["Token"] == pobjParameters["OEToken"] && r["EXCH"] == pobjParameters["OEDestination"] && r["MKT"] == pobjParameters["OEMarket"]))
             {
-                decimal ldecNet = Number(lobjRow["C/F Qty"]);
+                decimal ldecNet = pblnBroughtForward == null ? Number(lobjRow["C/F Qty"]) : pblnBroughtForward.Value ? Number(lobjRow["B/F Qty"]) : Number(lobjRow["C/F Qty"]) - Number(lobjRow["B/F Qty"]);
                 larrQty[(lobjRow["Intra/CNC Flag"] == "Y" ? 2 : 0) + (ldecNet > 0 ? 0 : 1)] += Math.Abs(ldecNet);
             }
             return larrQty;

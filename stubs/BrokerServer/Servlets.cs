@@ -76,7 +76,8 @@ namespace BrokerServer
                     case "listnetposition": return NetPositionBook(lobjUser, lblnAdmin, pobjParameters);
                     case "squareoff": case "partialsquareoff": return SquareOffRows(lobjUser, lblnAdmin, pobjParameters);
                     case "preeditchangemarginfordelivery": return PreEditConversion(lobjUser, lblnAdmin, pobjParameters);
-                    case "changemarginfordelivery": return ConvertPosition(lobjUser, lblnAdmin, pobjParameters);
+                    case "changemarginfordelivery": return ConvertPosition(lobjUser, lblnAdmin, pobjParameters, false);
+                    case "changemarginforsoddelivery": return ConvertPosition(lobjUser, lblnAdmin, pobjParameters, true);
                     case "changemarginfordeliverybulk": return ConvertPositions(lobjUser, lblnAdmin, pobjParameters);
                     case "adminsquareoff": return SquareOff(lobjUser, lblnAdmin, pobjParameters);
                     case "getmarketbyprice": return MarketByPrice(pobjParameters);
@@ -456,7 +457,8 @@ namespace BrokerServer
         /// that a conversion made CNC (TRCNCVolume) counts in the CNC row, the rest in the intraday
         /// row. C/F Av Pr is the break-even price (B. Val - S. Val) / C/F Qty, as the screens work it
         /// out; P/L is booked on the closed quantity, M2M is the rest of the value at the last price
-        /// (the price feed's last one for a scrip that it sends, PriceFeed.cs).
+        /// (the price feed's last one for a scrip that it sends, PriceFeed.cs). B/F Qty is the net of
+        /// the trades of earlier days (brought forward), part of C/F Qty.
         /// </summary>
         List<Dictionary<string, string>> PositionRows(string pstrUserId)
         {
@@ -469,12 +471,13 @@ namespace BrokerServer
                 Dictionary<string, string> lobjFirst = lobjGroup.First().Trade;
                 bool lblnCnc = lobjGroup.First().Cnc == "Y";
                 Dictionary<string, string> lobjContract = Contract(lobjFirst["TRToken"], lobjFirst["TRSource"]);
-                decimal ldecUnits = Units(lobjContract), ldecBuyQty = 0, ldecBuyValue = 0, ldecSellQty = 0, ldecSellValue = 0;
+                decimal ldecUnits = Units(lobjContract), ldecBuyQty = 0, ldecBuyValue = 0, ldecSellQty = 0, ldecSellValue = 0, ldecBroughtForward = 0;
                 foreach (var lobjPart in lobjGroup)
                 {
                     decimal ldecQty = lobjPart.Qty, ldecValue = ldecQty * ldecUnits * Number(lobjPart.Trade["TRPrice"]);
                     if (lobjPart.Trade["TRBuySellIndicator"] == "1") { ldecBuyQty += ldecQty; ldecBuyValue += ldecValue; }
                     else { ldecSellQty += ldecQty; ldecSellValue += ldecValue; }
+                    if (BroughtForward(lobjPart.Trade)) ldecBroughtForward += lobjPart.Trade["TRBuySellIndicator"] == "1" ? ldecQty : -ldecQty;
                 }
                 decimal ldecNet = ldecBuyQty - ldecSellQty;
                 decimal ldecLast;
@@ -498,7 +501,7 @@ namespace BrokerServer
                 lobjRow["B. Val"] = Text(ldecBuyValue);
                 lobjRow["S. Qty."] = Text(ldecSellQty);
                 lobjRow["S. Val"] = Text(ldecSellValue);
-                lobjRow["B/F Qty"] = "0";
+                lobjRow["B/F Qty"] = Text(ldecBroughtForward);
                 lobjRow["C/F Qty"] = Text(ldecNet);
                 lobjRow["C/F Av Pr"] = Text(ldecNet == 0 ? 0 : Math.Round((ldecBuyValue - ldecSellValue) / ldecNet / ldecUnits, 2));
                 lobjRow["CMP"] = Text(ldecLast);

@@ -108,7 +108,7 @@ Public Class BooksTests
     ''' <summary>
     ''' The answer to the trade book's Refresh comes on the thread that sent it and is listed on the
     ''' book's own thread, which paints the list: while that thread is held, nothing is listed; once
-    ''' it runs again, the server's trade is (the stand-in's dealer1 has one).
+    ''' it runs again, the server's trades are (the stand-in's dealer1 has two).
     ''' </summary>
     <Fact>
     Public Sub ATradeBookRefreshIsListedOnTheBooksOwnThread()
@@ -126,7 +126,7 @@ Public Class BooksTests
                                 While Not lobjBook.Controls.Find("cmdFind", True)(0).Enabled AndAlso Now < ldteGiveUp
                                     Application.DoEvents()
                                 End While
-                                Assert.Equal({0, 1}, {lintListedMeanwhile, lobjList.GetItemCount})
+                                Assert.Equal({0, 2}, {lintListedMeanwhile, lobjList.GetItemCount})
                             End Sub)
         End Using
     End Sub
@@ -209,7 +209,8 @@ Public Class BooksTests
     ''' <summary>
     ''' The position conversion of an intraday row offers what the server counts open in that
     ''' product (record 1: intraday long and short, CNC long and short), to CNC, and refuses to
-    ''' convert more than is open.
+    ''' convert more than is open; a position brought forward (record 2) is offered in its own panel
+    ''' and converted by it.
     ''' </summary>
     <Fact>
     Public Sub PositionConversionOffersTheOpenQuantityAndRefusesMore()
@@ -234,6 +235,26 @@ Public Class BooksTests
                     Assert.NotNull(AdminTests.MessageOf(Sub() GetType(frmPositionConversion).GetMethod("btnSubmit_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})))
                     Assert.True(lobjForm.Controls.Find("btnSubmit", True)(0).Enabled)
                 End Using
+                ' The server stand-in's dealer1 bought 10 ALPHA on an earlier day: its intraday row's
+                ' brought-forward panel offers them, and their conversion makes them CNC.
+                frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("dealer1")))
+                Using lobjForm As New frmPositionConversion("500325", "1", "1", "3", "500325^1^1^1^3^N^dealer1", False)
+                    lobjForm.Show()
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While lobjForm.Controls.Find("lblbuyqtyVal1", True)(0).Text <> "10" AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal({"10", "Intraday"}, {lobjForm.Controls.Find("lblbuyqtyVal1", True)(0).Text, lobjForm.Controls.Find("lblbuypositionvalue1", True)(0).Text})
+                    Assert.Null(AdminTests.MessageOf(Sub()
+                                                         CType(lobjForm.Controls.Find("btnBFSubmit", True)(0), Button).PerformClick()
+                                                         While lobjForm.Visible AndAlso Now < ldteGiveUp.AddSeconds(5)
+                                                             Application.DoEvents()
+                                                         End While
+                                                     End Sub))
+                End Using
+                Dim PreEdit As Func(Of String, RecordSplitter.RecordHelper) = Function(pstrCnc) New RecordSplitter.RecordHelper(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("PreEditChangeMarginForDelivery", {"OEToken", "OEDestination", "OEMarket", "MarginToDelivery", "", ""}, {"500325", "1", "1", pstrCnc, "", ""}))
+                Assert.Equal({2, 3}, {PreEdit("N").records.Length, PreEdit("Y").records.Length})
+                Assert.Equal("10", PreEdit("Y").getField(2, 1))
             Finally
                 modMDI.DisConnectSQLLiteMasters()
             End Try
@@ -339,8 +360,8 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
-    ''' The trade book lists the server's trades (the stand-in's dealer1 has one: an NSE future of
-    ''' ALPHA, 250 bought at 2440) and draws their buy and sell totals; a currency future's quantity
+    ''' The trade book lists the server's trades (the stand-in's dealer1 has two: an NSE future of
+    ''' ALPHA, 250 bought at 2440, and 10 ALPHA bought at 2400 on an earlier day) and draws their buy and sell totals; a currency future's quantity
     ''' counts lots (ZALVITRO USDINR's of 1000: two bought and one sold at 83.25 by trader1).
     ''' </summary>
     <Fact>
@@ -351,7 +372,7 @@ Public Class BooksTests
             WithBookColumns(Sub()
                 lobjBook.Show()
                 lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"", ""}, {"", ""}))
-                Assert.Equal({"TBQ = 250", "TBV = 610000", "TSQ = 0", "NQ =250", "BAP = " & FormatNumber(2440, 2), "TTV = 610000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbarTotalSell.Text, lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), ToolStripStatusLabel).Text})
+                Assert.Equal({"TBQ = 260", "TBV = 634000", "TSQ = 0", "NQ =260", "BAP = " & FormatNumber(634000 / 260, 2), "TTV = 634000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbarTotalSell.Text, lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), ToolStripStatusLabel).Text})
                 BrokerStandIn.LogIn("trader1")
                 For Each lstrSide As String In {"1", "1", "2"}
                     DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420003", "1", lstrSide, "1", "0", "", ""})
