@@ -150,11 +150,16 @@ Partial Class frmMDI
                         lobjHome.RefreshCMPInUserStocks(pstrMessage)
                     Next
                 Case MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT, MessageIdentifiers.MESSAGE_OPEN_INTEREST_TEXT
+                    ' The line's fields, or the full fields of the watch's row that holds its scrip.
+                    Dim larrLine() As String = pstrMessage.Split("|"c)
                     If gfrmMarketWatch IsNot Nothing Then
                         For Each lobjWatch As frmMultiLegMW In gfrmMarketWatch.ToArray()
-                            lobjWatch.MessageArrived(pstrMessage)
+                            Dim lobjRefs As ArrayList = lobjWatch.MessageArrived(pstrMessage)
+                            If lobjRefs IsNot Nothing Then larrLine = CType(lobjRefs(0), MultiLegMW.MWRef).MWDataArray.Select(Function(c) If(c Is Nothing OrElse c.Value Is Nothing, "", c.Value)).ToArray()
                         Next
                     End If
+                    ' A ZALRORO user's net position and order windows take the scrip's price from CurrentMarketByPrice.
+                    If gblnZALROROSelf AndAlso lstrCode = MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT Then Call New ZALRORO.CurrentMarketByPrice().SaveLTP_FromBroadCast(gobjLTPUpdConn, gobjUtilityLoginDetails.UserId, larrLine)
                     For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                         If TypeOf lobjForm Is frmOFS Then
                             CType(lobjForm, frmOFS).MessageArrived(pstrMessage)
