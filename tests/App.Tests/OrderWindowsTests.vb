@@ -240,7 +240,11 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
-    ''' <summary>A future's market order, its order type chosen in the order window, goes out with no price; a refusal's box is closed.</summary>
+    ''' <summary>
+    ''' A future's market order, its order type chosen in the order window, goes out with no price; a refusal's box is closed.
+    ''' Its value is worked out at the last price that a ZALRORO session keeps in CurrentMarketByPrice (in 1/10,000 of a
+    ''' rupee), in rupees, under the max order value.
+    ''' </summary>
     <Fact>
     Public Sub AFuturesMarketOrderIsSentWithNoPrice()
         Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
@@ -260,6 +264,9 @@ Partial Public Class OrderEntryTests
                         Dim lobjBookType As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "cboBookType")
                         lobjBookType.SelectedIndex = lobjBookType.Items.IndexOf(Constants.General.ORDER_TYPE_MKT)
                         Find(Of Windows.Forms.Control)(lobjForm, "txtVolume").Text = "250"
+                        ZALRORO.CurrentMarketByPrice.mobjLTPDataHash("500325-2-2") = New ZALRORO.CurrentMarketByPrice.structLTPValues With {.LTP = 24500000}
+                        Dim lobjControl As OrderEntry.BuySellFuturesControl = CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellFuturesControl)
+                        CType(GetType(OrderEntry.BuySellFuturesControl).GetField("mobjOrderEntry", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjControl), OrderEntry.DerivativesOrderEntry).OrderPrefSettings(Constants.General.OrdSettingParamsCode.MaxOrderValue) = "1000000"
                         lobjTimer.Start()
                         Try
                             Find(Of Windows.Forms.Button)(lobjForm, "btnSaveOrder").PerformClick()
@@ -275,6 +282,7 @@ Partial Public Class OrderEntryTests
                 End Using
             Finally
                 lobjTimer.Stop()
+                ZALRORO.CurrentMarketByPrice.mobjLTPDataHash.Remove("500325-2-2")
                 modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
                 modMDI.gfrmMDIMain = Nothing
                 modMDI.DisConnectSQLLiteMasters()

@@ -178,10 +178,11 @@ Partial Public Class BuySellCashControl
                 End If
 
                 If Not ZALRORO.CurrentMarketByPrice.mobjLTPDataHash Is Nothing Then
-                    ' Keys in the LTP hash use "-" where the order key uses "^". If the key is
-                    ' missing, LTP keeps its previous value.
+                    ' Keys in the LTP hash use "-" where the order key uses "^", and its prices are in
+                    ' 1/10,000 of a rupee (currency 1/1,000,000). If the key is missing, LTP keeps
+                    ' its previous value.
                     If ZALRORO.CurrentMarketByPrice.mobjLTPDataHash.ContainsKey(Me.mobjOrderEntry.Key.Replace("^", "-")) Then
-                        Me.mobjOrderEntry.LTP = CStr(ZALRORO.CurrentMarketByPrice.mobjLTPDataHash(Me.mobjOrderEntry.Key.Replace("^", "-")).LTP)
+                        Me.mobjOrderEntry.LTP = CStr(ZALRORO.CurrentMarketByPrice.mobjLTPDataHash(Me.mobjOrderEntry.Key.Replace("^", "-")).LTP / If(Me.mobjOrderEntry.MarketID = General.MKT_CURRENCY_VALUE, 1000000, 10000))
                     End If
                 End If
 
@@ -252,7 +253,7 @@ Partial Public Class BuySellCashControl
 
                 If Not ZALRORO.CurrentMarketByPrice.mobjLTPDataHash Is Nothing Then
                     If ZALRORO.CurrentMarketByPrice.mobjLTPDataHash.ContainsKey(Me.mobjOrderEntry.Key.Replace("^", "-")) Then
-                        Me.mobjOrderEntry.LTP = CStr(ZALRORO.CurrentMarketByPrice.mobjLTPDataHash(Me.mobjOrderEntry.Key.Replace("^", "-")).LTP)
+                        Me.mobjOrderEntry.LTP = CStr(ZALRORO.CurrentMarketByPrice.mobjLTPDataHash(Me.mobjOrderEntry.Key.Replace("^", "-")).LTP / If(Me.mobjOrderEntry.MarketID = General.MKT_CURRENCY_VALUE, 1000000, 10000))
                     End If
                 End If
 

@@ -63,11 +63,11 @@ Partial Public Class BuySellFuturesControl
             mobjOrderEntry.Price = txtPrice.Text.Trim
             mobjOrderEntry.TriggerPrice = txtTriggerPrice.Text.Trim()
 
-            ' The LTP table is keyed with "-" where the order key has "^". When no entry exists,
-            ' LTP keeps its previous value.
+            ' The LTP table is keyed with "-" where the order key has "^", its prices in 1/10,000 of a
+            ' rupee (currency 1/1,000,000). When no entry exists, LTP keeps its previous value.
             If Not ZALRORO.CurrentMarketByPrice.mobjLTPDataHash Is Nothing Then
                 If ZALRORO.CurrentMarketByPrice.mobjLTPDataHash.ContainsKey(mobjOrderEntry.Key.Replace("^", "-")) Then
-                    mobjOrderEntry.LTP = ZALRORO.CurrentMarketByPrice.mobjLTPDataHash(mobjOrderEntry.Key.Replace("^", "-")).LTP
+                    mobjOrderEntry.LTP = ZALRORO.CurrentMarketByPrice.mobjLTPDataHash(mobjOrderEntry.Key.Replace("^", "-")).LTP / If(mobjOrderEntry.MarketID = General.MKT_CURRENCY_VALUE, 1000000, 10000)
                 End If
             End If
             mobjOrderEntry.ProtectionPercentage = txtProcPerc.Text.Trim()
@@ -352,7 +352,7 @@ Partial Public Class BuySellFuturesControl
             End If
             If Not ZALRORO.CurrentMarketByPrice.mobjLTPDataHash Is Nothing Then
                 If ZALRORO.CurrentMarketByPrice.mobjLTPDataHash.ContainsKey(mobjOrderEntry.Key.Replace("^", "-")) Then
-                    mobjOrderEntry.LTP = ZALRORO.CurrentMarketByPrice.mobjLTPDataHash(mobjOrderEntry.Key.Replace("^", "-")).LTP
+                    mobjOrderEntry.LTP = ZALRORO.CurrentMarketByPrice.mobjLTPDataHash(mobjOrderEntry.Key.Replace("^", "-")).LTP / If(mobjOrderEntry.MarketID = General.MKT_CURRENCY_VALUE, 1000000, 10000)
                 End If
             End If
 
