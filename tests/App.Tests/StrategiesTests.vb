@@ -110,10 +110,10 @@ Partial Public Class OrderEntryTests
         LoginTests.LogIn()
         modMDI.OpenSQLExpressConnections()
         Try
-            ' BETA in the session's masters.
+            ' BETA in the session's masters (whose currency contracts a self1 books test may have made).
             Using lobjCommand As New SqlCommand("SELECT COUNT(*) FROM sysobjects WHERE name = 'Securities'", modMDI.gobjSQLMastersConn)
                 If CInt(lobjCommand.ExecuteScalar()) = 0 Then
-                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")).Replace("CREATE TABLE ", "CREATE TABLE IF NOT EXISTS ")
                     lobjCommand.ExecuteNonQuery()
                     lobjCommand.CommandText = "INSERT INTO Securities VALUES (500112, 'BETA', 'EQ', 'BETA LTD', '', 500112, 0, 1, 0, 5, 0, '500112', 'BETA', '', 2)"
                     lobjCommand.ExecuteNonQuery()
