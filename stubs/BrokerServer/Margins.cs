@@ -145,27 +145,9 @@ namespace BrokerServer
         }
         const decimal SPAN_RATE = 0.10m, EXPOSURE_RATE = 0.05m;
 
-        /// <summary>
-        /// The value of the user's pending buy orders and open long positions on the exchange and
-        /// market (any, when null).
-        /// </summary>
-        decimal UsedOn(string pstrUserId, string pstrExchange, string pstrMarket)
-        {
-            decimal ldecUsed = 0;
-            foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order").Where(o => o["OEUSID"] == pstrUserId && o["OEStatus"] == PENDING && o["OEBuySellIndicator"] == "1"
-                && (pstrExchange == null || o["OESource"] == pstrExchange) && (pstrMarket == null || o["OEMarket"] == pstrMarket)))
-            {
-                decimal ldecPrice = Number(lobjOrder["OEPrice"]);
-                ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * Units(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])) * (ldecPrice > 0 ? ldecPrice : Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]));
-            }
-            foreach (Dictionary<string, string> lobjPosition in PositionRows(pstrUserId).Where(p => (pstrExchange == null || p["EXCH"] == pstrExchange) && (pstrMarket == null || p["MKT"] == pstrMarket)))
-                if (Number(lobjPosition["C/F Qty"]) > 0) ldecUsed += Number(lobjPosition["C/F Qty"]) * Units(Contract(lobjPosition["Token"], lobjPosition["EXCH"])) * Number(lobjPosition["C/F Av Pr"]);
-            return ldecUsed;
-        }
-
         decimal FreeBalance(Dictionary<string, string> pobjDeposit)
         {
-            return Math.Max(0, Number(Field(pobjDeposit, "UDDeposit")) - UsedOn(Field(pobjDeposit, "UDUSID"), Field(pobjDeposit, "UDExchange"), Field(pobjDeposit, "UDMarket")));
+            return Math.Max(0, Number(Field(pobjDeposit, "UDDeposit")) - Used(Field(pobjDeposit, "UDUSID"), null, Field(pobjDeposit, "UDExchange"), Field(pobjDeposit, "UDMarket")));
         }
 
         /// <summary>
@@ -190,8 +172,7 @@ namespace BrokerServer
             foreach (Dictionary<string, string> lobjTrade in BookRows(Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin), "TR", pobjParameters))
             {
                 Dictionary<string, string> lobjContract = Contract(lobjTrade["TRToken"], lobjTrade["TRSource"]);
-                decimal ldecQty = Number(lobjTrade["TRVolume"]), ldecPrice = Number(lobjTrade["TRPrice"]), ldecUnits = Units(lobjContract), ldecLast;
-                lock (mobjFeedPrices) if (!mobjFeedPrices.TryGetValue(lobjTrade["TRToken"] + "^" + lobjTrade["TRSource"] + "^" + lobjTrade["TRMarket"], out ldecLast)) ldecLast = Number(lobjContract["LastPrice"]);
+                decimal ldecQty = Number(lobjTrade["TRVolume"]), ldecPrice = Number(lobjTrade["TRPrice"]), ldecUnits = Units(lobjContract), ldecLast = LastPrice(lobjTrade, lobjContract);
                 bool lblnBuy = lobjTrade["TRBuySellIndicator"] == "1", lblnCnc = Number(Field(lobjTrade, "TRCNCVolume")) > 0;
                 decimal ldecNet = lblnBuy ? ldecQty : -ldecQty, ldecM2M = Math.Round(ldecNet * ldecUnits * (ldecLast - ldecPrice), 2);
                 Dictionary<string, string> lobjRow = Store.NewRow();
@@ -279,7 +260,7 @@ namespace BrokerServer
             List<Dictionary<string, string>> lobjDeposits = new List<Dictionary<string, string>>(), lobjMargins = new List<Dictionary<string, string>>();
             foreach (Dictionary<string, string> lobjDeposit in mobjStore.Table("UserDeposit").Where(d => Field(d, "UDUSID") == lobjClient["USID"]))
             {
-                decimal ldecUsed = UsedOn(lobjClient["USID"], Field(lobjDeposit, "UDExchange"), Field(lobjDeposit, "UDMarket"));
+                decimal ldecUsed = Used(lobjClient["USID"], null, Field(lobjDeposit, "UDExchange"), Field(lobjDeposit, "UDMarket"));
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["Account"] = Field(lobjClient, "USBackOfficeId");
                 lobjRow["Identifier"] = "YY";
@@ -341,7 +322,7 @@ namespace BrokerServer
             foreach (Dictionary<string, string> lobjLimit in mobjStore.Table("RightLimit").Where(r => pblnAdmin || Field(r, "RLUSID") == pobjUser["USID"]))
             {
                 Dictionary<string, string> lobjMember = mobjStore.Table("User").FirstOrDefault(u => u["USID"] == Field(lobjLimit, "RLUSID")) ?? Store.NewRow();
-                decimal ldecUsed = UsedOn(Field(lobjLimit, "RLUSID"), null, null);
+                decimal ldecUsed = Used(Field(lobjLimit, "RLUSID"), null);
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["Member Type"] = pobjParameters["membertype"] ?? "T";
                 lobjRow["Group"] = pobjParameters["groupcode"] ?? "";

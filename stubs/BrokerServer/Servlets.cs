@@ -453,6 +453,17 @@ namespace BrokerServer
         {
             return pobjContract != null && Field(pobjContract, "Market") == "4" ? Math.Max(1, Number(Field(pobjContract, "LotSize"))) : 1;
         }
+
+        /// <summary>
+        /// The last price of the trade's scrip: the price feed's last one where it sends the scrip
+        /// (PriceFeed.cs), else the contract's.
+        /// </summary>
+        decimal LastPrice(Dictionary<string, string> pobjTrade, Dictionary<string, string> pobjContract)
+        {
+            decimal ldecLast;
+            lock (mobjFeedPrices) if (!mobjFeedPrices.TryGetValue(pobjTrade["TRToken"] + "^" + pobjTrade["TRSource"] + "^" + pobjTrade["TRMarket"], out ldecLast)) ldecLast = Number(pobjContract["LastPrice"]);
+            return ldecLast;
+        }
         #endregion
 
         #region Positions, limits, market by price
@@ -494,8 +505,7 @@ namespace BrokerServer
                     if (BroughtForward(lobjPart.Trade)) ldecBroughtForward += lobjPart.Trade["TRBuySellIndicator"] == "1" ? ldecQty : -ldecQty;
                 }
                 decimal ldecNet = ldecBuyQty - ldecSellQty;
-                decimal ldecLast;
-                lock (mobjFeedPrices) if (!mobjFeedPrices.TryGetValue(lobjFirst["TRToken"] + "^" + lobjFirst["TRSource"] + "^" + lobjFirst["TRMarket"], out ldecLast)) ldecLast = Number(lobjContract["LastPrice"]);
+                decimal ldecLast = LastPrice(lobjFirst, lobjContract);
                 decimal ldecClosed = Math.Min(ldecBuyQty, ldecSellQty);
                 decimal ldecBooked = ldecClosed == 0 ? 0 : ldecClosed * (ldecSellValue / ldecSellQty - ldecBuyValue / ldecBuyQty);
                 decimal ldecTotal = ldecSellValue - ldecBuyValue + ldecNet * ldecUnits * ldecLast;
