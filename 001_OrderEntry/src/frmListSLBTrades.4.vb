@@ -379,6 +379,7 @@ Partial Public Class frmListSLBTrades
         gfrmSwitchPopupWinColl.Remove(Me)
         mblnDockpnlstate = False
         e.Cancel = True
+        Me.Hide()
 
         ' ClosepanelSearch is queued with BeginInvoke so that it runs after this Closing handler
         ' has returned.

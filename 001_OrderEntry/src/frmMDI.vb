@@ -1832,8 +1832,10 @@ Public Class frmMDI
         OpenScreen("frmExchangeErrorMessages")
     End Sub
 
+    ''' <summary>The ZALRORO summary (gobjFrmZALROROSummary, one at a time), asked of the server each time it opens.</summary>
     Private Sub mnu_ZALROROSummary_Clicked()
-        ShowOwnedScreen(New ZALRORO.frmZALROROSummary())
+        If gobjFrmZALROROSummary Is Nothing OrElse gobjFrmZALROROSummary.IsDisposed Then gobjFrmZALROROSummary = New ZALRORO.frmZALROROSummary With {.MdiParent = Me}
+        ShowInFront(gobjFrmZALROROSummary)
     End Sub
 
     Private Sub mnu_OtherServices_Clicked()

@@ -150,6 +150,7 @@ namespace BrokerServer
                     case "getzalvitroauction": return AuctionDepth(pobjParameters);
                     case "turnoversummary": return TurnoverSummary(lobjUser, lblnAdmin, pobjParameters);
                     case "turnoverdetails": return TurnoverDetails(lobjUser, lblnAdmin, pobjParameters);
+                    case "getzalrorosummary": return ZALROROSummary(lobjUser, pobjParameters);
                     case "listbulkorders_ofs": return OrderBook(lobjUser, lblnAdmin, pobjParameters);
                     case "editbulkofsorders": return EditBulkOFSOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "getsipschemedetails": return SIPSchemeDetails(pobjParameters);
