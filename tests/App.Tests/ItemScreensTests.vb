@@ -362,4 +362,32 @@ Public Class ItemScreensTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' ZALRORO Summary, reached by a login without ZALRORO too, opens titled and lists the user's
+    ''' trades a row per exchange and market; opened again after trades of an equity and of a currency
+    ''' future, its rows count them with their values as the trade book gives them (lots x lot x price),
+    ''' and its Close closes it.
+    ''' </summary>
+    <Fact>
+    Public Sub ZALROROSummaryListsTheNewTradesByExchangeAndMarket()
+        AdminTests.OnStandInsMastersAsAdmin(Sub(lobjMDI)
+                Dim Summary As Func(Of Dictionary(Of String, Decimal())) = Function()
+                                                                              Dim lobjSummary As Form = Item(lobjMDI, "ZALROROSummary")
+                                                                              Assert.Equal("ZALRORO Summary", lobjSummary.Text)
+                                                                              Dim lobjRows = Find(Of ListView)(lobjSummary, "ctlInheritedList").Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.SubItems(0).Text & "|" & i.SubItems(1).Text, Function(i) Enumerable.Range(2, 7).Select(Function(c) CDec(Val(i.SubItems(c).Text))).ToArray())
+                                                                              Press(lobjSummary, "btnClose")
+                                                                              Assert.True(lobjSummary.IsDisposed)
+                                                                              Return lobjRows
+                                                                          End Function
+                Dim lobjBefore As Dictionary(Of String, Decimal()) = Summary()
+                For Each larrOrder As String() In {({"700101", "1", "2", "1250"}), ({"420001", "4", "3", "83.25"})}
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), "2", larrOrder(1), "1", larrOrder(2), larrOrder(3), "", ""})
+                Next
+                Dim lobjAfter As Dictionary(Of String, Decimal()) = Summary()
+                Dim Added As Func(Of String, Decimal()) = Function(k) lobjAfter(k).Select(Function(v, c) v - If(lobjBefore.ContainsKey(k), lobjBefore(k)(c), 0D)).ToArray()
+                Assert.Equal({1D, 1D, 2D, 2500D, 0D, 0D, 2D}, Added("NSE|Equity"))
+                Assert.Equal({1D, 1D, 3D, 249750D, 0D, 0D, 3D}, Added("NSE|Currency"))
+            End Sub)
+    End Sub
+
 End Class
