@@ -45,6 +45,7 @@ namespace BroadcastSender
                         {
                             int[] larrDay = lobjSegment.Value[lintCode];
                             int lintPrice = larrDay[0] = Math.Max(5, larrDay[0] + mobjRandom.Next(-50, 51) * 5);
+                            if (larrDay[4] == 0) larrDay[4] = lintPrice;
                             larrDay[2] = Math.Max(larrDay[2], lintPrice); larrDay[3] = Math.Min(larrDay[3], lintPrice);
                             lobjPackets.Add(OpenInterest(lintCode, 1000 + lintPrice % 977));
                             lobjPackets.Add(MarketPicture(lintCode, larrDay));
@@ -64,7 +65,8 @@ namespace BroadcastSender
         /// The contracts of the server's Contract table (state.json of its data folder when given,
         /// else its seed.json) that the exchange's feed carries (exchange 1), by the segment of their
         /// market: 1 equity, 2 derivatives, 3 commodities, 4 currency; each with its day in paise:
-        /// last price, previous close (the last price where it has none), high and low so far.
+        /// last price, previous close (the last price where it has none), high and low so far, and
+        /// open (the day's first price sent, 0 until then).
         /// </summary>
         static Dictionary<string, Dictionary<int, int[]>> Contracts(string pstrState)
         {
@@ -79,7 +81,7 @@ namespace BroadcastSender
                 if (!lobjPrices.ContainsKey(larrSegments[lintMarket])) lobjPrices[larrSegments[lintMarket]] = new Dictionary<int, int[]>();
                 Func<string, int> lobjPaise = n => lobjContract.ContainsKey(n) && Convert.ToString(lobjContract[n]) != "" ? (int)(decimal.Parse(Convert.ToString(lobjContract[n]), CultureInfo.InvariantCulture) * 100) : 0;
                 int lintLast = lobjPaise("LastPrice"), lintClose = lobjPaise("ClosePrice");
-                lobjPrices[larrSegments[lintMarket]][int.Parse(Convert.ToString(lobjContract["Token"]))] = new[] { lintLast, lintClose > 0 ? lintClose : lintLast, 0, int.MaxValue };
+                lobjPrices[larrSegments[lintMarket]][int.Parse(Convert.ToString(lobjContract["Token"]))] = new[] { lintLast, lintClose > 0 ? lintClose : lintLast, 0, int.MaxValue, 0 };
             }
             return lobjPrices;
         }
@@ -122,7 +124,7 @@ namespace BroadcastSender
             Long(lobjWriter, parrDay[1]); Long(lobjWriter, 100); Long(lobjWriter, pintLTP);
             // Open, previous close, high, low, reserved, equilibrium price as deltas from LTP; then
             // equilibrium, bid and offer quantities from the last quantity; circuits and average.
-            foreach (int lintDelta in new[] { -1000, parrDay[1] - pintLTP, parrDay[2] - pintLTP, parrDay[3] - pintLTP, 0, 0, 0, 4900, 6900, -24000, 24000, -300 })
+            foreach (int lintDelta in new[] { parrDay[4] - pintLTP, parrDay[1] - pintLTP, parrDay[2] - pintLTP, parrDay[3] - pintLTP, 0, 0, 0, 4900, 6900, -24000, 24000, -300 })
                 if (lintDelta > short.MinValue && lintDelta < short.MaxValue) Short(lobjWriter, lintDelta);
                 else { Short(lobjWriter, short.MaxValue); Long(lobjWriter, pintLTP + lintDelta); }
             for (int lintSide = 1; lintSide >= -1; lintSide -= 2)

@@ -2,7 +2,8 @@
 // keeps the posted request (the EX fields of the exercise screen) in an Exercise table with its id and
 // user, when its token is an option contract (any contract for a delivery, EXFlag 3) and its quantity
 // whole lots of it; EditExercise changes the user's request of that id. The NCDEX delivery screen
-// lists its warehouses from the NCDEXWarehouse rows (ListNCDEXWarehouse).
+// and the Warehouse Details screen list warehouses from the NCDEXWarehouse rows (ListNCDEXWarehouse),
+// each in the column order that it reads.
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -11,6 +12,23 @@ namespace BrokerServer
 {
     public partial class Servlets
     {
+        /// <summary>
+        /// The columns of the Warehouse Details screen: id, location, series, symbol, last update, delete flag.
+        /// </summary>
+        static readonly string[] WAREHOUSE_FIELDS = { "WHID", "WHLocationName", "WHSeries", "WHSymbol", "WHLastUpdateTime", "WHDeleteFlag" };
+
+        /// <summary>
+        /// The warehouses that match the posted fields: for the Warehouse Details screen, which posts
+        /// a location to search by, in its columns; for the delivery screen (symbol alone) in the
+        /// rows' own order, the location fourth.
+        /// </summary>
+        string ListWarehouses(NameValueCollection pobjParameters, string pstrKey)
+        {
+            List<Dictionary<string, string>> lobjRows = mobjStore.Table("NCDEXWarehouse");
+            if (pobjParameters["WHLocationName"] == null) return Rows(lobjRows, pobjParameters, pstrKey);
+            return BrokerServer.Answer.Table("", WAREHOUSE_FIELDS, Filter(lobjRows, pobjParameters, pstrKey));
+        }
+
         string AddExercise(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters, bool pblnEdit)
         {
             Dictionary<string, string> lobjContract = Contract(pobjParameters["EXToken"], pobjParameters["EXDestination"]);

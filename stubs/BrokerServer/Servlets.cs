@@ -59,6 +59,7 @@ namespace BrokerServer
                     case "addorder": return AddOrder(lobjUser, pobjParameters);
                     case "uploadbulkorders": return UploadBulkOrders(lobjUser, pobjParameters);
                     case "addexercise": case "editexercise": return AddExercise(lobjUser, pobjParameters, pstrServlet.Equals("EditExercise", StringComparison.OrdinalIgnoreCase));
+                    case "listncdexwarehouse": return ListWarehouses(pobjParameters, lstrKey);
                     case "editorder": return EditOrders(lobjUser, lblnAdmin, pobjParameters);
                     case "addmultilegorder": return AddMultiLegOrder(lobjUser, pobjParameters);
                     case "editspreadorder": return EditSpreadOrder(lobjUser, lblnAdmin, pobjParameters);

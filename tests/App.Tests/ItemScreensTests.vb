@@ -4,8 +4,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Menu items whose screens stand in other parts, opened by their items and run on the server
-''' stand-in: the arbitrage portfolios and their mapping (006), the security groups (025); and the
-''' defaults that My Market Watch and Users keep at the server.
+''' stand-in: the arbitrage portfolios and their mapping (006), the security groups (025), the NCDEX
+''' warehouses; and the defaults that My Market Watch and Users keep at the server.
 ''' </summary>
 Public Class ItemScreensTests
 
@@ -291,6 +291,29 @@ Public Class ItemScreensTests
             Assert.Contains("Do you really want to remove Selected Securities?", lobjAnswered.Single())
             Press(lobjForm, "btnSaveSecurityGroupDetails")
             Assert.Equal({"BETA"}, Listed())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' NCDEX Warehouse Details finds a symbol's warehouse, listed under its location and symbol,
+    ''' whose id and series the row chosen shows.
+    ''' </summary>
+    <Fact>
+    Public Sub NCDEXWarehouseDetailsFindsTheWarehousesOfASymbol()
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+        Using lobjMDI As New frmMDI
+            Try
+                modMDI.gfrmMDIMain = lobjMDI
+                Dim lobjForm As Form = Item(lobjMDI, "NCDEXWarehouseDetails")
+                Find(Of TextBox)(lobjForm, "txtSearchBySymbol").Text = "SOYBEAN"
+                Assert.Null(Press(lobjForm, "btnFind"))
+                Dim lobjRow As ListViewItem = Find(Of ListView)(lobjForm, "ctlInheritedList").Items.Cast(Of ListViewItem).Single()
+                Assert.Equal({"INDORE", "SOYBEAN"}, {lobjRow.SubItems(1).Text, lobjRow.SubItems(3).Text})
+                lobjRow.Selected = True
+                Assert.Equal({"1", "FUTCOM"}, {Find(Of TextBox)(lobjForm, "txtWarehouseID").Text, Find(Of TextBox)(lobjForm, "txtSeries").Text})
+            Finally
+                modMDI.gfrmMDIMain = Nothing
+            End Try
         End Using
     End Sub
 
