@@ -41,6 +41,7 @@ namespace SqlServerExpress
         /// <summary>
         /// The database's connection; a new X_Express database starts as a copy of X.db in the data
         /// folder (Masters.db) or beside the program (Screens.db, UserScreenFields.db), or empty. sysobjects lists its tables (U) and views (V).
+        /// Its text compares as the announced collation (Latin1_General_CI_AS) does, case ignored (CaseInsensitive).
         /// </summary>
         public SqliteConnection Open(string pstrDatabase)
         {
@@ -50,10 +51,10 @@ namespace SqlServerExpress
                 if (mobjOpen.TryGetValue(pstrDatabase, out lobjConnection)) return lobjConnection;
                 string lstrFile = Path.Combine(mstrFolder, pstrDatabase + ".db");
                 string lstrTemplate = Regex.Replace(pstrDatabase, "_Express$", "", RegexOptions.IgnoreCase) + ".db";
-                if (!File.Exists(lstrFile) && File.Exists(Path.Combine(mstrFolder, lstrTemplate))) File.Copy(Path.Combine(mstrFolder, lstrTemplate), lstrFile);
-                if (!File.Exists(lstrFile) && File.Exists(Path.Combine(mstrTemplates, lstrTemplate))) File.Copy(Path.Combine(mstrTemplates, lstrTemplate), lstrFile);
+                lstrTemplate = File.Exists(lstrFile) ? null : new[] { Path.Combine(mstrFolder, lstrTemplate), Path.Combine(mstrTemplates, lstrTemplate) }.FirstOrDefault(File.Exists);
                 lobjConnection = new SqliteConnection("Data Source=" + lstrFile);
                 lobjConnection.Open();
+                if (lstrTemplate != null) Copy(lobjConnection, lstrTemplate);
                 using (SqliteCommand lobjCommand = lobjConnection.CreateCommand())
                 {
                     lobjCommand.CommandText = "CREATE TABLE IF NOT EXISTS sysfunctions (name TEXT PRIMARY KEY, parameters TEXT, body TEXT);"
@@ -63,6 +64,41 @@ namespace SqlServerExpress
                 mobjOpen[pstrDatabase] = lobjConnection;
                 return lobjConnection;
             }
+        }
+
+        /// <summary>
+        /// The template's tables, their text columns made case-insensitive (CaseInsensitive), with
+        /// their rows, then its other objects.
+        /// </summary>
+        static void Copy(SqliteConnection pobjConnection, string pstrTemplate)
+        {
+            List<string[]> lobjObjects = new List<string[]>();
+            using (SqliteCommand lobjCommand = pobjConnection.CreateCommand())
+            {
+                lobjCommand.CommandText = "ATTACH DATABASE @file AS template";
+                lobjCommand.Parameters.AddWithValue("@file", pstrTemplate);
+                lobjCommand.ExecuteNonQuery();
+                lobjCommand.CommandText = "SELECT type, name, sql FROM template.sqlite_master WHERE sql IS NOT NULL AND name NOT LIKE 'sqlite%' ORDER BY type <> 'table'";
+                using (SqliteDataReader lobjReader = lobjCommand.ExecuteReader())
+                    while (lobjReader.Read()) lobjObjects.Add(new[] { lobjReader.GetString(0), lobjReader.GetString(1), lobjReader.GetString(2) });
+            }
+            foreach (string[] lobjObject in lobjObjects)
+            {
+                NonQuery(pobjConnection, CaseInsensitive(lobjObject[2]));
+                if (lobjObject[0] == "table") NonQuery(pobjConnection, "INSERT INTO main.[" + lobjObject[1] + "] SELECT * FROM template.[" + lobjObject[1] + "]");
+            }
+            NonQuery(pobjConnection, "DETACH DATABASE template");
+        }
+
+        /// <summary>
+        /// A CREATE TABLE whose text columns compare as the collation that the login announces
+        /// (Latin1_General_CI_AS, case ignored), as SQL Server's own do: each takes COLLATE NOCASE.
+        /// </summary>
+        static string CaseInsensitive(string pstrSql)
+        {
+            Match lobjCreate = Regex.Match(pstrSql, @"^\s*create\s+table\s+[^(]*\(", RegexOptions.IgnoreCase);
+            if (!lobjCreate.Success) return pstrSql;
+            return lobjCreate.Value + Regex.Replace(pstrSql.Substring(lobjCreate.Length), @"((?:^|,)\s*(?!constraint\b)[\[""]?\w+[\]""]?\s+\w*(?:char|text|clob)\w*(?:\s*\(\s*\w+\s*\))?)", "$1 COLLATE NOCASE", RegexOptions.IgnoreCase);
         }
 
         public void BeginTransaction(TdsSession pobjSession, string pstrDatabase)
@@ -344,7 +380,7 @@ namespace SqlServerExpress
 
         /// <summary>
         /// The T-SQL that the terminal's statements use and SQLite spells otherwise: TOP, GETDATE,
-        /// ISNULL, LEN, DATEDIFF, DATEADD, CONVERT to text, N'' literals, (max) lengths, CLUSTERED keys, dbo., NOLOCK,
+        /// ISNULL, LEN, DATEDIFF, DATEADD, CONVERT to text, N'' literals, (max) lengths, CLUSTERED keys, dbo., NOLOCK, a new table's text columns (case ignored),
         /// the select list's "alias = expression" and the calls of the database's functions (their
         /// bodies with the arguments in place of the parameters). String literals are kept aside
         /// while the rest is rewritten.
@@ -385,6 +421,7 @@ namespace SqlServerExpress
             });
             Match lobjTop = Regex.Match(lstrSql, @"^(\s*select\s+(?:distinct\s+)?)top\s*\(?\s*(\d+)\s*\)?", RegexOptions.IgnoreCase);
             if (lobjTop.Success) lstrSql = lobjTop.Groups[1].Value + lstrSql.Substring(lobjTop.Length) + " LIMIT " + lobjTop.Groups[2].Value;
+            lstrSql = CaseInsensitive(lstrSql);
             return Regex.Replace(lstrSql, "\u0001(\\d+)\u0002", m => DateLiteral(lobjLiterals[int.Parse(m.Groups[1].Value)]));
         }
 

@@ -105,7 +105,9 @@ Public Class ReportsAlertsSettingsTests
     ''' <summary>
     ''' The shipped settings database: a value written under a key is read back after the
     ''' connection is closed and opened again, a second write replaces it, and a key never written
-    ''' reads as its default.
+    ''' reads as its default. So too on the SQL Server Express of a ZALRORO user (the test login's),
+    ''' which stores each key upper-cased and finds it as written: a setting saved twice is read at
+    ''' the next login, and the store keeps one row a key.
     ''' </summary>
     <Fact>
     Public Sub SettingsSavedAreReadBackAfterTheDatabaseIsOpenedAgain()
@@ -128,6 +130,18 @@ Public Class ReportsAlertsSettingsTests
         Finally
             File.Delete(lstrFile)
         End Try
+        LoginTests.LogIn()
+        modMDI.gblnRefreshMTM = True
+        ' Without the main window, whose indices the last key takes, the Save writes all keys but that one.
+        modMDI.SaveUserSettingsSQL()
+        modMDI.SaveUserSettingsSQL()
+        modMDI.gblnRefreshMTM = False
+        modMDI.gobjUserScreenFieldsConn.Close()
+        modMDI.GetUserSettingsSQL()
+        Assert.True(modMDI.gblnRefreshMTM)
+        Using lobjCommand As New SqlClient.SqlCommand("SELECT COUNT(*) - COUNT(DISTINCT UStKey) FROM UserSettings", modMDI.gobjUserScreenFieldsConn)
+            Assert.Equal(0, CInt(lobjCommand.ExecuteScalar()))
+        End Using
     End Sub
 
     ''' <summary>
