@@ -92,13 +92,13 @@ namespace SqlServerExpress
 
         /// <summary>
         /// A CREATE TABLE whose text columns compare as the collation that the login announces
-        /// (Latin1_General_CI_AS, case ignored), as SQL Server's own do: each takes COLLATE NOCASE.
+        /// (Latin1_General_CI_AS, case ignored), as SQL Server's own do: each without a collation takes COLLATE NOCASE.
         /// </summary>
         static string CaseInsensitive(string pstrSql)
         {
             Match lobjCreate = Regex.Match(pstrSql, @"^\s*create\s+table\s+[^(]*\(", RegexOptions.IgnoreCase);
             if (!lobjCreate.Success) return pstrSql;
-            return lobjCreate.Value + Regex.Replace(pstrSql.Substring(lobjCreate.Length), @"((?:^|,)\s*(?!constraint\b)[\[""]?\w+[\]""]?\s+\w*(?:char|text|clob)\w*(?:\s*\(\s*\w+\s*\))?)", "$1 COLLATE NOCASE", RegexOptions.IgnoreCase);
+            return lobjCreate.Value + Regex.Replace(pstrSql.Substring(lobjCreate.Length), @"((?:^|,)\s*(?!constraint\b)(?>[\[""]?\w+[\]""]?\s+\w*(?:char|text|clob)\w*(?:\s*\(\s*\w+\s*\))?))(?!\s*collate\b)", "$1 COLLATE NOCASE", RegexOptions.IgnoreCase);
         }
 
         public void BeginTransaction(TdsSession pobjSession, string pstrDatabase)
