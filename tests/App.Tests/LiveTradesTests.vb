@@ -147,29 +147,41 @@ Public Class LiveTradesTests
     ''' drawn column names (in the order of the user's netpositioncollist.txt), and its status bar
     ''' counts the rows and sums their buy quantity; a market watch line's price of ALPHA (61: exchange
     ''' 2, market 3, token 4, last price 8) is its CMP, with C/F Av Pr the bought value over the
-    ''' quantity and M2M (CMP - C/F Av Pr) x C/F Qty less P/L, in rupees.
+    ''' quantity and M2M (CMP - C/F Av Pr) x C/F Qty less P/L, in rupees. Its Net MTM+PL is the sum
+    ''' of its rows' M2M and P/L, and with Refresh MTM on it follows a depth line of ALPHA.
     ''' </summary>
     <Fact>
     Public Sub ASelfUsersTradeIsListedInItsNetPosition()
         WithSelfTradeStream(Sub(lobjMDI)
-                                IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId)))
-                                lobjMDI.OpenScreen("frmListNetPosition")
-                                Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
-                                GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"61|09:15:30|1|1|500325|||1200|2460.50" & New String("|"c, 27)})
-                                modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
-                                Dim lstrExpected As String = ServersAlphaPosition()
-                                Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                                While Not AlphaPositions(lobjList).Contains(lstrExpected) AndAlso Now < ldteGiveUp
+                                modMDI.gblnRefreshMTM = True
+                                Try
+                                    IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId)))
+                                    lobjMDI.OpenScreen("frmListNetPosition")
+                                    Dim lobjList As InheritedList.InheritedVirtualListfast = lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.ctlInheritedList
+                                    GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"61|09:15:30|1|1|500325|||1200|2460.50" & New String("|"c, 27)})
+                                    modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "3", "0", "", ""})
+                                    Dim lstrExpected As String = ServersAlphaPosition()
+                                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                                    While Not AlphaPositions(lobjList).Contains(lstrExpected) AndAlso Now < ldteGiveUp
+                                        Application.DoEvents()
+                                    End While
+                                    Assert.Equal({lstrExpected}, AlphaPositions(lobjList))
+                                    Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Symbol")) = "ALPHA" AndAlso lobjList.GetItemAt(i, lobjList.GetColumnIndex("MKT")) = "1")
+                                    Dim Cell As Func(Of String, Double) = Function(pstrColumn) CDbl(lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex(pstrColumn)))
+                                    Assert.Equal({2460.5, Math.Round(Cell("B. Val") / Cell("B. Qty"), 2), Math.Round((2460.5 - Cell("C/F Av Pr")) * Cell("C/F Qty") - Cell("P/L"), 2)}, {Cell("CMP"), Math.Round(Cell("C/F Av Pr"), 2), Cell("M2M")})
+                                    Assert.True(AdminTests.DrawsItsColumnNames(lobjList))
+                                    Dim lobjStrip As StatusStrip = CType(lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.Controls.Find("sbarStatusStrip", True)(0), StatusStrip)
+                                    Dim ldblBought As Double = Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Qty"))))
+                                    Assert.Equal({"Tot. Recs. =" & lobjList.GetItemCount, "Buy Qty =" & ldblBought}, {lobjStrip.Items("sbarTotal").Text, lobjStrip.Items("sbpBQ").Text})
+                                    Dim NetMTMPL As Func(Of String) = Function() "Net MTM+PL = " & FormatNumber(Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("M2M"))) + CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("P/L")))), 2)
+                                    Assert.Equal(NetMTMPL(), lobjStrip.Items("sbpNetMTM").Text)
+                                    GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"60|09:15:31|1|1|500325||500325|1200|2475.00" & New String("|"c, 48)})
+                                    OFSTests.WaitFor(Function() Cell("CMP") = 2475)
                                     Application.DoEvents()
-                                End While
-                                Assert.Equal({lstrExpected}, AlphaPositions(lobjList))
-                                Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Symbol")) = "ALPHA" AndAlso lobjList.GetItemAt(i, lobjList.GetColumnIndex("MKT")) = "1")
-                                Dim Cell As Func(Of String, Double) = Function(pstrColumn) CDbl(lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex(pstrColumn)))
-                                Assert.Equal({2460.5, Math.Round(Cell("B. Val") / Cell("B. Qty"), 2), Math.Round((2460.5 - Cell("C/F Av Pr")) * Cell("C/F Qty") - Cell("P/L"), 2)}, {Cell("CMP"), Math.Round(Cell("C/F Av Pr"), 2), Cell("M2M")})
-                                Assert.True(AdminTests.DrawsItsColumnNames(lobjList))
-                                Dim lobjStrip As StatusStrip = CType(lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single.Controls.Find("sbarStatusStrip", True)(0), StatusStrip)
-                                Dim ldblBought As Double = Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("B. Qty"))))
-                                Assert.Equal({"Tot. Recs. =" & lobjList.GetItemCount, "Buy Qty =" & ldblBought}, {lobjStrip.Items("sbarTotal").Text, lobjStrip.Items("sbpBQ").Text})
+                                    Assert.Equal(NetMTMPL(), lobjStrip.Items("sbpNetMTM").Text)
+                                Finally
+                                    modMDI.gblnRefreshMTM = False
+                                End Try
                             End Sub)
     End Sub
 

@@ -122,7 +122,8 @@ INSERT INTO ScreenFields VALUES (518, 5, 'CASE WHEN TRMarket = 4 THEN (SELECT BC
 -- CMP, M2M (the view's MTM) and C/F Av Pr are worked out in paise: CurrentMarketByPrice keeps a currency price
 -- x 1,000,000 and others x 10,000, and a currency quantity counts lots (of 1000, the lot the net position takes).
 -- CMP Identifier (token^exchange^market), by which the net position finds a row's depth, is made with REPLACE,
--- which SQL Server and SQLite both have.
+-- which SQL Server and SQLite both have. M2M+PL, a row's M2M plus its P/L, is summed in the totals row, from which
+-- the status bar's Net MTM+PL is read.
 INSERT INTO Screens VALUES (101, 'Net Position', 0, 'VVNetPosition', '', 0, '', 0, '', '', '', '', '', 1, 0, 1);
 INSERT INTO ScreenFields VALUES (10101, 101, 'Token', 'SELECT', 1, 111, 80, 0, 1, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (10102, 101, 'UserId', 'USERID', 1, 111, 80, 0, 2, 0, '', 0, '', '', '', '', '', 1, '');
@@ -146,3 +147,4 @@ INSERT INTO ScreenFields VALUES (10119, 101, 'case when MTMQty = 0 then 0 else M
 INSERT INTO ScreenFields VALUES (10120, 101, 'INTRADELV', 'Intra/CNC Flag', 1, 11, 80, 0, 20, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (10121, 101, 'case when TotalNetQuantity = 0 then 0 else abs(TotalNetAmount * 1.0 / TotalNetQuantity) / case when Market = 4 then 1000 else 1 end end', 'C/F Av Pr', 3, 1011, 80, 2, 21, 0, '', 0, '', '', '', '', '', 1, '');
 INSERT INTO ScreenFields VALUES (10122, 101, 'replace(replace(replace(''a^b^c'', ''a'', Token), ''b'', Exchange), ''c'', Market)', 'CMP Identifier', 1, 111, 80, 0, 22, 0, '', 0, '', '', '', '', '', 1, '');
+INSERT INTO ScreenFields VALUES (10123, 101, 'ProfitLoss + case when MTMQty = 0 then 0 else MTMAmt - MTMQty * CurrentMarketPrice / case when Market = 4 then 10.0 else 100.0 end end', 'M2M+PL', 3, 1011, 80, 2, 23, 0, '', 0, '', '', '', '', '', 1, 'SUM');
