@@ -53,7 +53,7 @@ namespace BrokerServer
 
         /// <summary>
         /// DRARINEXLimitsSummary: with a back office id and MPDETAILS "N", one record of 26 fields:
-        /// status, message, count, then buy intraday and delivery trades, sell intraday and
+        /// status, message, count, then buy intraday (today's) and delivery trades, sell intraday and
         /// delivery trades, outstanding intraday and delivery buy, intraday and delivery sell,
         /// margin used, gross exposure total, of trades, of orders, intraday and delivery turnover
         /// total, of trades, of orders, realised and unrealised MTM, margin available and unused,
@@ -71,7 +71,7 @@ namespace BrokerServer
             {
                 decimal ldecCnc = Number(Field(lobjTrade, "TRCNCVolume")), ldecPrice = Number(lobjTrade["TRPrice"]) * Units(Contract(lobjTrade["TRToken"], lobjTrade["TRSource"]));
                 int lintSide = lobjTrade["TRBuySellIndicator"] == "1" ? 0 : 2;
-                larrTraded[lintSide] += (Number(lobjTrade["TRVolume"]) - ldecCnc) * ldecPrice;
+                if (!BroughtForward(lobjTrade)) larrTraded[lintSide] += (Number(lobjTrade["TRVolume"]) - ldecCnc) * ldecPrice;
                 larrTraded[lintSide + 1] += ldecCnc * ldecPrice;
             }
             foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order").Where(o => o["OEUSID"] == lstrUser && o["OEStatus"] == PENDING))

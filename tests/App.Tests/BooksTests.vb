@@ -361,7 +361,7 @@ Public Class BooksTests
 
     ''' <summary>
     ''' The trade book lists the server's trades (the stand-in's dealer1 has two: an NSE future of
-    ''' ALPHA, 250 bought at 2440, and 10 ALPHA bought at 2400 on an earlier day) and draws their buy and sell totals; a currency future's quantity
+    ''' ALPHA, 250 bought at 2440, and 10 ALPHA bought at 2400 on an earlier day, each with its id and its order's number) and draws their buy and sell totals; a currency future's quantity
     ''' counts lots (ZALVITRO USDINR's of 1000: two bought and one sold at 83.25 by trader1).
     ''' </summary>
     <Fact>
@@ -372,6 +372,8 @@ Public Class BooksTests
             WithBookColumns(Sub()
                 lobjBook.Show()
                 lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"", ""}, {"", ""}))
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Assert.Equal({"1|1000000001", "2|1000000002"}, Enumerable.Range(0, lobjList.GetItemCount).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("TRID")) & "|" & lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ord. No"))).OrderBy(Function(t) t).ToArray)
                 Assert.Equal({"TBQ = 260", "TBV = 634000", "TSQ = 0", "NQ =260", "BAP = " & FormatNumber(634000 / 260, 2), "TTV = 634000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbarTotalSell.Text, lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), ToolStripStatusLabel).Text})
                 BrokerStandIn.LogIn("trader1")
                 For Each lstrSide As String In {"1", "1", "2"}

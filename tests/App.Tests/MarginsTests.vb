@@ -15,7 +15,8 @@ Public Class MarginsTests
 
     ''' <summary>
     ''' Refresh for a client asks for the summary (MPDETAILS N) and puts its figures on the labels:
-    ''' buy intraday trades in field 3, margin used in 11, margin available in 23, MTM in 25.
+    ''' buy intraday trades in field 3, margin used in 11, margin available in 23, MTM in 25. The
+    ''' server stand-in's dealer1 bought only on earlier days: none of it is intraday, all of it is used.
     ''' </summary>
     <Fact>
     Public Sub TheLimitsSummaryShowsTheFiguresOfItsClient()
@@ -29,6 +30,13 @@ Public Class MarginsTests
             Assert.Equal("24500", lobjForm.Controls.Find("lblBuyIntraDayTradesDisplay", True)(0).Text)
             Assert.Equal("34200", lobjForm.Controls.Find("lblMarginUsedDisplay", True)(0).Text)
             Assert.Equal("1000000", lobjForm.Controls.Find("lblMarginAvailableDisplay", True)(0).Text)
+        End Using
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("dealer1")))
+        Using lobjForm As New frmLimitsSummary
+            lobjForm.Show()
+            CType(lobjForm.Controls.Find("ctlBackOfficeId", True)(0), LoginBackOfficeIdControl.BackOffice).SetTxtBackOfficeId = "CLIENT3"
+            Click(lobjForm, "btnRefresh_Click")
+            Assert.Equal({"0", "634000"}, {"lblBuyIntraDayTradesDisplay", "lblMarginUsedDisplay"}.Select(Function(n) lobjForm.Controls.Find(n, True)(0).Text).ToArray)
         End Using
     End Sub
 
