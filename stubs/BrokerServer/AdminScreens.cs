@@ -17,6 +17,7 @@ namespace BrokerServer
     {
         /// <summary>The user columns of frmUser's tab, as its add lists them (passwords aside).</summary>
         static readonly string[] USER_FIELDS = { "USID", "USLOGINID", "USFirstName", "USMiddleName", "USLastName", "USSalutation", "USBackOfficeId", "USEmail", "USMobileNumber", "USType", "USStatus", "USFlags", "USOWNERID", "USOWNERLOGINID", "USBrokerId", "USCreatedBy", "USCreatedAt", "USLastUpdatedBy", "USLastUpdatedAt", "USFIELD1", "USFIELD2", "USFIELD3", "USFIELD4", "USROWSTATE" };
+        static readonly string[] USER_PASSWORDS = { "USPassword", "USMobilePassword", "USTransactionPassword" };
         static readonly string[] GROUP_USER_FIELDS = { "USID", "USFirstName", "USLastName", "USLOGINID", "USBackOfficeId" };
         /// <summary>The users' bank list by position: 0 id, 1 back office id, 2 bank, 6 status, 15 branch, 16 account, 18 row state.</summary>
         static readonly string[] USER_BANK_COLUMNS = { "UBId", "USBackOfficeId", "BKName", "UBBnkId", "USLOGINID", "USFirstName", "Status", "UBFIELD1", "UBFIELD2", "UBCreatedBy", "UBCreatedAt", "UBLastUpdatedBy", "UBLastUpdatedAt", "UBUSID", "UBStatus", "UBFIELD3", "UBFIELD4", "USLastName", "UBROWSTATE" };
@@ -93,7 +94,8 @@ namespace BrokerServer
 
         /// <summary>
         /// The user record's names: frmUser's columns and the stored ones, with the margin and
-        /// delivery preferences at 27 and 28, where the screen writes them on edit.
+        /// delivery preferences at 27 and 28, where the screen writes them on edit, and last the
+        /// passwords' names (given blank), which the screen fills with those typed on edit.
         /// </summary>
         List<string> UserColumns()
         {
@@ -102,6 +104,7 @@ namespace BrokerServer
                 .Where(c => !larrPreferences.Contains(c, StringComparer.OrdinalIgnoreCase)).ToList();
             lobjColumns.Insert(Math.Min(27, lobjColumns.Count), larrPreferences[0]);
             lobjColumns.Insert(Math.Min(28, lobjColumns.Count), larrPreferences[1]);
+            lobjColumns.AddRange(USER_PASSWORDS);
             return lobjColumns;
         }
 

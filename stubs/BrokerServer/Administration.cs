@@ -59,6 +59,7 @@ namespace BrokerServer
                 case "viewrole": return RoleActions(pobjParameters["ROID"]);
                 case "viewuserrole": return string.IsNullOrEmpty(pobjParameters["ROID"]) ? UserRoles(pobjParameters) : RoleUsers(pobjParameters);
                 case "preeditipaddress": return IPAddress(pobjParameters["ipaddressid"]);
+                case "listipaddress": return IPAddresses(pobjParameters["userloginid"]);
                 case "preedituserprofiles": return UserProfiles(pobjParameters);
                 case "listbanks": return Positional(mobjStore.Table("Bank").Select(b => new[] { Field(b, "BKID"), Field(b, "BKName") }));
                 case "listdps": return Positional(mobjStore.Table("DP").Select(d => new[] { Field(d, "DPID"), Field(d, "DPName") }));
@@ -112,7 +113,7 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// The user in the record layout (names in 2, the user in 3), then the address names in
+        /// The user in the record layout (names in 2, the user in 3, its passwords blank), then the address names in
         /// record 4 and the user's first two addresses (ADEntityId the user's id) in 5 and 6, blank
         /// where there is none, so that the screen can fill and save either.
         /// </summary>
@@ -122,7 +123,9 @@ namespace BrokerServer
             if (lobjUsers.Count != 1) return BrokerServer.Answer.Failure("User not found");
             List<Dictionary<string, string>> lobjAddresses = mobjStore.Table("Address").Where(a => Field(a, "ADEntityId") == lobjUsers[0]["USID"]).Take(2).ToList();
             while (lobjAddresses.Count < 2) lobjAddresses.Add(Store.NewRow());
-            return BrokerServer.Answer.Record("", UserColumns(), lobjUsers) + "~" + string.Join("|", ADDRESS_FIELDS)
+            Dictionary<string, string> lobjShown = new Dictionary<string, string>(lobjUsers[0], StringComparer.OrdinalIgnoreCase);
+            foreach (string lstrPassword in USER_PASSWORDS) lobjShown[lstrPassword] = "";
+            return BrokerServer.Answer.Record("", UserColumns(), new[] { lobjShown }) + "~" + string.Join("|", ADDRESS_FIELDS)
                 + string.Concat(lobjAddresses.Select(a => "~" + string.Join("|", ADDRESS_FIELDS.Select(f => Field(a, f).Replace("|", " ").Replace("~", " ")))));
         }
 
@@ -257,6 +260,17 @@ namespace BrokerServer
             if (lobjRange == null) return BrokerServer.Answer.Failure("IP address " + pstrId + " not found");
             Dictionary<string, string> lobjUser = mobjStore.Table("User").FirstOrDefault(u => u["USID"] == Field(lobjRange, "IAUSID")) ?? Store.NewRow();
             return Positional(new[] { IP_ADDRESS_FIELDS.Select(f => Field(lobjRange, f)).Concat(new[] { "", "", (Field(lobjUser, "USFirstName") + " " + Field(lobjUser, "USLastName")).Trim() }) });
+        }
+
+        /// <summary>
+        /// The IP address ranges (IAUSID the user's id) of the user whose back office id or login
+        /// id is the one typed, none when no user has it; all of them when none is typed.
+        /// </summary>
+        string IPAddresses(string pstrUser)
+        {
+            List<Dictionary<string, string>> lobjRanges = mobjStore.Table("IPAddress");
+            Dictionary<string, string> lobjUser = User((pstrUser ?? "").Trim());
+            return BrokerServer.Answer.Table("", Columns(lobjRanges, Store.NewRow()), lobjRanges.Where(a => string.IsNullOrWhiteSpace(pstrUser) || (lobjUser != null && Field(a, "IAUSID") == lobjUser["USID"])));
         }
 
         /// <summary>

@@ -349,12 +349,12 @@ namespace BrokerServer
         /// <summary>
         /// The limit a user uses: the value of the pending buy orders (but the one being replaced)
         /// and of the open long positions at their average price, of the exchange and market
-        /// given (a blank one: all).
+        /// given (a blank one or "0", as the limits screen saves ALL: all).
         /// </summary>
         decimal Used(string pstrUserId, Dictionary<string, string> pobjReplaced, string pstrExchange = "", string pstrMarket = "")
         {
             decimal ldecUsed = 0;
-            Func<string, string, bool> lobjIn = (e, m) => (pstrExchange == "" || e == pstrExchange) && (pstrMarket == "" || m == pstrMarket);
+            Func<string, string, bool> lobjIn = (e, m) => (pstrExchange == "" || pstrExchange == "0" || e == pstrExchange) && (pstrMarket == "" || pstrMarket == "0" || m == pstrMarket);
             foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order"))
                 if (lobjOrder != pobjReplaced && lobjOrder["OEUSID"] == pstrUserId && lobjOrder["OEStatus"] == PENDING && lobjOrder["OEBuySellIndicator"] == "1" && lobjIn(lobjOrder["OESource"], Field(lobjOrder, "OEMarket")))
                 {

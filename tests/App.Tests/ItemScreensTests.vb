@@ -305,7 +305,8 @@ Public Class ItemScreensTests
     ''' <summary>
     ''' My Market Watch's Set Default keeps the chosen watch as admin1's default (its box ticked for
     ''' that watch when the screen opens again), and the Users screen's Set Default MarketWatch on
-    ''' trader1 gives trader1 a copy of it with its scrip, listed at trader1's next login.
+    ''' trader1 gives trader1 a copy of it with its scrip, listed at trader1's next login; passwords
+    ''' retyped on that screen's Edit of trader1 are the ones a login then needs.
     ''' </summary>
     <Fact>
     Public Sub ADefaultMarketWatchIsKeptAndGivenToAUser()
@@ -334,11 +335,49 @@ Public Class ItemScreensTests
                     Find(Of ListView)(lobjUser, "lstUsers").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "trader1").Selected = True
                     Press(lobjUser, "btnGetSelectedUser")
                     Assert.Contains("Default MarketWatch given to trader1: Desk Watch", Press(lobjUser, "btnSetDefaultMW"))
+                    ' Passwords retyped on Edit are stored: the next login needs the new ones.
+                    Try
+                        Press(lobjUser, "btnEditUser")
+                        For Each larrBox As String() In {({"txtUSPassword", "trader1new"}), ({"txtUSMobilePassword", "trader1mobile"}), ({"txtUSTransactionPassword", "trader1newtrans"}), ({"txtUSFIELD4", "ABCDE1234F"})}
+                            Find(Of TextBox)(lobjUser, larrBox(0)).Text = larrBox(1)
+                        Next
+                        Assert.Contains("User saved", Press(lobjUser, "btnSaveUser"))
+                        Dim LogIn As Func(Of String, String, String) = Function(p, t) lobjServer.GetDataFromServer("LoginServlet", {"loginid", "password", "transactionpassword", "", ""}, {"trader1", p, t, "", ""})
+                        Assert.Equal("1|Invalid Login Id or Password", LogIn("trader1pass", "trader1trans"))
+                        Assert.StartsWith("0|Login successful", LogIn("trader1new", "trader1newtrans"))
+                    Finally
+                        lobjServer.GetDataFromServer("EditUser", {"USID", "USPassword", "USTransactionPassword", "", ""}, {"1", "trader1pass", "trader1trans", "", ""})
+                    End Try
                 End Using
                 frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
                 ListWatches(lobjMDI)
                 Dim lobjCopy As ZALRORO.LocalMarketWatch.MarketWatch = modMDI.gobjMarketWatchColl.Cast(Of ZALRORO.LocalMarketWatch.MarketWatch).Single(Function(w) w.Name = "Desk Watch")
                 Assert.Contains("500325^1^1", lobjServer.GetDataFromServer("ListArbitrageMarketWatch", {"MWID", "", ""}, {CStr(lobjCopy.Id), "", ""}))
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' IP Addresses lists the ranges of the user whose back office id or login id is typed: a
+    ''' range of dealer1 for dealer1, none for a back office id that no user has.
+    ''' </summary>
+    <Fact>
+    Public Sub TheIPListShowsTheRangesOfTheUserTyped()
+        AdminTests.OnStandInsMastersAsAdmin(Sub(lobjMDI)
+                Dim lobjServer As DataForStocks.GetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+                Dim lstrId As String = New RecordSplitter.RecordHelper(lobjServer.GetDataFromServer("AddIPAddress", {"IAID", "IABRID", "IAUSID", "IAAddressFrom", "IAAddressTo", "IAAllow", "", ""}, {"", "1", "3", "10.0.0.1", "10.0.0.9", "1", "", ""})).getField(1, 0)
+                Try
+                    Using lobjList As frmListIPAddress = Screen(Of frmListIPAddress)(lobjMDI, "IPAddress")
+                        Dim lobjRows As ListView = Find(Of ListView)(lobjList, "ctlInheritedList")
+                        For Each larrCase As String() In {({"ZZZ9", ""}), ({"dealer1", "10.0.0.1"})}
+                            Find(Of TextBox)(lobjList, "txtBackOfficeId").Text = larrCase(0)
+                            Press(lobjList, "cmdFind")
+                            Dim lintFrom As Integer = lobjRows.Columns.Cast(Of ColumnHeader).Single(Function(c) c.Text = "IAAddressFrom").Index
+                            Assert.Equal(larrCase(1), String.Join(",", lobjRows.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(lintFrom).Text)))
+                        Next
+                    End Using
+                Finally
+                    lobjServer.GetDataFromServer("DeleteIPAddress", {"IAID", "", ""}, {lstrId, "", ""})
+                End Try
             End Sub)
     End Sub
 

@@ -35,7 +35,8 @@ Partial Public Class ScreenRulesTests
 
     ''' <summary>
     ''' A user limit added for CLIENT1 on NSE's futures and edited from the list, on the server
-    ''' stand-in: the edit shows the instrument type saved (the save keeps its first three letters).
+    ''' stand-in: the edit shows the instrument type saved (the save keeps its first three letters);
+    ''' the seeded limit of CLIENT1 opens for Edit and saves as well.
     ''' </summary>
     <Fact>
     Public Sub ListRightLimits_AnEditShowsTheSavedInstrumentType()
@@ -58,6 +59,12 @@ Partial Public Class ScreenRulesTests
         lobjRows.Items.Cast(Of ListViewItem).Last().Selected = True
         Press(lobjList, "btnEdit")
         Assert.Equal("Futures", Part(Of ComboBox)(lobjList, "cboRLCommInstType").Text)
+
+        ' The seeded limit of CLIENT1 (RLID 1) opens for Edit with its turnover limit too, and saves.
+        lobjRows.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "1").Selected = True
+        Press(lobjList, "btnEdit")
+        Assert.Equal("1000000", Part(Of TextBox)(lobjList, "txtRLTurnoverLimit").Text)
+        Assert.Contains("Successfully Updated", Press(lobjList, "btnSubmit"))
         lobjList.ParentForm.Close()
     End Sub
 
