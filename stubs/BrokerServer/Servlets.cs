@@ -261,7 +261,7 @@ namespace BrokerServer
             lobjOrder["OEVolume"] = Text(pdecVolume);
             lobjOrder["OEVolumeRemaining"] = Text(pdecVolume);
             lobjOrder["OEVolumeFilledToday"] = "0";
-            lobjOrder["OEPrice"] = Text(pdecPrice);
+            lobjOrder["OEPrice"] = PriceText(pdecPrice, Field(pobjContract, "Market"));
             lobjOrder["OEStatus"] = PENDING;
             lobjOrder["OEProClientIndicator"] = pobjParameters["OEProClientIndicator"] ?? "1";
             lobjOrder["OEGTC"] = pobjParameters["GTC"] ?? "";
@@ -282,7 +282,7 @@ namespace BrokerServer
             string lstrCheck = CheckOrder(pobjUser, lobjContract, lobjOrder["OEBuySellIndicator"], ldecVolume, ldecPrice, lobjOrder);
             if (lstrCheck != null) return BrokerServer.Answer.Failure(lstrCheck);
             lobjOrder["OEVolume"] = lobjOrder["OEVolumeRemaining"] = Text(ldecVolume);
-            lobjOrder["OEPrice"] = Text(ldecPrice);
+            lobjOrder["OEPrice"] = PriceText(ldecPrice, lobjOrder["OEMarket"]);
             if (pobjParameters["GTC"] != null) lobjOrder["OEGTC"] = pobjParameters["GTC"];
             lobjOrder["OELastModifiedDateTime"] = Now();
             Changed(lobjOrder);
@@ -403,7 +403,7 @@ namespace BrokerServer
                     lobjTrade["TRSeries"] = lobjOrder["OESeries"];
                     lobjTrade["TRBuySellIndicator"] = lobjOrder["OEBuySellIndicator"];
                     lobjTrade["TRVolume"] = lobjOrder["OEVolumeRemaining"];
-                    lobjTrade["TRPrice"] = Text(ldecFill);
+                    lobjTrade["TRPrice"] = PriceText(ldecFill, lobjOrder["OEMarket"]);
                     lobjTrade["TRTradeTime"] = Now();
                     KeepInstitutional(lobjOrder, lobjTrade);
                     mobjStore.Table("Trade").Add(lobjTrade);
@@ -411,7 +411,7 @@ namespace BrokerServer
                     lobjOrder["OEVolumeRemaining"] = "0";
                     lobjOrder["OEStatus"] = TRADED;
                     Changed(lobjOrder);
-                    pobjContract["LastPrice"] = Text(ldecFill);
+                    pobjContract["LastPrice"] = PriceText(ldecFill, pobjContract["Market"]);
                     lblnFilled = ldecFill != ldecLast;
                     if (lblnFilled) break;
                 }
@@ -785,6 +785,15 @@ namespace BrokerServer
         static string Text(decimal pdecValue)
         {
             return pdecValue.ToString("0.##", INVARIANT);
+        }
+
+        /// <summary>
+        /// A price as it is stored, to its fourth decimal: a currency's (market 4, tick 0.0025) with
+        /// all four, as the terminal shows it.
+        /// </summary>
+        static string PriceText(decimal pdecPrice, string pstrMarket)
+        {
+            return pdecPrice.ToString(pstrMarket == "4" ? "0.0000" : "0.####", INVARIANT);
         }
 
         static string Now()

@@ -133,7 +133,8 @@ namespace BrokerServer
         /// column map) takes them: 3 exchange, 4 user id, 5 client, 6 market, 7 token, 8 and 47 the
         /// segment, 17 to 20 the intraday buy and sell quantities and values (22 and 24 the values
         /// too, where options read them), 21 to 24 those of a CNC row, 33 the booked P/L, values in
-        /// 1/10000 of a rupee, 48 to 53 the contract, 54 its lot, 58 the dealer (the login).
+        /// 1/10000 of a rupee, 48 to 53 the contract, 54 the units a volume counts (Units: the
+        /// live reader divides a non-derivative average by it), 58 the dealer (the login).
         /// </summary>
         IEnumerable<string> NetPositionMessages(Dictionary<string, string> pobjTrade)
         {
@@ -159,7 +160,7 @@ namespace BrokerServer
                 larrFields[51] = Field(lobjContract, "ExpiryDate");
                 larrFields[52] = Field(lobjContract, "StrikePrice");
                 larrFields[53] = Field(lobjContract, "OptionType");
-                larrFields[54] = Field(lobjContract, "LotSize");
+                larrFields[54] = Text(Units(lobjContract));
                 larrFields[58] = lobjRow["Dealer Id"];
                 yield return string.Join("|", larrFields);
             }

@@ -362,7 +362,8 @@ Public Class BooksTests
     ''' <summary>
     ''' The trade book lists the server's trades (the stand-in's dealer1 has two: an NSE future of
     ''' ALPHA, 250 bought at 2440, and 10 ALPHA bought at 2400 on an earlier day) and draws their buy and sell totals; a currency future's quantity
-    ''' counts lots (ZALVITRO USDINR's of 1000: two bought and one sold at 83.25 by trader1).
+    ''' counts lots (ZALVITRO USDINR's of 1000: two bought and one sold at 83.2650 by trader1), its price
+    ''' to its fourth decimal.
     ''' </summary>
     <Fact>
     Public Sub TheTradeBookTotalsTheServersTrades()
@@ -375,10 +376,10 @@ Public Class BooksTests
                 Assert.Equal({"TBQ = 260", "TBV = 634000", "TSQ = 0", "NQ =260", "BAP = " & FormatNumber(634000 / 260, 2), "TTV = 634000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbarTotalSell.Text, lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), ToolStripStatusLabel).Text})
                 BrokerStandIn.LogIn("trader1")
                 For Each lstrSide As String In {"1", "1", "2"}
-                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420003", "1", lstrSide, "1", "0", "", ""})
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420003", "1", lstrSide, "1", "83.2650", "", ""})
                 Next
                 lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"token", "", ""}, {"420003", "", ""}))
-                Assert.Equal({"NQ =1000", "BAP = " & FormatNumber(83.25, 4), "SAP = " & FormatNumber(83.25, 4)}, {lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, lobjBook.sbpSellAvgPrc.Text})
+                Assert.Equal({"NQ =1000", "BAP = " & FormatNumber(83.265, 4), "SAP = " & FormatNumber(83.265, 4)}, {lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, lobjBook.sbpSellAvgPrc.Text})
             End Sub)
         End Using
     End Sub
