@@ -145,7 +145,9 @@ Public Class ItemScreensTests
     ''' <summary>
     ''' A trader's My Home lists the net positions that the trader's trades made before the login
     ''' hold on the server, with their quantities and values: the main window downloads them after
-    ''' the login into the positions that the page lists (before, it listed Total=0).
+    ''' the login into the positions that the page lists (before, it listed Total=0). A commodity's
+    ''' trade after it (SOYBEAN, lot 10) comes by the broadcast connection's position line and is
+    ''' listed at the server's C/F Av Pr.
     ''' </summary>
     <Fact>
     Public Sub MyHomesNetPositionListsTheTradersPositionsAfterTheLogin()
@@ -169,10 +171,22 @@ Public Class ItemScreensTests
                 Dim Listed As Func(Of String, Decimal) = Function(pstrColumn) Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDec(Val(lobjList.GetItemAt(i, lobjList.GetColumnIndex(pstrColumn)))))
                 Assert.True(CDec(lobjServer.getFieldByName(lobjServer.numberOfRecords - 1, "B. Qty", 1)) > 0)
                 Assert.Equal({lobjServer.getFieldByName(lobjServer.numberOfRecords - 1, "B. Qty", 1), lobjServer.getFieldByName(lobjServer.numberOfRecords - 1, "B. Val", 1)}.Select(Function(v) CDec(v)).ToArray, {Listed("B. Qty"), Listed("B. Val")})
+                Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
+                modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
+                GetType(frmMDI).GetMethod("StartTradeStream", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                LiveTradesTests.WaitUntilTheTradeStreamServes()
+                modMDI.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"410001", "3", "1", "10", "0", "", ""})
+                lobjServer = New RecordSplitter.RecordHelper(modMDI.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}))
+                Dim lintServer As Integer = Enumerable.Range(5, lobjServer.numberOfRecords - 5).Single(Function(r) lobjServer.getFieldByName(r, "Symbol", 1) = "SOYBEAN")
+                Dim Soybean As Func(Of String, String) = Function(pstrColumn) Enumerable.Range(0, lobjList.GetItemCount).Where(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Symbol")) = "SOYBEAN").Select(Function(i) CStr(lobjList.GetItemAt(i, lobjList.GetColumnIndex(pstrColumn)))).DefaultIfEmpty("").Single()
+                OFSTests.WaitFor(Function() Val(Soybean("B. Qty")) = CDec(lobjServer.getFieldByName(lintServer, "B. Qty", 1)))
+                Assert.Equal(CDec(lobjServer.getFieldByName(lintServer, "C/F Av Pr", 1)), Math.Round(CDec(Soybean("C/F Av Pr")), 2))
                 ' F6 shows the book that downloaded them, listing them.
                 lobjMDI.CallKeyMappedFunction(New KeyEventArgs(Keys.F6))
                 Assert.True(lobjMDI.MdiChildren.OfType(Of frmListNetPosition).Single().ctlInheritedList.GetItemCount > 0)
             Finally
+                If modMDI.gobjReceiveSocket IsNot Nothing Then modMDI.gobjReceiveSocket.Disconnect()
+                modMDI.gobjReceiveSocket = Nothing
                 modMDI.gfrmMDIMain = Nothing
                 modMDI.gobjKeyMapController = Nothing
                 GUI.cmpForm.FormColumnHash = Nothing
