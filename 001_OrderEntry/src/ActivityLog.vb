@@ -778,7 +778,8 @@ Partial Public Class frmListActivityLog
     ''' book's live row reads them (TradeLinePrice); its segment is that of its instrument (field 35)
     ''' as the books take it (Equity in the equity market); an
     ''' order line its market's name in field 71, as the order book reads it. A price then gets the
-    ''' two decimals of AdjustAvgPrcDecimal, but in the currency market.
+    ''' two decimals of AdjustAvgPrcDecimal, but in the currency market, where a trade's has the four
+    ''' that the server lists.
     ''' </summary>
     Private Function ListedValue(ByVal pobjRecordHelper As RecordHelper, ByVal pblnTrade As Boolean, ByVal pstrColumn As String, ByVal pstrValue As String) As String
         Dim lstrMarket As String = pobjRecordHelper.getField(0, If(pblnTrade, 4, 71))
@@ -788,7 +789,7 @@ Partial Public Class frmListActivityLog
                 Case "MARKET" : Return gobjUtilityEMS.GetMarketString(pstrValue)
                 Case "SEGMENT" : Return gobjUtilityEMS.GetSegmentString(If(lstrMarket = CStr(Constants.General.MKT_EQUITY_VALUE), CStr(Constants.General.SGT_EQUITY_VALUE), CStr(gobjUtilityEMS.GetSegmentIDBasedonInstrument(pobjRecordHelper.getField(0, 35), "N", pobjRecordHelper.getField(0, 3)))))
                 Case "B/S" : Return If(pstrValue = CStr(Constants.General.BUY_VALUE), "BUY", "SELL")
-                Case "PRICE" : pstrValue = CStr(frmListTrades.TradeLinePrice(pobjRecordHelper))
+                Case "PRICE" : pstrValue = If(lstrMarket = CStr(Constants.General.MKT_CURRENCY_VALUE), Format(frmListTrades.TradeLinePrice(pobjRecordHelper), "0.0000"), CStr(frmListTrades.TradeLinePrice(pobjRecordHelper)))
             End Select
             lstrMarket = gobjUtilityEMS.GetMarketString(lstrMarket)
         End If
