@@ -24,6 +24,8 @@ import os, sys, zipfile
 src, target = sys.argv[1], sys.argv[2]
 with zipfile.ZipFile(target, "w", zipfile.ZIP_DEFLATED) as z:
     for folder, _, files in os.walk(src):
+        if folder != src:   # a "name/" entry: the downloader makes a folder only from it
+            z.write(folder, os.path.relpath(folder, src))
         for name in sorted(files):
             full = os.path.join(folder, name)
             z.write(full, os.path.relpath(full, src))

@@ -29,8 +29,15 @@ Public Class UpgradeFileStepsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A made upgrade replaces a file beside the program and writes none outside its folder; the FTP
+    ''' stand-in's upgrade (stubs/FtpServer/run.sh, on a free port), downloaded as Download Updates does,
+    ''' unpacks the file of its Docs folder into that folder beside the program.
+    ''' </summary>
     <Fact>
     Public Sub UnzipReplacesFilesInTheApplicationFolderAndNothingOutsideIt()
+        Dim lstrStandIn As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/FtpServer")
+        Dim lobjServer As Process = Nothing
         Dim lstrName As String = "upgrade_" & Guid.NewGuid.ToString("N")
         Dim lstrZip As String = Path.Combine(Path.GetTempPath(), lstrName & ".zip")
         Dim lstrTarget As String = Path.Combine(Application.StartupPath, lstrName & ".txt")
@@ -47,10 +54,35 @@ Public Class UpgradeFileStepsTests
             Assert.True(clsDownLoadVersion.UnzipFile(lstrZip, 1024))
             Assert.Equal("version 4", File.ReadAllText(lstrTarget))
             Assert.False(File.Exists(lstrOutside))
+
+            Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            lobjPort.Start()
+            Dim lintPort As Integer = CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
+            lobjPort.Stop()
+            lobjServer = Process.Start(New ProcessStartInfo("bash", Path.Combine(lstrStandIn, "run.sh") & " " & lintPort) With {.UseShellExecute = False})
+            For lintTry As Integer = 1 To 300
+                Try
+                    Using lobjClient As New Net.Sockets.TcpClient("127.0.0.1", lintPort)
+                    End Using
+                    Exit For
+                Catch ex As Net.Sockets.SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+            startUp.gstrFtpServer = "127.0.0.1:" & lintPort
+            startUp.gstrFtpUserName = "upgrade"
+            startUp.gstrFtpPassword = "upgrade"
+            Call New clsDownLoadVersion().downloadFileTroughFtp()
+            Assert.Equal(File.ReadAllText(Path.Combine(lstrStandIn, "Application_Version4/Docs/readme.txt")), File.ReadAllText(Path.Combine(Application.StartupPath, "Docs/readme.txt")))
         Finally
+            If lobjServer IsNot Nothing Then lobjServer.Kill()
             File.Delete(lstrZip)
             File.Delete(lstrTarget)
             File.Delete(lstrOutside)
+            For Each lstrFile As String In {clsDownLoadVersion.FILE_VERSION, "Version.txt", "UpgradeVersionConfiguration.txt"}
+                File.Delete(Path.Combine(Application.StartupPath, lstrFile))
+            Next
+            If Directory.Exists(Path.Combine(Application.StartupPath, "Docs")) Then Directory.Delete(Path.Combine(Application.StartupPath, "Docs"), True)
         End Try
     End Sub
 
