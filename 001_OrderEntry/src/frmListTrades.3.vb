@@ -335,11 +335,11 @@ Partial Public Class frmListTrades
                             'remove existing data from list
                             ClearList(lobjRecords)
                         Else
-                            ' Rows are loaded first, then decimals, column indexes and the book
+                            ' Rows are loaded first, then column indexes, decimals and the book
                             ' filter are applied to them.
                             ctlInheritedList.SetMessage(lobjRecords)
-                            AdjustAvgPrcDecimal()
                             InitializeColumnIndexes()
+                            AdjustAvgPrcDecimal()
                             FilterBook()
                         End If
                     Catch ex As Exception

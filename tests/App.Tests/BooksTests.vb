@@ -360,28 +360,39 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
-    ''' The trade book lists the server's trades (the stand-in's dealer1 has two: an NSE future of
-    ''' ALPHA, 250 bought at 2440, and 10 ALPHA bought at 2400 on an earlier day, each with its id and its order's number) and draws their buy and sell totals; a currency future's quantity
-    ''' counts lots (ZALVITRO USDINR's of 1000: two bought and one sold at 83.2650 by trader1), its price
-    ''' to its fourth decimal.
+    ''' The trade book, opened by its key, lists the server's trades and draws their buy and sell
+    ''' totals: its first Refresh lists a currency future's trades, their prices to the fourth
+    ''' decimal and their quantity in lots (ZALVITRO USDINR's of 1000: two bought and one sold at
+    ''' 83.2650 by trader1); the next lists the stand-in's dealer1's two (an NSE future of ALPHA, 250
+    ''' bought at 2440, and 10 ALPHA bought at 2400 on an earlier day, each with its id and its
+    ''' order's number).
     ''' </summary>
     <Fact>
     Public Sub TheTradeBookTotalsTheServersTrades()
         frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("dealer1")))
-        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListTrades
-            modMDI.gfrmMDIMain = lobjMDI
+        BrokerStandIn.LogIn("trader1")
+        For Each lstrSide As String In {"1", "1", "2"}
+            DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420003", "1", lstrSide, "1", "83.2650", "", ""})
+        Next
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI
             WithBookColumns(Sub()
-                lobjBook.Show()
-                lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"", ""}, {"", ""}))
-                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                Assert.Equal({"1|1000000001", "2|1000000002"}, Enumerable.Range(0, lobjList.GetItemCount).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("TRID")) & "|" & lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ord. No"))).OrderBy(Function(t) t).ToArray)
-                Assert.Equal({"TBQ = 260", "TBV = 634000", "TSQ = 0", "NQ =260", "BAP = " & FormatNumber(634000 / 260, 2), "TTV = 634000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbarTotalSell.Text, lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), ToolStripStatusLabel).Text})
-                BrokerStandIn.LogIn("trader1")
-                For Each lstrSide As String In {"1", "1", "2"}
-                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420003", "1", lstrSide, "1", "83.2650", "", ""})
-                Next
-                lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"token", "", ""}, {"420003", "", ""}))
-                Assert.Equal({"NQ =1000", "BAP = " & FormatNumber(83.265, 4), "SAP = " & FormatNumber(83.265, 4)}, {lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, lobjBook.sbpSellAvgPrc.Text})
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                lobjMDI.OpenScreen("frmListTrades")
+                Dim lobjBook As frmListTrades = lobjMDI.MdiChildren.OfType(Of frmListTrades).Single
+                Try
+                    lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"token", "", ""}, {"420003", "", ""}))
+                    Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Assert.Equal({"83.265"}, Enumerable.Range(0, lobjList.GetItemCount).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Price"))).Distinct.ToArray)
+                    Assert.Equal({"NQ =1000", "BAP = " & FormatNumber(83.265, 4), "SAP = " & FormatNumber(83.265, 4)}, {lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, lobjBook.sbpSellAvgPrc.Text})
+                    BrokerStandIn.LogIn("dealer1")
+                    lobjBook.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {"", ""}, {"", ""}))
+                    Assert.Equal({"1|1000000001", "2|1000000002"}, Enumerable.Range(0, lobjList.GetItemCount).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("TRID")) & "|" & lobjList.GetItemAt(i, lobjList.GetColumnIndex("Ord. No"))).OrderBy(Function(t) t).ToArray)
+                    Assert.Equal({"TBQ = 260", "TBV = 634000", "TSQ = 0", "NQ =260", "BAP = " & FormatNumber(634000 / 260, 2), "TTV = 634000"}, {lobjBook.sbarTotalBuy.Text, lobjBook.sbarTotalBuyValue.Text, lobjBook.sbarTotalSell.Text, lobjBook.sbarNetQty.Text, lobjBook.sbpBuyAvgPrc.Text, CType(GetType(frmListTrades).GetProperty("sbpValue", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(lobjBook), ToolStripStatusLabel).Text})
+                Finally
+                    lobjBook.Close()
+                    lobjBook.Dispose()
+                End Try
             End Sub)
         End Using
     End Sub
