@@ -316,7 +316,8 @@ namespace BrokerServer
         /// The right limits of the posted account (the back office id of the row's user, RLUSID, or
         /// the login id that the search box also takes)
         /// that match the posted criteria, as the list draws them: its columns
-        /// shown left (numbers right) at 80 pixels, the rows after the header records.
+        /// shown left (numbers right) at 80 pixels, the rows after the header records, RLLimit the
+        /// limit's amount that the margin answers use.
         /// </summary>
         string RightLimits(NameValueCollection pobjParameters)
         {
@@ -328,6 +329,7 @@ namespace BrokerServer
                 Dictionary<string, string> lobjRow = new Dictionary<string, string>(lobjLimit, StringComparer.OrdinalIgnoreCase);
                 lobjRow["USLOGINID"] = Field(lobjUser, "USLOGINID");
                 lobjRow["USBackOfficeId"] = Field(lobjUser, "USBackOfficeId");
+                lobjRow["RLLimit"] = Text(LimitOf(lobjLimit));
                 if (lstrAccount.Length > 0 && !string.Equals(lobjRow["USBackOfficeId"], lstrAccount, StringComparison.OrdinalIgnoreCase) && !string.Equals(lobjRow["USLOGINID"], lstrAccount, StringComparison.OrdinalIgnoreCase)) continue;
                 if (RIGHT_LIMIT_FILTERS.Any(f => (pobjParameters[f.Key] ?? "0") != "0" && pobjParameters[f.Key] != "" && !string.Equals(Field(lobjRow, f.Value), pobjParameters[f.Key], StringComparison.OrdinalIgnoreCase))) continue;
                 lobjRows.Add(lobjRow);

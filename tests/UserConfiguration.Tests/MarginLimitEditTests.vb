@@ -36,7 +36,8 @@ Partial Public Class ScreenRulesTests
     ''' <summary>
     ''' A user limit added for CLIENT1 on NSE's futures and edited from the list, on the server
     ''' stand-in: the edit shows the instrument type saved (the save keeps its first three letters);
-    ''' the seeded limit of CLIENT1 opens for Edit and saves as well.
+    ''' the seeded limit of CLIENT1 opens for Edit and saves as well. The list's RLLimit shows each
+    ''' row's amount as saved.
     ''' </summary>
     <Fact>
     Public Sub ListRightLimits_AnEditShowsTheSavedInstrumentType()
@@ -45,6 +46,7 @@ Partial Public Class ScreenRulesTests
         lobjList.ParentForm.ClientSize = New Drawing.Size(900, 500)
         lobjList.BackofficeId = "CLIENT1"
         Dim lobjRows As ListView = Part(Of ListView)(lobjList, "ctlInheritedList")
+        Dim Cell As Func(Of String, String) = Function(i) lobjRows.Items.Cast(Of ListViewItem).Single(Function(r) r.Text = i).SubItems(lobjRows.Columns.Cast(Of ColumnHeader).First(Function(h) h.Text = "RLLimit").Index).Text
 
         Press(lobjList, "btnAdd")
         Part(Of ComboBox)(lobjList, "cboRLCategory").SelectedIndex = 1
@@ -57,14 +59,17 @@ Partial Public Class ScreenRulesTests
         Assert.Contains("Successfully Added", Press(lobjList, "btnSubmit"))
 
         lobjRows.Items.Cast(Of ListViewItem).Last().Selected = True
+        Assert.Equal("500000", Cell(lobjRows.SelectedItems(0).Text))
         Press(lobjList, "btnEdit")
         Assert.Equal("Futures", Part(Of ComboBox)(lobjList, "cboRLCommInstType").Text)
 
-        ' The seeded limit of CLIENT1 (RLID 1) opens for Edit with its turnover limit too, and saves.
+        ' The seeded limit of CLIENT1 (RLID 1) opens for Edit with its turnover limit too, and saves a new one.
         lobjRows.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "1").Selected = True
         Press(lobjList, "btnEdit")
         Assert.Equal("1000000", Part(Of TextBox)(lobjList, "txtRLTurnoverLimit").Text)
+        Part(Of TextBox)(lobjList, "txtRLTurnoverLimit").Text = "1250000"
         Assert.Contains("Successfully Updated", Press(lobjList, "btnSubmit"))
+        Assert.Equal("1250000", Cell("1"))
         lobjList.ParentForm.Close()
     End Sub
 
