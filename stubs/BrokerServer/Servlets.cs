@@ -350,7 +350,7 @@ namespace BrokerServer
 
         /// <summary>
         /// The limit a user uses: the value of the pending buy orders (but the one being replaced)
-        /// and of the open long positions at their average price, of the exchange and market
+        /// and of the open long positions at their value (B. Val less S. Val), of the exchange and market
         /// given (a blank one or "0", as the limits screen saves ALL: all).
         /// </summary>
         decimal Used(string pstrUserId, Dictionary<string, string> pobjReplaced, string pstrExchange = "", string pstrMarket = "")
@@ -365,7 +365,7 @@ namespace BrokerServer
                     ldecUsed += Number(lobjOrder["OEVolumeRemaining"]) * Units(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])) * ldecPrice;
                 }
             foreach (Dictionary<string, string> lobjPosition in PositionRows(pstrUserId))
-                if (Number(lobjPosition["C/F Qty"]) > 0 && lobjIn(lobjPosition["EXCH"], lobjPosition["MKT"])) ldecUsed += Number(lobjPosition["C/F Qty"]) * Units(Contract(lobjPosition["Token"], lobjPosition["EXCH"])) * Number(lobjPosition["C/F Av Pr"]);
+                if (Number(lobjPosition["C/F Qty"]) > 0 && lobjIn(lobjPosition["EXCH"], lobjPosition["MKT"])) ldecUsed += Number(lobjPosition["B. Val"]) - Number(lobjPosition["S. Val"]);
             return ldecUsed;
         }
 
@@ -529,8 +529,8 @@ namespace BrokerServer
                 lobjRow["S. Val"] = Text(ldecSellValue);
                 lobjRow["B/F Qty"] = Text(ldecBroughtForward);
                 lobjRow["C/F Qty"] = Text(ldecNet);
-                lobjRow["C/F Av Pr"] = Text(ldecNet == 0 ? 0 : Math.Round((ldecBuyValue - ldecSellValue) / ldecNet / ldecUnits, 2));
-                lobjRow["CMP"] = Text(ldecLast);
+                lobjRow["C/F Av Pr"] = PriceText(ldecNet == 0 ? 0 : Math.Round((ldecBuyValue - ldecSellValue) / ldecNet / ldecUnits, lobjFirst["TRMarket"] == "4" ? 4 : 2), lobjFirst["TRMarket"]);
+                lobjRow["CMP"] = PriceText(ldecLast, lobjFirst["TRMarket"]);
                 lobjRow["P/L"] = Text(Math.Round(ldecBooked, 2));
                 lobjRow["M2M"] = Text(Math.Round(ldecTotal - ldecBooked, 2));
                 lobjRow["Intra/CNC"] = lblnCnc ? "CNC" : "INTRA";

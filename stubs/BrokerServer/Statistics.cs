@@ -70,8 +70,8 @@ namespace BrokerServer
                 .Where(d => (ldecHigh <= 0 || d.Last <= ldecHigh) && (ldecLow <= 0 || d.Last >= ldecLow)).OrderByDescending(pobjOrder).Take(lintTop > 0 ? lintTop : int.MaxValue))
             {
                 Dictionary<string, string> lobjContract = lobjDay.Contract, lobjRow = Store.NewRow();
-                string[] larrValues = { EXCHANGE_NAMES[(int)Number(lobjContract["Exchange"]) % EXCHANGE_NAMES.Length], MARKET_NAMES[(int)Number(lobjContract["Market"]) % MARKET_NAMES.Length], lobjContract["Token"], lobjContract["Symbol"], lobjContract["Series"], lobjContract["InstrumentName"], Text(lobjDay.Last),
-                    Text(lobjDay.Open), Text(lobjDay.High), Text(lobjDay.Low), Text(lobjDay.Close), Text(decimal.Round(lobjDay.Change, 2)), Text(lobjDay.Volume), Text(lobjDay.Value) };
+                string[] larrValues = { EXCHANGE_NAMES[(int)Number(lobjContract["Exchange"]) % EXCHANGE_NAMES.Length], MARKET_NAMES[(int)Number(lobjContract["Market"]) % MARKET_NAMES.Length], lobjContract["Token"], lobjContract["Symbol"], lobjContract["Series"], lobjContract["InstrumentName"], PriceText(lobjDay.Last, lobjContract["Market"]),
+                    PriceText(lobjDay.Open, lobjContract["Market"]), PriceText(lobjDay.High, lobjContract["Market"]), PriceText(lobjDay.Low, lobjContract["Market"]), PriceText(lobjDay.Close, lobjContract["Market"]), Text(decimal.Round(lobjDay.Change, 2)), Text(lobjDay.Volume), Text(lobjDay.Value) };
                 for (int lintField = 0; lintField < PRICE_FIELDS.Length; lintField++) lobjRow[larrFields[lintField]] = larrValues[lintField];
                 lobjRows.Add(lobjRow);
             }

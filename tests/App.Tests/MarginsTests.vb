@@ -17,6 +17,8 @@ Public Class MarginsTests
     ''' Refresh for a client asks for the summary (MPDETAILS N) and puts its figures on the labels:
     ''' buy intraday trades in field 3, margin used in 11, margin available in 23, MTM in 25. The
     ''' server stand-in's dealer1 bought only on earlier days: none of it is intraday, all of it is used.
+    ''' An open long uses its exact value: trader1's NSE USDINR (lot 1000) bought at 83.2650, 83.2750
+    ''' and 83.2750 and sold at 83.25 adds its bought less its sold value.
     ''' </summary>
     <Fact>
     Public Sub TheLimitsSummaryShowsTheFiguresOfItsClient()
@@ -38,11 +40,26 @@ Public Class MarginsTests
             Click(lobjForm, "btnRefresh_Click")
             Assert.Equal({"0", "634000"}, {"lblBuyIntraDayTradesDisplay", "lblMarginUsedDisplay"}.Select(Function(n) lobjForm.Controls.Find(n, True)(0).Text).ToArray)
         End Using
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+        Using lobjForm As New frmLimitsSummary
+            lobjForm.Show()
+            CType(lobjForm.Controls.Find("ctlBackOfficeId", True)(0), LoginBackOfficeIdControl.BackOffice).SetTxtBackOfficeId = "CLIENT1"
+            Dim Used As Func(Of Decimal) = Function()
+                                               Click(lobjForm, "btnRefresh_Click")
+                                               Return CDec(lobjForm.Controls.Find("lblMarginUsedDisplay", True)(0).Text)
+                                           End Function
+            Dim ldecBefore As Decimal = Used()
+            For Each larrOrder As String() In {({"1", "83.2650"}), ({"1", "83.2750"}), ({"1", "83.2750"}), ({"2", "83.25"})}
+                DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420001", "2", "4", larrOrder(0), "1", larrOrder(1), "", ""})
+            Next
+            Assert.Equal(83265D + 83275 + 83275 - 83250, Used() - ldecBefore)
+        End Using
     End Sub
 
     ''' <summary>
     ''' The net position's totals come from the server's closing record, labelled Total in its
-    ''' second field: buy and sell value, and the net value of the two.
+    ''' second field: buy and sell value, and the net value of the two. A currency's C/F Av Pr and
+    ''' CMP on the server stand-in keep their fourth decimal.
     ''' </summary>
     <Fact>
     Public Sub TheNetPositionShowsTheTotalsOfTheServersClosingRecord()
@@ -59,6 +76,17 @@ Public Class MarginsTests
                 lobjPositions.Show()
                 Assert.Null(AdminTests.MessageOf(Sub() lobjPositions.RefreshForm(POSITIONS, "")))
                 Assert.Equal("Net Value =30,910.00", CType(GetType(frmListNetPosition).GetProperty("sbpNetValue", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(lobjPositions), ToolStripItem).Text)
+                ' The server stand-in's answer, as Refresh asks it: trader1's NSE USDINR (lot 1000) bought at
+                ' 83.2650 and 83.2750 and sold at 83.2475, its average and its CMP to their fourth decimal.
+                BrokerStandIn.LogIn("trader1")
+                For Each larrOrder As String() In {({"1", "83.2650"}), ({"1", "83.2750"}), ({"2", "83.2475"})}
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420001", "2", "4", larrOrder(0), "1", larrOrder(1), "", ""})
+                Next
+                Assert.Null(AdminTests.MessageOf(Sub() lobjPositions.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}), "")))
+                Dim lobjList As InheritedList.InheritedVirtualListfast = lobjPositions.ctlInheritedList
+                Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Token")) = "420001" AndAlso lobjList.GetItemAt(i, lobjList.GetColumnIndex("Client")) = "CLIENT1")
+                Dim Cell As Func(Of String, Decimal) = Function(pstrColumn) CDec(lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex(pstrColumn)))
+                Assert.Equal({Math.Round((Cell("B. Val") - Cell("S. Val")) / Cell("C/F Qty") / 1000, 4), 83.2475D}, {Cell("C/F Av Pr"), Cell("CMP")})
             End Sub)
         End Using
     End Sub

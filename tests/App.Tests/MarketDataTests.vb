@@ -144,7 +144,8 @@ Public Class MarketDataTests
     ''' Most Active by Volume, opened by its item on the server stand-in, lists of ZALVITRO's equities
     ''' traded today (ALPHA at 2450, BETA at 810.5, GAMMA at 3980.75) only those whose last price lies
     ''' within the price band it posts: 500 to 1000 is BETA alone. Its volume and value are the sums of
-    ''' the day's trade rows: a buy and a sell of 2 are two trades.
+    ''' the day's trade rows: a buy and a sell of 2 are two trades. A currency's prices are listed to
+    ''' their fourth decimal.
     ''' </summary>
     <Fact>
     Public Sub MostActiveByVolumeSumsTheDaysTradesAndListsOnlyTheScripsWithinItsPriceBand()
@@ -191,6 +192,21 @@ Public Class MarketDataTests
                     Box("tbhigh").Text = "1000"
                     CType(Box("btnFind"), Button).PerformClick()
                     Assert.Equal({"BETA"}, Listed(1))
+                    ' A currency's prices are listed to their fourth decimal: NSE USDINR bought at 83.2750 and sold at 83.2475.
+                    For Each larrOrder As String() In {({"1", "83.2750"}), ({"2", "83.2475"})}
+                        DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420001", "2", "4", larrOrder(0), "1", larrOrder(1), "", ""})
+                    Next
+                    CType(Box("cboExchange"), ComboBox).SelectedIndex = CType(Box("cboExchange"), ComboBox).FindStringExact("NSE")
+                    CType(Box("cboMarket"), ComboBox).SelectedIndex = CType(Box("cboMarket"), ComboBox).FindStringExact("Currency")
+                    Box("tbLow").Text = ""
+                    Box("tbhigh").Text = ""
+                    CType(Box("btnFind"), Button).PerformClick()
+                    Dim ldteFound As Date = Now.AddSeconds(10)
+                    While Not Listed(1).Contains("USDINR") AndAlso Now < ldteFound
+                        Application.DoEvents()
+                    End While
+                    Dim lintUSDINR As Integer = Array.IndexOf(Listed(1), "USDINR")
+                    Assert.Equal({"83.2475", "83.2750", "83.2475"}, {"LastTradePrice", "HighPrice", "LowPrice"}.Select(Function(c) lobjRows.GetItemAt(lintUSDINR, Array.IndexOf(lobjRows.GetColumnHeaders(), "MVO" & c))).ToArray())
                 End Sub)
         End Using
     End Sub
