@@ -17,8 +17,8 @@ Public Class MarginsTests
     ''' Refresh for a client asks for the summary (MPDETAILS N) and puts its figures on the labels:
     ''' buy intraday trades in field 3, margin used in 11, margin available in 23, MTM in 25. The
     ''' server stand-in's dealer1 bought only on earlier days: none of it is intraday, all of it is used.
-    ''' An open long uses its exact value: trader1's NSE USDINR (lot 1000) bought at 83.2650, 83.2750
-    ''' and 83.2750 and sold at 83.25 adds its bought less its sold value.
+    ''' An open long uses its exact value: trader1's NSE USDINR 83.5 CE (lot 1000) bought at 0.4525,
+    ''' 0.4550 and 0.4550 and sold at 0.4500 adds its bought less its sold value.
     ''' </summary>
     <Fact>
     Public Sub TheLimitsSummaryShowsTheFiguresOfItsClient()
@@ -49,10 +49,10 @@ Public Class MarginsTests
                                                Return CDec(lobjForm.Controls.Find("lblMarginUsedDisplay", True)(0).Text)
                                            End Function
             Dim ldecBefore As Decimal = Used()
-            For Each larrOrder As String() In {({"1", "83.2650"}), ({"1", "83.2750"}), ({"1", "83.2750"}), ({"2", "83.25"})}
-                DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420001", "2", "4", larrOrder(0), "1", larrOrder(1), "", ""})
+            For Each larrOrder As String() In {({"1", "0.4525"}), ({"1", "0.4550"}), ({"1", "0.4550"}), ({"2", "0.4500"})}
+                DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420002", "2", "4", larrOrder(0), "1", larrOrder(1), "", ""})
             Next
-            Assert.Equal(83265D + 83275 + 83275 - 83250, Used() - ldecBefore)
+            Assert.Equal(452.5D + 455 + 455 - 450, Used() - ldecBefore)
         End Using
     End Sub
 
@@ -76,17 +76,17 @@ Public Class MarginsTests
                 lobjPositions.Show()
                 Assert.Null(AdminTests.MessageOf(Sub() lobjPositions.RefreshForm(POSITIONS, "")))
                 Assert.Equal("Net Value =30,910.00", CType(GetType(frmListNetPosition).GetProperty("sbpNetValue", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(lobjPositions), ToolStripItem).Text)
-                ' The server stand-in's answer, as Refresh asks it: trader1's NSE USDINR (lot 1000) bought at
-                ' 83.2650 and 83.2750 and sold at 83.2475, its average and its CMP to their fourth decimal.
+                ' The server stand-in's answer, as Refresh asks it: trader1's NSE USDINR 83.5 CE (lot 1000) bought
+                ' twice at 0.4525 and sold at 0.4475, its average and its CMP to their fourth decimal.
                 BrokerStandIn.LogIn("trader1")
-                For Each larrOrder As String() In {({"1", "83.2650"}), ({"1", "83.2750"}), ({"2", "83.2475"})}
-                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420001", "2", "4", larrOrder(0), "1", larrOrder(1), "", ""})
+                For Each larrOrder As String() In {({"1", "0.4525"}), ({"1", "0.4525"}), ({"2", "0.4475"})}
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420002", "2", "4", larrOrder(0), "1", larrOrder(1), "", ""})
                 Next
                 Assert.Null(AdminTests.MessageOf(Sub() lobjPositions.RefreshForm(DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("ListNetPosition", {"", ""}, {"", ""}), "")))
                 Dim lobjList As InheritedList.InheritedVirtualListfast = lobjPositions.ctlInheritedList
-                Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Token")) = "420001" AndAlso lobjList.GetItemAt(i, lobjList.GetColumnIndex("Client")) = "CLIENT1")
+                Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Token")) = "420002" AndAlso lobjList.GetItemAt(i, lobjList.GetColumnIndex("Client")) = "CLIENT1")
                 Dim Cell As Func(Of String, Decimal) = Function(pstrColumn) CDec(lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex(pstrColumn)))
-                Assert.Equal({Math.Round((Cell("B. Val") - Cell("S. Val")) / Cell("C/F Qty") / 1000, 4), 83.2475D}, {Cell("C/F Av Pr"), Cell("CMP")})
+                Assert.Equal({Math.Round((Cell("B. Val") - Cell("S. Val")) / Cell("C/F Qty") / 1000, 4), 0.4475D}, {Cell("C/F Av Pr"), Cell("CMP")})
             End Sub)
         End Using
     End Sub

@@ -201,12 +201,12 @@ Public Class MarketDataTests
                     Box("tbLow").Text = ""
                     Box("tbhigh").Text = ""
                     CType(Box("btnFind"), Button).PerformClick()
+                    Dim USDINR As Func(Of String, String) = Function(c) Enumerable.Range(0, lobjRows.GetItemCount()).Where(Function(i) lobjRows.GetItemAt(i, Array.IndexOf(lobjRows.GetColumnHeaders(), "MVOToken")) = "420001").Select(Function(i) lobjRows.GetItemAt(i, Array.IndexOf(lobjRows.GetColumnHeaders(), "MVO" & c))).FirstOrDefault()
                     Dim ldteFound As Date = Now.AddSeconds(10)
-                    While Not Listed(1).Contains("USDINR") AndAlso Now < ldteFound
+                    While USDINR("LastTradePrice") Is Nothing AndAlso Now < ldteFound
                         Application.DoEvents()
                     End While
-                    Dim lintUSDINR As Integer = Array.IndexOf(Listed(1), "USDINR")
-                    Assert.Equal({"83.2475", "83.2750", "83.2475"}, {"LastTradePrice", "HighPrice", "LowPrice"}.Select(Function(c) lobjRows.GetItemAt(lintUSDINR, Array.IndexOf(lobjRows.GetColumnHeaders(), "MVO" & c))).ToArray())
+                    Assert.Equal({"83.2475", "83.2750", "83.2475"}, {"LastTradePrice", "HighPrice", "LowPrice"}.Select(USDINR).ToArray())
                 End Sub)
         End Using
     End Sub
