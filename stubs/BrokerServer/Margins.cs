@@ -184,13 +184,13 @@ namespace BrokerServer
                 lobjRow["Intra/CNC"] = lblnCnc ? "CNC" : "INTRA";
                 lobjRow["Trd No."] = lobjTrade["TRNumber"];
                 lobjRow[lblnBuy ? "B. Qty" : "S. Qty."] = Text(ldecQty);
-                lobjRow[lblnBuy ? "Av B. Pr" : "Av S. Pr"] = Text(ldecPrice);
+                lobjRow[lblnBuy ? "Av B. Pr" : "Av S. Pr"] = PriceText(ldecPrice, lobjTrade["TRMarket"]);
                 lobjRow[lblnBuy ? "Buy Value" : "Sell Value"] = Text(ldecQty * ldecUnits * ldecPrice);
                 lobjRow[lblnBuy ? "S. Qty." : "B. Qty"] = lobjRow[lblnBuy ? "Sell Value" : "Buy Value"] = "0";
                 lobjRow["Day Net Qty"] = lobjRow["C/F Qty"] = Text(ldecNet);
-                lobjRow["Day Net Av Pr"] = lobjRow["C/F Av Pr"] = Text(ldecPrice);
+                lobjRow["Day Net Av Pr"] = lobjRow["C/F Av Pr"] = PriceText(ldecPrice, lobjTrade["TRMarket"]);
                 lobjRow["Day Net Value"] = lobjRow["C/F Val"] = Text(ldecNet * ldecUnits * ldecPrice);
-                lobjRow["CMP"] = Text(ldecLast);
+                lobjRow["CMP"] = PriceText(ldecLast, lobjTrade["TRMarket"]);
                 lobjRow["Day M2M"] = lobjRow["M2M"] = Text(ldecM2M);
                 lobjRow["UserId"] = lobjTrade["TRUSID"];
                 lobjRow["Dealer Id"] = Field(mobjStore.Table("User").FirstOrDefault(u => u["USID"] == lobjTrade["TRUSID"]) ?? Store.NewRow(), "USLoginId");

@@ -212,7 +212,8 @@ Public Class MarginsTests
 
     ''' <summary>
     ''' The trade-wise net position lists a row a trade and takes its totals from the closing record,
-    ''' labelled Total in its fourth field.
+    ''' labelled Total in its fourth field. On the server stand-in, a currency trade's average and
+    ''' CMP keep their fourth decimal: trader1's NSE USDINR 83.5 CE bought at 0.4525.
     ''' </summary>
     <Fact>
     Public Sub TheTradeWiseNetPositionShowsTheTotalsOfTheServersClosingRecord()
@@ -230,6 +231,12 @@ Public Class MarginsTests
                 GetType(frmListNetPosition_TradeWise).GetMethod("RefreshForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjPositions, {TRADES, ""})
                 Assert.Equal(2, CType(lobjPositions.Controls.Find("ctlInheritedList_TradeWise", True)(0), InheritedList.InheritedVirtualListfast).GetItemCount)
                 Assert.Equal("Sell Value =9,880.00", CType(GetType(frmListNetPosition_TradeWise).GetProperty("sbpSV", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(lobjPositions), ToolStripItem).Text)
+                BrokerStandIn.LogIn("trader1")
+                DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420002", "2", "4", "1", "1", "0.4525", "", ""})
+                GetType(frmListNetPosition_TradeWise).GetMethod("RefreshForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjPositions, {DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("ListTradeNetPosition", {"", ""}, {"", ""}), ""})
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjPositions.Controls.Find("ctlInheritedList_TradeWise", True)(0), InheritedList.InheritedVirtualListfast)
+                Dim lintRow As Integer = Enumerable.Range(0, lobjList.GetItemCount).Last(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("Token")) = "420002")
+                Assert.Equal({0.4525D, 0.4525D}, {"C/F Av Pr", "CMP"}.Select(Function(c) CDec(lobjList.GetItemAt(lintRow, lobjList.GetColumnIndex(c)))).ToArray)
             Finally
                 modMDI.gfrmMDIMain = Nothing
             End Try
