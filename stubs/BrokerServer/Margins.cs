@@ -250,7 +250,8 @@ namespace BrokerServer
         /// ListMarginPositionNew: the client's deposits (header with their count, names, types,
         /// lengths, positions, a row each: key flags "YY" and key "back office id^login id" in
         /// fields 1 and 2), then the margin list in the same layout, one row per open position
-        /// keyed "back office id^login id^" (the screen drops the last character of the key).
+        /// keyed "back office id^login id^" (the screen drops the last character of the key), its
+        /// margin the position's value (B. Val less S. Val), as Used counts it.
         /// </summary>
         string MarginPositions(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
@@ -277,7 +278,7 @@ namespace BrokerServer
                 Dictionary<string, string> lobjRow = Store.NewRow();
                 lobjRow["Key"] = lstrKey + "^";
                 foreach (string lstrField in new[] { "EXCH", "MKT", "Symbol", "Series", "C/F Qty", "C/F Av Pr", "CMP", "M2M" }) lobjRow[lstrField] = lobjPosition[lstrField];
-                lobjRow["Margin"] = Text(Math.Abs(Number(lobjPosition["C/F Qty"])) * Units(Contract(lobjPosition["Token"], lobjPosition["EXCH"])) * Number(lobjPosition["C/F Av Pr"]));
+                lobjRow["Margin"] = Text(Math.Abs(Number(lobjPosition["B. Val"]) - Number(lobjPosition["S. Val"])));
                 lobjMargins.Add(lobjRow);
             }
             return BrokerServer.Answer.Table("", new[] { "Account", "Identifier", "Key", "Exchange", "Market", "Deposit", "Margin Used", "Free Balance" }, lobjDeposits)
