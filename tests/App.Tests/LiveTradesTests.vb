@@ -153,7 +153,6 @@ Public Class LiveTradesTests
     <Fact>
     Public Sub ASelfUsersTradeIsListedInItsNetPosition()
         WithSelfTradeStream(Sub(lobjMDI)
-                                modMDI.gblnRefreshMTM = True
                                 Try
                                     IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, CStr(modMDI.gobjUtilityLoginDetails.UserId)))
                                     lobjMDI.OpenScreen("frmListNetPosition")
@@ -175,6 +174,8 @@ Public Class LiveTradesTests
                                     Assert.Equal({"Tot. Recs. =" & lobjList.GetItemCount, "Buy Qty =" & ldblBought}, {lobjStrip.Items("sbarTotal").Text, lobjStrip.Items("sbpBQ").Text})
                                     Dim NetMTMPL As Func(Of String) = Function() "Net MTM+PL = " & FormatNumber(Enumerable.Range(0, lobjList.GetItemCount).Sum(Function(i) CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("M2M"))) + CDbl(lobjList.GetItemAt(i, lobjList.GetColumnIndex("P/L")))), 2)
                                     Assert.Equal(NetMTMPL(), lobjStrip.Items("sbpNetMTM").Text)
+                                    ' Turned on only now: on at a refresh, the list would ask the server's feed for ALPHA's depth, whose moves could come before the lines above are read.
+                                    modMDI.gblnRefreshMTM = True
                                     GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"60|09:15:31|1|1|500325||500325|1200|2475.00" & New String("|"c, 48)})
                                     OFSTests.WaitFor(Function() Cell("CMP") = 2475)
                                     Application.DoEvents()
