@@ -13,43 +13,35 @@ Imports Xunit
 Public Class MarketScreensTests
 
     ''' <summary>
-    ''' A listener of the test stands for the broker's broadcast server: an NSE future is asked for
-    ''' on that connection, and the market watch line it answers prices the scrip.
+    ''' The broker's broadcast server (the stand-in, at its HTTP port + 1 as the README's ports file
+    ''' sets it) is asked for the NSE ALPHA future on that connection after trader1's sell of it under
+    ''' its last price has traded: the market watch line it answers prices the scrip, with its best
+    ''' offer as the buy price and the previous close (the seed's 2450), not the fill's price.
     ''' </summary>
     <Fact>
     Public Sub APriceLineOfTheBroadcastServerPricesTheScripAskedForOnIt()
-        LoginTests.LogIn()
-        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
-        lobjListener.Start()
-        modMDI.gstrBroadcastServerIP = "127.0.0.1:" & CType(lobjListener.LocalEndpoint, IPEndPoint).Port
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper(BrokerStandIn.LogIn("trader1")))
+        modMDI.gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance
+        Assert.Contains("Traded", modMDI.gobjGetDataForStocks.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "2", "2", "250", "2440", "", ""}))
+        Dim larrServer() As String = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.SERVER.Split(":"c)
+        modMDI.gstrBroadcastServerIP = larrServer(0) & ":" & (CInt(larrServer(1)) + 1)
         Try
             Using lobjMDI As New frmMDI
-                Dim lobjAccept As Threading.Tasks.Task(Of TcpClient) = lobjListener.AcceptTcpClientAsync()
                 GetType(frmMDI).GetMethod("StartTradeStream", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
-                Assert.True(lobjAccept.Wait(5000))
-                Using lobjServer As TcpClient = lobjAccept.Result
-                    lobjServer.ReceiveTimeout = 5000
-                    Dim lobjReader As New StreamReader(lobjServer.GetStream())
-                    Assert.Equal("HeartBeat|7|abc123", lobjReader.ReadLine())
-                    ' As a market watch opens its scrips.
-                    modMDI.SendMessagesOverSocket("OPEN|7|abc123|5|500325^2^2")
-                    Assert.Equal("OPEN|7|abc123|5|500325^2^2", lobjReader.ReadLine())
-                    Dim lstrLine As String = "61|09:15:30|2|2|500325||500325|1200|2449.10|-|0.90|0.04|10|9:15:29|2449.50|300|2449.05|900|200|2449.15|800|2450.00" & New String("|"c, 14)
-                    Dim lbytLine() As Byte = Encoding.ASCII.GetBytes(lstrLine & vbLf)
-                    lobjServer.GetStream().Write(lbytLine, 0, lbytLine.Length)
-
-                    Dim ldteGiveUp As Date = Now.AddSeconds(5)
-                    While lobjMDI.GetLTPFromHash("500325", "2", "2") <> 2449.1 AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                    End While
-                    Assert.Equal(2449.1, lobjMDI.GetLTPFromHash("500325", "2", "2"))
-                    Assert.Equal("2449.15", lobjMDI.GetCurrentlySelectedScriptPrice("500325^2^2", Constants.General.BUY_VALUE))
-                End Using
+                ' As a market watch opens its scrips.
+                modMDI.SendMessagesOverSocket("OPEN|" & modMDI.gobjUtilityLoginDetails.UserId & "|" & Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance.LoginKeyValue & "|5|500325^2^2")
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While lobjMDI.GetLTPFromHash("500325", "2", "2") = 0 AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Dim ldblLast As Double = lobjMDI.GetLTPFromHash("500325", "2", "2")
+                Assert.NotEqual(0.0, ldblLast)
+                Assert.Equal(Math.Round(ldblLast + 0.05, 2), CDbl(lobjMDI.GetCurrentlySelectedScriptPrice("500325^2^2", Constants.General.BUY_VALUE)))
+                Assert.Equal(2450.0, lobjMDI.GetClosePriceFromHash("500325", "2", "2"))
             End Using
         Finally
             If modMDI.gobjReceiveSocket IsNot Nothing Then modMDI.gobjReceiveSocket.Disconnect()
             modMDI.gobjReceiveSocket = Nothing
-            lobjListener.Stop()
         End Try
     End Sub
 
