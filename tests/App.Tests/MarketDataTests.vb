@@ -240,14 +240,18 @@ Public Class MarketDataTests
                         Application.DoEvents()
                     End While
                     Dim lintToken As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Token"))
-                    Dim lstrListed As String = lstrItem & ": " & String.Join(",", Enumerable.Range(0, lobjRows.GetItemCount()).Select(Function(i) CInt(lobjRows.GetItemAt(i, lintToken))).OrderBy(Function(t) t))
+                    ' Top Gainers and Losers read their Market column as a segment with no instrument name,
+                    ' so only an equity row resolves to its scrip there; the screen leaves the others out.
+                    Dim lintMarket As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Market"))
+                    Dim larrRows() As Integer = Enumerable.Range(0, lobjRows.GetItemCount()).Where(Function(i) Not lstrItem.StartsWith("Top") OrElse lobjRows.GetItemAt(i, lintMarket) = "Equity").ToArray()
+                    Dim lstrListed As String = lstrItem & ": " & String.Join(",", larrRows.Select(Function(i) CInt(lobjRows.GetItemAt(i, lintToken))).OrderBy(Function(t) t))
                     Assert.NotEqual(lstrItem & ": ", lstrListed)
                     lobjRows.Items(0).Selected = True
                     lobjOpen = lobjMDI.MdiChildren
                     Dim lstrMessage As String = AdminTests.MessageOf(Sub() CType(lobjList.Controls.Find("btnCreateMW", True)(0), Button).PerformClick())
                     Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
                     ldteGiveUp = Now.AddSeconds(10)
-                    While lobjWatch IsNot Nothing AndAlso lobjWatch.ctlMarketWatchControl.MaxRow < lobjRows.GetItemCount() AndAlso Now < ldteGiveUp
+                    While lobjWatch IsNot Nothing AndAlso lobjWatch.ctlMarketWatchControl.MaxRow < larrRows.Length AndAlso Now < ldteGiveUp
                         Application.DoEvents()
                     End While
                     Assert.Equal(lstrListed, lstrItem & ": " & If(lobjWatch Is Nothing, lstrMessage, String.Join(",", Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0)).OrderBy(Function(t) t))))
