@@ -617,9 +617,14 @@ Public Class frmMDI
     ''' else in the active market watch, when it is of one of the markets given: a debt scrip in the
     ''' debt panel, the others in the floating order window, as My Stocks opens its orders. Otherwise
     ''' an empty order of the first market given, cash for equity and derivatives for the rest, on the
-    ''' default exchange chosen in the menu, else the segment's own.
+    ''' exchange given (the commodity items name theirs), else the default exchange chosen in the
+    ''' menu, else the segment's own.
     ''' </summary>
     Private Sub OpenOrderWindow(ByVal pintBuySell As Integer, ByVal ParamArray pintMarkets() As Integer)
+        OpenOrderWindow(pintBuySell, "", pintMarkets)
+    End Sub
+
+    Private Sub OpenOrderWindow(ByVal pintBuySell As Integer, ByVal pstrExchange As String, ByVal ParamArray pintMarkets() As Integer)
         Dim lstrKey As String = GetSelectedScripKey()
         Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(If(lstrKey, ""), pintBuySell, 0)
         If lobjOrders.Count = 0 OrElse Array.IndexOf(pintMarkets, CType(lobjOrders(0), OrderEntry.OrderInfo).MarketID) < 0 Then
@@ -627,7 +632,7 @@ Public Class frmMDI
             If pintMarkets(0) = MKT_EQUITY_VALUE Then
                 lobjOrder = New OrderEntry.CashOrderInfo With {.Exchange = If(gstrDefaultExchange <> "", gstrDefaultExchange, gstrCMExchange)}
             Else
-                lobjOrder = New OrderEntry.DerivativesOrderInfo With {.Exchange = If(gstrDefaultExchange <> "", gstrDefaultExchange, gstrFNOExchange)}
+                lobjOrder = New OrderEntry.DerivativesOrderInfo With {.Exchange = If(pstrExchange <> "", pstrExchange, If(gstrDefaultExchange <> "", gstrDefaultExchange, gstrFNOExchange))}
             End If
             lobjOrder.Market = CStr(pintMarkets(0))
             lobjOrder.BuySellIndicator = If(pintBuySell = SELL_VALUE, SELL, BUY)
@@ -1264,19 +1269,19 @@ Public Class frmMDI
     End Sub
 
     Private Sub mnu_BuyOrderNMCE_Clicked()
-        CommoditiesBuyOrder(Nothing)
+        OpenOrderWindow(BUY_VALUE, EX_NMCE, MKT_COMMODITIES_VALUE)
     End Sub
 
     Private Sub mnu_SellOrderNMCE_Clicked()
-        CommoditiesSellOrder(Nothing)
+        OpenOrderWindow(SELL_VALUE, EX_NMCE, MKT_COMMODITIES_VALUE)
     End Sub
 
     Private Sub mnu_BuyOrderMCX_Clicked()
-        CommoditiesBuyOrder(Nothing)
+        OpenOrderWindow(BUY_VALUE, EX_MCX, MKT_COMMODITIES_VALUE)
     End Sub
 
     Private Sub mnu_SellOrderMCX_Clicked()
-        CommoditiesSellOrder(Nothing)
+        OpenOrderWindow(SELL_VALUE, EX_MCX, MKT_COMMODITIES_VALUE)
     End Sub
 
     Private Sub mnu_SpreadOrder_Clicked()

@@ -365,7 +365,10 @@ Public Class OrderEntryTests
         End Using
     End Sub
 
-    ''' <summary>The NCDEX, NMCE and MCX contracts items open the contract screens of their exchanges.</summary>
+    ''' <summary>
+    ''' The NCDEX, NMCE and MCX contracts items open the contract screens of their exchanges; with no
+    ''' scrip selected, Buy Order MCX and Sell Order NMCE open an order on their exchange and side.
+    ''' </summary>
     <Fact>
     Public Sub TheCommodityContractsItemsOpenTheirExchangesContractScreens()
         Using lobjFolder As New RunnerFolder()
@@ -376,7 +379,8 @@ Public Class OrderEntryTests
                     lobjCommand.ExecuteNonQuery()
                 End Using
             End Using
-            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|2^3^3^5|"))
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|2^3^3^5,2^4^3^5,2^5^3^5|"))
+            modMDI.UpdateOrderSettings()
             Using lobjMDI As New frmMDI
                 Try
                     For Each lobjItem As KeyValuePair(Of String, Type) In {New KeyValuePair(Of String, Type)("NCDEX", GetType(Search.frmContractNCDEX)), New KeyValuePair(Of String, Type)("NMCE", GetType(Search.frmContractNMCE)), New KeyValuePair(Of String, Type)("MCX", GetType(Search.frmContractMCX))}
@@ -384,7 +388,13 @@ Public Class OrderEntryTests
                         Assert.Equal(lobjItem.Value, lobjMDI.MdiChildren.Single().GetType())
                         lobjMDI.MdiChildren.Single().Dispose()
                     Next
+                    For Each lobjItem As String() In {({"BuyOrderMCX", "MCX", "Buy"}), ({"SellOrderNMCE", "NMCE", "Sell"})}
+                        GetType(frmMDI).GetMethod("mnu_" & lobjItem(0) & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                        Assert.Equal({lobjItem(1), lobjItem(2)}, {Find(Of Windows.Forms.Control)(modMDI.gfrmFloatingOrder, "cboExchange").Text, Find(Of Windows.Forms.Control)(modMDI.gfrmFloatingOrder, "btnSaveOrder").Text})
+                    Next
                 Finally
+                    If modMDI.gfrmFloatingOrder IsNot Nothing Then modMDI.gfrmFloatingOrder.Dispose()
+                    modMDI.gfrmFloatingOrder = Nothing
                     modMDI.DisConnectSQLLiteMasters()
                 End Try
             End Using
