@@ -2,7 +2,8 @@
 // beside the orders themselves. ValidateTransactionPassword checks the transaction password that
 // the terminal asks for before its first order of a session against the user's own. The baskets
 // (Basket rows, their scrips and weights in BasketScrip rows) are listed, saved and deleted, turned
-// into quantities for an amount at the scrips' last prices, and placed as one order a scrip. A spread
+// into quantities for an amount at the scrips' last prices, and placed as one order a scrip under one
+// reference (PlacedBasket), whose trades and refused lines ListBasketTrades lists. A spread
 // or multi-leg order is placed, and modified, as one order a leg. Each new state of a user's order
 // goes out on the broadcast connection (TradeFeed.cs) as an order stream message (50).
 using System;
@@ -16,9 +17,12 @@ namespace BrokerServer
 {
     public partial class Servlets
     {
-        const string BASKET = "Basket", BASKET_SCRIP = "BasketScrip";
+        const string BASKET = "Basket", BASKET_SCRIP = "BasketScrip", PLACED_BASKET = "PlacedBasket", BASKET_REFUSED = "BasketRefusedLine";
         static readonly string[] BASKET_SCRIP_FIELDS = { "ScripCode", "Symbol", "Weightage" };
         static readonly string[] BASKET_ORDER_FIELDS = { "ScripCode", "Symbol", "Weightage", "Price", "Qty" };
+        static readonly string[] BASKET_SUMMARY_FIELDS = { "ActBasketReferenceNo", "BasketName", "UserId", "AdminUsId", "TradedQty", "TradedValue" };
+        /// <summary>A basket's line as the basket trade detail places it again: the token first.</summary>
+        static readonly string[] BASKET_LINE_FIELDS = { "Token", "Symbol", "Series", "BuySell", "Qty", "Price", "Userid", "LoginId", "ProClient", "DispClientType" };
         /// <summary>Where the terminal's order stream readers take each column of the order book's row.</summary>
         static readonly Dictionary<string, int> ORDER_STREAM_FIELDS = new Dictionary<string, int> { { "OEID", 2 }, { "Exch", 3 }, { "Segment", 4 }, { "OEToken", 5 },
             { "Ex. Order No", 8 }, { "Book", 9 }, { "Qty", 10 }, { "Pending Qty", 11 }, { "OEVolumeFilledToday", 14 }, { "Price", 15 }, { "Pro Cli", 28 }, { "User/Admin", 30 },
@@ -114,9 +118,21 @@ namespace BrokerServer
         /// <summary>
         /// The first scrip comes in the order's own fields, each further one as ScriptInfoN,
         /// Symbol|Series|Qty| |0|Name|; every scrip becomes an order of the same side and client.
+        /// The basket gets a new reference, or keeps the BasketRefNo posted (a residual basket sent
+        /// again, whose refused lines it replaces); its orders keep it, and so do its refused lines.
         /// </summary>
         string PlaceBasket(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
         {
+            string lstrRefNo = pobjParameters["BasketRefNo"] ?? "";
+            if (!mobjStore.Table(PLACED_BASKET).Any(r => r["BasketRefNo"] == lstrRefNo && r["USID"] == pobjUser["USID"]))
+            {
+                Dictionary<string, string> lobjPlaced = Store.NewRow();
+                lstrRefNo = lobjPlaced["BasketRefNo"] = mobjStore.NextId(PLACED_BASKET, "BasketRefNo").ToString(CultureInfo.InvariantCulture);
+                lobjPlaced["USID"] = pobjUser["USID"];
+                lobjPlaced["BasketName"] = pobjParameters["BasketName"] ?? "";
+                mobjStore.Table(PLACED_BASKET).Add(lobjPlaced);
+            }
+            mobjStore.Table(BASKET_REFUSED).RemoveAll(r => r["BasketRefNo"] == lstrRefNo);
             List<string> lobjRefused = new List<string>();
             List<NameValueCollection> lobjOrders = new List<NameValueCollection> { pobjParameters };
             foreach (string lstrName in pobjParameters.AllKeys.Where(n => n != null && n.StartsWith("ScriptInfo", StringComparison.OrdinalIgnoreCase)))
@@ -132,10 +148,66 @@ namespace BrokerServer
             foreach (NameValueCollection lobjOrder in lobjOrders)
             {
                 string lstrAnswer = AddOrder(pobjUser, lobjOrder);
-                if (!lstrAnswer.StartsWith("0|", StringComparison.Ordinal)) lobjRefused.Add(lstrAnswer.Split('|')[1]);
+                if (lstrAnswer.StartsWith("0|", StringComparison.Ordinal)) { mobjStore.Table("Order").Last()["OEBasketRefNo"] = lstrRefNo; continue; }
+                lobjRefused.Add(lstrAnswer.Split('|')[1]);
+                Dictionary<string, string> lobjContract = Contract(lobjOrder["OEToken"], lobjOrder["OEDestination"]);
+                if (lobjContract == null) continue;
+                Dictionary<string, string> lobjLine = Store.NewRow();
+                lobjLine["BasketRefNo"] = lstrRefNo;
+                lobjLine["Token"] = lobjContract["Token"];
+                lobjLine["Symbol"] = lobjContract["Symbol"];
+                lobjLine["Series"] = lobjContract["Series"];
+                lobjLine["BuySell"] = Side(lobjOrder["OEBuySellIndicator"]) == "2" ? "SELL" : "BUY";
+                lobjLine["Qty"] = Text(Number(lobjOrder["OEVolume"]));
+                lobjLine["Userid"] = pobjUser["USID"];
+                string lstrClient = Parameter(lobjOrder, n => n.EndsWith("BackOfficeId", StringComparison.OrdinalIgnoreCase));
+                lobjLine["LoginId"] = string.IsNullOrEmpty(lstrClient) ? Field(pobjUser, "USBackOfficeId") : lstrClient;
+                lobjLine["ProClient"] = lobjOrder["OEProClientIndicator"] ?? "1";
+                lobjLine["DispClientType"] = lobjOrder["OEIntuitionalClient"] ?? "";
+                mobjStore.Table(BASKET_REFUSED).Add(lobjLine);
             }
+            mobjStore.Save();
             if (lobjRefused.Count > 0) return BrokerServer.Answer.Failure(string.Join("; ", lobjRefused));
             return BrokerServer.Answer.Success(lobjOrders.Count + " basket orders placed");
+        }
+
+        /// <summary>
+        /// The user's placed baskets (flag 1): one row each, its reference after the "=" of
+        /// ActBasketReferenceNo, with the quantity and value it traded. Of the basket whose
+        /// BasketRefNo is posted (the text after its "=" when it has one): its trades, one line a
+        /// scrip and side (flag 2), or its refused lines (flag 3).
+        /// </summary>
+        string ListBasketTrades(Dictionary<string, string> pobjUser, NameValueCollection pobjParameters)
+        {
+            List<Dictionary<string, string>> lobjBaskets = mobjStore.Table(PLACED_BASKET).Where(r => r["USID"] == pobjUser["USID"]).ToList();
+            Func<string, List<Dictionary<string, string>>> Trades = pstrRefNo =>
+            {
+                HashSet<string> lobjOrderNumbers = new HashSet<string>(mobjStore.Table("Order").Where(o => Field(o, "OEBasketRefNo") == pstrRefNo && o["OEUSID"] == pobjUser["USID"]).Select(o => o["OEOrderNumber"]));
+                return mobjStore.Table("Trade").Where(t => lobjOrderNumbers.Contains(t["TROrderNumber"])).ToList();
+            };
+            string lstrRefNo = pobjParameters["BasketRefNo"] ?? "";
+            lstrRefNo = lstrRefNo.Substring(lstrRefNo.IndexOf('=') + 1).Trim();
+            switch (pobjParameters["flag"])
+            {
+                case "1":
+                    return BrokerServer.Answer.Table("", BASKET_SUMMARY_FIELDS, lobjBaskets.Select(b => new Dictionary<string, string> {
+                        { "ActBasketReferenceNo", "BasketRefNo=" + b["BasketRefNo"] }, { "BasketName", b["BasketName"] }, { "UserId", b["USID"] }, { "AdminUsId", b["USID"] },
+                        { "TradedQty", Text(Trades(b["BasketRefNo"]).Sum(t => Number(t["TRVolume"]))) }, { "TradedValue", Text(Trades(b["BasketRefNo"]).Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]))) } }));
+                case "2":
+                    if (!lobjBaskets.Any(b => b["BasketRefNo"] == lstrRefNo)) break;
+                    return BrokerServer.Answer.Table("", BASKET_LINE_FIELDS, Trades(lstrRefNo).GroupBy(t => t["TRToken"] + "^" + t["TRBuySellIndicator"]).Select(g =>
+                    {
+                        Dictionary<string, string> lobjOrder = mobjStore.Table("Order").First(o => o["OEOrderNumber"] == g.First()["TROrderNumber"]);
+                        decimal ldecQty = g.Sum(t => Number(t["TRVolume"]));
+                        return new Dictionary<string, string> { { "Token", g.First()["TRToken"] }, { "Symbol", g.First()["TRSymbol"] }, { "Series", g.First()["TRSeries"] },
+                            { "BuySell", g.First()["TRBuySellIndicator"] == "2" ? "SELL" : "BUY" }, { "Qty", Text(ldecQty) }, { "Price", Text(g.Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"])) / ldecQty) },
+                            { "Userid", lobjOrder["OEUSID"] }, { "LoginId", lobjOrder["OEUSBackOfficeId"] }, { "ProClient", lobjOrder["OEProClientIndicator"] }, { "DispClientType", Field(lobjOrder, "OEIntuitionalClient") } };
+                    }));
+                case "3":
+                    if (!lobjBaskets.Any(b => b["BasketRefNo"] == lstrRefNo)) break;
+                    return BrokerServer.Answer.Table("", BASKET_LINE_FIELDS, mobjStore.Table(BASKET_REFUSED).Where(r => r["BasketRefNo"] == lstrRefNo));
+            }
+            return BrokerServer.Answer.Failure("Basket " + lstrRefNo + " not found");
         }
 
         /// <summary>

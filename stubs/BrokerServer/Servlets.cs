@@ -54,6 +54,7 @@ namespace BrokerServer
                     case "validatetransactionpassword": return ValidateTransactionPassword(lobjUser, pobjParameters);
                     case "listbasket": case "listbasketdetails": case "addeditbasketdetails": case "deletebasket": case "listbasketorderdetail": case "addbasketorder":
                         return Basket(pstrServlet, lobjUser, pobjParameters);
+                    case "listbaskettrades": return ListBasketTrades(lobjUser, pobjParameters);
                     case "addorder" when pobjParameters["OEMarket"] == OFS_MARKET: return AddOFSBid(lobjUser, pobjParameters);
                     case "addorder" when pobjParameters["OESeries"] == "*M": return AddStarMFOrder(lobjUser, pobjParameters);
                     case "addorder": return AddOrder(lobjUser, pobjParameters);

@@ -187,6 +187,76 @@ Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
+    ''' A basket placed as Place Basket sends it, on the server stand-in, its ALPHA line taking what
+    ''' is left of trader1's limit so that its GAMMA line is refused: Get Summary lists it with its
+    ''' traded quantity; Square Off Basket lists its trade and sells it; Execute Residual Basket
+    ''' then lists the refused line and places it under the basket, which has then traded both lines.
+    ''' </summary>
+    <Fact>
+    Public Sub APlacedBasketIsSummedSquaredOffAndItsRefusedLineExecutedAsItsResidual()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
+            Dim lobjTimer As New Windows.Forms.Timer With {.Interval = 50}
+            Try
+                BrokerStandIn.LogIn("trader1")
+                AdminTests.DownloadStandInsMasters()
+                LoginTests.StartAs(lobjMDI, "trader1")
+                ' The limit left, from the refusal of an order far above it.
+                Dim lstrRefused As String = modMDI.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"532540", "1", "1", "100000", "0", "", ""})
+                Dim lintAlpha As Integer = CInt(Math.Floor(CDec(lstrRefused.Split("|"c)(1).Substring(lstrRefused.Split("|"c)(1).LastIndexOf(" "c) + 1)) / 2450D))
+                Dim lobjBasket As New Dictionary(Of String, BasketOrderInfo)
+                For Each lobjLine As Object() In {New Object() {500325L, lintAlpha}, New Object() {532540L, 1}}
+                    lobjBasket(CStr(lobjLine(0))) = New BasketOrderInfo With {.lintQty = lobjLine(1), .lobjIScript = modMDI.gobjUtilityScript.GetScriptByToken(1, lobjLine(0), 1, True)}
+                Next
+                GetType(frmMDI).GetMethod("mnu_PlaceBasketOrder_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                Dim lobjPlace As frmAddBasketOrders = lobjMDI.MdiChildren.OfType(Of frmAddBasketOrders).Single
+                Find(Of Windows.Forms.ComboBox)(lobjPlace, "cboBuySell").Text = "BUY"
+                Dim lstrValues() As String = lobjPlace.GetValuesContract(lobjBasket, 1)
+                lstrValues(frmAddBasketOrders.FNOBuySellParameters.BasketName) = "Limit basket"
+                Assert.Contains("exceeds the available limit", modMDI.GetDataFromServer("AddBasketOrder", lobjPlace.GetNamesContract(2, 1), lstrValues))
+                Dim lobjSummary As InheritedList.InheritedVirtualListfast = Find(Of InheritedList.InheritedVirtualListfast)(lobjPlace, "lsvTrades")
+                ' Get Summary's row of the basket named, once listed.
+                Dim Summary As Func(Of String, Integer) = Function(pstrName)
+                                                              lobjSummary.ClearObjects()
+                                                              Find(Of Windows.Forms.Button)(lobjPlace, "btnGetSummary").PerformClick()
+                                                              OFSTests.WaitFor(Function() lobjSummary.GetItemCount > 0)
+                                                              Return Enumerable.Range(0, lobjSummary.GetItemCount).Last(Function(i) lobjSummary.GetItemAt(i, lobjSummary.GetColumnIndex("BasketName")) = pstrName)
+                                                          End Function
+                Dim Traded As Func(Of String, String) = Function(pstrName) lobjSummary.GetItemAt(Summary(pstrName), lobjSummary.GetColumnIndex("TradedQty"))
+                Assert.Equal(CStr(lintAlpha), Traded("Limit basket"))
+                ' The detail screen, once listed, places its lines; Yes and OK to its messages.
+                Dim lobjListed As New List(Of String)
+                AddHandler lobjTimer.Tick, Sub()
+                                               Dim lobjDialog As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.Modal)
+                                               Dim lobjDetail As frmBasketTradeDetail = TryCast(lobjDialog, frmBasketTradeDetail)
+                                               If lobjDetail Is Nothing AndAlso lobjDialog IsNot Nothing Then
+                                                   StartTests.Buttons(lobjDialog).First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick()
+                                               ElseIf lobjDetail IsNot Nothing AndAlso lobjDetail.lsvTradeDetails.GetItemCount > 0 AndAlso lobjDetail.Tag Is Nothing Then
+                                                   lobjDetail.Tag = "Placed"
+                                                   lobjListed.Add(String.Join(" ", {"Symbol", "BuySell", "Qty"}.Select(Function(c) lobjDetail.lsvTradeDetails.GetItemAt(0, lobjDetail.lsvTradeDetails.GetColumnIndex(c)))))
+                                                   lobjDetail.BeginInvoke(New System.Action(Sub() Find(Of Windows.Forms.Button)(lobjDetail, "btnSquareOff").PerformClick()))
+                                               End If
+                                           End Sub
+                lobjTimer.Start()
+                For Each lstrButton As String In {"btnSquareOff", "btnResidualBasket"}
+                    lobjSummary.CheckObject(lobjSummary.GetModelObject(Summary("Limit basket")))
+                    Find(Of Windows.Forms.Button)(lobjPlace, lstrButton).PerformClick()
+                Next
+                Assert.Equal({"ALPHA BUY " & lintAlpha, "GAMMA BUY 1"}, lobjListed)
+                ' The square off is a basket of its own that sold the ALPHA line; the residual traded under the first.
+                Assert.Equal(CStr(lintAlpha), Traded(""))
+                Assert.Equal(CStr(lintAlpha + 1), Traded("Limit basket"))
+            Finally
+                lobjTimer.Stop()
+                For Each lobjChild As Windows.Forms.Form In lobjMDI.MdiChildren
+                    lobjChild.Dispose()
+                Next
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The order window of a trader whose session has the exchanges and markets given
     ''' (CategoryExchgMkt), on a masters database of the rows given, with the symbol boxes open
     ''' for typing (the user setting) and the order settings loaded, as after the login.
