@@ -57,7 +57,8 @@ namespace BrokerServer
         /// delivery trades, outstanding intraday and delivery buy, intraday and delivery sell,
         /// margin used, gross exposure total, of trades, of orders, intraday and delivery turnover
         /// total, of trades, of orders, realised and unrealised MTM, margin available and unused,
-        /// MTM. Otherwise the limits list.
+        /// MTM, of the trades, pending orders and positions of the posted exchange and market (MPEXID,
+        /// MPMarketID; blank or "0" is all). Otherwise the limits list.
         /// </summary>
         string LimitsSummary(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
@@ -65,25 +66,26 @@ namespace BrokerServer
             if (lstrClient.Length == 0 || pobjParameters["MPDETAILS"] != "N") return Limits(pobjUser, pblnAdmin);
             Dictionary<string, string> lobjOwner = mobjStore.Table("User").FirstOrDefault(u => string.Equals(Field(u, "USBackOfficeId"), lstrClient, StringComparison.OrdinalIgnoreCase));
             if (lobjOwner == null || (!pblnAdmin && lobjOwner != pobjUser)) return BrokerServer.Answer.Failure("Client " + lstrClient + " not found");
-            string lstrUser = lobjOwner["USID"];
+            string lstrUser = lobjOwner["USID"], lstrExchange = pobjParameters["MPEXID"] ?? "", lstrMarket = pobjParameters["MPMarketID"] ?? "";
+            Func<string, string, bool> lobjIn = (e, m) => (lstrExchange == "" || lstrExchange == "0" || e == lstrExchange) && (lstrMarket == "" || lstrMarket == "0" || m == lstrMarket);
             decimal[] larrTraded = new decimal[4], larrPending = new decimal[4];
-            foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => t["TRUSID"] == lstrUser))
+            foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => t["TRUSID"] == lstrUser && lobjIn(t["TRSource"], t["TRMarket"])))
             {
                 decimal ldecCnc = Number(Field(lobjTrade, "TRCNCVolume")), ldecPrice = Number(lobjTrade["TRPrice"]) * Units(Contract(lobjTrade["TRToken"], lobjTrade["TRSource"]));
                 int lintSide = lobjTrade["TRBuySellIndicator"] == "1" ? 0 : 2;
                 if (!BroughtForward(lobjTrade)) larrTraded[lintSide] += (Number(lobjTrade["TRVolume"]) - ldecCnc) * ldecPrice;
                 larrTraded[lintSide + 1] += ldecCnc * ldecPrice;
             }
-            foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order").Where(o => o["OEUSID"] == lstrUser && o["OEStatus"] == PENDING))
+            foreach (Dictionary<string, string> lobjOrder in mobjStore.Table("Order").Where(o => o["OEUSID"] == lstrUser && o["OEStatus"] == PENDING && lobjIn(o["OESource"], Field(o, "OEMarket"))))
             {
                 decimal ldecPrice = Number(lobjOrder["OEPrice"]);
                 if (ldecPrice == 0) ldecPrice = Number(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])["LastPrice"]);
                 larrPending[lobjOrder["OEBuySellIndicator"] == "1" ? 0 : 2] += Number(lobjOrder["OEVolumeRemaining"]) * Units(Contract(lobjOrder["OEToken"], lobjOrder["OESource"])) * ldecPrice;
             }
-            List<Dictionary<string, string>> lobjPositions = PositionRows(lstrUser);
+            List<Dictionary<string, string>> lobjPositions = PositionRows(lstrUser).Where(p => lobjIn(p["EXCH"], p["MKT"])).ToList();
             decimal ldecExposureTrades = lobjPositions.Sum(p => Math.Abs(Number(p["C/F Qty"])) * Units(Contract(p["Token"], p["EXCH"])) * Number(p["CMP"])), ldecExposureOrders = larrPending.Sum();
             decimal ldecRealised = lobjPositions.Sum(p => Number(p["P/L"])), ldecUnrealised = lobjPositions.Sum(p => Number(p["M2M"]));
-            decimal ldecUsed = Used(lstrUser, null), ldecLimit = LimitOf(mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == lstrUser) ?? Store.NewRow());
+            decimal ldecUsed = Used(lstrUser, null, lstrExchange, lstrMarket), ldecLimit = LimitOf(mobjStore.Table("RightLimit").FirstOrDefault(r => Field(r, "RLUSID") == lstrUser) ?? Store.NewRow());
             decimal[] larrFigures = {
                 larrTraded[0], larrTraded[1], larrTraded[2], larrTraded[3], larrPending[0], larrPending[1], larrPending[2], larrPending[3], ldecUsed,
                 ldecExposureTrades + ldecExposureOrders, ldecExposureTrades, ldecExposureOrders,

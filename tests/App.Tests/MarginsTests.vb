@@ -18,7 +18,9 @@ Public Class MarginsTests
     ''' buy intraday trades in field 3, margin used in 11, margin available in 23, MTM in 25. The
     ''' server stand-in's dealer1 bought only on earlier days: none of it is intraday, all of it is used.
     ''' An open long uses its exact value: trader1's NSE USDINR 83.5 CE (lot 1000) bought at 0.4525,
-    ''' 0.4550 and 0.4550 and sold at 0.4500 adds its bought less its sold value.
+    ''' 0.4550 and 0.4550 and sold at 0.4500 adds its bought less its sold value, with Exchange ALL and
+    ''' with NSE / Currency, where a buy and a sell at market of NSE EPSILON (equity) and of ZALVITRO
+    ''' USDINR add nothing.
     ''' </summary>
     <Fact>
     Public Sub TheLimitsSummaryShowsTheFiguresOfItsClient()
@@ -44,15 +46,22 @@ Public Class MarginsTests
         Using lobjForm As New frmLimitsSummary
             lobjForm.Show()
             CType(lobjForm.Controls.Find("ctlBackOfficeId", True)(0), LoginBackOfficeIdControl.BackOffice).SetTxtBackOfficeId = "CLIENT1"
-            Dim Used As Func(Of Decimal) = Function()
-                                               Click(lobjForm, "btnRefresh_Click")
-                                               Return CDec(lobjForm.Controls.Find("lblMarginUsedDisplay", True)(0).Text)
-                                           End Function
-            Dim ldecBefore As Decimal = Used()
-            For Each larrOrder As String() In {({"1", "0.4525"}), ({"1", "0.4550"}), ({"1", "0.4550"}), ({"2", "0.4500"})}
-                DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"420002", "2", "4", larrOrder(0), "1", larrOrder(1), "", ""})
+            ' Buy Intra Day Trades and Margin Used of the exchange and market chosen (the first items are ALL).
+            Dim Figures As Func(Of String, String, Decimal()) = Function(pstrExchange, pstrMarket)
+                                                                   For Each larrChoice As String() In {({"cboExchange", pstrExchange}), ({"cboMarket", pstrMarket})}
+                                                                       Dim lobjBox As ComboBox = CType(lobjForm.Controls.Find(larrChoice(0), True)(0), ComboBox)
+                                                                       lobjBox.SelectedIndex = Math.Max(0, lobjBox.FindStringExact(larrChoice(1)))
+                                                                   Next
+                                                                   Click(lobjForm, "btnRefresh_Click")
+                                                                   Return {"lblBuyIntraDayTradesDisplay", "lblMarginUsedDisplay"}.Select(Function(n) CDec(lobjForm.Controls.Find(n, True)(0).Text)).ToArray
+                                                               End Function
+            Dim larrAll() As Decimal = Figures("", ""), larrCurrency() As Decimal = Figures("NSE", "Currency")
+            For Each larrOrder As String() In {({"420002", "2", "4", "1", "0.4525"}), ({"420002", "2", "4", "1", "0.4550"}), ({"420002", "2", "4", "1", "0.4550"}), ({"420002", "2", "4", "2", "0.4500"}),
+                                                ({"700101", "2", "1", "1", "0"}), ({"700101", "2", "1", "2", "0"}), ({"420003", "1", "4", "1", "0"}), ({"420003", "1", "4", "2", "0"})}
+                DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), larrOrder(1), larrOrder(2), larrOrder(3), "1", larrOrder(4), "", ""})
             Next
-            Assert.Equal(452.5D + 455 + 455 - 450, Used() - ldecBefore)
+            Assert.Equal(452.5D + 455 + 455 - 450, Figures("", "")(1) - larrAll(1))
+            Assert.Equal({452.5D + 455 + 455, 452.5D + 455 + 455 - 450}, Figures("NSE", "Currency").Zip(larrCurrency, Function(a, b) a - b).ToArray)
         End Using
     End Sub
 
