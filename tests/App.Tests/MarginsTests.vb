@@ -16,11 +16,11 @@ Public Class MarginsTests
     ''' <summary>
     ''' Refresh for a client asks for the summary (MPDETAILS N) and puts its figures on the labels:
     ''' buy intraday trades in field 3, margin used in 11, margin available in 23, MTM in 25. The
-    ''' server stand-in's dealer1 bought only on earlier days: none of it is intraday, all of it is used.
-    ''' An open long uses its exact value: trader1's NSE USDINR 83.5 CE (lot 1000) bought at 0.4525,
+    ''' server stand-in's dealer1 bought only on earlier days: with Exchange ALL, none of it is
+    ''' intraday, all of it is used. An open long uses its exact value: trader1's NSE USDINR 83.5 CE (lot 1000) bought at 0.4525,
     ''' 0.4550 and 0.4550 and sold at 0.4500 adds its bought less its sold value, with Exchange ALL and
     ''' with NSE / Currency, where a buy and a sell at market of NSE EPSILON (equity) and of ZALVITRO
-    ''' USDINR add nothing.
+    ''' USDINR 83.5 CE add nothing.
     ''' </summary>
     <Fact>
     Public Sub TheLimitsSummaryShowsTheFiguresOfItsClient()
@@ -39,6 +39,7 @@ Public Class MarginsTests
         Using lobjForm As New frmLimitsSummary
             lobjForm.Show()
             CType(lobjForm.Controls.Find("ctlBackOfficeId", True)(0), LoginBackOfficeIdControl.BackOffice).SetTxtBackOfficeId = "CLIENT3"
+            CType(lobjForm.Controls.Find("cboExchange", True)(0), ComboBox).SelectedIndex = 0
             Click(lobjForm, "btnRefresh_Click")
             Assert.Equal({"0", "634000"}, {"lblBuyIntraDayTradesDisplay", "lblMarginUsedDisplay"}.Select(Function(n) lobjForm.Controls.Find(n, True)(0).Text).ToArray)
         End Using
@@ -57,7 +58,7 @@ Public Class MarginsTests
                                                                End Function
             Dim larrAll() As Decimal = Figures("", ""), larrCurrency() As Decimal = Figures("NSE", "Currency")
             For Each larrOrder As String() In {({"420002", "2", "4", "1", "0.4525"}), ({"420002", "2", "4", "1", "0.4550"}), ({"420002", "2", "4", "1", "0.4550"}), ({"420002", "2", "4", "2", "0.4500"}),
-                                                ({"700101", "2", "1", "1", "0"}), ({"700101", "2", "1", "2", "0"}), ({"420003", "1", "4", "1", "0"}), ({"420003", "1", "4", "2", "0"})}
+                                                ({"700101", "2", "1", "1", "0"}), ({"700101", "2", "1", "2", "0"}), ({"420004", "1", "4", "1", "0"}), ({"420004", "1", "4", "2", "0"})}
                 DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), larrOrder(1), larrOrder(2), larrOrder(3), "1", larrOrder(4), "", ""})
             Next
             Assert.Equal(452.5D + 455 + 455 - 450, Figures("", "")(1) - larrAll(1))
