@@ -635,7 +635,8 @@ Public Class frmAddBasketOrders
             lstrValues(1) = ""
             lstrKeys(2) = "usid"
             lstrValues(2) = gobjUtilityLoginDetails.UserId
-            Dim delReceivedAuth As New ResponseReturned(AddressOf FillBasketTrade)
+            ' The answer comes on the sending thread; it is listed on the window's thread, which paints the list.
+            Dim delReceivedAuth As New ResponseReturned(Sub(pstrResult) BeginInvoke(New ResponseReturned(AddressOf FillBasketTrade), pstrResult))
             lstrResult = GetDataFromServer("ListBasketTrades", lstrKeys, lstrValues, False, delReceivedAuth, False, "")
         Catch ex As Exception
             WriteLog("Error while btnGetTrades_Click : " & ex.Message)

@@ -143,7 +143,8 @@ Public Class frmBasketTradeDetail
 
             lstrFields(3) = "AdminUSID"
             lstrVals(3) = AdminUSID
-            Dim lobjMessageDelegate As New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf FillBasketTradeDetail)
+            ' The answer comes on the sending thread; it is listed on the window's thread, which paints the list.
+            Dim lobjMessageDelegate As New HTTPRequestHelper.HTTPHelper.ResponseReturned(Sub(pstrResult) BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf FillBasketTradeDetail), pstrResult))
             lstrResult = modMDI.GetDataFromServer("ListBasketTrades", lstrFields, lstrVals, False, lobjMessageDelegate, False, "")
         Catch ex As Exception
             Logger.WriteLog("Error while frmBasketTradeDetail_Load : " + ex.Message)
