@@ -67,7 +67,7 @@ namespace BrokerServer
             Dictionary<string, string> lobjOwner = mobjStore.Table("User").FirstOrDefault(u => string.Equals(Field(u, "USBackOfficeId"), lstrClient, StringComparison.OrdinalIgnoreCase));
             if (lobjOwner == null || (!pblnAdmin && lobjOwner != pobjUser)) return BrokerServer.Answer.Failure("Client " + lstrClient + " not found");
             string lstrUser = lobjOwner["USID"], lstrExchange = pobjParameters["MPEXID"] ?? "", lstrMarket = pobjParameters["MPMarketID"] ?? "";
-            Func<string, string, bool> lobjIn = (e, m) => (lstrExchange == "" || lstrExchange == "0" || e == lstrExchange) && (lstrMarket == "" || lstrMarket == "0" || m == lstrMarket);
+            Func<string, string, bool> lobjIn = (e, m) => Chosen(e, lstrExchange) && Chosen(m, lstrMarket);
             decimal[] larrTraded = new decimal[4], larrPending = new decimal[4];
             foreach (Dictionary<string, string> lobjTrade in mobjStore.Table("Trade").Where(t => t["TRUSID"] == lstrUser && lobjIn(t["TRSource"], t["TRMarket"])))
             {

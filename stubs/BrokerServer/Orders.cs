@@ -190,9 +190,9 @@ namespace BrokerServer
             switch (pobjParameters["flag"])
             {
                 case "1":
-                    return BrokerServer.Answer.Table("", BASKET_SUMMARY_FIELDS, lobjBaskets.Select(b => new Dictionary<string, string> {
-                        { "ActBasketReferenceNo", "BasketRefNo=" + b["BasketRefNo"] }, { "BasketName", b["BasketName"] }, { "UserId", b["USID"] }, { "AdminUsId", b["USID"] },
-                        { "TradedQty", Text(Trades(b["BasketRefNo"]).Sum(t => Number(t["TRVolume"]))) }, { "TradedValue", Text(Trades(b["BasketRefNo"]).Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]))) } }));
+                    return BrokerServer.Answer.Table("", BASKET_SUMMARY_FIELDS, lobjBaskets.Select(b => new { Basket = b, Traded = Trades(b["BasketRefNo"]) }).Select(b => new Dictionary<string, string> {
+                        { "ActBasketReferenceNo", "BasketRefNo=" + b.Basket["BasketRefNo"] }, { "BasketName", b.Basket["BasketName"] }, { "UserId", b.Basket["USID"] }, { "AdminUsId", b.Basket["USID"] },
+                        { "TradedQty", Text(b.Traded.Sum(t => Number(t["TRVolume"]))) }, { "TradedValue", Text(b.Traded.Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]))) } }));
                 case "2":
                     if (!lobjBaskets.Any(b => b["BasketRefNo"] == lstrRefNo)) break;
                     return BrokerServer.Answer.Table("", BASKET_LINE_FIELDS, Trades(lstrRefNo).GroupBy(t => t["TRToken"] + "^" + t["TRBuySellIndicator"]).Select(g =>

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
 Imports System.Windows.Forms
 Imports MultiLegMW
 Imports Xunit
