@@ -172,7 +172,8 @@ Public Class MarginsTests
 
     ''' <summary>
     ''' MTM Blocked Users, on the server stand-in: trader1, with the MTM cut-off flag (USFlags bit 25),
-    ''' loses 15000 on its GAMMA trades worth 48000; a 50% setting does not list it, a 5% one does, with
+    ''' loses 15000 on its GAMMA trades worth 48000; a 50% setting does not list it, a 0.1% one does (the
+    ''' value counts trader1's other ZALVITRO equity trades too, such as a placed basket's), with
     ''' the back office id, exchange, market and USID that SquareOff sends. Its next order is refused,
     ''' SquareOff closes its position, and UnBlock (the row's id) lets it trade again.
     ''' </summary>
@@ -201,7 +202,7 @@ Public Class MarginsTests
                 Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=1&OEVolume=10&OEPrice=4500", lstrTrader)
                 Order("OEToken=532540&OESource=1&OEMarket=1&OEBuySellIndicator=2&OEVolume=1&OEPrice=3000", lstrTrader)
                 Assert.Equal(0, List(Nothing))
-                modMDI.GetDataFromServer("EditMTMPercentage", {"MTMPID", "MTMPCutOffPercent", "", ""}, {lstrSetting, "50000", "", ""})
+                modMDI.GetDataFromServer("EditMTMPercentage", {"MTMPID", "MTMPCutOffPercent", "", ""}, {lstrSetting, "1000", "", ""})
                 Assert.Equal(1, List("btnBlockedUsers_Click"))
                 Dim lobjRow As ListViewItem = lobjList.Items(0)
                 Assert.Equal({"CLIENT1", "ZALVITRO", "Equity", "1"}, {lobjRow.SubItems(2).Text, lobjRow.SubItems(6).Text, lobjRow.SubItems(7).Text, lobjRow.SubItems(8).Text})

@@ -188,8 +188,8 @@ Public Class OrderEntryTests
 
     ''' <summary>
     ''' A basket placed as Place Basket sends it, on the server stand-in, its ALPHA line taking what
-    ''' is left of trader1's limit so that its GAMMA line is refused: Get Summary lists it with its
-    ''' traded quantity; Square Off Basket lists its trade and sells it; Execute Residual Basket
+    ''' is left of trader1's limit so that its BETA line (4, worth more than one ALPHA) is refused: Get
+    ''' Summary lists it with its traded quantity; Square Off Basket lists its trade and sells it; Execute Residual Basket
     ''' then lists the refused line and places it under the basket, which has then traded both lines.
     ''' </summary>
     <Fact>
@@ -204,7 +204,7 @@ Public Class OrderEntryTests
                 Dim lstrRefused As String = modMDI.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"532540", "1", "1", "100000", "0", "", ""})
                 Dim lintAlpha As Integer = CInt(Math.Floor(CDec(lstrRefused.Split("|"c)(1).Substring(lstrRefused.Split("|"c)(1).LastIndexOf(" "c) + 1)) / 2450D))
                 Dim lobjBasket As New Dictionary(Of String, BasketOrderInfo)
-                For Each lobjLine As Object() In {New Object() {500325L, lintAlpha}, New Object() {532540L, 1}}
+                For Each lobjLine As Object() In {New Object() {500325L, lintAlpha}, New Object() {500112L, 4}}
                     lobjBasket(CStr(lobjLine(0))) = New BasketOrderInfo With {.lintQty = lobjLine(1), .lobjIScript = modMDI.gobjUtilityScript.GetScriptByToken(1, lobjLine(0), 1, True)}
                 Next
                 GetType(frmMDI).GetMethod("mnu_PlaceBasketOrder_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
@@ -241,10 +241,10 @@ Public Class OrderEntryTests
                     lobjSummary.CheckObject(lobjSummary.GetModelObject(Summary("Limit basket")))
                     Find(Of Windows.Forms.Button)(lobjPlace, lstrButton).PerformClick()
                 Next
-                Assert.Equal({"ALPHA BUY " & lintAlpha, "GAMMA BUY 1"}, lobjListed)
+                Assert.Equal({"ALPHA BUY " & lintAlpha, "BETA BUY 4"}, lobjListed)
                 ' The square off is a basket of its own that sold the ALPHA line; the residual traded under the first.
                 Assert.Equal(CStr(lintAlpha), Traded(""))
-                Assert.Equal(CStr(lintAlpha + 1), Traded("Limit basket"))
+                Assert.Equal(CStr(lintAlpha + 4), Traded("Limit basket"))
             Finally
                 lobjTimer.Stop()
                 For Each lobjChild As Windows.Forms.Form In lobjMDI.MdiChildren
