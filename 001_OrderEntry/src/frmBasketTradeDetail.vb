@@ -115,8 +115,9 @@ Public Class frmBasketTradeDetail
         lsvTradeDetails.ShowSelectColumns = False
         lsvTradeDetails.ShowSaveSettings = False
         ' This is created before any request so PlaceBasketOrder can pass it as the reply handler
-        ' for AddBasketOrder.
-        mobjMessageArrivedDelegate = New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf OrderResponseArrived)
+        ' for AddBasketOrder. The answer comes on the sending thread; its message and the close run
+        ' on the window's thread.
+        mobjMessageArrivedDelegate = New HTTPRequestHelper.HTTPHelper.ResponseReturned(Sub(pstrResponse) BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf OrderResponseArrived), pstrResponse))
         Try
             Dim lstrFields(5) As String
             Dim lstrVals(5) As String

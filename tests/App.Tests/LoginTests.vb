@@ -10,6 +10,14 @@ Public Class LoginTests
     Friend Const FIELDS As String = "UserId|LoginKeyValue|UserFirstName|UserLastName|UserBackOfficeId|UserType|AllowDownload|ZALROROAll|ZALROROSelf|Speculative|ProOrders|BrokerId|InstitutionalOrders|DownloadScripts|TransactionPassword|MTMADMIN|CategoryExchgMkt|DealerCertExpiry"
 
     ''' <summary>
+    ''' The program's start (MainProcess) hands what the window thread leaves unhandled to the
+    ''' terminal's handler, which logs it; the tests' windows, shown without that start, do the same.
+    ''' </summary>
+    Shared Sub New()
+        AddHandler Application.ThreadException, AddressOf modMDI.UnHandledException
+    End Sub
+
+    ''' <summary>
     ''' The terminal's state after a good login of user 7, an administrator (type 3), in a session
     ''' whose exchanges are ZALVITRO (1) alone: securities (1) on its equity market and segment (1).
     ''' </summary>
