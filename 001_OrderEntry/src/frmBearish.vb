@@ -68,7 +68,8 @@ Public Class frmBearish
         c(Parameters.High) = "Action"
         s(Parameters.High) = "Bearish"
 
-        Dim lobjResponse As New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf DisplayData)
+        ' The answer comes on the sending thread; it is listed on the window's thread, which paints the list.
+        Dim lobjResponse As New HTTPRequestHelper.HTTPHelper.ResponseReturned(Sub(pstrResult) BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult))
         Try
             GetDataFromServer("ListBarReversal", c, s, False, lobjResponse, False, "")
         Catch ex As Exception

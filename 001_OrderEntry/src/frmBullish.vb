@@ -70,7 +70,8 @@ Public Class frmBullish
         lstrParamNames(5) = "Action"
         lstrParamValues(5) = "Bullish"
 
-        Dim objResponseHandler As New HTTPHelper.ResponseReturned(AddressOf DisplayData)
+        ' The answer comes on the sending thread; it is listed on the window's thread, which paints the list.
+        Dim objResponseHandler As New HTTPHelper.ResponseReturned(Sub(pstrResult) BeginInvoke(New HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult))
         Try
             ' Send failures are shown here. Server-side errors come back through DisplayData.
             GetDataFromServer("ListBarReversal", lstrParamNames, lstrParamValues, False, objResponseHandler, False, "")
