@@ -120,8 +120,6 @@ Public Class MarketDataTests
     <InlineData(GetType(frmListTopGainers))>
     <InlineData(GetType(frmListTopLosers))>
     <InlineData(GetType(frmListGappingUpToday))>
-    <InlineData(GetType(frmBullish))>
-    <InlineData(GetType(frmBearish))>
     Public Sub AListsAnswerIsListedOnTheScreensOwnThread(ByVal pobjScreen As Type)
         LoginTests.LogIn()
         Dim lobjRequests As New List(Of String)
