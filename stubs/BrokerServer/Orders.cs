@@ -187,6 +187,7 @@ namespace BrokerServer
             };
             string lstrRefNo = pobjParameters["BasketRefNo"] ?? "";
             lstrRefNo = lstrRefNo.Substring(lstrRefNo.IndexOf('=') + 1).Trim();
+            if (pobjParameters["flag"] != "1" && !lobjBaskets.Any(b => b["BasketRefNo"] == lstrRefNo)) return BrokerServer.Answer.Failure("Basket " + lstrRefNo + " not found");
             switch (pobjParameters["flag"])
             {
                 case "1":
@@ -194,7 +195,6 @@ namespace BrokerServer
                         { "ActBasketReferenceNo", "BasketRefNo=" + b.Basket["BasketRefNo"] }, { "BasketName", b.Basket["BasketName"] }, { "UserId", b.Basket["USID"] }, { "AdminUsId", b.Basket["USID"] },
                         { "TradedQty", Text(b.Traded.Sum(t => Number(t["TRVolume"]))) }, { "TradedValue", Text(b.Traded.Sum(t => Number(t["TRVolume"]) * Number(t["TRPrice"]))) } }));
                 case "2":
-                    if (!lobjBaskets.Any(b => b["BasketRefNo"] == lstrRefNo)) break;
                     return BrokerServer.Answer.Table("", BASKET_LINE_FIELDS, Trades(lstrRefNo).GroupBy(t => t["TRToken"] + "^" + t["TRBuySellIndicator"]).Select(g =>
                     {
                         Dictionary<string, string> lobjOrder = mobjStore.Table("Order").First(o => o["OEOrderNumber"] == g.First()["TROrderNumber"]);
@@ -204,10 +204,9 @@ namespace BrokerServer
                             { "Userid", lobjOrder["OEUSID"] }, { "LoginId", lobjOrder["OEUSBackOfficeId"] }, { "ProClient", lobjOrder["OEProClientIndicator"] }, { "DispClientType", Field(lobjOrder, "OEIntuitionalClient") } };
                     }));
                 case "3":
-                    if (!lobjBaskets.Any(b => b["BasketRefNo"] == lstrRefNo)) break;
                     return BrokerServer.Answer.Table("", BASKET_LINE_FIELDS, mobjStore.Table(BASKET_REFUSED).Where(r => r["BasketRefNo"] == lstrRefNo));
             }
-            return BrokerServer.Answer.Failure("Basket " + lstrRefNo + " not found");
+            return BrokerServer.Answer.Failure("Basket list " + pobjParameters["flag"] + " not known");
         }
 
         /// <summary>

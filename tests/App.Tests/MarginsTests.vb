@@ -17,10 +17,10 @@ Public Class MarginsTests
     ''' Refresh for a client asks for the summary (MPDETAILS N) and puts its figures on the labels:
     ''' buy intraday trades in field 3, margin used in 11, margin available in 23, MTM in 25. The
     ''' server stand-in's dealer1 bought only on earlier days: with Exchange ALL, none of it is
-    ''' intraday, all of it is used. An open long uses its exact value: trader1's NSE USDINR 83.5 CE (lot 1000) bought at 0.4525,
-    ''' 0.4550 and 0.4550 and sold at 0.4500 adds its bought less its sold value, with Exchange ALL and
-    ''' with NSE / Currency, where a buy and a sell at market of NSE EPSILON (equity) and of ZALVITRO
-    ''' USDINR 83.5 CE add nothing.
+    ''' intraday, all of it is used. An open long uses its exact value: trader1's NSE USDINR 83.5 CE
+    ''' (lot 1000) bought at 0.4525, 0.4550 and 0.4550 and sold at 0.4500 adds its bought less its sold
+    ''' value, with Exchange ALL and with NSE / Currency, where a buy and a sell at market of NSE
+    ''' EPSILON (equity) and of ZALVITRO USDINR 83.5 CE add nothing.
     ''' </summary>
     <Fact>
     Public Sub TheLimitsSummaryShowsTheFiguresOfItsClient()
