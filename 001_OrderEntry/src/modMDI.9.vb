@@ -276,6 +276,8 @@ Partial Module modMDI
         Dim objUser As New ZALRORO.User
         Dim blnUserOwnerIdFound As Boolean = False
         Try
+            ' Users.txt is read from the user's folder, where the client master download writes it.
+            ZALRORO.User.FilePath = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId
             LoginBackOfficeIdControl.BackOffice.AllowedMaxUsers = glngMaxUserCollCount
             MultiLegMW.MarketWatchHelper.mintIntrestRate = gintIntrestRate
             MultiLegMW.MarketWatchHelper.mintDividentRate = gintDividentRate
