@@ -1,13 +1,19 @@
 ' Stand-in (not part of the product) for System.Data.OleDb over the Jet OLEDB text driver
 ' ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=<folder>\;Extended Properties="text;HDR=YES;FMT=Delimited""),
 ' which Mono does not have: a connection to a folder of comma-separated files with a header line,
-' one file a table. Friend, and compiled into the charts program itself, so that it takes the place
-' of System.Data's types there and nowhere else. Only the members the charts program calls.
-Namespace System.Data.OleDb
+' one file a table. Friend, and compiled into the charts program (004_Chart) and into ZALRORO
+' (016_ZALRORO, whose User reads the client master's Users.txt), so that it takes the place of
+' System.Data's types there and nowhere else. Only the members those two call.
+Namespace Global.System.Data.OleDb
 
     Friend Class OleDbConnection
+        Implements IDisposable
+
         Private ReadOnly mstrFolder As String
         Private menmState As ConnectionState = ConnectionState.Closed
+
+        Public Sub New()
+        End Sub
 
         Public Sub New(ByVal pstrConnectionString As String)
             For Each lstrPart As String In pstrConnectionString.Split(";"c)
@@ -33,6 +39,10 @@ Namespace System.Data.OleDb
             menmState = ConnectionState.Closed
         End Sub
 
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Close()
+        End Sub
+
         Public Function CreateCommand() As OleDbCommand
             Return New OleDbCommand(Me)
         End Function
@@ -50,28 +60,76 @@ Namespace System.Data.OleDb
     Friend Class OleDbCommand
         Implements IDisposable
 
-        Private ReadOnly mobjConnection As OleDbConnection
+        Public ReadOnly Property Connection As OleDbConnection
         Public Property CommandText As String
         Public Property CommandType As CommandType = CommandType.Text
+        Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Friend Sub New(ByVal pobjConnection As OleDbConnection)
-            mobjConnection = pobjConnection
+            Connection = pobjConnection
         End Sub
 
         Public Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(TextTable.Run(mobjConnection, CommandText))
+            Return New OleDbDataReader(TextTable.Run(Connection, CommandText, Parameters))
         End Function
 
-        ''' <summary>The first column of the first row, or DBNull when there is none.</summary>
+        ''' <summary>The first column of the first row, or Nothing when there is none.</summary>
         Public Function ExecuteScalar() As Object
-            Dim lobjTable As DataTable = TextTable.Run(mobjConnection, CommandText)
-            If lobjTable.Rows.Count = 0 Then Return DBNull.Value
+            Dim lobjTable As DataTable = TextTable.Run(Connection, CommandText, Parameters)
+            If lobjTable.Rows.Count = 0 Then Return Nothing
             Return lobjTable.Rows(0)(0)
         End Function
 
         ''' <summary>Runs a DELETE and answers how many rows it removed.</summary>
         Public Function ExecuteNonQuery() As Integer
-            Return TextTable.Delete(mobjConnection, CommandText)
+            Return TextTable.Delete(Connection, CommandText)
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    ''' <summary>The values of the statement's ? marks, in their order (the names are not used).</summary>
+    Friend Class OleDbParameterCollection
+        Inherits List(Of Object)
+
+        Public Sub AddWithValue(ByVal pstrName As String, ByVal pobjValue As Object)
+            Add(pobjValue)
+        End Sub
+    End Class
+
+    ''' <summary>Fills a table with the rows of its SELECT, opening the connection for it when closed.</summary>
+    Friend Class OleDbDataAdapter
+        Implements IDisposable
+
+        Public ReadOnly Property SelectCommand As OleDbCommand
+
+        Public Sub New(ByVal pstrSql As String, ByVal pobjConnection As OleDbConnection)
+            SelectCommand = pobjConnection.CreateCommand()
+            SelectCommand.CommandText = pstrSql
+        End Sub
+
+        Public Function Fill(ByVal pobjTable As DataTable) As Integer
+            Dim lobjConnection As OleDbConnection = SelectCommand.Connection
+            Dim lblnClosed As Boolean = lobjConnection.State = ConnectionState.Closed
+            If lblnClosed Then lobjConnection.Open()
+            Try
+                Dim lobjRows As DataTable = TextTable.Run(lobjConnection, SelectCommand.CommandText, SelectCommand.Parameters)
+                For Each lobjColumn As DataColumn In lobjRows.Columns
+                    If Not pobjTable.Columns.Contains(lobjColumn.ColumnName) Then pobjTable.Columns.Add(lobjColumn.ColumnName, lobjColumn.DataType)
+                Next
+                For Each lobjRow As DataRow In lobjRows.Rows
+                    pobjTable.Rows.Add(lobjRow.ItemArray)
+                Next
+            Finally
+                If lblnClosed Then lobjConnection.Close()
+            End Try
+            Return pobjTable.Rows.Count
+        End Function
+
+        Public Function Fill(ByVal pobjDataSet As DataSet, ByVal pstrTable As String) As Integer
+            If Not pobjDataSet.Tables.Contains(pstrTable) Then pobjDataSet.Tables.Add(pstrTable)
+            Return Fill(pobjDataSet.Tables(pstrTable))
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -79,6 +137,8 @@ Namespace System.Data.OleDb
     End Class
 
     Friend Class OleDbDataReader
+        Implements IDisposable
+
         Private ReadOnly mobjTable As DataTable
         Private mintRow As Integer = -1
 
@@ -98,7 +158,16 @@ Namespace System.Data.OleDb
             End Get
         End Property
 
+        Default Public ReadOnly Property Item(ByVal pintColumn As Integer) As Object
+            Get
+                Return mobjTable.Rows(mintRow)(pintColumn)
+            End Get
+        End Property
+
         Public Sub Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 

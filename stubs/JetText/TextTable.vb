@@ -1,20 +1,25 @@
 ' Stand-in (not part of the product) for the Jet OLEDB text driver's SQL engine: runs the statements
-' the charts program sends to its comma-separated files. SELECT [DISTINCT] items FROM table
-' [WHERE conditions] [ORDER BY column], where an item is a column, a number, FORMAT(column,'format')
-' [As name], Max(item) or count(*); DELETE FROM table [WHERE conditions]. A condition compares a
-' column with a value (=, <>, <, >, <=, >=, or BETWEEN value AND value) and conditions are joined by
-' AND; a value is a number, 'text', #date# (day first, as the program writes it) or a date. The
-' fields of the files are read as numbers or dates where they are ones, else as text.
+' the charts program and ZALRORO's User send to their comma-separated files. SELECT [DISTINCT]
+' [TOP n] items FROM table [WHERE conditions] [ORDER BY column], where an item is a column, a
+' number, FORMAT(column,'format') [As name], Max(item) or count(*); such SELECTs joined by UNION
+' (rows that repeat dropped), whose ORDER BY orders the whole; DELETE FROM table [WHERE conditions].
+' A condition compares a column or UCASE(column) with a value (=, <>, <, >, <=, >=, LIKE with % and
+' _, or BETWEEN value AND value) and conditions are joined by AND; a value is a number, 'text',
+' #date# (day first, as the program writes it), a date or ?, the command's next parameter. Text
+' compares without case, as in Jet. The fields of the files are read as numbers or dates where they
+' are ones, else as text.
 Imports System.Globalization
 Imports System.Text.RegularExpressions
 
-Namespace System.Data.OleDb
+Namespace Global.System.Data.OleDb
 
     Friend NotInheritable Class TextTable
 
-        Private Shared ReadOnly SELECT_SQL As New Regex("^\s*SELECT\s+(?<distinct>DISTINCT\s+)?(?<items>.+?)\s+FROM\s+(?<table>\S+)(?:\s+WHERE\s+(?<where>.+?))?(?:\s+ORDER\s+BY\s+(?<order>\w+))?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        Private Shared ReadOnly SELECT_SQL As New Regex("^\s*SELECT\s+(?<distinct>DISTINCT\s+)?(?:TOP\s+(?<top>\d+)\s+)?(?<items>.+?)\s+FROM\s+(?<table>\S+)(?:\s+WHERE\s+(?<where>.+?))?(?:\s+ORDER\s+BY\s+(?<order>\w+))?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Private Shared ReadOnly DELETE_SQL As New Regex("^\s*DELETE\s+FROM\s+(?<table>\S+)(?:\s+WHERE\s+(?<where>.+?))?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-        Private Shared ReadOnly CONDITION As New Regex("^\s*(?<column>\w+)\s*(?:BETWEEN\s+(?<low>\S+)\s+AND\s+(?<high>\S+)|(?<op><=|>=|<>|<|>|=)\s*(?<value>\S+))\s*(?:AND\s+|$)", RegexOptions.IgnoreCase)
+        Private Shared ReadOnly UNION_SQL As New Regex("\s+UNION\s+", RegexOptions.IgnoreCase)
+        Private Shared ReadOnly UNION_ORDER As New Regex("\s+ORDER\s+BY\s+(?<order>\w+)\s*$", RegexOptions.IgnoreCase)
+        Private Shared ReadOnly CONDITION As New Regex("^\s*(?:(?<ucase>UCASE)\s*\(\s*(?<column>\w+)\s*\)|(?<column>\w+))\s*(?:BETWEEN\s+(?<low>\S+)\s+AND\s+(?<high>\S+)|(?<op><=|>=|<>|<|>|=|LIKE(?=\s))\s*(?<value>\S+))\s*(?:AND\s+|$)", RegexOptions.IgnoreCase)
         Private Shared ReadOnly ITEM_ALIAS As New Regex("^(?<expression>.+?)\s+AS\s+(?<name>\w+)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Private Shared ReadOnly AGGREGATE_CALL As New Regex("^(?<function>MAX|COUNT)\s*\((?<argument>.*)\)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Private Shared ReadOnly FORMAT_CALL As New Regex("^FORMAT\s*\(\s*(?<column>\w+)\s*,\s*'(?<format>[^']*)'\s*\)$", RegexOptions.IgnoreCase)
@@ -28,15 +33,42 @@ Namespace System.Data.OleDb
         Private Sub New()
         End Sub
 
-        Public Shared Function Run(ByVal pobjConnection As OleDbConnection, ByVal pstrSql As String) As DataTable
+        ''' <summary>Runs a SELECT, or SELECTs joined by UNION; the ? marks take the parameters in their order.</summary>
+        Public Shared Function Run(ByVal pobjConnection As OleDbConnection, ByVal pstrSql As String, Optional ByVal pobjParameters As IEnumerable(Of Object) = Nothing) As DataTable
+            Dim lobjParameters As New Queue(Of Object)(If(pobjParameters, New Object() {}))
+            Dim lstrSelects() As String = UNION_SQL.Split(pstrSql)
+            If lstrSelects.Length = 1 Then Return RunSelect(pobjConnection, pstrSql, lobjParameters)
+            ' The ORDER BY after the last SELECT orders the whole answer, by a column of the first.
+            Dim lobjOrder As Match = UNION_ORDER.Match(lstrSelects(lstrSelects.Length - 1))
+            If lobjOrder.Success Then lstrSelects(lstrSelects.Length - 1) = lstrSelects(lstrSelects.Length - 1).Substring(0, lobjOrder.Index)
+            Dim lobjResult As DataTable = Nothing
+            Dim lobjSeen As New HashSet(Of String)
+            For Each lstrSelect As String In lstrSelects
+                Dim lobjPart As DataTable = RunSelect(pobjConnection, lstrSelect, lobjParameters)
+                If lobjResult Is Nothing Then lobjResult = lobjPart.Clone
+                For Each lobjRow As DataRow In lobjPart.Rows
+                    If lobjSeen.Add(String.Join(ChrW(0), lobjRow.ItemArray.Select(Function(v) Convert.ToString(v, CultureInfo.InvariantCulture)))) Then lobjResult.Rows.Add(lobjRow.ItemArray)
+                Next
+            Next
+            If lobjOrder.Success Then
+                Dim lintOrder As Integer = lobjResult.Columns(lobjOrder.Groups("order").Value).Ordinal
+                Dim lobjRows As List(Of Object()) = lobjResult.Rows.Cast(Of DataRow).Select(Function(r) r.ItemArray).OrderBy(Function(r) r(lintOrder), Comparer(Of Object).Create(AddressOf CompareValues)).ToList
+                lobjResult.Rows.Clear()
+                lobjRows.ForEach(Sub(r) lobjResult.Rows.Add(r))
+            End If
+            Return lobjResult
+        End Function
+
+        Private Shared Function RunSelect(ByVal pobjConnection As OleDbConnection, ByVal pstrSql As String, ByVal pobjParameters As Queue(Of Object)) As DataTable
             Dim lobjMatch As Match = SELECT_SQL.Match(pstrSql)
             If Not lobjMatch.Success Then Throw New OleDbException("Syntax error in query: " & pstrSql)
             Dim lobjTable As Table = Read(pobjConnection.TableFile(lobjMatch.Groups("table").Value))
-            Dim lobjRows As List(Of Object()) = Where(lobjTable, lobjMatch.Groups("where").Value)
+            Dim lobjRows As List(Of Object()) = Where(lobjTable, lobjMatch.Groups("where").Value, pobjParameters)
             If lobjMatch.Groups("order").Success Then
                 Dim lintOrder As Integer = ColumnIndex(lobjTable, lobjMatch.Groups("order").Value)
                 lobjRows = lobjRows.OrderBy(Function(r) r(lintOrder), Comparer(Of Object).Create(AddressOf CompareValues)).ToList
             End If
+            If lobjMatch.Groups("top").Success Then lobjRows = lobjRows.Take(CInt(lobjMatch.Groups("top").Value)).ToList
 
             Dim lobjResult As New DataTable
             Dim lobjItems As New List(Of String)
@@ -70,7 +102,7 @@ Namespace System.Data.OleDb
             If Not lobjMatch.Success Then Throw New OleDbException("Syntax error in query: " & pstrSql)
             Dim lstrFile As String = pobjConnection.TableFile(lobjMatch.Groups("table").Value)
             Dim lobjTable As Table = Read(lstrFile)
-            Dim lobjDeleted As List(Of Object()) = Where(lobjTable, lobjMatch.Groups("where").Value)
+            Dim lobjDeleted As List(Of Object()) = Where(lobjTable, lobjMatch.Groups("where").Value, New Queue(Of Object))
             If lobjDeleted.Count > 0 Then
                 Dim lobjKept As New List(Of String) From {lobjTable.Lines(0)}
                 For intRow As Integer = 0 To lobjTable.Rows.Count - 1
@@ -133,17 +165,24 @@ Namespace System.Data.OleDb
         End Function
 
         ''' <summary>The rows that meet every condition.</summary>
-        Private Shared Function Where(ByVal pobjTable As Table, ByVal pstrConditions As String) As List(Of Object())
+        Private Shared Function Where(ByVal pobjTable As Table, ByVal pstrConditions As String, ByVal pobjParameters As Queue(Of Object)) As List(Of Object())
             Dim lobjRows As New List(Of Object())(pobjTable.Rows)
             Dim lstrRest As String = pstrConditions.Trim
             While lstrRest.Length > 0
                 Dim lobjMatch As Match = CONDITION.Match(lstrRest)
                 If Not lobjMatch.Success Then Throw New OleDbException("Syntax error in WHERE clause: " & pstrConditions)
                 Dim lintColumn As Integer = ColumnIndex(pobjTable, lobjMatch.Groups("column").Value)
+                Dim lblnUpper As Boolean = lobjMatch.Groups("ucase").Success
+                Dim lobjField As Func(Of Object(), Object) = Function(r) If(lblnUpper AndAlso Not IsDBNull(r(lintColumn)), Convert.ToString(r(lintColumn), CultureInfo.InvariantCulture).ToUpperInvariant, r(lintColumn))
                 If lobjMatch.Groups("op").Success Then
-                    Dim lobjValue As Object = Literal(lobjMatch.Groups("value").Value)
+                    Dim lobjValue As Object = If(lobjMatch.Groups("value").Value = "?", pobjParameters.Dequeue, Literal(lobjMatch.Groups("value").Value))
                     Dim lstrOperator As String = lobjMatch.Groups("op").Value
-                    lobjRows = lobjRows.FindAll(Function(r) Meets(CompareValues(r(lintColumn), lobjValue), lstrOperator) AndAlso Not IsDBNull(r(lintColumn)))
+                    If lstrOperator.Equals("LIKE", StringComparison.OrdinalIgnoreCase) Then
+                        Dim lobjPattern As New Regex("^" & Regex.Escape(Convert.ToString(lobjValue, CultureInfo.InvariantCulture)).Replace("%", ".*").Replace("_", ".") & "$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+                        lobjRows = lobjRows.FindAll(Function(r) Not IsDBNull(r(lintColumn)) AndAlso lobjPattern.IsMatch(Convert.ToString(lobjField(r), CultureInfo.InvariantCulture)))
+                    Else
+                        lobjRows = lobjRows.FindAll(Function(r) Meets(CompareValues(lobjField(r), lobjValue), lstrOperator) AndAlso Not IsDBNull(r(lintColumn)))
+                    End If
                 Else
                     Dim lobjLow As Object = Literal(lobjMatch.Groups("low").Value), lobjHigh As Object = Literal(lobjMatch.Groups("high").Value)
                     lobjRows = lobjRows.FindAll(Function(r) Not IsDBNull(r(lintColumn)) AndAlso CompareValues(r(lintColumn), lobjLow) >= 0 AndAlso CompareValues(r(lintColumn), lobjHigh) <= 0)
