@@ -618,7 +618,7 @@ Public Class frmMDI
     ''' debt panel, the others in the floating order window, as My Stocks opens its orders. Otherwise
     ''' an empty order of the first market given, cash for equity and derivatives for the rest, on the
     ''' exchange given (the commodity items name theirs), else the default exchange chosen in the
-    ''' menu, else the segment's own.
+    ''' menu, else the segment's own. An item that names its exchange takes no scrip of another.
     ''' </summary>
     Private Sub OpenOrderWindow(ByVal pintBuySell As Integer, ByVal ParamArray pintMarkets() As Integer)
         OpenOrderWindow(pintBuySell, "", pintMarkets)
@@ -627,7 +627,8 @@ Public Class frmMDI
     Private Sub OpenOrderWindow(ByVal pintBuySell As Integer, ByVal pstrExchange As String, ByVal ParamArray pintMarkets() As Integer)
         Dim lstrKey As String = GetSelectedScripKey()
         Dim lobjOrders As ArrayList = GetCurrentlySelectedScript(If(lstrKey, ""), pintBuySell, 0)
-        If lobjOrders.Count = 0 OrElse Array.IndexOf(pintMarkets, CType(lobjOrders(0), OrderEntry.OrderInfo).MarketID) < 0 Then
+        If lobjOrders.Count = 0 OrElse Array.IndexOf(pintMarkets, CType(lobjOrders(0), OrderEntry.OrderInfo).MarketID) < 0 OrElse
+                (pstrExchange <> "" AndAlso CType(lobjOrders(0), OrderEntry.OrderInfo).ExchangeID <> CInt(gobjUtilityEMS.GetExchangeId(pstrExchange))) Then
             Dim lobjOrder As OrderEntry.OrderInfo
             If pintMarkets(0) = MKT_EQUITY_VALUE Then
                 lobjOrder = New OrderEntry.CashOrderInfo With {.Exchange = If(gstrDefaultExchange <> "", gstrDefaultExchange, gstrCMExchange)}

@@ -436,8 +436,9 @@ Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
-    ''' The NCDEX, NMCE and MCX contracts items open the contract screens of their exchanges; with no
-    ''' scrip selected, Buy Order MCX and Sell Order NMCE open an order on their exchange and side.
+    ''' The NCDEX, NMCE and MCX contracts items open the contract screens of their exchanges; with
+    ''' CRUDEOIL of MCX selected in the watch, Buy Order MCX opens CRUDEOIL and Sell Order NMCE an
+    ''' empty order of its own exchange, each on its side.
     ''' </summary>
     <Fact>
     Public Sub TheCommodityContractsItemsOpenTheirExchangesContractScreens()
@@ -445,24 +446,30 @@ Public Class OrderEntryTests
             Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
                 lobjConnection.Open()
                 Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
-                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & SOYBEAN
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & SOYBEAN &
+                        "INSERT INTO MCXContracts VALUES (410003, 410003, 'FUTCOM', 0, 'CRUDEOIL', -1, 'XX', 1829088000, '18 Dec 2027', 'CRUDEOIL', '', '', 1, 100, 1, 1, 1);"
                     lobjCommand.ExecuteNonQuery()
                 End Using
             End Using
             frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|2^3^3^5,2^4^3^5,2^5^3^5|"))
             modMDI.UpdateOrderSettings()
-            Using lobjMDI As New frmMDI
+            Using lobjMDI As New frmMDI, lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5}
                 Try
                     For Each lobjItem As KeyValuePair(Of String, Type) In {New KeyValuePair(Of String, Type)("NCDEX", GetType(Search.frmContractNCDEX)), New KeyValuePair(Of String, Type)("NMCE", GetType(Search.frmContractNMCE)), New KeyValuePair(Of String, Type)("MCX", GetType(Search.frmContractMCX))}
                         GetType(frmMDI).GetMethod("mnu_" & lobjItem.Key & "Contracts_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                         Assert.Equal(lobjItem.Value, lobjMDI.MdiChildren.Single().GetType())
                         lobjMDI.MdiChildren.Single().Dispose()
                     Next
-                    For Each lobjItem As String() In {({"BuyOrderMCX", "MCX", "Buy"}), ({"SellOrderNMCE", "NMCE", "Sell"})}
+                    lobjWatch.Show()
+                    lobjWatch.SetMessage(String.Join("~", "0||19", "5|7|MW5|1|3|7||7||||||^0^0||1|N|1||", "0||1|14", "43|8|0|0|Last Trade Price|||2|0|2|8|||",
+                        "0||1|77", "61||5|3|410003||||6500" & New String("|"c, 69), "0||1|6", "8|5|3|410003|1|"))
+                    modMDI.gfrmActiveMarketWatch = lobjWatch
+                    For Each lobjItem As String() In {({"BuyOrderMCX", "MCX", "Buy", "410003"}), ({"SellOrderNMCE", "NMCE", "Sell", "0"})}
                         GetType(frmMDI).GetMethod("mnu_" & lobjItem(0) & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
-                        Assert.Equal({lobjItem(1), lobjItem(2)}, {Find(Of Windows.Forms.Control)(modMDI.gfrmFloatingOrder, "cboExchange").Text, Find(Of Windows.Forms.Control)(modMDI.gfrmFloatingOrder, "btnSaveOrder").Text})
+                        Assert.Equal({lobjItem(1), lobjItem(2), lobjItem(3)}, {Find(Of Windows.Forms.Control)(modMDI.gfrmFloatingOrder, "cboExchange").Text, Find(Of Windows.Forms.Control)(modMDI.gfrmFloatingOrder, "btnSaveOrder").Text, CStr(OrderOf(modMDI.gfrmFloatingOrder).Token)})
                     Next
                 Finally
+                    modMDI.gfrmActiveMarketWatch = Nothing
                     If modMDI.gfrmFloatingOrder IsNot Nothing Then modMDI.gfrmFloatingOrder.Dispose()
                     modMDI.gfrmFloatingOrder = Nothing
                     modMDI.DisConnectSQLLiteMasters()
