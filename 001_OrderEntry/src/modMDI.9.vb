@@ -292,7 +292,7 @@ Partial Module modMDI
             End If
 
             blnUserOwnerIdFound = objUser.CheckForUsersWithOwnerId()
-            Dim llistAllSubUsers As ArrayList = objUser.SubUsersLoginIds
+            Dim llistAllSubUsers As ArrayList = objUser.SubUsersBackOfficeIds
             Dim llistGetAllSubUsersLoginId As ArrayList = objUser.SubUsersLoginIds
             Dim llistGetAllSubUserDetailsForSmartSearch As ArrayList = objUser.SubUserDetailsForSmartSearch
             Dim llistGetAllSubUserIds As ArrayList = objUser.SubUsersIds
