@@ -1,6 +1,7 @@
 // Stand-in for the broker's server (not part of the product): the downloads of the terminal's
 // Downloads menu. The client master (UserSearch with MAXUSID: the users past that id, of the
-// posted status, in the columns of the client's Users.txt, IS_InstitutionClient "Y" for an
+// posted status, that the asking user may trade for, all for an administrator, else those it
+// owns (USOWNERID), in the columns of the client's Users.txt, IS_InstitutionClient "Y" for an
 // institutional client) with the counterparty codes
 // (DownloadCPMaster, from a CPCode table), and the touch line of a market watch's scrips
 // (DownloadTouchLine). The Users screen's CP Code Mapping keeps that CPCode table: ViewCPCode
@@ -21,13 +22,13 @@ namespace BrokerServer
 
         /// <summary>
         /// The header the download screen reads: status, "0", and the count from its fifth
-        /// character up to the first "~"; then one user a record.
+        /// character up to the "~" that ends it, none too; then one user a record.
         /// </summary>
-        string ClientMasters(NameValueCollection pobjParameters)
+        string ClientMasters(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
-            List<Dictionary<string, string>> lobjUsers = mobjStore.Table("User").Where(u => Number(u["USID"]) > Number(pobjParameters["MAXUSID"])
+            List<Dictionary<string, string>> lobjUsers = mobjStore.Table("User").Where(u => (pblnAdmin || Field(u, "USOWNERID") == pobjUser["USID"]) && Number(u["USID"]) > Number(pobjParameters["MAXUSID"])
                 && (string.IsNullOrEmpty(pobjParameters["userstatus"]) || Field(u, "USStatus") == pobjParameters["userstatus"])).ToList();
-            return "0|0|" + lobjUsers.Count + string.Concat(lobjUsers.Select(u => "~" + Join(CLIENT_MASTER_FIELDS.Select(f => f == "IS_InstitutionClient" ? InstitutionClient(u) : Field(u, f)).ToArray())));
+            return "0|0|" + lobjUsers.Count + "~" + string.Join("~", lobjUsers.Select(u => Join(CLIENT_MASTER_FIELDS.Select(f => f == "IS_InstitutionClient" ? InstitutionClient(u) : Field(u, f)).ToArray())));
         }
 
         /// <summary>"Y" for a user whose USFlags hold bit 30, the Users screen's "Institutional Client" box.</summary>

@@ -127,7 +127,7 @@ namespace BrokerServer
                     case "addarbitragemarketwatchtokens": return AddMarketWatchTokens(lobjUser, pobjParameters);
                     case "setdefaultmarketwatchforuser": return SetDefaultMarketWatch(lobjUser, pobjParameters);
                     case "adddefaultmarketwatchsforuser": return AddDefaultMarketWatches(pobjParameters);
-                    case "usersearch" when pobjParameters["MAXUSID"] != null: return ClientMasters(pobjParameters);
+                    case "usersearch" when pobjParameters["MAXUSID"] != null: return ClientMasters(lobjUser, lblnAdmin, pobjParameters);
                     case "usersearch": return UserSearch(pobjParameters);
                     case "downloadcpmaster": return CPMaster();
                     case "viewcpcode": return ViewCPCode(pobjParameters);
