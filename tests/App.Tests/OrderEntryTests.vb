@@ -259,9 +259,10 @@ Public Class OrderEntryTests
     ''' <summary>
     ''' The order window of a trader whose session has the exchanges and markets given
     ''' (CategoryExchgMkt), on a masters database of the rows given, with the symbol boxes open
-    ''' for typing (the user setting) and the order settings loaded, as after the login.
+    ''' for typing (the user setting) and the order settings loaded, as after the login; another
+    ''' user's login fields (up to the categories) make it that user's.
     ''' </summary>
-    Private Shared Function OrderWindow(ByVal pstrCategories As String, ByVal pstrMasters As String, ByVal pobjOrder As Func(Of OrderEntry.OrderInfo)) As frmFloatingOrder
+    Private Shared Function OrderWindow(ByVal pstrCategories As String, ByVal pstrMasters As String, ByVal pobjOrder As Func(Of OrderEntry.OrderInfo), Optional ByVal pstrUser As String = "1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|") As frmFloatingOrder
         Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
             lobjConnection.Open()
             Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
@@ -269,7 +270,7 @@ Public Class OrderEntryTests
                 lobjCommand.ExecuteNonQuery()
             End Using
         End Using
-        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|" & pstrCategories & "|"))
+        frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~" & pstrUser & pstrCategories & "|"))
         modMDI.UpdateOrderSettings()
         modMDI.glbSymDisableInOrdEntry = False
         Dim lobjForm As New frmFloatingOrder

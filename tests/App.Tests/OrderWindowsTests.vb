@@ -243,7 +243,7 @@ Partial Public Class OrderEntryTests
     ''' <summary>
     ''' A future's market order, its order type chosen in the order window, goes out with no price; a refusal's box is closed.
     ''' Its value is worked out at the last price that a ZALRORO session keeps in CurrentMarketByPrice (in 1/10,000 of a
-    ''' rupee), in rupees, under the max order value.
+    ''' rupee), in rupees, under the max order value. An administrator's window opens on PRO and sends the broker's id.
     ''' </summary>
     <Fact>
     Public Sub AFuturesMarketOrderIsSentWithNoPrice()
@@ -256,8 +256,8 @@ Partial Public Class OrderEntryTests
                                    End Sub
         Using lobjFolder As New RunnerFolder()
             Try
-                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES, Function() Future(500325))
-                    modMDI.gstrTransactionPwd = "trader1trans"
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES, Function() Future(500325), "2|abc123|Admin|One|BROKER|3|1|0|0|0|1|1|1|1|1|1|")
+                    modMDI.gstrTransactionPwd = "admin1trans"
                     modMDI.gfrmMDIMain = New frmMDI
                     Dim lobjRequests As New List(Of String)
                     Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
@@ -267,6 +267,12 @@ Partial Public Class OrderEntryTests
                         ZALRORO.CurrentMarketByPrice.mobjLTPDataHash("500325-2-2") = New ZALRORO.CurrentMarketByPrice.structLTPValues With {.LTP = 24500000}
                         Dim lobjControl As OrderEntry.BuySellFuturesControl = CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellFuturesControl)
                         CType(GetType(OrderEntry.BuySellFuturesControl).GetField("mobjOrderEntry", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjControl), OrderEntry.DerivativesOrderEntry).OrderPrefSettings(Constants.General.OrdSettingParamsCode.MaxOrderValue) = "1000000"
+                        ' It opens on PRO with the broker's id, and shows it again when PRO is chosen after CLIENT.
+                        Assert.Equal(modMDI.BROKER_ID, Find(Of LoginBackOfficeIdControl.BackOffice)(lobjForm, "ctlBackOfficeId").MyTextData)
+                        Dim lobjProClient As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "cboProClient")
+                        For Each lstrCategory As String In {Constants.General.CLIENT, Constants.General.PRO}
+                            lobjProClient.SelectedIndex = lobjProClient.Items.IndexOf(lstrCategory)
+                        Next
                         lobjTimer.Start()
                         Try
                             Find(Of Windows.Forms.Button)(lobjForm, "btnSaveOrder").PerformClick()
@@ -278,7 +284,9 @@ Partial Public Class OrderEntryTests
                             Windows.Forms.Application.DoEvents()
                         End While
                     End Using
-                    Assert.Contains("&OEVolume=250&", "&" & lobjRequests.Single(Function(r) r.StartsWith("/AddOrder?")) & "&")
+                    For Each lstrField As String In {"&OEVolume=250&", "&OEProClientIndicator=2&", "&USBackOfficeId=BROKER&"}
+                        Assert.Contains(lstrField, "&" & lobjRequests.Single(Function(r) r.StartsWith("/AddOrder?")) & "&")
+                    Next
                 End Using
             Finally
                 lobjTimer.Stop()

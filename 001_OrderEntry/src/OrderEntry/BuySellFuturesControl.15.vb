@@ -179,7 +179,7 @@ Partial Public Class BuySellFuturesControl
                     ' Saves the previous client's back-office id so that switching back from PRO
                     ' can restore it.
                     mstrTempBackOfficeId = BACKOFFICE_ID_OF_PREVIOUS_ORDER
-                    ctlBackOfficeId.SetBackOfficeText = modMDI.BROKER_ID
+                    ctlBackOfficeId.SetTxtBackOfficeId = modMDI.BROKER_ID
                     ctlBackOfficeId.Enabled = False
 
                     ' DataSource is only detached when there are items. The text is then cleared

@@ -304,6 +304,10 @@ Namespace OrderEntry
                 If mobjOrderEntry.BookType <> "" Then cboBookType.Text = mobjOrderEntry.BookType
                 If mobjOrderEntry.OrderRetentionStatus <> "" Then cboRetensionStatus.Text = mobjOrderEntry.OrderRetentionStatus
                 ctlBackOfficeId.SetTxtBackOfficeId = mobjOrderEntry.BackOfficeId
+            ElseIf cboProClient.Text = PRO Then
+                ' A new order opened on PRO takes the broker's id again: setting LoginDetails, after
+                ' PRO was chosen, cleared it.
+                ctlBackOfficeId.SetTxtBackOfficeId = BROKER_ID
             End If
             mobjOrderEntry.Price = lstrPrice
             mobjOrderEntry.TriggerPrice = lstrTriggerPrice
