@@ -6,8 +6,8 @@
 ' A condition compares a column or UCASE(column) with a value (=, <>, <, >, <=, >=, LIKE with % and
 ' _, or BETWEEN value AND value) and conditions are joined by AND; a value is a number, 'text',
 ' #date# (day first, as the program writes it), a date or ?, the command's next parameter. Text
-' compares without case, as in Jet. The fields of the files are read as numbers or dates where they
-' are ones, else as text.
+' compares without case, as in Jet, so UCASE(column) is the column. The fields of the files are read
+' as numbers or dates where they are ones, else as text.
 Imports System.Globalization
 Imports System.Text.RegularExpressions
 
@@ -19,7 +19,7 @@ Namespace Global.System.Data.OleDb
         Private Shared ReadOnly DELETE_SQL As New Regex("^\s*DELETE\s+FROM\s+(?<table>\S+)(?:\s+WHERE\s+(?<where>.+?))?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Private Shared ReadOnly UNION_SQL As New Regex("\s+UNION\s+", RegexOptions.IgnoreCase)
         Private Shared ReadOnly UNION_ORDER As New Regex("\s+ORDER\s+BY\s+(?<order>\w+)\s*$", RegexOptions.IgnoreCase)
-        Private Shared ReadOnly CONDITION As New Regex("^\s*(?:(?<ucase>UCASE)\s*\(\s*(?<column>\w+)\s*\)|(?<column>\w+))\s*(?:BETWEEN\s+(?<low>\S+)\s+AND\s+(?<high>\S+)|(?<op><=|>=|<>|<|>|=|LIKE(?=\s))\s*(?<value>\S+))\s*(?:AND\s+|$)", RegexOptions.IgnoreCase)
+        Private Shared ReadOnly CONDITION As New Regex("^\s*(?:UCASE\s*\(\s*(?<column>\w+)\s*\)|(?<column>\w+))\s*(?:BETWEEN\s+(?<low>\S+)\s+AND\s+(?<high>\S+)|(?<op><=|>=|<>|<|>|=|LIKE(?=\s))\s*(?<value>\S+))\s*(?:AND\s+|$)", RegexOptions.IgnoreCase)
         Private Shared ReadOnly ITEM_ALIAS As New Regex("^(?<expression>.+?)\s+AS\s+(?<name>\w+)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Private Shared ReadOnly AGGREGATE_CALL As New Regex("^(?<function>MAX|COUNT)\s*\((?<argument>.*)\)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Private Shared ReadOnly FORMAT_CALL As New Regex("^FORMAT\s*\(\s*(?<column>\w+)\s*,\s*'(?<format>[^']*)'\s*\)$", RegexOptions.IgnoreCase)
@@ -172,16 +172,14 @@ Namespace Global.System.Data.OleDb
                 Dim lobjMatch As Match = CONDITION.Match(lstrRest)
                 If Not lobjMatch.Success Then Throw New OleDbException("Syntax error in WHERE clause: " & pstrConditions)
                 Dim lintColumn As Integer = ColumnIndex(pobjTable, lobjMatch.Groups("column").Value)
-                Dim lblnUpper As Boolean = lobjMatch.Groups("ucase").Success
-                Dim lobjField As Func(Of Object(), Object) = Function(r) If(lblnUpper AndAlso Not IsDBNull(r(lintColumn)), Convert.ToString(r(lintColumn), CultureInfo.InvariantCulture).ToUpperInvariant, r(lintColumn))
                 If lobjMatch.Groups("op").Success Then
                     Dim lobjValue As Object = If(lobjMatch.Groups("value").Value = "?", pobjParameters.Dequeue, Literal(lobjMatch.Groups("value").Value))
                     Dim lstrOperator As String = lobjMatch.Groups("op").Value
                     If lstrOperator.Equals("LIKE", StringComparison.OrdinalIgnoreCase) Then
                         Dim lobjPattern As New Regex("^" & Regex.Escape(Convert.ToString(lobjValue, CultureInfo.InvariantCulture)).Replace("%", ".*").Replace("_", ".") & "$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-                        lobjRows = lobjRows.FindAll(Function(r) Not IsDBNull(r(lintColumn)) AndAlso lobjPattern.IsMatch(Convert.ToString(lobjField(r), CultureInfo.InvariantCulture)))
+                        lobjRows = lobjRows.FindAll(Function(r) Not IsDBNull(r(lintColumn)) AndAlso lobjPattern.IsMatch(Convert.ToString(r(lintColumn), CultureInfo.InvariantCulture)))
                     Else
-                        lobjRows = lobjRows.FindAll(Function(r) Meets(CompareValues(lobjField(r), lobjValue), lstrOperator) AndAlso Not IsDBNull(r(lintColumn)))
+                        lobjRows = lobjRows.FindAll(Function(r) Meets(CompareValues(r(lintColumn), lobjValue), lstrOperator) AndAlso Not IsDBNull(r(lintColumn)))
                     End If
                 Else
                     Dim lobjLow As Object = Literal(lobjMatch.Groups("low").Value), lobjHigh As Object = Literal(lobjMatch.Groups("high").Value)
