@@ -231,6 +231,7 @@ Partial Public Class frmMultilegOrderEntryPanel
             ' Cancelling the close keeps this instance alive for reuse. The location is saved and
             ' the fields are reset first.
             e.Cancel = True
+            Me.Hide()
             If gfrmPopupWinColl IsNot Nothing Then
                 ' Focus goes to the active popup if it is frmListOrders or frmMarketByPrice and is
                 ' visible with a handle. Otherwise it goes to a visible active MDI child, and

@@ -1,7 +1,7 @@
 // Stand-in for the broker's server (not part of the product): the order and trade books as the
 // terminal's books read them. The orders and trades go out under the column names of the books'
 // lists (exchange, market and segment by name, Buy/Sell), filtered by the posted status code
-// (-1 all, 1 pending, 2 traded, 3 cancelled), exchange, market, token and side (0, -1 or empty for all),
+// (-1 all, 1 pending, 2 traded, 3 cancelled), exchange, market, token and side (0, -1 or empty for all), client,
 // the trades also by their time of day (TradeTime to ToTradeTime), and followed by one totals
 // record, which the books cut off before they list the rest. A modification
 // may name several orders (OEID comma separated); each is modified as EditOrder does it alone. The
@@ -289,7 +289,8 @@ namespace BrokerServer
         }
 
         /// <summary>
-        /// The orders (prefix OE) or trades (TR) of the posted exchange, market, token and side (1 buy, 2 sell).
+        /// The orders (prefix OE) or trades (TR) of the posted exchange, market, token and side (1 buy, 2 sell),
+        /// and of the posted client (account, or USBackOfficeId: a back office id, any case; empty for all).
         /// </summary>
         static IEnumerable<Dictionary<string, string>> BookRows(IEnumerable<Dictionary<string, string>> pobjRows, string pstrPrefix, NameValueCollection pobjParameters)
         {
@@ -298,6 +299,8 @@ namespace BrokerServer
                 string lstrValue = (pobjParameters[lobjFilter.Key] ?? "").Trim(), lstrField = pstrPrefix + lobjFilter.Value;
                 if (lstrValue.Length > 0 && lstrValue != "0" && lstrValue != "-1") pobjRows = pobjRows.Where(r => r[lstrField] == lstrValue);
             }
+            string lstrClient = (pobjParameters["account"] ?? pobjParameters["USBackOfficeId"] ?? "").Trim();
+            if (lstrClient.Length > 0) pobjRows = pobjRows.Where(r => string.Equals(Field(r, pstrPrefix + "USBackOfficeId"), lstrClient, StringComparison.OrdinalIgnoreCase));
             return pobjRows;
         }
 

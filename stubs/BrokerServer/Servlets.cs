@@ -472,12 +472,14 @@ namespace BrokerServer
         #region Positions, limits, market by price
         /// <summary>
         /// Net positions of the user (all users for an administrator), one per client, exchange,
-        /// market and token, computed from the trades and valued at the contract's last price.
+        /// market and token, computed from the trades and valued at the contract's last price;
+        /// of the posted client only (USBackOfficeId, any case) when one is posted.
         /// </summary>
         IEnumerable<Dictionary<string, string>> Positions(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
             string lstrUser = pblnAdmin ? Parameter(pobjParameters, n => n.Equals("USID", StringComparison.OrdinalIgnoreCase) || n.Equals("userId", StringComparison.OrdinalIgnoreCase)) : pobjUser["USID"];
-            return PositionRows(string.IsNullOrEmpty(lstrUser) ? null : lstrUser);
+            string lstrClient = (pobjParameters["USBackOfficeId"] ?? "").Trim();
+            return PositionRows(string.IsNullOrEmpty(lstrUser) ? null : lstrUser).Where(r => lstrClient.Length == 0 || string.Equals(r["Client"], lstrClient, StringComparison.OrdinalIgnoreCase));
         }
 
         /// <summary>

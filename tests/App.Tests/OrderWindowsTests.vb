@@ -39,7 +39,7 @@ Partial Public Class OrderEntryTests
 
     ''' <summary>
     ''' A two-leg order opened on a future of the watch, another future chosen in its first leg: each leg keeps the quantity and price typed
-    ''' in it, both go out, and the refusal of the order is written on the main window's board.
+    ''' in it, both go out, and the refusal of the order is written on the main window's board. Its close box hides it; it opens again.
     ''' </summary>
     <Fact>
     Public Sub EachLegOfAMultiLegOrderKeepsItsOwnQuantityAndPriceAndARefusalIsShown()
@@ -78,6 +78,10 @@ Partial Public Class OrderEntryTests
                     For Each lstrField As String In {"OEVolume=1500&", "OEPrice=810&", "OEVolume2=500&", "OEPrice2=805&"}
                         Assert.Contains(lstrField, lobjRequests.Single() & "&")
                     Next
+                    modMDI.gobjfrmmultilegorderEntry.Close()
+                    Assert.False(modMDI.gobjfrmmultilegorderEntry.Visible Or modMDI.gobjfrmmultilegorderEntry.IsDisposed)
+                    lobjMDI.OpenMultiLegOrder(2, "600001^1^2", Nothing)
+                    Assert.True(modMDI.gobjfrmmultilegorderEntry.Visible)
                 Finally
                     modMDI.gobjfrmmultilegorderEntry.Dispose()
                     modMDI.gfrmMDIMain = Nothing
