@@ -1,8 +1,8 @@
 // Stand-in for the broker's server (not part of the product): the activity log (ListActivityLog),
 // made from the orders and trades it keeps. Each order was confirmed at its entry, then modified or
 // cancelled at its last change; each trade was confirmed at its time. The rows are the user's (an
-// administrator's all), oldest first, filtered as the books are by exchange, market and side, and by
-// the posted symbol (a part of it), account, order number and the times of day from and to. It
+// administrator's all), oldest first, filtered as the books are by exchange, market, side and account,
+// and by the posted symbol (a part of it), order number and the times of day from and to. It
 // keeps no rejected orders: the orders that it refuses are answered at once and never stored.
 using System;
 using System.Collections.Generic;
@@ -29,11 +29,10 @@ namespace BrokerServer
             }
             foreach (Dictionary<string, string> lobjTrade in BookRows(Own(mobjStore.Table("Trade"), "TRUSID", pobjUser, pblnAdmin), "TR", pobjParameters))
                 lobjRows.Add(ActivityRow(lobjTrade, "TR", "Trade Conf.", lobjTrade["TRTradeTime"], lobjTrade["TROrderNumber"], lobjTrade["TRPrice"]));
-            string lstrSymbol = (pobjParameters["symbol"] ?? "").Trim(), lstrAccount = (pobjParameters["account"] ?? "").Trim(), lstrOrder = (pobjParameters["ordernumber"] ?? "").Trim();
+            string lstrSymbol = (pobjParameters["symbol"] ?? "").Trim(), lstrOrder = (pobjParameters["ordernumber"] ?? "").Trim();
             DateTime? ldteFrom = Moment(pobjParameters["ActivityLogTime"]), ldteTo = Moment(pobjParameters["ActivityLogToTime"]);
             IEnumerable<Dictionary<string, string>> lobjShown = lobjRows.Where(r =>
                 (lstrSymbol.Length == 0 || r["Symbol"].IndexOf(lstrSymbol, StringComparison.OrdinalIgnoreCase) >= 0)
-                && (lstrAccount.Length == 0 || string.Equals(r["Account"], lstrAccount, StringComparison.OrdinalIgnoreCase))
                 && (lstrOrder.Length == 0 || r["Order No"] == lstrOrder)
                 && (ldteFrom == null || Moment(r["Time"])?.TimeOfDay >= ldteFrom.Value.TimeOfDay) && (ldteTo == null || Moment(r["Time"])?.TimeOfDay <= ldteTo.Value.TimeOfDay));
             return BrokerServer.Answer.Table("", ACTIVITY_LOG_FIELDS, lobjShown.OrderBy(r => Moment(r["Time"])));
