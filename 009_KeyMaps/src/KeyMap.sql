@@ -5,7 +5,8 @@
 -- (FormMaster 2-5) offer the main window's default-keyed actions in their context menus under the
 -- same keys, which the main window runs; frmUserStocks has its row, with no actions of its own.
 -- The statistics screens (FormMaster 7-13) name the columns of their answers that hold a row's
--- exchange, market and token, from which Create Market Watch makes its scrips.
+-- exchange, market (7-10: its segment, which with the instrument gives the market) and token, from
+-- which Create Market Watch and My Market Watch's predefined watches make their scrips.
 CREATE TABLE FormMaster (Id INTEGER PRIMARY KEY, Name VARCHAR(64), Description VARCHAR(128));
 CREATE TABLE ActionMaster (ActionId INTEGER PRIMARY KEY, Name VARCHAR(128), FunctionName VARCHAR(64));
 CREATE TABLE FormKeyMappings (FormID INTEGER, ActionCode INTEGER, KeyCode VARCHAR(64), KeyData INTEGER, Modifiable VARCHAR(8), MenuID INTEGER, Show VARCHAR(8), PRIMARY KEY (FormID, ActionCode));
@@ -21,8 +22,10 @@ INSERT INTO FormColumnMap VALUES (2, 'TOTAL QUANTITY', 'Qty'), (2, 'TOTAL PENDIN
 (3, 'TOTAL QUANTITY', 'Qty'), (3, 'TOTAL VALUE', 'Value'),
 (4, 'TOKEN', 'Token'), (4, 'EXCHANGE', 'EXCH'), (4, 'MARKET', 'MKT'), (4, 'USERID', 'USERID'), (4, 'DELINTRA', 'Intra/CNC'), (4, 'BFQTY', 'B/F Qty'), (4, 'BFVAL', 'B/F Val'), (4, 'BFAVPR', 'B/F Av Pr'), (4, 'CFQTY', 'C/F Qty'), (4, 'CFVAL', 'C/F Val'), (4, 'CFAVPR', 'C/F Av Pr'), (4, 'CMP', 'CMP'), (4, 'LT Repo Rate', 'LT Repo Rate'), (4, 'BQTY', 'B. Qty'), (4, 'BVAL', 'B. Val'), (4, 'SQTY', 'S. Qty.'), (4, 'SVAL', 'S. Val'), (4, 'P/L', 'P/L'), (4, 'M2M', 'M2M');
 INSERT INTO FormColumnMap VALUES (5, 'TOTAL QUANTITY', 'Qty'), (5, 'TOTAL PENDING QTY', 'Pending Qty'), (5, 'TOTAL VALUE', 'Value');
-INSERT INTO FormColumnMap VALUES (7, 'EXCHANGE', 'Exchange'), (7, 'TOKEN', 'MVOToken'), (8, 'EXCHANGE', 'Exchange'), (8, 'TOKEN', 'MVAToken'),
-(9, 'EXCHANGE', 'Exchange'), (9, 'MARKET', 'Market'), (9, 'TOKEN', 'TGToken'), (10, 'EXCHANGE', 'Exchange'), (10, 'MARKET', 'Market'), (10, 'TOKEN', 'TLToken'),
+INSERT INTO FormColumnMap VALUES (7, 'EXCHANGE', 'Exchange'), (7, 'MARKET', 'Segment'), (7, 'INSTRUMENT', 'MVOInstrumentName'), (7, 'TOKEN', 'MVOToken'),
+(8, 'EXCHANGE', 'Exchange'), (8, 'MARKET', 'Segment'), (8, 'INSTRUMENT', 'MVAInstrumentName'), (8, 'TOKEN', 'MVAToken'),
+(9, 'EXCHANGE', 'Exchange'), (9, 'MARKET', 'Segment'), (9, 'INSTRUMENT', 'TGInstrumentName'), (9, 'TOKEN', 'TGToken'),
+(10, 'EXCHANGE', 'Exchange'), (10, 'MARKET', 'Segment'), (10, 'INSTRUMENT', 'TLInstrumentName'), (10, 'TOKEN', 'TLToken'),
 (11, 'EXCHANGE', 'Exchange'), (11, 'TOKEN', 'Token'), (12, 'EXCHANGE', 'Exchange'), (12, 'TOKEN', 'Token'), (13, 'EXCHANGE', 'Exchange'), (13, 'TOKEN', 'Token');
 INSERT INTO MYMenuItem VALUES
 (1, 0, 1, 'ProductHelp_Clicked'),

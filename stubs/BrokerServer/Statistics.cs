@@ -57,7 +57,8 @@ namespace BrokerServer
 
         /// <summary>
         /// The rows (their fields named pstrPrefix and PRICE_FIELDS, but for the exchange's and market's
-        /// names, which the screens read under "Exchange" and "Market") of the days that pobjWhere picks,
+        /// names, which the screens read under "Exchange" and "Market", and the segment's name under
+        /// "Segment", which with the instrument's name gives the terminal the market) of the days that pobjWhere picks,
         /// their change in per cent from the price of pobjBase, by pobjOrder the greatest first.
         /// </summary>
         string Ranked(string pstrPrefix, NameValueCollection pobjParameters, string pstrExchange, string pstrMarket, Func<Day, decimal> pobjBase, Func<Day, bool> pobjWhere, Func<Day, decimal> pobjOrder)
@@ -65,14 +66,16 @@ namespace BrokerServer
             int lintTop = (int)Number(pobjParameters["Top"]);
             decimal ldecHigh = Number(pobjParameters["High"]), ldecLow = Number(pobjParameters["Low"]);
             List<Dictionary<string, string>> lobjRows = new List<Dictionary<string, string>>();
-            string[] larrFields = PRICE_FIELDS.Select((f, i) => (i < 2 ? "" : pstrPrefix) + f).ToArray();
+            string[] larrFields = PRICE_FIELDS.Select((f, i) => (i < 2 ? "" : pstrPrefix) + f).Concat(new[] { "Segment" }).ToArray();
             foreach (Day lobjDay in Days(pobjParameters[pstrExchange], pobjParameters[pstrMarket], pobjBase).Where(pobjWhere)
                 .Where(d => (ldecHigh <= 0 || d.Last <= ldecHigh) && (ldecLow <= 0 || d.Last >= ldecLow)).OrderByDescending(pobjOrder).Take(lintTop > 0 ? lintTop : int.MaxValue))
             {
                 Dictionary<string, string> lobjContract = lobjDay.Contract, lobjRow = Store.NewRow();
+                string lstrSegment = Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "Options" : "Futures";
                 string[] larrValues = { EXCHANGE_NAMES[(int)Number(lobjContract["Exchange"]) % EXCHANGE_NAMES.Length], MARKET_NAMES[(int)Number(lobjContract["Market"]) % MARKET_NAMES.Length], lobjContract["Token"], lobjContract["Symbol"], lobjContract["Series"], lobjContract["InstrumentName"], PriceText(lobjDay.Last, lobjContract["Market"]),
-                    PriceText(lobjDay.Open, lobjContract["Market"]), PriceText(lobjDay.High, lobjContract["Market"]), PriceText(lobjDay.Low, lobjContract["Market"]), PriceText(lobjDay.Close, lobjContract["Market"]), Text(decimal.Round(lobjDay.Change, 2)), Text(lobjDay.Volume), Text(lobjDay.Value) };
-                for (int lintField = 0; lintField < PRICE_FIELDS.Length; lintField++) lobjRow[larrFields[lintField]] = larrValues[lintField];
+                    PriceText(lobjDay.Open, lobjContract["Market"]), PriceText(lobjDay.High, lobjContract["Market"]), PriceText(lobjDay.Low, lobjContract["Market"]), PriceText(lobjDay.Close, lobjContract["Market"]), Text(decimal.Round(lobjDay.Change, 2)), Text(lobjDay.Volume), Text(lobjDay.Value),
+                    lobjContract["Market"] == "1" ? "Equity" : lobjContract["Market"] == "3" ? "Commodity " + lstrSegment : lstrSegment };
+                for (int lintField = 0; lintField < larrFields.Length; lintField++) lobjRow[larrFields[lintField]] = larrValues[lintField];
                 lobjRows.Add(lobjRow);
             }
             return BrokerServer.Answer.Table("", larrFields, lobjRows);

@@ -212,13 +212,10 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
-    ''' Each statistics screen with a Create Market Watch button, opened by its item in the trader's
-    ''' main window on the server stand-in, with trades that fill its list (BETA bought over its
-    ''' previous high and sold under its previous close is a bearish bar reversal): a row selected,
-    ''' the button opens a watch of the scrips that the list holds.
+    ''' pobjTest in trader1's main window, started as the program starts on the server stand-in after
+    ''' trader1's orders (token, exchange, market, side, price; one of each) went in.
     ''' </summary>
-    <Fact>
-    Public Sub CreateMarketWatchOpensAWatchOfTheListsScripsOnEachStatisticsScreen()
+    Private Shared Sub AsTraderAfterOrders(ByVal parrOrders()() As String, ByVal pobjTest As Action(Of frmMDI))
         ' The watches are saved in the user's screen fields database, opened anew in this test's folder.
         If modMDI.gobjSQLLiteUserScreenFieldsCon IsNot Nothing Then modMDI.gobjSQLLiteUserScreenFieldsCon.Close()
         modMDI.gobjSQLLiteUserScreenFieldsCon = Nothing
@@ -226,36 +223,11 @@ Public Class MarketDataTests
             Try
                 BrokerStandIn.LogIn("trader1")
                 AdminTests.DownloadStandInsMasters()
-                For Each larrOrder As String() In {({"500325", "1", "0"}), ({"500112", "1", "835"}), ({"500112", "2", "815"})}
-                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), "1", larrOrder(1), "1", larrOrder(2), "", ""})
+                For Each larrOrder As String() In parrOrders
+                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), larrOrder(1), larrOrder(2), larrOrder(3), "1", larrOrder(4), "", ""})
                 Next
                 LoginTests.StartAs(lobjMDI, "trader1")
-                For Each lstrItem As String In {"MostActiveByVolume", "MostActiveByValue", "TopGainers", "TopLosers", "GappingUpToday", "BullishBarReversal", "BearishBarReversal"}
-                    Dim lobjOpen() As Form = lobjMDI.MdiChildren
-                    AdminTests.MessageOf(Sub() GetType(frmMDI).GetMethod("mnu_" & lstrItem & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing))
-                    Dim lobjList As Form = lobjMDI.MdiChildren.Except(lobjOpen).Single()
-                    Dim lobjRows As InheritedList.InheritedVirtualListfast = CType(lobjList.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
-                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                    While lobjRows.Items.Count = 0 AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                    End While
-                    Dim lintToken As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Token"))
-                    ' Top Gainers and Losers read their Market column as a segment with no instrument name,
-                    ' so only an equity row resolves to its scrip there; the screen leaves the others out.
-                    Dim lintMarket As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Market"))
-                    Dim larrRows() As Integer = Enumerable.Range(0, lobjRows.GetItemCount()).Where(Function(i) Not lstrItem.StartsWith("Top") OrElse lobjRows.GetItemAt(i, lintMarket) = "Equity").ToArray()
-                    Dim lstrListed As String = lstrItem & ": " & String.Join(",", larrRows.Select(Function(i) CInt(lobjRows.GetItemAt(i, lintToken))).OrderBy(Function(t) t))
-                    Assert.NotEqual(lstrItem & ": ", lstrListed)
-                    lobjRows.Items(0).Selected = True
-                    lobjOpen = lobjMDI.MdiChildren
-                    Dim lstrMessage As String = AdminTests.MessageOf(Sub() CType(lobjList.Controls.Find("btnCreateMW", True)(0), Button).PerformClick())
-                    Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
-                    ldteGiveUp = Now.AddSeconds(10)
-                    While lobjWatch IsNot Nothing AndAlso lobjWatch.ctlMarketWatchControl.MaxRow < larrRows.Length AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                    End While
-                    Assert.Equal(lstrListed, lstrItem & ": " & If(lobjWatch Is Nothing, lstrMessage, String.Join(",", Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0)).OrderBy(Function(t) t))))
-                Next
+                pobjTest(lobjMDI)
             Finally
                 For Each lobjChild As Form In lobjMDI.MdiChildren
                     lobjChild.Dispose()
@@ -268,6 +240,78 @@ Public Class MarketDataTests
                 modMDI.DisConnectSQLLiteMasters()
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Each statistics screen with a Create Market Watch button, opened by its item in the trader's
+    ''' main window on the server stand-in, with trades that fill its list (BETA bought over its
+    ''' previous high and sold under its previous close is a bearish bar reversal): a row selected,
+    ''' the button opens a watch of the scrips that the list holds.
+    ''' </summary>
+    <Fact>
+    Public Sub CreateMarketWatchOpensAWatchOfTheListsScripsOnEachStatisticsScreen()
+        AsTraderAfterOrders({({"500325", "1", "1", "1", "0"}), ({"500112", "1", "1", "1", "835"}), ({"500112", "1", "1", "2", "815"})}, Sub(lobjMDI)
+                For Each lstrItem As String In {"MostActiveByVolume", "MostActiveByValue", "TopGainers", "TopLosers", "GappingUpToday", "BullishBarReversal", "BearishBarReversal"}
+                    Dim lobjOpen() As Form = lobjMDI.MdiChildren
+                    AdminTests.MessageOf(Sub() GetType(frmMDI).GetMethod("mnu_" & lstrItem & "_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing))
+                    Dim lobjList As Form = lobjMDI.MdiChildren.Except(lobjOpen).Single()
+                    Dim lobjRows As InheritedList.InheritedVirtualListfast = CType(lobjList.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While lobjRows.Items.Count = 0 AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Dim lintToken As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Token"))
+                    ' Top Gainers and Losers read a row's segment with no instrument name, so a currency row
+                    ' (a future's or an option's segment) does not resolve to its scrip there; the screen leaves it out.
+                    Dim lintMarket As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Market"))
+                    Dim larrRows() As Integer = Enumerable.Range(0, lobjRows.GetItemCount()).Where(Function(i) Not lstrItem.StartsWith("Top") OrElse lobjRows.GetItemAt(i, lintMarket) <> "Currency").ToArray()
+                    Dim lstrListed As String = lstrItem & ": " & String.Join(",", larrRows.Select(Function(i) CInt(lobjRows.GetItemAt(i, lintToken))).OrderBy(Function(t) t))
+                    Assert.NotEqual(lstrItem & ": ", lstrListed)
+                    lobjRows.Items(0).Selected = True
+                    lobjOpen = lobjMDI.MdiChildren
+                    Dim lstrMessage As String = AdminTests.MessageOf(Sub() CType(lobjList.Controls.Find("btnCreateMW", True)(0), Button).PerformClick())
+                    Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
+                    ldteGiveUp = Now.AddSeconds(10)
+                    While lobjWatch IsNot Nothing AndAlso lobjWatch.ctlMarketWatchControl.MaxRow < larrRows.Length AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal(lstrListed, lstrItem & ": " & If(lobjWatch Is Nothing, lstrMessage, String.Join(",", Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0)).OrderBy(Function(t) t))))
+                Next
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' My Market Watch's predefined watches, each by its button on the PreDefined tab of the screen
+    ''' that the trader's item opens, for All: after buys over the previous close of an NSE equity, the
+    ''' NSE currency future and an MCX future, and sells under it of another equity, currency future
+    ''' and commodity future, each watch holds its list's scrips of every market (the most active all
+    ''' six, the gainers the three bought, the losers the three sold).
+    ''' </summary>
+    <Fact>
+    Public Sub EachPredefinedWatchHoldsTheScripsOfItsListInEveryMarket()
+        Dim larrOrders()() As String = {({"700101", "2", "1", "1", "1260"}), ({"420001", "2", "4", "1", "83.3"}), ({"410003", "5", "3", "1", "6550"}),
+                                        ({"532540", "1", "1", "2", "3850"}), ({"420003", "1", "4", "2", "83.2"}), ({"410002", "4", "3", "2", "51500"})}
+        AsTraderAfterOrders(larrOrders, Sub(lobjMDI)
+                For Each larrButton As String() In {({"btnActiveByVol", "0", "6"}), ({"btnActiveByVal", "0", "6"}), ({"btnTopGainers", "0", "3"}), ({"btnTopLosers", "3", "3"})}
+                    GetType(frmMDI).GetMethod("mnu_MyMarketWatch_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
+                    Dim lobjList As frmListMarketWatch = Application.OpenForms.OfType(Of frmListMarketWatch)().Last()
+                    CType(lobjList.Controls.Find("tbMarketwatch", True)(0), TabControl).SelectedTab = CType(lobjList.Controls.Find("tapPredefine", True)(0), TabPage)
+                    ' The screen opens on the user's default exchange: All is chosen.
+                    Dim lobjExchange As ComboBox = CType(lobjList.Controls.Find("cboExchange", True)(0), ComboBox)
+                    lobjExchange.SelectedIndex = lobjExchange.FindStringExact("All")
+                    Dim lobjOpen() As Form = lobjMDI.MdiChildren
+                    Dim lstrMessage As String = AdminTests.MessageOf(Sub() CType(lobjList.Controls.Find(larrButton(0), True)(0), Button).PerformClick())
+                    Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
+                    Dim larrListed() As String = larrOrders.Skip(CInt(larrButton(1))).Take(CInt(larrButton(2))).Select(Function(o) o(0)).ToArray()
+                    Assert.True(lobjWatch IsNot Nothing, larrButton(0) & ": " & lstrMessage)
+                    Dim Held As Func(Of HashSet(Of String)) = Function() New HashSet(Of String)(Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) CStr(lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0))))
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While Not Held().IsSupersetOf(larrListed) AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Subset(Held(), New HashSet(Of String)(larrListed))
+                Next
+            End Sub)
     End Sub
 
     ''' <summary>
