@@ -212,8 +212,17 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
+    ''' The orders (token, exchange, market, side, price; one of each) placed in the session.
+    ''' </summary>
+    Private Shared Sub Place(ByVal parrOrders()() As String)
+        For Each larrOrder As String() In parrOrders
+            DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), larrOrder(1), larrOrder(2), larrOrder(3), "1", larrOrder(4), "", ""})
+        Next
+    End Sub
+
+    ''' <summary>
     ''' pobjTest in trader1's main window, started as the program starts on the server stand-in after
-    ''' trader1's orders (token, exchange, market, side, price; one of each) went in.
+    ''' trader1's orders went in.
     ''' </summary>
     Private Shared Sub AsTraderAfterOrders(ByVal parrOrders()() As String, ByVal pobjTest As Action(Of frmMDI))
         ' The watches are saved in the user's screen fields database, opened anew in this test's folder.
@@ -223,9 +232,7 @@ Public Class MarketDataTests
             Try
                 BrokerStandIn.LogIn("trader1")
                 AdminTests.DownloadStandInsMasters()
-                For Each larrOrder As String() In parrOrders
-                    DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), larrOrder(1), larrOrder(2), larrOrder(3), "1", larrOrder(4), "", ""})
-                Next
+                Place(parrOrders)
                 LoginTests.StartAs(lobjMDI, "trader1")
                 pobjTest(lobjMDI)
             Finally
@@ -282,17 +289,18 @@ Public Class MarketDataTests
 
     ''' <summary>
     ''' My Market Watch's predefined watches, each by its button on the PreDefined tab of the screen
-    ''' that the trader's item opens, for All: after buys over the previous close of an NSE equity, the
-    ''' NSE currency future and an MCX future, and sells under it of another equity, currency future
-    ''' and commodity future, each watch holds its list's scrips of every market (the most active all
-    ''' six, the gainers the three bought, the losers the three sold).
+    ''' that the trader's item opens, for All: after buys over the previous close of an NSE equity, a
+    ''' currency option and an MCX future, and sells under it of another equity and commodity future,
+    ''' each watch holds its list's scrips of every market (the most active all five, the gainers the
+    ''' three bought, the losers the two sold). Contracts and prices are ones that the other tests'
+    ''' checks do not read.
     ''' </summary>
     <Fact>
     Public Sub EachPredefinedWatchHoldsTheScripsOfItsListInEveryMarket()
-        Dim larrOrders()() As String = {({"700101", "2", "1", "1", "1260"}), ({"420001", "2", "4", "1", "83.3"}), ({"410003", "5", "3", "1", "6550"}),
-                                        ({"532540", "1", "1", "2", "3850"}), ({"420003", "1", "4", "2", "83.2"}), ({"410002", "4", "3", "2", "51500"})}
+        Dim larrOrders()() As String = {({"700101", "2", "1", "1", "1260"}), ({"420004", "1", "4", "1", "0.46"}), ({"410003", "5", "3", "1", "6550"}),
+                                        ({"532540", "1", "1", "2", "3850"}), ({"410002", "4", "3", "2", "51500"})}
         AsTraderAfterOrders(larrOrders, Sub(lobjMDI)
-                For Each larrButton As String() In {({"btnActiveByVol", "0", "6"}), ({"btnActiveByVal", "0", "6"}), ({"btnTopGainers", "0", "3"}), ({"btnTopLosers", "3", "3"})}
+                For Each larrButton As String() In {({"btnActiveByVol", "0", "5"}), ({"btnActiveByVal", "0", "5"}), ({"btnTopGainers", "0", "3"}), ({"btnTopLosers", "3", "2"})}
                     GetType(frmMDI).GetMethod("mnu_MyMarketWatch_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                     Dim lobjList As frmListMarketWatch = Application.OpenForms.OfType(Of frmListMarketWatch)().Last()
                     CType(lobjList.Controls.Find("tbMarketwatch", True)(0), TabControl).SelectedTab = CType(lobjList.Controls.Find("tapPredefine", True)(0), TabPage)
@@ -311,6 +319,8 @@ Public Class MarketDataTests
                     End While
                     Assert.Subset(Held(), New HashSet(Of String)(larrListed))
                 Next
+                ' The other tests' orders find the last prices of the stand-in's start again.
+                Place({({"700101", "2", "1", "2", "1250"}), ({"420004", "1", "4", "2", "0.45"}), ({"410003", "5", "3", "2", "6500"}), ({"532540", "1", "1", "1", "3980.75"}), ({"410002", "4", "3", "1", "52000"})})
             End Sub)
     End Sub
 
