@@ -268,10 +268,13 @@ Public Class MarketDataTests
                         Application.DoEvents()
                     End While
                     Dim lintToken As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Token"))
-                    ' Top Gainers and Losers read a row's segment with no instrument name, so a currency row
-                    ' (a future's or an option's segment) does not resolve to its scrip there; the screen leaves it out.
-                    Dim lintMarket As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Market"))
-                    Dim larrRows() As Integer = Enumerable.Range(0, lobjRows.GetItemCount()).Where(Function(i) Not lstrItem.StartsWith("Top") OrElse lobjRows.GetItemAt(i, lintMarket) <> "Currency").ToArray()
+                    ' Top Gainers and Losers read a row's segment with no instrument name: a row resolves to its
+                    ' scrip there only when its segment alone gives back its market (the first market of the
+                    ' login's that holds the segment); the screen leaves the others out.
+                    Dim Column As Func(Of Integer, String, String) = Function(i, h) lobjRows.GetItemAt(i, Array.IndexOf(lobjRows.GetColumnHeaders(), h))
+                    Dim lobjEMS As UtilityEMS = UtilityEMS.GetInstance
+                    Dim larrRows() As Integer = Enumerable.Range(0, lobjRows.GetItemCount()).Where(Function(i) Not lstrItem.StartsWith("Top") OrElse
+                        lobjEMS.GetMarketIDBasedOnSegmentNInstrumentName(lobjEMS.GetSegmentId(Column(i, "Segment")), "").ToString() = lobjEMS.GetMarketId(Column(i, "Market"))).ToArray()
                     Dim lstrListed As String = lstrItem & ": " & String.Join(",", larrRows.Select(Function(i) CInt(lobjRows.GetItemAt(i, lintToken))).OrderBy(Function(t) t))
                     Assert.NotEqual(lstrItem & ": ", lstrListed)
                     lobjRows.Items(0).Selected = True
