@@ -317,13 +317,21 @@ namespace BrokerServer
             Dictionary<string, string> lobjContract = Contract(pobjRow[pstrPrefix + "Token"], pobjRow[pstrPrefix + "Source"]) ?? Store.NewRow();
             lobjRow["Exch"] = lintExchange > 0 && lintExchange < EXCHANGE_NAMES.Length ? EXCHANGE_NAMES[lintExchange] : pobjRow[pstrPrefix + "Source"];
             lobjRow["Market"] = lintMarket > 0 && lintMarket < MARKET_NAMES.Length ? MARKET_NAMES[lintMarket] : pobjRow[pstrPrefix + "Market"];
-            lobjRow["Segment"] = lintMarket == 1 ? "Equity" : Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "Options" : "Futures";
+            lobjRow["Segment"] = SegmentName(pobjRow[pstrPrefix + "Market"], lobjContract);
             lobjRow["Symbol"] = pobjRow[pstrPrefix + "Symbol"];
             lobjRow["Buy/Sell"] = pobjRow[pstrPrefix + "BuySellIndicator"] == "1" ? "BUY" : "SELL";
             lobjRow["Inst Type"] = Field(lobjContract, "InstrumentName");
             lobjRow["Expiry Dt"] = Expiry(lobjContract) == DateTime.MaxValue ? "" : Expiry(lobjContract).ToString("dd MMM yyyy", INVARIANT);
             lobjRow["MarketLot"] = Field(lobjContract, "LotSize");
             return lobjRow;
+        }
+
+        /// <summary>
+        /// The segment of a contract of the market by name: Equity, else Options or Futures.
+        /// </summary>
+        static string SegmentName(string pstrMarket, Dictionary<string, string> pobjContract)
+        {
+            return pstrMarket == "1" ? "Equity" : Field(pobjContract, "OptionType") == "CE" || Field(pobjContract, "OptionType") == "PE" ? "Options" : "Futures";
         }
 
         /// <summary>

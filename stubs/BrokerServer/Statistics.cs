@@ -71,10 +71,10 @@ namespace BrokerServer
                 .Where(d => (ldecHigh <= 0 || d.Last <= ldecHigh) && (ldecLow <= 0 || d.Last >= ldecLow)).OrderByDescending(pobjOrder).Take(lintTop > 0 ? lintTop : int.MaxValue))
             {
                 Dictionary<string, string> lobjContract = lobjDay.Contract, lobjRow = Store.NewRow();
-                string lstrSegment = Field(lobjContract, "OptionType") == "CE" || Field(lobjContract, "OptionType") == "PE" ? "Options" : "Futures";
+                string lstrSegment = SegmentName(lobjContract["Market"], lobjContract);
                 string[] larrValues = { EXCHANGE_NAMES[(int)Number(lobjContract["Exchange"]) % EXCHANGE_NAMES.Length], MARKET_NAMES[(int)Number(lobjContract["Market"]) % MARKET_NAMES.Length], lobjContract["Token"], lobjContract["Symbol"], lobjContract["Series"], lobjContract["InstrumentName"], PriceText(lobjDay.Last, lobjContract["Market"]),
                     PriceText(lobjDay.Open, lobjContract["Market"]), PriceText(lobjDay.High, lobjContract["Market"]), PriceText(lobjDay.Low, lobjContract["Market"]), PriceText(lobjDay.Close, lobjContract["Market"]), Text(decimal.Round(lobjDay.Change, 2)), Text(lobjDay.Volume), Text(lobjDay.Value),
-                    lobjContract["Market"] == "1" ? "Equity" : lobjContract["Market"] == "3" ? "Commodity " + lstrSegment : lstrSegment };
+                    lobjContract["Market"] == "3" ? "Commodity " + lstrSegment : lstrSegment };
                 for (int lintField = 0; lintField < larrFields.Length; lintField++) lobjRow[larrFields[lintField]] = larrValues[lintField];
                 lobjRows.Add(lobjRow);
             }
