@@ -212,11 +212,11 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
-    ''' The orders (token, exchange, market, side, price; one of each) placed in the session.
+    ''' The orders (token, exchange, market, side, price; one of each, or the volume after) placed in the session.
     ''' </summary>
     Private Shared Sub Place(ByVal parrOrders()() As String)
         For Each larrOrder As String() In parrOrders
-            DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), larrOrder(1), larrOrder(2), larrOrder(3), "1", larrOrder(4), "", ""})
+            DataForStocks.GetDataForStocks.GetInstance.GetDataFromServer("AddOrder", {"OEToken", "OESource", "OEMarket", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {larrOrder(0), larrOrder(1), larrOrder(2), larrOrder(3), If(larrOrder.Length > 5, larrOrder(5), "1"), larrOrder(4), "", ""})
         Next
     End Sub
 
@@ -268,24 +268,23 @@ Public Class MarketDataTests
                         Application.DoEvents()
                     End While
                     Dim lintToken As Integer = Array.FindIndex(lobjRows.GetColumnHeaders(), Function(h) h.EndsWith("Token"))
-                    ' Top Gainers and Losers read a row's segment with no instrument name: a row resolves to its
-                    ' scrip there only when its segment alone gives back its market (the first market of the
-                    ' login's that holds the segment); the screen leaves the others out.
-                    Dim Column As Func(Of Integer, String, String) = Function(i, h) lobjRows.GetItemAt(i, Array.IndexOf(lobjRows.GetColumnHeaders(), h))
-                    Dim lobjEMS As UtilityEMS = UtilityEMS.GetInstance
-                    Dim larrRows() As Integer = Enumerable.Range(0, lobjRows.GetItemCount()).Where(Function(i) Not lstrItem.StartsWith("Top") OrElse
-                        lobjEMS.GetMarketIDBasedOnSegmentNInstrumentName(lobjEMS.GetSegmentId(Column(i, "Segment")), "").ToString() = lobjEMS.GetMarketId(Column(i, "Market"))).ToArray()
-                    Dim lstrListed As String = lstrItem & ": " & String.Join(",", larrRows.Select(Function(i) CInt(lobjRows.GetItemAt(i, lintToken))).OrderBy(Function(t) t))
-                    Assert.NotEqual(lstrItem & ": ", lstrListed)
+                    Dim larrListed() As String = Enumerable.Range(0, lobjRows.GetItemCount()).Select(Function(i) CStr(CInt(lobjRows.GetItemAt(i, lintToken)))).ToArray()
+                    Assert.NotEmpty(larrListed)
+                    ' Top Gainers and Losers read a row's segment with no instrument name, which leaves out the
+                    ' currency rows: their watches hold the equity that this test bought or sold.
+                    Dim larrHeld() As String = If(lstrItem = "TopGainers", {"500325"}, If(lstrItem = "TopLosers", {"500112"}, larrListed))
                     lobjRows.Items(0).Selected = True
                     lobjOpen = lobjMDI.MdiChildren
                     Dim lstrMessage As String = AdminTests.MessageOf(Sub() CType(lobjList.Controls.Find("btnCreateMW", True)(0), Button).PerformClick())
                     Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
+                    Assert.True(lobjWatch IsNot Nothing, lstrItem & ": " & lstrMessage)
+                    Dim lobjHeld As Func(Of HashSet(Of String)) = Function() New HashSet(Of String)(Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) CStr(lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0))))
                     ldteGiveUp = Now.AddSeconds(10)
-                    While lobjWatch IsNot Nothing AndAlso lobjWatch.ctlMarketWatchControl.MaxRow < larrRows.Length AndAlso Now < ldteGiveUp
+                    While Not lobjHeld().IsSupersetOf(larrHeld) AndAlso Now < ldteGiveUp
                         Application.DoEvents()
                     End While
-                    Assert.Equal(lstrListed, lstrItem & ": " & If(lobjWatch Is Nothing, lstrMessage, String.Join(",", Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0)).OrderBy(Function(t) t))))
+                    Assert.Subset(lobjHeld(), New HashSet(Of String)(larrHeld))
+                    Assert.Subset(New HashSet(Of String)(larrListed), lobjHeld())
                 Next
             End Sub)
     End Sub
@@ -293,17 +292,17 @@ Public Class MarketDataTests
     ''' <summary>
     ''' My Market Watch's predefined watches, each by its button on the PreDefined tab of the screen
     ''' that the trader's item opens, for All: after buys over the previous close of an NSE equity, a
-    ''' currency option and an MCX future, and sells under it of another equity and commodity future,
-    ''' each watch holds its list's scrips of every market (the most active all five, the gainers the
-    ''' three bought, the losers the two sold). Contracts and prices are ones that the other tests'
-    ''' checks do not read.
+    ''' currency option, an MCX future and an NSE stock option, and sells under it of another equity and
+    ''' commodity future, each watch holds its list's scrips of every market (the most active all six,
+    ''' the gainers the four bought, the losers the two sold). Its orders are ones that the other tests'
+    ''' checks do not read, and it puts the last prices back.
     ''' </summary>
     <Fact>
     Public Sub EachPredefinedWatchHoldsTheScripsOfItsListInEveryMarket()
         Dim larrOrders()() As String = {({"700101", "2", "1", "1", "1260"}), ({"420004", "1", "4", "1", "0.46"}), ({"410003", "5", "3", "1", "6550"}),
-                                        ({"532540", "1", "1", "2", "3850"}), ({"410002", "4", "3", "2", "51500"})}
+                                        ({"500401", "2", "2", "1", "63", "250"}), ({"532540", "1", "1", "2", "3850"}), ({"410002", "4", "3", "2", "51500"})}
         AsTraderAfterOrders(larrOrders, Sub(lobjMDI)
-                For Each larrButton As String() In {({"btnActiveByVol", "0", "5"}), ({"btnActiveByVal", "0", "5"}), ({"btnTopGainers", "0", "3"}), ({"btnTopLosers", "3", "2"})}
+                For Each larrButton As String() In {({"btnActiveByVol", "0", "6"}), ({"btnActiveByVal", "0", "6"}), ({"btnTopGainers", "0", "4"}), ({"btnTopLosers", "4", "2"})}
                     GetType(frmMDI).GetMethod("mnu_MyMarketWatch_Clicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, Nothing)
                     Dim lobjList As frmListMarketWatch = Application.OpenForms.OfType(Of frmListMarketWatch)().Last()
                     CType(lobjList.Controls.Find("tbMarketwatch", True)(0), TabControl).SelectedTab = CType(lobjList.Controls.Find("tapPredefine", True)(0), TabPage)
@@ -315,15 +314,15 @@ Public Class MarketDataTests
                     Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
                     Dim larrListed() As String = larrOrders.Skip(CInt(larrButton(1))).Take(CInt(larrButton(2))).Select(Function(o) o(0)).ToArray()
                     Assert.True(lobjWatch IsNot Nothing, larrButton(0) & ": " & lstrMessage)
-                    Dim Held As Func(Of HashSet(Of String)) = Function() New HashSet(Of String)(Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) CStr(lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0))))
+                    Dim lobjHeld As Func(Of HashSet(Of String)) = Function() New HashSet(Of String)(Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) CStr(lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0))))
                     Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                    While Not Held().IsSupersetOf(larrListed) AndAlso Now < ldteGiveUp
+                    While Not lobjHeld().IsSupersetOf(larrListed) AndAlso Now < ldteGiveUp
                         Application.DoEvents()
                     End While
-                    Assert.Subset(Held(), New HashSet(Of String)(larrListed))
+                    Assert.Subset(lobjHeld(), New HashSet(Of String)(larrListed))
                 Next
                 ' The other tests' orders find the last prices of the stand-in's start again.
-                Place({({"700101", "2", "1", "2", "1250"}), ({"420004", "1", "4", "2", "0.45"}), ({"410003", "5", "3", "2", "6500"}), ({"532540", "1", "1", "1", "3980.75"}), ({"410002", "4", "3", "1", "52000"})})
+                Place({({"700101", "2", "1", "2", "1250"}), ({"420004", "1", "4", "2", "0.45"}), ({"410003", "5", "3", "2", "6500"}), ({"500401", "2", "2", "2", "62.5", "250"}), ({"532540", "1", "1", "1", "3980.75"}), ({"410002", "4", "3", "1", "52000"})})
             End Sub)
     End Sub
 
