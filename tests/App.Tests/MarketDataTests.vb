@@ -212,7 +212,7 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
-    ''' The orders (token, exchange, market, side, price; one of each, or the volume after) placed in the session.
+    ''' The orders (token, exchange, market, side, price and, if given, volume, else 1) placed in the session.
     ''' </summary>
     Private Shared Sub Place(ByVal parrOrders()() As String)
         For Each larrOrder As String() In parrOrders
