@@ -58,8 +58,8 @@ namespace BrokerServer
         /// <summary>
         /// The rows (their fields named pstrPrefix and PRICE_FIELDS, but for the exchange's and market's
         /// names, which the screens read under "Exchange" and "Market", and the segment's name under
-        /// "Segment", which with the instrument's name gives the terminal the market) of the days that pobjWhere picks,
-        /// their change in per cent from the price of pobjBase, by pobjOrder the greatest first.
+        /// "Segment", which with the instrument's name gives the terminal the market) of the days that
+        /// pobjWhere picks, their change in per cent from the price of pobjBase, by pobjOrder the greatest first.
         /// </summary>
         string Ranked(string pstrPrefix, NameValueCollection pobjParameters, string pstrExchange, string pstrMarket, Func<Day, decimal> pobjBase, Func<Day, bool> pobjWhere, Func<Day, decimal> pobjOrder)
         {

@@ -250,6 +250,18 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
+    ''' The tokens of the watch's rows, once it holds parrTokens or 10 seconds have passed.
+    ''' </summary>
+    Private Shared Function Held(ByVal pobjWatch As frmMultiLegMW, ByVal parrTokens() As String) As HashSet(Of String)
+        Dim ldteGiveUp As Date = Now.AddSeconds(10)
+        Do
+            Dim lobjHeld As New HashSet(Of String)(Enumerable.Range(0, pobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) CStr(pobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0))))
+            If lobjHeld.IsSupersetOf(parrTokens) OrElse Now >= ldteGiveUp Then Return lobjHeld
+            Application.DoEvents()
+        Loop
+    End Function
+
+    ''' <summary>
     ''' Each statistics screen with a Create Market Watch button, opened by its item in the trader's
     ''' main window on the server stand-in, with trades that fill its list (BETA bought over its
     ''' previous high and sold under its previous close is a bearish bar reversal): a row selected,
@@ -278,13 +290,9 @@ Public Class MarketDataTests
                     Dim lstrMessage As String = AdminTests.MessageOf(Sub() CType(lobjList.Controls.Find("btnCreateMW", True)(0), Button).PerformClick())
                     Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
                     Assert.True(lobjWatch IsNot Nothing, lstrItem & ": " & lstrMessage)
-                    Dim lobjHeld As Func(Of HashSet(Of String)) = Function() New HashSet(Of String)(Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) CStr(lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0))))
-                    ldteGiveUp = Now.AddSeconds(10)
-                    While Not lobjHeld().IsSupersetOf(larrHeld) AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                    End While
-                    Assert.Subset(lobjHeld(), New HashSet(Of String)(larrHeld))
-                    Assert.Subset(New HashSet(Of String)(larrListed), lobjHeld())
+                    Dim lobjHeld As HashSet(Of String) = Held(lobjWatch, larrHeld)
+                    Assert.Subset(lobjHeld, New HashSet(Of String)(larrHeld))
+                    Assert.Subset(New HashSet(Of String)(larrListed), lobjHeld)
                 Next
             End Sub)
     End Sub
@@ -294,8 +302,8 @@ Public Class MarketDataTests
     ''' that the trader's item opens, for All: after buys over the previous close of an NSE equity, a
     ''' currency option, an MCX future and an NSE stock option, and sells under it of another equity and
     ''' commodity future, each watch holds its list's scrips of every market (the most active all six,
-    ''' the gainers the four bought, the losers the two sold). Its orders are ones that the other tests'
-    ''' checks do not read, and it puts the last prices back.
+    ''' the gainers the four bought, the losers the two sold). It puts the last prices back, so that the
+    ''' other tests' orders fill as before.
     ''' </summary>
     <Fact>
     Public Sub EachPredefinedWatchHoldsTheScripsOfItsListInEveryMarket()
@@ -314,12 +322,7 @@ Public Class MarketDataTests
                     Dim lobjWatch As frmMultiLegMW = lobjMDI.MdiChildren.Except(lobjOpen).OfType(Of frmMultiLegMW).SingleOrDefault()
                     Dim larrListed() As String = larrOrders.Skip(CInt(larrButton(1))).Take(CInt(larrButton(2))).Select(Function(o) o(0)).ToArray()
                     Assert.True(lobjWatch IsNot Nothing, larrButton(0) & ": " & lstrMessage)
-                    Dim lobjHeld As Func(Of HashSet(Of String)) = Function() New HashSet(Of String)(Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) CStr(lobjWatch.ctlMarketWatchControl.GetRowInfo(i).Tokens(0))))
-                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
-                    While Not lobjHeld().IsSupersetOf(larrListed) AndAlso Now < ldteGiveUp
-                        Application.DoEvents()
-                    End While
-                    Assert.Subset(lobjHeld(), New HashSet(Of String)(larrListed))
+                    Assert.Subset(Held(lobjWatch, larrListed), New HashSet(Of String)(larrListed))
                 Next
                 ' The other tests' orders find the last prices of the stand-in's start again.
                 Place({({"700101", "2", "1", "2", "1250"}), ({"420004", "1", "4", "2", "0.45"}), ({"410003", "5", "3", "2", "6500"}), ({"500401", "2", "2", "2", "62.5", "250"}), ({"532540", "1", "1", "1", "3980.75"}), ({"410002", "4", "3", "1", "52000"})})
