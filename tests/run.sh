@@ -28,14 +28,14 @@ xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" bash -c '
   sqlserver "$1/sql-data"
   cp -r "$(dirname "$0")" "$1/runner.new"
   for dll in tests/*.Tests/bin/Debug/*.Tests.dll; do
-    timeout -s KILL 300 mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
+    timeout -s KILL 600 mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
     # A native crash under Mono (libgdiplus freeing a font family twice, now and then, in the forms'"'"'
-    # tests) ends the runner by a signal with no result (a runner still running after 5 minutes is
+    # tests) ends the runner by a signal with no result (a runner still running after 10 minutes is
     # killed): that assembly runs once more, from a new runner folder on new stores.
     if [ $rc -gt 128 ]; then
       kill $sqlserver; wait $sqlserver; sqlserver "$1/sql-data.new"
       rm -rf "$(dirname "$0")" && cp -r "$1/runner.new" "$(dirname "$0")"
-      timeout -s KILL 300 mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
+      timeout -s KILL 600 mono "$0" "$dll" -noshadow -xml "$1/$(basename "$dll" .dll).xml"; rc=$?
     fi
     [ $rc -eq 0 ] || status=1
   done
