@@ -310,17 +310,24 @@ Public Class BooksTests
         LoginTests.LogIn()
         modMDI.gblnZALROROSelf = False
         modMDI.gblnRefreshMTM = True
-        ' The server answers these positions too: a refresh that the screen asks for itself does not empty it.
+        ' The server answers these positions too: a refresh that the screen asks for itself does not empty it,
+        ' but it lists them again from the server's CMP.
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjServer As Net.HttpListener = Serve(New List(Of String), POSITIONS), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
             modMDI.gfrmMDIMain = lobjMDI
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             Try
                 lobjPositions.Show()
+                ' The refresh that the screen's Load may ask for is listed first (ManualRefresh until then): on a
+                ' busy machine its answer could come after the depth line and write the server's CMP back.
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While lobjPositions.ManualRefresh AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
                 lobjPositions.RefreshForm(POSITIONS, "")
                 GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjMDI, {"60|09:15:30|1|1|500325||500325|1200|2470.00" & New String("|"c, 48)})
                 Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjPositions.Controls.Find("ctlInheritedList_NetPosition", True)(0), InheritedList.InheritedVirtualListfast)
-                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                ldteGiveUp = Now.AddSeconds(10)
                 While lobjList.GetItemAt(0, lobjList.GetColumnIndex("CMP")) <> "2470.00" AndAlso Now < ldteGiveUp
                     Application.DoEvents()
                 End While
