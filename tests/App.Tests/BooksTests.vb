@@ -310,16 +310,15 @@ Public Class BooksTests
         LoginTests.LogIn()
         modMDI.gblnZALROROSelf = False
         modMDI.gblnRefreshMTM = True
-        ' The server answers these positions too: a refresh that the screen asks for itself does not empty it,
-        ' but it lists them again from the server's CMP.
+        ' The server answers these positions too: a refresh that the screen asks for itself does not empty it.
         Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjServer As Net.HttpListener = Serve(New List(Of String), POSITIONS), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
             modMDI.gfrmMDIMain = lobjMDI
             modMDI.gobjKeyMapController = New KeyMaps.KeyMapController(7, "Trading")
             GUI.cmpForm.FormColumnHash = modMDI.gobjKeyMapController.FormColumnHash
             Try
                 lobjPositions.Show()
-                ' The refresh that the screen's Load may ask for is listed first (ManualRefresh until then): on a
-                ' busy machine its answer could come after the depth line and write the server's CMP back.
+                ' That refresh (its Load's, ManualRefresh until it is listed) lands first: it lists the rows again
+                ' from the server's CMP, and on a busy machine its answer could come after the depth line.
                 Dim ldteGiveUp As Date = Now.AddSeconds(10)
                 While lobjPositions.ManualRefresh AndAlso Now < ldteGiveUp
                     Application.DoEvents()
