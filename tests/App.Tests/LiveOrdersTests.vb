@@ -88,6 +88,8 @@ Public Class LiveOrdersTests
                               modMDI.ConnectToSQLLiteMasters()
                               CType(lobjBook.MdiParent, frmMDI).OpenScreen("frmMasters")
                               Dim lobjHome As frmListOrders = CType(lobjBook.MdiParent.MdiChildren.OfType(Of frmMasters).Single.Controls.Find("frmListOrders", True).Single, frmListOrders)
+                              ' Its load's answer (Refresh off until it is listed), made before the new order and listed after its line, would drop it.
+                              Listed(Function() CType(lobjHome.Controls.Find("cmdFind", True)(0), Button).Enabled)
                               Dim lobjAnswer As RecordSplitter.RecordHelper = Place("4")
                               Dim Check As Action(Of Decimal) = Sub(pdecQty)
                                                                     For Each lobjShown As frmListOrders In {lobjBook, lobjHome}
