@@ -150,6 +150,8 @@ static class CommodityBinaryFormatter
             return (2);
         else if (pstrNativeDataType == "UNSIGNEDSHORT")
             return (2);
+        else if (pstrNativeDataType == "USHORT")
+            return (2);
         else
         {
             Trace.WriteLine("Error in GetNativeDataTypeSize. New data type that is not handled in code.  " + pstrNativeDataType);
