@@ -69,7 +69,7 @@ namespace ZALVITROCommodityDirectController
         {
             plngNanoSeconds = plngNanoSeconds + DateTimeAdjustementValue;
             DateTime dtStartTime = new DateTime(1970, 1, 1);
-            return dtStartTime.AddTicks((long)Math.Round((plngNanoSeconds / (double)NanosecondsPerTick)));
+            return dtStartTime.AddTicks((long)Math.Round((plngNanoSeconds / (decimal)NanosecondsPerTick)));
         }
  
         public static String FormattedMicroSecondsDateTime(System.DateTime pobjDateTime)

@@ -63,7 +63,7 @@ namespace ZALVITRODirectController
             // One tick is 100 ns, so anything below 100 ns is rounded. For example, 1,000,000,150
             // ns becomes 10,000,002 ticks, because 1,000,000,150 ÷ 100 = 10,000,001.5 and
             // Math.Round rounds halves to even.
-            return lobjDateTime.AddTicks((long)Math.Round((double)plngNanoSeconds / NanosecondsPerTick));
+            return lobjDateTime.AddTicks((long)Math.Round((decimal)plngNanoSeconds / NanosecondsPerTick));
         }
 
         public static string FormattedMicroSecondsDateTime(DateTime pobjDateTime)

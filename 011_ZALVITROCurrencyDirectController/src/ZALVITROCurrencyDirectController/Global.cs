@@ -84,7 +84,7 @@ namespace ZALVITROCurrencyDirectController
             plngNanoSeconds += Global.DateTimeAdjustementValue;
             DateTime objReturnDateTime = new DateTime(1970, 1, 1);
             // Nanoseconds are rounded to the nearest 100 ns tick, so 150 ns becomes 2 ticks.
-            return objReturnDateTime.AddTicks((long)Math.Round(plngNanoSeconds / (double)NanosecondsPerTick));
+            return objReturnDateTime.AddTicks((long)Math.Round(plngNanoSeconds / (decimal)NanosecondsPerTick));
         }
 
         public static string FormattedMicroSecondsDateTime(DateTime pobjDateTime)

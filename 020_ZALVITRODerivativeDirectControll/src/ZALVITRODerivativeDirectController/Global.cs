@@ -104,7 +104,7 @@ namespace ZALVITRODerivativeDirectController
             DateTime objDateTime = new DateTime(1970, 1, 1);
             // One tick is 100 ns, so the value is rounded to the nearest tick. For example, 1,050
             // ns becomes 10.5 ticks and rounds to 10, because Math.Round rounds halves to even.
-            return objDateTime.AddTicks((long)Math.Round((plngNanoSeconds / (double)NanosecondsPerTick)));
+            return objDateTime.AddTicks((long)Math.Round((plngNanoSeconds / (decimal)NanosecondsPerTick)));
         }
 
         /// <summary>
