@@ -124,7 +124,7 @@ namespace ZALVITROCommodityDirectController
         }
 
         /// <summary>
-        /// Must run before ReleaseBinaryData, which enqueues into the queue created here; it is not
+        /// ReleaseBinaryData calls this first when the queue does not exist yet; it is not
         /// called from StartProcess, so live packets skip this queue.
         /// </summary>
         private void StartTALRELIABcastByteProcessingThread()
@@ -177,9 +177,8 @@ namespace ZALVITROCommodityDirectController
                 }
                 Thread.Sleep(20);
             }
-            // The throw is reached only after mblnStopServer is set, and it ends the thread with
-            // an unhandled exception.
-            throw new Exception(" Process Byte Data Thread Exiting!!!! ");
+            // Reached only after mblnStopServer is set; the thread then ends normally.
+            Console.WriteLine(" Process Byte Data Thread Exiting!!!! ");
         }
         #endregion
         private void ProcessMessage(byte[] pobjReceivedBytes)
@@ -251,10 +250,10 @@ namespace ZALVITROCommodityDirectController
             try
             {
                 mobjUDPIPEndPoint = new IPEndPoint(mobjUDPInterfaceIP, mintUDPPortToListen);
-                mobjUDPClient = new UdpClient(mobjUDPIPEndPoint);
-                // ReuseAddress is set after UdpClient has already bound the socket, so it does not
-                // apply to that bind.
+                mobjUDPClient = new UdpClient(mobjUDPIPEndPoint.AddressFamily);
+                // ReuseAddress is set before the socket is bound, so it applies to that bind.
                 mobjUDPClient.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, true);
+                mobjUDPClient.Client.Bind(mobjUDPIPEndPoint);
                mobjUDPClient.JoinMulticastGroup(mobjUDPIPAddressToListen);
                 mobjUDPClient.BeginReceive(ReceiveCallback, null);
                 lstrStatus = "Server Connected...";
@@ -269,14 +268,28 @@ namespace ZALVITROCommodityDirectController
 
         private void ReceiveCallback(IAsyncResult pobjIAsyncResult)
         {
-            // A throw here, for example after the socket is closed, ends the receive chain because
-            // BeginReceive is never called again.
-            Byte[] lobjReceivedBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
+            // A throw here, for example after the socket is closed, is logged and the next
+            // receive is still started.
+            try
+            {
+                Byte[] lobjReceivedBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
 
-            // Packets are parsed on the receive callback itself, so a slow parse delays the next
-            // BeginReceive.
-            ProcessMessage(lobjReceivedBytes);
-            mobjUDPClient.BeginReceive(ReceiveCallback, null);
+                // Packets are parsed on the receive callback itself, so a slow parse delays the next
+                // BeginReceive.
+                ProcessMessage(lobjReceivedBytes);
+            }
+            catch (Exception ex)
+            {
+                Global.WriteToLogFile("Error while ReceiveCallback : " + ex.Message);
+            }
+            try
+            {
+                mobjUDPClient.BeginReceive(ReceiveCallback, null);
+            }
+            catch (Exception ex)
+            {
+                Global.WriteToLogFile("Error while ReceiveCallback BeginReceive : " + ex.Message);
+            }
         }
 
         public void sendData(Object lobjSubStructure, Type pMessageType)
@@ -326,6 +339,10 @@ namespace ZALVITROCommodityDirectController
         }
         public void ReleaseBinaryData()
         {
+            if (mobjByteArrayProcessingQueue == null)
+            {
+                StartTALRELIABcastByteProcessingThread();
+            }
             using (System.IO.StreamReader sr = new System.IO.StreamReader("FileBinaryDump.txt"))
             {
                 string line;
@@ -333,9 +350,8 @@ namespace ZALVITROCommodityDirectController
                 {
                     string[] leachstring = line.Split(new Char[] { ',' });
                     Byte[] lobjReceivedBytes = new Byte[leachstring.Length];
-                    // The loop stops one short, so the last byte of each line stays zero in the
-                    // replayed packet.
-                    for (int i = 0; i < leachstring.Length - 1; i++)
+                    // Every value on the line is copied into the replayed packet.
+                    for (int i = 0; i < leachstring.Length; i++)
                     {
                         // A value above 255 throws OverflowException in Convert.ToInt16 only if it
                         // exceeds short range; the byte cast wraps anything between 256 and 32767.
