@@ -166,9 +166,8 @@ namespace ZALVITRODirectController
                 }
                 Thread.Sleep(20);
             }
-            // Throwing here on stop ends the thread with an unhandled exception rather than a
-            // plain return.
-            throw new Exception(" Process Byte Data Thread Exiting!!!! ");
+            // On stop the thread reports its exit and returns normally.
+            System.Console.WriteLine(" Process Byte Data Thread Exiting!!!! ");
         }
 
         private void ProcessMessage(byte[] pobjReceivedBytes)
@@ -247,9 +246,10 @@ namespace ZALVITRODirectController
             {
                 mobjUDPIPEndPoint = new IPEndPoint(mobjUDPInterfaceIP, mintUDPPortToListen);
                 // Binding to the interface address and port before joining the group; ReuseAddress
-                // is set after the bind, so it cannot influence that bind.
-                mobjUDPClient = new UdpClient(mobjUDPIPEndPoint);
+                // is set before the bind, so it applies to that bind.
+                mobjUDPClient = new UdpClient();
                 mobjUDPClient.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, true);
+                mobjUDPClient.Client.Bind(mobjUDPIPEndPoint);
                 mobjUDPClient.JoinMulticastGroup(mobjUDPIPAddressToListen);
                 mobjUDPClient.BeginReceive(new AsyncCallback(ReceiveCallback), null);
                 lstrStartBcastReadingStatus = "Server Connected...";
@@ -265,14 +265,28 @@ namespace ZALVITRODirectController
 
         /// <summary>
         /// Decodes on the socket's callback thread and re-arms only afterwards, so a slow decode
-        /// delays the next receive. An exception from EndReceive or ProcessMessage stops the
-        /// receive loop.
+        /// delays the next receive. Exceptions from EndReceive or ProcessMessage are logged and
+        /// the receive is re-armed.
         /// </summary>
         private void ReceiveCallback(IAsyncResult pobjIAsyncResult)
         {
-            byte[] receiveBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
-            ProcessMessage(receiveBytes);
-            mobjUDPClient.BeginReceive(new AsyncCallback(ReceiveCallback), null);
+            try
+            {
+                byte[] receiveBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
+                ProcessMessage(receiveBytes);
+            }
+            catch (Exception ex)
+            {
+                Global.WriteToLogFile("Error while ReceiveCallback : " + ex.Message);
+            }
+            try
+            {
+                mobjUDPClient.BeginReceive(new AsyncCallback(ReceiveCallback), null);
+            }
+            catch (Exception ex)
+            {
+                Global.WriteToLogFile("Error while ReceiveCallback BeginReceive : " + ex.Message);
+            }
         }
 
         public void sendData(Object lobjSubStructure, System.Type pMessageType)
@@ -317,11 +331,15 @@ namespace ZALVITRODirectController
         }
 
         /// <summary>
-        /// Replays the dump file into the processing queue at one line every 10 ms; needs
-        /// StartTALRELIABcastByteProcessingThread to have created the queue first.
+        /// Replays the dump file into the processing queue at one line every 10 ms; starts
+        /// StartTALRELIABcastByteProcessingThread first when the queue does not exist yet.
         /// </summary>
         public void ReleaseBinaryData()
         {
+            if (mobjByteArrayProcessingQueue == null)
+            {
+                StartTALRELIABcastByteProcessingThread();
+            }
             using (StreamReader lobjStreamReader = new StreamReader("FileBinaryDump.txt"))
             {
                 string line;
@@ -329,9 +347,8 @@ namespace ZALVITRODirectController
                 {
                     string[] larrstring = line.Split(',');
                     byte[] lBytesArray = new byte[larrstring.Length];
-                    // The loop stops one short of the count, so the last byte of every line stays
-                    // 0 in the replayed packet.
-                    for (int i = 0; i < larrstring.Length - 1; i++)
+                    // Every value on the line is copied into the replayed packet.
+                    for (int i = 0; i < larrstring.Length; i++)
                     {
                         lBytesArray[i] = (byte)Convert.ToInt16(larrstring[i]);
                     }
