@@ -34,14 +34,14 @@ namespace Constants
 		public static  String f_Field4  = "TRGFIELD4";
 		public static  String f_RowState = "TRGROWSTATE";
 		/// <summary>
-		/// Declared after the row state key but counted among the 25 parameters below, which equals
+		/// Declared after the row state key but counted among the 26 parameters below, which equals
 		/// the number of f_ keys in this class; keep the two in step.
 		/// </summary>
 		public static  String f_Market   = "TRGMarket";
 		/// <summary>
-		/// Equals the 25 column keys above; adding a key means raising this number.
+		/// Equals the 26 column keys above; adding a key means raising this number.
 		/// </summary>
-		public static  int NUMBER_OF_TRADINGRIGHTS_PARAMETERS = 25;
+		public static  int NUMBER_OF_TRADINGRIGHTS_PARAMETERS = 26;
 
 		public static  String SERVLET_NAME_ADD_TRADING_RIGHT  = "AddTradingRight";
 		public static  String SERVLET_NAME_EDIT_TRADING_RIGHT  = "EditTradingRight";
