@@ -158,7 +158,8 @@ static class BinaryFormatter
         else if (pstrNativeDataType == "UNSIGNEDLONG") shrtMyDataTypeSize = 4;
         else if (pstrNativeDataType == "LONGLONG") shrtMyDataTypeSize = 8;
         else if (pstrNativeDataType == "SHORT") shrtMyDataTypeSize = 2;
-        else if (pstrNativeDataType == "UNSIGNEDSHORT") shrtMyDataTypeSize = 2;
+        else if (pstrNativeDataType == "USHORT" ||
+                 pstrNativeDataType == "UNSIGNEDSHORT") shrtMyDataTypeSize = 2;
         else
             throw new InvalidOperationException("Error in GetNativeDataTypeSize. New data type that is not handled in code.  " +
                                      pstrNativeDataType);

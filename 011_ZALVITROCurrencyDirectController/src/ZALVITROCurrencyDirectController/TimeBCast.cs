@@ -36,8 +36,6 @@ namespace ZALVITROCurrencyDirectController
                 intIndex = intIndex + BinaryFormatter.GetNativeDataTypeSize("LONG");
 
                 ReservedField2 = BinaryFormatter.GetNativeUnsignedShort(pobjBytes, intIndex);
-                // "USHORT" is accepted only by the one-argument size overload; the two-argument
-                // overload throws for it.
                 intIndex = intIndex + BinaryFormatter.GetNativeDataTypeSize("USHORT");
 
                 Hour = BinaryFormatter.GetNativeShort(pobjBytes, intIndex);
