@@ -220,8 +220,8 @@ namespace ZALVITROCurrencyDirectController
                 // Additional Wait of 25 milliseconds before next iteration
                 Thread.Sleep(25);
             }
-            // The loop ends only when mblnStopServer is set, and this throw then ends the thread.
-            throw new Exception(" Process Byte Data Thread Exiting!!!! ");
+            // The loop ends only when mblnStopServer is set, and the thread then ends normally.
+            Console.WriteLine(" Process Byte Data Thread Exiting!!!! ");
         }
 
         // Process Message on basis of Message Headers
@@ -320,8 +320,9 @@ namespace ZALVITROCurrencyDirectController
                 // multicast group.
                 mobjUDPIPEndPoint = new IPEndPoint(mobjUDPInterfaceIP, mintUDPPortToListen);
                 //Create UDPClient and initialize it with endpoint
-                mobjUDPClient = new UdpClient(mobjUDPIPEndPoint);
+                mobjUDPClient = new UdpClient(mobjUDPIPEndPoint.AddressFamily);
                 mobjUDPClient.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, true);
+                mobjUDPClient.Client.Bind(mobjUDPIPEndPoint);
 
                 //Subscribe to multicast group
                 mobjUDPClient.JoinMulticastGroup(mobjUDPIPAddressToListen);
@@ -344,16 +345,34 @@ namespace ZALVITROCurrencyDirectController
         private void ReceiveCallback(IAsyncResult pobjIAsyncResult)
         {
             // Return ByteArray with EndPoint...
-            Byte[] objBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
+            try
+            {
+                Byte[] objBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
 
             // Datagrams are decoded on the receive callback thread, not through the queue. The
             // next BeginReceive is posted only after ProcessMessage returns, so decoding time
             // delays the next read. ProcessMessage catches its own errors, so the re-arm is
             // reached.
-            ProcessMessage(objBytes);
+                ProcessMessage(objBytes);
+            }
+            catch (ObjectDisposedException)
+            {
+                return;
+            }
+            catch (Exception ex)
+            {
+                Global.WriteToLogFile("Error while ReceiveCallback : " + ex.Message);
+            }
 
-            // Start Asynchronous receiving which triggers event on action
-            mobjUDPClient.BeginReceive(new AsyncCallback(ReceiveCallback), null);
+            try
+            {
+                // Start Asynchronous receiving which triggers event on action
+                mobjUDPClient.BeginReceive(new AsyncCallback(ReceiveCallback), null);
+            }
+            catch (Exception ex)
+            {
+                Global.WriteToLogFile("Error while ReceiveCallback : " + ex.Message);
+            }
         }
 
         /// <summary>
@@ -409,6 +428,10 @@ namespace ZALVITROCurrencyDirectController
         {
             // Replays each line written by DumpBinarydate as one packet on the processing queue,
             // 10 ms apart. The value is parsed as Int16 and then cast to byte, so 256 becomes 0.
+            if (mobjByteArrayProcessingQueue == null)
+            {
+                StartTALRELIABcastByteProcessingThread();
+            }
             using (StreamReader sr = new StreamReader("FileBinaryDump.txt"))
             {
                 String sRecord;
