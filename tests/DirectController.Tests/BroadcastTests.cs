@@ -124,5 +124,24 @@ namespace DirectController.Tests
             Assert.Empty(lobjEquity.GetClientCollectionForMarketByPrice60(600002));
             Assert.Equal("22^1^2^600002", lobjDerivative.GetCommonScriptCodeWithoutTask(600002));
         }
+
+        [Fact]
+        public void MessageHandlerDropsAClosedCommodityWatchItem()
+        {
+            modMain.gobjZALVITROCommodityDirectController = ZALVITROCommodityDirectController.ZALVITROCommodityDirectController.GetInstance(IPAddress.Loopback, IPAddress.Loopback, 0, 3);
+            DataCollection lobjCommodity = modMain.gobjZALVITROCommodityDirectController.GetDataCollection;
+            MessageHandler lobjHandler = new MessageHandler();
+
+            // A commodity item carries the decimal locator as a fifth part, as the terminal sends it.
+            lobjHandler.Enqueue("OPEN|U8|K8|5|31^1^3^7002^2~");
+            lobjHandler.Enqueue("CLOSE|U8|K8|5|31^1^3^7002^2~");
+            lobjHandler.Enqueue("OPEN|U8|K8|5|32^1^3^7003^2~");
+            for (int i = 0; i < 50 && lobjCommodity.GetClientCollectionForMarketWatch61(7003).Count == 0; i++)
+                Thread.Sleep(20);
+            lobjHandler.mblnStopMessageProcessing = true;
+
+            Assert.Equal(new[] { "K8" }, lobjCommodity.GetClientCollectionForMarketWatch61(7003));
+            Assert.Empty(lobjCommodity.GetClientCollectionForMarketWatch61(7002));
+        }
     }
 }

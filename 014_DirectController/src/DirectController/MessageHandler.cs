@@ -191,9 +191,8 @@ namespace DirectController
                             {
                                 string segmentStr = strRH[i];
                                 string[] scriptDataArr = segmentStr.Split('^');
-                                // Unlike OPENMBP, close requests have no five-part branch. A
-                                // five-part commodity item can be opened here, but it is never
-                                // removed by this path.
+                                // As in OPENMBP, five-part items are only handled for the
+                                // commodity segment.
                                 if (scriptDataArr.Length == 4)
                                 {
                                     if (scriptDataArr[1] == "1" && scriptDataArr[2] == "1")
@@ -225,6 +224,16 @@ namespace DirectController
                                             {
                                                 modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
                                             }
+                                        }
+                                    }
+                                }
+                                else if (scriptDataArr.Length == 5)
+                                {
+                                    if (modMain.gobjZALVITROCommodityDirectController != null && scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
+                                    {
+                                        if (modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
+                                        {
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
                                         }
                                     }
                                 }
@@ -338,6 +347,16 @@ namespace DirectController
                                         }
                                     }
                                 }
+                                else if (scriptDataArr.Length == 5)
+                                {
+                                    if (modMain.gobjZALVITROCommodityDirectController != null && scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
+                                    {
+                                        if (modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
+                                        {
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                        }
+                                    }
+                                }
                             }
                         }
                     }
@@ -380,6 +399,16 @@ namespace DirectController
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController != null && modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
+                                        {
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                        }
+                                    }
+                                }
+                                else if (scriptDataArr.Length == 5)
+                                {
+                                    if (modMain.gobjZALVITROCommodityDirectController != null && scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
+                                    {
+                                        if (modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
                                             modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
                                         }
