@@ -154,11 +154,10 @@ namespace DirectController
                         modMain.gobjZALVITROCommodityDirectController.StartProcess();
                     }
                 }
-                catch (Exception)
+                catch (Exception ex)
                 {
-                    // The exception detail is dropped here, and only this fixed text reaches the
-                    // log.
-                    modMain.WriteToLogFile("Comm is not configured : ");
+                    // The exception message is appended to this fixed text in the log.
+                    modMain.WriteToLogFile("Comm is not configured : " + ex.Message);
                 }
                 #endregion
             }
