@@ -243,7 +243,7 @@ public class ServerSocket
     public bool Connected(long lintIndex)
     {
         clsgState lobjState;
-        gobjList.TryGetValue(lintIndex, out lobjState);
+        lock (gobjList) gobjList.TryGetValue(lintIndex, out lobjState);
         if (lobjState != null)
         {
             return lobjState.ServerSideClientSocket.Connected;
@@ -300,7 +300,7 @@ public class ServerSocket
                         if (((IPEndPoint)objClientSocket.RemoteEndPoint).Address.ToString() != LoadBalancerIP)
                         {
                             lobjStateInfo.ServerSideClientSocket = objClientSocket;
-                            gobjList.Add(lobjStateInfo.Unique_Index, lobjStateInfo);
+                            lock (gobjList) gobjList.Add(lobjStateInfo.Unique_Index, lobjStateInfo);
 
                             if (objClientSocket.Connected)
                             {
@@ -317,6 +317,10 @@ public class ServerSocket
                                     SocketDisConnectEvent(lobjStateInfo);
                                 }
                             }
+                        }
+                        else
+                        {
+                            objClientSocket.Close();
                         }
                     }
                     else
@@ -393,7 +397,9 @@ public class ServerSocket
         clsgState lobjMyState = null;
         try
         {
-            foreach (var client in gobjList.Values.ToList())
+            List<clsgState> lobjClients;
+            lock (gobjList) lobjClients = gobjList.Values.ToList();
+            foreach (var client in lobjClients)
             {
                 lobjMyState = (clsgState)client;
                 if (lobjMyState != null)
@@ -426,7 +432,7 @@ public class ServerSocket
     public void SendData(byte[] bData, long lintIndex)
     {
         clsgState lobjMyState;
-        gobjList.TryGetValue(lintIndex, out lobjMyState);
+        lock (gobjList) gobjList.TryGetValue(lintIndex, out lobjMyState);
         if (lobjMyState != null)
         {
             try
@@ -455,6 +461,7 @@ public class ServerSocket
     public void SendData(byte[] bData, String pstrKey)
     {
         long llngID = -1;
+        lock (gobjList)
         foreach (KeyValuePair<long, clsgState> vkvpClient in gobjList)
         {
             if (vkvpClient.Value.sTag == pstrKey)
@@ -465,7 +472,8 @@ public class ServerSocket
         }
         if (llngID < 0) return;
 
-        clsgState lobjMyState = gobjList[llngID];
+        clsgState lobjMyState;
+        lock (gobjList) gobjList.TryGetValue(llngID, out lobjMyState);
         if (lobjMyState != null)
         {
             try
@@ -537,6 +545,7 @@ public class ServerSocket
         {
             if (lobjState.ServerSideClientSocket.Connected == false)
             {
+                DisconnectSocket(lobjState.Unique_Index);
                 return;
             }
             
@@ -559,7 +568,7 @@ public class ServerSocket
                 {
 
                 }
-                gobjList.Remove(lobjState.Unique_Index);
+                lock (gobjList) gobjList.Remove(lobjState.Unique_Index);
                 if (SocketDisConnectEvent != null)
                 {
                     SocketDisConnectEvent(lobjState);
@@ -576,6 +585,7 @@ public class ServerSocket
             {
                 SocketErrorEvent("Error in MessageRecive .Exception = " + exc.Message);
             }
+            return;
         }
         if (lblnOK)
         {
@@ -635,14 +645,14 @@ public class ServerSocket
         if (gobjList.Count > 0)
         {
             clsgState lobjClientSckInfo;
-            gobjList.TryGetValue(lintItemindex, out lobjClientSckInfo);
+            lock (gobjList) gobjList.TryGetValue(lintItemindex, out lobjClientSckInfo);
             if (lobjClientSckInfo != null)
             {
                 if (SocketDisconnectingEvent != null)
                 {
                     SocketDisconnectingEvent(lobjClientSckInfo);
                 }
-                gobjList.Remove(lobjClientSckInfo.Unique_Index);
+                lock (gobjList) gobjList.Remove(lobjClientSckInfo.Unique_Index);
                 if (lobjClientSckInfo.ServerSideClientSocket != null)
                 {
                     if (lobjClientSckInfo.ServerSideClientSocket.Connected)
@@ -650,6 +660,10 @@ public class ServerSocket
                         LingerOption lingerOption = new LingerOption(true, 0);
                         lobjClientSckInfo.ServerSideClientSocket.LingerState = lingerOption;
                         lobjClientSckInfo.ServerSideClientSocket.Shutdown(SocketShutdown.Both);
+                        lobjClientSckInfo.ServerSideClientSocket.Close();
+                    }
+                    else
+                    {
                         lobjClientSckInfo.ServerSideClientSocket.Close();
                     }
                 }
@@ -667,7 +681,9 @@ public class ServerSocket
         {
             try
             {
-                foreach (var client in gobjList.Values)
+                List<clsgState> lobjClients;
+                lock (gobjList) lobjClients = gobjList.Values.ToList();
+                foreach (var client in lobjClients)
                 {
                     clsgState state = (clsgState)client;
                     if (state != null)
@@ -676,7 +692,8 @@ public class ServerSocket
                         {
                             LingerOption lingerOption = new LingerOption(true, 0);
                             state.ServerSideClientSocket.LingerState = lingerOption;
-                            state.ServerSideClientSocket.Shutdown(SocketShutdown.Both);
+                            if (state.ServerSideClientSocket.Connected)
+                                state.ServerSideClientSocket.Shutdown(SocketShutdown.Both);
                             state.ServerSideClientSocket.Close();
                         }
                     }
@@ -687,7 +704,7 @@ public class ServerSocket
                 modMain.WriteToLogFile("Error while Disconnecting Server Side Client Sockets" + exc.Message);
             }
 
-            gobjList.Clear();
+            lock (gobjList) gobjList.Clear();
 
             //Close Server Socket
             if (gobjSocket != null)
@@ -725,7 +742,7 @@ public class ServerSocket
             set
             {
                 mobjClientSocket = value;
-                string lstrIndex = ((IPEndPoint)mobjClientSocket.RemoteEndPoint).Address.ToString() + ((IPEndPoint)mobjClientSocket.RemoteEndPoint).Port.ToString();
+                string lstrIndex = string.Concat(((IPEndPoint)mobjClientSocket.RemoteEndPoint).Address.GetAddressBytes().Select(b => b.ToString("D3"))) + ((IPEndPoint)mobjClientSocket.RemoteEndPoint).Port.ToString("D5");
                 lstrIndex = lstrIndex.Replace(".", "");
                 mlngUniqueIndex = long.Parse(lstrIndex);            
             }
