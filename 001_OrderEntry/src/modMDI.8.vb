@@ -373,7 +373,7 @@ Partial Module modMDI
         objErrorStringBuilder.AppendLine("IsTerminating : " & CStr(e.IsTerminating))
         objErrorStringBuilder.AppendLine("Source : " + DirectCast(e.ExceptionObject, Exception).Source)
         objErrorStringBuilder.AppendLine("Message : " + DirectCast(e.ExceptionObject, Exception).Message)
-        objErrorStringBuilder.AppendLine("TargetSite.Name : " + DirectCast(e.ExceptionObject, Exception).TargetSite.Name)
+        objErrorStringBuilder.AppendLine("TargetSite.Name : " + DirectCast(e.ExceptionObject, Exception).TargetSite?.Name)
         objErrorStringBuilder.AppendLine("StackTrace : " + DirectCast(e.ExceptionObject, Exception).StackTrace)
         objErrorStringBuilder.AppendLine("**************************************")
         objErrorStringBuilder.AppendLine("")

@@ -75,12 +75,12 @@ public static class modMain
         objStringBuilder.AppendLine("*******Exception Details**************");
         objStringBuilder.AppendLine("DomainUnHandledException : ");
         objStringBuilder.AppendLine("IsTerminating : " + e.IsTerminating);
-        objStringBuilder.AppendLine("Source : " + (((Exception)e.ExceptionObject).Source));
-        objStringBuilder.AppendLine("Message : " + (((Exception)e.ExceptionObject).Message));
-        // TargetSite can be null, for example when the exception was never thrown, and the cast
-        // above assumes ExceptionObject is an Exception.
-        objStringBuilder.AppendLine("TargetSite.Name : " + (((Exception)e.ExceptionObject).TargetSite.Name));
-        objStringBuilder.AppendLine("StackTrace : " + (((Exception)e.ExceptionObject).StackTrace));
+        objStringBuilder.AppendLine("Source : " + ((e.ExceptionObject as Exception)?.Source ?? Convert.ToString(e.ExceptionObject)));
+        objStringBuilder.AppendLine("Message : " + ((e.ExceptionObject as Exception)?.Message));
+        // TargetSite can be null, for example when the exception was never thrown, and
+        // ExceptionObject need not be an Exception.
+        objStringBuilder.AppendLine("TargetSite.Name : " + ((e.ExceptionObject as Exception)?.TargetSite?.Name));
+        objStringBuilder.AppendLine("StackTrace : " + ((e.ExceptionObject as Exception)?.StackTrace));
         objStringBuilder.AppendLine("**************************************");
         objStringBuilder.AppendLine("");
         objStringBuilder.AppendLine("");
@@ -97,8 +97,8 @@ public static class modMain
     {
         // The file is deleted when present and only created when absent, so each start begins with
         // an empty trace file.
-        DeleteTraceFileIfExists();
         StopTracing();
+        DeleteTraceFileIfExists();
         gblnStopLogThread = false;
         try
         {
@@ -154,6 +154,7 @@ public static class modMain
 
             if (Trace.Listeners["StartTrace"] != null)
             {
+                Console.SetOut(new StreamWriter(Console.OpenStandardOutput()) { AutoFlush = true });
                 Trace.Listeners["StartTrace"].Close();
                 // This removes every trace listener, not just the one named StartTrace.
                 Trace.Listeners.Clear();
