@@ -7,8 +7,9 @@ namespace DirectMessageController
 
         public static void WriteToLogFile(string pstrMessage)
         {
-            if (LogWriter != null)
-                LogWriter("DirectMessageController : " + pstrMessage);
+            LogWriting lobjLogWriter = LogWriter;
+            if (lobjLogWriter != null)
+                lobjLogWriter("DirectMessageController : " + pstrMessage);
         }
     }
 }

@@ -87,10 +87,11 @@ namespace ZALVITRODerivativeDirectController
         /// </summary>
         public static void WriteToLogFile(string pstrMessage)
         {
-                // Null is checked on the field itself and the field is read again for the call. An
-                // unsubscribe between the two reads can leave it null at the call.
-                if (mLogWriter != null)
-                mLogWriter("ZALVITRODerivativeDirectController : " + pstrMessage);
+                // The field is read once into a local, and both the null check and the call use
+                // that local.
+                LogWriting logger = mLogWriter;
+                if (logger != null)
+                logger("ZALVITRODerivativeDirectController : " + pstrMessage);
         }
         /// <summary>
         /// Shifts the nanosecond count by DateTimeAdjustementValue, then converts to ticks from
