@@ -111,8 +111,8 @@ namespace ZALVITRODerivativeDirectController
         }
 
         /// <summary>
-        /// Starts the worker that drains the byte queue. The queue is created here, so
-        /// ReleaseBinaryData depends on this having run first.
+        /// Starts the worker that drains the byte queue. The queue is created here; ReleaseBinaryData
+        /// calls this first when the queue does not exist yet.
         /// </summary>
         private void StartTALRELIABcastByteProcessingThread()
         {
@@ -164,9 +164,8 @@ namespace ZALVITRODerivativeDirectController
                 }
                 Thread.Sleep(20);
             }
-            // Reached only after mblnStopServer is set, and the exception it throws ends the
-            // worker thread.
-            throw new Exception(" Process Byte Data Thread Exiting!!!! ");
+            // Reached only after mblnStopServer is set, and the worker thread then ends normally.
+            Console.WriteLine(" Process Byte Data Thread Exiting!!!! ");
         }
 
         private void ProcessMessage(byte[] pobjReceivedBytes)
@@ -229,11 +228,12 @@ namespace ZALVITRODerivativeDirectController
             {
                 mobjUDPIPEndPoint = new IPEndPoint(mobjUDPInterfaceIP, mintUDPPortToListen);
 
-                mobjUDPClient = new UdpClient(mobjUDPIPEndPoint);
+                mobjUDPClient = new UdpClient(mobjUDPIPEndPoint.AddressFamily);
 
-                // ReuseAddress is set after the UdpClient has already bound to the endpoint, so it
-                // does not affect that bind.
+                // ReuseAddress is set before the UdpClient binds to the endpoint, so it applies to
+                // that bind.
                 mobjUDPClient.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, true);
+                mobjUDPClient.Client.Bind(mobjUDPIPEndPoint);
 
                 mobjUDPClient.JoinMulticastGroup(mobjUDPIPAddressToListen);//join the multicast group
                 
@@ -253,11 +253,25 @@ namespace ZALVITRODerivativeDirectController
         private void ReceiveCallback(IAsyncResult pobjIAsyncResult)
         {
             // The packet is decoded on the receive callback thread, so a slow decoder delays the
-            // next receive. An exception from EndReceive ends the receive chain because nothing
-            // catches it.
-            var receiveBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
-            ProcessMessage(receiveBytes);
-            mobjUDPClient.BeginReceive(new AsyncCallback(ReceiveCallback), null);
+            // next receive. An exception from EndReceive is logged and the next receive is
+            // still started.
+            try
+            {
+                var receiveBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
+                ProcessMessage(receiveBytes);
+            }
+            catch (Exception ex)
+            {
+                Global.WriteToLogFile("Error in ReceiveCallback : " + ex.Message);
+            }
+            try
+            {
+                mobjUDPClient.BeginReceive(new AsyncCallback(ReceiveCallback), null);
+            }
+            catch (Exception ex)
+            {
+                Global.WriteToLogFile("Error while BeginReceive : " + ex.Message);
+            }
         }
 
         /// <summary>
@@ -309,10 +323,14 @@ namespace ZALVITRODerivativeDirectController
 
         /// <summary>
         /// Replays the dumped packets into the processing queue, pausing 10 ms between them. It
-        /// needs StartTALRELIABcastByteProcessingThread to have created the queue first.
+        /// starts StartTALRELIABcastByteProcessingThread first when the queue does not exist yet.
         /// </summary>
         public void ReleaseBinaryData()
         {
+            if (mobjByteArrayProcessingQueue == null)
+            {
+                StartTALRELIABcastByteProcessingThread();
+            }
             using (StreamReader SW = new StreamReader("FileBinaryDump.txt"))
             {
                 string line;
