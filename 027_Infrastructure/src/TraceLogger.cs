@@ -159,7 +159,7 @@ namespace Infrastructure
 					if (IS_ErrorLoggingEnabled || startForceFull) {
                         T = new TextWriterTraceListener(Directory.GetCurrentDirectory() + "\\" + TRACE_FILE_NAME);
 						T.Name = TRACE_NAME;
-						if (!Trace.Listeners.Contains(T))
+						if (Trace.Listeners[TRACE_NAME] == null)
 							Trace.Listeners.Add(T);
 						Trace.AutoFlush = true;
 					}
