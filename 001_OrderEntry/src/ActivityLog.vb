@@ -192,6 +192,9 @@ Partial Public Class frmListActivityLog
             Return True
         Catch ex As Exception
             Logger.WriteLog("frmListActivityLog GetDataByCallingServlet Exception " + ex.Message)
+            mblnManualRefreshing = False
+            btnFind.Enabled = True
+            Label1.Visible = False
             Return False
         End Try
 
@@ -607,7 +610,7 @@ Partial Public Class frmListActivityLog
         mobjTradeNameLocationMap.Add("Instrument Name".ToUpper(), 35)
         mobjTradeNameLocationMap.Add("Expiry Date".ToUpper(), 38)
         mobjTradeNameLocationMap.Add("Strike Price".ToUpper(), 39)
-        mobjTradeNameLocationMap.Add("OptionType".ToUpper(), 40)
+        mobjTradeNameLocationMap.Add("Option Type".ToUpper(), 40)
         mobjTradeNameLocationMap.Add("Client Name".ToUpper(), 29)
 
 
