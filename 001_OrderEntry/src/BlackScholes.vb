@@ -44,10 +44,10 @@ Public Class BlackScholes
         Dim dblLowerMinVol As Double = -(10 ^ 40)
 
         ' Need to test for the case where option price violates the upper bnd.
-        dblProvisionalPrice = CalculateOptionPrice(pCallPutFlag, pEuropeanAmericanFlag, pUnderlyingAssetPrice, pStrikePrice, pTimeToExpiry, pRiskFreeInterest, pDividendYield, dblMaxVol)
+        dblProvisionalPrice = CalculateOptionPrice(pCallPutFlag, pEuropeanAmericanFlag, pUnderlyingAssetPrice, pStrikePrice, pTimeToExpiry, pRiskFreeInterest, pDividendYield, dblMinVol)
 
 
-        ' A target cheaper than the price at 100 % ends the search with 0, and the Greeks are then
+        ' A target cheaper than the price at 1 % ends the search with 0, and the Greeks are then
         ' computed at zero volatility, which leaves non-finite values in them; 0 - 1 asks
         ' CalculateGreeks to rebuild d1 and d2.
         If dblProvisionalPrice > pOptionPrice Then
@@ -78,7 +78,7 @@ Public Class BlackScholes
 
                 dblSigmaMid = (dblMinVol + dblMaxVol) * 0.5
 
-                dblProvisionalPrice = CalculateOptionPrice(pCallPutFlag, pEuropeanAmericanFlag, pUnderlyingAssetPrice, pStrikePrice, pTimeToExpiry, pRiskFreeInterest, pDividendYield, dblMaxVol)
+                dblProvisionalPrice = CalculateOptionPrice(pCallPutFlag, pEuropeanAmericanFlag, pUnderlyingAssetPrice, pStrikePrice, pTimeToExpiry, pRiskFreeInterest, pDividendYield, dblSigmaMid)
 
                 dblDiffPrice = dblProvisionalPrice - pOptionPrice
 
@@ -468,7 +468,7 @@ Public Class BlackScholes
         End If
 
         ' In the example: 0.3752 / (100 × 0.2 × 1) ≈ 0.0188.
-        mdblGamma = (Formula.StandardNormalProbabilityDensity(pDistribution1) /
+        mdblGamma = Math.Exp(-(pDividendYield / 100) * (pTimeToExpiry / 365)) * (Formula.StandardNormalProbabilityDensity(pDistribution1) /
                     (pUnderlyingAssetPrice * (pVolatality / 100) * _
                     (Math.Sqrt(pTimeToExpiry / 365))))
 
@@ -480,7 +480,7 @@ Public Class BlackScholes
 
         If pCallPutFlag.Equals("Call") Then
 
-            mdblDelta = mobjFormula.StandardNormalCumulativeDistribution(pDistribution1)
+            mdblDelta = Math.Exp(-(pDividendYield / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(pDistribution1)
 
             dblThetaPart2 = (pDividendYield / 100) * pUnderlyingAssetPrice * _
                             mobjFormula.StandardNormalCumulativeDistribution(pDistribution1) * _
@@ -490,21 +490,21 @@ Public Class BlackScholes
 
             mdblTheta = dblThetaPart1 + dblThetaPart2
             mdblRho = pStrikePrice * (pTimeToExpiry / 365) * (Math.Exp(pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
-            mdblRho = pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(pDistribution2) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365))
+            mdblRho = pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(pDistribution2)
 
         Else
 
-            mdblDelta = -1 * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution1)
+            mdblDelta = -1 * Math.Exp(-(pDividendYield / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution1)
 
             dblThetaPart2 = -(pDividendYield / 100) * pUnderlyingAssetPrice * _
-                            mobjFormula.StandardNormalCumulativeDistribution(pDistribution1) * _
+                            mobjFormula.StandardNormalCumulativeDistribution(-pDistribution1) * _
                              Math.Exp(-(pDividendYield / 100) * (pTimeToExpiry / 365)) + _
                              (pRiskFreeInterest / 100) * pStrikePrice * _
                              Math.Exp(-(pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
 
             mdblTheta = dblThetaPart1 + dblThetaPart2
             mdblRho = -1 * pStrikePrice * (pTimeToExpiry / 365) * (Math.Exp(pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
-            mdblRho = -1 * pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365))
+            mdblRho = -1 * pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
 
         End If
 
