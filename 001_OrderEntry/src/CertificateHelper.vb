@@ -9,8 +9,8 @@ Public Class CertificateHelper
     ''' an empty array gives an empty string.
     ''' </summary>
     Public Shared Function GetBytesString(ByVal pBytes As Byte()) As String
-        Logger.WriteLog(pBytes.Length)
-        Dim lstrBuffer As StringBuilder = New StringBuilder(pBytes.Length)
+        Logger.WriteLog(If(pBytes Is Nothing, 0, pBytes.Length))
+        Dim lstrBuffer As StringBuilder = New StringBuilder(If(pBytes Is Nothing, 0, pBytes.Length))
         If Not pBytes Is Nothing AndAlso pBytes.Length > 0 Then
             For lint As Integer = 0 To pBytes.Length - 1
                 If pBytes(lint).ToString().Equals("0") Then
