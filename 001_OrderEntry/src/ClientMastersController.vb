@@ -192,6 +192,7 @@ Public Class ClientMastersController
             End If
         Catch ex As Exception
             Logger.WriteLog("Error in ClientMasterForm forFunction GetClientMastersInfo: " & ex.Message)
+            mobjClientMastersCollection = Nothing
         Finally
             If Not objOleDbConnection Is Nothing Then
                 objOleDbConnection.Close()
@@ -203,7 +204,7 @@ Public Class ClientMastersController
             End If
             objOleDbCommand = Nothing
         End Try
-        ' Reached after a logged error. It returns whatever rows were loaded before the failure.
+        ' Reached after a logged error. The collection has been cleared, so it returns Nothing.
         Return mobjClientMastersCollection
     End Function
 #End Region
@@ -399,6 +400,7 @@ Public Class ClientMastersController
 
         Catch ex As Exception
             Logger.WriteLog("Error in ClientMasterForm for Function SearchClientMaster: " & ex.Message)
+            objClientMastersCollectionReturn = Nothing
         Finally
             If Not objOleDbConnection Is Nothing Then
                 objOleDbConnection.Close()
@@ -410,8 +412,7 @@ Public Class ClientMastersController
             End If
             objOleDbCommand = Nothing
         End Try
-        ' This is Nothing if the error happened before the result was created. Otherwise it holds
-        ' the rows read so far.
+        ' This is Nothing after a logged error.
         Return objClientMastersCollectionReturn
     End Function
 
