@@ -62,13 +62,15 @@ Public Class ConnectionSettings
 #Region "Class/Form Events"
 
     ''' <summary>
-    ''' Only the compression list is rebuilt, and the session's current compression is selected,
-    ''' unless the flag is True. Only then is the current profile reread into the fields, and Cancel
-    ''' calls this without the flag.
+    ''' The compression list is rebuilt and the session's current compression is selected. Only
+    ''' when the flag is True, as from Cancel, is the current profile reread into the fields.
     ''' </summary>
     Public Sub InitializeConnectionParametes(Optional ByVal pblnCalledFromUserSettings As Boolean = False)
         Try
             'Restrict keypress events to numbers
+            RemoveHandler txtHTTPTimeOut.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
+            RemoveHandler txtLockDownTime.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
+            RemoveHandler txtLogOutTime.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
             AddHandler txtHTTPTimeOut.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
             AddHandler txtLockDownTime.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
             AddHandler txtLogOutTime.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
@@ -77,7 +79,7 @@ Public Class ConnectionSettings
             ' later selects the profile's type.
             For Each CompType As SocketConnection.SocketCompressionTypes In SocketConnection.SocketHelper.GetCompressionTypes
                 If CompType.CompressionType = modMDI.SocketCompressionType.Trim Then
-                    cboSocketCompression.SelectedText = CompType.CompressionTypeName
+                    SetSocketCompressionType(CompType.CompressionType)
                     Exit For
                 End If
             Next
@@ -150,7 +152,7 @@ Public Class ConnectionSettings
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        InitializeConnectionParametes()
+        InitializeConnectionParametes(True)
         EnableDisableControl(False)
     End Sub
 
@@ -660,9 +662,10 @@ Public Class ConnectionSettings
         ' process-wide, so cross-thread checks stay off for every control in the application.
         Control.CheckForIllegalCrossThreadCalls = False
         Try
-            ' ExitCode throws InvalidOperationException until the process has exited, and that
-            ' exception is swallowed below. Output lines that arrive while NetworkCheck.exe is
-            ' still running therefore do nothing.
+            ' Only the end-of-output call, whose Data is Nothing, goes on. It waits for
+            ' NetworkCheck.exe to exit so that ExitCode is available.
+            If e.Data IsNot Nothing Then Return
+            DirectCast(sender, Process).WaitForExit(Integer.MaxValue)
             If DirectCast(sender, Process).ExitCode = ExitCodeBow.FileGenerated Then 'BOW:20 
                 ' Only the first slot of each array is filled.
                 Dim pstrMethod As String() = New String(3) {}
