@@ -125,7 +125,7 @@ Public Class CoxRubinstien
                 'if yes voila found div by steps or till steps > significant places for vol
                 lblnFound = True
             End If
-            ' Price still above target, so step down. A step that would land exactly on 0 is
+            ' Price still above target, so step down. A step that would land on or near 0 is
             ' shrunk instead. At zero volatility the up and down factors are both 1, and the
             ' probability in CalculateOptionsPrice divides by zero. Example: at 10 with step 10,
             ' the step becomes 1 and the next trials are 9, 8, and so on.
@@ -134,7 +134,7 @@ Public Class CoxRubinstien
                 'compute with imp vol-100 => previousimpvol so difference = actual - value
                 'previousimpvol = implied vol and implied vol-100
                 'difference diminishes
-                If lImpliedVol - ldblDifference <> 0 Then
+                If lImpliedVol - ldblDifference > ldblDifference / 2 Then
                     'if the i.v-100 is possible for the step
                     lPreviousImpliedVol = lImpliedVol
                     lImpliedVol = lImpliedVol - ldblDifference
@@ -185,8 +185,8 @@ Public Class CoxRubinstien
 
         lUpperVolValueInterval = 1
         lLowerVolValueInterval = 0.5
-        ' These hold each end's value before its last move, so a widening step can fall back to
-        ' that value instead of halving or doubling again.
+        ' These hold each end's value before its last move, or its new value after halving or
+        ' doubling, so a widening step can fall back to that value instead of halving or doubling again.
         Dim lUpperImpliedVolInterval As Double = lUpperVolValueInterval
         Dim lLowerImpliedVolInterval As Double = lLowerVolValueInterval
         ' If no branch below matches, for example with a NaN price where every comparison is
@@ -248,8 +248,8 @@ Public Class CoxRubinstien
                         ' Halve only if the lower end hasn't been moved by a midpoint step since
                         ' its saved value. Otherwise return to that saved value.
                         If lLowerImpliedVolInterval = lLowerVolValueInterval Then
-                            lLowerImpliedVolInterval = lLowerVolValueInterval
                             lLowerVolValueInterval = lLowerVolValueInterval / 2
+                            lLowerImpliedVolInterval = lLowerVolValueInterval
                         Else
                             lLowerVolValueInterval = lLowerImpliedVolInterval
                         End If
@@ -262,8 +262,8 @@ Public Class CoxRubinstien
                         lOptionsPriceWithLowerInterval = lOptionsPriceWithUpperInterval
 
                         If lUpperImpliedVolInterval = lUpperVolValueInterval Then
-                            lUpperImpliedVolInterval = lUpperVolValueInterval
                             lUpperVolValueInterval = lUpperVolValueInterval * 2
+                            lUpperImpliedVolInterval = lUpperVolValueInterval
                         Else
                             lUpperVolValueInterval = lUpperImpliedVolInterval
                         End If
@@ -292,8 +292,8 @@ Public Class CoxRubinstien
                         lOptionsPriceWithLowerInterval = lOptionsPriceWithUpperInterval
 
                         If lUpperImpliedVolInterval = lUpperVolValueInterval Then
-                            lUpperImpliedVolInterval = lUpperVolValueInterval
                             lUpperVolValueInterval = lUpperVolValueInterval * 2
+                            lUpperImpliedVolInterval = lUpperVolValueInterval
                         Else
                             lUpperVolValueInterval = lUpperImpliedVolInterval
                         End If
