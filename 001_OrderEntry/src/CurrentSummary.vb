@@ -75,6 +75,7 @@ Public Class CurrentSummary
                     mlngExecutedQty = value
                     RaiseEvent ExecutedQtyChanged(mintBuySellIndicator, mlngExecutedQty)
                 Catch ex As Exception
+                    Infrastructure.Logger.WriteLog("CurrentSummary ExecutedQty " & ex.Message)
 
                 End Try
 
@@ -94,6 +95,7 @@ Public Class CurrentSummary
                     mlngPendingQty = value
                     RaiseEvent PendingQtyChanged(mintBuySellIndicator, mlngPendingQty)
                 Catch ex As Exception
+                    Infrastructure.Logger.WriteLog("CurrentSummary PendingQty " & ex.Message)
 
                 End Try
 
