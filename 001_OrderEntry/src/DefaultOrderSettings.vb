@@ -140,6 +140,7 @@ Public Class DefaultOrderSettings
                 End If
             End If
         Catch ex As Exception
+            Logger.WriteLog("Error in saveOrderSettings : " + ex.Message)
         Finally
             If lcmdInsert IsNot Nothing Then
                 lcmdInsert.Dispose()
@@ -184,6 +185,7 @@ Public Class DefaultOrderSettings
             lcmdUpdate.Parameters.AddWithValue("@tokenkey", lstrStatement)
             lcmdUpdate.ExecuteNonQuery()
         Catch ex As Exception
+            Logger.WriteLog("Error in updateOrderSettings : " + ex.Message)
         Finally
             If lcmdUpdate IsNot Nothing Then
                 lcmdUpdate.Dispose()
@@ -212,7 +214,7 @@ Public Class DefaultOrderSettings
                 If mobjScripWiseOrdSett.ContainsKey(pstrKey) Then mobjScripWiseOrdSett.Remove(pstrKey)
             End If
         Catch ex As Exception
-
+            Logger.WriteLog("Error in deleteOrdsetttingForScrip : " + ex.Message)
         Finally
             If lobjCmdDelete IsNot Nothing Then
                 lobjCmdDelete.Dispose()
