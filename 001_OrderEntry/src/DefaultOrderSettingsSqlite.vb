@@ -138,7 +138,7 @@ Public Class DefaultOrderSettingsSqlite
             lobjCommand.ExecuteNonQuery()
 
 
-            ' The cache is only changed after the insert succeeds. A failed insert is swallowed
+            ' The cache is only changed after the insert succeeds. A failed insert is logged
             ' and leaves memory unchanged.
             If mobjScripWiseOrdSett Is Nothing = False Then
                 lstruct.DQ = pstrDQ
@@ -152,6 +152,7 @@ Public Class DefaultOrderSettingsSqlite
             End If
 
         Catch pobjexception As Exception
+            Logger.WriteLog("Error while saving scrip wise default values." & pobjexception.Message)
 
         Finally
             If Not lobjCommand Is Nothing Then
@@ -222,7 +223,7 @@ Public Class DefaultOrderSettingsSqlite
                 End If
             End If
         Catch ex As Exception
-
+            Logger.WriteLog("Error while deleting scrip wise default values." & ex.Message)
         Finally
             If Not lobj Is Nothing Then
                 lobj.Dispose()
@@ -274,7 +275,7 @@ Public Class DefaultOrderSettingsSqlite
     ''' The connection is opened for the logged-in user rather than for plngUserIdForConnection.
     ''' </summary>
     Public Shared Sub readScripWiseOrdSetttings(ByRef pobjConnection As SQLiteConnection, ByVal plngUserIdForConnection As Long)
-        Dim Command As SQLiteCommand
+        Dim Command As SQLiteCommand = Nothing
         Dim DataReader As SQLiteDataReader = Nothing
         Try
             OpenTable(pobjConnection, gobjUtilityLoginDetails.UserId)
@@ -304,6 +305,9 @@ Public Class DefaultOrderSettingsSqlite
             ' The reader is closed even when reading throws, which releases the database file.
             If DataReader Is Nothing = False Then
                 DataReader.Close()
+            End If
+            If Command Is Nothing = False Then
+                Command.Dispose()
             End If
 
         End Try
