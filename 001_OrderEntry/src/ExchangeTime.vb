@@ -57,6 +57,7 @@ Public Class ExchangeTime
             Dim lblPanel As New Panel
             If Me.gExchange.ContainsKey(pExchange) = False Then
                 Me.gExchange.Add(pExchange, pStartTime)
+                Me.lblTime.Tag = pStartTime
             Else
                 ' A known exchange only moves forward. An older start time is ignored and does not
                 ' reset the clock.

@@ -50,6 +50,33 @@ Public Class BroadcastTests
     End Sub
 
     ''' <summary>
+    ''' The exchange clock opened by its item shows the time of the exchange's time line and counts
+    ''' on from it.
+    ''' </summary>
+    <Fact>
+    Public Sub TheExchangeClockShowsTheTimeOfItsLine()
+        LoginTests.LogIn()
+        Using lobjMDI As New frmMDI
+            Try
+                LoginTests.ShowWithoutLogin(lobjMDI)
+                modMDI.gfrmMDIMain = lobjMDI
+                lobjMDI.OpenScreen("frmExchangeTime")
+                GetType(frmMDI).GetMethod("RouteDirectBroadcastMessage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjMDI, {"63|09:15:30|1|4"})
+                Dim lobjShown As Control = modMDI.gfrmExchangeTime.Controls.Find("lblTime", True)(0)
+                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                While lobjShown.Text = "TIME" AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                Dim ltspShown As TimeSpan = CDate(lobjShown.Text).TimeOfDay
+                Assert.True(ltspShown > New TimeSpan(9, 15, 30) AndAlso ltspShown < New TimeSpan(9, 15, 40), lobjShown.Text)
+            Finally
+                If modMDI.gfrmExchangeTime IsNot Nothing Then modMDI.gfrmExchangeTime.Close()
+                modMDI.gfrmMDIMain = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A market watch line keeps its scrip's prices: an order opened on the scrip's key starts a buy
     ''' at the best offer and a sell at the best bid, and the order window's readers find the rest.
     ''' </summary>
