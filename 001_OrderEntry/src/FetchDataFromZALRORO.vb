@@ -74,14 +74,15 @@ Public Class FetchDataFromZALRORO
             ' Locking the shared screen object keeps ProcessHeaderData and the FullData read
             ' together, so another fetcher using the same screen cannot change FullData between
             ' them.
-            SyncLock mobjScreen
-                If Not mobjScreen Is Nothing Then
-                    mobjScreen.ProcessHeaderData(mstrWhereClause, mobjRecordHelper)
-                    strListMessage = mobjScreen.FullData
-                Else
-                    strListMessage = ""
-                End If
-            End SyncLock
+            Dim objScreen As LocalDb.ScreenSQL = mobjScreen
+            If Not objScreen Is Nothing Then
+                SyncLock objScreen
+                    objScreen.ProcessHeaderData(mstrWhereClause, mobjRecordHelper)
+                    strListMessage = objScreen.FullData
+                End SyncLock
+            Else
+                strListMessage = ""
+            End If
             ' Raised outside the lock. On an exception the event is never raised and the error is
             ' only logged.
             RaiseEvent ReturnZALROROData(strListMessage, Me, mobjThreadInstance)
