@@ -68,6 +68,7 @@ Partial Public Class frmEmployeeUsers
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             ExceptionHandler(Me.Text, "btnFindUser_Click", ex)
+            Exit Sub
         Finally
         End Try
         Me.Cursor = Cursors.Default
@@ -122,6 +123,9 @@ Partial Public Class frmEmployeeUsers
             mEmpDetails = modMDI.GetDataFromServer(Constants.UserConstants.URL_LIST_EMPLOYEES, parrParams, parrValues, False)
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            ExceptionHandler(Me.Text, "btnEmployeeFind_Click", ex)
+            Exit Sub
         Finally
         End Try
         objRecordHelper = New RecordSplitter.RecordHelper(mEmpDetails)
