@@ -133,7 +133,7 @@ Public Class FrmMTMBlockedUser
             Next
 
             ' A status of 0 in field (0,0) means rows follow. Any other value means field (0,1)
-            ' holds the error text. If the status is not numeric, the exception is swallowed, and
+            ' holds the error text. If the status is not numeric, the exception is logged, and
             ' the cursor is still reset below.
             If Convert.ToInt16(lobjRecordHelper.getField(0, 0)) = 0 Then
                 ctlInheritedList.SetMessage(lobjRecordHelper)
@@ -141,7 +141,7 @@ Public Class FrmMTMBlockedUser
                 MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             End If
         Catch ex As Exception
-
+            Logger.WriteLog("FrmMTMBlockedUser RefreshForm Exception = " & ex.Message)
         End Try
         ' This sits outside the Try, so the wait cursor is cleared even when parsing fails.
         Me.Cursor = Cursors.Default
@@ -244,7 +244,8 @@ Public Class FrmMTMBlockedUser
                     frmPopUp.SetFormDetails()
                     frmPopUp.Show()
                 Catch ex As Exception
-
+                    Logger.WriteLog("FrmMTMBlockedUser btnOpenPosition_Click Exception = " & ex.Message)
+                    Return
                 End Try
                 frmPopUp.SetPrefix(True)
                 frmPopUp.RefreshControls()
