@@ -46,7 +46,7 @@ Partial Public Class FrmOddLot
             End If
 
             ' The security is looked up by symbol only when the order has none. Symbol and scrip
-            ' code are filled from it.
+            ' code are filled from the order's security either way.
             If mobjCashOrderInfo.SecurityInfo Is Nothing Then
                 Dim objIScript As IScript = gobjUtilityScript.GetScript(Constants.General.EX_ZALVITRO_VALUE, Constants.General.MKT_EQUITY_VALUE, mobjCashOrderInfo.Symbol, Nothing)
                 If Not objIScript Is Nothing AndAlso objIScript.Token.ToString.Length() > 0 Then
@@ -56,6 +56,9 @@ Partial Public Class FrmOddLot
                 Else
                     mobjCashOrderInfo.SecurityInfo = Nothing   ' sets the securityinfo to nothing which will raise error
                 End If
+            Else
+                txtSymbol.Text = mobjCashOrderInfo.Symbol
+                cboScripCode.Text = (mobjCashOrderInfo.SecurityInfo.Token)
             End If
             ' assign valuesto securityinfo object based on the symbol selected and the user can react according to the security info availability
             EnableDisableControl(False) 'Disbale fields which are not supposed to be modified
@@ -332,11 +335,10 @@ Partial Public Class FrmOddLot
 
                         Dim objRecordHelper As New RecordHelper(m_ValidationErrors)
                         ' OrderSent is raised only when the first field is not the success flag.
-                        ' Message text with "BUY" after its first character reports 1; any other
-                        ' text, including text starting with "BUY", reports 2.
+                        ' Message text containing "BUY" reports 1; any other text reports 2.
                         If objRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
                             'Raise event
-                            If objRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") > 0 Then
+                            If objRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") >= 0 Then
                                 RaiseEvent OrderSent(objRecordHelper.getField(0, 1), 1)
                             Else
                                 RaiseEvent OrderSent(objRecordHelper.getField(0, 1), 2)
@@ -367,7 +369,7 @@ Partial Public Class FrmOddLot
                         m_ValidationErrors = GetDataFromServer(Constants.OrderConstants.URL_ADD_ORDER, GetNamesCash, GetValuesCash(Constants.General.BUY), False, Nothing, False, "")
                         Dim objRecordHelper As New RecordHelper(m_ValidationErrors)
                         If objRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
-                            If objRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") > 0 Then
+                            If objRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") >= 0 Then
                                 RaiseEvent OrderSent(objRecordHelper.getField(0, 1), 1)
                             Else
                                 RaiseEvent OrderSent(objRecordHelper.getField(0, 1), 2)
@@ -480,7 +482,7 @@ Partial Public Class FrmOddLot
         Dim objRecordHelper As New RecordHelper(pstrResponse)
         If objRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
             'Raise event
-            If objRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") > 0 Then
+            If objRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") >= 0 Then
                 RaiseEvent OrderSent(objRecordHelper.getField(0, 1), 1)
             Else
                 RaiseEvent OrderSent(objRecordHelper.getField(0, 1), 2)

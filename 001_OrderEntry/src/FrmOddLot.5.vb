@@ -325,9 +325,9 @@ Partial Public Class FrmOddLot
     Private Sub QueryResponse(ByVal pstrResponse As String)
         Dim lobjField As New RecordSplitter.RecordHelper(pstrResponse)
         If lobjField.getField(0, 0) <> SUCCESS_FLAG Then
-            ' A failure is reported with indicator 1 when the message contains BUY after its first
-            ' character; otherwise it is reported with 2.
-            If lobjField.getField(0, 1).Trim().ToUpper().IndexOf("BUY") > 0 Then
+            ' A failure is reported with indicator 1 when the message contains BUY; otherwise it is
+            ' reported with 2.
+            If lobjField.getField(0, 1).Trim().ToUpper().IndexOf("BUY") >= 0 Then
                 RaiseEvent OrderSent(lobjField.getField(0, 1), CStr(1))
             Else
                 RaiseEvent OrderSent(lobjField.getField(0, 1), CStr(2))
@@ -352,7 +352,7 @@ Partial Public Class FrmOddLot
             Dim lintcounter As Integer
 
             If lobjField.getField(0, 0) <> SUCCESS_FLAG Then
-                If lobjField.getField(0, 1).Trim().ToUpper().IndexOf("BUY") > 0 Then
+                If lobjField.getField(0, 1).Trim().ToUpper().IndexOf("BUY") >= 0 Then
                     RaiseEvent OrderSent(lobjField.getField(0, 1), CStr(1))
                 Else
                     RaiseEvent OrderSent(lobjField.getField(0, 1), CStr(2))

@@ -258,7 +258,7 @@ Partial Public Class frmDeptOrderEntryPanel
     Private Sub OrderResponseArrived(ByVal pstrResponse As String)
         Dim objRecord As New RecordHelper(pstrResponse)
         If objRecord.getField(0, 0) <> SUCCESS_FLAG Then
-            If objRecord.getField(0, 1).Trim.ToUpper.IndexOf("BUY") > 0 Then
+            If objRecord.getField(0, 1).Trim.ToUpper.IndexOf("BUY") >= 0 Then
                 RaiseEvent ForceFullOrderSent(objRecord.getField(0, 1), CStr(1))
             Else
                 RaiseEvent ForceFullOrderSent(objRecord.getField(0, 1), CStr(2))

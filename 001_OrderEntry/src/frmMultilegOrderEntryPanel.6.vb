@@ -76,9 +76,8 @@ Partial Public Class frmMultilegOrderEntryPanel
         Dim lobjRecordhelper As New RecordSplitter.RecordHelper(pstrResponse)
         ' OrderSent fires only when the first field is not the success flag.
         If lobjRecordhelper.getField(0, 0) <> General.SUCCESS_FLAG Then
-            ' IndexOf must be greater than 0, so a message that begins with "BUY", or has no "BUY"
-            ' at all, is raised with side 2.
-            If lobjRecordhelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") > 0 Then
+            ' A message that holds "BUY" anywhere, at its start too, is raised with side 1.
+            If lobjRecordhelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") >= 0 Then
                 RaiseEvent OrderSent(lobjRecordhelper.getField(0, 1), 1)
             Else
                 RaiseEvent OrderSent(lobjRecordhelper.getField(0, 1), 2)

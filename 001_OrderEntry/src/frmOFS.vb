@@ -1267,7 +1267,7 @@ Public Class frmOFS
         Dim lobjRecordHelper As New RecordHelper(pstrResponse)
         ' Only failure replies are forwarded; a successful reply raises nothing.
         If lobjRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
-            If lobjRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") > 0 Then
+            If lobjRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") >= 0 Then
                 RaiseEvent ForceFullOrderSent(lobjRecordHelper.getField(0, 1), CStr(1))
             Else
                 RaiseEvent ForceFullOrderSent(lobjRecordHelper.getField(0, 1), CStr(2))

@@ -453,11 +453,10 @@ Public Class frmStarMFBuySell
         Dim lobjResponseHelper As New RecordSplitter.RecordHelper(pstrResponse)
         If lobjResponseHelper.getField(0, 0) <> SUCCESS_FLAG Then
 
-            ' IndexOf must return a position greater than 0, so a message that begins with "BUY"
-            ' does not count. A failed reply containing "BUY" raises OrderSent with "1" and no
+            ' A failed reply containing "BUY", at its start too, raises OrderSent with "1" and no
             ' dialog. Any other failure is shown and raised with "2". A success reply raises
             ' nothing here.
-            If lobjResponseHelper.getField(0, 1).Trim.ToUpper().IndexOf("BUY") > 0 Then
+            If lobjResponseHelper.getField(0, 1).Trim.ToUpper().IndexOf("BUY") >= 0 Then
                 RaiseEvent OrderSent(lobjResponseHelper.getField(0, 1), "1")
             Else
                 MyMessage.Show(pstrResponse, gstrMyTitle, Me.Text, CustomDialogIcons.Error)

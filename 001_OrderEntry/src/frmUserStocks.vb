@@ -600,13 +600,13 @@ Partial Public Class frmUserStocks
 
     ''' <summary>
     ''' Only a reply whose first field is not the success flag raises OrderSent. The indicator is
-    ''' "1" when the upper-cased message holds BUY past position 0, otherwise "2".
+    ''' "1" when the upper-cased message holds BUY, otherwise "2".
     ''' </summary>
     Private Sub OrderResponseArrived(ByVal pstrResponse As String)
         Dim _objRecordHelper As RecordSplitter.RecordHelper
         _objRecordHelper = New RecordSplitter.RecordHelper(pstrResponse)
         If _objRecordHelper.getField(0, 0) <> SUCCESS_FLAG Then
-            If _objRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") > 0 Then
+            If _objRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") >= 0 Then
 
                 RaiseEvent OrderSent(_objRecordHelper.getField(0, 1), CStr(1))
             Else
