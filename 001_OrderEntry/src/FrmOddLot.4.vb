@@ -403,7 +403,7 @@ Partial Public Class FrmOddLot
         If cboScripCode.Text.Trim.Length > 0 AndAlso mobjCashOrderInfo.SecurityInfo IsNot Nothing Then
             ' The query is always built as a buy request. The odd-lot fields come from whatever
             ' mobjCashOrderInfo currently holds.
-            GetDataFromServer("GetOddLotQuery", GetNamesCash(), GetValuesCash(General.BUY_VALUE), False, mobjMessageQueryDelegate, False, "")
+            GetDataFromServer("GetOddLotQuery", GetNamesCash(), GetValuesCash(General.BUY), False, mobjMessageQueryDelegate, False, "")
         Else
             MessageBox_Show(Me, "Please Select proper Scrip.", gstrMyTitle, "", MessageBoxIcon.Warning)
             cboScripCode.Focus()

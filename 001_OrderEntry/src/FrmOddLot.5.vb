@@ -90,7 +90,7 @@ Partial Public Class FrmOddLot
         If cboScripCode.Text.Trim.Length > 0 Then
             ' The query is always built with the buy value; both sides come back in one response
             ' and are split in ViewResponse.
-            GetDataFromServer("ViewOddLotQuery", GetNamesCash(), GetValuesCash(CStr(BUY_VALUE)), False, Me.mobjMessageViewDelegate, False, "")
+            GetDataFromServer("ViewOddLotQuery", GetNamesCash(), GetValuesCash(Constants.General.BUY), False, Me.mobjMessageViewDelegate, False, "")
         Else
             MessageBox_Show(Me, "Please Select proper Scrip.", gstrMyTitle, "", MessageBoxIcon.Exclamation)
             cboScripCode.Focus()

@@ -67,6 +67,42 @@ Public Class ScripChoicesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' After a sell odd lot goes out, the screen asks for the scrip's odd lots and then views them,
+    ''' both on the buy side.
+    ''' </summary>
+    <Fact>
+    Public Sub AfterAnOddLotTheQueryAndViewAskOnTheBuySide()
+        Using lobjFolder As New RunnerFolder()
+            Try
+                LogInOnMasters("1^1^1^1")
+                Dim lobjRequests As New List(Of String)
+                Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order 1000000001 Pending|0", "0||0|0~~~~", "1|No odd lots|0"), lobjForm As New FrmOddLot
+                    AdminTests.MessageOf(Sub()
+                                             lobjForm.InitializeData()
+                                             lobjForm.Show()
+                                         End Sub)
+                    Dim lobjSymbol As GUI.AutoCompleteTextBox = Find(Of GUI.AutoCompleteTextBox)(lobjForm, "txtSymbol")
+                    lobjSymbol.SelectedIndex = lobjSymbol.FindStringExact("BETA")
+                    Find(Of ComboBox)(lobjForm, "cboBuySell").SelectedItem = Constants.General.SELL
+                    Find(Of Control)(lobjForm, "txtoddLotQty").Text = "7"
+                    Find(Of Control)(lobjForm, "txtOddlotPrice").Text = "2390"
+                    AdminTests.MessageOf(Sub() Find(Of Button)(lobjForm, "btnPlaceOddLotOrder").PerformClick())
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While lobjRequests.Count < 3 AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                End Using
+                Assert.Equal({"/AddOrder", "/GetOddLotQuery", "/ViewOddLotQuery"}, lobjRequests.Select(Function(r) r.Split("?"c)(0)).ToArray())
+                Assert.Contains("OEBuySellIndicator=2&", lobjRequests(0) & "&")
+                Assert.Contains("OEBuySellIndicator=1&", lobjRequests(1) & "&")
+                Assert.Contains("OEBuySellIndicator=1&", lobjRequests(2) & "&")
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>The auction depth on ZALVITRO lists the equities' scrip codes; one chosen gives its symbol and series.</summary>
     <Fact>
     Public Sub AuctionDepthListsTheScripCodesAndTakesTheOneChosen()
