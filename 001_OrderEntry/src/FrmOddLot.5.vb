@@ -223,7 +223,10 @@ Partial Public Class FrmOddLot
                 End If
 
             Case Keys.Up
-                txtoddLotQty.Text = CType(CInt(txtoddLotQty.Text) + exchangeMultiplier, String)
+                Dim ldblQty As Double
+                If Double.TryParse(txtoddLotQty.Text, ldblQty) Then
+                    txtoddLotQty.Text = CType(CInt(ldblQty) + exchangeMultiplier, String)
+                End If
         End Select
 
     End Sub
@@ -263,7 +266,7 @@ Partial Public Class FrmOddLot
                 If lDoutPrice = lDouTicksSize AndAlso lblnShowErrorMsgExist = False Then
 
                 Else
-                    If CType(mobjCashOrderInfo.Symbol, Double) > 6 Then
+                    If mobjCashOrderInfo.Symbol.Length > 6 Then
                         lobjText.Text = CType(lDoutPrice - (lDouTicksSize * 4), String)
                     Else
                         ' For these symbols, a step down is applied only if the result stays above
