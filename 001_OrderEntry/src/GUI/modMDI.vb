@@ -624,7 +624,7 @@ Partial Friend Module modMDI
                 If gobjUserScreenFieldsConn Is Nothing Then
                     ' The user-screen-fields database is also opened per user, so this handler
                     ' depends on login details being set in the same way.
-                    LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjUserScreenFieldsConn, gobjUtilityLoginDetails.UserId, Constants.General.DATABASE_USER_SCREEN_FIELDS, CStr(False), "")
+                    LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjUserScreenFieldsConn, gobjUtilityLoginDetails.UserId, Constants.General.DATABASE_USER_SCREEN_FIELDS, System.Windows.Forms.Application.StartupPath, "")
                 ElseIf gobjUserScreenFieldsConn.State = ConnectionState.Closed Then
                     gobjUserScreenFieldsConn.Open()
                 End If

@@ -74,7 +74,7 @@ Public Class ScreenSQL
     mobjScreensConn = pobjScreensConn
     mobjUserScreenFieldsConn = pobjUserScreenFieldConn
     LocalDbUtilitySQL.OpenDatabase(mobjScreensConn, Constants.General.DATABASE_SCREENS, False)
-    LocalDbUtilitySQL.OpenUserSpecificDatabase(mobjUserScreenFieldsConn, mlngUsId, Constants.General.DATABASE_USER_SCREEN_FIELDS, False, "")
+    LocalDbUtilitySQL.OpenUserSpecificDatabase(mobjUserScreenFieldsConn, mlngUsId, Constants.General.DATABASE_USER_SCREEN_FIELDS, System.Windows.Forms.Application.StartupPath, "")
   End Sub
 #End Region
 

@@ -57,7 +57,7 @@ Public Class ScreenSQL
         mobjScreensConn = pobjScreensConn
         mobjUserScreenFieldsConn = pobjUserScreenFieldConn
         Utilities.LocalDbUtilitySQL.OpenDatabase(mobjScreensConn, "Screens_Express", CStr(False))
-        Utilities.LocalDbUtilitySQL.OpenUserSpecificDatabase(mobjUserScreenFieldsConn, mlngUsId, "UserScreenFields_Express", CStr(False), "")
+        Utilities.LocalDbUtilitySQL.OpenUserSpecificDatabase(mobjUserScreenFieldsConn, mlngUsId, "UserScreenFields_Express", System.Windows.Forms.Application.StartupPath, "")
         mobjUtilityScrip = Utilities.UtilitiesHelper.UtilityScritSql.GetInstance
         mobjUtilityEMS = Utilities.UtilitiesHelper.UtilityEMS.GetInstance()
 
