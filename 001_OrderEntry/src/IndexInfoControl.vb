@@ -103,6 +103,7 @@ Public Class IndexInfoControl
             ' is unknown, the panel still disappears, but the server is not told and settings are
             ' not saved.
             Me.Parent.Controls.Remove(Me)
+            RemoveHandler FontChanged, AddressOf MyFontChanged
             If (IndiceNameTag Is Nothing) Then
                 Return
             End If
@@ -115,11 +116,12 @@ Public Class IndexInfoControl
             Dim strName As String = CType(gobjUtilityScript.gobjIndicesByName(IndiceNameTag.Trim.ToUpper), UtilitiesHelper.Indices).Name
 
             ' Message layout is CLOSECONCISEINDEX|userId|loginKey|id^source^segment^name. Any
-            ' exception in this handler is swallowed.
+            ' exception in this handler is logged.
             SendMessagesOverSocket("CLOSECONCISEINDEX|" & gobjUtilityLoginDetails.UserId & _
                                    "|" & gobjUtilityLoginDetails.LoginKeyValue & "|" & strID & "^" & strSource & "^" & strSegment & "^" & strName)
             SaveSettings()
         Catch ex As Exception
+            Logger.WriteLog("Error in removing index control." & ex.Message)
         End Try
     End Sub
     Private Sub cmRemoveCntrl_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmRemoveCntrl.Opening
@@ -362,7 +364,9 @@ Public Class IndexInfoControl
                         End Try
                         ' A zero change counts as up and is painted green. Both the label and
                         ' Panel2 are coloured so the whole value side matches.
-                        If CDbl(lobjIndex.ChangeValue) >= 0 Then
+                        Dim ldblChangeValue As Double = 0
+                        Double.TryParse(lobjIndex.ChangeValue, ldblChangeValue)
+                        If ldblChangeValue >= 0 Then
                             lblIndexValue.BackColor = Color.DarkGreen
                             SplitContainer1.Panel2.BackColor = Color.DarkGreen
                         Else
