@@ -339,7 +339,7 @@ Public Class Screen
                     End If
 
                 Catch ex As Exception
-
+                    Logger.WriteLog("Error in GetDataString() while reading screen data : " & ex.Message)
                 Finally
                     If Not lobjReader Is Nothing Then lobjReader.Close()
                 End Try
@@ -426,7 +426,7 @@ Public Class Screen
                                         End If
                                         lobjScreenField.Value = ldblValue
                                         If lstrFunctionType = "AVG" OrElse lobjScreenField.Name.Trim.ToUpper = "$AVGPRICE$" Then
-                                            marrintAvgIndex(lintColScreenFeldsCount) = lintColScreenFeldsCount
+                                            marrintAvgIndex(lintColScreenFeldsCount) = lintColScreenFeldsCount + 1
                                             If ldblValue <> 0 Then
                                                 marrintAvgCount(lintColScreenFeldsCount) += 1
                                             End If
@@ -447,7 +447,7 @@ Public Class Screen
                                     End If
                                 End If
                                 If lobjScreenField.SCRID = CType(Constants.General.VIEW_VVNETPOSITON_ID, Integer) Then
-                                    If UCase(lobjScreenField.DisplayName) = "EXCH" OrElse UCase(lobjScreenField.DisplayName) = "USERID" OrElse UCase(lobjScreenField.DisplayName) = "SELECT" OrElse UCase(lobjScreenField.DisplayName) = "MKT" Then
+                                    If UCase(lobjScreenField.DisplayName) = "EXCH" OrElse UCase(lobjScreenField.DisplayName) = "USERID" OrElse UCase(lobjScreenField.DisplayName) = "SELECT" OrElse UCase(lobjScreenField.DisplayName) = "MKT" OrElse UCase(lobjScreenField.DisplayName) = "DEALER ID" Then
                                         lhashTotalRowElements.Add(UCase(lobjScreenField.DisplayName), objRow(lintColScreenFeldsCount))
                                     End If
                                 End If
@@ -463,7 +463,7 @@ Public Class Screen
                     mintDataRows += 1
                     If lobjScreenField.SCRID = CType(Constants.General.VIEW_VVNETPOSITON_ID, Integer) Then
                         Dim lintLoopLimit As Integer = objRow.ItemArray.Length
-                        ZALRORO.StartOfDayPositions.storeSDBSQtyNAmnt(lhashTotalRowElements("USERID"), lhashTotalRowElements("EXCH"), lhashTotalRowElements("MKT"), lhashTotalRowElements("SELECT"), CLng(objRow.ItemArray(lintLoopLimit - 4)), CLng(objRow.ItemArray(lintLoopLimit - 3)), CLng(objRow.ItemArray(lintLoopLimit - 2)), CLng(objRow.ItemArray(lintLoopLimit - 1)), lhashTotalRowElements("Dealer Id"), "Y")
+                        ZALRORO.StartOfDayPositions.storeSDBSQtyNAmnt(lhashTotalRowElements("USERID"), lhashTotalRowElements("EXCH"), lhashTotalRowElements("MKT"), lhashTotalRowElements("SELECT"), CLng(objRow.ItemArray(lintLoopLimit - 4)), CLng(objRow.ItemArray(lintLoopLimit - 3)), CLng(objRow.ItemArray(lintLoopLimit - 2)), CLng(objRow.ItemArray(lintLoopLimit - 1)), lhashTotalRowElements("DEALER ID"), "Y")
                         lhashTotalRowElements.Clear()
                     End If
 
@@ -614,7 +614,7 @@ Public Class Screen
                 If pobjValue Is DBNull.Value Then Return "0.00"
                 If Not pobjValue Is Nothing Then
                     lstrLTPArray = pobjValue.Split("^")
-                    If lstrLTPArray.Length >= 2 Then
+                    If lstrLTPArray.Length >= 3 Then
                         If lstrLTPArray(2) = Constants.General.MKT_CURRENCY_VALUE Then
                             lstrValue = LocalDbUtility.GetFormattedValue(CDbl(GetValue(lstrLTPArray, True)) * 10000, pobjScreenField.DataType, 4, pobjScreenField.Field3)
                         Else
@@ -816,8 +816,8 @@ Public Class Screen
                             If llngLastTradedPrice_10000 <= 0 Then
                                 pstrGetIt = CStr(CDbl(llngTradedValue * lintNumerator) / (lintDenominator * lintDecimals))
                             Else
-                                llngTradAbleMarketLotQty = lintNumerator / lintDenominator
-                                pstrGetIt = CStr((llngTradedValue - (lintQuantity * llngLastTradedPrice_10000 * llngTradAbleMarketLotQty)) / lintDenomPow)
+                                Dim ldblTradAbleRatio As Double = CDbl(lintNumerator) / lintDenominator
+                                pstrGetIt = CStr((llngTradedValue - (lintQuantity * llngLastTradedPrice_10000 * ldblTradAbleRatio)) / lintDenomPow)
                             End If
                         ElseIf (mintScreenId = CDbl(Constants.ScreenConstants.SCREEN_LIST_NETPOSITION) OrElse mintScreenId = CDbl(Constants.ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED)) AndAlso (lintMarket = CDbl(Constants.General.MKT_EQUITY_VALUE) OrElse lintMarket = CDbl(Constants.General.MKT_DERIVATIVE_VALUE)) Then
                             If llngLastTradedPrice_10000 <= 0 Then
@@ -851,6 +851,7 @@ Public Class Screen
 
             End SyncLock
         Catch ex As Exception
+            Logger.WriteLog("Error in GetValue() : " & ex.Message)
         End Try
 
         Return ""
@@ -1040,6 +1041,7 @@ Public Class Screen
             End If
 
         Catch ex As Exception
+            Logger.WriteLog("Error in SetPreEditUserScreenFields() : " & ex.Message)
             If Not lobjCommand Is Nothing Then
                 If Not lobjCommand.Transaction Is Nothing Then lobjCommand.Transaction.Rollback()
             End If
