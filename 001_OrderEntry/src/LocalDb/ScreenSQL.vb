@@ -382,6 +382,9 @@ Public Class ScreenSQL
                 mobjDtResult.Rows.Add(ldtRow)
               End While
             End If
+          Else
+            mobjDtResult.Rows.Clear()
+            Throw
           End If
         Finally
           If Not lobjDataAdapter Is Nothing Then
@@ -466,7 +469,7 @@ Public Class ScreenSQL
                     End If
                     lobjScreenField.Value = lDblCalValue
                     If lstrGroupByValue = "AVG" OrElse lobjScreenField.Name.Trim().ToUpper() = "$AVGPRICE$" Then
-                      laryIndex(lintColCounter) = lintColCounter
+                      laryIndex(lintColCounter) = lintColCounter + 1
                       If lDblCalValue <> 0 Then
                         laryCountToAvg(lintColCounter) += 1
                       End If
@@ -489,7 +492,7 @@ Public Class ScreenSQL
                   End If
                 End If
                 If lobjScreenField.SCRID = General.VIEW_VVNETPOSITON_ID Then
-                  If UCase(lobjScreenField.DisplayName) = "EXCH" OrElse UCase(lobjScreenField.DisplayName) = "USERID" OrElse UCase(lobjScreenField.DisplayName) = "SELECT" OrElse UCase(lobjScreenField.DisplayName) = "MKT" Then
+                  If UCase(lobjScreenField.DisplayName) = "EXCH" OrElse UCase(lobjScreenField.DisplayName) = "USERID" OrElse UCase(lobjScreenField.DisplayName) = "SELECT" OrElse UCase(lobjScreenField.DisplayName) = "MKT" OrElse UCase(lobjScreenField.DisplayName) = "DEALER ID" Then
                     htTotalRow.Add(UCase(lobjScreenField.DisplayName), lrowIterator(lintColCounter))
                   End If
                 End If
@@ -504,9 +507,12 @@ Public Class ScreenSQL
           mintDataRows += 1
           If lobjScreenField.SCRID = General.VIEW_VVNETPOSITON_ID Then
             Dim lintLastFieldIndex As Int32 = lrowIterator.ItemArray.Length
-            ZALRORO.StartOfDayPositions.storeSDBSQtyNAmnt(htTotalRow("USERID"), htTotalRow("EXCH"), htTotalRow("MKT"), htTotalRow("SELECT"), lrowIterator.ItemArray(lintLastFieldIndex - 4), lrowIterator.ItemArray(lintLastFieldIndex - 3), lrowIterator.ItemArray(lintLastFieldIndex - 2), lrowIterator.ItemArray(lintLastFieldIndex - 1), htTotalRow("Dealer Id"), "Y")
+            ZALRORO.StartOfDayPositions.storeSDBSQtyNAmnt(htTotalRow("USERID"), htTotalRow("EXCH"), htTotalRow("MKT"), htTotalRow("SELECT"), lrowIterator.ItemArray(lintLastFieldIndex - 4), lrowIterator.ItemArray(lintLastFieldIndex - 3), lrowIterator.ItemArray(lintLastFieldIndex - 2), lrowIterator.ItemArray(lintLastFieldIndex - 1), htTotalRow("DEALER ID"), "Y")
             htTotalRow.Clear()
           End If
+          For lintCnter = 0 To lintColCounter2
+            If lobjAggregateFunctionColumns.Contains(lintCnter) Then lobjScreenField = CType(mobjUserScreenFieldsColl(lintCnter), ScreenSQL.ScreenField) : lobjScreenField.Field3 = "4"
+          Next
 
         Next
         If Not larySumToAvg Is Nothing Then
@@ -521,7 +527,7 @@ Public Class ScreenSQL
               lstrTmp = lstrTmp & ""
             End If
             If Not larySumToAvg(lintOuterColCount) Is Nothing Then
-              If laryIndex(lintOuterColCount) <> 0 Then
+              If laryIndex(lintOuterColCount) <> 0 AndAlso laryCountToAvg(lintOuterColCount) <> 0 Then
                 lstrTmp = lstrTmp & CType(Convert.ToDouble(FormatNumber((CType(larySumToAvg(lintOuterColCount), Double) / laryCountToAvg(lintOuterColCount)), 4)), String)
               Else
                 If larySumToAvg(lintOuterColCount).ToString() = "" OrElse larySumToAvg(lintOuterColCount).ToString = "0" Then
@@ -914,20 +920,18 @@ Public Class ScreenSQL
               lstrResult = CType(((llngOpenQuantity * llngNumerator * llngPriceValue / (lintUseMktPrice * lintMktLotCommodity)) + llngClosePrice), String)
             End If
           Else
-            llngOpenQuantity = CType((llngOpenQuantity * llngNumerator / llngDenominator) + llngClosePrice, Long)
+            llngOpenQuantity = CType((llngOpenQuantity * llngNumerator / llngDenominator), Long)
             lstrResult = CType((((llngPriceValue - (lintNetPos * llngLTP * llngOpenQuantity) + llngClosePrice) / lintUseMktPrice) * lintMktLotCommodity), String)
           End If
         ElseIf lintExchange = Constants.General.EX_NCDEX_VALUE Then
           If llngLTP = 0 Then
             If Not llngClose = 0 Then
-              llngOpenQuantity = CType((llngNumerator / llngDenominator + llngClosePrice), Long)
-              lstrResult = CType((((llngPriceValue - (lintNetPos * llngClose * llngOpenQuantity) + llngClosePrice) / lintUseMktPrice) * lintMktLotCommodity), String)
+              lstrResult = CType((((llngPriceValue - (lintNetPos * llngClose * llngNumerator / llngDenominator) + llngClosePrice) / lintUseMktPrice) * lintMktLotCommodity), String)
             Else
               lstrResult = CType(((llngPriceValue * llngNumerator / (llngDenominator * lintUseMktPrice)) + llngClosePrice), String)
             End If
           Else
-            llngOpenQuantity = CType((llngNumerator / llngDenominator + llngClosePrice), Long)
-            lstrResult = CType((((llngPriceValue - (lintNetPos * llngLTP * llngOpenQuantity) + llngClosePrice) / lintUseMktPrice) * lintMktLotCommodity), String)
+            lstrResult = CType((((llngPriceValue - (lintNetPos * llngLTP * llngNumerator / llngDenominator) + llngClosePrice) / lintUseMktPrice) * lintMktLotCommodity), String)
           End If
         Else
           If mintScreenId = Constants.ScreenConstants.SCREEN_LIST_NETPOSITION OrElse mintScreenId = Constants.ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED AndAlso lintInstrType = Constants.General.MKT_EQUITY_VALUE OrElse lintInstrType = Constants.General.MKT_DERIVATIVE_VALUE Then
@@ -1207,12 +1211,13 @@ Public Class ScreenSQL
                       Constants.UserScreenFieldBean.f_ScrId & " = " & mintScreenId
 
       lobjTransConn.ExecuteNonQuery()
-      lobjTransConn.Transaction.Commit()
+      Dim lobjTransaction As SqlClient.SqlTransaction = lobjTransConn.Transaction
 
       lintNextUSFID = Nothing
       Try
         lstrSQLMAXUSFID = " SELECT Max(" & Constants.UserScreenFieldBean.f_Id & ") FROM " & Constants.General.TABLE_USER_SCREEN_FIELDS
         lobjTransConn = mobjUserScreenFieldsConn.CreateCommand
+        lobjTransConn.Transaction = lobjTransaction
         lobjTransConn.CommandText = lstrSQLMAXUSFID
         lintNextUSFID = lobjTransConn.ExecuteScalar
         If lintNextUSFID Is DBNull.Value Then
@@ -1221,7 +1226,7 @@ Public Class ScreenSQL
       Catch ex As Exception
         'Continue with MAXID as NULL
       End Try
-      lobjTransConn.Transaction = mobjUserScreenFieldsConn.BeginTransaction()
+      lobjTransConn.Transaction = lobjTransaction
       For lintRecCount = 1 To lintFirstRec
         lstrReqRecord = lobjRecHelper.getRecord(lintRecCount)
         If lstrReqRecord(0).Trim.Length = 0 Then
@@ -1243,6 +1248,7 @@ Public Class ScreenSQL
         End If
       End If
     Catch ex As Exception
+      Logger.WriteLog("Error in SetPreEditUserScreenFields() : " & ex.Message)
       If Not lobjTransConn Is Nothing Then
         If Not lobjTransConn.Transaction Is Nothing Then
           lobjTransConn.Transaction.Rollback()
@@ -1334,9 +1340,6 @@ Public Class ScreenSQL
       If Not (lobjDatarowcoll Is Nothing) AndAlso lobjDatarowcoll.Count > 0 Then
         Dim ldrDataRow As DataRow = lobjDatarowcoll(0)
         mstrSCRTable = CType(ldrDataRow(ScreenBean.f_Tables), String)
-        If mstrSCRTable.Trim.Length > 0 Then
-          mstrSCRTable = ScreenSQL.ScreenField.ConvertFunctionsToSqliteFormat(mstrSCRTable)
-        End If
         mstrSCRWhereClause = CType(ldrDataRow(ScreenBean.f_WhereClause), String)
         mblnSummaryTypeIsPresent = IsColumnPresentInTable(lobjDatacolumncoll, "SCRSUMMARYTYPE")
         If mblnSummaryTypeIsPresent Then

@@ -466,6 +466,9 @@ Public Class Screen
                         ZALRORO.StartOfDayPositions.storeSDBSQtyNAmnt(lhashTotalRowElements("USERID"), lhashTotalRowElements("EXCH"), lhashTotalRowElements("MKT"), lhashTotalRowElements("SELECT"), CLng(objRow.ItemArray(lintLoopLimit - 4)), CLng(objRow.ItemArray(lintLoopLimit - 3)), CLng(objRow.ItemArray(lintLoopLimit - 2)), CLng(objRow.ItemArray(lintLoopLimit - 1)), lhashTotalRowElements("DEALER ID"), "Y")
                         lhashTotalRowElements.Clear()
                     End If
+                    For lintCount = 0 To lintScreenFieldsCount
+                        If larrReplaceStringIndex.Contains(lintCount) Then CType(mobjUserScreenFieldsColl(lintCount), ScreenField).Field3 = "4"
+                    Next
 
                 Next
 
@@ -477,7 +480,7 @@ Public Class Screen
                         If marrlstrAggregates(lintCount) Is Nothing Then
                             lstrTmpTotalString &= ""
                         Else
-                            If Not marrintAvgIndex(lintCount) = 0 Then
+                            If Not marrintAvgIndex(lintCount) = 0 AndAlso marrintAvgCount(lintCount) <> 0 Then
                                 lstrTmpTotalString &= Convert.ToDouble(FormatNumber(CDbl(marrlstrAggregates(lintCount) / marrintAvgCount(lintCount)), 4))
                             Else
                                 If marrlstrAggregates(lintCount).ToString() = "" OrElse marrlstrAggregates(lintCount).ToString() = "0" Then

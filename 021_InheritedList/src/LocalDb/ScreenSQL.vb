@@ -363,6 +363,8 @@ Public Class ScreenSQL
                             End While
                         End If
                     Catch ex As Exception
+                        mobjDtResult.Rows.Clear()
+                        Throw
                     Finally
                         If lobjDataReader IsNot Nothing Then
                             lobjDataReader.Close()
@@ -463,7 +465,7 @@ Public Class ScreenSQL
                                             lobjField.Value = ldblCurrentValue
 
                                             If lstrAggregateFunction = "AVG" OrElse lobjField.Name.Trim.ToUpper = "$AVGPRICE$" Then
-                                                lintIsAgregateRowCommand(lintColIdx) = lintColIdx
+                                                lintIsAgregateRowCommand(lintColIdx) = lintColIdx + 1
                                                 If ldblCurrentValue <> 0 Then
                                                     lintAggregatedRowCount(lintColIdx) += 1
                                                 End If
@@ -500,6 +502,9 @@ Public Class ScreenSQL
 
                         Next
                         mintDataRows += 1
+                        For lintColIndx As Integer = 0 To lintDataRows
+                            If lobjList.Contains(lintColIndx) Then CType(mobjUserScreenFieldsColl(lintColIndx), ScreenField).Field3 = "4"
+                        Next
                     Next
                     If Not lstrAggregateValues Is Nothing Then
                         lstrDataString.Append("~")
@@ -512,7 +517,7 @@ Public Class ScreenSQL
                             End If
                             If lstrAggregateValues(lintColIdx) Is Nothing Then
                                 lstrAggregateRowData += ""
-                            ElseIf lintIsAgregateRowCommand(lintColIdx) <> 0 Then
+                            ElseIf lintIsAgregateRowCommand(lintColIdx) <> 0 AndAlso lintAggregatedRowCount(lintColIdx) <> 0 Then
                                 lstrAggregateRowData += CStr(Convert.ToDouble((FormatNumber((CDbl(lstrAggregateValues(lintColIdx)) / lintAggregatedRowCount(lintColIdx)), 4))))
                             Else
                                 If lstrAggregateValues(lintColIdx).ToString() = "" OrElse lstrAggregateValues(lintColIdx).ToString() = "0" Then
@@ -1142,7 +1147,6 @@ Public Class ScreenSQL
                 If (Not lobjRows Is Nothing) AndAlso (lobjRows.Count > 0) Then
                     lobjRow = lobjRows.Item(0)
                     mstrSCRTable = CType(lobjRow(Constants.ScreenBean.f_Tables), String)
-                    If mstrSCRTable.Trim.Length > 0 Then mstrSCRTable = ScreenField.ConvertFunctionsToSqliteFormat(mstrSCRTable)
                     mstrSCRWhereClause = CStr(lobjRow(Constants.ScreenBean.f_WhereClause))
 
                     mblnSummaryTypeIsPresent = IsColumnPresentInTable(lobjColumns, "SCRSUMMARYTYPE")
