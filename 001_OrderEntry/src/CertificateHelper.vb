@@ -44,8 +44,8 @@ Public Class CertificateHelper
 
     Public Shared Function GetDate(ByVal pDate As String) As String
         ' DateTime.Parse reads the text with the current culture and throws on text it cannot
-        ' parse; hh is the 12-hour clock and no AM/PM marker is written.
-        Return DateTime.Parse(pDate).ToString("dd MMM yyyy hh:mm:ss")
+        ' parse.
+        Return DateTime.Parse(pDate).ToString("dd MMM yyyy HH:mm:ss")
     End Function
 
     Public Shared Function GetShortDate(ByVal pDate As String) As String

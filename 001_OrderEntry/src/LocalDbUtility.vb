@@ -6,7 +6,7 @@ Imports Utilities
 
 
 Public Class LocalDbUtility
-    Public Const DATE_FORMAT As String = "yyyy-MM-dd hh:mm:ss"
+    Public Const DATE_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
 
     ''' <summary>
     ''' Returns a ready-to-concatenate SQL fragment, padded with spaces. Callers must pass
@@ -23,9 +23,8 @@ Public Class LocalDbUtility
         ElseIf pobjValue.GetType Is GetType(Short) Or pobjValue.GetType Is GetType(Integer) Or pobjValue.GetType Is GetType(Long) Then
             Return CStr(pobjValue)
         ElseIf pobjValue.GetType Is GetType(Date) Then
-            ' The date is converted by string concatenation, which uses the current culture and
-            ' not DATE_FORMAT.
-            Return " '" & pobjValue & "' "
+            ' The date is written in DATE_FORMAT, as in GetSQLDateValue.
+            Return " '" & CType(pobjValue, Date).ToString(LocalDbUtility.DATE_FORMAT) & "' "
         End If
         Return ""
     End Function
@@ -117,6 +116,7 @@ Public Class LocalDbUtility
         Dim mdtmDateTime As Date
         Dim mstrFieldElements As String()
         Dim mintSelVal As Integer
+        Dim mstrDecimalSep As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
 
         If pintDataType = ScreensConstants.DataType.DATA_TYPE_STRING Then
             If pobjValue Is DBNull.Value Then
@@ -142,22 +142,22 @@ Public Class LocalDbUtility
                 ' A zero value skips the scaling and padding and stays as a plain "0".
                 If CDbl(mstrValue) <> 0 Then
                     ' The divisor is 10 raised to the precision, so precision 2 gives 100 and a
-                    ' stored 12345 shows as 123.45. Convert.ToInt16 caps the divisor at 10000, so
-                    ' a precision above 4 throws here, and nothing in this branch catches it.
-                    mintDivideBy = Convert.ToInt16("1" & StrDup(pintPresion, "0"))
+                    ' stored 12345 shows as 123.45. Convert.ToInt32 caps the divisor at 10 to the
+                    ' ninth, so a precision above 9 throws here, and nothing in this branch catches it.
+                    mintDivideBy = Convert.ToInt32("1" & StrDup(pintPresion, "0"))
                     mstrValue = CType(Double.Parse(Convert.ToDouble(mstrValue) / mintDivideBy), String)
-                    mintDecimalInd = mstrValue.IndexOf(".")
+                    mintDecimalInd = mstrValue.IndexOf(mstrDecimalSep)
                     If mintDecimalInd = -1 Then
-                        mstrValue += "."
-                        mintDecimalInd = mstrValue.IndexOf(".")
+                        mstrValue += mstrDecimalSep
+                        mintDecimalInd = mstrValue.IndexOf(mstrDecimalSep)
                     End If
                     ' Pads the text to exactly the precision's number of decimal digits, so 5 with
                     ' precision 2 becomes "5." and then "5.00". Dividing an integer by 10 to the
                     ' precision never yields more digits than that, so nothing is cut off.
-                    mstrValue = mstrValue.PadRight(mintDecimalInd + pintPresion + 1, "0"c)
+                    mstrValue = mstrValue.PadRight(mintDecimalInd + pintPresion + mstrDecimalSep.Length, "0"c)
                 End If
             Else
-                mstrValue = CType(pobjValue, String)
+                If IsNumeric(pobjValue) Then mstrValue = CType(pobjValue, String)
             End If
 
             If pintDataType = ScreensConstants.DataType.DATA_TYPE_DOUBLE Then
@@ -583,6 +583,7 @@ Public Class LocalDbUtility
                     End If
                 End If
             Next
+            If mobjStrBuilder.ToString.EndsWith(", ") Then mobjStrBuilder.Length -= 2
 
             mobjStrBuilder.Append(" WHERE " & pstrNames(pintUpdateKeyIndex) & "=" & pstrValues(pintUpdateKeyIndex))
 
@@ -642,6 +643,7 @@ Public Class LocalDbUtility
                 End If
             Next
 
+            If mobjStrBuilder.ToString.EndsWith(", ") Then mobjStrBuilder.Length -= 2
             mobjStrBuilder.Append(" WHERE ")
 
             For mintCounter = 0 To pintUpdateKeyIndex.Length - 1
@@ -745,7 +747,7 @@ Public Class LocalDbUtility
         'Inputs  : pobjConnection, pstrInsertQuery
         'Output  : If Success then True else false
         '*****************************************************************************
-        Dim mobjCommand As SQLiteCommand
+        Dim mobjCommand As SQLiteCommand = Nothing
 
         Try
             ' A caller-supplied command is reused and its CommandText overwritten. Otherwise a new
@@ -764,6 +766,8 @@ Public Class LocalDbUtility
             Logger.WriteLog("Error in ExecuteInsertQuery :  Query : " & pstrInsertQuery)
             ' Errors are logged with the query text and reported as False, not thrown.
             Return False
+        Finally
+            If pobjCommand Is Nothing AndAlso mobjCommand IsNot Nothing Then mobjCommand.Dispose()
         End Try
     End Function
 
@@ -775,7 +779,7 @@ Public Class LocalDbUtility
         'Inputs  : pobjConnection, pstrUpdateQuery
         'Output  : If Success then True else false
         '*****************************************************************************
-        Dim mobjCommand As SQLiteCommand
+        Dim mobjCommand As SQLiteCommand = Nothing
 
         Try
             If pobjCommand Is Nothing Then
@@ -791,6 +795,8 @@ Public Class LocalDbUtility
             Logger.WriteLog("Error in ExecuteUpdateQuery : " & ex.Message)
             Logger.WriteLog("Error in ExecuteUpdateQuery :  Query : " & pstrUpdateQuery)
             Return False
+        Finally
+            If pobjCommand Is Nothing AndAlso mobjCommand IsNot Nothing Then mobjCommand.Dispose()
         End Try
     End Function
 
@@ -876,7 +882,7 @@ Public Class LocalDbUtility
         'Output  : If Success then MaxValue(Existing) else 0 is returned. -1 is Retutned if Error Condition
         '*****************************************************************************
         Try
-            Dim mobjcmd As SQLiteCommand = pobjConnection.CreateCommand()
+            Using mobjcmd As SQLiteCommand = pobjConnection.CreateCommand()
             mobjcmd.CommandText = "SELECT Max(" & pstrColumnName & ") FROM " & pstrTableName
             Dim mobjMaxId As Object = mobjcmd.ExecuteScalar
             ' Max over an empty table returns NULL, which is reported as 0, so the next id would
@@ -886,6 +892,7 @@ Public Class LocalDbUtility
             Else
                 Return CInt(mobjMaxId)
             End If
+            End Using
         Catch ex As Exception
             Logger.WriteLog("Error in GetMaxId : " & ex.Message)
             Return -1

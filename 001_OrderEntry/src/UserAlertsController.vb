@@ -92,11 +92,11 @@ Public Class UserAlertsController
                 lobjSqliteCommand.CommandType = CommandType.Text
 
                 ' The expiry test compares text, so it holds only while UAValidUpto is stored in
-                ' the same "yyyy-MM-dd hh:mm:ss" layout.
+                ' the same "yyyy-MM-dd HH:mm:ss" layout.
                 lobjSqliteCommand.CommandText = " SELECT UAID,UAUSID,UAEXID,UASegmentId,UASymbol,UAToken,UANSEToken,UABSEToken,UAIndexName,UACount,UAValidUpto,UAInterval,UAREMARKS " _
                 & " ,UADPriceType,UADType,UADValueType,UADValue,UADCount " _
                 & " FROM UserAlerts Join UserAlertDetail ON UAID = UADUAID " _
-                & " Where UAActive = 1 and UAValidUpto >= '" & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "'  and UAROWSTATE >0 AND UADROWSTATE > 0"
+                & " Where UAActive = 1 and UAValidUpto >= '" & System.DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "'  and UAROWSTATE >0 AND UADROWSTATE > 0"
 
                 lobjAdapter = New SQLiteDataAdapter(lobjSqliteCommand)
 
@@ -166,7 +166,7 @@ Public Class UserAlertsController
             Try
                 lobjSqlCommand.CommandType = CommandType.Text
 
-                lobjSqlCommand.CommandText = " Update UserAlerts Set UAActive = 0, UALastUpdatedAt = '" & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "',UALastUpdatedBy = " & gobjUtilityLoginDetails.UserId & " Where UAValidUpto < '" & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "'"
+                lobjSqlCommand.CommandText = " Update UserAlerts Set UAActive = 0, UALastUpdatedAt = '" & System.DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "',UALastUpdatedBy = " & gobjUtilityLoginDetails.UserId & " Where UAValidUpto < '" & System.DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "'"
 
                 lobjSqlCommand.ExecuteNonQuery()
 
@@ -677,7 +677,7 @@ Public Class UserAlertsController
                 lobjSqliteCommand.CommandText = " SELECT UAID,UAUSID,UAEXID,UASegmentId,UASYMBOL,UAToken,UANSEToken,UABSEToken,UAIndexName,UACount,UAValidUpto,UAInterval,UAREMARKS " _
                 & " ,UADPriceType,UADType,UADValueType,UADValue ,UADCount " _
                 & " FROM UserAlerts Join UserAlertDetail ON UAID = UADUAID " _
-                & " Where UAID = " & plngAlertId & " and  UAActive = 1 and UAValidUpto >= '" & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "'  AND UAROWSTATE >0 AND UADROWSTATE > 0"
+                & " Where UAID = " & plngAlertId & " and  UAActive = 1 and UAValidUpto >= '" & System.DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "'  AND UAROWSTATE >0 AND UADROWSTATE > 0"
 
                 lobjAdapter = New SQLiteDataAdapter(lobjSqliteCommand)
 
@@ -802,7 +802,7 @@ Public Class UserAlertsController
                 lobjSqliteCommand.CommandText = " SELECT UAID,UAUSID,UAEXID,UASegmentId,UASYMBOL,UAToken,UANSEToken,UABSEToken,UAIndexName,UACount,UAValidUpto,UAInterval,UAREMARKS " _
                 & " ,UADPriceType,UADType,UADValueType,UADValue,UADCount " _
                 & " FROM UserAlerts Join UserAlertDetail ON UAID = UADUAID " _
-                & " Where UAID = " & plngAlertId & " and  UAActive = 1 and UAValidUpto >= '" & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "' AND  UAROWSTATE >0 AND UADROWSTATE > 0"
+                & " Where UAID = " & plngAlertId & " and  UAActive = 1 and UAValidUpto >= '" & System.DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "' AND  UAROWSTATE >0 AND UADROWSTATE > 0"
 
                 lobjAdapter = New SQLiteDataAdapter(lobjSqliteCommand)
 

@@ -327,7 +327,7 @@ Partial Public Class frmUserAlerts
             End If
             sbQuery.Append(Long.Parse(txtUACount.Text.Trim))
             sbQuery.Append(",")
-            sbQuery.Append(gobjUserAlertController.ConvertDateTime("'" & dtpUAValidUpto.Value.ToString("yyyy-MM-dd hh:mm:ss") & "'"))
+            sbQuery.Append(gobjUserAlertController.ConvertDateTime("'" & dtpUAValidUpto.Value.ToString("yyyy-MM-dd HH:mm:ss") & "'"))
             sbQuery.Append(",")
             sbQuery.Append("1")
             sbQuery.Append(",")
@@ -337,7 +337,7 @@ Partial Public Class frmUserAlerts
             sbQuery.Append("',")
             sbQuery.Append(gobjUtilityLoginDetails.UserId)
             sbQuery.Append(",")
-            sbQuery.Append("'" & DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "'")
+            sbQuery.Append("'" & DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "'")
             sbQuery.Append(",")
             sbQuery.Append("1)")
         Catch ex As Exception

@@ -152,7 +152,7 @@ Partial Public Class frmUserAlerts
             lstrValues.Append(", UADValueType  = " & lstrValueType)
             lstrValues.Append(", UADValue  = " & CDbl(lstrValue) * General.AMOUNT_FACTOR)
             lstrValues.Append(", UADLastUpdatedBy  =  " & gobjUtilityLoginDetails.UserId)
-            lstrValues.Append(", UADLastUpdatedAt  = '" & DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "'")
+            lstrValues.Append(", UADLastUpdatedAt  = '" & DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "'")
             lstrValues.Append(", UADROWSTATE  = UADROWSTATE + 1")
             lstrValues.Append(" WHERE  UADUAID  = " & mlngId & " and  UADPriceType  = " & pintPriceType)
 
@@ -206,7 +206,7 @@ Partial Public Class frmUserAlerts
         lstrQuery.Append(",")
         lstrQuery.Append(gobjUtilityLoginDetails.UserId)
         lstrQuery.Append(",")
-        lstrQuery.Append("'" & DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "'")
+        lstrQuery.Append("'" & DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "'")
         lstrQuery.Append(",")
         lstrQuery.Append("1)")
 
@@ -322,12 +322,12 @@ Partial Public Class frmUserAlerts
         ' Val reads leading digits and gives 0 for text with none, for example "12abc" becomes 12
         ' and "abc" becomes 0.
         lstrQuery.Append(",UACount = " & Val(txtUACount.Text))
-        lstrQuery.Append(",UAValidUpto = " & gobjUserAlertController.ConvertDateTime("'" & dtpUAValidUpto.Value.ToString("yyyy-MM-dd hh:mm:ss") & "'"))
+        lstrQuery.Append(",UAValidUpto = " & gobjUserAlertController.ConvertDateTime("'" & dtpUAValidUpto.Value.ToString("yyyy-MM-dd HH:mm:ss") & "'"))
         lstrQuery.Append(",UAInterval = " & IntervalItems.GetTime(cboUAInterval.Text))
         ' Single quotes are doubled so the remarks stay inside the SQL string literal.
         lstrQuery.Append(",UAREMARKS = '" & txtUAREMARKS.Text.Replace("'", "''") & "'")
         lstrQuery.Append(",UALastUpdatedBy = " & gobjUtilityLoginDetails.UserId)
-        lstrQuery.Append(",UALastUpdatedAt = '" & DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss") & "'")
+        lstrQuery.Append(",UALastUpdatedAt = '" & DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & "'")
         ' UAROWSTATE counts edits and goes up by one on each update.
         lstrQuery.Append(",UAROWSTATE = UAROWSTATE +1")
         lstrQuery.Append(" WHERE UAID = " & mlngId)

@@ -110,10 +110,10 @@ Public Class LocalDbUtility
                 ' A zero value skips the division and stays "0".
                 If (Not lstrReturn = 0) Then
                     ' Precision scales the stored whole number down by a power of ten. For
-                    ' example, precision 2 gives 100, so 12345 becomes 123.45. Convert.ToInt16
-                    ' caps this at precision 4 (10000), and any larger precision throws out of
+                    ' example, precision 2 gives 100, so 12345 becomes 123.45. Convert.ToInt32
+                    ' caps this at precision 9, and any larger precision throws out of
                     ' this function.
-                    lintTemp = Convert.ToInt16("1" + StrDup(pintPresion, "0"))
+                    lintTemp = Convert.ToInt32("1" + StrDup(pintPresion, "0"))
                     lstrReturn = Double.Parse((Convert.ToDouble(lstrReturn) / lintTemp))
                 End If
             Else
@@ -498,6 +498,7 @@ Public Class LocalDbUtility
                     End If
                 End If
             Next
+            If sb.ToString.EndsWith(", ") Then sb.Length -= 2
 
             sb.Append(" WHERE ")
             For lintCnt As Integer = 0 To (pintUpdateKeyIndex.Length() - 1)
@@ -536,6 +537,7 @@ Public Class LocalDbUtility
                     End If
                 End If
             Next
+            If sb.ToString.EndsWith(", ") Then sb.Length -= 2
 
             sb.Append(" WHERE " + pstrNames(pintUpdateKeyIndex) + "=" + pstrValues(pintUpdateKeyIndex))
             sb.Append(" AND " + pstrNames(pintUpdateKeyIndex1) + "=" + pstrValues(pintUpdateKeyIndex1))

@@ -14,7 +14,7 @@ Public Class LocalDbUtility
     ''' <summary>
     ''' Used only by GetSQLDateValue when rewriting parsed dates.
     ''' </summary>
-    Private Const DATE_FORMAT As String = "yyyy-MM-dd hh:mm:ss"
+    Private Const DATE_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
 #End Region
 
 #Region "Public methods"
@@ -42,9 +42,7 @@ Public Class LocalDbUtility
                 Return pobjValue
 
             ElseIf pobjValue.GetType Is GetType(Date) Then
-                ' The date text comes from the default Date-to-String conversion, so its layout
-                ' follows the current culture rather than DATE_FORMAT.
-                Return " '" & pobjValue & "' "
+                Return " '" & CType(pobjValue, Date).ToString(DATE_FORMAT) & "' "
 
             Else
                 Return " Null "
@@ -155,10 +153,10 @@ Public Class LocalDbUtility
                 ' A zero value is left as it is rather than divided.
                 If CDbl(strFormattedString) <> 0 Then
                     ' The raw number is stored scaled by 10 to the power of the precision, so with
-                    ' precision 2 the value 12345 becomes 123.45. Int16 limits this to precision 4
-                    ' (10000). A larger precision throws OverflowException, which is not caught
+                    ' precision 2 the value 12345 becomes 123.45. Int32 limits this to precision 9
+                    ' (10 to the ninth). A larger precision throws OverflowException, which is not caught
                     ' here.
-                    intPoints = Convert.ToInt16("1" & StrDup(pintPresion, "0"))
+                    intPoints = Convert.ToInt32("1" & StrDup(pintPresion, "0"))
                     strFormattedString = Double.Parse((Convert.ToDouble(strFormattedString) / intPoints))
 
                 End If
@@ -619,6 +617,7 @@ Public Class LocalDbUtility
                     If intCounter <> pintNumberOfColumns Then strUpdateQuery.Append(", ")
                 End If
             Next
+            If strUpdateQuery.ToString.EndsWith(", ") Then strUpdateQuery.Length -= 2
 
             strUpdateQuery.Append(" WHERE " & pstrNames(pintUpdateKeyIndex) & "=" & pstrValues(pintUpdateKeyIndex))
 

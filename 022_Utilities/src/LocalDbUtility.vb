@@ -10,7 +10,7 @@ Imports Infrastructure
 
 <Serializable()> _
 Public Class LocalDbUtility
-    Private Const DATE_FORMAT As String = "yyyy-MM-dd hh:mm:ss"
+    Private Const DATE_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
     Private Shared _attributes As System.IO.FileAttributes = IO.FileAttributes.Normal
 
 #Region "SQL Related Functions"
@@ -24,7 +24,7 @@ Public Class LocalDbUtility
             Or pobjValue.GetType Is GetType(Long) Then
             Return CStr(pobjValue)
         ElseIf pobjValue.GetType Is GetType(Date) Then
-            Return " '" & pobjValue & "' "
+            Return " '" & CType(pobjValue, Date).ToString(DATE_FORMAT) & "' "
         Else
             Return CStr(pobjValue)
         End If
@@ -50,7 +50,7 @@ Public Class LocalDbUtility
         End If
     End Function
 
-    'Purpose        : Returns Formatted Date Value For Always Formatted As yyyy-MM-dd hh:mm:ss
+    'Purpose        : Returns Formatted Date Value For Always Formatted As yyyy-MM-dd HH:mm:ss
     Public Shared Function GetSQLDateValue(ByVal pstrValue As String) As String
         Try
             Try
@@ -121,13 +121,14 @@ Public Class LocalDbUtility
 
             If pintDataType = DataType.DATA_TYPE_DOUBLE AndAlso pintPresion > 0 Then
                 If CDbl(lstrReplacedValue) <> 0 Then
-                    lintFact = Convert.ToInt16("1" & StrDup(pintPresion, "0"))
+                    lintFact = Convert.ToInt32("1" & StrDup(pintPresion, "0"))
                     lstrReplacedValue = Double.Parse(Convert.ToDouble(lstrReplacedValue) / lintFact)
 
-                    lintDecimalPosition = lstrReplacedValue.IndexOf(".")
+                    Dim lstrDecimalSep As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                    lintDecimalPosition = lstrReplacedValue.IndexOf(lstrDecimalSep)
                     If lintDecimalPosition = -1 Then
-                        lstrReplacedValue = lstrReplacedValue & "."
-                        lintDecimalPosition = lstrReplacedValue.IndexOf(".")
+                        lstrReplacedValue = lstrReplacedValue & lstrDecimalSep
+                        lintDecimalPosition = lstrReplacedValue.IndexOf(lstrDecimalSep)
                     End If
 
                     lstrReplacedValue = lstrReplacedValue.PadRight(lintDecimalPosition + pintPresion + 1, "0")
@@ -636,6 +637,7 @@ Public Class LocalDbUtility
                     If lintIndex <> pintNumberOfColumns Then lstrUpdateStatement.Append(", ")
                 End If
             Next
+            If lstrUpdateStatement.ToString.EndsWith(", ") Then lstrUpdateStatement.Length -= 2
             lstrUpdateStatement.Append(" WHERE " & pstrNames(pintUpdateKeyIndex) & "=" & pstrValues(pintUpdateKeyIndex))
             lstrUpdateStatement.Append(";")
             Return lstrUpdateStatement.ToString
@@ -671,6 +673,7 @@ Public Class LocalDbUtility
                     If lintIndex <> pintNumberOfColumns Then lstrUpdateStatement.Append(", ")
                 End If
             Next
+            If lstrUpdateStatement.ToString.EndsWith(", ") Then lstrUpdateStatement.Length -= 2
             lstrUpdateStatement.Append(" WHERE ")
             For lintIndex = 0 To pintUpdateKeyIndex.Length - 1
                 If lintIndex > 0 Then lstrUpdateStatement.Append(" AND ")
