@@ -41,14 +41,21 @@ Public Class MBPFieldDataCollection
         ' Both indexes reject duplicates; the actual-position index is filled first, so a repeated
         ' actual position throws before the broadcast entry is made.
         mobjDataInActualPosition.Add(value.ActualPosition, value)
-        MyBase.Add(pintKeyAsBroadcastPosition, value)
+        Try
+            MyBase.Add(pintKeyAsBroadcastPosition, value)
+        Catch
+            mobjDataInActualPosition.Remove(value.ActualPosition)
+            Throw
+        End Try
     End Sub
     Public Shadows Default Property Item(ByVal pintKeyAsBroadcastPosition As Int32) As MBPFieldData
         Get
             Return CType(MyBase.Item(pintKeyAsBroadcastPosition), MBPFieldData)
         End Get
         Set(ByVal Value As MBPFieldData)
-            ' Writes only the broadcast-position table.
+            ' Writes both the broadcast-position and actual-position tables.
+            If MyBase.Contains(pintKeyAsBroadcastPosition) Then mobjDataInActualPosition.Remove(CType(MyBase.Item(pintKeyAsBroadcastPosition), MBPFieldData).ActualPosition)
+            mobjDataInActualPosition.Item(Value.ActualPosition) = Value
             MyBase.Item(pintKeyAsBroadcastPosition) = Value
         End Set
     End Property
@@ -65,10 +72,20 @@ Public Class MBPFieldDataCollection
         ' throws.
         mobjDataInActualPosition.Remove(CType(MyBase.Item(pintKeyAsBroadcastPosition), MBPFieldData).ActualPosition)
         MyBase.Remove(pintKeyAsBroadcastPosition)
+        ResetActualPositionRange()
+    End Sub
+    Private Sub ResetActualPositionRange()
+        mintMinActualPosition = 100
+        mintMaxActualPosition = 0
+        For Each objField As MBPFieldData In mobjDataInActualPosition.Values
+            If objField.ActualPosition < mintMinActualPosition Then mintMinActualPosition = objField.ActualPosition
+            If objField.ActualPosition > mintMaxActualPosition Then mintMaxActualPosition = objField.ActualPosition
+        Next
     End Sub
     Public Shadows Sub Clear()
         mobjDataInActualPosition.Clear()
         MyBase.Clear()
+        ResetActualPositionRange()
     End Sub
     Public Function GetItemByActualPosition(ByVal pintActualPosition As Integer) As MBPFieldData
         ' Returns Nothing when no field has that position.
