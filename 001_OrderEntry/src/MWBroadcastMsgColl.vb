@@ -45,8 +45,7 @@ Public Class MWBroadcastMsgColl
             If Not pstrBroadcastMsg Is Nothing AndAlso pstrBroadcastMsg.Length > 0 Then
                 Dim objMWBroadcastMsg As MWBroadcastMsg
                 objMWBroadcastMsg = New MWBroadcastMsg(pstrBroadcastMsg)
-                Add(objMWBroadcastMsg.Key, objMWBroadcastMsg)
-                Return True
+                Return Add(objMWBroadcastMsg.Key, objMWBroadcastMsg)
             End If
             Return False
         Catch objException As Exception
@@ -86,7 +85,7 @@ Public Class MWBroadcastMsgColl
 
                 If GetBroadcastMessages(pstrKey, htTemp) Then
                     If Not htTemp Is Nothing AndAlso htTemp.Count > 0 Then
-                        ReDim pstrReturnValues(htTemp.Count)
+                        ReDim pstrReturnValues(htTemp.Count - 1)
 
                         ' Hashtable order is not defined, so the exchange order in the array is
                         ' not fixed.
