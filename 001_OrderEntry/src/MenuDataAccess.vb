@@ -31,13 +31,13 @@ Public Class MenuDataAccess
         Try
             mobjMenuColl.Clear()
 
-            Dim lCommand As Finisar.SQLite.SQLiteCommand = mobjKeyMapConn.CreateCommand()
+            Using lCommand As Finisar.SQLite.SQLiteCommand = mobjKeyMapConn.CreateCommand()
             lCommand.CommandType = CommandType.Text
             lCommand.Connection = mobjKeyMapConn
             ' Rows without a mapping get KeyData 0 and the filter drops them, so only menus that
             ' have a shortcut are returned.
             lCommand.CommandText = "SELECT MYMenuItem.*, ifnull(FormKeyMappings.Keydata,0) As KeyData,keyCode FROM MYMenuItem left outer join FormKeyMappings on ID=Menuid where keydata <> 0 order by parentId, displayorder, FormId"
-            Dim lRdr As Finisar.SQLite.SQLiteDataReader = lCommand.ExecuteReader()
+            Using lRdr As Finisar.SQLite.SQLiteDataReader = lCommand.ExecuteReader()
 
             While lRdr.Read()
                 ' An Id with several mappings keeps its first row in parentId, displayorder,
@@ -48,6 +48,8 @@ Public Class MenuDataAccess
             End While
             ' The same table is returned on each call and is cleared by the next call.
             Return mobjMenuColl
+            End Using
+            End Using
         Catch ex As Exception
             ' On any error, the ids read so far are returned.
             Return mobjMenuColl
