@@ -26,6 +26,10 @@ Public Class MessageConverter
     ''' Holds the layouts that were sent but not yet confirmed by the feed, oldest first.
     ''' </summary>
     Private Shared mobjMessageStructureQueue As Queue = New Queue
+    ''' <summary>
+    ''' Guards every change to the current layout.
+    ''' </summary>
+    Private Shared ReadOnly mobjCurrentMsgStructureLock As Object = New Object
 
 #End Region
 
@@ -144,8 +148,8 @@ Public Class MessageConverter
     Public Sub NewMsgStructureSent()
         Logger.WriteLog("NewMsgStructureSent : " & mstrMessage)
         If mstrCurrentMsgStructure.Trim.Length = 0 AndAlso mstrMessage.Trim.Length > 0 Then
-            SyncLock mstrCurrentMsgStructure
-                mstrCurrentMsgStructure = mstrMessage
+            SyncLock mobjCurrentMsgStructureLock
+                If mstrCurrentMsgStructure.Trim.Length = 0 Then mstrCurrentMsgStructure = mstrMessage
             End SyncLock
         End If
 
@@ -170,7 +174,7 @@ Public Class MessageConverter
 
                 Dim lstrQueueTop As String = CStr(mobjMessageStructureQueue.Peek)
 
-                SyncLock mstrCurrentMsgStructure
+                SyncLock mobjCurrentMsgStructureLock
                     If Not (pstrNew61MsgStruct.Trim.Equals(lstrQueueTop)) Then
                         mstrCurrentMsgStructure = pstrNew61MsgStruct
                     Else
