@@ -32,6 +32,7 @@ Public Class MultiLegOrderEntryControl
     Public Property ExchangeID() As Integer
     Dim mlngBoardLotQuantity As Long = 1
     Public changeMarket As Boolean = True
+    Dim mstrLastMarket As String = ""
     Dim mdblTickSize As Double
     ''' <summary>
     ''' The setter colours the leg: "BUY" in any case or spacing gives light blue, and any other
@@ -290,7 +291,7 @@ Public Class MultiLegOrderEntryControl
             ' Spread-style contracts matched here can be stepped below zero (see
             ' txtPrice_KeyDown), so "-" is let through too, and a second "-" is always refused. A
             ' second "." is refused only while the ID text is shorter than six characters.
-            If ((ScriptDetail.ExchangeId = EX_USE_VALUE OrElse ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE) AndAlso (ScriptDetail.ExchangeId = MKT_CURRENCY_VALUE AndAlso CType(ScriptDetail, ContractBase).IsSpreadContract)) OrElse (ScriptDetail.ExchangeId = EX_NSE_VALUE AndAlso (ScriptDetail.MarketId = 200 OrElse ScriptDetail.MarketId = 400) AndAlso CType(ScriptDetail, ContractBase).IsSpreadContract) OrElse (ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE AndAlso ScriptDetail.MarketId = MKT_DERIVATIVE_VALUE AndAlso (txtScriptID.Text.Trim.ToUpper.EndsWith("S") OrElse CType(ScriptDetail, ContractBase).IsSpreadContract)) Then
+            If ((ScriptDetail.ExchangeId = EX_USE_VALUE OrElse ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE) AndAlso (ScriptDetail.MarketId = MKT_CURRENCY_VALUE AndAlso CType(ScriptDetail, ContractBase).IsSpreadContract)) OrElse (ScriptDetail.ExchangeId = EX_NSE_VALUE AndAlso (ScriptDetail.MarketId = 200 OrElse ScriptDetail.MarketId = 400) AndAlso CType(ScriptDetail, ContractBase).IsSpreadContract) OrElse (ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE AndAlso ScriptDetail.MarketId = MKT_DERIVATIVE_VALUE AndAlso (txtScriptID.Text.Trim.ToUpper.EndsWith("S") OrElse CType(ScriptDetail, ContractBase).IsSpreadContract)) Then
 
                 If e.Handled = False Then
                     e.Handled = True
@@ -409,7 +410,7 @@ Public Class MultiLegOrderEntryControl
                 ' plain Down.
                 If (dblCurrentPrice <> dblTickInPaisaForCurrency) OrElse lblnMoveTickcounter = True Then
 
-                    If CDbl(txtScriptID.Text) > 6 Then
+                    If txtScriptID.Text.Length > 6 Then
                         txt.Text = CStr(dblCurrentPrice - (dblTickInPaisaForCurrency * 4))
                     ElseIf (dblCurrentPrice - (dblTickInPaisaForCurrency * 4) > 0) Then
                         txt.Text = CStr(dblCurrentPrice - (dblTickInPaisaForCurrency * 4))
@@ -428,8 +429,8 @@ Public Class MultiLegOrderEntryControl
 
             ElseIf dblTickInPaisaForCurrency > 0 AndAlso e.KeyCode = Keys.Down Then
 
-                If (ScriptDetail.MarketId = MKT_DERIVATIVE_VALUE AndAlso ScriptDetail.MarketId = EX_ZALVITRO_VALUE AndAlso (txtScriptID.Text.Trim.Substring(txtScriptID.Text.Trim.Length - 3) = "CFS")) Then
-                    If CDbl(txtScriptID.Text) > 6 Then
+                If (ScriptDetail.MarketId = MKT_DERIVATIVE_VALUE AndAlso ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE AndAlso (txtScriptID.Text.Trim.Substring(txtScriptID.Text.Trim.Length - 3) = "CFS")) Then
+                    If txtScriptID.Text.Length > 6 Then
 
                         txt.Text = CStr(dblCurrentPrice - dblTickInPaisaForCurrency)
 
@@ -872,6 +873,9 @@ Public Class MultiLegOrderEntryControl
             ' refused with a message.
             If (cboMkt.Text = MKT_CURRENCY OrElse lobjMultiLegOrderEntryControl.Market = MKT_CURRENCY OrElse lobjMultiLegOrderEntryControl1.Market = MKT_CURRENCY OrElse lobjMultiLegOrderEntryControl2.Market = MKT_CURRENCY OrElse lobjMultiLegOrderEntryControl3.Market = MKT_CURRENCY) AndAlso (Not cboMkt.Text = lobjMultiLegOrderEntryControl.Market OrElse Not cboMkt.Text = lobjMultiLegOrderEntryControl1.Market OrElse Not cboMkt.Text = lobjMultiLegOrderEntryControl2.Market OrElse Not cboMkt.Text = lobjMultiLegOrderEntryControl3.Market) Then
                 MessageBox.Show("Only Equity/Derivative Cross Market Contracts are allowed !!!", gstrMyTitle)
+                changeMarket = False
+                cboMkt.Text = mstrLastMarket
+                changeMarket = True
                 Exit Sub
             End If
 
@@ -1044,6 +1048,7 @@ Public Class MultiLegOrderEntryControl
 
         End If
 
+        mstrLastMarket = cboMkt.Text
 
     End Sub
 
