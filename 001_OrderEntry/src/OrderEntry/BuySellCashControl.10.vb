@@ -398,7 +398,11 @@ Partial Public Class BuySellCashControl
                         If lintExchangeId = Constants.General.EX_ZALVITRO_VALUE Then
                             CType(txtSymbol, ComboBox).Text = objScripBase.Symbol
                             'OHL Issue Fix # ZALVITRO Group name changes
-                            CType(txtSeries, TextBox).Text = CType(objScripBase, Utilities.ZALVITROSecurity).Group
+                            If TypeOf objScripBase Is Utilities.BSEEGR Then
+                                CType(txtSeries, TextBox).Text = CType(objScripBase, Utilities.BSEEGR).Group
+                            Else
+                                CType(txtSeries, TextBox).Text = CType(objScripBase, Utilities.ZALVITROSecurity).Group
+                            End If
                         ElseIf lintExchangeId = Constants.General.EX_NSE_VALUE Then
                             CType(txtSymbolNse, ComboBox).Text = objScripBase.Symbol
                             CType(txtSeries, TextBox).Text = objScripBase.Series
