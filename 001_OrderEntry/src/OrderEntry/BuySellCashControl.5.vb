@@ -335,7 +335,9 @@ Partial Public Class BuySellCashControl
         mobjLastOrderTimeStamp.Start()
         mblnLoadingComplete = True
 
-        cboCPCode.Items.Clear()
+        If cboCPCode.DataSource Is Nothing Then
+            cboCPCode.Items.Clear()
+        End If
 
     End Sub
 

@@ -401,7 +401,9 @@ Namespace OrderEntry
             AddHandler ctlContractSelector.ExpiryDateValueChanged, AddressOf ExpDateChanged
 
             'Clearing CPCode; for ZALVITRO it is enabled only when institutional orders are allowed
-            cboCPCode.Items.Clear()
+            If cboCPCode.DataSource Is Nothing Then
+                cboCPCode.Items.Clear()
+            End If
             If (gblnInstitutionalOrders AndAlso mobjOrderEntry.ExchangeID = Constants.General.EX_ZALVITRO_VALUE) OrElse mobjOrderEntry.ExchangeID <> Constants.General.EX_ZALVITRO_VALUE Then
                 cboCPCode.Enabled = True
             Else
