@@ -124,9 +124,9 @@ Partial Public Class BuySellCashControl
                 VisibleInvisiblePanel(cboExchange.SelectedItem.ToString())
                 FillBookType()
 
-                ' The first book type is selected only during initialisation; otherwise the
-                ' refilled list keeps whatever selection it has.
-                If lbInitialiseControls = True Then
+                ' The first book type is selected during initialisation, and whenever the
+                ' refilled list has no selection and is not empty.
+                If lbInitialiseControls = True OrElse (cboBookType.SelectedIndex < 0 AndAlso cboBookType.Items.Count > 0) Then
                     cboBookType.SelectedIndex = 0
                 End If
 
