@@ -312,6 +312,29 @@ Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>With a disclosed share of 7% in the order settings, a quantity of 100 typed in the cash order window discloses 7.</summary>
+    <Fact>
+    Public Sub TheQuantityTypedInTheCashOrderWindowDisclosesTheShareOfTheSettings()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1", "INSERT INTO Securities VALUES (2, 'BETA', 'EQ', 'BETA LTD', '', 500112, 0, 1, 0, 5, 0, '500112', 'BETA', 'A', 2);",
+                        Function() New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .BackOfficeId = "CLIENT1"})
+                    Dim lobjRow As OrderEntry.BuySellCashControl = CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellCashControl)
+                    CType(GetType(OrderEntry.BuySellCashControl).GetField("mobjOrderEntry", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjRow), OrderEntry.CashOrderEntry).OrderPrefSettings(Constants.General.OrdSettingParamsCode.DQPercentage) = "7"
+                    Dim lobjVolume As Windows.Forms.Control = Find(Of Windows.Forms.Control)(lobjForm, "txtVolume")
+                    lobjVolume.Text = "100"
+                    ' The key typed last is let go in the quantity box.
+                    GetType(OrderEntry.BuySellCashControl).GetMethod("txtVolume_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjRow, {lobjVolume, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D0)})
+                    Assert.Equal("7", Find(Of Windows.Forms.Control)(lobjForm, "txtDisclosedVolume").Text)
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A future has no strike: the masters keep -1 there, as the contract selector asks for it.</summary>
     <Fact>
     Public Sub AFutureChosenInTheDerivativesOrderWindowGivesTheOrderItsContract()

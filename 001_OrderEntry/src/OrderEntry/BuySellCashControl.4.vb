@@ -253,7 +253,7 @@ Namespace OrderEntry
                         ' Disclosed quantity is rounded up. For example, 150 at 10% gives 15, 155
                         ' at 10% gives 16, and 5 at 0.1% gives 1. Any positive percentage on a
                         ' positive quantity therefore discloses at least 1.
-                        intDQty = Math.Ceiling(lngQty * (dblDQtyPercentage / 100))
+                        intDQty = Math.Ceiling(CDec(lngQty) * CDec(dblDQtyPercentage) / 100)
                         If (intDQty > 0) Then
                             txtDisclosedVolume.Text = (intDQty)
                         Else

@@ -35,8 +35,8 @@ Partial Public Class BuySellCashControl
                 If Not (decCurrentValue = decTickSize AndAlso decCurrentValue <> decTickSize) Then
                     txtPrice.Text = CType(decCurrentValue - decTickSize, String)
                 End If
-                ' Stepping down from zero or below leaves "0.00" rather than a negative price.
-                If decCurrentValue <= 0 OrElse txtPrice.Text = "0" Then
+                ' Stepping down from below one tick leaves "0.00" rather than a negative price.
+                If decCurrentValue < decTickSize OrElse txtPrice.Text = "0" Then
                     txtPrice.Text = "0.00"
                 End If
             ElseIf decTickSize > 0 AndAlso e.KeyCode = Keys.Up Then
@@ -53,6 +53,7 @@ Partial Public Class BuySellCashControl
                 ' zero, then rounds to 2 places to drop floating-point residue. With tick 0.05, a
                 ' typed 10.07 plus Up gives 10.12, then 202.4 ticks, then 202, then 10.10.
                 txtPrice.Text = Math.Round(Math.Round((CType(txtPrice.Text, Double) / decTickSize), MidpointRounding.AwayFromZero) * decTickSize, 2)
+                If txtPrice.Text.IndexOf(".") < 0 Then txtPrice.Text = txtPrice.Text & ".00"
                 ' Pads one decimal to two, so "10.1" becomes "10.10".
                 If txtPrice.Text.Trim.Split("."c)(1).Length = 1 Then txtPrice.Text = txtPrice.Text & "0"
                 If txtPrice.Text.Trim.Split("."c)(1).Length = 0 Then txtPrice.Text = txtPrice.Text & "00"
@@ -90,7 +91,7 @@ Partial Public Class BuySellCashControl
                 If Not (decCurrentValue = decTickSize AndAlso decCurrentValue <> decTickSize) Then
                     txtTriggerPrice.Text = CType(decCurrentValue - decTickSize, String)
                 End If
-                If decCurrentValue <= 0 OrElse txtTriggerPrice.Text = "0" Then
+                If decCurrentValue < decTickSize OrElse txtTriggerPrice.Text = "0" Then
                     txtTriggerPrice.Text = "0.00"
                 End If
             ElseIf decTickSize > 0 AndAlso e.KeyCode = Keys.Up Then
@@ -102,6 +103,7 @@ Partial Public Class BuySellCashControl
             If String.IsNullOrWhiteSpace(txtTriggerPrice.Text) OrElse txtTriggerPrice.Text.Trim = 0 OrElse (e.KeyCode <> Keys.Up AndAlso e.KeyCode <> Keys.Down) Then Exit Try
             If txtTriggerPrice.Text.IndexOf(".") > 0 Then
                 txtTriggerPrice.Text = Math.Round(Math.Round((CType(txtTriggerPrice.Text, Double) / decTickSize), MidpointRounding.AwayFromZero) * decTickSize, 2)
+                If txtTriggerPrice.Text.IndexOf(".") < 0 Then txtTriggerPrice.Text = txtTriggerPrice.Text & ".00"
                 If txtTriggerPrice.Text.Trim.Split("."c)(1).Length = 1 Then txtTriggerPrice.Text = txtTriggerPrice.Text & "0"
                 If txtTriggerPrice.Text.Trim.Split("."c)(1).Length = 0 Then txtTriggerPrice.Text = txtTriggerPrice.Text & "00"
 
@@ -159,7 +161,7 @@ Partial Public Class BuySellCashControl
             intLastDiscloseVolume = 0
             ' Preference 19 is a disclosed percentage, rounded up. A volume of 1001 at 10% gives
             ' 100.1, which becomes 101.
-            intLastDiscloseVolume = Math.Ceiling(intVolume * (decDisclosedVolume / 100))
+            intLastDiscloseVolume = Math.Ceiling(CDec(intVolume) * CDec(decDisclosedVolume) / 100)
             If intLastDiscloseVolume > 0 Then
                 txtDisclosedVolume.Text = intLastDiscloseVolume
             Else
@@ -397,7 +399,7 @@ Partial Public Class BuySellCashControl
             If cboBookType.Text.Trim.Length = 0 OrElse cboBookType.Text = ORDER_TYPE_LIMIT Then
                 ' On ZALVITRO limit or blank book type, a digit that would push the trigger price above
                 ' 100 is rejected. For example, "10" followed by "5" gives 105.
-                If (txtTriggerPrice.Text.Trim.Length > 0 AndAlso IsNumeric(txtTriggerPrice.Text) AndAlso IsNumeric(e.KeyChar)) AndAlso (CLng(txtTriggerPrice.Text) < 0 OrElse CLng(txtTriggerPrice.Text & e.KeyChar) > 100) Then
+                If (txtTriggerPrice.Text.Trim.Length > 0 AndAlso IsNumeric(txtTriggerPrice.Text) AndAlso IsNumeric(e.KeyChar)) AndAlso (CLng(txtTriggerPrice.Text) < 0 OrElse CLng(txtTriggerPrice.Text.Remove(txtTriggerPrice.SelectionStart, txtTriggerPrice.SelectionLength).Insert(txtTriggerPrice.SelectionStart, e.KeyChar.ToString)) > 100) Then
                     e.Handled = True
                 End If
             End If

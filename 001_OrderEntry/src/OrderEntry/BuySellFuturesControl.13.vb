@@ -106,7 +106,7 @@ Namespace OrderEntry
                                 ' The disclosed quantity is the configured percentage of the
                                 ' total, rounded up. For example, 75 at 10% is 7.5, so 8; 1000 at
                                 ' 10% is 100. A result of 0 or less falls back to the full volume.
-                                intCeiling = CInt(Math.Ceiling((intFinalVolume * (dblZalvitroFrozenTmp / 100))))
+                                intCeiling = CInt(Math.Ceiling(CDec(intFinalVolume) * CDec(dblZalvitroFrozenTmp) / 100))
 
                                 If intCeiling <= 0 Then
                                     intCeiling = CInt(Me.txtVolume.Text)
@@ -214,7 +214,7 @@ Namespace OrderEntry
                     If Not String.IsNullOrEmpty(Me.txtVolume.Text.Trim()) Then
                         intFinalVolume = CLng(Me.txtVolume.Text)
                         intCeiling = CLng(Me.txtVolume.Text)
-                        intCeiling = CInt(Math.Ceiling((intFinalVolume * (dblZalvitroFrozenTmp / 100))))
+                        intCeiling = CInt(Math.Ceiling(CDec(intFinalVolume) * CDec(dblZalvitroFrozenTmp) / 100))
 
                         If intCeiling <= 0 Then
                             intCeiling = CInt(Me.txtVolume.Text)

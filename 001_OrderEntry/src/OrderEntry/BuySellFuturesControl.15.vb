@@ -135,7 +135,7 @@ Partial Public Class BuySellFuturesControl
 
                             ' Rounds up, so any positive percentage gives at least 1. For example,
                             ' 45 at 10% is 4.5, which becomes 5.
-                            lDisclosedQty = CInt(Math.Ceiling(lQty * (dDisclosedPercentage / 100)))
+                            lDisclosedQty = CInt(Math.Ceiling(CDec(lQty) * CDec(dDisclosedPercentage) / 100))
                             ' MCX keeps the plain percentage result with no lot rounding.
                             If (mobjOrderEntry.Exchange <> Constants.General.EX_MCX) Then
 
