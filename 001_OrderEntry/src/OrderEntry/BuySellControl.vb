@@ -287,6 +287,7 @@ Partial Public Class BuySellControl
                     Else
                         lobjCashControl.AddOrder(CType(lobjOrdDtls, CashOrderInfo), "", False)
                     End If
+                    lobjCashControl.Tag = "Y"
                     Exit For
                 ElseIf lstrOrdCtl = "FNO" AndAlso _
                         lobjControl.Tag = "" AndAlso _
@@ -302,6 +303,7 @@ Partial Public Class BuySellControl
                     Else
                         lobjFuturesControl.AddOrder(CType(lobjOrdDtls, DerivativesOrderInfo), "", False)
                     End If
+                    lobjFuturesControl.Tag = "Y"
                     Exit For
                 End If
             Next
@@ -392,6 +394,9 @@ Partial Public Class BuySellControl
                 'displaying this orders.
                 'This happens only in the case of finalising a WIP..
 
+                For lintIndex As Integer = Me.Controls.Count - 1 To 0 Step -1
+                    Me.Controls(lintIndex).Dispose()
+                Next
                 Me.Controls.Clear()
 
                 For lintIndex As Integer = 0 To Me.Controls.Count - 1
@@ -490,8 +495,8 @@ Partial Public Class BuySellControl
     Public Sub ClearControls()
         ' Disposing a child also removes it from this panel, which triggers OnControlRemoved and
         ' resizes the panel.
-        For Each lobjControl As Control In Me.Controls
-            lobjControl.Dispose()
+        For lintIndex As Integer = Me.Controls.Count - 1 To 0 Step -1
+            Me.Controls(lintIndex).Dispose()
         Next
     End Sub
 
@@ -766,7 +771,8 @@ Partial Public Class BuySellControl
             End If
         Next
 
-        For Each lobjControl As Control In Me.Controls
+        For lintIndex As Integer = Me.Controls.Count - 1 To 0 Step -1
+            Dim lobjControl As Control = Me.Controls(lintIndex)
             ' This runs when exactly two rows exist before the removal. The arbitrage set is being
             ' broken up, so the rows go back to NEW_ORDER and stop routing saves to
             ' SaveArbitrageOrder.
