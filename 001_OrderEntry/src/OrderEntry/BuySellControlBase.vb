@@ -29,8 +29,8 @@ Public Class BuySellControlBase
             Dim WinFormContextMenu_Enable As Boolean = True
 
 
-            ' GetValue throws if the key is missing or not a Boolean; the empty Catch then leaves
-            ' the designer-set menu active with no warning logged.
+            ' GetValue throws if the key is missing or not a Boolean; the Catch then leaves
+            ' the designer-set menu active and logs a warning.
             WinFormContextMenu_Enable = WinFormContextMenuEnableHandle.GetValue("OrderEntryContextMenu", GetType(Boolean))
 
             If WinFormContextMenu_Enable = False Then
@@ -42,7 +42,7 @@ Public Class BuySellControlBase
             End If
 
         Catch ex As Exception
-
+            Infrastructure.Logger.WriteLog("OrderEntryContextMenu could not be read from config file, the context menu stays enabled and this may cause issues of double order entry: " & ex.Message)
         End Try
 
     End Sub
