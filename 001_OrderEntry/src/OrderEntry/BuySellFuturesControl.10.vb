@@ -561,7 +561,7 @@ Partial Public Class BuySellFuturesControl
 
         If Not (cboBookType.Text.Trim().ToUpper() = ORDER_TYPE_SLM.ToUpper _
             OrElse cboBookType.Text.Trim().ToUpper() = ORDER_TYPE_SL.ToUpper _
-            OrElse cboBookType.Text.Trim().ToUpper() <> ORDER_TYPE_OCO.ToUpper) Then
+            OrElse cboBookType.Text.Trim().ToUpper() = ORDER_TYPE_OCO.ToUpper) Then
 
             ' The Contains check keeps IOC from being listed twice when the book type changes
             ' repeatedly.
