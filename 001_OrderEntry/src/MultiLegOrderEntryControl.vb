@@ -429,7 +429,7 @@ Public Class MultiLegOrderEntryControl
 
             ElseIf dblTickInPaisaForCurrency > 0 AndAlso e.KeyCode = Keys.Down Then
 
-                If (ScriptDetail.MarketId = MKT_DERIVATIVE_VALUE AndAlso ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE AndAlso (txtScriptID.Text.Trim.Substring(txtScriptID.Text.Trim.Length - 3) = "CFS")) Then
+                If (ScriptDetail.MarketId = MKT_DERIVATIVE_VALUE AndAlso ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE AndAlso (txtScriptID.Text.Trim.EndsWith("CFS", StringComparison.Ordinal))) Then
                     If txtScriptID.Text.Length > 6 Then
 
                         txt.Text = CStr(dblCurrentPrice - dblTickInPaisaForCurrency)
@@ -463,7 +463,7 @@ Public Class MultiLegOrderEntryControl
                 If lblnMoveTickcounter = False AndAlso CDbl(txt.Text.Trim) < 0 Then
 
 
-                    If (ScriptDetail.MarketId = MKT_DERIVATIVE_VALUE AndAlso ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE AndAlso (txtScriptID.Text.Trim.Substring(txtScriptID.Text.Trim.Length - 3) = "CFS")) Then
+                    If (ScriptDetail.MarketId = MKT_DERIVATIVE_VALUE AndAlso ScriptDetail.ExchangeId = EX_ZALVITRO_VALUE AndAlso (txtScriptID.Text.Trim.EndsWith("CFS", StringComparison.Ordinal))) Then
                         'Dont allow to set the text to zero
                     Else
                         If (lblnCBSpread = False) Then

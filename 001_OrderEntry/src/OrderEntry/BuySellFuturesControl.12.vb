@@ -138,7 +138,7 @@ Partial Public Class BuySellFuturesControl
 
                 'In case of CFS, the price won't decrease to a negative number.
                 'Code changed to resolve the defect#20842
-                If mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.Substring(ctlContractSelector.Symbol.Length - 3) = "CFS" Then
+                If mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.EndsWith("CFS", StringComparison.Ordinal) Then
                     ' For ZALVITRO derivative symbols ending in CFS, a plain Down steps only when the
                     ' symbol is longer than six characters, and a negative result is not reset.
                     If ctlContractSelector.Symbol.Length > 6 Then
@@ -180,7 +180,7 @@ Partial Public Class BuySellFuturesControl
                 'W.R.T.Bug#18007 bug fix .If control is updated in bulk update form or is focus is updated from code behind do not set the values 
                 'if price is valid (that is  not '/') set the price focus
                 If blnPriceAttained = False AndAlso IsNumeric(txt.Text.Trim) AndAlso CDbl(txt.Text.Trim) < 0 Then
-                    If mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.Substring(ctlContractSelector.Symbol.Length - 3) = "CFS" Then
+                    If mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.EndsWith("CFS", StringComparison.Ordinal) Then
                         '\\ Nothing to do here.
                     ElseIf mobjOrderEntry.ContractInfo.IsSpreadContract = False Then
                         If mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_COMMODITIES_VALUE AndAlso Not mobjOrderEntry.ContractInfo Is Nothing AndAlso Not mobjOrderEntry.ContractInfo.NegativeFlag Is Nothing AndAlso mobjOrderEntry.ContractInfo.NegativeFlag = "2" Then
@@ -261,10 +261,9 @@ Partial Public Class BuySellFuturesControl
                     'Bug 18987-Changing Code
                     If CDbl(txt.Text.Trim) <> 0 Then
                         If e.KeyCode = Keys.Down Then
-                            ' This recomputes from the price read before the key and rounds to a
-                            ' whole number with Math.Round's default to-even rule, so 2.5 becomes
-                            ' 2.
-                            txt.Text = Math.Round(dblPrice - (dblTickSize))
+                            ' This snaps the current price to the tick grid at two places, as
+                            ' for Up.
+                            txt.Text = Math.Round(Math.Round(CDbl(txt.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize, 2)
                         Else
                             ' This snaps the price to the tick grid at two places; with tick 0.05,
                             ' 101.07 gives 101.05.

@@ -132,7 +132,7 @@ Namespace OrderEntry
 
                 ElseIf dblTickSize > 0 AndAlso e.KeyCode = Keys.Down Then
                     ' To allow negative value entry for ZALVITRO currency derivative market
-                    If mobjBusinessLogic.EMS.GetMarketId(Me.mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(Me.mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.Substring(ctlContractSelector.Symbol.Length - 3) = "CFS" Then
+                    If mobjBusinessLogic.EMS.GetMarketId(Me.mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(Me.mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.EndsWith("CFS", StringComparison.Ordinal) Then
                         If ctlContractSelector.Symbol.Length > 6 Then
                             txtPriceTextBox.Text = CStr(dblCurrentPrice - (dblTickSize))
                         End If
@@ -179,7 +179,7 @@ Namespace OrderEntry
                     ' set, the symbol is a ZALVITRO "CFS" derivative, the contract is a spread, or
                     ' NegativeFlag is "2".
                     If Not blnNeedToIncrease AndAlso (CDbl(txtPriceTextBox.Text.Trim) < 0) Then
-                        If mobjBusinessLogic.EMS.GetMarketId(Me.mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(Me.mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.Substring(ctlContractSelector.Symbol.Length - 3) = "CFS" Then
+                        If mobjBusinessLogic.EMS.GetMarketId(Me.mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(Me.mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.EndsWith("CFS", StringComparison.Ordinal) Then
                         Else
 
                             If Not Me.mobjOrderEntry.ContractInfo.IsSpreadContract Then
@@ -267,7 +267,7 @@ Namespace OrderEntry
                     ElseIf ((e.KeyCode = Keys.Up) OrElse (e.KeyCode = Keys.Down)) AndAlso ((mobjBusinessLogic.EMS.GetExchangeId(Me.mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE) OrElse (mobjBusinessLogic.EMS.GetExchangeId(Me.mobjOrderEntry.Exchange) = Constants.General.EX_NSE_VALUE)) AndAlso mobjBusinessLogic.EMS.GetMarketId(Me.mobjOrderEntry.Market) = Constants.General.MKT_COMMODITIES_VALUE Then
                         If CDbl(txtPriceTextBox.Text.Trim) <> CDbl(0) Then
                             If e.KeyCode = Keys.Down Then
-                                txtPriceTextBox.Text = Math.Round(dblCurrentPrice - dblTickSize)
+                                txtPriceTextBox.Text = Math.Round(CDbl(Math.Round(CDbl(txtPriceTextBox.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize), 2)
                             Else
                                 txtPriceTextBox.Text = Math.Round(CDbl(Math.Round(CDbl(txtPriceTextBox.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize), 2)
                             End If
