@@ -55,7 +55,7 @@ Namespace OrderEntry
                         ' A value below half a lot rounds to 0 lots and would step to minus one
                         ' lot. It is reset to one lot instead, e.g. 10 with lot 50 gives -50, so
                         ' 50.
-                        If (CType(objInputText.Text, Integer) < 0) Then
+                        If (CType(objInputText.Text, Integer) <= 0) Then
                             objInputText.Text = lngLotSize
                         End If
 
