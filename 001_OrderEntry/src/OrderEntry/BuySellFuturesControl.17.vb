@@ -116,9 +116,9 @@ Partial Public Class BuySellFuturesControl
                                 ' else branch, and so does a tick size of exactly 10000.
                                 If mobjOrderEntry.ContractInfo.TickSize / 10000 < 1 OrElse (mobjOrderEntry.ContractInfo.TickSize / 10000 > 1 AndAlso Me.txtPrice.Text.IndexOf(".") > 0) Then
                                     If mobjOrderEntry.ContractInfo.DecimalLocator <> 0 AndAlso intLength > mobjOrderEntry.ContractInfo.DecimalLocator Then
-                                        Me.txtPrice.Select(Me.txtPrice.Text.Length - mobjOrderEntry.ContractInfo.DecimalLocator, mobjOrderEntry.ContractInfo.DecimalLocator)
+                                        Me.txtPrice.Select(Math.Max(0, Me.txtPrice.Text.Length - mobjOrderEntry.ContractInfo.DecimalLocator), mobjOrderEntry.ContractInfo.DecimalLocator)
                                     Else
-                                        Me.txtPrice.Select(Me.txtPrice.Text.Length - (intLength), intLength)
+                                        Me.txtPrice.Select(Math.Max(0, Me.txtPrice.Text.Length - (intLength)), intLength)
                                     End If
                                 Else
                                     intDotIndex = Me.txtPrice.Text.IndexOf(".")
@@ -127,9 +127,9 @@ Partial Public Class BuySellFuturesControl
                                             ' Selects DecimalLocator characters before the dot.
                                             ' For "4512.00" with a locator of 2 that is Select(2,
                                             ' 2), which covers "12".
-                                            Me.txtPrice.Select(intDotIndex - mobjOrderEntry.ContractInfo.DecimalLocator, mobjOrderEntry.ContractInfo.DecimalLocator)
+                                            Me.txtPrice.Select(Math.Max(0, intDotIndex - mobjOrderEntry.ContractInfo.DecimalLocator), mobjOrderEntry.ContractInfo.DecimalLocator)
                                         Else
-                                            Me.txtPrice.Select(Me.txtPrice.Text.Length - (intLength), intLength)
+                                            Me.txtPrice.Select(Math.Max(0, Me.txtPrice.Text.Length - (intLength)), intLength)
                                         End If
                                     Else
                                         Me.txtPrice.SelectAll()

@@ -87,9 +87,9 @@ Partial Public Class BuySellFuturesControl
                                     ' is positive and smaller than the limit. For example,
                                     ' "1234.50" with DecimalLocator 2 and a limit of 4 gives
                                     ' Select(5, 2), which selects "50".
-                                    txtPrice.Select(txtPrice.Text.Length - mobjOrderEntry.ContractInfo.DecimalLocator, mobjOrderEntry.ContractInfo.DecimalLocator)
+                                    txtPrice.Select(Math.Max(0, txtPrice.Text.Length - mobjOrderEntry.ContractInfo.DecimalLocator), mobjOrderEntry.ContractInfo.DecimalLocator)
                                 Else
-                                    txtPrice.Select(txtPrice.Text.Length - lintDecimalLimit, lintDecimalLimit)
+                                    txtPrice.Select(Math.Max(0, txtPrice.Text.Length - lintDecimalLimit), lintDecimalLimit)
                                 End If
                             Else
                                 ' This branch is reached when TickSize / 10000 is exactly 1, or
