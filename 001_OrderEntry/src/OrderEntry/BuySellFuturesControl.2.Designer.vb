@@ -302,7 +302,7 @@ Partial Class BuySellFuturesControl
         Me.btnSaveModifiedOrder.CausesValidation = False
         Me.btnSaveModifiedOrder.ChangeBackGroundImageAtRunTime = False
         Me.btnSaveModifiedOrder.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btnSaveModifiedOrder.Anchor = CType(CInt(System.Windows.Forms.AnchorStyles.Top & System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnSaveModifiedOrder.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnSaveModifiedOrder.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
         Me.btnSaveModifiedOrder.Location = New System.Drawing.Point(872, 54)
         Me.btnSaveModifiedOrder.Name = "btnSaveModifiedOrder"
@@ -316,7 +316,7 @@ Partial Class BuySellFuturesControl
         'btnSaveOrder
         '
         Me.btnSaveOrder.CausesValidation = False
-        Me.btnSaveOrder.Anchor = CType(CInt(System.Windows.Forms.AnchorStyles.Top & System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnSaveOrder.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnSaveOrder.ChangeBackGroundImageAtRunTime = False
         Me.btnSaveOrder.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSaveOrder.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
@@ -724,7 +724,7 @@ Partial Class BuySellFuturesControl
         '
         'btnBrokerage
         '
-        Me.btnBrokerage.Anchor = CType(CInt(System.Windows.Forms.AnchorStyles.Top & System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnBrokerage.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnBrokerage.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnBrokerage.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
         Me.btnBrokerage.Location = New System.Drawing.Point(944, 54)
