@@ -302,6 +302,44 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>A futures market buy with a protection of 2% goes out at the ask raised by 2%: 2465 gives 2514.3.</summary>
+    <Fact>
+    Public Sub AFuturesMarketBuyWithAProtectionIsSentAboveTheAsk()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1,1^2^2^2", FUTURES, Function() Future(500325))
+                    modMDI.gstrTransactionPwd = "trader1trans"
+                    modMDI.gfrmMDIMain = New frmMDI
+                    modMDI.gfrmMDIMain.UpdatePriceHash("0|2|2|500325|0|0|2464|2464|10|2465|10|1|250|2450")
+                    Dim lobjRequests As New List(Of String)
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed")
+                        Dim lobjBookType As Windows.Forms.ComboBox = Find(Of Windows.Forms.ComboBox)(lobjForm, "cboBookType")
+                        lobjBookType.SelectedIndex = lobjBookType.Items.IndexOf(Constants.General.ORDER_TYPE_MKT)
+                        Find(Of Windows.Forms.Control)(lobjForm, "txtVolume").Text = "250"
+                        Find(Of Windows.Forms.Control)(lobjForm, "txtProcPerc").Text = "2"
+                        Dim lobjControl As OrderEntry.BuySellFuturesControl = CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellFuturesControl)
+                        CType(GetType(OrderEntry.BuySellFuturesControl).GetField("mobjOrderEntry", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjControl), OrderEntry.DerivativesOrderEntry).OrderPrefSettings(Constants.General.OrdSettingParamsCode.MaxOrderValue) = "1000000"
+                        Try
+                            lobjControl.SaveOrder()
+                        Catch ex As EntryPointNotFoundException
+                            ' The focus moved back through user32 once the order is sent, missing under Mono.
+                        End Try
+                        Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                        While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) = 0 AndAlso Now < ldteGiveUp
+                            Windows.Forms.Application.DoEvents()
+                        End While
+                    End Using
+                    Assert.Contains("&OEPrice=2514.3&", "&" & lobjRequests.Single(Function(r) r.StartsWith("/AddOrder?")) & "&")
+                End Using
+            Finally
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A pending ZALVITRO future of ALPHA in the regular book (Book 1) with its validity, as the order book lists it, and the totals record.</summary>
     Friend Const FUTURE_BOOK As String = "0||2|14~OEID|Exch|Market|OEToken|Inst Type|Expiry Dt|Book|Use Retn|Symbol|Buy/Sell|Qty|Pending Qty|Price|Client Id~N|S|S|N|S|S|S|S|S|S|N|N|N|S" &
         "~40|80|80|60|60|80|40|40|80|60|40|80|60|60~1|2|3|4|5|6|7|8|9|10|11|12|13|14~4|ZALVITRO|Derivative|600001|FUTSTK|30 Dec 2027|1|GFD|ALPHA|Buy|250|250|2000|CLIENT1~||||||||||250|250||"

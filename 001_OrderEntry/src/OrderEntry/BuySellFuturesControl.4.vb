@@ -101,7 +101,7 @@ Partial Public Class BuySellFuturesControl
                         ' Currency contracts: the protection offset is the percentage of the
                         ' reference price, rounded to 4 places. Its remainder against the tick is
                         ' scaled back by 10^7, matching the 7 passed to ShiftDecimalInText. The
-                        ' result is reference minus offset. Example: 75.25 at 2% gives an offset
+                        ' result is reference plus offset. Example: 75.25 at 2% gives an offset
                         ' of 1.505.
                         If mobjOrderEntry.MarketID = MKT_CURRENCY_VALUE Then
                             If dblTempPrice > 0 Then
@@ -119,10 +119,10 @@ Partial Public Class BuySellFuturesControl
                                         dblAddVal = dblAddVal - (dblRem / 10000000)
                                     End If
                                 End If
-                                ' Both buy and sell subtract the offset from the reference price.
+                                ' Buy adds the offset to the reference price; sell subtracts it.
                                 ' The derived price replaces the one copied from txtPrice earlier
                                 ' in this method.
-                                dblDefaultPrice = CStr(dblTempPrice - dblAddVal)
+                                dblDefaultPrice = CStr(dblTempPrice + dblAddVal)
                                 mobjOrderEntry.Price = dblDefaultPrice
                             End If
                         ElseIf mobjOrderEntry.Exchange = General.EX_NSE AndAlso mobjOrderEntry.MarketID = MKT_COMMODITIES_VALUE Then
@@ -141,7 +141,7 @@ Partial Public Class BuySellFuturesControl
                                         dblAddVal = dblAddVal - (dblRem / 10000)
                                     End If
                                 End If
-                                dblDefaultPrice = CStr(dblTempPrice - dblAddVal)
+                                dblDefaultPrice = CStr(dblTempPrice + dblAddVal)
                                 mobjOrderEntry.Price = dblDefaultPrice
                             End If
 
@@ -149,7 +149,7 @@ Partial Public Class BuySellFuturesControl
                             ' Other markets round the offset to 2 places and use a scale of 100.
                             ' Example: a reference of 1003 at 1% gives 10.03. If that shifts to
                             ' 1003 and the tick is 5, the remainder 3 is subtracted, so the offset
-                            ' becomes 10.00 and the price 993.
+                            ' becomes 10.00 and the price 1013.
                             If dblTempPrice > 0 Then
                                 Dim dblAddVal As Double
                                 Dim dblRem As Double
@@ -176,7 +176,7 @@ Partial Public Class BuySellFuturesControl
                                         End If
                                     End If
                                 End If
-                                dblDefaultPrice = CStr(dblTempPrice - dblAddVal)
+                                dblDefaultPrice = CStr(dblTempPrice + dblAddVal)
                                 mobjOrderEntry.Price = dblDefaultPrice
                             End If
 
@@ -392,7 +392,7 @@ Partial Public Class BuySellFuturesControl
             ' needs confirmation, and the default button is No. Answering No exits the Sub, so
             ' volume, price and good-till values are already copied while retention, order type,
             ' remarks and user IDs are not. When the earlier code is empty or "0", the new code is
-            ' not copied here.
+            ' copied without confirmation.
             If mstrCPCodeInEditOrder.Trim() = cboCPCode.Text.Trim Then
                 mobjOrderEntry.ParticipantCode = cboCPCode.Text.Trim()
             Else
@@ -402,6 +402,8 @@ Partial Public Class BuySellFuturesControl
                     msg = "CPCode is changed from " + mstrCPCodeInEditOrder.Trim() + " to " + cboCPCode.Text.Trim() + ". Do you want to continue ?"
                     ans = MessageBox.Show(Me, msg, gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button2)
                     If ans = DialogResult.No Then Exit Sub
+                    mobjOrderEntry.ParticipantCode = cboCPCode.Text.Trim()
+                Else
                     mobjOrderEntry.ParticipantCode = cboCPCode.Text.Trim()
                 End If
             End If
