@@ -435,7 +435,7 @@ Partial Public Class BuySellCashControl
     ''' This function sets the order values to desired parameters for display
     ''' </summary>
     Private Sub SetOrderDetailValuesForDisplay(ByVal pobjOrderEntry As CashOrderEntry)
-        Array.Clear(mobjParameterValues, 0, mobjParameterValues.Length - 1)
+        Array.Clear(mobjParameterValues, 0, mobjParameterValues.Length)
 
         If Not pobjOrderEntry Is Nothing Then
             mobjParameterValues(0) = pobjOrderEntry.BuySellIndicator

@@ -48,7 +48,7 @@ Namespace OrderEntry
         End Sub
 
         Private Sub SetOrderDetailValuesForDisplay(ByVal pobjOrderEntry As DerivativesOrderEntry)
-            Array.Clear(mobjParameterValues, 0, mobjParameterValues.Length - 1)
+            Array.Clear(mobjParameterValues, 0, mobjParameterValues.Length)
             If Not pobjOrderEntry Is Nothing Then
                 mobjParameterValues(0) = pobjOrderEntry.BuySellIndicator
                 mobjParameterValues(1) = pobjOrderEntry.Exchange
@@ -168,7 +168,7 @@ Namespace OrderEntry
             Else
                 SetValuesToControl(False)
             End If
-
+            Return True
         End Function
 
         Private Sub SetExpiryDates(ByVal pstrExchangeString As String, ByVal pstrMarketString As String)
@@ -177,6 +177,7 @@ Namespace OrderEntry
             If pstrExchangeString Is Nothing OrElse pstrExchangeString.Trim = "" Then
                 ctlContractSelector.ExpiryDates = Nothing
                 ctlContractSelector.SetExchangeMarket(0, 0, String.Empty)
+                Exit Sub
             End If
 
             Dim lstrExchangeId As String = gobjUtilityEMS.GetExchangeId(pstrExchangeString)
@@ -464,7 +465,7 @@ Namespace OrderEntry
 
         Private Sub ExpDateChanged(ByVal sender As Object, ByVal e As EventArgs)
             Try
-                Dim lobjStackTrace As New StackTrace
+                Dim lobjStackTrace As New StackTrace(1)
                 ' The handler raises this event again through AddOrder, so the check skips any
                 ' call that has this method already on the call stack. Without it, selecting an
                 ' expiry would recurse.
