@@ -72,10 +72,10 @@ Namespace OrderEntry
                 cboRetensionStatus.Items.Add(Constants.General.RETENTION_GTD)
             End If
 
-            If lstrExchangeID <> Constants.General.EX_NCDEX_VALUE Then
+            If lstrExchangeID <> Constants.General.EX_NCDEX_VALUE AndAlso Not cboRetensionStatus.Items.Contains(Constants.General.GOOD_TILL_CANCEL) Then
 
                 ' This adds GTC only for a currency market on an exchange other than NCDEX, ZALVITRO or
-                ' USE.
+                ' USE, when GTC is not already listed.
                 If Not (lstrExchangeID = Constants.General.EX_ZALVITRO_VALUE OrElse lstrExchangeID = gobjUtilityEMS.GetExchangeId(Constants.General.EX_USE) _
                         OrElse lstrMarketID <> Constants.General.MKT_CURRENCY_VALUE) Then
                     cboRetensionStatus.Items.Add(Constants.General.GOOD_TILL_CANCEL)
