@@ -584,19 +584,18 @@ Namespace OrderEntry
             Dim lobjScript As Utilities.IScript
             ' With a token above zero and the cache present, only keys already in
             ' gdctIsctiptExcelColl are resolved. The key is token^exchange^market, so token 1234,
-            ' exchange 1, market 2 gives "1234^1^2". An absent key leaves lobjScript Nothing and
-            ' the scrip is reported as not found.
+            ' exchange 1, market 2 gives "1234^1^2". An absent key, or a key with no script, is
+            ' looked up and the result is stored under that key.
             If gdctIsctiptExcelColl IsNot Nothing AndAlso plngToken > 0 Then
                 If gdctIsctiptExcelColl.ContainsKey(CStr(plngToken) & "^" & pintExchangeId & "^" & pintMarketId) Then
                     lobjScript = gdctIsctiptExcelColl(CStr(plngToken) & "^" & pintExchangeId & "^" & pintMarketId)
+                End If
+                If lobjScript Is Nothing Then
+                    lobjScript = gobjUtilityScript.GetScript(pintExchangeId, plngToken, pintMarketId)
                     If lobjScript Is Nothing Then
-                        lobjScript = gobjUtilityScript.GetScript(pintExchangeId, plngToken, pintMarketId)
-                        If lobjScript Is Nothing Then
-                            lobjScript = gobjUtilityScript.GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrInstrumentName, pstrExpiryDate, pstrStrikePrice, pstrOptionType, pstrSeries)
-                        End If
-                        gdctIsctiptExcelColl.Add(CStr(plngToken) & "^" & pintExchangeId & "^" & pintMarketId, lobjScript)
+                        lobjScript = gobjUtilityScript.GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrInstrumentName, pstrExpiryDate, pstrStrikePrice, pstrOptionType, pstrSeries)
                     End If
-
+                    gdctIsctiptExcelColl(CStr(plngToken) & "^" & pintExchangeId & "^" & pintMarketId) = lobjScript
                 End If
 
             Else
@@ -729,8 +728,8 @@ Namespace OrderEntry
 
             'Setting Book type Normal/Spot
             pobjCashOrderEntry.BookType = Constants.General.ORDER_TYPE_RL
-            ' This replaces the EOSESS value assigned earlier in this method.
-            pobjCashOrderEntry.OrderRetentionStatus = mstrGoodTillDate
+            ' On a modify, this replaces the EOSESS value assigned earlier in this method.
+            If pobjCashOrderEntry.Mode = CashOrderEntry.MODES.Edit Then pobjCashOrderEntry.OrderRetentionStatus = mstrGoodTillDate
 
             pobjCashOrderEntry.ProClientIndicator = mblnIsProClient
             ' A modify is sent with transaction code "2040" and the row state, order id and order
