@@ -535,6 +535,7 @@ Namespace OrderEntry
                 ' thread.
                 objLockTerminal.TransactionPwdValidation = True
                 objLockTerminal.ShowDialog()
+                objLockTerminal.Dispose()
                 objLockTerminal = Nothing
             End If
             ' Re-reads the global password because the dialog is what fills it in.
