@@ -256,7 +256,7 @@ Public Class RepoOrderEntry
             End If
 
         End If
-        Return lblnValidate
+        Return lblnValidate OrElse lblnSocketSuccess
 
     End Function
 
@@ -586,7 +586,7 @@ Public Class RepoOrderEntry
     Private Sub OrderResponseArrived(ByVal pstrResponse As String)
         Dim lobjRecordHelper = New RecordSplitter.RecordHelper(pstrResponse)
         If lobjRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
-            If lobjRecordHelper.getField(0, 1).Trim().ToUpper().IndexOf("BUY") > 0 Then
+            If lobjRecordHelper.getField(0, 1).Trim().ToUpper().IndexOf("BUY") >= 0 Then
                 RaiseEvent OrderSent(lobjRecordHelper.getField(0, 1), 1)
             Else
                 RaiseEvent OrderSent(lobjRecordHelper.getField(0, 1), 2)
