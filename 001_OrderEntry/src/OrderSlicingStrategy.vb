@@ -103,6 +103,13 @@ Public Class OrderSlicingStrategy
     Property OrderEntryForm As frmQuoteOrderEntry
 
     Public Property StrategyDetails() As ZALRORO.OrderSlicingDetails
+        Get
+            Return mobjStrategyDetails
+        End Get
+        Set(ByVal value As ZALRORO.OrderSlicingDetails)
+            mobjStrategyDetails = value
+        End Set
+    End Property
 
     Public WriteOnly Property StrategyThread() As Thread
         Set(ByVal Value As Thread)
@@ -235,6 +242,10 @@ Public Class OrderSlicingStrategy
     Public Sub StopThread()
         Try
             mblnStop = True
+            If mblnPaused AndAlso mobjThread IsNot Nothing Then
+                mblnPaused = False
+                mobjThread.Resume()
+            End If
         Catch lobjException As Exception
 
         End Try
@@ -292,9 +303,11 @@ Public Class OrderSlicingStrategy
     ''' </summary>
     Private Function CheckThread() As Boolean
         Dim lblnContinue As Boolean = True
+        Dim lobjThread As System.Threading.Thread = mobjThread
         If mblnPaused Then
-            If mobjThread IsNot Nothing Then
-                mobjThread.Suspend()
+            If lobjThread IsNot Nothing Then
+                lobjThread.Suspend()
+                lblnContinue = Not mblnStop
             Else
                 lblnContinue = False
             End If
@@ -306,9 +319,9 @@ Public Class OrderSlicingStrategy
                     lblnContinue = False
                 End If
             Else
-                If mobjThread IsNot Nothing Then
-                    If mobjThread.ThreadState = System.Threading.ThreadState.Suspended Then
-                        mobjThread.Resume()
+                If lobjThread IsNot Nothing Then
+                    If lobjThread.ThreadState = System.Threading.ThreadState.Suspended Then
+                        lobjThread.Resume()
                     Else
                         System.Threading.Thread.Sleep(mintPoolFrequency)
                     End If
