@@ -40,14 +40,16 @@ Partial Public Class frmListSpotPrice
             If (arrResult(0) = "1") Then
                 Me.ctlInheritedList.Clear()
                 Me.Cursor = System.Windows.Forms.Cursors.Default
-                ' A reply of just "1" with no second field throws here and only reaches the log.
+                ' A reply of just "1" with no second field throws here and is reported by the handler below.
                 MyMessage.Show(arrResult(1).ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Else
                 Me.ctlInheritedList.SetMessage(strResult)
             End If
         Catch objExp As Exception
-            ' Failures are only logged, and the list keeps its earlier rows.
+            ' Failures are logged and shown, and the list keeps its earlier rows.
             Logger.WriteLog("Error in ListSpotPrice : " + objExp.Message)
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            MyMessage.Show(objExp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End Try
 
     End Sub
