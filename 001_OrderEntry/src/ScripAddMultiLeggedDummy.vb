@@ -584,8 +584,8 @@ Public Class ScripAddMultiLeggedDummy
                 gobjAddArbitrageMarketWatchTokens_Tomcat = Nothing
             End If
         Catch ex As Exception
-            ' The exception is wrapped and rethrown on the worker thread.
-            Throw New Exception("Error while Addding Row in ScripAdd ", ex)
+            ' The exception is reported through ErrorOccured on the worker thread.
+            RaiseEvent ErrorOccured("Error while Addding Row in ScripAdd " & ex.Message)
         Finally
 
         End Try
@@ -722,6 +722,7 @@ Public Class ScripAddMultiLeggedDummy
             Else
                 InstrumentName = objScriptControl.ctlContractSelector.InstrumentName
                 ExipiryDate = objScriptControl.ctlContractSelector.ExpiryDate
+                StrikePrice = objScriptControl.StrikePrice
                 OptionType = objScriptControl.ctlContractSelector.OptionType
                 mstrExpiryDate = objScriptControl.ctlContractSelector.ExpiryDate
                 Symbol = objScriptControl.ctlContractSelector.Symbol
@@ -807,6 +808,7 @@ Public Class ScripAddMultiLeggedDummy
     ''' raises ScripSearchControlVisible.
     ''' </summary>
     Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+        MyBase.OnVisibleChanged(e)
         If Not Visible Then
             ClearControls()
         Else

@@ -503,10 +503,10 @@ Public Class ScriptAddMultiLeggedControl
     End Sub
 
     ''' <summary>
-    ''' Hiding the control clears every leg. MyBase.OnVisibleChanged is not called, so
-    ''' VisibleChanged handlers do not run for this control.
+    ''' Hiding the control clears every leg.
     ''' </summary>
     Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+        MyBase.OnVisibleChanged(e)
 
         If Not (Me.Visible) Then
 

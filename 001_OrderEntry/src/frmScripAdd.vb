@@ -232,6 +232,7 @@ Public Class frmScripAdd
         e.Cancel = True
     End Sub
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        MyBase.OnVisibleChanged(e)
         ' Hiding clears what was typed in both controls, so a reshown bar starts empty.
         If Me.Visible = False Then
             ctlScriptAdd.ClearControls(False)

@@ -646,10 +646,11 @@ Partial Public Class cmpForm
         ' A dialog ended by Hide (the searches) ends its ShowDialog as a close does: Mono enables the
         ' forms that the dialog disabled only on that way out.
         If Not Me.Visible AndAlso Me.Modal AndAlso Me.DialogResult = DialogResult.None Then Me.DialogResult = DialogResult.Cancel
-        ' With AllowWinStateSave False (the default) this returns before
-        ' MyBase.OnVisibleChanged. VisibleChanged handlers then never run for such forms, and
-        ' nothing is saved or restored.
-        If Me.mblnAllowWinStateSave = False Then Exit Sub
+        ' With AllowWinStateSave False (the default) nothing is saved or restored.
+        If Me.mblnAllowWinStateSave = False Then
+            MyBase.OnVisibleChanged(e)
+            Exit Sub
+        End If
         ' Hiding saves only forms whose bounds were applied or recorded (SizeNPositionSet).
         ' Showing restores or records them. With saving switched off, the form is centred
         ' instead.
@@ -922,8 +923,7 @@ Partial Public Class cmpForm
 
 
     ''' <summary>
-    ''' Must be True before the form becomes visible for its bounds to be restored or saved, and
-    ''' for VisibleChanged to be raised.
+    ''' Must be True before the form becomes visible for its bounds to be restored or saved.
     ''' </summary>
     Public Property AllowWinStateSave() As Boolean
         Get
