@@ -244,7 +244,7 @@ Public Class ScripAddMultiLeggedDummy
                 objScriptControl.LegID = CInt(intCount)
                 ' An empty or zero entry falls back to the default exchange. Each list is indexed
                 ' by leg position, so entry i configures leg i.
-                If Not mstrExchangeList Is Nothing AndAlso mstrExchangeList.Count > 0 AndAlso mstrExchangeList(intCount) <> "" AndAlso mstrExchangeList(intCount) <> 0 Then
+                If Not mstrExchangeList Is Nothing AndAlso mstrExchangeList.Count > 0 AndAlso mstrExchangeList(intCount) <> "" AndAlso CStr(mstrExchangeList(intCount)) <> "0" Then
                     objScriptControl.Exchange = mstrExchangeList(intCount)
                 Else
                     objScriptControl.Exchange = gstrDefaultExchange
@@ -255,7 +255,7 @@ Public Class ScripAddMultiLeggedDummy
                     AddHandler objScriptControl.EquitySymbolChanged, AddressOf ReceiveEquitySymbolChangedEvent
                 End If
 
-                If Not mstrMarketList Is Nothing AndAlso mstrMarketList.Count > 0 AndAlso mstrMarketList(intCount) <> "" AndAlso mstrMarketList(intCount) <> 0 Then
+                If Not mstrMarketList Is Nothing AndAlso mstrMarketList.Count > 0 AndAlso mstrMarketList(intCount) <> "" AndAlso CStr(mstrMarketList(intCount)) <> "0" Then
                     ' An equity market shows only the equity selector and hides the others.
                     If mstrMarketList(intCount) = Constants.General.MKT_EQUITY_VALUE Then
                         objScriptControl.ctlContractSelector.Visible = False

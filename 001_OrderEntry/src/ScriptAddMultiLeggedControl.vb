@@ -162,7 +162,7 @@ Public Class ScriptAddMultiLeggedControl
 
                 ' When a list is non-empty it must hold at least NumberOfLegs entries, because it
                 ' is indexed by leg. An empty or zero entry leaves that leg's default.
-                If mstrExchangeList IsNot Nothing AndAlso mstrExchangeList.Count > 0 AndAlso mstrExchangeList(lintCounter) <> "" AndAlso mstrExchangeList(lintCounter) <> 0 Then
+                If mstrExchangeList IsNot Nothing AndAlso mstrExchangeList.Count > 0 AndAlso mstrExchangeList(lintCounter) <> "" AndAlso CStr(mstrExchangeList(lintCounter)) <> "0" Then
                     lobjScriptControl.Exchange = CStr(mstrExchangeList(lintCounter))
                     ' An exchange given by the caller is fixed for that leg.
                     lobjScriptControl.SetExchangeReadOnly = True
@@ -177,7 +177,7 @@ Public Class ScriptAddMultiLeggedControl
 
                 End If
 
-                If mstrMarketList IsNot Nothing AndAlso mstrMarketList.Count > 0 AndAlso mstrMarketList(lintCounter) <> "" AndAlso mstrMarketList(lintCounter) <> 0 Then
+                If mstrMarketList IsNot Nothing AndAlso mstrMarketList.Count > 0 AndAlso mstrMarketList(lintCounter) <> "" AndAlso CStr(mstrMarketList(lintCounter)) <> "0" Then
                     If mstrMarketList(lintCounter) = MKT_EQUITY_VALUE AndAlso _
                        mstrExchangeList(lintCounter) <> "" AndAlso (gblnZALROROAll OrElse gblnZALROROSelf) Then
                     End If
@@ -440,10 +440,14 @@ Public Class ScriptAddMultiLeggedControl
 
         If Not lobjScriptControl.Series Is Nothing Then
             larrValues.Insert(Parameters.Series, lobjScriptControl.Series.ToString)
+        Else
+            larrValues.Insert(Parameters.Series, "")
         End If
 
         If Not lobjScriptControl.InstrumentName Is Nothing Then
             larrValues.Insert(Parameters.InstrumentName, lobjScriptControl.InstrumentName.ToString)
+        Else
+            larrValues.Insert(Parameters.InstrumentName, "")
         End If
 
         ' The flags choose which helper converts the expiry date and strike price. Both take the
@@ -452,21 +456,31 @@ Public Class ScriptAddMultiLeggedControl
 
             If Not lobjScriptControl.ExipiryDate Is Nothing Then
                 larrValues.Insert(Parameters.ExpiryDate, gobjUtilitySQLScript.GetLongExpiryDateForScript(mobjBusinessLogic.EMS.GetExchangeId(lobjScriptControl.Exchange.ToString), lobjScriptControl.ExipiryDate.ToString, mobjBusinessLogic.EMS.GetMarketId(lobjScriptControl.Market.ToString)))
+            Else
+                larrValues.Insert(Parameters.ExpiryDate, "")
             End If
             If Not lobjScriptControl.StrikePrice Is Nothing Then
                 larrValues.Insert(Parameters.StrikePrice, Utilities.UtilitiesHelper.UtilityScritSql.GetActualStrikePrice(lobjScriptControl.StrikePrice.ToString, mobjBusinessLogic.EMS.GetMarketId(lobjScriptControl.Market.ToString)))
+            Else
+                larrValues.Insert(Parameters.StrikePrice, "")
             End If
         Else
             If Not lobjScriptControl.ExipiryDate Is Nothing Then
                 larrValues.Insert(Parameters.ExpiryDate, mobjBusinessLogic.ScriptDetails.GetLongExpiryDateForScript(mobjBusinessLogic.EMS.GetExchangeId(lobjScriptControl.Exchange.ToString), lobjScriptControl.ExipiryDate.ToString, mobjBusinessLogic.EMS.GetMarketId(lobjScriptControl.Market.ToString)))
+            Else
+                larrValues.Insert(Parameters.ExpiryDate, "")
             End If
             If Not lobjScriptControl.StrikePrice Is Nothing Then
                 larrValues.Insert(Parameters.StrikePrice, Utilities.UtilitiesHelper.UtilityScript.GetActualStrikePrice(lobjScriptControl.StrikePrice.ToString, mobjBusinessLogic.EMS.GetMarketId(lobjScriptControl.Market.ToString)))
+            Else
+                larrValues.Insert(Parameters.StrikePrice, "")
             End If
         End If
 
         If Not lobjScriptControl.OptionType Is Nothing Then
             larrValues.Insert(Parameters.OptionType, lobjScriptControl.OptionType.ToString)
+        Else
+            larrValues.Insert(Parameters.OptionType, "")
         End If
 
         larrValues.Insert(Parameters.RowNo, mintRowNo.ToString)
