@@ -368,6 +368,10 @@ Public Class Strategy
     Public Sub StopThread()
         Try
             mblnStop = True
+            If mblnPaused AndAlso mobjThread IsNot Nothing Then
+                mblnPaused = False
+                mobjThread.Resume()
+            End If
         Catch ex As Exception
         End Try
         ' Clearing the reference also makes CheckThread return False.
@@ -423,11 +427,13 @@ Public Class Strategy
 
     Private Function CheckThread() As Boolean
         CheckThread = True
+        Dim objThread As Threading.Thread = mobjThread
         ' The worker suspends itself, so a pause takes effect only after the current order pass
         ' finishes. ResumeThread wakes it.
         If mblnPaused Then
-            If mobjThread IsNot Nothing Then
-                mobjThread.Suspend()
+            If objThread IsNot Nothing Then
+                objThread.Suspend()
+                If mblnStop Then CheckThread = False
             Else
                 CheckThread = False
             End If
@@ -438,9 +444,9 @@ Public Class Strategy
                 CheckThread = False
             End If
         Else
-            If mobjThread IsNot Nothing Then
-                If mobjThread.ThreadState = System.Threading.ThreadState.Suspended Then
-                    mobjThread.Resume()
+            If objThread IsNot Nothing Then
+                If objThread.ThreadState = System.Threading.ThreadState.Suspended Then
+                    objThread.Resume()
                 Else
                     ' Poll interval between passes, 50 ms unless PoolFrequency changed it.
                     Threading.Thread.Sleep(mintPoolFrequency)
@@ -468,9 +474,9 @@ Public Class Strategy
                 mobjDelegate.Invoke()
             End If
         Else
-            ' Without a round limit, the order is sent again on every pass while quantity is still
-            ' pending, and each send counts as an executed round.
-            If (PendingQty(BUY_VALUE) > 0) OrElse pblnFirstTime Then
+            ' Without a round limit, a new order for a side is sent once PendingQty for that side
+            ' is back to zero, and each send counts as an executed round.
+            If (PendingQty(BUY_VALUE) = 0) OrElse pblnFirstTime Then
                 If mobjStrategyDetails.IsAutoUpdateQuote Then UpdateLTP(BUY)
                 SendOrder(pstrValidation_Message, BUY)
                 ExecutedRounds(BUY_VALUE) += 1
@@ -493,7 +499,7 @@ Public Class Strategy
                 mobjDelegate.Invoke()
             End If
         Else
-            If (PendingQty(SELL_VALUE) > 0) OrElse pblnFirstTime Then
+            If (PendingQty(SELL_VALUE) = 0) OrElse pblnFirstTime Then
                 If mobjStrategyDetails.IsAutoUpdateQuote Then UpdateLTP(SELL)
                 SendOrder(pstrValidation_Message, SELL)
                 ExecutedRounds(SELL_VALUE) += 1
@@ -504,7 +510,7 @@ Public Class Strategy
         pblnFirstTime = False
     End Sub
 
-    Private Sub SendOrder(ByVal pstrValidationMessage As String, Optional ByVal pstrBuySellIndicator As String = "")
+    Private Sub SendOrder(ByRef pstrValidationMessage As String, Optional ByVal pstrBuySellIndicator As String = "")
         ' An empty indicator sends every entry; otherwise only entries on that side are sent.
         ' Entries that are not CashOrderEntry are treated as DerivativesOrderEntry.
         For lngCount As Integer = 0 To mobjOrderEntry.Count - 1
@@ -527,19 +533,25 @@ Public Class Strategy
     Private Sub UpdateLTP(ByVal pstrBuySellIndicator As String)
         ' A zero price triggers a server lookup. If that also yields zero, the order prices stay
         ' as they are.
-        If mdblLTP = 0.0 Then mdblLTP = GetLTP()
+        Dim dblLTP As Double = LTP
+        If dblLTP = 0.0 Then
+            dblLTP = GetLTP()
+            SyncLock mobjLockObject
+                If mdblLTP = 0.0 Then mdblLTP = dblLTP Else dblLTP = mdblLTP
+            End SyncLock
+        End If
         Dim objOrderInfo As OrderEntry.OrderInfo
-        If mdblLTP > 0 Then
+        If dblLTP > 0 Then
             ' Every entry must be an OrderEntry.OrderInfo, or the loop's cast throws.
             For Each objOrderInfo In mobjOrderEntry
                 If (objOrderInfo.BuySellIndicator = pstrBuySellIndicator) AndAlso (pstrBuySellIndicator = BUY) Then
                     ' Buys are quoted below the last price. Example: an LTP of 100.5 with a
                     ' difference of 0.25 gives a buy at 100.25 and a sell at 100.5.
-                    objOrderInfo.Price = CStr(mdblLTP - mdblPriceDifference)
+                    objOrderInfo.Price = CStr(dblLTP - mdblPriceDifference)
                     ' Only the first entry on each side is repriced.
                     Exit For
                 ElseIf (objOrderInfo.BuySellIndicator = pstrBuySellIndicator) AndAlso (pstrBuySellIndicator = SELL) Then
-                    objOrderInfo.Price = CStr(mdblLTP)
+                    objOrderInfo.Price = CStr(dblLTP)
                     Exit For
                 End If
             Next objOrderInfo
@@ -558,6 +570,9 @@ Public Class Strategy
             Try
                 Dim pstrErrorString As String = String.Empty
                 ZALRORO.AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, mobjStrategyDetails, pstrErrorString)
+                If pstrErrorString IsNot Nothing AndAlso pstrErrorString.Trim.Length > 0 Then
+                    Logger.WriteLog("Error while Updating Strategy " & pstrErrorString)
+                End If
             Catch ex As Exception
                 Logger.WriteLog("Error while Updating Strategy " & ex.Message)
             End Try
@@ -606,9 +621,9 @@ Public Class Strategy
                              (objStrategy.ThreadState <> Threading.ThreadState.SuspendRequested)) Then
                             objStrategy.StopThread()
                         End If
+                        objStrategyDetails.Strategy_Id = objStrategy.StrategyDetails.Strategy_Id
+                        objStrategyDetails.Status = "InActive"
                     End If
-                    objStrategyDetails.Strategy_Id = objStrategy.StrategyDetails.Strategy_Id
-                    objStrategyDetails.Status = "InActive"
                 Next
                 ' After the threads are told to stop, every strategy of the current user is marked
                 ' inactive in the database, under the lock that a thread still ending its round

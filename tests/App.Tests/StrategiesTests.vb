@@ -240,6 +240,76 @@ Partial Public Class OrderEntryTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' An unlimited auto quote strategy, made in a new strategy window of the strategies list, sends
+    ''' its buy and sell quotes once and quotes again only once they are traded, as a limited one does.
+    ''' </summary>
+    <Fact>
+    Public Sub AnUnlimitedAutoQuoteStrategyQuotesOnceUntilItsQuotesAreTraded()
+        LoginTests.LogIn()
+        modMDI.OpenSQLExpressConnections()
+        Try
+            Using lobjCommand As New SqlCommand("SELECT COUNT(*) FROM sysobjects WHERE name = 'Securities'", modMDI.gobjSQLMastersConn)
+                If CInt(lobjCommand.ExecuteScalar()) = 0 Then
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")).Replace("CREATE TABLE ", "CREATE TABLE IF NOT EXISTS ")
+                    lobjCommand.ExecuteNonQuery()
+                    lobjCommand.CommandText = "INSERT INTO Securities VALUES (500112, 'BETA', 'EQ', 'BETA LTD', '', 500112, 0, 1, 0, 5, 0, '500112', 'BETA', '', 2)"
+                    lobjCommand.ExecuteNonQuery()
+                End If
+            End Using
+            modMDI.gstrTransactionPwd = "trader1trans"
+            Dim lobjAnswered As New List(Of String), lobjRequests As New List(Of String)
+            Dim lobjEntry As New frmQuoteOrderEntry With {.IsManulaEntry = False, .Mode = 1}
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0|Order placed"), lobjStrategies As New frmQuoteStrategies
+                Dim lobjTimer As Timer = Answering(lobjAnswered)
+                Try
+                    lobjStrategies.Show()
+                    For Each lobjHandler As KeyValuePair(Of String, String) In New Dictionary(Of String, String) From {{"SaveStrategyDetails", "SaveStrategyToDatabase"}, {"StrategyStatusChanged", "StrategyStatusChanged"}, {"RefreshBook", "FetchRecords"}}
+                        Dim lobjEvent As EventInfo = GetType(frmQuoteOrderEntry).GetEvent(lobjHandler.Key)
+                        lobjEvent.AddEventHandler(lobjEntry, [Delegate].CreateDelegate(lobjEvent.EventHandlerType, lobjStrategies, lobjHandler.Value))
+                    Next
+                    lobjEntry.Show()
+                    lobjEntry.cboExchange.SelectedIndex = 0
+                    lobjEntry.txtStrategyName.Text = "Quote BETA"
+                    lobjEntry.ctlSymbol.Text = "BETA"
+                    lobjEntry.txtSeries.Text = "EQ"
+                    lobjEntry.ctlUserControl.SetTxtBackOfficeId = "CLIENT1"
+                    lobjEntry.txtQuantity.Text = "3"
+                    lobjEntry.txtBuyPrice.Text = "790"
+                    lobjEntry.txtSellPriceDiff.Text = "20"
+                    lobjEntry.txtSellPrice.Text = "810"
+                    lobjEntry.cboFrequency.Text = "Unlimited"
+                    lobjEntry.txtRounds.Text = "0"
+                    lobjEntry.txtDuration.Text = "0"
+                    lobjEntry.btnSave.PerformClick()
+                    lobjEntry.btnStart.PerformClick()
+                    Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                    While Received(lobjRequests, Function(r) r.StartsWith("/AddOrder?")) < 2 AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    ' A second of its polling, untraded.
+                    ldteGiveUp = Now.AddSeconds(1)
+                    While Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                    Assert.Equal({"OEBuySellIndicator=1", "OEBuySellIndicator=2"}, lobjRequests.Where(Function(r) r.StartsWith("/AddOrder?")).Select(Function(r) r.Split("&"c).Single(Function(f) f.StartsWith("OEBuySellIndicator="))).OrderBy(Function(f) f).ToArray)
+                    lobjEntry.btnStop.PerformClick()
+                    ldteGiveUp = Now.AddSeconds(10)
+                    While Not lobjAnswered.Any(Function(a) a.Contains("Strategy Finished")) AndAlso Now < ldteGiveUp
+                        Application.DoEvents()
+                    End While
+                Finally
+                    lobjTimer.Stop()
+                    modMDI.gobjfrmQuoteStrategies = Nothing
+                    lobjEntry.Dispose()
+                End Try
+            End Using
+            Call New SqlCommand("DELETE FROM QuoteMaster WHERE CreatedBy = 7 AND Token = 500112", modMDI.gobjQuoteEntryConn).ExecuteNonQuery()
+        Finally
+            EndSQLExpressSession()
+        End Try
+    End Sub
+
     ''' <summary>The session's connections to the stand-in are dropped, as before its login, for the tests after.</summary>
     Friend Shared Sub EndSQLExpressSession()
         For Each lobjField As FieldInfo In GetType(modMDI).GetFields(BindingFlags.Static Or BindingFlags.Public).Where(Function(f) f.FieldType Is GetType(SqlConnection))
