@@ -79,17 +79,17 @@ Public Class TemporaryMW
                 mobjReader = mobjCommand.ExecuteReader()
 
                 ' Only the first matching template row is used.
-                If mobjReader IsNot Nothing Then
+                If mobjReader IsNot Nothing AndAlso mobjReader.Read() Then
                     'We found the default levels in the system
-                    mobjReader.Read()
                     'Create a marketwatch and set the marketwatchid and save it. 
                     'Depending on mw type different types of mw need to backed up
                     'Read the base marketwatch fields to copy and save
-                    If CreateNSaveMarketWatch(mobjReader, pstrMarketWatchName) AndAlso (Not pblnOnlyCreateNSaveMW) Then
+                    If CreateNSaveMarketWatch(mobjReader, pstrMarketWatchName) Then
 
                         ' The window is built only when the copy succeeded and
                         ' pblnOnlyCreateNSaveMW is False.
-                        If pblnMultiLegMW Then
+                        If pblnMultiLegMW AndAlso Not pblnOnlyCreateNSaveMW Then
+                            Dim blnCommitted As Boolean = False
                             Try
                                 mobjMarketWatch = New frmMultiLegMW
                                 mobjMarketWatch.MyText = pstrMarketWatchName
@@ -105,6 +105,7 @@ Public Class TemporaryMW
                                 ' or loading the window discards the copied rows. Scrips are added
                                 ' only after the commit.
                                 mobjCommand.Transaction.Commit()
+                                blnCommitted = True
 
                                 If pstrMarketWatchType = "OPTIONCHAIN" Then
                                     mobjMarketWatch.AddScriptsToOptionChain(e, Nothing, False)
@@ -120,7 +121,11 @@ Public Class TemporaryMW
                             Catch ex As Exception
                                 ' Reached by any failure in window setup, including after the
                                 ' commit.
-                                mobjCommand.Transaction.Rollback()
+                                Logger.WriteLog("Error in TemporaryMW ." & ex.Message)
+                                If Not blnCommitted Then
+                                    mobjCommand.Transaction.Rollback()
+                                    mintNewMWId = 0
+                                End If
                             End Try
                         Else
                             ' Without a multi-leg window the copied rows are committed and nothing
@@ -133,6 +138,7 @@ Public Class TemporaryMW
                     End If
 
                 Else
+                    If mobjReader IsNot Nothing Then mobjReader.Close()
                     CommonDialog.MyMessage.Show("There is no Prebuild Templet to Create MarketWatch", gstrMyTitle, "Temporary MarketWatch", CommonDialog.CustomDialogIcons.Error)
                 End If
             Else
@@ -143,10 +149,10 @@ Public Class TemporaryMW
             Logger.WriteLog("Error in TemporaryMW ." & ex.Message)
         Finally
             If Not mobjCommand Is Nothing AndAlso Not mobjCommand.Transaction Is Nothing AndAlso (mobjCommand.Connection.State = ConnectionState.Open OrElse mobjCommand.Connection.State = ConnectionState.Executing) Then
-                mobjCommand.Connection.Close()
                 If Not mobjCommand.Transaction Is Nothing Then
                     mobjCommand.Transaction.Rollback()
                 End If
+                mobjCommand.Connection.Close()
             End If
         End Try
 
