@@ -141,7 +141,7 @@ Public Class TradeInfoRetriever
     ''' <summary>
     ''' Loads the matching order row with the highest Id into CurrentOrder, and the connection must
     ''' already be open. When no row matches, CurrentOrder keeps its previous contents. Errors are
-    ''' swallowed without logging, so the caller cannot tell a failure from a miss.
+    ''' logged and not rethrown.
     ''' </summary>
     Public Sub GetCurrentOrderInfo(ByRef pobjConnection As SqlConnection, ByVal plngUserIdForConnection As Long, ByVal plngUserId As Long, ByVal plngOrderNumber As Long, ByVal pintExchange As Integer, ByVal pintMarket As Integer, ByVal plngToken As Long, ByVal pintTransactionCode As Integer, ByVal pstrOEId As String, ByVal pstrRemarks As String)
         Dim objStrBuilder As New StringBuilder
@@ -183,7 +183,7 @@ Public Class TradeInfoRetriever
                 ReDim CurrentOrder(NUMBER_OF_COLUMNS)
                 For intIndx = 1 To NUMBER_OF_COLUMNS
                     ' GetString throws on a DBNull value, on a non-string column, or when the row
-                    ' has fewer than 79 columns. The Catch below swallows it, leaving CurrentOrder
+                    ' has fewer than 79 columns. The Catch below logs it, leaving CurrentOrder
                     ' filled only up to that column.
                     CurrentOrder(intIndx) = LocalDbUtility.GetStringValue(objReader.GetString(intIndx - 1))
                 Next
@@ -204,6 +204,8 @@ Public Class TradeInfoRetriever
             End If
 
         Catch objEx As Exception
+            Infrastructure.Logger.WriteLog("TradeInfoRetriever : GetCurrentOrderInfo " & objEx.Message & _
+             " " & objEx.StackTrace)
             If objReader IsNot Nothing AndAlso Not objReader.IsClosed Then
                 While objReader.Read
                 End While
