@@ -68,7 +68,9 @@ Public Class TradeTickerController
             objTradeTickerData = Nothing
             objTradeTickerMessage = Nothing
             Me.mobjTickerMessagesList = Nothing
-            Me.mobjSbar.Update()
+            If Not Me.mobjSbar.InvokeRequired Then
+                Me.mobjSbar.Update()
+            End If
 
         Catch objEx As Exception
             Infrastructure.Logger.WriteLog("Error in SetMessageOnTicker:" & objEx.Message)
@@ -87,7 +89,9 @@ Public Class TradeTickerController
             lobjsbpanel.Text = pstrMessage
             ' The colour is ARGB integer text, e.g. "-16776961" for blue, and non-numeric text
             ' throws.
-            lobjsbpanel.ForeColor = System.Drawing.Color.FromArgb(CInt(pstrColor))
+            If Not String.IsNullOrEmpty(pstrColor) Then
+                lobjsbpanel.ForeColor = System.Drawing.Color.FromArgb(CInt(pstrColor))
+            End If
 
             ' Once the strip holds five or more items, each new label replaces the one at index 0,
             ' so the count stops growing. Every item on the strip is counted, not only ticker
