@@ -11,8 +11,8 @@ Public Class UserAlertDetails
     Public Property NoOfTimesHit As Integer
     Public Property LastHitAt As Date
 
-    Public Property ArbitragePrice1 As Long
-    Public Property ArbitragePrice2 As Long
+    Public Property ArbitragePrice1 As Decimal
+    Public Property ArbitragePrice2 As Decimal
 
 
 End Class

@@ -141,10 +141,10 @@ Public Class UserAlertThread
                                 If Not String.IsNullOrWhiteSpace(lstrFieldValue) Then
                                     objUserAlertDetails.ArbitragePrice1 = lstrFieldValue
                                     If Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice1) AndAlso CDec(objUserAlertDetails.ArbitragePrice1) <> 0 AndAlso Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice2) AndAlso CDec(objUserAlertDetails.ArbitragePrice2) <> 0 Then
-                                        ' The spread arrives in CompareValues as a Long, so it is
-                                        ' rounded to a whole number before scaling. For example,
-                                        ' 105.50 - 100 = 5.5 is rounded to 6 and becomes 60000.
-                                        CompareValues(8, objUserAlertDetails, (objUserAlertDetails.ArbitragePrice1 - objUserAlertDetails.ArbitragePrice2))
+                                        ' The spread is scaled by the factor before it arrives in
+                                        ' CompareValues as a Long. For example,
+                                        ' 105.50 - 100 = 5.5 becomes 55000.
+                                        CompareValues(8, objUserAlertDetails, (objUserAlertDetails.ArbitragePrice1 - objUserAlertDetails.ArbitragePrice2) * mintMultiplyingFactor)
                                     End If
                                 End If
 
@@ -155,8 +155,8 @@ Public Class UserAlertThread
                                     If Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice1) AndAlso CDec(objUserAlertDetails.ArbitragePrice1) <> 0 AndAlso Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice2) AndAlso CDec(objUserAlertDetails.ArbitragePrice2) <> 0 Then
                                         ' This is the spread as a percentage of this symbol's
                                         ' price. For example, (105 - 100) / 105 * 100 = 4.76,
-                                        ' which is rounded to 5 on the way into CompareValues.
-                                        CompareValues(8, objUserAlertDetails, ((objUserAlertDetails.ArbitragePrice1 - objUserAlertDetails.ArbitragePrice2) / objUserAlertDetails.ArbitragePrice1) * 100)
+                                        ' which is scaled by the factor on the way into CompareValues.
+                                        CompareValues(8, objUserAlertDetails, ((objUserAlertDetails.ArbitragePrice1 - objUserAlertDetails.ArbitragePrice2) / objUserAlertDetails.ArbitragePrice1) * 100 * mintMultiplyingFactor)
                                     End If
                                 End If
                             End If
@@ -167,7 +167,7 @@ Public Class UserAlertThread
                                 If Not String.IsNullOrWhiteSpace(lstrFieldValue) Then
                                     objUserAlertDetails.ArbitragePrice2 = lstrFieldValue
                                     If Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice1) AndAlso CDec(objUserAlertDetails.ArbitragePrice1) <> 0 AndAlso Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice2) AndAlso CDec(objUserAlertDetails.ArbitragePrice2) <> 0 Then
-                                        CompareValues(8, objUserAlertDetails, (objUserAlertDetails.ArbitragePrice1 - objUserAlertDetails.ArbitragePrice2))
+                                        CompareValues(8, objUserAlertDetails, (objUserAlertDetails.ArbitragePrice1 - objUserAlertDetails.ArbitragePrice2) * mintMultiplyingFactor)
                                     End If
                                 End If
 
@@ -175,8 +175,8 @@ Public Class UserAlertThread
                                 lstrFieldValue = mobjRecordHelper.getField(0, 8)
                                 If Not String.IsNullOrWhiteSpace(lstrFieldValue) Then
                                     objUserAlertDetails.ArbitragePrice2 = lstrFieldValue
-                                    If Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice2) AndAlso CDec(objUserAlertDetails.ArbitragePrice2) <> 0 Then
-                                        CompareValues(8, objUserAlertDetails, ((objUserAlertDetails.ArbitragePrice1 - objUserAlertDetails.ArbitragePrice2) / objUserAlertDetails.ArbitragePrice1) * 100)
+                                    If Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice1) AndAlso CDec(objUserAlertDetails.ArbitragePrice1) <> 0 AndAlso Not String.IsNullOrWhiteSpace(objUserAlertDetails.ArbitragePrice2) AndAlso CDec(objUserAlertDetails.ArbitragePrice2) <> 0 Then
+                                        CompareValues(8, objUserAlertDetails, ((objUserAlertDetails.ArbitragePrice1 - objUserAlertDetails.ArbitragePrice2) / objUserAlertDetails.ArbitragePrice1) * 100 * mintMultiplyingFactor)
                                     End If
                                 End If
                             End If
@@ -199,11 +199,11 @@ Public Class UserAlertThread
                             If Not String.IsNullOrWhiteSpace(mobjRecordHelper.getField(0, 2)) AndAlso mobjRecordHelper.getField(0, 2).Trim().Length > 0 AndAlso _
                                 Not String.IsNullOrWhiteSpace(mobjRecordHelper.getField(0, 3)) AndAlso mobjRecordHelper.getField(0, 3).Trim().Length > 0 Then
 
-                                ' This divides the change (field 3) by the sum of the change and
-                                ' field 2. For example, with a change of 50 and field 2 at 950,
+                                ' This divides the change (field 3) by field 2 less the
+                                ' change. For example, with a change of 50 and field 2 at 1050,
                                 ' the result is 50 / 1000 * 100 = 5. It is then cut to two
                                 ' decimals without rounding.
-                                lstrValueInDecimal1 = CDec(mobjRecordHelper.getField(0, 3) / ((CDec(mobjRecordHelper.getField(0, 3))) + (CDec(mobjRecordHelper.getField(0, 2))))) * 100
+                                lstrValueInDecimal1 = CDec(mobjRecordHelper.getField(0, 3) / ((CDec(mobjRecordHelper.getField(0, 2))) - (CDec(mobjRecordHelper.getField(0, 3))))) * 100
                                 CompareValues(3, objUserAlertDetails, Utilities.UtilityValidateChar.GetExactPrecisionWithoutRounding(lstrValueInDecimal1, 2) * mintMultiplyingFactor)
                             End If
                         End If
@@ -219,11 +219,11 @@ Public Class UserAlertThread
     End Sub
 
     ''' <summary>
-    ''' pintPositionInMessage is the message field to read. plngCalculatedValue, when it is not -1,
-    ''' replaces that field and is scaled the same way. pblnTradeValueCheck skips scaling for MCX
+    ''' pintPositionInMessage is the message field to read. plngCalculatedValue, when it is not
+    ''' Long.MinValue, replaces that field and arrives already scaled. pblnTradeValueCheck skips scaling for MCX
     ''' and NCDEX.
     ''' </summary>
-    Private Sub CompareValues(ByVal pintPositionInMessage As Integer, ByVal pobjUserAlertDetails As UserAlertDetails, Optional ByVal plngCalculatedValue As Long = -1, Optional ByVal pblnTradeValueCheck As Boolean = False)
+    Private Sub CompareValues(ByVal pintPositionInMessage As Integer, ByVal pobjUserAlertDetails As UserAlertDetails, Optional ByVal plngCalculatedValue As Long = Long.MinValue, Optional ByVal pblnTradeValueCheck As Boolean = False)
         Try
             Dim strExchangeName, strValue As String
             Dim llngFieldValue As Long
@@ -233,10 +233,10 @@ Public Class UserAlertThread
             If (strExchangeName = General.EX_MCX_VALUE OrElse strExchangeName = General.EX_NCDEX_VALUE) AndAlso pblnTradeValueCheck = True Then
                 llngFieldValue = (mobjRecordHelper.getField(0, pintPositionInMessage).Trim())
             Else
-                If plngCalculatedValue = -1 Then
+                If plngCalculatedValue = Long.MinValue Then
                     llngFieldValue = mobjRecordHelper.getField(0, pintPositionInMessage) * mintMultiplyingFactor
                 Else
-                    llngFieldValue = plngCalculatedValue * mintMultiplyingFactor
+                    llngFieldValue = plngCalculatedValue
                 End If
             End If
 

@@ -58,6 +58,29 @@ Public Class ReportsAlertsSettingsTests
     End Sub
 
     ''' <summary>
+    ''' A spread alert ("spread >= 5.25") compares its scrip's last price less the other exchange's,
+    ''' and an index change alert ("change % >= 5") the change over the previous close, both at the
+    ''' scale that the screen saves: spreads of 5.20 and 5.40, then changes of 20 on 1020 (2%) and 50
+    ''' on 1050 (5%).
+    ''' </summary>
+    <Fact>
+    Public Sub ASpreadOrIndexChangeAlertComparesAtTheScaleThatTheScreenSaves()
+        Dim lobjAlert As New UserAlert With {.ExchangeId = 1, .MarketId = 1, .Token = 500112, .Count = 1, .Interval = 60, .Symbol = "ACME"}
+        lobjAlert.UserAlertDetails.Add(New UserAlertDetails With {.AlertID = 1, .PriceType = UserAlertDetailBean.PRICETYPE_ARBITRAG_VALUE, .Type = UserAlertDetailBean.TYPE_GREATER_EQUAL_VALUE, .Value = CLng(5.25D * General.AMOUNT_FACTOR)})
+        lobjAlert.UserAlertDetails.Add(New UserAlertDetails With {.AlertID = 2, .PriceType = UserAlertDetailBean.PRICETYPE_INDEXCHANGE_PERCENTAGE_VALUE, .Type = UserAlertDetailBean.TYPE_GREATER_EQUAL_VALUE, .Value = CLng(5D * General.AMOUNT_FACTOR)})
+        Dim lobjThread As New UserAlertThread(lobjAlert)
+        Dim lobjHits As New List(Of String)
+        AddHandler lobjThread.AlertHit, Sub(pstrAlertId, pstrPriceType, pstrType, pstrValueType, pstrValue, pstrValueHit, pstrTotalCount, pstrNoOfTimesHit, pstrLastHitAs, pstrRemarks, pstrKey, pstrSymbol) lobjHits.Add(pstrAlertId)
+        lobjThread.CheckValues("60^2^1^500112", MessageIdentifiers.MESSAGE_MARKET_BY_PRICE_TEXT & "|10:15:00|2|1|500112|||10|100.00")
+        lobjThread.CheckValues(KEY, Depth("105.20"))
+        lobjThread.CheckValues("69^1", MessageIdentifiers.MESSAGE_Concise_Index & "|1|1020.00|20.00")
+        Assert.Empty(lobjHits)
+        lobjThread.CheckValues(KEY, Depth("105.40"))
+        lobjThread.CheckValues("69^1", MessageIdentifiers.MESSAGE_Concise_Index & "|1|1050.00|50.00")
+        Assert.Equal({"1", "2"}, lobjHits)
+    End Sub
+
+    ''' <summary>
     ''' Saved alerts are cached when the alerts start, two on one scrip each with its thread, and the
     ''' depth message that the main window routes from the broadcast reaches them through the alerts'
     ''' pump: the crossing of 250 (saved at the screen's scale) counts as a hit, "LTP >= 5000" and a
