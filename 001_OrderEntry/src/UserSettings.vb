@@ -656,6 +656,8 @@ Public Class UserSettings
 
                             lobjCommand.CommandText = GetUpdateOrderQuery(lstrOrderSettingKey)
                             lobjCommand.ExecuteNonQuery()
+                            lobjCommand.Dispose()
+                            lobjCommand = Nothing
 
                         Else    ' Key does not exist. So we will insert
 
@@ -680,6 +682,7 @@ Public Class UserSettings
 
                 Next
                 'end - RQ#4130
+                Return True
             Else
                 If IsOrderKeyPresent(pobjConnection, pstrKey) Then
 
@@ -693,7 +696,7 @@ Public Class UserSettings
 
                 Else    ' Key does not exist. So we will insert
                     lstrSQLString = CreateSQLString(pstrKey, UserSettingKey.INSERT)
-                    If Not lstrSQLString = "" Then
+                    If Not lstrSQLString = "" AndAlso Not lstrSQLString = "-1" Then
                         Return ExecuteInsertQuery(pobjConnection, lstrSQLString)
                     End If
                 End If
@@ -783,6 +786,10 @@ Public Class UserSettings
                 lobjDataReader.Close()
                 lobjDataReader = Nothing
             End If
+            If Not lobjCommand Is Nothing Then
+                lobjCommand.Dispose()
+            End If
+            lobjCommand = Nothing
         End Try
         Return True
     End Function
