@@ -877,8 +877,8 @@ Public Class UserSettings
 
     ''' <summary>
     ''' Checks the UserSettings table by selecting the key column itself. No row gives Nothing and a
-    ''' NULL gives DBNull, and both count as absent. An empty key and any error also count as
-    ''' absent, which sends SetValueForKey down the insert path.
+    ''' NULL gives DBNull, and both count as absent. An empty key also counts as absent, which
+    ''' sends SetValueForKey down the insert path. Any error is passed on to the caller.
     ''' </summary>
     Private Shared Function IsKeyPresent(ByRef pobjConnection As SQLiteConnection, ByVal pstrKey As String) As Boolean
         Dim lobjCommand As SQLiteCommand = Nothing
@@ -909,7 +909,7 @@ Public Class UserSettings
             End If
 
         Catch ex As Exception
-            Return False
+            Throw
         Finally
             If Not lobjCommand Is Nothing Then
                 lobjCommand.Dispose()

@@ -263,7 +263,7 @@ Public Class UserSettingsSQL
 
     ''' <summary>
     ''' Returns True only when a matching row has a non-empty key. A null key is searched as "". Any
-    ''' exception, such as a closed connection, counts as absent and is not logged.
+    ''' exception, such as a closed connection, is passed on to the caller.
     ''' </summary>
     Private Shared Function IsKeyPresent(ByRef pobjConnection As SqlClient.SqlConnection, ByVal pstrKey As String) As Boolean
         Dim objStmt As SqlClient.SqlCommand = Nothing
@@ -281,7 +281,7 @@ Public Class UserSettingsSQL
             If objValue.ToString <> "" Then Return True
             Return False
         Catch exp As Exception
-            Return False
+            Throw
         Finally
             If Not objStmt Is Nothing Then objStmt.Dispose()
             objStmt = Nothing
@@ -302,8 +302,8 @@ Public Class UserSettingsSQL
             ReDim CurrentUserSetting(NUMBER_OF_COLUMNS)
             CurrentUserSetting(UserSetting.Key) = pstrKey
             CurrentUserSetting(UserSetting.Value) = pstrValue
-            ' IsKeyPresent turns errors into False, so a failed lookup falls through to the insert
-            ' branch instead of stopping here.
+            ' IsKeyPresent passes errors on, so a failed lookup lands in the Catch below instead of
+            ' falling through to the insert branch.
             If IsKeyPresent(pobjConnection, pstrKey) = True Then
                 objStmt = pobjConnection.CreateCommand
                 objStmt.CommandText = GetUpdateQuery()

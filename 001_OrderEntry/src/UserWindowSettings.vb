@@ -175,8 +175,7 @@ Public Class UserWindowSettings
     End Function
 
     ''' <summary>
-    ''' Tells the save path whether to update or insert. Any error counts as "not present", so the
-    ''' caller then inserts.
+    ''' Tells the save path whether to update or insert. Any error is passed on to the caller.
     ''' </summary>
     Private Shared Function IsKeyPresent(ByRef pobjConnection As SQLiteConnection, ByVal pstrKey As String) As Boolean
 
@@ -205,7 +204,7 @@ Public Class UserWindowSettings
             End If
 
         Catch exc As Exception
-            Return (False)
+            Throw
         Finally
             If pobjCommand IsNot Nothing Then
                 pobjCommand.Dispose()

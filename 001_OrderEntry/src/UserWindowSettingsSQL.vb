@@ -156,7 +156,7 @@ Public Class UserWindowSettingsSQL
             If pstrTemp.ToString <> "" Then Return True
             Return False
         Catch ex As Exception
-            Return False
+            Throw
         Finally
             If pobjCommand IsNot Nothing Then pobjCommand.Dispose()
             pobjCommand = Nothing
@@ -321,7 +321,7 @@ Public Class UserWindowSettingsSQL
                                 ' user id, not a value passed in by the caller.
                                 Utilities.LocalDbUtilitySQL.OpenUserSpecificDatabase(pobjConnection, gobjUtilityLoginDetails.UserId, "UserScreenFields_Express", Application.StartupPath, "")
                                 ' Checking for the key before building the query keeps one row per
-                                ' window name. Any error in the check counts as absent, so an
+                                ' window name. An error in the check is passed on, so no
                                 ' insert is attempted.
                                 If IsKeyPresent(pobjConnection, pobjWindowLocationAndSizeObj.Name) Then
                                     pstrQuery = GetUpdateQuery()
