@@ -285,6 +285,7 @@ Public Class UserWindowSettings
                 pobjReader = Nothing
             End If
             If pobjCommand IsNot Nothing Then
+                pobjCommand.Dispose()
                 pobjCommand = Nothing
             End If
         End Try
@@ -312,7 +313,7 @@ Public Class UserWindowSettings
             UserWindowSettings.OpenTable(pobjConnection, plngUserIdForConnection)
 
             pobjCommand = pobjConnection.CreateCommand
-            pobjCommand.CommandText = "SELECT * FROM " & TABLE_NAME & " Where WindowName like '" & pstrScreenName.Replace("'", "''") & "'"
+            pobjCommand.CommandText = "SELECT * FROM " & TABLE_NAME & " Where WindowName = '" & pstrScreenName.Replace("'", "''") & "'"
 
             pobjReader = pobjCommand.ExecuteReader()
             If pobjReader IsNot Nothing Then
@@ -358,6 +359,7 @@ Public Class UserWindowSettings
                 pobjReader = Nothing
             End If
             If pobjCommand IsNot Nothing Then
+                pobjCommand.Dispose()
                 pobjCommand = Nothing
             End If
         End Try
@@ -372,7 +374,7 @@ Public Class UserWindowSettings
     Public Shared Sub SaveWindowsLocationAndSize(ByRef pobjConnection As SQLiteConnection, _
     ByRef pobjWindowLocationAndSize As Hashtable, Optional ByVal pblnCalledForAllForms As Boolean = False)
 
-        Dim pobjCommand As SQLiteCommand
+        Dim pobjCommand As SQLiteCommand = Nothing
         Dim pstrQuery As String
         Dim pobjWLAEnum As IEnumerator = Nothing
         Dim pobjWindowLocationAndSizeContainer As GUI.WindowLocationAndSize
@@ -437,6 +439,11 @@ Public Class UserWindowSettings
                                 End If
                             Catch exc As Exception
                                 Logger.WriteLog("Error in SaveWindowsLoctionAndSize Loop : " + exc.Message)
+                            Finally
+                                If pobjCommand IsNot Nothing Then
+                                    pobjCommand.Dispose()
+                                    pobjCommand = Nothing
+                                End If
                             End Try
                         End While
                     Finally
