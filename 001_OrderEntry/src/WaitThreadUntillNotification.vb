@@ -22,11 +22,7 @@ Public Class WaitThreadUntillNotification
         mobjThread = New Threading.Thread(pobjThreadStart)
         mobjThread.Priority = pobjPriority
         mobjThread.Name = pstrThreadName
-        If pobjParameter IsNot Nothing Then
-            mobjThread.Start(pobjParameter)
-        Else
-            mobjThread.Start()
-        End If
+        mobjThread.Start()
     End Sub
 
     Public ReadOnly Property ThreadState() As Threading.ThreadState
