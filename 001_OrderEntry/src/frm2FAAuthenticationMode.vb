@@ -45,8 +45,8 @@ Public Class frm2FAAuthenticationMode
             If lstResponse <> "" Then
                 lstResponse = lstResponse & "~"
                 Dim AuthenticationModeData As RecordHelper = New RecordSplitter.RecordHelper(lstResponse)
-                ' A non-numeric status makes CInt throw; the Catch below only logs it and the form
-                ' still closes.
+                ' A non-numeric status makes CInt throw; the Catch below logs it, keeps lstResponse
+                ' non-empty and the form still closes.
                 Dim lint2FAVerifyOtpStatus As Integer = CInt(AuthenticationModeData.getField(0, 0))
                 Dim lstVerifyOtpStatusMsg As String = AuthenticationModeData.getField(0, 1)
                 ' Status 1 leaves lstResponse empty for the caller; any other status keeps the
@@ -60,6 +60,7 @@ Public Class frm2FAAuthenticationMode
 
         Catch ex As Exception
             Infrastructure.Logger.WriteLog("Error in AuthenticationMode Response : " + ex.Message)
+            lstResponse = "Error in AuthenticationMode Response : " + ex.Message
         End Try
         Me.Close()
 
