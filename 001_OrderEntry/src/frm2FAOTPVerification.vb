@@ -132,19 +132,23 @@ Public Class frm2FAOTPVerification
             If Not strOtpResponse = "" Then
                 strOtpResponse &= "~"
                 lstrOTPCount = mintOTPCounter
-                lobjRecord = New RecordHelper(strOtpResponse)
+                Try
+                    lobjRecord = New RecordHelper(strOtpResponse)
 
-                lintStatus = lobjRecord.getField(RecordIndex.Index0, OTP_RESPONSE.Status)
-                lstrMessage = lobjRecord.getField(RecordIndex.Index0, OTP_RESPONSE.MSG)
-                If lintStatus = 0 Then
-                    MessageBox_Show(Me, lstrMessage, "OTP Verification", Text, MessageBoxIcon.Information)
-                    CmpOTPText.Focus()
-                    CmpOTPText.SelectAll()
-                    Logger.WriteLog("RESEND RESPONSE : 0 count :" & lstrOTPCount)
-                Else
-                    Logger.WriteLog("RESEND RESPONSE : 1 count :" & lstrOTPCount)
-                    lstUSLOGINKEY = ""
-                End If
+                    lintStatus = lobjRecord.getField(RecordIndex.Index0, OTP_RESPONSE.Status)
+                    lstrMessage = lobjRecord.getField(RecordIndex.Index0, OTP_RESPONSE.MSG)
+                    If lintStatus = 0 Then
+                        MessageBox_Show(Me, lstrMessage, "OTP Verification", Text, MessageBoxIcon.Information)
+                        CmpOTPText.Focus()
+                        CmpOTPText.SelectAll()
+                        Logger.WriteLog("RESEND RESPONSE : 0 count :" & lstrOTPCount)
+                    Else
+                        Logger.WriteLog("RESEND RESPONSE : 1 count :" & lstrOTPCount)
+                        lstUSLOGINKEY = ""
+                    End If
+                Catch ex As Exception
+                    Logger.WriteLog("Error in Resend Response : " & ex.Message)
+                End Try
 
             End If
             ' Only one wait runs at a time, and the disabled button blocks further clicks until it
