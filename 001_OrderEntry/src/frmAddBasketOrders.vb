@@ -226,7 +226,7 @@ Public Class frmAddBasketOrders
             cboClientType.Enabled = False
             ' The current client is saved before the box is overwritten with BROKER_ID, so that
             ' unchecking can restore it.
-            mstrTempBackOfficeId = BACKOFFICE_ID_OF_PREVIOUS_ORDER ' Save actual OE selected client / own code before seting it to BROKER
+            mstrTempBackOfficeId = ctlbackofficeid.MyTextData ' Save actual OE selected client / own code before seting it to BROKER
             ctlbackofficeid.SetTxtBackOfficeId = BROKER_ID
             ctlbackofficeid.Enabled = False
 
@@ -712,6 +712,7 @@ Public Class frmAddBasketOrders
                     lobjFrmTradeDetail.AdminUSID = pstrAdminUSID
                     lobjFrmTradeDetail.BasketRefNo = pstrActBasketReferenceNo
                     lobjFrmTradeDetail.ShowDialog()
+                    lobjFrmTradeDetail.Dispose()
                 Else
                     MessageBox_Show(Me, "Please Select Basket from Summary", gstrMyTitle, Me.Text, MessageBoxIcon.Asterisk)
                 End If
