@@ -131,8 +131,13 @@ Public Class frmAddEditUserBankDetails
         End If
 
         ' Bankname is mandatory
-        If cboBankName.SelectedItem Is Nothing Then
+        If cboBankName.SelectedItem Is Nothing OrElse cboBankName.SelectedItem.ToString.Trim.Length = 0 Then
             MyMessage.Show("Please select a Bank ", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
+            Exit Sub
+        End If
+
+        If cboAccountStatus.SelectedItem Is Nothing Then
+            MyMessage.Show("Please select an Account Status ", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             Exit Sub
         End If
 
@@ -188,11 +193,13 @@ Public Class frmAddEditUserBankDetails
                 MyMessage.Show(mobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End If
         Catch ex As Exception
-            ' A failed save is only logged. The user sees no message.
-            Logger.WriteLog(" Error while saving UserBankDetails ")
+            ' A failed request is logged and shown, and the form stays open.
+            Logger.WriteLog(" Error while saving UserBankDetails " & ex.Message)
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
+            Exit Sub
         End Try
 
-        ' The form closes after every save attempt, whether it succeeded or not.
+        ' The form closes after every save attempt that got a reply, whether it succeeded or not.
         Me.Close()
     End Sub
 

@@ -134,6 +134,24 @@ Public Class AdminScreensTests
     End Sub
 
     ''' <summary>
+    ''' A new bank account saved with no status picked asks for one, and nothing is sent.
+    ''' </summary>
+    <Fact>
+    Public Sub ANewBankAccountWithNoStatusAsksForOne()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||2~1|First Bank~2|Second Bank", "0|Bank details saved|0"), lobjForm As New frmAddEditUserBankDetails
+            lobjForm.Show()
+            CType(lobjForm.Controls.Find("ctlBackOfficeId", True)(0), LoginBackOfficeIdControl.BackOffice).SetTxtBackOfficeId = "CLIENT1"
+            lobjForm.Controls.Find("txtAccountName", True)(0).Text = "87654321"
+            lobjForm.Controls.Find("txtBranchName", True)(0).Text = "CITY"
+            CType(lobjForm.Controls.Find("cboBankName", True)(0), ComboBox).SelectedItem = "Second Bank"
+            Assert.Contains("Please select an Account Status", AdminTests.MessageOf(Sub() Invoke(lobjForm, "btnSave_Click", Nothing, EventArgs.Empty)))
+            Assert.Equal(1, lobjRequests.Count)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Status, as admin1 on the server stand-in: a click into the checked NSE Derivative row's
     ''' status cell draws the list of statuses over the list view, Close picked there is sent by
     ''' Update, and the screen opened again lists it.
