@@ -97,7 +97,7 @@ Public Class frmAddUserBankDetails
             mstrBankTransValues(ParametersNames.Field1) = pAccNo
 
             mstrBankTransParameters(ParametersNames.Field2) = Constants.AddUserBankTransaction.f_Field2
-            mstrBankTransValues(ParametersNames.Field2) = pBOID
+            mstrBankTransValues(ParametersNames.Field2) = txtBranchId.Text.Trim
 
             ' The server call runs on the UI thread and blocks, so the wait cursor is set first.
             Me.Cursor = Cursors.WaitCursor
@@ -115,6 +115,7 @@ Public Class frmAddUserBankDetails
                 CommonDialog.MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End If
         Catch exp As Exception
+            Me.Cursor = Cursors.Default
             CommonDialog.MyMessage.Show(exp.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         End Try
 
