@@ -18,13 +18,17 @@ Public Class frmAddingUsefullLink
     ''' <param name="e">This is the generic param </param>
     ''' <remarks></remarks>
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        ' Whitespace-only entries are rejected here, yet the untrimmed text is what gets raised
-        ' and saved.
+        ' Whitespace-only entries are rejected here, and the link name is trimmed before it is
+        ' checked, raised and saved.
         If txtUrl.Text.Trim.Length = 0 OrElse txtLinkName.Text.Trim.Length = 0 Then
             CommonDialog.MyMessage.Show("Please enter both the details.", gstrMyTitle, "ADDING USEFULLINK", CommonDialog.CustomDialogIcons.Error)
             Exit Sub
         End If
-        Dim strInputLinkName As String = txtLinkName.Text
+        Dim strInputLinkName As String = txtLinkName.Text.Trim
+        If strInputLinkName.Contains("|") Then
+            CommonDialog.MyMessage.Show("Link name cannot contain the '|' character.", gstrMyTitle, "ADDING USEFULLINK", CommonDialog.CustomDialogIcons.Error)
+            Exit Sub
+        End If
         Dim strLink() As String
         Dim strLinkName As String
         Dim i As Integer
@@ -34,9 +38,9 @@ Public Class frmAddingUsefullLink
             For i = 0 To arrUsefullLinks.Count - 1
                 strLink = CStr(arrUsefullLinks(i)).Split("|"c)
                 strLinkName = strLink(0)
-                ' Exact, case-sensitive match against the untrimmed input, so "Docs" and "docs "
-                ' both count as new names.
-                If strInputLinkName = strLinkName Then
+                ' Case-sensitive match of trimmed names, so "Docs" and "docs" count as different
+                ' names.
+                If strInputLinkName = strLinkName.Trim Then
                     CommonDialog.MyMessage.Show("Link already exist.", gstrMyTitle, "ADDING USEFULLLINK", CommonDialog.CustomDialogIcons.Error)
                     Exit Sub
                 End If
@@ -45,8 +49,8 @@ Public Class frmAddingUsefullLink
 
         ' Listeners hear of the link before it is written, so if the write fails the main window
         ' still shows it.
-        RaiseEvent LinkAdded(txtLinkName.Text, txtUrl.Text)
-        WriteLinkToFile("UsefullLinks.txt", txtLinkName.Text & "|" & txtUrl.Text, True)
+        RaiseEvent LinkAdded(strInputLinkName, txtUrl.Text)
+        WriteLinkToFile("UsefullLinks.txt", strInputLinkName & "|" & txtUrl.Text, True)
         Me.Close()
 
 
