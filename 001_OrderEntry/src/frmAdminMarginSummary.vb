@@ -65,7 +65,6 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
     'Delegate for auto refresh based on the last trade feed for that user.
     Dim mobjAutoRefreshDelegate As HTTPHelper.ResponseReturned
     Dim mobjRefreshDelegate As RefreshDelegate
-    Private mobjParameters(1) As Object
     Private mblnAutoRefresh As Boolean
 
     ' A latency optimizer for smoothing the autoRefresh of data.
@@ -73,6 +72,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
     ' List for caching the last updated client with respect to the last
     ' trade.
     Dim mobjCachedTradeClients As List(Of String)
+    Private ReadOnly mobjCacheLock As New Object
     Dim mobjDelegate As HTTPHelper.ResponseReturned = AddressOf RefreshBook
     Dim mstrFilterParam(8) As String
 #Region "Asynchronous Methods"
@@ -246,7 +246,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                 Exit Sub
             End If
             ' The minimum must be strictly below the maximum. Equal values are rejected.
-            If Integer.Parse(txtMinRange.Text) >= Integer.Parse(txtMaxRange.Text) Then
+            If CDbl(txtMinRange.Text) >= CDbl(txtMaxRange.Text) Then
                 MessageBox_Show(Me, "From value must be greater than To Value.", gstrMyTitle, Me.Text, MessageBoxIcon.Asterisk)
                 txtMaxRange.Focus()
                 Exit Sub
@@ -665,6 +665,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                         ' The lock stays held while the dialog is open, so RefreshBook and
                         ' HandleAsynchronousResponse wait until it closes.
                         objfrmUserDeposit.ShowDialog()
+                        objfrmUserDeposit.Dispose()
                     End If
                 Catch ex As Exception
                     Logger.WriteLog("frmAdminMarginSummary RefreshBook Exception" + ex.Message)
@@ -699,6 +700,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                     strOrderOwner = pobjTradeRecordHelper.getField(0, 32).Trim.ToUpper
                 End If
                 If mblnAutoRefresh AndAlso checkForFilter(pobjTradeRecordHelper, strOrderOwner) Then
+                    SyncLock mobjCacheLock
                     If mobjLoadOptimizer Is Nothing Then
                         ' Initialize the list object and the load optimizer object.
                         mobjCachedTradeClients = New List(Of String)
@@ -717,6 +719,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
 
                     Catch ex As NullReferenceException
                     End Try
+                    End SyncLock
                 End If
             Catch ex As Exception
                 Logger.WriteLog("Error in frmAdminMarginSummary AutoRefresh . " + ex.Message)
@@ -729,6 +732,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
     ''' </summary>
     Private Sub MarginSummaryLoadOptimizer(ByVal state As Object)
         Try
+            SyncLock mobjCacheLock
             If mobjCachedTradeClients IsNot Nothing Then
                 ' With more than two cached clients all users are refreshed
                 ' with a single request.
@@ -744,6 +748,7 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                 mobjCachedTradeClients = Nothing
             End If
             mobjLoadOptimizer = Nothing
+            End SyncLock
         Catch ex As Exception
             Logger.WriteLog("Error in MarginSummaryLoadOptimizer . " + ex.Message)
         End Try
@@ -757,10 +762,8 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
             If mobjRefreshDelegate Is Nothing Then
                 mobjRefreshDelegate = New RefreshDelegate(AddressOf FetchDataFromServer)
             End If
-            ' The same two-slot array is reused for every marshalled call.
-            mobjParameters(0) = pstrLoginId
-            mobjParameters(1) = pblnCalled_Synchronously
-            BeginInvoke(mobjRefreshDelegate, mobjParameters)
+            ' Each marshalled call is given its own argument array.
+            BeginInvoke(mobjRefreshDelegate, New Object() {pstrLoginId, pblnCalled_Synchronously})
         Else
             Try
 
@@ -920,7 +923,11 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
     End Sub
 
     Public Sub HandleAsynchronousResponse(ByVal pstrResult As String)
-        ' This method is called from a worker thread, hence the SyncLock.
+        ' This method is called from a worker thread, so it re-enters on the UI thread.
+        If InvokeRequired Then
+            BeginInvoke(New HTTPHelper.ResponseReturned(AddressOf HandleAsynchronousResponse), New Object() {pstrResult})
+            Exit Sub
+        End If
         SyncLock Me
             If Not String.IsNullOrWhiteSpace(pstrResult) Then
                 Dim intRisk As Integer = -1
@@ -940,13 +947,13 @@ Public Class frmAdminMarginSummary : Implements IBaseForm
                             intRisk = ctlInheritedList.GetColumnIndex("Key")
                             intExchange = ctlInheritedList.GetColumnIndex("Exchange")
                             intMarket = ctlInheritedList.GetColumnIndex("Market")
-                            ' Candidate rows are found once, by the Key of the first data record.
-                            ' Every returned row is then matched against those rows by Exchange
+                            ' Candidate rows are found for each returned row by its own Key.
+                            ' That row is then matched against those rows by Exchange
                             ' and Market.
-                            Dim arrintExistingIndex() As Integer = ctlInheritedList.FindTextMatchsInRange(objRecordHelper.getFieldByName(5, "Key", 1), 0, intRisk, False)
                             ' Field 2 of the header holds the row count. A count of 0 skips the
                             ' loop.
                             For i As Integer = 0 To CInt(objRecordHelper.getField(0, 2) - 1)
+                                Dim arrintExistingIndex() As Integer = ctlInheritedList.FindTextMatchsInRange(objRecordHelper.getFieldByName(5 + i, "Key", 1), 0, intRisk, False)
                                 For j As Integer = 0 To arrintExistingIndex.Length - 1
                                     If objRecordHelper.getFieldByName(5 + i, "Exchange", 1).Trim.ToUpper = ctlInheritedList.GetItemAt(arrintExistingIndex(j), intExchange).Trim.ToUpper _
                                         AndAlso objRecordHelper.getFieldByName(5 + i, "Market", 1).Trim.ToUpper = ctlInheritedList.GetItemAt(arrintExistingIndex(j), intMarket).Trim.ToUpper Then
