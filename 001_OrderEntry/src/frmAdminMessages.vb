@@ -54,6 +54,7 @@ Public Class frmAdminMessages
     Private mstrMessagesParameters(6) As String
     Private mstrMessagesValues(6) As String
     Private lstrMessage As String
+    Private mstrSentMessage As String
     Private Delegate Sub delSendmessages()
     Private mobjfrmSearchGroups As frmSearchGroups
     Private mobjfrmSearchUsers As Search.frmUserSearch
@@ -119,6 +120,7 @@ Public Class frmAdminMessages
 
             Dim dellatestnews As New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf AsynchronousSendMessage)
             Dim strResult As String
+            mstrSentMessage = txtMessage.Text
             ' The server reply is handled later in AsynchronousSendMessage through the delegate.
             strResult = GetDataFromServer(AlertsConstants.URL_ADD_USER_ALERT_MESSAGE, mstrMessagesParameters, mstrMessagesValues, False, dellatestnews, False, "")
         Catch ex As Exception
@@ -273,7 +275,7 @@ Public Class frmAdminMessages
             ' Iterate over the file, printing each line.
             line = Me.lstMessages.Lines(mintPrintLineIndex)
 
-            While ((count < linesPerPage) And (Not (Nothing = line)))
+            While ((count < linesPerPage) And (line IsNot Nothing))
 
 
                 yPos = topMargin + (count * printFont.GetHeight(e.Graphics))
@@ -282,12 +284,16 @@ Public Class frmAdminMessages
 
                 ' Move to next line.
                 count = count + 1
-                line = lstMessages.Lines(mintPrintLineIndex + count)
+                If mintPrintLineIndex + count < lstMessages.Lines.Length Then
+                    line = lstMessages.Lines(mintPrintLineIndex + count)
+                Else
+                    line = Nothing
+                End If
             End While
             'To print each page of textbox I have used HasMorePages property.
             'For printing more than one page, the PrintPage event is raised again and 
             'it will be printed until this property returns a value of false. 
-            If line IsNot Nothing AndAlso line.Trim().Length > 0 Then
+            If line IsNot Nothing Then
                 e.HasMorePages = True
                 ' For example, after 60 lines on page one, page two starts at line index 60.
                 mintPrintLineIndex += count
@@ -375,18 +381,19 @@ Public Class frmAdminMessages
     Private Sub AsynchronousSendMessage(ByVal pstrresult As String)
         Dim structreturnmessage As New RecordHelper(pstrresult)
         ' The first field of the first record is a status. Above zero means failure, and the
-        ' second field is the error text. A non-numeric status makes Convert.ToInt16 throw.
-        If Convert.ToInt16(structreturnmessage.getField(0, 0)) > 0 Then
+        ' second field is the error text. A non-numeric status is treated as a failure.
+        Dim lintStatus As Short
+        If Not Short.TryParse(structreturnmessage.getField(0, 0), lintStatus) OrElse lintStatus > 0 Then
             Me.Cursor = System.Windows.Forms.Cursors.Default
             CommonDialog.MyMessage.Show(structreturnmessage.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         Else
-            ' The message is read from txtMessage when the reply arrives, not when it was sent.
+            ' The message is the text captured when it was sent.
             ' The second reply field goes in the parentheses.
-            lstrMessage = gobjUtilityLoginDetails.UserLoginId & " (" & structreturnmessage.getField(0, 1) & ") : " & txtMessage.Text
+            lstrMessage = gobjUtilityLoginDetails.UserLoginId & " (" & structreturnmessage.getField(0, 1) & ") : " & mstrSentMessage
 
             lstMessages.AddLineToRichTextBox(lstrMessage + vbNewLine)
 
-            txtMessage.Text = ""
+            If txtMessage.Text = mstrSentMessage Then txtMessage.Text = ""
             txtMessage.Focus()
         End If
     End Sub
