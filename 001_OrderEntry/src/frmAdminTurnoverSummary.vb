@@ -106,8 +106,8 @@ Public Class frmAdminTurnoverSummary
         gobjUtilityEMS.FillSegmentCombo(Me.cboSegment, True, False)
         gobjUtilityEMS.SetExchangeId(Me.cboExchange, gobjUtilityEMS.GetExchangeId(gstrDefaultExchange))
 
-        ' One search form is made per screen and reused by btnFindUser_Click. btnCancel_Click
-        ' disposes it.
+        ' One search form is made per screen and reused by btnFindUser_Click. It is disposed
+        ' when this form closes.
         mobjFrmUserSearch = New Search.frmUserSearch
         AddHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
 
@@ -204,7 +204,7 @@ Public Class frmAdminTurnoverSummary
         Try
             'check for parameters
             If Me.chkGroup.Checked Then
-                If Me.txtUSID.Visible = True Then
+                If Me.txtUSLOGINID.Visible = True Then
                     If (Me.txtUSID.Text.Trim.Length = 0 And Me.txtUSLOGINID.Text.Trim.Length = 0 And _
                           Me.txtUSBackOfficeId.Text.Trim.Length = 0) Then
                         Me.Cursor = Cursors.Default
@@ -339,6 +339,12 @@ Public Class frmAdminTurnoverSummary
         End Try
 
         Me.Cursor = Cursors.Default
+    End Sub
+    Private Sub frmAdminTurnoverSummary_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If mobjFrmUserSearch IsNot Nothing Then
+            RemoveHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
+            mobjFrmUserSearch.Dispose()
+        End If
     End Sub
     Private Sub ctlInheritedList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlInheritedList.DoubleClick
         DisplaySummary()

@@ -246,4 +246,23 @@ Public Class AdminScreensTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' With Group ticked, the Refresh of an administrator's turnover summary asks for the group
+    ''' turnover of the login id typed.
+    ''' </summary>
+    <Fact>
+    Public Sub TheGroupTurnoverOfTheLoginIdTypedIsAskedFor()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1|2~Exch|Turnover~S|N~80|80~1|2~ZALVITRO|24000"), lobjForm As New frmAdminTurnoverSummary
+            lobjForm.Show()
+            CType(lobjForm.Controls.Cast(Of Control).Single(Function(c) c.GetType.Name = "AutoHidePanel").Controls(0), Button).PerformClick()
+            CType(lobjForm.Controls.Find("chkGroup", True)(0), CheckBox).Checked = True
+            lobjForm.Controls.Find("txtUSLOGINID", True)(0).Text = "trader1"
+            Assert.Null(AdminTests.MessageOf(Sub() CType(lobjForm.Controls.Find("btnFind", True)(0), Button).PerformClick()))
+            Assert.Contains("USLOGINID=trader1&", Uri.UnescapeDataString(lobjRequests.Single))
+            Assert.Contains("group=Y&", Uri.UnescapeDataString(lobjRequests.Single))
+        End Using
+    End Sub
+
 End Class
