@@ -380,7 +380,7 @@ Partial Public Class frmAuctionMBP
             lstrCloseAuctionString.Append(gobjUtilityConnParameters.LoginKeyValue)
             lstrCloseAuctionString.Append("|")
             lstrCloseAuctionString.Append(strSeperatedTokens)
-            If lstrCloseAuctionString.ToString.Trim <> "" Then
+            If strSeperatedTokens.Trim <> "" Then
                 If gstrBroadcastMode = "UDP" Or gstrBroadcastMode = "MULTICAST" Then
                     If Not gobjHBSocket Is Nothing Then
                         gobjHBSocket.send(lstrCloseAuctionString.ToString, False)
@@ -617,10 +617,13 @@ Partial Public Class frmAuctionMBP
             Dim lstrLTP As String = pobjRH.getField(i, AuctionMktByPrice1.LOWESTOFFERRATE1).Trim
             ' Prem/Disc is last traded price minus lowest offer rate (lstrLTP holds the lowest
             ' offer rate). For example, 101.50 - 100.25 = 1.25, and a negative result is a
-            ' discount. Both fields must convert to Decimal. A blank or non-numeric value throws
-            ' here, and LTP, floor, ceiling and auction quantity are then not updated for this
-            ' record.
-            lstrValue = Convert.ToString(System.Convert.ToDecimal(lstrValue) - System.Convert.ToDecimal(lstrLTP))
+            ' discount. Both fields must convert to Decimal. A blank or non-numeric value leaves
+            ' Prem/Disc as it was for this record.
+            If IsNumeric(lstrValue) AndAlso IsNumeric(lstrLTP) Then
+                lstrValue = Convert.ToString(System.Convert.ToDecimal(lstrValue) - System.Convert.ToDecimal(lstrLTP))
+            Else
+                lstrValue = ""
+            End If
 
             If lstrValue <> "" Then
                 If IsNumeric(lstrValue) AndAlso CDbl(lstrValue) = 0 AndAlso Not pblnAllowZero Then
