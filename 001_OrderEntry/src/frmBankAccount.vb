@@ -174,8 +174,9 @@ Public Class frmBankAccount
 
         End If
 
-        ' The number shown belonged to the previous client. The mode caption is left unchanged.
+        ' The number shown belonged to the previous client, so the form returns to ADD mode.
         txtBankAccountNumber.Text = ""
+        btnAction.Text = ADD_TEXT
 
         sender.Hide()
         Me.Visible = True
@@ -215,6 +216,11 @@ Public Class frmBankAccount
                 txtBankAccountNumber.Focus()
                 Exit Sub
             End If
+        End If
+
+        If cmbBanks.SelectedItem Is Nothing Then
+            MyMessage.Show("Select a bank", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
+            Exit Sub
         End If
 
         strParam(0) = Constants.UserBankBean.f_BnkId

@@ -134,6 +134,22 @@ Public Class AdminScreensTests
     End Sub
 
     ''' <summary>
+    ''' An account entered while the server lists no bank is not sent: the screen asks for a bank.
+    ''' </summary>
+    <Fact>
+    Public Sub ABankAccountWithNoBankListedAsksForABank()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||0", "0|Bank details saved|0"), lobjForm As New frmBankAccount
+            lobjForm.Show()
+            lobjForm.Controls.Find("txtBackOfficeId", True)(0).Text = "CLIENT1"
+            lobjForm.Controls.Find("txtBankAccountNumber", True)(0).Text = "87654321"
+            Assert.Contains("Select a bank", AdminTests.MessageOf(Sub() CType(lobjForm.Controls.Find("btnAction", True)(0), Button).PerformClick()))
+            Assert.Equal(1, lobjRequests.Count)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A new bank account saved with no status picked asks for one, and nothing is sent.
     ''' </summary>
     <Fact>
