@@ -208,7 +208,7 @@ Public Class frmBasketTradeDetail
                     ' The key is the token with fixed suffixes, such as "12345^1^1". A token
                     ' already in the basket falls to the else branch, which shows the
                     ' script-not-found message and stops without sending anything.
-                    If lobjMultiLegData IsNot Nothing AndAlso (Not lsrtMultiLegOrderColl.ContainsKey(lstrToken & "^" & 1 & "^" & 1)) Then
+                    If lobjMultiLegData.lobjIScript IsNot Nothing AndAlso (Not lsrtMultiLegOrderColl.ContainsKey(lstrToken & "^" & 1 & "^" & 1)) Then
                         lobjMultiLegData.lintQty = CInt(lsvTradeDetails.GetItemAt(lintCount, lsvTradeDetails.GetColumnIndex("Qty")))
                         Dim lstrBuySell As String = lsvTradeDetails.GetItemAt(lintCount, lsvTradeDetails.GetColumnIndex("BuySell"))
                         ' Square-off sends the opposite side, so BUY becomes SELL and any other
@@ -368,7 +368,7 @@ Public Class frmBasketTradeDetail
                     If Flag = frmAddBasketOrders.TradeType.CancelOrder Then
                         ' In CancelOrder mode BasketRefNo must contain "=", and the text after the
                         ' first "=" is sent, so "ref=123" sends "123". Without "=" the indexing
-                        ' throws and the catch below only logs it.
+                        ' throws and the catch below logs it and passes it on.
                         Dim lstrArray() As String = BasketRefNo.Split("=")
                         lstrNameValues(FNOBuySellParameters.BasketRefNo) = lstrArray(1)
                     End If
@@ -420,6 +420,7 @@ Public Class frmBasketTradeDetail
 
         Catch ex As Exception
             Logger.WriteLog("Multileg OrderEntry GetValuesDerivative" + ex.Message)
+            Throw
         End Try
         Return lstrNameValues
     End Function
