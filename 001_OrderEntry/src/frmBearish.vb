@@ -81,10 +81,10 @@ Public Class frmBearish
 #Region "Form Events"
     Private Sub frmListMostActiveByValue_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ctlInheritedList.ScreenId = ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVALUE
-        FillListView()
         Me.lblGroupSeries.Visible = False
         Me.cboGroupSeries.Visible = False
         Me.CboTop.SelectedIndex = Me.CboTop.FindString("20")
+        FillListView()
 
         ShowDockableMsgPnl(Me, Me.pnlSearch, "Bearish Bar Reversal", 3, Me.ctlInheritedList, Me.dockmanger)
         If Me.cboGroupSeries.Items.Count > 0 Then Me.cboGroupSeries.SelectedIndex = 0
