@@ -3,6 +3,9 @@ Imports Infrastructure
 Public Class frmBrokerageDetails
 
     Public lstrMessage As String
+    Private mintBaseFormHeight As Integer = -1
+    Private mintBaseListHeight As Integer
+    Private mpntBaseGroupLocation As System.Drawing.Point
 
     Private Sub frmBrokerageDetails_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -13,6 +16,15 @@ Public Class frmBrokerageDetails
         Try
             lvBrokerageDetails.Columns.Clear()
             lvBrokerageDetails.Items.Clear()
+            If mintBaseFormHeight < 0 Then
+                mintBaseFormHeight = Me.Height
+                mintBaseListHeight = lvBrokerageDetails.Height
+                mpntBaseGroupLocation = GroupBox1.Location
+            Else
+                Me.Size = New System.Drawing.Size(Me.Width, mintBaseFormHeight)
+                lvBrokerageDetails.Size = New System.Drawing.Size(lvBrokerageDetails.Width, mintBaseListHeight)
+                GroupBox1.Location = mpntBaseGroupLocation
+            End If
 
             ' Part 1 of the "~"-split message holds descriptions and part 2 charges, each
             ' "|"-separated; a null or short message throws and is only logged.
