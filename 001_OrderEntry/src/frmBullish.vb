@@ -83,12 +83,12 @@ Public Class frmBullish
 
     Private Sub frmListMostActiveByValue_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ctlInheritedList.ScreenId = ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVALUE
-        FillListView()
         lblGroupSeries.Visible = False
         cboGroupSeries.Visible = False
 
         ' If "20" is not found, FindString returns -1 and the selection is cleared.
         CboTop.SelectedIndex = CboTop.FindString("20")
+        FillListView()
         ShowDockableMsgPnl(Me, pnlSearch, "Bullish Bar Reversal", 3, ctlInheritedList, dockmanger)
         If cboGroupSeries.Items.Count > 0 Then cboGroupSeries.SelectedIndex = 0
 

@@ -97,10 +97,10 @@ Partial Public Class frmListGappingUpToday
 
     Private Sub frmListMostActiveByValue_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ctlInheritedList.ScreenId = ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVALUE
-        FillListView()
         Me.lblGroupSeries.Visible = False
         Me.cboGroupSeries.Visible = False
         Me.CboTop.SelectedIndex = Me.CboTop.FindString("20")
+        FillListView()
         ShowDockableMsgPnl(Me, Me.pnlSearch, Me.MyText, 3, ctlInheritedList, dockmanger)
         Me.cboGroupSeries.SelectedValue = 0
     End Sub

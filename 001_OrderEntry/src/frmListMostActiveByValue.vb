@@ -97,14 +97,13 @@ Public Class frmListMostActiveByValue
     Private Sub frmListMostActiveByValue_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVALUE
 
-        Call FillListView()
-
         lblGroupSeries.Visible = False
         cboGroupSeries.Visible = False
 
         ' FindString matches by prefix. "20" is the first item starting with "20", so 20 rows is
         ' the default.
         CboTop.SelectedIndex = CboTop.FindString("20")
+        Call FillListView()
         ShowDockableMsgPnl(Me, pnlSearch, "Most Active By Value", 3, ctlInheritedList, dockmanger)
         cboGroupSeries.SelectedValue = 0
 

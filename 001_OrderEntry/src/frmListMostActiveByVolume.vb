@@ -200,10 +200,10 @@ Public Class frmListMostActiveByVolume
     ''' </summary>
     Private Sub frmListMostActiveByVolume_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVOLUME
-        FillListView()
         lblGroupSeries.Visible = False
         cboGroupSeries.Visible = False
         CboTop.SelectedIndex = CboTop.FindString("20")
+        FillListView()
         ShowDockableMsgPnl(Me, pnlSearch, "Most Active By Volume", 3, ctlInheritedList, dockmanger)
         cboGroupSeries.SelectedValue = 0
         tbhigh.Text = ""

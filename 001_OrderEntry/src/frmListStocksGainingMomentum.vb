@@ -91,8 +91,8 @@ Public Class frmListStocksGainingMomentum
 
     Private Sub frmListMostActiveByValue_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ctlInheritedList.ScreenId = ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVALUE
-        FillListView()
         CboTop.SelectedIndex = CboTop.FindString("20")
+        FillListView()
         ShowDockableMsgPnl(Me, pnlSearch, "Stocks Gaining Momentum", 3, ctlInheritedList, dockmanger)
     End Sub
 

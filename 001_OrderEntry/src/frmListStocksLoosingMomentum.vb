@@ -65,8 +65,8 @@ Public Class frmListStocksLoosingMomentum
 
   Private Sub frmListMostActiveByValue_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Me.ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVALUE
-    FillListView()
     CboTop.SelectedIndex = CboTop.FindString("20")
+    FillListView()
     modMDI.ShowDockableMsgPnl(Me, Me.pnlSearch, "Stocks Loosing Momentum", 3, Me.ctlInheritedList, Me.dockmanger)
   End Sub
 

@@ -85,10 +85,10 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
     Private Sub frmListTopGainers_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_TOPGAINERS
-        FillListView()
         lblGroupSeries.Visible = False
         cboGroupSeries.Visible = False
         CboTop.SelectedIndex = CboTop.FindString("20")
+        FillListView()
         modMDI.ShowDockableMsgPnl(Me, pnlSearch, "Top Gainers", 3, ctlInheritedList, dockmanger)
         ' Group/series starts hidden and is only shown after a market change to Equity.
         cboGroupSeries.SelectedValue = 0

@@ -82,11 +82,11 @@ Public Class frmListTopLosers
 
     Private Sub frmListTopLosers_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_TOPLOSERS
-        FillListView()
         lblGroupSeries.Visible = False
         cboGroupSeries.Visible = False
         ' The default result count is 20.
         CboTop.SelectedIndex = CboTop.FindString("20")
+        FillListView()
         ShowDockableMsgPnl(Me, Me.pnlSearch, "Top Losers", 3, Me.ctlInheritedList, Me.dockmanger)
         cboGroupSeries.SelectedValue = 0
         tbhigh.Text = ""

@@ -141,6 +141,24 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
+    ''' A list screen's request as it loads asks for the number of rows that its Top box shows, 20.
+    ''' </summary>
+    <Fact>
+    Public Sub AListScreensFirstRequestAsksForTheTopItShows()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, "0||0|0~~~~"), lobjList As New frmListTopGainers
+            lobjList.Show()
+            Dim ldteGiveUp As Date = Now.AddSeconds(10)
+            While Received(lobjRequests, Function(r) True) = 0 AndAlso Now < ldteGiveUp
+                Threading.Thread.Sleep(10)
+            End While
+            Assert.Equal("20", lobjList.Controls.Find("CboTop", True)(0).Text)
+            Assert.Contains("Top=20&", Uri.UnescapeDataString(lobjRequests(0)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Most Active by Volume, opened by its item on the server stand-in, lists of ZALVITRO's equities
     ''' traded today (ALPHA at 2450, BETA at 810.5, GAMMA at 3980.75) only those whose last price lies
     ''' within the price band it posts: 500 to 1000 is BETA alone. Its volume and value are the sums of
