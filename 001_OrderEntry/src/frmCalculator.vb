@@ -108,9 +108,9 @@ Public Class frmCalculator
                 Exit Sub
             End If
             dblValue = CType(CType(sender, GUI.cmpTextbox).Text.Trim, Double)
-            If dblValue <> 0.0 Then CType(sender, GUI.cmpTextbox).Text = FormatNumber(dblValue - DECIMALINCREMENT_FACTOR, 4, TriState.True)
+            If dblValue <> 0.0 Then CType(sender, GUI.cmpTextbox).Text = FormatNumber(Math.Max(dblValue - DECIMALINCREMENT_FACTOR, 0.0), 4, TriState.True)
             If CType(sender, GUI.cmpTextbox).Name = "txtVolatality1" Then
-                If dblValue + DECIMALINCREMENT_FACTOR >= 1 Then
+                If dblValue - DECIMALINCREMENT_FACTOR >= 1 Then
                     btnCalculate.PerformClick()
                 End If
             Else : btnCalculate.PerformClick()
