@@ -56,7 +56,7 @@ Public Class frmCertificateForm : Inherits GUI.cmpForm
             ' Each Field label here must match a Case in lstDetails_Click, ignoring case, or
             ' clicking that row leaves txtDescription empty.
             lstDetails.Items.Add(New ListViewItem(New String() {"Certificate Format", mobjCertificate.GetFormat}))
-            lstDetails.Items.Add(New ListViewItem(New String() {"Signature algorithm", mobjCertificate.GetKeyAlgorithm}))
+            lstDetails.Items.Add(New ListViewItem(New String() {"Signature algorithm", New X509Certificates.X509Certificate2(mobjCertificate).SignatureAlgorithm.FriendlyName}))
             lstDetails.Items.Add(New ListViewItem(New String() {"Issued To", objTokens(MyTokenizer.PlaceHolders.OrganizationName)}))
             lstDetails.Items.Add(New ListViewItem(New String() {"Issuer", objTokensIssuer(MyTokenizer.PlaceHolders.OrganizationName)}))
             lstDetails.Items.Add(New ListViewItem(New String() {"Valid from", mobjCertificate.GetEffectiveDateString}))
