@@ -134,6 +134,7 @@ Public Class frmChangePwd
                 ' '|', because element 1 is shown to the user.
                 astrResponse = strResponse.Split("|"c)
             Catch ex As Exception
+                mstrResult = "CANCEL"
                 ExceptionHandler(Me.Text, "btnSubmit_Click", ex)
                 Exit Sub
             End Try
@@ -166,10 +167,13 @@ Public Class frmChangePwd
                 astrResponse = strResponse.Split("|"c)
             Catch ex As Exception
                 If mblnIsDialog = False Then
+                    mstrResult = "CANCEL"
+                    ExceptionHandler(Me.Text, "btnSubmit_Click", ex)
                     Exit Sub
                 Else
                     mstrResult = "CANCEL"
                     ExceptionHandler(Me.Text, "btnSubmit_Click", ex)
+                    Exit Sub
                 End If
             End Try
 
@@ -265,10 +269,13 @@ Public Class frmChangePwd
                 astrResponse = strResponse.Split("|"c)
             Catch ex As Exception
                 If mblnIsDialog = False Then
+                    mstrResult = "CANCEL"
+                    ExceptionHandler(Me.Text, "btnSubmit_Click", ex)
                     Exit Sub
                 Else
                     mstrResult = "CANCEL"
                     ExceptionHandler(Me.Text, "btnSubmit_Click", ex)
+                    Exit Sub
                 End If
             End Try
 
