@@ -106,8 +106,8 @@ Public Class frmChangePwd
                 Exit Sub
             End If
 
-            ' The transaction pair is compared after trimming, unlike the login pair above.
-            If txtNewTransPwd.Text.Trim <> txtConfirmTransPwd.Text.Trim Then
+            ' The transaction pair is compared as sent, like the login pair above.
+            If txtNewTransPwd.Text <> txtConfirmTransPwd.Text Then
                 CommonDialog.MyMessage.Show("Confirm TransPassword does not match with New TransPassword", _
                                             gstrMyTitle, _
                                             Me.Text, CommonDialog.CustomDialogIcons.Warning)

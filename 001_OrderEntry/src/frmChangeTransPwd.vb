@@ -54,9 +54,9 @@ Public Class frmChangeTransPwd
             txtConfirmTransPwd.Focus()
             Exit Sub
         End If
-        ' The match is tested on trimmed text, but the untrimmed text is what gets sent, so
-        ' entries differing only in outer spaces pass here.
-        If txtNewTransPwd.Text.Trim <> txtConfirmTransPwd.Text.Trim Then
+        ' The match is tested on the same untrimmed text that gets sent, so
+        ' entries differing only in outer spaces do not pass here.
+        If txtNewTransPwd.Text <> txtConfirmTransPwd.Text Then
             MyMessage.Show("Confirm Password does not match with New Password", gstrMyTitle, Me.Text, CustomDialogIcons.Warning)
             Exit Sub
         End If
