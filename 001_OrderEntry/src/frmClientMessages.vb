@@ -34,6 +34,7 @@ Public Class frmClientMessages
     Private mstrMessagesParameters(5) As String
     Private mstrMessagesValues(5) As String
     Private lstrMessage As String
+    Private mintPrintLine As Integer
 
 #End Region
 
@@ -170,6 +171,7 @@ Public Class frmClientMessages
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         mobjPrintDialog.Document = mobjPrintDocument
         If mobjPrintDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            mintPrintLine = 0
             mobjPrintDocument.Print()
         End If
     End Sub
@@ -190,6 +192,7 @@ Public Class frmClientMessages
         lstrWordWrap(0) = vbCr
         'used to look for the end of the line of there is no line return
 
+        Try
         If lstClientMessages.TextLength > 0 Then
             'Check we are not trying to print an empty document.
             'Set the number of lines per page. Calculated automatically as the
@@ -200,7 +203,7 @@ Public Class frmClientMessages
             'Get the next line of text to display - 
             'Return string is truncated at line return.
             'Will have to insert additional code if you want word wrapping.
-            lstrOneLine = lstClientMessages.Lines(0)
+            lstrOneLine = lstClientMessages.Lines(mintPrintLine)
             Dim lflttemp As Single = 0.0!
             ' In VB an empty string equals Nothing, so a blank line ends the page just as reaching
             ' the page's line capacity does.
@@ -214,19 +217,22 @@ Public Class frmClientMessages
                 'Move down to the height of one line.
                 'Spacing will be calculated by the measured height of this font.
                 lintCurrentChar += 1
-                lstrOneLine = lstClientMessages.Lines(lintCurrentChar)
+                lstrOneLine = lstClientMessages.Lines(mintPrintLine + lintCurrentChar)
             End While
             'increment the number of lines printed.
             'get the next line to print.
             If Not lstrOneLine Is Nothing AndAlso lstrOneLine.Trim().Length > 0 Then
                 ' Another page is requested only when the next line holds non-blank text.
                 e.HasMorePages = True
+                mintPrintLine += lintCurrentChar
                 'if there is more left to print, set flag to go to another page.
             Else
                 e.HasMorePages = False
             End If
-            lbrushFontBrush.Dispose()
         End If
+        Finally
+            lbrushFontBrush.Dispose()
+        End Try
     End Sub
 
 #End Region
