@@ -87,8 +87,9 @@ Public Class frmCorporateAnalysis
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Corporate Info Analysis")
         Finally
-            ' Runs on every exit, including the no-record path and swallowed exceptions.
+            ' Runs on every exit, including the no-record path and caught exceptions.
             Me.btnFetch.Enabled = True
         End Try
 
