@@ -63,6 +63,10 @@ Public Class frmCorporateInfo
             Exit Sub
         End If
         objScrip = gobjUtilityScript.GetScript(lngExchangeId, CInt(Constants.General.MKT_EQUITY_VALUE), ctlSymbols.Text, "EQ")
+        If objScrip Is Nothing Then
+            MyMessage.Show("Please Select a valid Symbol", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
+            Exit Sub
+        End If
         strSymbol = ctlSymbols.Text
 
         ' ZALVITRO pages are addressed by the numeric token and NSE pages by the symbol. Any other
