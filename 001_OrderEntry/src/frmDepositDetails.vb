@@ -118,6 +118,8 @@ Public Class frmDepositDetails
             frmTransferDeposit.ShowDialog()
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Warning)
+        Finally
+            frmTransferDeposit.Dispose()
         End Try
     End Sub
 
@@ -165,6 +167,8 @@ Public Class frmDepositDetails
             frmTransferDeposit.ShowDialog()
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Warning)
+        Finally
+            frmTransferDeposit.Dispose()
         End Try
     End Sub
 
