@@ -349,6 +349,7 @@ Partial Public Class frmDeptOrderEntryPanel
                 dtExp = dtExp.AddMinutes(mobjDeptOrderEntry.DeptContract.LongExpiryDate)
                 ' Days to maturity are counted from tomorrow, not today.
                 Dim intTimesToMaturity As Integer = DateDiff(DateInterval.Day, Now().AddDays(1), dtExp)
+                If intTimesToMaturity = 0 Then Return
                 ' A 365-day year is used, so 730 days gives n = 2.
                 Dim dTimesToMaturityYears As Decimal = intTimesToMaturity / 365
                 If mobjDeptOrderEntry.DeptContract.Segment = "I" Then
