@@ -543,7 +543,8 @@ Public Class OrderEntryTests
 
     ''' <summary>
     ''' A two-leg order opened on a future of the watch lists the market's contracts by name in
-    ''' each leg, and another contract chosen there becomes the leg's.
+    ''' each leg, another contract chosen there becomes the leg's, and Ctrl+Down in the leg's price
+    ''' lowers it by four ticks.
     ''' </summary>
     <Fact>
     Public Sub ALegOfAMultiLegOrderListsTheContractsAndTakesTheOneChosen()
@@ -572,35 +573,6 @@ Public Class OrderEntryTests
                         lobjLeg.Qty = "1500" : lobjLeg.Rate = "810"
                     Next
                     Assert.True(modMDI.gobjfrmmultilegorderEntry.ValidateOrderContract(""))
-                Finally
-                    modMDI.gobjfrmmultilegorderEntry.Dispose()
-                    modMDI.gfrmMDIMain = Nothing
-                    modMDI.DisConnectSQLLiteMasters()
-                End Try
-            End Using
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Ctrl+Down in a leg's price box of a two-leg order on a future lowers the price by four ticks.
-    ''' </summary>
-    <Fact>
-    Public Sub CtrlDownInALegsPriceLowersItByFourTicks()
-        Using lobjFolder As New RunnerFolder()
-            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
-                lobjConnection.Open()
-                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
-                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
-                        "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA27DECFUT', '600001', 1, 1, 5, 1);"
-                    lobjCommand.ExecuteNonQuery()
-                End Using
-            End Using
-            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~1|abc123|Trader|One|CLIENT1|1|1|0|0|0|0|1|0|1|1|0|1^1^1^1,1^1^2^2|"))
-            Using lobjMDI As New frmMDI
-                Try
-                    modMDI.gfrmMDIMain = lobjMDI
-                    lobjMDI.OpenMultiLegOrder(2, "600001^1^2", Nothing)
-                    modMDI.lobjMultiLegOrderEntryControl.Rate = "810"
                     GetType(Windows.Forms.Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Find(Of Windows.Forms.TextBox)(modMDI.lobjMultiLegOrderEntryControl, "txtrate"), {New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Control Or Windows.Forms.Keys.Down)})
                     Assert.Equal("809.80", modMDI.lobjMultiLegOrderEntryControl.Rate)
                 Finally

@@ -260,15 +260,9 @@ Partial Public Class BuySellFuturesControl
                 ElseIf (e.KeyCode = System.Windows.Forms.Keys.Up OrElse e.KeyCode = System.Windows.Forms.Keys.Down) AndAlso (mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE OrElse mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_NSE_VALUE) AndAlso mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_COMMODITIES_VALUE Then
                     'Bug 18987-Changing Code
                     If CDbl(txt.Text.Trim) <> 0 Then
-                        If e.KeyCode = Keys.Down Then
-                            ' This snaps the current price to the tick grid at two places, as
-                            ' for Up.
-                            txt.Text = Math.Round(Math.Round(CDbl(txt.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize, 2)
-                        Else
-                            ' This snaps the price to the tick grid at two places; with tick 0.05,
-                            ' 101.07 gives 101.05.
-                            txt.Text = Math.Round(Math.Round(CDbl(txt.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize, 2)
-                        End If
+                        ' Up and Down alike snap the price to the tick grid at two places; with tick
+                        ' 0.05, 101.07 gives 101.05.
+                        txt.Text = Math.Round(Math.Round(CDbl(txt.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize, 2)
                         If txt.Text.IndexOf(".") > 0 Then
                             If txt.Text.Trim.Split(CType(".", Char))(1).Length = 1 Then
                                 If mobjOrderEntry.ContractInfo.DecimalLocator = 2 Then

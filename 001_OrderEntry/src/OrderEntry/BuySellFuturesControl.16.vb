@@ -266,11 +266,7 @@ Namespace OrderEntry
 
                     ElseIf ((e.KeyCode = Keys.Up) OrElse (e.KeyCode = Keys.Down)) AndAlso ((mobjBusinessLogic.EMS.GetExchangeId(Me.mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE) OrElse (mobjBusinessLogic.EMS.GetExchangeId(Me.mobjOrderEntry.Exchange) = Constants.General.EX_NSE_VALUE)) AndAlso mobjBusinessLogic.EMS.GetMarketId(Me.mobjOrderEntry.Market) = Constants.General.MKT_COMMODITIES_VALUE Then
                         If CDbl(txtPriceTextBox.Text.Trim) <> CDbl(0) Then
-                            If e.KeyCode = Keys.Down Then
-                                txtPriceTextBox.Text = Math.Round(CDbl(Math.Round(CDbl(txtPriceTextBox.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize), 2)
-                            Else
-                                txtPriceTextBox.Text = Math.Round(CDbl(Math.Round(CDbl(txtPriceTextBox.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize), 2)
-                            End If
+                            txtPriceTextBox.Text = Math.Round(CDbl(Math.Round(CDbl(txtPriceTextBox.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize), 2)
                             If txtPriceTextBox.Text.IndexOf(".") > 0 Then
                                 If txtPriceTextBox.Text.Trim.Split(CChar("."))(1).Length = 1 Then
                                     If Me.mobjOrderEntry.ContractInfo.DecimalLocator = 2 Then

@@ -349,10 +349,10 @@ namespace ZALVITROCurrencyDirectController
             {
                 Byte[] objBytes = mobjUDPClient.EndReceive(pobjIAsyncResult, ref mobjUDPIPEndPoint);
 
-            // Datagrams are decoded on the receive callback thread, not through the queue. The
-            // next BeginReceive is posted only after ProcessMessage returns, so decoding time
-            // delays the next read. ProcessMessage catches its own errors, so the re-arm is
-            // reached.
+                // Datagrams are decoded on the receive callback thread, not through the queue. The
+                // next BeginReceive is posted only after ProcessMessage returns, so decoding time
+                // delays the next read. ProcessMessage catches its own errors, so the re-arm is
+                // reached.
                 ProcessMessage(objBytes);
             }
             catch (ObjectDisposedException)
