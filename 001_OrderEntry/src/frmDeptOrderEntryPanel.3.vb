@@ -15,7 +15,7 @@ Partial Public Class frmDeptOrderEntryPanel
             If Not String.IsNullOrWhiteSpace(txtPrice.Text) Then
                 ' With no volume, accrued interest, value and consideration keep their previous
                 ' text. The yield below is still worked out from the price.
-                If Not String.IsNullOrWhiteSpace(txtVolume.Text) Then 'Issue 794
+                If Not String.IsNullOrWhiteSpace(txtVolume.Text) AndAlso Not mobjDeptOrderEntry.DeptContract Is Nothing Then 'Issue 794
                     'Task#1522 UI Changes casting conversion error
                     'Calculate Accrued Interest
                     'PP-203 ACI Calculation Error 
@@ -104,9 +104,9 @@ Partial Public Class frmDeptOrderEntryPanel
                                     ' 1000, accrued interest of 20 and a face value of 1000 give
                                     ' 102. An Institutional price is already per 100, so only the
                                     ' accrued interest is scaled.
-                                    decPrice = ((CDec(txtPrice.Text) + CDec(txtAccruedInterest.Text)) * 100) / mobjDeptOrderEntry.DeptContract.FaceValue
+                                    decPrice = ((CDec(txtPrice.Text) + CDec(mobjDeptOrderEntry.DeptContract.Accrued_Interest)) * 100) / mobjDeptOrderEntry.DeptContract.FaceValue
                                 ElseIf mobjDeptOrderEntry.DeptContract.Segment = "I" Then
-                                    decPrice = CDec(txtPrice.Text) + ((CDec(txtAccruedInterest.Text) * 100) / mobjDeptOrderEntry.DeptContract.FaceValue)
+                                    decPrice = CDec(txtPrice.Text) + ((CDec(mobjDeptOrderEntry.DeptContract.Accrued_Interest) * 100) / mobjDeptOrderEntry.DeptContract.FaceValue)
                                 End If
                                 'Issue 1127 - based on formula used in Excel
                                 txtYield.Text = (((decPrincipal - decPrice) * 365) * 100) / (decPrice * intDays)
