@@ -74,7 +74,9 @@ Public Class frmDownloadClientMaster
     ''' Always closes the form, including after an error message.
     ''' </summary>
     Private Sub gobjScriptMasterBW_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        MyMessage.Show(mintCount & " Users Successfully Downloaded", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
+        If e.Result Is Nothing Then
+            MyMessage.Show(mintCount & " Users Successfully Downloaded", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
+        End If
         btnFetch.Enabled = True
         Me.Close()
     End Sub
@@ -101,8 +103,8 @@ Public Class frmDownloadClientMaster
 
             ' A leading "0" marks success. The user count runs from index 4 up to the first "~".
             ' For example, with the first "~" at index 7, Substring(4, 3) is read. Rows are split
-            ' by "~" and fields by "|". An empty reply throws here, the outer Catch shows nothing,
-            ' and the completion message reports 0 users.
+            ' by "~" and fields by "|". An empty reply throws here, and the outer Catch shows the
+            ' error.
             If lstrFileData.Substring(0, 1) = "0" Then
                 Dim lintCount As Integer = CInt(lstrFileData.Substring(4, lstrFileData.IndexOf("~") - 4))
                 lstrFileData = lstrFileData.Substring(lstrFileData.IndexOf("~") + 1)
@@ -138,19 +140,20 @@ Public Class frmDownloadClientMaster
 
                 Try
                     ' Schema.ini must sit beside Users.txt in the user's folder under the startup
-                    ' path. If the folder is missing, the inner Catch swallows the error.
+                    ' path. If the folder is missing, the error passes to the outer Catch.
                     lobjInfoWriter = New StreamWriter(Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\Schema.ini")
                     lobjInfoWriter.WriteLine(mobjSchema.ToString())
                     lobjInfoWriter.Close()
 
                     lobjWriter = New StreamWriter(Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\Users.txt")
-                    lobjWriter.Write(lstrFileData.ToUpper)
+                    lobjWriter.Write(lastrData(0).ToUpper)
                     lobjWriter.Close()
                     InitializeAdminJunior()
                     ' Set only after both files are written and InitializeAdminJunior returns, so
-                    ' any failure reports 0 users.
+                    ' any failure leaves the count at 0.
                     mintCount = lintCount
                 Catch ex As Exception
+                    Throw
                 Finally
                     If (lobjWriter IsNot Nothing) Then
                         lobjWriter.Close()
@@ -172,7 +175,10 @@ Public Class frmDownloadClientMaster
         Catch ex As Exception
             If ex.Message.Contains("Exception of type 'System.OutOfMemoryException' was thrown.") Then
                 MyMessage.Show("Low disk space", Me.ProductName, Me.Text, CustomDialogIcons.Error)
+            Else
+                MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
             End If
+            e.Result = ex
         End Try
     End Sub
 
