@@ -40,8 +40,8 @@ Public Class frmDownloadDPRelease
             Exit Sub
         End If
         If dtpDateTime.Checked = False Then
-            ' Answering Yes continues with no date, and the server receives an empty DATE value.
-            If MyMessage.Show("Do you want to specify date?", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.No Then Exit Sub
+            ' Answering No continues with no date, and the server receives an empty DATE value.
+            If MyMessage.Show("Do you want to specify date?", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then Exit Sub
         End If
 
         Try
@@ -92,6 +92,12 @@ Public Class frmDownloadDPRelease
                                 strFileName = ""
                             Catch objex
                                 Logger.WriteLog("Error in DownloadDepositTransaction : " + objex.Message)
+                                If Not objSW Is Nothing Then
+                                    Try
+                                        objSW.Close()
+                                    Catch
+                                    End Try
+                                End If
                                 objSW = Nothing
                             End Try
                         End If
