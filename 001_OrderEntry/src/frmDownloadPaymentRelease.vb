@@ -118,6 +118,12 @@ Public Class frmDownloadPaymentRelease
                                 strFileName = ""
                             Catch exp As Exception
                                 Logger.WriteLog("Error in DownloadPaymentRelease : " & exp.Message)
+                                If Not writer Is Nothing Then
+                                    Try
+                                        writer.Close()
+                                    Catch
+                                    End Try
+                                End If
                                 writer = Nothing
                             End Try
                         End If
