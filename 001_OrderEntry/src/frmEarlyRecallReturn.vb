@@ -371,8 +371,8 @@ Public Class frmEarlyRecallReturn
         End If
 
         If Not lobjCurrentScript Is Nothing Then
-            ' Only a non-equity market creates lobjOrderInfo. The assignments after this If need
-            ' it to be set.
+            ' Only a non-equity market creates lobjOrderInfo. On the equity market nothing is
+            ' added to the list.
             If Not pintMarketId = MKT_EQUITY_VALUE Then 'For Derivatives
                 lobjOrderInfo = New OrderEntry.DerivativesOrderInfo()
                 DirectCast(lobjOrderInfo, OrderEntry.DerivativesOrderInfo).ContractInfo = lobjCurrentScript
@@ -389,12 +389,14 @@ Public Class frmEarlyRecallReturn
                 DirectCast(lobjOrderInfo, OrderEntry.DerivativesOrderInfo).OptionType = DirectCast(lobjOrderInfo, OrderEntry.DerivativesOrderInfo).ContractInfo.OptionType
                 DirectCast(lobjOrderInfo, OrderEntry.DerivativesOrderInfo).Token = DirectCast(lobjOrderInfo, OrderEntry.DerivativesOrderInfo).ContractInfo.Id
             End If
-            lobjOrderInfo.LoginId = pstrBackOfficeId
-            lobjOrderInfo.BackOfficeId = pstrBackOfficeId
-            lobjOrderInfo.Exchange = pintExchangeId
-            lobjOrderInfo.Market = pintMarketId
-            lobjOrderInfo.Token = lobjCurrentScript.Id
-            lobjReturnList.Add(lobjOrderInfo)
+            If Not lobjOrderInfo Is Nothing Then
+                lobjOrderInfo.LoginId = pstrBackOfficeId
+                lobjOrderInfo.BackOfficeId = pstrBackOfficeId
+                lobjOrderInfo.Exchange = pintExchangeId
+                lobjOrderInfo.Market = pintMarketId
+                lobjOrderInfo.Token = lobjCurrentScript.Id
+                lobjReturnList.Add(lobjOrderInfo)
+            End If
         Else
             MyMessage.Show("Scrip Not found.", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End If
