@@ -102,7 +102,8 @@ Partial Public Class frmErrorRectification
             marrInput(6) = ctlSellClientBackOffice.SubUserBackOfficeId
             strData = GetDataFromServer("", mArrOutput, marrInput, False, Nothing, False, "")
         Catch ex As Exception
-
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, MyText, CommonDialog.CustomDialogIcons.Exclamation)
+            Exit Sub
         End Try
         objRecordHelper = New RecordHelper(strData)
         ' Field 0 of row 0 is a status. A non-zero status shows field 1 as a warning, and zero
@@ -219,16 +220,16 @@ Partial Public Class frmErrorRectification
             If e.KeyCode = Keys.Down Then
                 ' Quantity steps by whole board lots. With a lot of 10, 25 goes to 35 on Up and 15
                 ' on Down. A quantity of 5 goes to -5 on Down and is reset to one lot.
-                ' Convert.ToInt16 limits the value to -32768..32767. Text that is out of range or
+                ' Convert.ToInt64 limits the value to the 64-bit range. Text that is out of range or
                 ' not numeric throws, and the empty catch leaves it unchanged.
-                If Convert.ToInt16(txtQuantity.Text.Trim) <> lngBoardLotQty Then
-                    txtQuantity.Text = Convert.ToInt16(txtQuantity.Text.Trim) - lngBoardLotQty
+                If Convert.ToInt64(txtQuantity.Text.Trim) <> lngBoardLotQty Then
+                    txtQuantity.Text = Convert.ToInt64(txtQuantity.Text.Trim) - lngBoardLotQty
                 End If
-                If Convert.ToInt16(txtQuantity.Text) < 0 Then
+                If Convert.ToInt64(txtQuantity.Text) < 0 Then
                     txtQuantity.Text = lngBoardLotQty
                 End If
             ElseIf e.KeyCode = Keys.Up Then
-                txtQuantity.Text = Convert.ToInt16(txtQuantity.Text.Trim) + lngBoardLotQty
+                txtQuantity.Text = Convert.ToInt64(txtQuantity.Text.Trim) + lngBoardLotQty
 
             End If
 
