@@ -213,8 +213,14 @@ Public Class frmExchTrdMemLimtMod
             lstrResponse = modMDI.GetDataFromServer("/AddExchangeLimits", mstrLimitNameParam, mstrLimitValueParam, False, Nothing, False, "")
 
             ' A clearing member gets a second request that reuses the same arrays, with group code
-            ' 1 and member type T. Only this second reply is shown to the user.
+            ' 1 and member type T. The second reply is shown unless the first one fails.
             If gstrExchLimitMemType = "C" Then
+                lobjRecHelper = New RecordHelper(lstrResponse)
+                If CInt(lobjRecHelper.getField(0, 0)) > 0 Then
+                    Me.Cursor = Cursors.Default
+                    CommonDialog.MyMessage.Show(lobjRecHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
+                    Exit Sub
+                End If
                 mstrLimitValueParam(SetLimit_Param.TMGRPCODE) = 1
                 mstrLimitValueParam(SetLimit_Param.MEMBER_TYPE) = "T"
 
@@ -230,6 +236,7 @@ Public Class frmExchTrdMemLimtMod
             Me.Cursor = Cursors.Default
             CommonDialog.MyMessage.Show(lobjRecHelper.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         Catch ex As Exception
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         Finally
             btnNewLimit.Enabled = True
         End Try
@@ -279,15 +286,15 @@ Public Class frmExchTrdMemLimtMod
             lblLacs2.Visible = True
             lbllacs3.Visible = True
             lbllacs4.Visible = True
-            ' Only positive values are divided into lakhs; for example, 1234567 becomes 12.34567.
+            ' Only non-zero values are divided into lakhs; for example, 1234567 becomes 12.34567.
             ' Converting back multiplies any non-empty value.
-            If txtTotalLimit.Text.Trim.Length > 0 AndAlso CDbl(txtTotalLimit.Text.Trim) > 0 Then
+            If txtTotalLimit.Text.Trim.Length > 0 AndAlso CDbl(txtTotalLimit.Text.Trim) <> 0 Then
                 txtTotalLimit.Text = CDec(txtTotalLimit.Text.Trim) / 100000
             End If
-            If txtUsedLimit.Text.Trim.Length > 0 AndAlso CDbl(txtUsedLimit.Text.Trim) > 0 Then
+            If txtUsedLimit.Text.Trim.Length > 0 AndAlso CDbl(txtUsedLimit.Text.Trim) <> 0 Then
                 txtUsedLimit.Text = CDec(txtUsedLimit.Text.Trim) / 100000
             End If
-            If txtRemLimt.Text.Trim.Length > 0 AndAlso CDbl(txtRemLimt.Text.Trim) > 0 Then
+            If txtRemLimt.Text.Trim.Length > 0 AndAlso CDbl(txtRemLimt.Text.Trim) <> 0 Then
                 txtRemLimt.Text = CDec(txtRemLimt.Text.Trim) / 100000
             End If
         Else
