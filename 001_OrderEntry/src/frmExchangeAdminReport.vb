@@ -67,6 +67,7 @@ Public Class frmExchangeAdminReport
             End If
 
         Catch ex As Exception
+            Logger.WriteLog("There was some error generating the report URL from frmExchangeAdminReport" + ex.Message)
             Cursor = Cursors.Default
         End Try
     End Sub

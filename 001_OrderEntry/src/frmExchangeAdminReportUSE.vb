@@ -97,6 +97,7 @@ Public Class frmExchangeAdminReportUSE
             End If
 
         Catch ex As Exception
+            Logger.WriteLog("There was some error generating the report URL from frmExchangeAdminReportUSE" + ex.Message)
             Me.Cursor = Cursors.Default
         End Try
     End Sub

@@ -70,6 +70,7 @@ Public Class frmReportBankTransaction
                 mstrReportUrl = mstrReportUrl + "1"
             End If
         Catch ex As Exception
+            Logger.WriteLog("There was some error generating the report URL from frmReportBankTransaction" & ex.Message)
             Me.Cursor = Cursors.Default
         End Try
 

@@ -54,6 +54,7 @@ Public Class frmReportStarMF
                 mstrReportUrl &= gobjUtilityLoginDetails.UserId
             End If
         Catch ex As Exception
+            Infrastructure.Logger.WriteLog("There was some error generating the report URL from frmReportStarMF" & ex.Message)
             Me.Cursor = Cursors.Default
         End Try
     End Sub

@@ -76,8 +76,8 @@ Public Class frmReportsAdmin
          End If
 
       Catch ex As Exception
-         ' Any error stops the build with the address as far as it got. Nothing is logged; only
-         ' the cursor is reset.
+         ' Any error stops the build with the address as far as it got.
+         Logger.WriteLog("There was some error generating the report URL from frmReportsAdmin" & ex.Message)
          Me.Cursor = Cursors.Default
       End Try
    End Sub

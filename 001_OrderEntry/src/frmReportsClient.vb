@@ -82,6 +82,7 @@ Public Class frmReportsClient
                 mstrReportUrl &= gobjUtilityLoginDetails.UserId
             End If
         Catch ex As Exception
+            Infrastructure.Logger.WriteLog("There was some error generating the report URL from frmReportsClient" & ex.Message)
             Me.Cursor = Cursors.Default
         End Try
     End Sub
