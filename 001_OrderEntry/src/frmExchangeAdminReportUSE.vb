@@ -188,12 +188,17 @@ Public Class frmExchangeAdminReportUSE
             End If
             Return False
         Catch ex As Exception
-
+            MyMessage.Show(ex.Message, gstrMyTitle, Text, CustomDialogIcons.Information)
+            btnFind.Enabled = True
         End Try
         Return False
     End Function
 
     Private Sub RefreshForm(ByVal pstrResult As String)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New ResponseReturned(AddressOf RefreshForm), pstrResult)
+            Exit Sub
+        End If
         Try
 
             ' This is a shared Form setting, so it turns off cross-thread checks for every form,
@@ -227,7 +232,7 @@ Public Class frmExchangeAdminReportUSE
             End If
 
         Catch ex As Exception
-
+            MyMessage.Show(ex.Message, gstrMyTitle, Text, CustomDialogIcons.Information)
         End Try
 
         ' Kept outside the Try so the button comes back even when parsing the response throws.
@@ -309,7 +314,7 @@ Public Class frmExchangeAdminReportUSE
             End If
         Else
             lColIndex = CType(ctlInheritedListNetPosition.GetColumnIndex("PositionId"), Short)
-            If ctlInheritedListOrder.CheckBoxes Then
+            If ctlInheritedListNetPosition.CheckBoxes Then
                 iCount = ctlInheritedListNetPosition.CheckedItems.Count
                 llstchks = ctlInheritedListNetPosition.CheckedItems
             Else
