@@ -32,7 +32,7 @@ Public Class frmExchangeErrorMessages
                 Case 3
                     lstrText = "3"
                 Case 4
-                    lstrText = "3"
+                    lstrText = "4"
             End Select
 
             ' The caption shows the chosen error number. Values outside 1-4 leave it empty.
