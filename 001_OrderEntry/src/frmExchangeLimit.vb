@@ -220,7 +220,13 @@ Public Class frmExchangeLimit
             mstrLimitNameParam(4) = "CMELMMARGINFLAG"
             ' Going through CDbl normalises the text, so "0012.50" is sent as "12.5".
             If txtLimit.Text.Trim.Length > 0 Then
-                mstrLimitValueParam(0) = CStr(CDbl(txtLimit.Text.Trim))
+                Try
+                    mstrLimitValueParam(0) = CStr(CDbl(txtLimit.Text.Trim))
+                Catch exLimit As Exception
+                    MyMessage.Show("Enter valid Limit value", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
+                    txtLimit.Select()
+                    Exit Sub
+                End Try
             End If
 
             If pblnCMGroupLimitPressed Then
