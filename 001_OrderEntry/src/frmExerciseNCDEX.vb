@@ -200,8 +200,8 @@ Partial Public Class frmExerciseNCDEX
     Private Sub FillExerciseType()
 
         Me.cboEXExerciseType.Items.Clear()
-        Me.cboEXExerciseType.Items.Add("Do")
-        Me.cboEXExerciseType.Items.Add("Don't")
+        Me.cboEXExerciseType.Items.Add(Constants.General.EXERCISE_TYPE_DO)
+        Me.cboEXExerciseType.Items.Add(Constants.General.EXERCISE_TYPE_DONT)
 
     End Sub
 
@@ -248,7 +248,9 @@ Partial Public Class frmExerciseNCDEX
         If mlngToken > 0 Then
             objContract = modMDI.gobjUtilityScript.GetScript(CType(Constants.General.EX_NCDEX_VALUE, Integer), mlngToken, CType(Constants.General.MKT_COMMODITIES_VALUE, Integer))
 
-            Me.cboEXExerciseType.SelectedIndex = 0
+            If mblnModify = False Then
+                Me.cboEXExerciseType.SelectedIndex = 0
+            End If
 
             Me.mstrParameterNames(CInt(EXERCISE.EXToken)) = Constants.ExerciseBean.f_Token
             Me.mstrParameterNames(CInt(EXERCISE.EXNSEToken)) = Constants.ExerciseBean.f_NseToken

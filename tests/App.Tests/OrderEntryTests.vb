@@ -742,7 +742,8 @@ Public Class OrderEntryTests
 
     ''' <summary>
     ''' The NCDEX delivery screen opened on a future lists its symbol's warehouses and sends the
-    ''' delivery (flag 3) of one lot at the warehouse chosen.
+    ''' delivery (flag 3) of one lot at the warehouse chosen; opened for edit, it shows the stored
+    ''' exercise type.
     ''' </summary>
     <Fact>
     Public Sub TheNCDEXDeliveryScreenSendsTheFuturesDeliveryAtTheWarehouseChosen()
@@ -763,6 +764,14 @@ Public Class OrderEntryTests
                     For Each lstrField As String In {"EXNSEToken=410001&", "EXFlag=3&", "EXQuantity=10&", "EXWarehouse=INDORE&"}
                         Assert.Contains(lstrField, lobjRequests(1) & "&")
                     Next
+                    ' An exercise opened for edit, as its list opens it, shows the exercise type stored with it.
+                    Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1|5~WHID|WHSeries|WHSymbol|WHLocationName|WHDeleteFlag~~~~1|FUTCOM|SOYBEAN|INDORE|N"), lobjForm As New frmExerciseNCDEX
+                        lobjForm.Modify = True
+                        lobjForm.RecordHelper = New RecordSplitter.RecordHelper("0|~~EXID|EXFlag|EXExerciseType|EXQuantity~7|1|2|10")
+                        lobjForm.Token = 410001
+                        lobjForm.Show()
+                        Assert.Equal(Constants.General.EXERCISE_TYPE_DONT, Find(Of Windows.Forms.ComboBox)(lobjForm, "cboEXExerciseType").Text)
+                    End Using
                 End Using
             Finally
                 modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
