@@ -1017,7 +1017,7 @@ Public Class frmInstitutionalClients
                             ' then polls every 5 ms until it has run. The list is therefore empty
                             ' before the status strip and focus are reset below.
                             Do While Not (result.IsCompleted)
-                                Thread.Sleep(5)
+                                Monitor.Wait(Me, 5)
                             Loop
                             EndInvoke(result)
                         End If
@@ -1030,7 +1030,7 @@ Public Class frmInstitutionalClients
                             objRefresh = CType(deleDel, SetDelegatedMessage)
                             result = ctlInheritedList.BeginInvoke(objRefresh, New Object() {lclsHelp})
                             Do While Not (result.IsCompleted)
-                                Thread.Sleep(5)
+                                Monitor.Wait(Me, 5)
                             Loop
                             ctlInheritedList.EndInvoke(result)
                         End If
@@ -1051,7 +1051,7 @@ Public Class frmInstitutionalClients
                         objRefresh = CType(deleDel, SetDelegatedMessage)
                         result = BeginInvoke(objRefresh, New Object() {lclsHelp})
                         Do While Not (result.IsCompleted)
-                            Thread.Sleep(5)
+                            Monitor.Wait(Me, 5)
                         Loop
                         EndInvoke(result)
                     End If
@@ -1323,7 +1323,7 @@ Public Class frmInstitutionalClients
     ''' rows in the new layout.
     ''' </summary>
     Private Sub ctlInheritedList_ColumnResizePositionComplete() Handles ctlInheritedList.ColumnResizePositionComplete
-        If gblnZALROROAll OrElse gblnZALROROSelf Then mobjTradeScreen.ColumnSettingChanged()
+        If (gblnZALROROAll OrElse gblnZALROROSelf) AndAlso Not mobjTradeScreen Is Nothing Then mobjTradeScreen.ColumnSettingChanged()
         FindTrades(True, True, "", "", "", "", "", Nothing)
     End Sub
 
@@ -1340,6 +1340,7 @@ Public Class frmInstitutionalClients
 
                 gfrmSwitchPopupWinColl.Remove(Me)
             End If
+            RemoveHandler gfrmMDIMain.RefreshTradeBookAfterPartialDownload, AddressOf HandleTradeBookRefreshAfterPartialDownload
             mblnDockpnlstate = False
         Catch ex As Exception
 
@@ -2099,8 +2100,8 @@ Public Class frmInstitutionalClients
         lstrParams(3) = "MEMBERTYPE"
         lstrParams(4) = "PERMISSION"
         lstrValues(0) = gobjUtilityEMS.GetExchangeId(ctlSearchControl.selectedExchange)
-        lstrValues(1) = gobjUtilityEMS.GetExchangeId(ctlSearchControl.selectedMarket)
-        lstrValues(2) = gobjUtilityEMS.GetExchangeId(ctlSearchControl.SelectedAccount)
+        lstrValues(1) = gobjUtilityEMS.GetMarketId(ctlSearchControl.selectedMarket)
+        lstrValues(2) = ctlSearchControl.SelectedAccount
         lstrValues(3) = gstrExchLimitMemType
         If CType(cboPermission.Text.Trim, String) = "Pending Approval" Then
             lstrValues(4) = "P"
@@ -2138,13 +2139,22 @@ Public Class frmInstitutionalClients
                                     ' Empty content is not written, even when the user picked a
                                     ' path.
                                     If Not dwnStr Is Nothing AndAlso dwnStr.Trim <> "" Then
-                                        streamwriter = New System.IO.StreamWriter(SaveDownLoadTrade.FileName)
-                                        streamwriter.WriteLine(dwnStr)
-                                        streamwriter.Flush()
-                                        streamwriter.Close()
-                                        streamwriter = Nothing
-                                        succeedTosave = True
-                                        FileDownloadList = FileDownloadList & SaveDownLoadTrade.FileName & vbCrLf
+                                        Try
+                                            streamwriter = New System.IO.StreamWriter(SaveDownLoadTrade.FileName)
+                                            streamwriter.WriteLine(dwnStr)
+                                            streamwriter.Flush()
+                                            streamwriter.Close()
+                                            streamwriter = Nothing
+                                            succeedTosave = True
+                                            FileDownloadList = FileDownloadList & SaveDownLoadTrade.FileName & vbCrLf
+                                        Catch ex As Exception
+                                            Logger.WriteLog("btnDownloadTrades_Click Exception = " & ex.Message)
+                                            Try
+                                                If Not streamwriter Is Nothing Then streamwriter.Close()
+                                            Catch
+                                            End Try
+                                            streamwriter = Nothing
+                                        End Try
                                     End If
                                 End If
                             End If
