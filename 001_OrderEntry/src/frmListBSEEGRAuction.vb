@@ -85,17 +85,20 @@ Public Class frmListBSEEGRAuction
             Return True
         Catch ex As Exception
             WriteLog("frmListAuction GetDataByCallingServlet Exception" & ex.Message)
+            Me.Cursor = Cursors.Default
+            EnabledDisableButton(True)
             Return False
         End Try
     End Function
     Private Sub RefreshForm(ByVal pstrResult As String)
-        ' This is a shared property, so it turns off cross-thread checks for every control, not
-        ' just this form.
-        System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
+        ' The response arrives on a worker thread, so it is passed to the UI thread first.
+        If Me.InvokeRequired Then
+            If Not Me.IsDisposed Then Me.BeginInvoke(New HTTPHelper.ResponseReturned(AddressOf RefreshForm), pstrResult)
+            Return
+        End If
         SyncLock Me
             Try
                 Me.Cursor = Cursors.WaitCursor
-                CheckForIllegalCrossThreadCalls = False
                 ctlInheritedList.Clear()
                 Dim grdobj As New RecordSplitter.RecordHelper(pstrResult)
                 ' Field 0 of record 0 is a status code. A value above zero means failure, and
@@ -186,8 +189,9 @@ Public Class frmListBSEEGRAuction
     End Sub
 
     Private Sub cboExchanges_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboExchanges.SelectedIndexChanged
-        mstrExchangeId = gobjUtilityEMS.GetExchangeId(cboExchanges.SelectedText)
+        mstrExchangeId = gobjUtilityEMS.GetExchangeId(cboExchanges.GetItemText(cboExchanges.SelectedItem))
         SetListViewScreenId()
+        btnAuctionMBP.Visible = (gobjUtilityEMS.GetExchangeString(mstrExchangeId) = EX_ZALVITRO)
     End Sub
 
     Public Overrides Function ToString() As String
@@ -249,7 +253,7 @@ Public Class frmListBSEEGRAuction
     Private Sub ctlInheritedList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlInheritedList.SelectedIndexChanged
         Try
 
-            If Not ctlInheritedList.SelectedItems Is Nothing Then
+            If ctlInheritedList.SelectedItems.Count > 0 Then
                 If Not ctlInheritedList.SelectedItems(0).SubItems(ctlInheritedList.GetColumnIndex("Symbol")).Text = "" AndAlso _
                                 Not ctlInheritedList.SelectedItems(0).SubItems(ctlInheritedList.GetColumnIndex("Ser")).Text = "" Then
                     gstrCMSymbol = ctlInheritedList.SelectedItems(0).SubItems(ctlInheritedList.GetColumnIndex("Symbol")).Text.ToString
@@ -266,6 +270,8 @@ Public Class frmListBSEEGRAuction
                 Else
                     gstrCMSymbol = "" : gstrCMSeries = ""
                 End If
+            Else
+                gstrCMSymbol = "" : gstrCMSeries = ""
             End If
 
 
