@@ -23,7 +23,7 @@ Partial Public Class frmListBankTransactions
     ''' Applies one exchange message to the order book list. With no trade helper, pstrMessage is
     ''' parsed as an order message whose record 5 is the order line. With a helper, its record 0 is
     ''' a trade confirmation, stop notification or price confirmation for order pstrOrdNum.
-    ''' Exceptions are caught and discarded, so a message that fails part way keeps whatever changes
+    ''' Exceptions are caught, so a message that fails part way keeps whatever changes
     ''' were already made.
     ''' </summary>
     Private Sub UpdateReqOrdEntry(ByVal pstrMessage As String, ByVal pstrOrdNum As String, Optional ByVal pstrOrdTrnsCd As String = "", Optional ByVal pobjTradeRecordHelper As RecordSplitter.RecordHelper = Nothing)
@@ -247,6 +247,8 @@ Partial Public Class frmListBankTransactions
                                         End If
                                     End If
                                 Catch ex As Exception
+                                    Logger.WriteLog("Error in UpdateReqOrdEntry while applying an order message." & ex.Message)
+                                    Logger.WriteLog("Error in UpdateReqOrdEntry while applying an order message." & ex.StackTrace)
                                 End Try
                             End If
                         End If
@@ -271,11 +273,11 @@ Partial Public Class frmListBankTransactions
                         If Me.mobjEarlyTrades.ContainsKey(strEarlyTradeKey.ToString()) Then
                             Logger.WriteLog("Resolving Order with PreExisting Early Trade. " & strEarlyTradeKey.ToString())
                             ' Replays the cached trade now that the order row exists. The key is
-                            ' still in the cache during this call, so if the row is still not
-                            ' matched the trade is not cached again, and the Remove below then
-                            ' drops it.
-                            UpdateReqOrdEntry("", pstrOrdNum, "", mobjEarlyTrades(strEarlyTradeKey.ToString()))
+                            ' removed first, so if the row is still not matched the trade is
+                            ' cached again.
+                            Dim objEarlyTrade As RecordSplitter.RecordHelper = mobjEarlyTrades(strEarlyTradeKey.ToString())
                             Me.mobjEarlyTrades.Remove(strEarlyTradeKey.ToString())
+                            UpdateReqOrdEntry("", pstrOrdNum, "", objEarlyTrade)
                         End If
                     End If
                 Else
@@ -348,13 +350,11 @@ Partial Public Class frmListBankTransactions
                                                         If strMQty > 0 Then mlngTotalPendingQty = CType(strMQty, Long) Else mlngTotalPendingQty = 0
                                                     End If
                                                     If ((strOrderValue.Trim.Length > 0 AndAlso IsNumeric(strOrderValue)) AndAlso (strTradeValue.Trim.Length > 0 AndAlso IsNumeric(strTradeValue))) Then
-                                                        ' Values pass through Integer, so fractions are
-                                                        ' rounded before subtracting: 1000.6 less 300.2
-                                                        ' becomes 1001 - 300 = 701.
-                                                        strOrderValue = CType(strOrderValue, Integer) - CType(strTradeValue, Integer)
-                                                        ' A negative remainder sets the total to the trade
-                                                        ' value, and a zero remainder sets it to 0.
-                                                        If strOrderValue > 0 Then mdmlTotalOrderValue = CType(strOrderValue, Decimal) Else If strOrderValue < 0 Then mdmlTotalOrderValue = CType(strTradeValue, Decimal) Else mdmlTotalOrderValue = 0
+                                                        ' Values pass through Decimal, so fractions are
+                                                        ' kept: 1000.6 less 300.2 becomes 700.4.
+                                                        strOrderValue = CType(strOrderValue, Decimal) - CType(strTradeValue, Decimal)
+                                                        ' A remainder of zero or less sets the total to 0.
+                                                        If strOrderValue > 0 Then mdmlTotalOrderValue = CType(strOrderValue, Decimal) Else mdmlTotalOrderValue = 0
                                                     End If
                                                     ctlInheritedList.RefreshRow(intCurrentIndex)
                                                 Catch ex As Exception
@@ -385,7 +385,7 @@ Partial Public Class frmListBankTransactions
                                                         If strTQty > 0 Then mlngTotalQty = CType(strTQty, Long) Else mlngTotalQty = 0
                                                     End If
                                                     If ((strOrderValue.Trim.Length > 0 AndAlso IsNumeric(strOrderValue)) AndAlso (strTradeValue.Trim.Length > 0 AndAlso IsNumeric(strTradeValue))) Then
-                                                        strOrderValue = CType(strOrderValue, Integer) - CType(strTradeValue, Integer)
+                                                        strOrderValue = CType(strOrderValue, Decimal) - CType(strTradeValue, Decimal)
                                                         If strOrderValue > 0 Then mdmlTotalOrderValue = CType(strOrderValue, Decimal) Else mdmlTotalOrderValue = 0
                                                     End If
 
@@ -460,6 +460,8 @@ Partial Public Class frmListBankTransactions
                             End If
                         End If
                     Catch ex As Exception
+                        Logger.WriteLog("Error in UpdateReqOrdEntry while applying a trade message." & ex.Message)
+                        Logger.WriteLog("Error in UpdateReqOrdEntry while applying a trade message." & ex.StackTrace)
                     End Try
                 End If
             End SyncLock
