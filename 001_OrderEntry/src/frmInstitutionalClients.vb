@@ -948,7 +948,8 @@ Public Class frmInstitutionalClients
     Private Sub GetTradesDbConnection(ByRef pobjDatabaseConn As SqlClient.SqlConnection, ByVal pintScreenId As Integer)
 
         If gobjTransactionConn Is Nothing OrElse gobjTransactionConn.State <> ConnectionState.Open Then
-            If Not gobjTransactionConn Is Nothing Then gobjTransactionConn = Nothing
+            If Not gobjTransactionConn Is Nothing Then gobjTransactionConn.Dispose()
+            gobjTransactionConn = Nothing
             ZALRORO.Trade.OpenTable(gobjTransactionConn, gobjUtilityLoginDetails.UserId, False)
         End If
 

@@ -522,6 +522,7 @@ Partial Public Class frmListBankTransactions
     Private Sub GetOrdersDbConnection(ByRef pobjDatabaseConn As SqlConnection, ByVal pintScreenId As Integer)
         If gobjOrdTransactionConn Is Nothing OrElse gobjOrdTransactionConn.State <> ConnectionState.Open Then
             If gobjOrdTransactionConn IsNot Nothing Then
+                gobjOrdTransactionConn.Dispose()
                 gobjOrdTransactionConn = Nothing
             End If
             LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjOrdTransactionConn, gobjUtilityLoginDetails.UserId, General.DATABASE_TRANSACTION, Application.StartupPath, "")
@@ -532,6 +533,7 @@ Partial Public Class frmListBankTransactions
     Private Sub GetTradesDbConnection(ByRef pobjDatabaseConn As SqlConnection, ByVal pintScreenId As Integer)
         If gobjTrdTransactionConn Is Nothing OrElse gobjTrdTransactionConn.State <> ConnectionState.Open Then
             If gobjTrdTransactionConn IsNot Nothing Then
+                gobjTrdTransactionConn.Dispose()
                 gobjTrdTransactionConn = Nothing
             End If
             LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjTrdTransactionConn, gobjUtilityLoginDetails.UserId, General.DATABASE_TRANSACTION, Application.StartupPath, "")
@@ -630,6 +632,7 @@ Partial Public Class frmListBankTransactions
 
 
                     If objRecordHelper.getField(0, 0).ToString.Contains("<head><title>Error Page </title></head>") Then
+                        EnabledDisable(True)
                         Exit Sub
                     End If
 
@@ -655,6 +658,10 @@ Partial Public Class frmListBankTransactions
                                 mdmlTotalOrderValue = IIf(objExtraInfo.getFieldByName(5, "Value", 1) <> "", objExtraInfo.getFieldByName(5, "Value", 1), 0)
 
                             Catch ex As Exception
+                                mlngTotalQty = 0
+                                mlngTotalPendingQty = 0
+                                mdmlTotalOrderValue = 0
+                                WriteLog("frmListBankTransactions RefreshForm totals Exception " & ex.Message)
                             End Try
 
 

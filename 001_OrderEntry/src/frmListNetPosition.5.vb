@@ -205,6 +205,7 @@ Partial Public Class frmListNetPosition
     Private Sub GetMarginPositionDbConnection(ByRef pobjDatabaseConn As SqlClient.SqlConnection, ByVal pintScreenId As Integer)
         If Not gobjNetTransactionConn.State = ConnectionState.Open Then
             If gobjNetTransactionConn IsNot Nothing Then
+                gobjNetTransactionConn.Dispose()
                 gobjNetTransactionConn = Nothing
             End If
             ZALRORO.MarginPosition.OpenTable(gobjNetTransactionConn, gobjUtilityLoginDetails.UserId)

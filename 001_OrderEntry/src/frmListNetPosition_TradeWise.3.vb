@@ -401,6 +401,7 @@ Partial Public Class frmListNetPosition_TradeWise
         ' before it is handed to the caller.
         If gobjNetTransactionConn.State <> System.Data.ConnectionState.Open Then
             If Not gobjNetTransactionConn Is Nothing Then
+                gobjNetTransactionConn.Dispose()
                 gobjNetTransactionConn = Nothing
             End If
             ZALRORO.MarginPosition.OpenTable(gobjNetTransactionConn, gobjUtilityLoginDetails.UserId, False)

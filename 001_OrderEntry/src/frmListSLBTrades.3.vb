@@ -591,6 +591,7 @@ Partial Public Class frmListSLBTrades
         ' ZALRORO.Trade.OpenTable opens it again for the logged-in user.
         If (gobjTransactionConn Is Nothing OrElse gobjTransactionConn.State <> ConnectionState.Open) Then
             If Not (gobjTransactionConn Is Nothing) Then
+                gobjTransactionConn.Dispose()
                 gobjTransactionConn = Nothing
             End If
             ZALRORO.Trade.OpenTable(gobjTransactionConn, gobjUtilityLoginDetails.UserId, False)

@@ -275,7 +275,8 @@ Partial Public Class frmListTrades
         ' A missing or not-open shared connection is replaced by a freshly opened one. The caller
         ' receives the same object held in gobjTransactionConn.
         If (gobjTransactionConn Is Nothing OrElse gobjTransactionConn.State <> ConnectionState.Open) Then
-            If Not gobjTransactionConn Is Nothing Then gobjTransactionConn = Nothing
+            If Not gobjTransactionConn Is Nothing Then gobjTransactionConn.Dispose()
+            gobjTransactionConn = Nothing
             lblnResult = Trade.OpenTable(gobjTransactionConn, gobjUtilityLoginDetails.UserId)
         End If
         pobjDatabaseConn = gobjTransactionConn

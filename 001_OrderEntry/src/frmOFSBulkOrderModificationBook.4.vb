@@ -497,6 +497,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
     Private Sub GetOrdersDbConnection(ByRef pobjDatabaseConn As SqlClient.SqlConnection, ByVal pintScreenId As Integer)
         If gobjOrdTransactionConn Is Nothing OrElse gobjOrdTransactionConn.State <> ConnectionState.Open Then
             If Not gobjOrdTransactionConn Is Nothing Then
+                gobjOrdTransactionConn.Dispose()
                 gobjOrdTransactionConn = Nothing
             End If
             LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjOrdTransactionConn, gobjUtilityLoginDetails.UserId, General.DATABASE_TRANSACTION, Application.StartupPath, "")
@@ -511,6 +512,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
     Private Sub GetTradesDbConnection(ByRef pobjDatabaseConn As SqlClient.SqlConnection, ByVal pintScreenId As Integer)
         If gobjTrdTransactionConn Is Nothing OrElse gobjTrdTransactionConn.State <> ConnectionState.Open Then
             If Not gobjTrdTransactionConn Is Nothing Then
+                gobjTrdTransactionConn.Dispose()
                 gobjTrdTransactionConn = Nothing
             End If
             LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjTrdTransactionConn, gobjUtilityLoginDetails.UserId, General.DATABASE_TRANSACTION, Application.StartupPath, "")

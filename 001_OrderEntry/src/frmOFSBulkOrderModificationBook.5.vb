@@ -55,9 +55,9 @@ Partial Public Class frmOFSBulkOrderModificationBook
                             objCurrentOrdList = New RecordHelper(pstrResult)
                         End If
                         ' An HTML error page ends the refresh with no message. Exit Sub releases
-                        ' the lock but skips the block below, so EnabledDisable(True) is not
-                        ' called.
+                        ' the lock but skips the block below, so the controls are enabled first.
                         If objCurrentOrdList.getField(0, 0).ToString().Contains("<head><title>Error Page </title></head>") Then
+                            EnabledDisable(True)
                             Exit Sub
                         End If
                         ' A positive code in field (0,0) means an error whose text is in field
@@ -68,7 +68,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                         Else
                             objCurrentOrdList.setField(0, 4, -1)
                             ' Totals are parsed only when the reply has more than five records. A
-                            ' parse failure is swallowed and the previous totals stay.
+                            ' parse failure is logged and the totals are zeroed.
                             If objCurrentOrdList.records.Length > 5 Then
                                 Try
                                     ' The text from the last "~" onward is the totals row. It
@@ -85,6 +85,10 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                     mlngTotalPendingQty = CLng(IIf(objDetailsRecord.getFieldByName(5, "Pending Qty", 1) <> "", objDetailsRecord.getFieldByName(5, "Pending Qty", 1), 0))
                                     mdmlTotalOrderValue = CDec(IIf(objDetailsRecord.getFieldByName(5, "Value", 1) <> "", objDetailsRecord.getFieldByName(5, "Value", 1), 0))
                                 Catch ex As Exception
+                                    mlngTotalQty = 0
+                                    mlngTotalPendingQty = 0
+                                    mdmlTotalOrderValue = 0
+                                    Logger.WriteLog("frmOFSBulkOrderModificationBook RefreshForm totals Exception " & ex.Message)
                                 End Try
                             End If
                             mobjEarlyTrades.Clear()

@@ -613,6 +613,7 @@ Partial Public Class frmOrdTrdSummary
     Private Sub GetOrdersDbConnection(ByRef pobjDatabaseConn As SqlClient.SqlConnection, ByVal pintScreenId As Integer)
         If gobjOrdTransactionConn Is Nothing OrElse gobjOrdTransactionConn.State <> ConnectionState.Open Then
             If Not gobjOrdTransactionConn Is Nothing Then
+                gobjOrdTransactionConn.Dispose()
                 gobjOrdTransactionConn = Nothing
             End If
             Utilities.LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjOrdTransactionConn, gobjUtilityLoginDetails.UserId, General.DATABASE_TRANSACTION, Application.StartupPath, "")

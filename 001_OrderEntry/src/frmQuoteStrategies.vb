@@ -595,6 +595,7 @@ Partial Public Class frmQuoteStrategies
     Private Sub GetQuoteEntryDbConnection(ByRef pobjDatabaseConn As System.Data.SqlClient.SqlConnection, ByVal pintScreenId As Integer)
         If gobjQuoteEntryConn Is Nothing OrElse gobjQuoteEntryConn.State <> System.Data.ConnectionState.Open Then
             If gobjQuoteEntryConn IsNot Nothing Then
+                gobjQuoteEntryConn.Dispose()
                 gobjQuoteEntryConn = Nothing
             End If
 
