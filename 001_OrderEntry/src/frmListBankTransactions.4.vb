@@ -231,8 +231,8 @@ Partial Public Class frmListBankTransactions
 
                     strCancelOrder.Append(mstrValue08)
                     strCancelOrder.Append(mstrValue925)
-                    Dim strRemarks As String = SelectedRemarksNodes(False)
-                    strCancelOrder.Append(IIf(ctlInheritedList.GetItemAt(j, shOrderRefNo), "0", strRemarks) & mstrValue2629)
+                    Dim strRemarks As String = ctlInheritedList.GetItemAt(j, shOrderRefNo)
+                    strCancelOrder.Append(IIf(String.IsNullOrEmpty(strRemarks), "0", strRemarks) & mstrValue2629)
                     strCancelOrder.Append(mstrValue3045)
                     strCancelOrder.Append(gobjUtilityLoginDetails.UserId & "|")
                     strCancelOrder.Append(mstrValue4760)
@@ -548,7 +548,7 @@ Partial Public Class frmListBankTransactions
                     strServerResponse = GetDataFromServer("ApproveNego", strForServerResponse, sarValues, False, Nothing, False, "")
 
                     If strServerResponse.StartsWith("0") Then
-                        ctlInheritedList.SetModifiedValueToRecord("Approved", intIndex(0), shApprovedIndex, False, True)
+                        ctlInheritedList.SetModifiedValueToRecord("Rejected", intIndex(0), shApprovedIndex, False, True)
                         ctlInheritedList.RefreshRow(intIndex(0))
                     Else
                         MessageBox_Show(Me, strServerResponse, gstrMyTitle, "Negotiating Orders", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -616,7 +616,7 @@ Partial Public Class frmListBankTransactions
                     strServerResponse = GetDataFromServer("ApproveNego", strForServerResponse, sarValues, False, Nothing, False, "")
 
                     If strServerResponse.StartsWith("0") Then
-                        ctlInheritedList.SetModifiedValueToRecord("Approved", intIndex(0), shApprovedIndex, False, True)
+                        ctlInheritedList.SetModifiedValueToRecord("Cancelled", intIndex(0), shApprovedIndex, False, True)
                         ctlInheritedList.RefreshRow(intIndex(0))
                     Else
                         MessageBox_Show(Me, strServerResponse, gstrMyTitle, "Negotiating Orders", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -295,7 +295,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                     Dim lstrResult As String = GetDataFromServer("ApproveNego", lstrRequestflds, lstrRequestvals, False, Nothing, False, "")
 
                     If lstrResult.StartsWith("0") = True Then 'success
-                        ctlInheritedList.SetModifiedValueToRecord("Approved", rowLoc(0), lintApproveRejectIndex, False, True)
+                        ctlInheritedList.SetModifiedValueToRecord("Rejected", rowLoc(0), lintApproveRejectIndex, False, True)
                         ctlInheritedList.RefreshRow(rowLoc(0))
                     Else
                         MessageBox_Show(Me, lstrResult, gstrMyTitle, "Negotiating Orders", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -358,7 +358,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                     Dim lstrResult As String = GetDataFromServer("ApproveNego", lstrRequestflds, lstrRequestvals, False, Nothing, False, "")
 
                     If lstrResult.StartsWith("0") = True Then 'success
-                        ctlInheritedList.SetModifiedValueToRecord("Approved", rowLoc(0), lintApproveRejectIndex, False, True)
+                        ctlInheritedList.SetModifiedValueToRecord("Cancelled", rowLoc(0), lintApproveRejectIndex, False, True)
                         ctlInheritedList.RefreshRow(rowLoc(0))
                     Else
                         MessageBox_Show(Me, lstrResult, gstrMyTitle, "Negotiating Orders", MessageBoxButtons.OK, MessageBoxIcon.Information)
