@@ -160,7 +160,7 @@ Partial Public Class frmListBankTransactions
 
             End If
         Else
-            If Not mstrValueParameters(8) Is Nothing Then
+            If Not String.IsNullOrEmpty(mstrValueParameters(8)) Then
                 If mstrValueParameters(8).Length = 0 Then
                     mstrValueParameters(8) = pstrBackOfficeId
                 End If

@@ -212,7 +212,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
         Else
             'If CP code is already append by the Contract selection every place this block is not required.
             'It is present incorrectly in Save layout seting. Solution - receive user id and pass.
-            If Not mstrValueParameters(8) Is Nothing Then
+            If Not String.IsNullOrEmpty(mstrValueParameters(8)) Then
                 If mstrValueParameters(8).Length = 0 Then
                     mstrValueParameters(8) = pstrBackOfficeId
                 End If
