@@ -434,6 +434,7 @@ Partial Public Class frmListBankTransactions
                 If lstrListMessage Is Nothing Then
                     Exit Try
                 End If
+                addTrdEntry(lstrListMessage)
             Catch ex As Exception
                 Logger.WriteLog("Error in Auto Refresh" & ex.Message)
             End Try
@@ -619,6 +620,7 @@ Partial Public Class frmListBankTransactions
 
                                 Catch exp As Exception
                                     Logger.WriteLog("Screwed up Tata Byee Byee")
+                                    Throw
                                 End Try
                             End Try
                             Dim iInsertPosition As Integer
@@ -632,7 +634,7 @@ Partial Public Class frmListBankTransactions
                             Me.sbpTradedValue.Text = "Tot.Trd.Val. =" & mdmlTotalTradeValue
 
                         Catch exp As Exception
-
+                            Logger.WriteLog("Error in addTrdEntry updating trade totals." & exp.Message)
                         End Try
                         ' These run even when the insert or total update failed, so BeginUpdate
                         ' and SuspendLayout are always paired.
@@ -646,6 +648,7 @@ Partial Public Class frmListBankTransactions
             End SyncLock
 
         Catch exp As Exception
+            Logger.WriteLog("Error in addTrdEntry." & exp.Message)
         End Try
 
     End Sub
