@@ -663,7 +663,7 @@ Partial Public Class frmListBasket
             ' A total must lie between 99.5 and 100 inclusive, so 99.9999 passes and 100.0001 does
             ' not. After an automatic recalculation the method still exits, so the user must press
             ' Save again.
-            If (mdblTotal >= 99.5D AndAlso mdblTotal <= 100) = False Then
+            If lsvUser.GetItemCount > 0 AndAlso (mdblTotal >= 99.5D AndAlso mdblTotal <= 100) = False Then
                 If MessageBox_Show(Me, "Total Weightage is not 100%. Do you want to auto recalculate it?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                     Me.RearrangeWeightage()
                 End If
