@@ -169,6 +169,7 @@ Public Class frmListBrokers
                     End If
                     Cursor = System.Windows.Forms.Cursors.Default
                 Catch ex As Exception
+                    Cursor = System.Windows.Forms.Cursors.Default
                     CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
                 End Try
 
