@@ -80,12 +80,14 @@ Public Class frmListExercise
                 mstrListExerciseValues(ExerciseParameters.Flag) = "1"
             ElseIf cboEXFlag.SelectedItem = "Delivery" Then
                 mstrListExerciseValues(ExerciseParameters.Flag) = "3"
+            Else
+                mstrListExerciseValues(ExerciseParameters.Flag) = ""
             End If
             strFindResponse = GetDataFromServer(Constants.OrderConstants.URL_LIST_EXERCISE, mstrListExerciseParameters, mstrListExerciseValues, False, Nothing, False, "")
             objRecordHelper = New RecordSplitter.RecordHelper(strFindResponse)
             ' Field 0 of row 0 is a status code, where a value above zero means the server
             ' rejected the search and field 1 holds its message. A non-numeric field 0 makes
-            ' Convert throw, and the catch below only logs it.
+            ' Convert throw, and the catch below logs it and shows the error.
             If Convert.ToInt16(objRecordHelper.getField(0, 0)) > 0 Then
                 Cursor = Cursors.Default
                 MyMessage.Show(objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
@@ -94,6 +96,8 @@ Public Class frmListExercise
             End If
         Catch ex As Exception
             Logger.WriteLog(GetType(frmListExercise).Name & " cmdFind_Click Exception " & ex.Message)
+            Cursor = Cursors.Default
+            MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End Try
         Cursor = Cursors.Default
         EnableDisableButtons(True)
@@ -348,10 +352,10 @@ Public Class frmListExercise
             strExerciseResponse = GetDataFromServer(Constants.Exercise.SERVLET_NAME_PRE_EDIT_EXERCISE, lstrExerciseParameters, lstrExerciseParamValues, False, Nothing, False, "")
             lobjRecordHelper = New RecordHelper(strExerciseResponse)
 
-            ' A non-success status is shown, but the fields are still read and the edit form still
-            ' opens.
+            ' A non-success status is shown, and the edit form is not opened.
             If lobjRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
                 MyMessage.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
+                Exit Sub
             End If
             lstrExch = lobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, Constants.ExerciseBean.f_Market)
             llngToken = lobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, Constants.ExerciseBean.f_Token)

@@ -694,6 +694,24 @@ Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
+    ''' The exercise list searched for Exercise and then for no type asks the second time for every type.
+    ''' </summary>
+    <Fact>
+    Public Sub TheExerciseListSearchedAgainWithNoTypeAsksForEveryType()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, "0||0|0~~~~"), lobjList As New frmListExercise
+            lobjList.Show()
+            For Each lstrType As String In {"Exercise", ""}
+                Find(Of Windows.Forms.ComboBox)(lobjList, "cboEXFlag").SelectedItem = lstrType
+                lobjList.GetExerciseList()
+            Next
+            Assert.Contains("EXFlag=1&", lobjRequests(1) & "&")
+            Assert.DoesNotContain("EXFlag=1&", lobjRequests(2) & "&")
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A ZALVITRO currency future of the market watch (key token^1^4) opens in the order window, takes
     ''' the quantity typed into it and is sent as its own contract, side, quantity and price.
     ''' </summary>
