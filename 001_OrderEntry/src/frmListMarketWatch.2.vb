@@ -162,7 +162,7 @@ Partial Public Class frmListMarketWatch
         Dim strvalue(3) As String
         Dim objMarketWatchName As ComboBoxItem = Me.cmbMarketWatch.SelectedItem
         ' An id below 0 is treated as no selection.
-        If objMarketWatchName.MarketWatchId >= 0 Then
+        If objMarketWatchName IsNot Nothing AndAlso objMarketWatchName.MarketWatchId >= 0 Then
 
 
             Dim blnIsDelete As Boolean
@@ -199,18 +199,18 @@ Partial Public Class frmListMarketWatch
                     Dim strData As String
 
                     strData = modMDI.GetDataFromServer(Constants.MarketwatchConstants.URL_DELETE_MARKET_WATCH, strPara, strvalue, False, Nothing, False, "")
-                    ' If the deleted list was the default, the server default is set to 0 and the
-                    ' local DefaultMWID is cleared. This happens before the delete result is read.
-                    If gobjUtilityLoginDetails.DefaultMWID = objMarketWatchName.MarketWatchId Then
-                        SetDefaultMW(Me.cmbMarketWatch, 0)
-                        gobjUtilityLoginDetails.DefaultMWID = 0
-
-                    End If
                     objRecordHelper = New RecordHelper(strData)
                     ' Field (0,0) is the result code, where 0 means success; field (0,1) holds the
                     ' message shown on failure.
                     If objRecordHelper.getField(0, 0) = 0 Then
                         MyMessage.Show("MarketWatch is successfully deleted", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
+                        ' If the deleted list was the default, the server default is set to 0 and the
+                        ' local DefaultMWID is cleared. This happens only after the delete succeeds.
+                        If gobjUtilityLoginDetails.DefaultMWID = objMarketWatchName.MarketWatchId Then
+                            SetDefaultMW(Me.cmbMarketWatch, 0)
+                            gobjUtilityLoginDetails.DefaultMWID = 0
+
+                        End If
                         ' This path closes the open window but leaves its entry in
                         ' gfrmMarketWatch; other scans skip it through IsDisposed.
                         For intCtr As Integer = 0 To gfrmMarketWatch.Count - 1
