@@ -172,6 +172,7 @@ Partial Public Class frmListMarketWatch
                     End If
                     ' This leaves before the record parsing below, because lstrResponse is still
                     ' empty for this list.
+                    Me.Cursor = Cursors.Default
                     Exit Sub
             End Select
 
