@@ -55,6 +55,7 @@ Partial Public Class frmListMarketWatch
         Dim pobjOpenFileDialog As New OpenFileDialog()
         pobjOpenFileDialog.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
         Dim pstrNewName As String = ""
+        Dim lblnFormulasCopied As Boolean = False
         If pobjOpenFileDialog.ShowDialog() = DialogResult.OK Then
             Dim lstrFileName As New FileInfo(pobjOpenFileDialog.FileName)
         Else
@@ -126,7 +127,7 @@ Partial Public Class frmListMarketWatch
                     For i As Integer = 0 To innerNode.ChildNodes.Count - 1
                         arrlstParamNames.Add(innerNode.ChildNodes.Item(i).Name & counter.ToString())
                         If innerNode.ChildNodes.Item(i).Name.Contains("MWFFMId") Then
-                            If CInt(innerNode.ChildNodes.Item(i).InnerText.ToString()) <> 0 Then
+                            If Not lblnFormulasCopied AndAlso CInt(innerNode.ChildNodes.Item(i).InnerText.ToString()) <> 0 Then
                                 ' The id from the file is swapped for the id of the current user's
                                 ' copy, and the new value is written into the loaded document
                                 ' itself.
@@ -141,8 +142,11 @@ Partial Public Class frmListMarketWatch
                     Next
                     counter += 1
                 Next
+                lblnFormulasCopied = True
             Catch ex As Exception
                 WriteLog(ex.ToString())
+                MessageBox_Show(Me, "Unable to load MarketWatch", gstrMyTitle, Text, MessageBoxIcon.Information)
+                Exit Sub
             End Try
 
 
@@ -282,6 +286,8 @@ Partial Public Class frmListMarketWatch
                     frmList.OpenMarketWatch(lngMarketWatchId, CStr(arrlstListParamValue(arrlstParamNames.IndexOf("MWName"))), False)
                     frmList = Nothing
                     Me.Close()
+                Else
+                    MyMessage.Show(_RecordHelper.getField(0, 1), gstrMyTitle, Text, CustomDialogIcons.INFORMATION)
                 End If
 
                 ' The loop ends after a successful registration even if saving the tokens failed.
