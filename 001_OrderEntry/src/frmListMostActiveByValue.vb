@@ -229,63 +229,69 @@ Public Class frmListMostActiveByValue
             If File.Exists(lstrListAllPosColPath) Then
 
                 Dim objReader As StreamReader = New StreamReader(lstrListAllPosColPath)
-                Dim strLine As String
-                strLine = objReader.ReadLine()
-                If strLine IsNot Nothing AndAlso strLine.Trim <> "" Then
-                    ' The file is one line of "|"-separated entries, each "Header,Order,Width,..."
-                    ' with at least four comma fields. For example "LTP,2,80,x" puts LTP at
-                    ' display position 2 with width 80.
-                    Dim arstrColumns As String() = strLine.Split("|")
-                    If arstrColumns.Length > 0 Then
-                        Dim strColumns() As String
-                        Dim strColumn As String
-                        Dim lintIndex As Integer = 0
-                        Dim lobjLVCloumn As LV_COLUMN
-                        Dim arrVisibleCol As New ArrayList
-                        Dim mblnSuccess As Boolean
-                        Me.ctlInheritedList.BeginUpdate()
+                Try
+                    Dim strLine As String
+                    strLine = objReader.ReadLine()
+                    If strLine IsNot Nothing AndAlso strLine.Trim <> "" Then
+                        ' The file is one line of "|"-separated entries, each "Header,Order,Width,..."
+                        ' with at least four comma fields. For example "LTP,2,80,x" puts LTP at
+                        ' display position 2 with width 80.
+                        Dim arstrColumns As String() = strLine.Split("|")
+                        If arstrColumns.Length > 0 Then
+                            Dim strColumns() As String
+                            Dim strColumn As String
+                            Dim lintIndex As Integer = 0
+                            Dim lobjLVCloumn As LV_COLUMN
+                            Dim arrVisibleCol As New ArrayList
+                            Dim mblnSuccess As Boolean
+                            Me.ctlInheritedList.BeginUpdate()
+                            Try
 
-                        While lintIndex < arstrColumns.Length
-                            strColumn = arstrColumns(lintIndex)
-                            strColumns = strColumn.Split(",")
-                            If strColumns.Length >= 4 Then
-                                For Each objColumnHeader As ColumnHeader In Me.ctlInheritedList.Columns
-                                    ' Header names match after trimming and upper-casing. Only the
-                                    ' first matching column is used, and names with no matching
-                                    ' column are ignored.
-                                    If strColumns(0).Trim.ToUpper = objColumnHeader.Text.Trim.ToUpper Then
-                                        lobjLVCloumn = New LV_COLUMN
-                                        ' With only LVCF_ORDER in the mask, the control reads
-                                        ' iOrder alone. The text and width fields are not applied
-                                        ' by this message.
-                                        lobjLVCloumn.mask = LVCF_ORDER
-                                        lobjLVCloumn.iOrder = strColumns(1)
+                                While lintIndex < arstrColumns.Length
+                                    strColumn = arstrColumns(lintIndex)
+                                    strColumns = strColumn.Split(",")
+                                    If strColumns.Length >= 4 Then
+                                        For Each objColumnHeader As ColumnHeader In Me.ctlInheritedList.Columns
+                                            ' Header names match after trimming and upper-casing. Only the
+                                            ' first matching column is used, and names with no matching
+                                            ' column are ignored.
+                                            If strColumns(0).Trim.ToUpper = objColumnHeader.Text.Trim.ToUpper Then
+                                                lobjLVCloumn = New LV_COLUMN
+                                                ' With only LVCF_ORDER in the mask, the control reads
+                                                ' iOrder alone. The text and width fields are not applied
+                                                ' by this message.
+                                                lobjLVCloumn.mask = LVCF_ORDER
+                                                lobjLVCloumn.iOrder = strColumns(1)
 
-                                        mblnSuccess = (SendMessage(Me.ctlInheritedList.Handle, LVM_SETCOLUMN, objColumnHeader.Index, lobjLVCloumn) <> 0)
+                                                mblnSuccess = (SendMessage(Me.ctlInheritedList.Handle, LVM_SETCOLUMN, objColumnHeader.Index, lobjLVCloumn) <> 0)
 
-                                        ' Columns in the hide list stay at zero width whatever
-                                        ' width the file stores.
-                                        If Not mobjHideColList.Contains(objColumnHeader.Text) Then
-                                            objColumnHeader.Width = strColumns(2)
-                                        Else
-                                            objColumnHeader.Width = 0
-                                        End If
+                                                ' Columns in the hide list stay at zero width whatever
+                                                ' width the file stores.
+                                                If Not mobjHideColList.Contains(objColumnHeader.Text) Then
+                                                    objColumnHeader.Width = strColumns(2)
+                                                Else
+                                                    objColumnHeader.Width = 0
+                                                End If
 
-                                        ' Every matched column is recorded here, hidden ones
-                                        ' included, in file order.
-                                        arrVisibleCol.Add(objColumnHeader.Text)
-                                        Exit For
+                                                ' Every matched column is recorded here, hidden ones
+                                                ' included, in file order.
+                                                arrVisibleCol.Add(objColumnHeader.Text)
+                                                Exit For
+                                            End If
+                                        Next
                                     End If
-                                Next
-                            End If
-                            lintIndex = lintIndex + 1
-                        End While
-                        Me.ctlInheritedList.EndUpdate()
-                        'Adding Columns in Array
-                        mobjActiveVolumePosColHeaders = arrVisibleCol.ToArray(GetType(String))
+                                    lintIndex = lintIndex + 1
+                                End While
+                            Finally
+                                Me.ctlInheritedList.EndUpdate()
+                            End Try
+                            'Adding Columns in Array
+                            mobjActiveVolumePosColHeaders = arrVisibleCol.ToArray(GetType(String))
+                        End If
                     End If
-                End If
-                objReader.Close()
+                Finally
+                    objReader.Close()
+                End Try
                 objReader = Nothing
             Else
                 ' No per-user layout exists yet, so copy the template from the startup folder and
@@ -322,12 +328,12 @@ Public Class frmListMostActiveByValue
                 End If
 
                 ' Down subtracts one tick unless the value is exactly one tick, so 0.05 stays 0.05
-                ' and 10.00 becomes 9.95. A negative starting value is reset to "0".
+                ' and 10.00 becomes 9.95. A result below zero is reset to "0".
                 If dblTickSize > 0 AndAlso e.KeyCode = Keys.Down Then
                     If mdblOriginalValueHigh <> dblTickSize Then
                         tbhigh.Text = mdblOriginalValueHigh - dblTickSize
                     End If
-                    If mdblOriginalValueHigh < 0 Then
+                    If CDbl(tbhigh.Text) < 0 Then
                         tbhigh.Text = "0"
                     End If
 
@@ -361,7 +367,7 @@ Public Class frmListMostActiveByValue
                     If mdblOriginalValueLow <> dblTickSize Then
                         tbLow.Text = mdblOriginalValueLow - dblTickSize
                     End If
-                    If mdblOriginalValueLow < 0 Then
+                    If CDbl(tbLow.Text) < 0 Then
                         tbLow.Text = "0"
                     End If
 

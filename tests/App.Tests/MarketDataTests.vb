@@ -159,6 +159,24 @@ Public Class MarketDataTests
     End Sub
 
     ''' <summary>
+    ''' A list screen's price band boxes step down by a tick and stop at 0: Down on 0 leaves 0.
+    ''' </summary>
+    <Fact>
+    Public Sub APriceBandBoxSteppedDownFromZeroStaysZero()
+        LoginTests.LogIn()
+        For Each lobjScreen As Type In {GetType(frmListMostActiveByValue), GetType(frmListTopLosers), GetType(frmListTopGainers)}
+            Using lobjList As Form = CType(Activator.CreateInstance(lobjScreen), Form)
+                For Each lstrBox As String In {"tbhigh", "tbLow"}
+                    Dim lobjBox As Control = lobjList.Controls.Find(lstrBox, True)(0)
+                    lobjBox.Text = "0"
+                    lobjScreen.GetMethod(lstrBox & "_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjList, {lobjBox, New KeyEventArgs(Keys.Down)})
+                    Assert.Equal("0", lobjBox.Text)
+                Next
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Most Active by Volume, opened by its item on the server stand-in, lists of ZALVITRO's equities
     ''' traded today (ALPHA at 2450, BETA at 810.5, GAMMA at 3980.75) only those whose last price lies
     ''' within the price band it posts: 500 to 1000 is BETA alone. Its volume and value are the sums of
