@@ -346,47 +346,53 @@ Public Class frmListMostActiveByVolume
             Dim blnResult As Boolean
             If System.IO.File.Exists(strFileName) Then
                 objReader = New System.IO.StreamReader(strFileName)
-                strLine = objReader.ReadLine
-                If Not strLine Is Nothing AndAlso strLine.Trim <> "" Then
-                    strColumns = strLine.Split("|")
-                    If strColumns.Length > 0 Then
-                        Dim alPosColHeaders As New ArrayList
-                        ctlInheritedList.BeginUpdate()
+                Try
+                    strLine = objReader.ReadLine
+                    If Not strLine Is Nothing AndAlso strLine.Trim <> "" Then
+                        strColumns = strLine.Split("|")
+                        If strColumns.Length > 0 Then
+                            Dim alPosColHeaders As New ArrayList
+                            ctlInheritedList.BeginUpdate()
+                            Try
 
-                        For Each str As String In strColumns
-                            strColumnDtls = str.Split(",")
-                            If strColumnDtls.Length >= 4 Then
-                                For Each objCol As ColumnHeader In ctlInheritedList.Columns
-                                    If strColumnDtls(0).Trim.ToUpper = objCol.Text.Trim.ToUpper Then
+                                For Each str As String In strColumns
+                                    strColumnDtls = str.Split(",")
+                                    If strColumnDtls.Length >= 4 Then
+                                        For Each objCol As ColumnHeader In ctlInheritedList.Columns
+                                            If strColumnDtls(0).Trim.ToUpper = objCol.Text.Trim.ToUpper Then
 
-                                        lvColumn = New LV_COLUMN
+                                                lvColumn = New LV_COLUMN
 
-                                        lvColumn.mask = LVCF_ORDER
+                                                lvColumn.mask = LVCF_ORDER
 
-                                        ' A non-numeric order makes CInt throw, which ends the
-                                        ' whole method through the catch below.
-                                        lvColumn.iOrder = CInt(strColumnDtls(1))
+                                                ' A non-numeric order makes CInt throw, which ends the
+                                                ' whole method through the catch below.
+                                                lvColumn.iOrder = CInt(strColumnDtls(1))
 
-                                        blnResult = SendMessage(ctlInheritedList.Handle, LVM_SETCOLUMN, objCol.Index, lvColumn)
+                                                blnResult = SendMessage(ctlInheritedList.Handle, LVM_SETCOLUMN, objCol.Index, lvColumn)
 
-                                        If Not mobjHideColList.Contains(objCol.Text) Then
-                                            objCol.Width = strColumnDtls(2)
-                                        Else
-                                            objCol.Width = 0
-                                        End If
-                                        alPosColHeaders.Add(objCol.Text)
-                                        Exit For
+                                                If Not mobjHideColList.Contains(objCol.Text) Then
+                                                    objCol.Width = strColumnDtls(2)
+                                                Else
+                                                    objCol.Width = 0
+                                                End If
+                                                alPosColHeaders.Add(objCol.Text)
+                                                Exit For
+                                            End If
+                                        Next
                                     End If
                                 Next
-                            End If
-                        Next
-                        ctlInheritedList.EndUpdate()
-                        ' Recorded in file order and only for matched columns, not in the list's
-                        ' own column order.
-                        mobjActiveVolumePosColHeaders = alPosColHeaders.ToArray(GetType(String))
+                            Finally
+                                ctlInheritedList.EndUpdate()
+                            End Try
+                            ' Recorded in file order and only for matched columns, not in the list's
+                            ' own column order.
+                            mobjActiveVolumePosColHeaders = alPosColHeaders.ToArray(GetType(String))
+                        End If
                     End If
-                End If
-                objReader.Close()
+                Finally
+                    objReader.Close()
+                End Try
                 objReader = Nothing
             Else
                 ' If the copy throws, the catch below ends the method. The recursive call
