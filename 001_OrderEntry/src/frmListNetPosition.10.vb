@@ -163,7 +163,7 @@ Partial Public Class frmListNetPosition
                         If lblnIsAddUpdEntrySuccess = False Then
                             SetValueParametersFromControl(pstrUsID, pstrExch, pstrToken)
                             lstrAddUpdEntry = GetDataFromServletBySync(pstrUsID & "^" & pstrExch & "^" & pstrToken)
-                            addUpdEntry(lstrAddUpdEntry, pstrUsID & "^" & pstrExch & "^" & pstrToken, "", "", True, 2)
+                            addUpdEntry(lstrAddUpdEntry, pstrUsID, pstrExch, pstrToken, True, 2)
                             Dim NewUnqID As String
                             NewUnqID = pobjRecordHelper.getField(0, 6)
 
@@ -201,7 +201,7 @@ Partial Public Class frmListNetPosition
                                 lobjBroadRefRecordHelper = New RecordHelper(lstrAddUpdEntry)
                                 ' Records whose first field is 1 are left alone.
                                 If Not CDbl(lobjBroadRefRecordHelper.getField(0, 0)) = 1 Then
-                                    If lobjBroadRefRecordHelper.numberOfRecords >= 5 Then
+                                    If lobjBroadRefRecordHelper.numberOfRecords > 5 Then
 
 
                                         If lintuniqueIndex <> -999 Then
