@@ -324,9 +324,9 @@ Partial Public Class frmListNetPosition
                         mlngSellQty -= mSDvalue.SDSellQuantity
                         mdblSellVal -= mSDvalue.SDSellAmount
 
-                        ' In this case the carry-forward value does not add mSdNetAmnt, while the
-                        ' quantity still adds mSdNetQty.
-                        mdblCFVal = (mdblBuyVal - mdblSellVal)
+                        ' In this case the carry-forward value adds mSdNetAmnt, and the quantity
+                        ' adds mSdNetQty.
+                        mdblCFVal = (mdblBuyVal - mdblSellVal) + mSdNetAmnt
                         mlngCfQty = mlngBuyQty - mlngSellQty + mSdNetQty
 
                         mstrDelIntra = "Y"
