@@ -46,6 +46,8 @@ Partial Public Class frmListNetPosition
                 ' Currency rows use 4 decimals instead of glnAvgPrcDec.
                 If (lintMktValue = MKT_CURRENCY_VALUE) Then
                     lintAvgPrcDecimal = 4
+                Else
+                    lintAvgPrcDecimal = glnAvgPrcDec
                 End If
 
                 If lintCFAPRColIndx <> -999 Then
@@ -450,7 +452,7 @@ Partial Public Class frmListNetPosition
             mobjNetPosLocationMap.Add("DAY VAL", 72)
             mobjNetPosLocationMap.Add("DAY M2M", 73)
             mobjNetPosLocationMap.Add("DAY P/L", 74)
-            mobjNetPosLocationMap.Add("Day M2M_NSE", 75)
+            mobjNetPosLocationMap.Add("DAY M2M_NSE", 75)
         Catch ex As Exception
 
         End Try
