@@ -357,8 +357,12 @@ Partial Public Class frmListNetPosition
                         End SyncLock
                         For i As Integer = 0 To mKey.Length - 1
                             If Not String.IsNullOrEmpty(mKey(i)) Then
-                                RefreshMTM(mobjUniqueCMP_MTM(mKey(i)))
-                                mobjUniqueCMP_MTM.Remove(mKey(i))
+                                Dim lobjData As Object
+                                SyncLock mobjUniqueCMP_MTM
+                                    lobjData = mobjUniqueCMP_MTM(mKey(i))
+                                    mobjUniqueCMP_MTM.Remove(mKey(i))
+                                End SyncLock
+                                RefreshMTM(lobjData)
                             End If
                         Next
                     End If
@@ -447,6 +451,7 @@ Partial Public Class frmListNetPosition
 
                     ' A value of -999 marks that the MTM P&L column is absent, and the row's old
                     ' value is then not read.
+                    ldblOldMTMPL = 0.0
                     If (lintMTMPLIndex <> -999) Then
                         If (IsNumeric(ctlInheritedList.GetItemAt(intCounter, lintMTMPLIndex))) Then
                             ldblOldMTMPL = CDbl(ctlInheritedList.GetItemAt(intCounter, lintMTMPLIndex))
@@ -459,6 +464,7 @@ Partial Public Class frmListNetPosition
 
                     UpdateColumnValuesForMBPData(lstrLTP, intCounter, lstrMarketLot, strMarket, strExchange, lstrKey.ToString(), ldblMultiplier, lblnIsPL_Neg)
 
+                    ldblOldMTMPL = 0.0
                     If (lintMTMPLIndex <> -999) Then
                         If (IsNumeric(ctlInheritedList.GetItemAt(intCounter, lintMTMPLIndex))) Then
                             ldblOldMTMPL = CDbl(ctlInheritedList.GetItemAt(intCounter, lintMTMPLIndex))
