@@ -133,6 +133,7 @@ Partial Public Class frmListNetPosition
 
                                     lblnMatchFound = True
                                     lblnIsNseMatched = False
+                                    ldblMTMPL = 0
                                     If lintMTMPLIndex <> -999 AndAlso IsNumeric(ctlInheritedList.GetItemAt(lintSearchedIndex, lintMTMPLIndex)) Then
                                         ldblMTMPL = ctlInheritedList.GetItemAt(lintSearchedIndex, lintMTMPLIndex)
                                     End If
