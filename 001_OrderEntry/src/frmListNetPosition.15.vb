@@ -309,6 +309,7 @@ Partial Public Class frmListNetPosition
                 If .Filtered = True Then AddHandler .ItemsChanged, AddressOf ListItemsChangedAfterFiltering
             End With
         Catch ex As Exception
+            If ctlInheritedList.Filtered = True Then AddHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
             ' Errors are logged and swallowed, so the caller gets no signal. A failure during the
             ' writes leaves some columns of the row updated and others not.
             Logger.WriteLog("Error in UpdateColumnValuesForMBPData " & ex.Message.ToString)
