@@ -182,7 +182,7 @@ Partial Public Class frmListNetPosition
                                     Next
                                     ' A row whose CF, buy and sell quantities are all zero is
                                     ' removed once its totals and MTM are updated.
-                                    If IsNumeric(lstrCFQty) And CInt(lstrCFQty) = 0 Then
+                                    If IsNumeric(lstrCFQty) AndAlso CInt(lstrCFQty) = 0 Then
                                         If IsNumeric(lstrBQty) AndAlso CInt(lstrBQty) = 0 AndAlso IsNumeric(lstrSQty) AndAlso CInt(lstrSQty) = 0 Then
                                             lblnIsBFFound = True
                                         End If
@@ -238,7 +238,7 @@ Partial Public Class frmListNetPosition
                                             End If
                                         Next
 
-                                        If IsNumeric(lstrCFQtyTotal) And CInt(lstrCFQtyTotal) = 0 Then
+                                        If IsNumeric(lstrCFQtyTotal) AndAlso CInt(lstrCFQtyTotal) = 0 Then
                                             If IsNumeric(lstrBQtyTotal) AndAlso CInt(lstrBQtyTotal) = 0 AndAlso IsNumeric(lstrSQtyTotal) AndAlso CInt(lstrSQtyTotal) = 0 Then
                                                 lblnIsBFFound = True
                                             End If
@@ -257,7 +257,7 @@ Partial Public Class frmListNetPosition
                                     ctlInheritedList.insertItem(lobjBroadRefRecordHelper, lintCnt_1, Nothing)
                                     lintNoOfRecordsForSubView = ctlInheritedList.GetItemCount - 1 - 1
                                     Dim lblnIsInserted As Boolean = False
-                                    lintItemPos = CShort(ctlInheritedList.FindTextMatchInRange(lobjBroadRefRecordHelper.getField(5, lintuniqueIndex), 0, lintuniqueIndex, False))
+                                    lintItemPos = CShort(ctlInheritedList.FindTextMatchInRange(lobjBroadRefRecordHelper.getField(lintCnt_1, lintuniqueIndex), 0, lintuniqueIndex, False))
                                     If lintItemPos > -1 Then
                                         lblnIsInserted = True
                                     End If
@@ -322,6 +322,7 @@ Partial Public Class frmListNetPosition
                         ctlInheritedList.stopFlicker = False
                     End Try
                     ctlInheritedList.EndUpdate()
+                    ctlInheritedList.ResumeLayout()
                     If ctlInheritedList.Filtered Then
                         AddHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
                     End If
@@ -332,6 +333,11 @@ Partial Public Class frmListNetPosition
             ' released on leaving SyncLock.
             Logger.WriteLog("Error in addupdentry " & ex.Message.ToString)
             addUpdEntry = False
+        Finally
+            If ctlInheritedList.Filtered Then
+                RemoveHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
+                AddHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
+            End If
         End Try
     End Function
 
