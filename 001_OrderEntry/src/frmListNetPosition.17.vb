@@ -134,10 +134,9 @@ Partial Public Class frmListNetPosition
 
                                     ElseIf chkBroughtForward.Checked AndAlso chkCarryForward.Checked Then
 
-                                        ' In this combination B/F must be positive, so a negative
-                                        ' B/F with zero C/F is dropped. Checking B/F alone would
-                                        ' keep that row.
-                                        If nStBFQty <= 0 AndAlso nStCFQty = 0 Then
+                                        ' In this combination a row stays when B/F or C/F is
+                                        ' nonzero, the same test as checking B/F or C/F alone.
+                                        If nStBFQty = 0 AndAlso nStCFQty = 0 Then
                                             Continue For
                                         End If
 
@@ -261,7 +260,7 @@ Partial Public Class frmListNetPosition
 
                                     ElseIf chkBroughtForward.Checked AndAlso chkCarryForward.Checked Then
 
-                                        If nStBFQty <= 0 AndAlso nStCFQty = 0 Then
+                                        If nStBFQty = 0 AndAlso nStCFQty = 0 Then
                                             Continue For
                                         End If
 
