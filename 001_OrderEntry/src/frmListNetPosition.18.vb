@@ -117,6 +117,8 @@ Partial Public Class frmListNetPosition
 
                     ' Total rows are never added to the cache.
                     If strclient = "Total" Then
+                        lstrMainLine = lstrMainLine.Remove(0, lstrBalanceLine.Length)
+                        lintTempCOunt = lstrMainLine.IndexOf("~")
                         Continue For
                     Else
                         strCmpId = lobjNewBalHelper.getFieldByName(1, "CMP Identifier", 0)
@@ -142,7 +144,7 @@ Partial Public Class frmListNetPosition
                             lstrBal.Add(lstrBalanceLine)
                             lobjBalhash.Add(strclient, lstrBal)
                             gNetPosMap.Add(strCmpId, lobjBalhash)
-                        Else
+                        ElseIf gNetPosMap.ContainsKey(strCmpId) Then
                             lobjBalhash = CType(gNetPosMap(strCmpId), Hashtable)
                             If lobjBalhash.ContainsKey(strclient) Then
                                 lstrBal = CType(lobjBalhash(strclient), List(Of String))
@@ -626,6 +628,7 @@ Partial Public Class frmListNetPosition
                         End Try
 
                         Me.ctlInheritedList.EndUpdate()
+                        Me.ctlInheritedList.ResumeLayout()
 
                         lstrSearchKey = Nothing
                         lstrToken = Nothing
