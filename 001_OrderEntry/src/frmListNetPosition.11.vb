@@ -97,10 +97,10 @@ Partial Public Class frmListNetPosition
                                 If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                                 If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                             Else
-                                ' mSdNetQty is negative in this branch, so subtracting it adds the
-                                ' start-of-day short to the sell quantity.
-                                mlngRmQty = mlngSellQty - mSdNetQty
-                                If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                                ' mSdNetQty is negative in this branch, so adding it takes the
+                                ' start-of-day short out of the sell quantity.
+                                mlngRmQty = mlngSellQty + mSdNetQty
+                                If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                                 If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                             End If
 
@@ -135,8 +135,8 @@ Partial Public Class frmListNetPosition
                                 If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                                 If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                             Else
-                                mlngRmQty = mlngSellQty - mSdNetQty
-                                If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                                mlngRmQty = mlngSellQty + mSdNetQty
+                                If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                                 If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                             End If
 
@@ -160,8 +160,8 @@ Partial Public Class frmListNetPosition
                             If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                             If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                         Else
-                            mlngRmQty = mlngSellQty - mSdNetQty
-                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                            mlngRmQty = mlngSellQty + mSdNetQty
+                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                             If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                         End If
 
@@ -197,8 +197,8 @@ Partial Public Class frmListNetPosition
                             If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                             If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                         Else
-                            mlngRmQty = mlngSellQty - mSdNetQty
-                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                            mlngRmQty = mlngSellQty + mSdNetQty
+                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                             If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                         End If
 
@@ -226,8 +226,8 @@ Partial Public Class frmListNetPosition
                             If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                             If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                         Else
-                            mlngRmQty = mlngSellQty - mSdNetQty
-                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                            mlngRmQty = mlngSellQty + mSdNetQty
+                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                             If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                         End If
 
@@ -256,8 +256,8 @@ Partial Public Class frmListNetPosition
                             If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                             If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                         Else
-                            mlngRmQty = mlngSellQty - mSdNetQty
-                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                            mlngRmQty = mlngSellQty + mSdNetQty
+                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                             If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                         End If
 
@@ -285,8 +285,8 @@ Partial Public Class frmListNetPosition
                             If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                             If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                         Else
-                            mlngRmQty = mlngSellQty - mSdNetQty
-                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                            mlngRmQty = mlngSellQty + mSdNetQty
+                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                             If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                         End If
 
@@ -314,8 +314,8 @@ Partial Public Class frmListNetPosition
                             If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                             If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                         Else
-                            mlngRmQty = mlngSellQty - mSdNetQty
-                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                            mlngRmQty = mlngSellQty + mSdNetQty
+                            If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                             If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                         End If
 
@@ -353,8 +353,8 @@ Partial Public Class frmListNetPosition
                     If mlngRmQty > 0 Then mdblBuyAvgPrice = (mdblBuyVal - mSdNetAmnt) / mlngRmQty
                     If mlngSellQty > 0 Then mdblSellAvgPrice = mdblSellVal / mlngSellQty
                 Else
-                    mlngRmQty = mlngSellQty - mSdNetQty
-                    If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal - mSdNetAmnt) / mlngRmQty
+                    mlngRmQty = mlngSellQty + mSdNetQty
+                    If mlngRmQty > 0 Then mdblSellAvgPrice = (mdblSellVal + mSdNetAmnt) / mlngRmQty
                     If mlngBuyQty > 0 Then mdblBuyAvgPrice = mdblBuyVal / mlngBuyQty
                 End If
 

@@ -201,9 +201,9 @@ Partial Public Class frmListNetPosition
             End If
         ElseIf mSdNetQty < 0 Then
             If IsNumeric(sqty) AndAlso CInt(sqty) > 0 Then
-                lintTDYSellqty = CInt(sqty) - mSdNetQty
+                lintTDYSellqty = CInt(sqty) + mSdNetQty
                 If IsNumeric(sval) AndAlso CDbl(sval) > 0 Then
-                    dblTDYSellAmount = CDbl(sval) - mSdNetAmnt
+                    dblTDYSellAmount = CDbl(sval) + mSdNetAmnt
                 End If
             End If
             If IsNumeric(bqty) AndAlso CInt(bqty) > 0 Then
@@ -230,9 +230,8 @@ Partial Public Class frmListNetPosition
             ctlInheritedList.SetModifiedValueToRecord(strTDYAmount, 0, lintTDYVALColIndx, False, False)
         End If
         strAvgPrc = CDbl("0")
-        ' Double division, so a zero net quantity gives Infinity or NaN here rather than an
-        ' exception.
-        strAvgPrc = dblTDYProfitloss / mintNetQty
+        ' Double division, skipped when the net quantity is zero so the average stays 0.
+        If mintNetQty <> 0 Then strAvgPrc = dblTDYProfitloss / mintNetQty
         strTDYAvgPrc = ""
         ' Truncated to glnAvgPrcDec decimals before display.
         strTDYAvgPrc = TruncateNumber(strAvgPrc, glnAvgPrcDec)

@@ -83,6 +83,24 @@ Public Class LiveTradesTests
     End Sub
 
     ''' <summary>
+    ''' A net position line of a position that was 100 short at the start of the day (sold at 100)
+    ''' whose sells now count 150 (50 more at 120) against 20 bought at 110: today's P/L (field 74)
+    ''' matches today's sells only, (120 - 110) * 20.
+    ''' </summary>
+    <Fact>
+    Public Sub ANetPositionLineOfAShortStartOfDayMatchesTodaysSellsOnly()
+        LoginTests.LogIn()
+        ZALRORO.StartOfDayPositions.storeSDBSQtyNAmnt("7", "1", "1", "600099", 0, 0, 100000000, 100, "trader1", "N")
+        Dim larrPosition() As String = Enumerable.Repeat("0", 76).ToArray
+        larrPosition(0) = "82" : larrPosition(3) = "1" : larrPosition(4) = "7" : larrPosition(6) = "1" : larrPosition(7) = "600099" : larrPosition(8) = "2" : larrPosition(47) = "1"
+        larrPosition(17) = "20" : larrPosition(18) = "22000000" : larrPosition(19) = "150" : larrPosition(20) = "160000000" : larrPosition(54) = "1" : larrPosition(58) = "trader1"
+        Dim lintRecords As Short = 0
+        Using lobjPositions As New frmListNetPosition
+            Assert.Equal(200, CDbl(lobjPositions.ReCalculateValues(String.Join("|", larrPosition), False, lintRecords).getField(0, 74)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' self1's My Home, its net position and trade book in the layout, is open while the main
     ''' window's broadcast connection is on the server stand-in: a trade of the user's (an order at
     ''' market) is fetched into the local store (on the SQL Server Express stand-in) and listed in
