@@ -432,12 +432,14 @@ Partial Public Class frmListNetPosition : Inherits cmpForm : Implements IBaseFor
             If objSqOffInfoResultList(0) = "1" Then
                 MessageBox_Show(Me, objSqOffInfoResultList(1).ToString, gstrMyTitle, Me.Text, MessageBoxIcon.Exclamation)
             End If
-            ' This is reached only when no exception occurs. Otherwise the buttons stay disabled,
-            ' apart from whatever the timer does.
+            ' This is reached only when no exception occurs. Otherwise the Catch below re-enables
+            ' the buttons.
             Me.EnableDisableButtons(True)
 
         Catch objExp As Exception
             Logger.WriteLog("frmListNetPosition btnSquareoffAll_Click " & "Exception = " & objExp.Message)
+            Me.EnableDisableButtons(True)
+            MessageBox_Show(Me, "SquareOffAll could not be completed. " & objExp.Message, gstrMyTitle, Me.Text, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
