@@ -16,7 +16,7 @@ Partial Public Class frmListNetPosition
     Private Sub CalculateMTMPL(ByVal pstrExchId As String, ByVal pstrMktid As String, ByVal pdblLTP As Double, ByVal pintItemIndx As Short, ByVal pintCFQTY As Integer, ByVal pintTDYQTY As Integer, Optional ByVal checkAll As Boolean = False)
         Dim strCFPL As String
         Dim strTDYPL As String
-        ' Any exception ends the update silently. Columns written before it keep their new values,
+        ' Any exception ends the update and is logged. Columns written before it keep their new values,
         ' and later ones keep the old.
         Try
             Dim dblCFPL As Double = 0
@@ -120,7 +120,7 @@ Partial Public Class frmListNetPosition
                 End If
                 ' This adds the booked P/L back, so the MTM P/L column shows the full price move.
                 ' In the example above, 550 + 200 = 750.
-                ldblMTMPL = dblCFPL + CDbl(strCFPL)
+                ldblMTMPL = dblCFPL + If(IsNumeric(strCFPL), CDbl(strCFPL), 0)
                 If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
                     If lintMTMPLIndex_NSE >= 0 Then
                         If checkAll Then
@@ -226,7 +226,7 @@ Partial Public Class frmListNetPosition
                     End If
                 End If
 
-                If IsNumeric(strCFPL) Then ldblMTMPL = dblCFPL + CDbl(strCFPL)
+                ldblMTMPL = dblCFPL + If(IsNumeric(strCFPL), CDbl(strCFPL), 0)
                 If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
                     If lintMTMPLIndex_NSE >= 0 Then
                         If checkAll Then
@@ -246,6 +246,8 @@ Partial Public Class frmListNetPosition
                 End If
             End If
         Catch ex As Exception
+            Logger.WriteLog("Error in NetPos CalculateMTMPL " & ex.Message)
+            Logger.WriteLog("Error in NetPos CalculateMTMPL " & ex.StackTrace)
         End Try
     End Sub
 
@@ -392,7 +394,7 @@ Partial Public Class frmListNetPosition
                 dblTempNetPosValue = 0
                 ' NSE totals are accumulated only on the new-record path and are rounded to the
                 ' row's precision.
-                If gblnIsInterOp Then
+                If gblnIsInterOp AndAlso strExch = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
                     ldblTotalMTM_NSE = FormatNumber(ldblTotalMTM_NSE + ldblMTM_NSE, intDecPrecision, TriState.True, TriState.UseDefault, TriState.UseDefault)
                     ldblTotalMTMPL_NSE = FormatNumber(ldblTotalMTMPL_NSE + ldblMTMPL_NSE, intDecPrecision, TriState.True, TriState.UseDefault, TriState.UseDefault)
                 End If
