@@ -39,6 +39,8 @@ Partial Public Class frmListNetPosition
         ldblSVAL = 0
         lintCFQTY = 0
         ldblCFVAL = 0
+        lintBFQTY = 0
+        ldblBFVAL = 0
 
         lDblPL = 0
         ldblMTM = 0
@@ -83,7 +85,7 @@ Partial Public Class frmListNetPosition
         Try
             ' Any unparsable cell jumps to the Catch, so the status bar and total row keep their
             ' previous values, while the running fields may already hold part of this pass.
-            For llngRecordIndex = 0 To ctlInheritedList.GetItemCount - 1
+            For llngRecordIndex = 0 To ctlInheritedList.GetItemCount - If(ctlInheritedList.TotalIncluded, 2, 1)
 
                 Dim llngListIndex As Object
 
