@@ -115,7 +115,7 @@ Partial Public Class frmListNetPosition
                                     ' is sent.
                                     If strExchange = Constants.General.EX_ZALVITRO_VALUE AndAlso strMarket = Constants.General.MKT_EGR_VALUE Then
                                         MessageBox_Show(Me, "Position Conversion not available for ZALVITRO EGR.", gstrMyTitle, Me.Text, MessageBoxIcon.Information)
-                                        Exit Sub
+                                        Exit Try
                                     End If
                                     Dim lintUnqId As Integer = ctlInheritedList.GetColumnIndex(KeyMaps.KeyMapConstants.UniqueIdentifier)
                                     Dim lstrUnqOrderId As String = ctlInheritedList.GetItemAt(lintRowIndex, lintUnqId)
@@ -238,7 +238,7 @@ Partial Public Class frmListNetPosition
 
                         If strExchange = Constants.General.EX_ZALVITRO_VALUE AndAlso strMarket = Constants.General.MKT_EGR_VALUE Then
                             MessageBox_Show(Me, "Position Conversion not available for ZALVITRO EGR.", gstrMyTitle, Me.Text, MessageBoxIcon.Information)
-                            Exit Sub
+                            Exit Try
                         End If
 
                         Dim lintUnqId As Integer = ctlInheritedList.GetColumnIndex(KeyMaps.KeyMapConstants.UniqueIdentifier)
@@ -248,7 +248,7 @@ Partial Public Class frmListNetPosition
                         Dim lstrCFQty As String = ctlInheritedList.GetItemAt(lintRowIndex, lintCFColUnqId)
                         If CInt(lstrCFQty.Trim) = 0 Then
                             MessageBox_Show(Me, "No open position for this record.", gstrMyTitle, Me.Text, MessageBoxIcon.Information)
-                            Exit Sub
+                            Exit Try
                         Else
                             Dim lblnIsDetailed As Boolean
                             If cboReportType.Text.Trim = "Detailed" Then
@@ -259,6 +259,7 @@ Partial Public Class frmListNetPosition
                             Dim lForm As New frmPositionConversion(strToken, strExchange, strMarket, strUserId, lstrUnqOrderId, lblnIsDetailed)
                             ' The conversion dialog is modal. This method waits until it closes.
                             lForm.ShowDialog()
+                            lForm.Dispose()
                         End If
                     Else
                         MessageBox_Show(Me, "Please select the CFQty Column from the Select Column Option", gstrMyTitle, Me.Text, MessageBoxIcon.Information)
@@ -309,6 +310,8 @@ Partial Public Class frmListNetPosition
                             strValue = .GetValueOfObjectAt(lobjModelObject, lintMTMPLIndex).Trim
                             If IsNumeric(strValue) Then
                                 ldblMTMPL = CDbl(IIf(strValue.Length > 0, strValue, 0))
+                            Else
+                                ldblMTMPL = 0
                             End If
                         End If
                         ' The running total is rounded to 2 places at every row. FormatNumber
