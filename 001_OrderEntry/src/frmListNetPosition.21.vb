@@ -99,7 +99,7 @@ Partial Public Class frmListNetPosition
                 If lintMktColIndx >= 0 Then lstrMktStatus = llngobject.GetValueOfObjectAt(llngListIndex, lintMktColIndx).Trim
 
                 ' The switch to 4 places is never undone within a pass, so one currency row
-                ' changes the rounding of all totals added after it.
+                ' makes all totals round to 4 places.
                 If lstrMktStatus = General.MKT_CURRENCY_VALUE Then
                     lintDecimal = 4
                 End If
@@ -174,32 +174,42 @@ Partial Public Class frmListNetPosition
 
 
                 lintTotalBQTY += lintBQTY
-                ' Each running total is rounded after every addition, e.g. 1.234 + 2.345 gives
-                ' 3.58 at 2 places and 3.579 at 4. FormatNumber groups digits, so CDbl reads the
-                ' text back under the same culture settings.
-                ldblTotalBVAL = CDbl(FormatNumber(ldblTotalBVAL + ldblBVAL, lintDecimal, TriState.True))
+                ' The value totals are summed unrounded here and rounded once after the loop.
+                ldblTotalBVAL = ldblTotalBVAL + ldblBVAL
 
                 lintTotalSQTY += lintSQTY
-                ldblTotalSVAL = CDbl(FormatNumber(ldblTotalSVAL + ldblSVAL, lintDecimal, TriState.True))
+                ldblTotalSVAL = ldblTotalSVAL + ldblSVAL
 
                 lintTotalCFQTY += lintCFQTY
-                ldblTotalCFVAL = CDbl(FormatNumber(ldblTotalCFVAL + ldblCFVAL, lintDecimal, TriState.True))
+                ldblTotalCFVAL = ldblTotalCFVAL + ldblCFVAL
 
                 lintTotalBFQTY += lintBFQTY
-                ldblTotalBFVAL = CDbl(FormatNumber(ldblTotalBFVAL + ldblBFVAL, lintDecimal, TriState.True))
+                ldblTotalBFVAL = ldblTotalBFVAL + ldblBFVAL
 
-                ldblTotalPL = CDbl(FormatNumber(ldblTotalPL + lDblPL, lintDecimal, TriState.True))
+                ldblTotalPL = ldblTotalPL + lDblPL
 
-                ldblTotalMTM = CDbl(FormatNumber(ldblTotalMTM + ldblMTM, lintDecimal, TriState.True))
+                ldblTotalMTM = ldblTotalMTM + ldblMTM
 
-                ldblTotalMTMPL = CDbl(FormatNumber(ldblTotalMTMPL + ldblMTMPL, lintDecimal, TriState.True))
+                ldblTotalMTMPL = ldblTotalMTMPL + ldblMTMPL
 
                 If gblnIsInterOp Then
-                    ldblTotalMTM_NSE = CDbl(FormatNumber(ldblTotalMTM_NSE + ldblMTM_NSE, lintDecimal, TriState.True))
-                    ldblTotalMTMPL_NSE = CDbl(FormatNumber(ldblTotalMTMPL_NSE + ldblMTMPL_NSE, lintDecimal, TriState.True))
+                    ldblTotalMTM_NSE = ldblTotalMTM_NSE + ldblMTM_NSE
+                    ldblTotalMTMPL_NSE = ldblTotalMTMPL_NSE + ldblMTMPL_NSE
                 End If
 
             Next
+
+            ldblTotalBVAL = CDbl(FormatNumber(ldblTotalBVAL, lintDecimal, TriState.True))
+            ldblTotalSVAL = CDbl(FormatNumber(ldblTotalSVAL, lintDecimal, TriState.True))
+            ldblTotalCFVAL = CDbl(FormatNumber(ldblTotalCFVAL, lintDecimal, TriState.True))
+            ldblTotalBFVAL = CDbl(FormatNumber(ldblTotalBFVAL, lintDecimal, TriState.True))
+            ldblTotalPL = CDbl(FormatNumber(ldblTotalPL, lintDecimal, TriState.True))
+            ldblTotalMTM = CDbl(FormatNumber(ldblTotalMTM, lintDecimal, TriState.True))
+            ldblTotalMTMPL = CDbl(FormatNumber(ldblTotalMTMPL, lintDecimal, TriState.True))
+            If gblnIsInterOp Then
+                ldblTotalMTM_NSE = CDbl(FormatNumber(ldblTotalMTM_NSE, lintDecimal, TriState.True))
+                ldblTotalMTMPL_NSE = CDbl(FormatNumber(ldblTotalMTMPL_NSE, lintDecimal, TriState.True))
+            End If
 
             gintTotalRecs = ctlInheritedList.GetItemCount
 

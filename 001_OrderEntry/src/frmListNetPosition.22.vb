@@ -314,10 +314,8 @@ Partial Public Class frmListNetPosition
                                 ldblMTMPL = 0
                             End If
                         End If
-                        ' The running total is rounded to 2 places at every row. FormatNumber
-                        ' returns a grouped string that is converted back to Double. For example,
-                        ' 1000 + 234.567 gives "1,234.57", which becomes 1234.57.
-                        ldblTotalMTMPL = FormatNumber(ldblTotalMTMPL + ldblMTMPL, intDecPlace, True)
+                        ' The running total is summed unrounded and rounded once after the loop.
+                        ldblTotalMTMPL = ldblTotalMTMPL + ldblMTMPL
                     End With
                 Next
 

@@ -103,8 +103,8 @@ Partial Public Class frmListNetPosition
                     If IsNumeric(llngMarket) Then
                         llngMarketType = CInt(llngMarket)
                         If llngMarketType = Constants.General.MKT_CURRENCY_VALUE Then
-                            ' Once any row is a currency market, 4 places apply to that row and to
-                            ' every later row, because nothing resets it inside the loop.
+                            ' Once any row is a currency market, the totals are rounded to 4 places,
+                            ' because nothing resets it inside the loop.
                             llngValueDivisor = 4
                         End If
                     End If
@@ -115,8 +115,8 @@ Partial Public Class frmListNetPosition
                         lstrDP_Buy_Qty = ctlInheritedList.GetValueOfObjectAt(lvarObject, lintBQTYColIndx).Trim
                         ' Integer.Parse accepts only whole-number text, so "1.5" or "1,000"
                         ' throws. An empty cell becomes 0. Any throw in the loop jumps to the
-                        ' Catch, which leaves the totals unfinished and the status bar showing
-                        ' only the record count set above.
+                        ' Catch, which clears the form-level totals and shows zero totals in the
+                        ' status bar.
                         lintBQTY = Integer.Parse(CStr(IIf(lstrDP_Buy_Qty.Length > 0, lstrDP_Buy_Qty, 0)))
                     End If
 
@@ -197,33 +197,42 @@ Partial Public Class frmListNetPosition
                     ' The quantity totals are Integer. A sum past Integer.MaxValue throws
                     ' OverflowException and ends in the same Catch.
                     lintTotalBQTY = lintTotalBQTY + lintBQTY
-                    ' FormatNumber rounds the running total at every row, and the string goes back
-                    ' into a Double. The sum is therefore of rounded totals. At 2 places, 10.004 +
-                    ' 10.004 gives 10.00 and then 20.00, where summing first would give 20.008,
-                    ' shown as 20.01.
-                    ldblTotalBVAL = FormatNumber(ldblTotalBVAL + ldblBVAL, llngValueDivisor, True)
+                    ' The value totals are summed unrounded here and rounded once after the loop.
+                    ldblTotalBVAL = ldblTotalBVAL + ldblBVAL
                     lintTotalSQTY = lintTotalSQTY + lintSQTY
-                    ldblTotalSVAL = FormatNumber(ldblTotalSVAL + ldblSVAL, llngValueDivisor, True)
+                    ldblTotalSVAL = ldblTotalSVAL + ldblSVAL
                     lintTotalCFQTY = lintTotalCFQTY + lintCFQTY
-                    ldblTotalCFVAL = FormatNumber(ldblTotalCFVAL + ldblCFVAL, llngValueDivisor, True)
+                    ldblTotalCFVAL = ldblTotalCFVAL + ldblCFVAL
 
                     lintTotalBFQTY = lintTotalBFQTY + lintBFQTY
-                    ldblTotalBFVAL = FormatNumber(ldblTotalBFVAL + ldblBFVAL, llngValueDivisor, True)
+                    ldblTotalBFVAL = ldblTotalBFVAL + ldblBFVAL
 
-                    ldblTotalPL = FormatNumber(ldblTotalPL + lDblPL, llngValueDivisor, True)
-                    ldblTotalMTM = FormatNumber(ldblTotalMTM + ldblMTM, llngValueDivisor, True)
-                    ldblTotalMTMPL = FormatNumber(ldblTotalMTMPL + ldblMTMPL, llngValueDivisor, True)
-                    If gblnIsInterOp Then
-                        ldblTotalMTM_NSE = FormatNumber(ldblTotalMTM_NSE + ldblMTM_NSE, llngValueDivisor, True)
-                        ldblTotalMTMPL_NSE = FormatNumber(ldblTotalMTMPL_NSE + ldblMTMPL_NSE, llngValueDivisor, True)
+                    ldblTotalPL = ldblTotalPL + lDblPL
+                    ldblTotalMTM = ldblTotalMTM + ldblMTM
+                    ldblTotalMTMPL = ldblTotalMTMPL + ldblMTMPL
+                    If gblnIsInterOp AndAlso lstrExchange = Constants.General.EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                        ldblTotalMTM_NSE = ldblTotalMTM_NSE + ldblMTM_NSE
+                        ldblTotalMTMPL_NSE = ldblTotalMTMPL_NSE + ldblMTMPL_NSE
                     End If
                 Next
+
+                ldblTotalBVAL = FormatNumber(ldblTotalBVAL, llngValueDivisor, True)
+                ldblTotalSVAL = FormatNumber(ldblTotalSVAL, llngValueDivisor, True)
+                ldblTotalCFVAL = FormatNumber(ldblTotalCFVAL, llngValueDivisor, True)
+                ldblTotalBFVAL = FormatNumber(ldblTotalBFVAL, llngValueDivisor, True)
+                ldblTotalPL = FormatNumber(ldblTotalPL, llngValueDivisor, True)
+                ldblTotalMTM = FormatNumber(ldblTotalMTM, llngValueDivisor, True)
+                ldblTotalMTMPL = FormatNumber(ldblTotalMTMPL, llngValueDivisor, True)
+                If gblnIsInterOp Then
+                    ldblTotalMTM_NSE = FormatNumber(ldblTotalMTM_NSE, llngValueDivisor, True)
+                    ldblTotalMTMPL_NSE = FormatNumber(ldblTotalMTMPL_NSE, llngValueDivisor, True)
+                End If
 
                 'Clear the global variables.
                 ClearNewGlobals()
 
                 ' The form-level totals are set only after the whole loop succeeds, so a failed
-                ' pass leaves the previous figures in these fields.
+                ' pass clears these fields instead.
                 gintTotalRecs = ctlInheritedList.GetItemCount
                 gdblBuyValue = ldblTotalBVAL
                 gdblBuyQty = lintTotalBQTY
@@ -240,6 +249,8 @@ Partial Public Class frmListNetPosition
                 ShowStatusData(gintTotalRecs, gdblBuyValue, gdblBuyQty, gdblSellValue, gdblSellQty, ldblTotalMTMPL)
 
             Catch ex As Exception
+                ClearNewGlobals()
+                ShowStatusData(ctlInheritedList.GetItemCount, 0, 0, 0, 0, 0)
             End Try
         Else
             ' With no rows, the status bar shows zeros, but the form-level totals keep their
