@@ -55,10 +55,11 @@ Partial Public Class frmListNetPosition
                     MessageBox_Show(Me, "Multiple records not allowed for partial square off", gstrMyTitle, Me.Text, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
-                ' With the single allowed row this gives 12 slots: seven column fields, the
-                ' quantity, the transaction code and three trailer keys.
-                ReDim strTokens((ctlInheritedList.CheckedObjects.Count * 7) + 5)
-                ReDim strValue((ctlInheritedList.CheckedObjects.Count * 7) + 5)
+                ' With the single allowed row this gives 14 slots: seven column fields, the
+                ' quantity, the transaction code, three trailer keys and the two keys that
+                ' GetDataFromServer writes into the last slots.
+                ReDim strTokens((ctlInheritedList.CheckedObjects.Count * 7) + 6)
+                ReDim strValue((ctlInheritedList.CheckedObjects.Count * 7) + 6)
                 j = 0
 
                 ' The confirmation is skipped when the global setting disables pop-ups.
@@ -165,6 +166,7 @@ Partial Public Class frmListNetPosition
                         j = j + 1
                         strTokens(i + j) = "OETransactionCode" & 0
                         strValue(i + j) = "2000"
+                        j = j + 1
                         strNetPositionReceived = stroeToken & "|" & strToken & "|" & strMkt
                         strReturn = strNetPositionReceived & "~" & strReturn
                         intCheckCounter = intCheckCounter + 1

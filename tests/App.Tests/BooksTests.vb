@@ -472,6 +472,56 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' The partial square-off of a checked net position row asks the server to close the chosen
+    ''' quantity of that row, with its transaction code.
+    ''' </summary>
+    <Fact>
+    Public Sub APartialSquareOffOfACheckedNetPositionRowSendsItsTransactionCode()
+        Const POSITIONS As String = "0||2|23~SELECT|USERID|Dealer Id|Client|EXCH|MKT|Token|Symbol|Series|B. Qty|B. Val|S. Qty.|S. Val|B/F Qty|C/F Qty|C/F Av Pr|CMP|P/L|M2M|Intra/CNC|Intra/CNC Flag|Unique Identifier|CMP Identifier" &
+            "~N|N|S|S|N|N|N|S|S|N|N|N|N|N|N|N|N|N|N|S|S|S|S~64|64|88|72|48|40|64|64|64|64|64|72|64|72|72|88|56|56|56|88|128|208|128~1|2|3|4|5|6|7|8|9|10|11|12|13|14|15|16|17|18|19|20|21|22|23" &
+            "~500325|7|admin|CLIENT1|1|1|500325|ALPHA|EQ|3|7350|0|0|0|3|2450|2460|0|30|INTRA|N|500325^1^1^1^CLIENT1^N^7|500325^1^1~|||||||||3|7350|0|0|||||0|30||||"
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        modMDI.gblnDisableConfirmationPopUp = True
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjServer As Net.HttpListener = Serve(lobjRequests, POSITIONS), lobjMDI As New frmMDI, lobjPositions As New frmListNetPosition
+            modMDI.gfrmMDIMain = lobjMDI
+            WithBookColumns(Sub()
+                lobjPositions.Show()
+                Dim ldteGiveUp As Date = Now.AddSeconds(10)
+                While lobjPositions.ManualRefresh AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                lobjPositions.RefreshForm(POSITIONS, "")
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjPositions.Controls.Find("ctlInheritedList_NetPosition", True)(0), InheritedList.InheritedVirtualListfast)
+                lobjList.CheckObject(lobjList.GetModelObject(0))
+                ' The quantity dialog that opens gets 2 and its OK.
+                Dim lobjTimer As New Timer With {.Interval = 500}
+                AddHandler lobjTimer.Tick, Sub()
+                                               For Each lobjDialog As frmPartialSquareOffQtyForm In Application.OpenForms.OfType(Of frmPartialSquareOffQtyForm).ToList
+                                                   lobjDialog.Controls.Find("txtQty", True)(0).Text = "2"
+                                                   lobjDialog.GetType.GetMethod("btnOK_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjDialog, {Nothing, EventArgs.Empty})
+                                               Next
+                                           End Sub
+                lobjTimer.Start()
+                Try
+                    GetType(frmListNetPosition).GetMethod("btnPartialSquareOff_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjPositions, {Nothing, EventArgs.Empty})
+                Finally
+                    lobjTimer.Stop()
+                    modMDI.gblnDisableConfirmationPopUp = False
+                End Try
+                Dim lstrSent As String
+                SyncLock lobjRequests
+                    lstrSent = Uri.UnescapeDataString(lobjRequests.Single(Function(r) r.StartsWith("/PartialSquareOff?")))
+                End SyncLock
+                Assert.Contains("OEToken0=500325", lstrSent)
+                Assert.Contains("OEQTY0=2", lstrSent)
+                Assert.Contains("OETransactionCode0=2000", lstrSent)
+            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The payments book and the OFS bulk modification book open with their status filters, ask the
     ''' server for their rows at once, and dock their filter panel beside the list, clear of Refresh.
     ''' </summary>
