@@ -221,7 +221,9 @@ Partial Public Class frmListNetPosition
 
                 'following will be the Intraday Indicator
                 lstrCurrentKey &= "|"
-                lstrCurrentKey &= lvItem.SubItems(CInt(lshortIntraCNCIndex)).Text.Trim
+                If lshortIntraCNCIndex <> -999 Then
+                    lstrCurrentKey &= lvItem.SubItems(CInt(lshortIntraCNCIndex)).Text.Trim
+                End If
             End If 'list.count>0
         End If 'lshortCFQtyColumnIndex
         Return lstrCurrentKey
@@ -407,48 +409,54 @@ Partial Public Class frmListNetPosition
                 Dim alNewItemList As ArrayList
 
                 objFile = New StreamReader(lstrFolderPath)
-                strOrderPref = objFile.ReadLine
-                If Not strOrderPref Is Nothing AndAlso strOrderPref.Trim <> "" Then
-                    strOrder = strOrderPref.Split("|")
-                    If strOrder.Length > 0 Then
-                        alNewItemList = New ArrayList
-                        ctlInheritedList.BeginUpdate()
-                        For Each strItem In strOrder
-                            strItems = strItem.Split(",")
-                            If strItems.Length >= 4 Then
-                                For Each objColHeader In ctlInheritedList.Columns
-                                    ' Matching is by trimmed header text, ignoring case. Entries
-                                    ' with no matching column are skipped, and only the first
-                                    ' matching column takes an entry.
-                                    If strItems(0).Trim.ToUpper = objColHeader.Text.Trim.ToUpper Then
-                                        LVColumn = New LV_COLUMN
-                                        LVColumn.mask = LVCF_ORDER
-                                        LVColumn.iOrder = CInt(strItems(1))
-                                        ' Only the display position changes, so ColumnHeader.Index
-                                        ' and SubItem positions stay as they were.
-                                        objColHeader.DisplayIndex = LVColumn.iOrder
-                                        If Not mobjHideColList.Contains(objColHeader.Text) Then
-                                            objColHeader.Width = CInt(strItems(2))
-                                        Else
-                                            objColHeader.Width = 0
-                                        End If
+                Try
+                    strOrderPref = objFile.ReadLine
+                    If Not strOrderPref Is Nothing AndAlso strOrderPref.Trim <> "" Then
+                        strOrder = strOrderPref.Split("|")
+                        If strOrder.Length > 0 Then
+                            alNewItemList = New ArrayList
+                            ctlInheritedList.BeginUpdate()
+                            Try
+                                For Each strItem In strOrder
+                                    strItems = strItem.Split(",")
+                                    If strItems.Length >= 4 Then
+                                        For Each objColHeader In ctlInheritedList.Columns
+                                            ' Matching is by trimmed header text, ignoring case. Entries
+                                            ' with no matching column are skipped, and only the first
+                                            ' matching column takes an entry.
+                                            If strItems(0).Trim.ToUpper = objColHeader.Text.Trim.ToUpper Then
+                                                LVColumn = New LV_COLUMN
+                                                LVColumn.mask = LVCF_ORDER
+                                                LVColumn.iOrder = CInt(strItems(1))
+                                                ' Only the display position changes, so ColumnHeader.Index
+                                                ' and SubItem positions stay as they were.
+                                                objColHeader.DisplayIndex = LVColumn.iOrder
+                                                If Not mobjHideColList.Contains(objColHeader.Text) Then
+                                                    objColHeader.Width = CInt(strItems(2))
+                                                Else
+                                                    objColHeader.Width = 0
+                                                End If
 
-                                        alNewItemList.Add(objColHeader.Text)
-                                        Exit For
+                                                alNewItemList.Add(objColHeader.Text)
+                                                Exit For
+                                            End If
+
+                                        Next
                                     End If
 
                                 Next
-                            End If
-
-                        Next
-                        ctlInheritedList.EndUpdate()
-                        ctlInheritedList.Refresh()
-                        ' Rebuilt only from columns named in the file, in file order; columns the
-                        ' file does not name are left out.
-                        mobjNetPosColHeaders = CType(alNewItemList.ToArray(GetType(String)), String())
+                            Finally
+                                ctlInheritedList.EndUpdate()
+                            End Try
+                            ctlInheritedList.Refresh()
+                            ' Rebuilt only from columns named in the file, in file order; columns the
+                            ' file does not name are left out.
+                            mobjNetPosColHeaders = CType(alNewItemList.ToArray(GetType(String)), String())
+                        End If
                     End If
-                End If
-                objFile.Close()
+                Finally
+                    objFile.Close()
+                End Try
                 objFile = Nothing
 
 
