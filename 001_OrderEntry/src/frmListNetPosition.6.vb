@@ -278,6 +278,8 @@ Partial Public Class frmListNetPosition
                                 ldblNetMTMPL = gdblNetMTMPL
                                 ShowStatusData(gintTotalRecs, gdblBuyValue, gdblBuyQty, gdblSellValue, gdblSellQty, ldblNetMTMPL)
                                 ldblNetMTMPL = 0
+                            Else
+                                ReCalculateTotals()
                             End If
                         Else
                             ReCalculateTotals()
@@ -338,7 +340,7 @@ Partial Public Class frmListNetPosition
                             End If
                         End If
                     Catch ex As Exception
-
+                        Logger.WriteLog("RefreshForm : StartOfDayPositions " & ex.Message)
                     End Try
                 End SyncLock
             Catch ex As Exception
