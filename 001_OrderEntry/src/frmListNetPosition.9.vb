@@ -30,6 +30,7 @@ Partial Public Class frmListNetPosition
         ' are in the local store), goes straight to ListNetPosition at the bottom.
         If gobjUtilityLoginDetails.UserType <> Constants.UserBean.USER_TYPE_ADMINISTRATOR AndAlso (gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_ADMINISTRATOR OrElse gblnIsAdminMenu = False OrElse gbAllInMemory = True) AndAlso Not (gblnZALROROSelf OrElse gblnZALROROAll) Then
             Dim lstrXml As String = ""
+            Dim lblnRebuilt As Boolean = False
 
 
             If pblnIsGetFromMemory Then
@@ -71,8 +72,9 @@ Partial Public Class frmListNetPosition
                     If (lstrScriptId <> "" AndAlso lstrScriptId <> "0" AndAlso Not FullDownload) OrElse lintNoOfRows < 1000 Then
                         ' When no contract was resolved but an exchange or market is chosen, the
                         ' list is rebuilt filtered by exchange instead of scanning memory.
-                        If (lstrScriptId = "" OrElse lstrScriptId = "0") AndAlso (CDbl(scNetPosition.SelectedExchangeId) > 0 OrElse CDbl(scNetPosition.SelectedMarketId) > 0) Then
+                        If (lstrScriptId = "" OrElse lstrScriptId = "0") AndAlso (Val(scNetPosition.SelectedExchangeId) > 0 OrElse Val(scNetPosition.SelectedMarketId) > 0) Then
                             ListNetPosition(True, False, "", scNetPosition.SelectedExchangeId, "", Nothing, "")
+                            lblnRebuilt = True
                         ElseIf (lstrScriptId <> "" AndAlso lstrScriptId <> "0") OrElse lintNoOfRows < 1000 Then
                             If IsFilterAll(lstrScriptId) Then
                                 lstrXml = FetchDataFromMemoryHash(lstrScriptId, scNetPosition.SelectedExchangeId, scNetPosition.SelectedMarketId, scNetPosition.SelectedAccount)
@@ -92,16 +94,20 @@ Partial Public Class frmListNetPosition
                                         End If
                                     Else
                                         ListNetPosition(True, False, "", scNetPosition.SelectedExchangeId, "", Nothing, "")
+                                        lblnRebuilt = True
                                     End If
                                 Else
                                     ListNetPosition(True, False, "", scNetPosition.SelectedExchangeId, "", Nothing, "")
+                                    lblnRebuilt = True
                                 End If
                             End If
                         Else
                             ListNetPosition(True, False, "", scNetPosition.SelectedExchangeId, "", Nothing, "")
+                            lblnRebuilt = True
                         End If
                     Else
                         ListNetPosition(True, False, "", scNetPosition.SelectedExchangeId, "", Nothing, "")
+                        lblnRebuilt = True
                     End If
                 End If
             End If
@@ -120,7 +126,7 @@ Partial Public Class frmListNetPosition
                     ListNetPosition(False, False, "", "0", "", Nothing, "")
                 End If
 
-            ElseIf lstrXml = "" AndAlso pblnIsGetFromMemory Then
+            ElseIf lstrXml = "" AndAlso pblnIsGetFromMemory AndAlso Not lblnRebuilt Then
                 ClearList()
             End If
         Else
