@@ -252,9 +252,11 @@ Partial Public Class frmListNetPosition_TradeWise
 
         Catch ex As Exception
 
+            Logger.WriteLog("Error in ListNetPos_TrdWise:CalculateTotals : " & ex.Message)
+
         End Try
 
-        ' These calls sit outside the Try so they still run when an exception is swallowed above.
+        ' These calls sit outside the Try so they still run when an exception is caught above.
         ctlInheritedList.EndUpdate()
         ctlInheritedList.ResumeLayout()
 
@@ -304,10 +306,14 @@ Partial Public Class frmListNetPosition_TradeWise
 
         Else
 
-            ' A new thread is started only when the form is visible and no thread is running.
-            ' Every other case sets the stop flag so the thread's loop can end.
-            If Me.Visible = True AndAlso (mobjCMPThread Is Nothing OrElse mobjCMPThread.ThreadState <> Threading.ThreadState.Running) Then
-                InitializeCMP_AsynchOperation()
+            ' A new thread is started only when the form is visible and no thread is alive.
+            ' When the form is hidden, the stop flag is set so the thread's loop can end.
+            If Me.Visible = True Then
+                If mobjCMPThread Is Nothing OrElse Not mobjCMPThread.IsAlive Then
+                    InitializeCMP_AsynchOperation()
+                Else
+                    mblnStopThread = False
+                End If
             Else
                 ''here set mblnstopthread property to make while true loop in thread start function to false
                 mblnStopThread = True
@@ -572,6 +578,8 @@ Partial Public Class frmListNetPosition_TradeWise
 
             lobjNetMTM = 0.0
         Catch ex As Exception
+
+            Logger.WriteLog("Error in ListNetPos_TrdWise:ReCalculateTotals : " & ex.Message)
 
         End Try
 
