@@ -566,8 +566,9 @@ Partial Public Class frmListNetPosition_TradeWise
             ' whatever was built above.
             If pstrUsID.Length > 0 Then
                 If pstrSQLClause.Length > 0 Then
-                    pstrSQLClause.Append(" AND " & PARAMUSERID & " = " & pstrUsID)
+                    pstrSQLClause.Append(" AND ")
                 End If
+                pstrSQLClause.Append(PARAMUSERID & " = " & pstrUsID)
                 pstrSQLClause.Append(" AND " & PARAMEXCHANGE & " = " & pstrExch)
                 pstrSQLClause.Append(" AND " & PARAMTOKEN & " = " & pstrToken)
             End If
