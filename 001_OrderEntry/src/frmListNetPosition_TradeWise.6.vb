@@ -375,7 +375,7 @@ Partial Public Class frmListNetPosition_TradeWise
             ' A B/F average price is produced only for a positive B/F quantity. Zero or negative
             ' quantities leave it at 0.
             If lngSDQty > 0 Then
-                dblBfAvgPrc = lngSDPrice * lngSDQty
+                dblBfAvgPrc = lngSDPrice
                 If lstrMarket <> General.MKT_CURRENCY_VALUE Then
                     dblBfAvgPrc = dblBfAvgPrc * 100
                 End If
@@ -386,7 +386,7 @@ Partial Public Class frmListNetPosition_TradeWise
             ' take C/F from the grid, which already includes B/F, so seeding again would count it
             ' twice.
             If Not lblnIsItThere Then
-                llngHoldingAmount = lngSDPrice
+                llngHoldingAmount = -lngSDPrice
                 llngHoldingQty = lngSDQty
             End If
 
