@@ -142,7 +142,7 @@ Partial Public Class frmListNetPosition_TradeWise
             ' This broadcast carries the last traded price in the AUC_FLAG field, the quantity in
             ' SIDE, the trade value in MARKET_SEGMENT_ID, the token in LASTQTY and the buy/sell
             ' flag in UACC_STATUS. If a field is not numeric, CDbl or CLng throws, the error is
-            ' logged, and whatever was built so far is returned.
+            ' logged, and an empty string is returned.
             dblLastTradedPrice = CDbl(pobjRecordHelper.getField(0, FIELD.AUC_FLAG))
 
             llngQty = CLng(pobjRecordHelper.getField(0, FIELD.SIDE))
@@ -612,9 +612,8 @@ Partial Public Class frmListNetPosition_TradeWise
 
 
         Catch ex As Exception
-            ' On any exception the error is only logged. The partly built string, possibly empty,
-            ' is still returned below.
             Logger.WriteLog("ListNetPos_TrdWise: Error in GetListViewRecordsFromBroadcastMessage" & ex.Message)
+            Return ""
         End Try
         Return lstrToReturn.ToString
 

@@ -258,7 +258,9 @@ Partial Public Class frmListNetPosition_TradeWise
             ' An existing row's average is net value over net quantity. A new row takes the trade
             ' price directly, because the two would be equal.
             If lblnCPfound Then
-                If strMarketId = Constants.General.MKT_CURRENCY_VALUE Then
+                If llngActualNetQty = 0 Then
+                    ldblDay_NetAvPr = 0
+                ElseIf strMarketId = Constants.General.MKT_CURRENCY_VALUE Then
                     ldblDay_NetAvPr = FormatNumber(CDbl(ldblDay_NetV / llngActualNetQty), 4)
                 Else
                     ldblDay_NetAvPr = FormatNumber(CDbl(ldblDay_NetV / llngActualNetQty), 2)
@@ -276,7 +278,7 @@ Partial Public Class frmListNetPosition_TradeWise
             ' The brought-forward average is set only when the start-of-day net quantity is long;
             ' a flat or short start leaves it at 0.
             If llngSODQty > 0 Then
-                ldblBF_AvPr = llngSODValue * llngSODQty
+                ldblBF_AvPr = llngSODValue
                 If Not strMarketId = Constants.General.MKT_CURRENCY_VALUE Then
                     ldblBF_AvPr *= 100
                 End If
@@ -287,7 +289,7 @@ Partial Public Class frmListNetPosition_TradeWise
             ' existing row it comes from the row's C/F columns, which already include them, so
             ' start-of-day is counted only once.
             If Not lblnCPfound Then
-                ldblB_CFV = llngSODValue
+                ldblB_CFV = -llngSODValue
                 llngB_CFQ = llngSODQty
             End If
 
@@ -492,6 +494,7 @@ Partial Public Class frmListNetPosition_TradeWise
 
         Catch Ex As Exception
             Logger.WriteLog("ListNetPos_TrdWise : Error in GetListViewRecordsFromBroadcastMessageNew" & Ex.Message)
+            Return ""
         End Try
 
         Return sbResultMessage.ToString
