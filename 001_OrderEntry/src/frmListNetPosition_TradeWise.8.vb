@@ -283,8 +283,13 @@ Partial Public Class frmListNetPosition_TradeWise
 
                         For intCount As Integer = 0 To strTokens.Length - 1
                             If Not String.IsNullOrEmpty(strTokens(intCount)) Then
-                                RefreshMTM(mobjUniqueCMP_MTM(strTokens(intCount)))
-                                mobjUniqueCMP_MTM.Remove(strTokens(intCount))
+                                Dim strData As String = mobjUniqueCMP_MTM(strTokens(intCount))
+                                Me.Invoke(New Action(Of String)(AddressOf RefreshMTM), strData)
+                                SyncLock mobjUniqueCMP_MTM
+                                    If Object.Equals(mobjUniqueCMP_MTM(strTokens(intCount)), strData) Then
+                                        mobjUniqueCMP_MTM.Remove(strTokens(intCount))
+                                    End If
+                                End SyncLock
                             End If
 
                         Next
@@ -459,8 +464,8 @@ Partial Public Class frmListNetPosition_TradeWise
 
 
     Private Function CheckLTPUpdateCondition(ByVal pintSearchedIndex As Integer, ByVal pstrLTP As String, Optional ByVal pblnIs_DayM2M As Boolean = False, Optional ByVal checkAll As Boolean = False) As Boolean
-        Dim strDay_NetQty As String
-        Dim strCFM2M As String
+        Dim strDay_NetQty As String = ""
+        Dim strCFM2M As String = ""
         If pblnIs_DayM2M Then
             If mintDayNetQtyColIndex >= 0 Then strDay_NetQty = ctlInheritedList.GetItemAt(pintSearchedIndex, mintDayNetQtyColIndex)
             If mintDayM2MColIndex >= 0 Then strCFM2M = ctlInheritedList.GetItemAt(pintSearchedIndex, mintDayM2MColIndex)
@@ -484,8 +489,8 @@ Partial Public Class frmListNetPosition_TradeWise
     ''' MBP rows.
     ''' </summary>
     Private Function CheckLTPUpdateConditionNew(ByVal pintSearchedIndex As Integer, ByVal pstrLTP As String, Optional ByVal pblnIs_DayM2M As Boolean = False) As Boolean
-        Dim strDay_NetQty As String
-        Dim strCFM2M As String
+        Dim strDay_NetQty As String = ""
+        Dim strCFM2M As String = ""
         If pblnIs_DayM2M Then
             If mintDayNetQtyColIndex >= 0 Then strDay_NetQty = ctlInheritedList.GetItemAtNew(pintSearchedIndex, mintDayNetQtyColIndex)
             If mintDayM2MColIndex >= 0 Then strCFM2M = ctlInheritedList.GetItemAtNew(pintSearchedIndex, mintDayM2MColIndex)
