@@ -314,6 +314,7 @@ Partial Public Class frmListNetPosition_TradeWise
                                                 ctlInheritedList.CheckSetNRemoveFocusNSelection(plngItemFoundAt, ctlInheritedList.SelectedIndices)
                                             End If
                                         Catch exp As Exception
+                                            Logger.WriteLog("Error in NetPosition_TradeWise:addupdentry " & exp.Message.ToString)
 
                                         End Try
                                         ctlInheritedList.EndUpdate()
@@ -323,20 +324,23 @@ Partial Public Class frmListNetPosition_TradeWise
                                         If ctlInheritedList.Filtered() Then RemoveHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
                                         ctlInheritedList.SuspendLayout()
                                         ctlInheritedList.BeginUpdate()
-                                        ' Record 5 is taken as the start of the row data.
-                                        ctlInheritedList.insertItem(objRecordHelper, 5, Nothing)
+                                        Try
+                                            ' Record 5 is taken as the start of the row data.
+                                            ctlInheritedList.insertItem(objRecordHelper, 5, Nothing)
 
 
-                                        If ctlInheritedList.SelectedIndices.Count > 0 Then
+                                            If ctlInheritedList.SelectedIndices.Count > 0 Then
 
-                                            ' After an insert, the totals row is moved to the last
-                                            ' index.
-                                            ctlInheritedList.RowIndexOfTotals = CType(ctlInheritedList, FasTradeListview.VirtualObjectListView).GetItemCount - 1
-                                            ctlInheritedList.CheckSetNRemoveFocusNSelection(plngItemFoundAt, ctlInheritedList.SelectedIndices)
-                                        End If
-                                        ctlInheritedList.EndUpdate()
-                                        ctlInheritedList.ResumeLayout(True)
-                                        If ctlInheritedList.Filtered() Then AddHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
+                                                ' After an insert, the totals row is moved to the last
+                                                ' index.
+                                                ctlInheritedList.RowIndexOfTotals = CType(ctlInheritedList, FasTradeListview.VirtualObjectListView).GetItemCount - 1
+                                                ctlInheritedList.CheckSetNRemoveFocusNSelection(plngItemFoundAt, ctlInheritedList.SelectedIndices)
+                                            End If
+                                        Finally
+                                            ctlInheritedList.EndUpdate()
+                                            ctlInheritedList.ResumeLayout(True)
+                                            If ctlInheritedList.Filtered() Then AddHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
+                                        End Try
                                     End If
 
 
@@ -438,6 +442,7 @@ Partial Public Class frmListNetPosition_TradeWise
                                                     ctlInheritedList.CheckSetNRemoveFocusNSelection(plngItemFoundAt, ctlInheritedList.SelectedIndices)
                                                 End If
                                             Catch exp As Exception
+                                                Logger.WriteLog("Error in ListNetPos_TrdWise:addupdentry " & exp.Message.ToString)
 
                                             End Try
                                             ctlInheritedList.EndUpdate()
@@ -446,6 +451,7 @@ Partial Public Class frmListNetPosition_TradeWise
                                         Else
                                             'Hide the entry logic is removed. To REmove the row from UI   
                                             Logger.WriteLog("TradeWiseNetPos AddUpdEntry lblnRecordFound :" & lblnRecordFound)
+                                            If ctlInheritedList.Filtered() Then AddHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
                                         End If
 
                                     Catch ex As Exception
@@ -557,13 +563,13 @@ Partial Public Class frmListNetPosition_TradeWise
                 End If
             ElseIf Not (pstrExchangeID = Constants.General.EX_NSE_VALUE AndAlso pstrMarketID = Constants.General.MKT_DERIVATIVE_VALUE) Then
                 If pintQTY <> 0 Then
-                    ldblReturnedValue = ((pdblLTP - pdblPrice) * (Math.Abs(pintQTY)))
+                    ldblReturnedValue = ((pdblLTP - pdblPrice) * pintQTY)
                 Else
                     ldblReturnedValue = 0
                 End If
             Else
                 If pintQTY <> 0 Then
-                    ldblReturnedValue = ((pdblLTP - pdblPrice) * (Math.Abs(pintQTY)))
+                    ldblReturnedValue = ((pdblLTP - pdblPrice) * pintQTY)
                 Else
                     ldblReturnedValue = 0
                 End If
