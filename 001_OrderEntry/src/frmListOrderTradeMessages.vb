@@ -164,6 +164,8 @@ Public Class frmListOrderTradeMessages
 
             Logger.WriteLog("Error in frmListOrderTradeMessages.FillListView : " & ex.Message)
             Logger.WriteLog("Error While Retrieving from Local Database : " & ex.Message)
+            ctlInheritedList.Clear()
+            MessageBox_Show(Me, "Unable to retrieve order trade messages from the local database.", gstrMyTitle, Me.Text, MessageBoxIcon.Error)
 
         Finally
 
