@@ -126,7 +126,7 @@ Partial Public Class frmListOrders
         lngIndexEX = CShort(Me.ctlInheritedList.GetColumnIndex("Exch"))
         lngIndexMR = CShort(Me.ctlInheritedList.GetColumnIndex("Market"))
         intBuySell = CShort(Me.ctlInheritedList.GetColumnIndex("Buy/Sell"))
-        If lngIndexOld <> -999 Then
+        If lngIndexEX <> -999 AndAlso lngIndexMR <> -999 AndAlso intBuySell <> -999 Then
             If intselectedrows = 0 Then
                 Return strOrdersettings
             End If
@@ -568,7 +568,7 @@ Partial Public Class frmListOrders
                     Dim strMessage As String = GetDataFromServer("ApproveNego", strReqStatus, strRes, False, Nothing, False, "")
 
                     If strMessage.StartsWith(CStr(0)) Then
-                        Me.ctlInheritedList.SetModifiedValueToRecord("Approved", intSelectedOrder(0), intApprovedstatus, False, True)
+                        Me.ctlInheritedList.SetModifiedValueToRecord("Rejected", intSelectedOrder(0), intApprovedstatus, False, True)
                         Me.ctlInheritedList.RefreshRow(intSelectedOrder(0))
                     Else
                         MessageBox_Show(Me, strMessage, gstrMyTitle, "Negotiating Orders", Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -632,7 +632,7 @@ Partial Public Class frmListOrders
                     Dim strMessage As String = GetDataFromServer("ApproveNego", strReqStatus, strRes, False, Nothing, False, "")
 
                     If strMessage.StartsWith(CStr(0)) Then
-                        Me.ctlInheritedList.SetModifiedValueToRecord("Approved", intSelectedOrder(0), intApprovedstatus, False, True)
+                        Me.ctlInheritedList.SetModifiedValueToRecord("Cancelled", intSelectedOrder(0), intApprovedstatus, False, True)
                         Me.ctlInheritedList.RefreshRow(intSelectedOrder(0))
                     Else
                         MessageBox_Show(Me, strMessage, gstrMyTitle, "Negotiating Orders", Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Information)
