@@ -213,6 +213,9 @@ Partial Public Class frmListOrders
                         Next
                     Else
                         blnMultiOrdModified = False
+                        Me.Cursor = Cursors.Default
+                        frmMultiOrdModify.Dispose()
+                        Exit Sub
                     End If
 
                     If frmMultiOrdModify.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -250,7 +253,7 @@ Partial Public Class frmListOrders
 
                 ' This runs whenever the TCP send did not report success, which includes the HTTP
                 ' branch.
-                If Not blnMultiOrdModified Then
+                If Not blnMultiOrdModified AndAlso Not String.IsNullOrEmpty(strData) Then
                     Dim lobjRecordHelperobj As New RecordHelper(strData)
                     ' Field (0,0) equal to "0" means success. Otherwise field (0,1) holds the
                     ' message shown to the user.
@@ -311,6 +314,8 @@ Partial Public Class frmListOrders
                     End If
                 End If
             End If
+            frmMultiOrdModify.Dispose()
+            Me.Cursor = Cursors.Default
         ElseIf lstSelectedItemsCountInList = 1 Then
 
             Dim lstrMarketId As String = ""
@@ -596,7 +601,7 @@ Partial Public Class frmListOrders
 
                         'Block Deal
                         Dim lintAuctionOrderNumberInd As Int32 = ctlInheritedList.GetColumnIndex("OEID")
-                        Dim lintexOrdeNo As Int32 = litmSelItem.SubItems(lintAuctionOrderNumberInd).Text.Trim
+                        Dim lintexOrdeNo As Int32 = If(lintAuctionOrderNumberInd <> -999, CInt(litmSelItem.SubItems(lintAuctionOrderNumberInd).Text.Trim), 0)
 
                         ' The order is flagged as a block deal only when the OEID value is above 0
                         ' and the order type from GetOrderTypeId reads "BLOCK DEAL" in any case.
@@ -748,7 +753,7 @@ Partial Public Class frmListOrders
             Else
                 ' A non-empty order id must be numeric, because CLng converts it before the event
                 ' is raised.
-                If Not litmSelItem.SubItems(mintOrderIDIndex).Text.Trim = "" Then
+                If mintOrderIDIndex <> -999 AndAlso Not litmSelItem.SubItems(mintOrderIDIndex).Text.Trim = "" Then
                     RaiseEvent EditOrderEvent(CLng(litmSelItem.SubItems(mintOrderIDIndex).Text.Trim))
                 Else
                     MessageBox_Show(Me, "There is no Order/Auction to modify", gstrMyTitle, Me.Text, MessageBoxIcon.Information)
