@@ -201,7 +201,7 @@ Partial Public Class frmListOrders
                 ' After closing or switching, focus goes to the next popup, else to the visible
                 ' active MDI child, else to the main window.
                 If Not gblnFocusMWfrmBks Then
-                    ShiftBetweenPopupWindows(True)
+                    If Not gblnFreezeOrderKeyBooks Then ShiftBetweenPopupWindows(True)
                 ElseIf gfrmMDIMain.ActiveMdiChild IsNot Nothing AndAlso gfrmMDIMain.ActiveMdiChild.Visible AndAlso gfrmMDIMain.ActiveMdiChild.Handle <> IntPtr.Zero Then
                     mHandle = gfrmMDIMain.ActiveMdiChild.Handle
                     Putfocus(mHandle)
@@ -514,7 +514,7 @@ Partial Public Class frmListOrders
 
             If Not (mstrValueParameters(8) Is Nothing) Then
                 If (mstrValueParameters(8).Length = 0) Then
-                    mstrValueParameters(8) = pstrBackOfficeId
+                    mstrValueParameters(8) = If(pstrBackOfficeId = "OWN", gobjUtilityLoginDetails.UserLoginId, pstrBackOfficeId)
                 End If
             Else
                 If Not (pstrBackOfficeId Is Nothing) AndAlso pstrBackOfficeId.Trim().Length > 0 AndAlso (pstrBackOfficeId = "OWN") Then
