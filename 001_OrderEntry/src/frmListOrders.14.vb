@@ -68,10 +68,10 @@ Partial Public Class frmListOrders
             pstrSegmentId = "0"
         End If
 
-        ' CDbl throws on a non-numeric string, so exchange, token and market must hold numbers
-        ' here. The scrip stays Nothing unless all three are nonzero.
+        ' CDbl throws on a non-numeric string, so exchange and market must hold numbers here,
+        ' and token must be blank or a number. The scrip stays Nothing unless all three are nonzero.
         If CDbl(pstrExchangeId) <> 0 _
-            AndAlso CDbl(pstrToken) <> 0 _
+            AndAlso pstrToken <> "" AndAlso CDbl(pstrToken) <> 0 _
             AndAlso CDbl(pstrMarketId) <> 0 Then
 
             ' The token range picks the market passed to GetScript: token 60000000 uses 200,
@@ -152,7 +152,7 @@ Partial Public Class frmListOrders
             If pstrIntraDay = "" Then ctlSearchControl.SetProduct = "ALL"
 
             If pstrMarketId = Constants.General.MKT_REPO_VALUE Then
-                If CDbl(pstrExchangeId) > 0 AndAlso CDbl(pstrToken) > 0 Then
+                If CDbl(pstrExchangeId) > 0 AndAlso pstrToken <> "" AndAlso CDbl(pstrToken) > 0 Then
 
                     Dim lRepoContract As Utilities.BSEREPOContract
                     lRepoContract = CType(lobjScripScript, Utilities.BSEREPOContract)
@@ -173,10 +173,10 @@ Partial Public Class frmListOrders
                 End If
 
             Else
-                If CDbl(pstrExchangeId) > 0 AndAlso CDbl(pstrMarketId) > 1 AndAlso CDbl(pstrToken) > 0 AndAlso CDbl(pstrMarketId) <> 5 Then
+                If CDbl(pstrExchangeId) > 0 AndAlso CDbl(pstrMarketId) > 1 AndAlso pstrToken <> "" AndAlso CDbl(pstrToken) > 0 AndAlso CDbl(pstrMarketId) <> 5 Then
                     Dim lobjContract As Utilities.ContractBase
 
-                    lobjContract = CType(lobjScripScript, Utilities.ContractBase)
+                    lobjContract = TryCast(lobjScripScript, Utilities.ContractBase)
                     If Not lobjContract Is Nothing Then
                         ctlSearchControl.SelectedDisplayExpiryDate = lobjContract.DisplayExpiryDate
                         ctlSearchControl.SelectedOptionType = lobjContract.OptionType
