@@ -467,7 +467,7 @@ Partial Public Class frmListOrders
                             MessageBox_Show(Me, strServerResponseArray(1).ToString, gstrMyTitle, Me.Text, MessageBoxIcon.Warning)
                         Else
                             ctlInheritedList.DecrementRecordCount()
-                            ctlInheritedList.RemoveObjectAt(ctlInheritedList.SelectedIndices(0))
+                            ctlInheritedList.RemoveObjectAt(If(ctlInheritedList.CheckBoxes, ctlInheritedList.CheckedIndices(0), ctlInheritedList.SelectedIndices(0)))
                         End If
                     Else
                         ' Several rows are sent through the same "RELEASEALL" path as the Release
@@ -482,6 +482,8 @@ Partial Public Class frmListOrders
                 ' This runs after the Try, so the controls are re-enabled even when the server
                 ' call throws.
                 EnabledDisable(True)
+                Me.Cursor = Cursors.Default
+            Else
                 Me.Cursor = Cursors.Default
             End If
         End If
@@ -521,6 +523,8 @@ Partial Public Class frmListOrders
             EnabledDisable(True)
             Me.Cursor = Cursors.Default
 
+        Else
+            Me.Cursor = Cursors.Default
         End If
     End Sub
 

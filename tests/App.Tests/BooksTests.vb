@@ -207,6 +207,42 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' With the list's check boxes shown, Release releases the checked order, not the selected one,
+    ''' and takes that order's row off the book once the server has released it.
+    ''' </summary>
+    <Fact>
+    Public Sub ReleaseTakesTheCheckedOrderOffTheBook()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Dim lobjRequests As New List(Of String)
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, ORDERS, "0|Released"), lobjMDI As New frmMDI, lobjBook As New frmListOrders
+            modMDI.gfrmMDIMain = lobjMDI
+            WithBookColumns(Sub()
+                lobjBook.Show()
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                While lobjList.GetItemCount < 2 AndAlso Now < ldteGiveUp
+                    Application.DoEvents()
+                End While
+                lobjList.SetFocusNSelection(0, True)
+                lobjList.CheckBoxes = True
+                lobjList.Items(1).Checked = True
+                ' Yes to the question, as the user clicks it.
+                AddHandler lobjTimer.Tick, Sub()
+                                               Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                               If lobjDialog IsNot Nothing Then StartTests.Buttons(lobjDialog).First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick()
+                                           End Sub
+                lobjTimer.Start()
+                GetType(frmListOrders).GetMethod("btnRelease_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjBook, {Nothing, EventArgs.Empty})
+                lobjTimer.Stop()
+                Assert.Contains("OEID=2", lobjRequests.Last)
+                Assert.Equal({"1"}, Enumerable.Range(0, lobjList.GetItemCount).Select(Function(i) lobjList.GetItemAt(i, lobjList.GetColumnIndex("OEID"))).ToArray)
+            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The position conversion of an intraday row offers what the server counts open in that
     ''' product (record 1: intraday long and short, CNC long and short), to CNC, and refuses to
     ''' convert more than is open; a position brought forward (record 2) is offered in its own panel
