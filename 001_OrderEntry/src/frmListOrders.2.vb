@@ -482,7 +482,8 @@ Partial Public Class frmListOrders
             End If
 
         Catch ex As Exception
-
+            Logger.WriteLog("Error in GetDataFromZALRORO in OrderBook " & ex.Message)
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -492,13 +493,13 @@ Partial Public Class frmListOrders
         If Not pstrListMessage Is Nothing AndAlso pstrListMessage.Trim.Length > 0 Then
             mblnTradeFetching = False
             ctlTradeInheritedListview.UpdateColorColumns = False
-            RemoveHandler pobjClassInstance.ReturnZALROROData, AddressOf GetDataFromZALRORO
+            RemoveHandler pobjClassInstance.ReturnZALROROData, AddressOf GetTradeDataFromZALRORO
             RefreshTradeBook(pstrListMessage)
 
             Me.Cursor = Cursors.Default
         End If
         Try
-            If pobjThreadReference Is Nothing Then
+            If pobjThreadReference IsNot Nothing Then
                 pobjThreadReference.Abort()
             End If
         Catch ex As Exception
