@@ -59,6 +59,7 @@ Partial Public Class frmListOrders
                 Dim lstrCurrentPendingQty As String
                 Dim lstrCurrentOrderQty As String
                 Dim lstrCurrentPendingWtgQty As String
+                Dim lblnRowNotInserted As Boolean = False
 
                 Logger.WriteLog("In UpdateReqOrdEntry : " + pstrOrdNum.ToString())
                 lblnRecFound = False
@@ -197,9 +198,9 @@ Partial Public Class frmListOrders
                                             lstrExch = ""
                                             lstrSeg = ""
                                             lstrInstr = ""
-                                            lstrExch = lobjRecordHelper.records(5)(mintExchangeIndex).ToString().Trim.ToUpper()
-                                            lstrSeg = lobjRecordHelper.records(5)(mintSegmentIndex).ToString().Trim.ToUpper()
-                                            lstrInstr = lobjRecordHelper.records(5)(mintInstrumentIndex).ToString().Trim.ToUpper()
+                                            If mintExchangeIndex >= 0 Then lstrExch = lobjRecordHelper.records(5)(mintExchangeIndex).ToString().Trim.ToUpper()
+                                            If mintSegmentIndex >= 0 Then lstrSeg = lobjRecordHelper.records(5)(mintSegmentIndex).ToString().Trim.ToUpper()
+                                            If mintInstrumentIndex >= 0 Then lstrInstr = lobjRecordHelper.records(5)(mintInstrumentIndex).ToString().Trim.ToUpper()
                                             'Checking if the exchange,segment and instrument type is same or not. stopping flicker to avid blinking effect
                                             If lstrLbl1Exch.Trim.ToUpper() = lstrExch AndAlso lstrLbl1Seg.Trim.ToUpper() = lstrSeg AndAlso lstrLbl1Instr.Trim.ToUpper() = lstrInstr Then
                                                 ' Row positions are held as Short. A position above
@@ -295,6 +296,7 @@ Partial Public Class frmListOrders
                                                             Logger.WriteLog("Update: AfterInsert: Record " & lobjRecordHelper.GetActualData)
                                                         Else
                                                             Logger.WriteLog("Update: If pstrOrdTrnsCd = Constants.StockConstants.ORDER_ENTRY_CONFIRMATION " & lobjRecordHelper.GetActualData)
+                                                            lblnRowNotInserted = True
                                                         End If
                                                     End If
                                                     ' The following CalculateTotals and selection calls
@@ -319,7 +321,7 @@ Partial Public Class frmListOrders
                                                 ctlInheritedList.EndUpdate()
                                                 ctlInheritedList.ResumeLayout(True)
                                             End If
-                                            CalculateTotals(shrItemPos, False)
+                                            If Not lblnRowNotInserted Then CalculateTotals(shrItemPos, False)
                                             'Fixed R2-923
                                             'ClubEntry for a Trader is Not Removed. '8'order at the End
                                             If gobjUtilityLoginDetails.UserType <> UserBean.USER_TYPE_ADMINISTRATOR AndAlso (gobjUtilityLoginDetails.UserType <> UserBean.USER_TYPE_ADMINISTRATOR AndAlso gblnIsAdminMenu = False OrElse gbAllInMemory = True) Then
@@ -542,14 +544,14 @@ Partial Public Class frmListOrders
                                                     'Updating total order value
                                                     If lstrCurrentOrderValue.Trim().Length > 0 AndAlso IsNumeric(lstrCurrentOrderValue) AndAlso lstrPendingValue.Trim().Length > 0 AndAlso IsNumeric(lstrPendingValue) Then
                                                         ' Subtracts the trade value from the total value. If
-                                                        ' the result is negative, the total is set to the
-                                                        ' trade value: total 1000 and trade value 1500 give
-                                                        ' 1500. A result of 0 stays 0.
-                                                        lstrCurrentOrderValue = CInt(lstrCurrentOrderValue) - CInt(lstrPendingValue)
+                                                        ' the result is negative, the total floors at 0:
+                                                        ' total 1000 and trade value 1500 give
+                                                        ' 0. A result of 0 stays 0.
+                                                        lstrCurrentOrderValue = CDbl(lstrCurrentOrderValue) - CDbl(lstrPendingValue)
                                                         If lstrCurrentOrderValue > 0 Then
                                                             mdmlTotalOrderValue = lstrCurrentOrderValue
                                                         ElseIf lstrCurrentOrderValue < 0 Then
-                                                            mdmlTotalOrderValue = lstrPendingValue
+                                                            mdmlTotalOrderValue = 0
                                                         Else
                                                             mdmlTotalOrderValue = 0
                                                         End If
@@ -612,9 +614,9 @@ Partial Public Class frmListOrders
 
                                                     'Updating currect order value
                                                     If lstrCurrentOrderValue.Trim().Length > 0 AndAlso IsNumeric(lstrCurrentOrderValue) AndAlso lstrPendingValue.Trim().Length > 0 AndAlso IsNumeric(lstrPendingValue) Then
-                                                        ' Unlike the partial-fill branch, a negative result
+                                                        ' As in the partial-fill branch, a negative result
                                                         ' here floors at 0.
-                                                        lstrCurrentOrderValue = CInt(lstrCurrentOrderValue) - CInt(lstrPendingValue)
+                                                        lstrCurrentOrderValue = CDbl(lstrCurrentOrderValue) - CDbl(lstrPendingValue)
                                                         If lstrCurrentOrderValue > 0 Then
                                                             mdmlTotalOrderValue = lstrCurrentOrderValue
                                                         Else
@@ -686,6 +688,7 @@ Partial Public Class frmListOrders
                                         End If
 
                                         If mintValueColumnIndex > -1 Then 'To update modified order value back to UI
+                                            If IsNumeric(ctlInheritedList.GetItemAt(shrItemPos, mintValueColumnIndex)) Then mdmlTotalOrderValue = CDbl(mdmlTotalOrderValue) - CDbl(ctlInheritedList.GetItemAt(shrItemPos, mintValueColumnIndex))
                                             ctlInheritedList.SetModifiedValueToRecord(pobjTradeRecordHelper.getField(0, mobjOrderNameLocationMap("Value".ToUpper)), shrItemPos, mintValueColumnIndex, False, True)
                                         End If
 
