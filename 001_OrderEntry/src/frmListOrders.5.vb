@@ -152,7 +152,9 @@ Partial Public Class frmListOrders
             End SyncLock
             strOrdersString = strWhereClause.ToString
         Catch ex As Exception
-            'just return blank.
+            'return a clause that matches no order.
+            Logger.WriteLog("frmListOrders GetOrdersToDisplay Exception " & ex.Message)
+            strOrdersString = " 1 = 0 "
         Finally
 
         End Try
@@ -476,6 +478,7 @@ Partial Public Class frmListOrders
     Private Sub GetOrdersDbConnection(ByRef pobjDatabaseConn As SqlConnection, ByVal pintScreenId As Integer)
         If gobjOrdTransactionConn Is Nothing OrElse gobjOrdTransactionConn.State <> ConnectionState.Open Then
             If Not gobjOrdTransactionConn Is Nothing Then
+                gobjOrdTransactionConn.Dispose()
                 gobjOrdTransactionConn = Nothing
             End If
             LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjOrdTransactionConn, gobjUtilityLoginDetails.UserId, DATABASE_TRANSACTION, Application.StartupPath, "")
@@ -486,6 +489,7 @@ Partial Public Class frmListOrders
     Private Sub GetTradesDbConnection(ByRef pobjDatabaseConn As SqlConnection, ByVal pintScreenId As Integer)
         If gobjTrdTransactionConn Is Nothing OrElse gobjTrdTransactionConn.State <> ConnectionState.Open Then
             If Not gobjTrdTransactionConn Is Nothing Then
+                gobjTrdTransactionConn.Dispose()
                 gobjTrdTransactionConn = Nothing
             End If
             LocalDbUtilitySQL.OpenUserSpecificDatabase(gobjTrdTransactionConn, gobjUtilityLoginDetails.UserId, DATABASE_TRANSACTION, Application.StartupPath, "")
