@@ -89,7 +89,7 @@ Partial Public Class frmListOrders
 
                     '[BUG ID 1017]
                     If objRHelper.getField(0, 0).ToString.Contains("<head><title>Error Page </title></head>") Then
-                        Exit Sub
+                        Exit Try
                     End If
                     ' A positive first field marks an error reply: field 1 holds the message and
                     ' the list is emptied. A non-numeric first field throws and is only logged by
@@ -425,7 +425,7 @@ Partial Public Class frmListOrders
                     ' by Client Id^Internal Ref. No. The inner key stays empty when either part is
                     ' blank.
                     strOrdBookKey = strOEIdToken & "^" & gobjUtilityEMS.GetExchangeId(strExchange) & "^" & gobjUtilityEMS.GetMarketId(strMarket)
-                    If strInternalRefKey.Trim <> "" AndAlso strOrdBookKey.Trim <> "" AndAlso gOrderMap.ContainsKey(strOrdBookKey) = False Then
+                    If strOrdBookKey.Trim <> "" AndAlso gOrderMap.ContainsKey(strOrdBookKey) = False Then
                         hmListNew = New Hashtable
                         arrRecord = New List(Of String)
                         arrRecord.Add(strSingleEndRecord)
