@@ -95,6 +95,10 @@ Partial Public Class frmListOrders
 
 
                     Dim htHeader As Hashtable = CType(modMDI.gOrderMap.Item(StrtokenForOrderMapFTNHouse), Hashtable)
+                    If htHeader Is Nothing Then
+                        htHeader = New Hashtable
+                        modMDI.gOrderMap.Add(StrtokenForOrderMapFTNHouse, htHeader)
+                    End If
                     Dim objLst As List(Of String)
                     If htHeader.ContainsKey(strOrderKeyFTNHouse) = True Then
                         objLst = CType(htHeader.Item(strOrderKeyFTNHouse), List(Of String))
@@ -221,7 +225,7 @@ Partial Public Class frmListOrders
                             ' "|"-split cached record.
                             For loopcount As Integer = 0 To arrheadmsg.Count - 1
                                 strkey = arrheadmsg(loopcount)
-                                strkey.Trim()
+                                strkey = strkey.Trim(" "c, "~"c)
                                 If strkey = "OEID" Then
                                     intOeIdIdx = loopcount
                                 ElseIf strkey = "Pending Qty " OrElse strkey = "Pending Qty" Then
