@@ -127,6 +127,7 @@ Partial Public Class frmListOrders
                     ' enough.
                     GetTradeLablelNSetFocus(objRecordSplitter)
                 Catch ex As Exception
+                    Logger.WriteLog("frmListOrders RefreshTradeBook GetTradeLablelNSetFocus Exception" & ex.Message)
                 End Try
             End SyncLock
         End If
@@ -138,8 +139,8 @@ Partial Public Class frmListOrders
         Dim objRecordSplitter As RecordHelper
         Dim objRecordSplitterCancelall As SetDelegatedMessage
         Dim objDelegate As [Delegate]
-        ' The lock is held while this thread waits for the UI thread below, so code running on the
-        ' UI thread must not take SyncLock Me.
+        ' The lock is released while this thread waits for the UI thread below and taken again
+        ' after each wait, so code running on the UI thread may take SyncLock Me.
         SyncLock Me
             Try
                 objRecordSplitter = New RecordHelper(pstrResult)
@@ -155,7 +156,7 @@ Partial Public Class frmListOrders
                         objRecordSplitterCancelall = CType(objDelegate, SetDelegatedMessage)
                         objResult = Me.BeginInvoke(objRecordSplitterCancelall, New Object() {objRecordSplitter})
                         Do While objResult.IsCompleted = False
-                            Thread.Sleep(5)
+                            Monitor.Wait(Me, 5)
                         Loop
                         Me.EndInvoke(objResult)
                     End If
@@ -176,7 +177,7 @@ Partial Public Class frmListOrders
                     ' GetLablelNSetFocus ignores its argument.
                     objResult = Me.BeginInvoke(objRecordSplitterCancelall, New Object() {objRecordSplitter})
                     Do While objResult.IsCompleted = False
-                        Thread.Sleep(5)
+                        Monitor.Wait(Me, 5)
                     Loop
                     Me.EndInvoke(objResult)
                 End If
