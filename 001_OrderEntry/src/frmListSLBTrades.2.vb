@@ -242,7 +242,7 @@ Partial Public Class frmListSLBTrades
 
                 End Try
             ElseIf sarrColumnHeaders(lngLoop).Trim.ToUpper = "Unique Identifier".ToUpper Then
-                ' The identifier joins trade number, token, exchange id, segment and the BUY/SELL
+                ' The identifier joins trade number, token, exchange id, segment and the BORROW/LEND
                 ' map field with "^".
                 strDataString.Append(pobjRecordHelper.getField(0, 8))
                 strDataString.Append("^")
@@ -252,7 +252,7 @@ Partial Public Class frmListSLBTrades
                 strDataString.Append("^")
                 strDataString.Append(New RecordHelper(pobjRecordHelper.GetActualData()).getField(0, 4))
                 strDataString.Append("^")
-                strDataString.Append(New RecordHelper(pobjRecordHelper.GetActualData()).getField(0, CInt(mobjTradeNameLocationMap("BUY/SELL"))))
+                strDataString.Append(New RecordHelper(pobjRecordHelper.GetActualData()).getField(0, CInt(mobjTradeNameLocationMap("BORROW/LEND"))))
             Else
                 strDataString.Append(pobjRecordHelper.getField(0, lngLocation))
             End If
