@@ -134,10 +134,10 @@ Partial Public Class frmListSLBTrades
                                         If Not (blnNoSelection) Then
                                             Try
                                                 ctlInheritedList.insertItem(lobjRH, 5, Nothing)
+                                                CalculateTotals(lintItemIndex)
                                             Catch err As Exception
                                                 Logger.WriteLog("Error in AddTrdEntry" & err.Message)
                                             End Try
-                                            CalculateTotals(lintItemIndex)
                                             If ctlInheritedList.SelectedIndices.Count > 0 Then
                                                 ctlInheritedList.CheckSetNRemoveFocusNSelection(lintItemIndex, ctlInheritedList.SelectedIndices)
                                                 ctlInheritedList.RowIndexOfTotals = ctlInheritedList.GetItemCount() - 1
@@ -162,9 +162,10 @@ Partial Public Class frmListSLBTrades
                     lstrBuySellValue = pobjRecordHelper.getField(0, 2)
                     lstrToken = pobjRecordHelper.getField(0, 11).Trim()
                     lstrBuySellFlag = pobjRecordHelper.getField(0, 27).Trim()
-                    ' The first character of field 27 is dropped. An empty field makes Remove
-                    ' throw, and the outer handler then discards the whole message.
-                    lstrBuySellFlag = lstrBuySellFlag.Remove(0, 1).Trim()
+                    ' The first character of field 27 is dropped. An empty field is left empty.
+                    If lstrBuySellFlag.Length > 0 Then
+                        lstrBuySellFlag = lstrBuySellFlag.Remove(0, 1).Trim()
+                    End If
                     Dim lstrDelvMktType As String = pobjRecordHelper.getField(0, 42)
                     ' Rows are matched by trade number in the trader-number column and then
                     ' confirmed by token in the order-number column. Only the first row that
@@ -198,7 +199,7 @@ Partial Public Class frmListSLBTrades
                 End If
             End SyncLock
         Catch ex As Exception
-
+            Logger.WriteLog("Error in AddTrdEntry " & ex.Message)
         End Try
     End Sub
 
@@ -613,6 +614,7 @@ Partial Public Class frmListSLBTrades
             Return True
         Catch ex As Exception
             logger.WriteLog("frmListSLBTrades GetDataByCallingServlet Exception" & ex.Message)
+            EnabledDisableButton(True)
             Return False
         End Try
 
