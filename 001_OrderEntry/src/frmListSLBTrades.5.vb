@@ -280,7 +280,7 @@ Partial Public Class frmListSLBTrades
 
         ' Expiry, strike and option type come from the control state set above. The order number
         ' is Nothing and the trade number is empty.
-        SetTradeBookValues(pstrBackOfficeId, pstrExchangeId, pstrMarketId, pstrSegmentId, pstrToken, pstrSymbol, pstrSeries, pstrInstrumentType, ctlSearchControl.SelectedDisplayExpiryDate, ctlSearchControl.SelectedStrikePrice, ctlSearchControl.SelectedOptionType, pstrBuySellIndicator, pstrIntraDay, pstrGroup, pstrBookType, pstrAggregate, pstrStatus, CStr(ctlSearchControl.SelectedLongExpiryDate), Nothing, "", pobjStartTime.ToString, pobjEndTime.ToString)
+        SetTradeBookValues(pstrBackOfficeId, pstrExchangeId, pstrMarketId, pstrSegmentId, pstrToken, pstrSymbol, pstrSeries, pstrInstrumentType, ctlSearchControl.SelectedDisplayExpiryDate, ctlSearchControl.SelectedStrikePrice, ctlSearchControl.SelectedOptionType, pstrBuySellIndicator, pstrIntraDay, pstrGroup, pstrBookType, pstrAggregate, pstrStatus, CStr(ctlSearchControl.SelectedLongExpiryDate), Nothing, "", pobjStartTime.ToLongTimeString, pobjEndTime.ToLongTimeString)
         Me.Visible = True
         Me.Invalidate()
         ' The pickers are unchecked again after the search, so the time window applies only to

@@ -449,15 +449,13 @@ Partial Public Class frmListTrades
         dtpTradeTime.Value = pobjStartTime
 
         If pstrMarketId = MKT_REPO_VALUE Then
-            ' Full DateTime strings are sent here, not the long-time strings used by
-            ' SetValueParametersFromControl.
             Call SetTradeBookValues(pstrBackOfficeId, pstrExchangeId,pstrMarketId, _
                                      pstrSegmentId, pstrToken,pstrSymbol, _
                                      ctlSearchControl.SelectedSecurityType,ctlSearchControl.SelectedRepoType, _
                                      ctlSearchControl.SelectedMaturityDate, ctlSearchControl.SelectedRepoTenure, _
                                      ctlSearchControl.SelectedSettlementType, pstrBuySellIndicator, _
                                      pstrIntraDay, pstrGroup, pstrBookType, _
-                                     pstrAggregate, pstrStatus, ctlSearchControl.SelectedRepoLongExpiryDate,Nothing,"", pobjStartTime.ToString, pobjEndTime.ToString)
+                                     pstrAggregate, pstrStatus, ctlSearchControl.SelectedRepoLongExpiryDate,Nothing,"", pobjStartTime.ToLongTimeString, pobjEndTime.ToLongTimeString)
         Else
             Call SetTradeBookValues(pstrBackOfficeId, pstrExchangeId,pstrMarketId, _
                                      pstrSegmentId, pstrToken,pstrSymbol, _
@@ -466,7 +464,7 @@ Partial Public Class frmListTrades
                                      ctlSearchControl.SelectedStrikePrice, ctlSearchControl.SelectedOptionType, _
                                      pstrBuySellIndicator, pstrIntraDay, pstrGroup, _
                                      pstrBookType, pstrAggregate, pstrStatus,ctlSearchControl.SelectedLongExpiryDate, _
-                                     Nothing,"", pobjStartTime.ToString, pobjEndTime.ToString)
+                                     Nothing,"", pobjStartTime.ToLongTimeString, pobjEndTime.ToLongTimeString)
         End If
 
         Me.Visible = True
