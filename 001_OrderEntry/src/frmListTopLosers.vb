@@ -215,65 +215,71 @@ Public Class frmListTopLosers
             If System.IO.File.Exists(strFileName) Then
 
                 Dim objIO As New System.IO.StreamReader(strFileName)
-                Dim strContent As String = objIO.ReadLine
-                If Not (strContent Is Nothing OrElse strContent.Trim = "") Then
-                    ' The file holds one line of entries separated by "|". Each entry is
-                    ' "name,order,width,..." and entries with fewer than four fields are skipped.
-                    ' For example, "Symbol,0,80,x" moves the Symbol column to position 0 with
-                    ' width 80.
-                    Dim strPnts As String() = strContent.Split(CChar("|"c))
-                    If strPnts.Length > 0 Then
-                        Dim iColm As IEnumerator
-                        Dim blnRet As Boolean
-                        Dim mobjColHeadList As New ArrayList
-                        Dim objColumnHead As ColumnHeader
-                        Dim objLineCOL As LV_COLUMN
-                        ctlInheritedList.BeginUpdate()
-                        For Each value As String In strPnts
-                            Dim strPnts2 As String() = value.Split(CChar(","c))
-                            If strPnts2.Length < 4 Then
-                                Continue For
-                            End If
+                Try
+                    Dim strContent As String = objIO.ReadLine
+                    If Not (strContent Is Nothing OrElse strContent.Trim = "") Then
+                        ' The file holds one line of entries separated by "|". Each entry is
+                        ' "name,order,width,..." and entries with fewer than four fields are skipped.
+                        ' For example, "Symbol,0,80,x" moves the Symbol column to position 0 with
+                        ' width 80.
+                        Dim strPnts As String() = strContent.Split(CChar("|"c))
+                        If strPnts.Length > 0 Then
+                            Dim iColm As IEnumerator
+                            Dim blnRet As Boolean
+                            Dim mobjColHeadList As New ArrayList
+                            Dim objColumnHead As ColumnHeader
+                            Dim objLineCOL As LV_COLUMN
+                            ctlInheritedList.BeginUpdate()
                             Try
-
-                                iColm = ctlInheritedList.Columns.GetEnumerator()
-                                While iColm.MoveNext
-                                    objColumnHead = CType(iColm.Current, ColumnHeader)
-                                    ' Names are matched trimmed and case-insensitively, and only
-                                    ' the first matching header is used.
-                                    If strPnts2(0).Trim.ToUpper = objColumnHead.Text.Trim.ToUpper Then
-                                        objLineCOL = New LV_COLUMN
-                                        objLineCOL.mask = LVCF_ORDER
-                                        objLineCOL.iOrder = CInt(strPnts2(1))
-                                        ' The mask LVCF_ORDER makes the control read only iOrder,
-                                        ' so this changes the column's display position and leaves
-                                        ' its text, width and format as they are. wParam is the
-                                        ' column's creation index, not its current position.
-                                        blnRet = (SendMessage(ctlInheritedList.Handle, LVM_SETCOLUMN, objColumnHead.Index, objLineCOL) <> 0)
-                                        ' Hidden columns keep their saved position but are given
-                                        ' width 0.
-                                        If Not mobjHideColList.Contains(objColumnHead.Text) Then
-                                            objColumnHead.Width = CInt(strPnts2(2))
-                                        Else
-                                            objColumnHead.Width = 0
-                                        End If
-                                        mobjColHeadList.Add(objColumnHead.Text)
-                                        Exit While
+                                For Each value As String In strPnts
+                                    Dim strPnts2 As String() = value.Split(CChar(","c))
+                                    If strPnts2.Length < 4 Then
+                                        Continue For
                                     End If
-                                End While
-                            Finally
-                                If TypeOf (iColm) Is IDisposable Then
-                                    CType(iColm, IDisposable).Dispose()
-                                End If
-                            End Try
+                                    Try
 
-                        Next
-                        ctlInheritedList.EndUpdate()
-                        ' Only headers that matched a file entry are recorded here, in file order.
-                        mobjTopLosersPosColHeaders = CType(mobjColHeadList.ToArray(GetType(String)), String())
+                                        iColm = ctlInheritedList.Columns.GetEnumerator()
+                                        While iColm.MoveNext
+                                            objColumnHead = CType(iColm.Current, ColumnHeader)
+                                            ' Names are matched trimmed and case-insensitively, and only
+                                            ' the first matching header is used.
+                                            If strPnts2(0).Trim.ToUpper = objColumnHead.Text.Trim.ToUpper Then
+                                                objLineCOL = New LV_COLUMN
+                                                objLineCOL.mask = LVCF_ORDER
+                                                objLineCOL.iOrder = CInt(strPnts2(1))
+                                                ' The mask LVCF_ORDER makes the control read only iOrder,
+                                                ' so this changes the column's display position and leaves
+                                                ' its text, width and format as they are. wParam is the
+                                                ' column's creation index, not its current position.
+                                                blnRet = (SendMessage(ctlInheritedList.Handle, LVM_SETCOLUMN, objColumnHead.Index, objLineCOL) <> 0)
+                                                ' Hidden columns keep their saved position but are given
+                                                ' width 0.
+                                                If Not mobjHideColList.Contains(objColumnHead.Text) Then
+                                                    objColumnHead.Width = CInt(strPnts2(2))
+                                                Else
+                                                    objColumnHead.Width = 0
+                                                End If
+                                                mobjColHeadList.Add(objColumnHead.Text)
+                                                Exit While
+                                            End If
+                                        End While
+                                    Finally
+                                        If TypeOf (iColm) Is IDisposable Then
+                                            CType(iColm, IDisposable).Dispose()
+                                        End If
+                                    End Try
+
+                                Next
+                            Finally
+                                ctlInheritedList.EndUpdate()
+                            End Try
+                            ' Only headers that matched a file entry are recorded here, in file order.
+                            mobjTopLosersPosColHeaders = CType(mobjColHeadList.ToArray(GetType(String)), String())
+                        End If
                     End If
-                End If
-                objIO.Close()
+                Finally
+                    objIO.Close()
+                End Try
                 objIO = Nothing
             Else
                 ' The first time a user opens the screen, the shared default layout is copied into
@@ -327,7 +333,7 @@ Public Class frmListTopLosers
                 If dblChgOldVal <> dblChgAdjt Then
                     tbhigh.Text = CStr((dblChgOldVal - dblChgAdjt))
                 End If
-                If (dblChgOldVal < 0) Then
+                If (dblChgOldVal - dblChgAdjt < 0) Then
                     tbhigh.Text = "0"
                 End If
             ElseIf (dblChgAdjt > 0) AndAlso (e.KeyCode = Keys.Up) Then
@@ -361,7 +367,7 @@ Public Class frmListTopLosers
                 If dblChgOldVal <> dblChgAdjt Then
                     tbLow.Text = CStr((dblChgOldVal - dblChgAdjt))
                 End If
-                If (dblChgOldVal < 0) Then
+                If (dblChgOldVal - dblChgAdjt < 0) Then
                     tbLow.Text = "0"
                 End If
             ElseIf (dblChgAdjt > 0) AndAlso (e.KeyCode = Keys.Up) Then
