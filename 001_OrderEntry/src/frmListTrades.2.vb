@@ -154,11 +154,12 @@ Partial Public Class frmListTrades
                                                         ctlInheritedList.RowIndexOfTotals = ctlInheritedList.GetItemCount - 1
                                                     End If
                                                 End If
+                                            Catch ex As Exception
+                                                Logger.WriteLog("Error in AddTrdEntry" & ex.Message)
+                                            Finally
                                                 If ctlInheritedList.Filtered Then
                                                     AddHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
                                                 End If
-                                            Catch ex As Exception
-                                                Logger.WriteLog("Error in AddTrdEntry" & ex.Message)
                                             End Try
                                         End If
                                     Catch ex As Exception
@@ -201,9 +202,11 @@ Partial Public Class frmListTrades
                     Dim intCount As Int32
 
 
-                    ' Drops the first character of the remarks field. An empty remarks field makes
-                    ' Remove throw, and the outer Catch logs it, so no row is updated.
-                    lstrRemarks = lstrRemarks.Remove(0, 1).Trim
+                    ' Drops the first character of the remarks field. An empty remarks field is
+                    ' left empty.
+                    If lstrRemarks.Length > 0 Then
+                        lstrRemarks = lstrRemarks.Remove(0, 1).Trim
+                    End If
                     lstrInterDelival = pobjRecordHelper.getField(0, 42)
 
                     ' Returns every row whose mintTraderNumberIndex column matches the trade
@@ -340,8 +343,8 @@ Partial Public Class frmListTrades
                     ldblValue = CDbl(pobjRecordHelper.getField(5, mintValueIndex))
 
                     lstrMarketLot = pobjRecordHelper.getField(5, mintMarketLotIndex)
-                    lstrQty = pobjRecordHelper.getField(5, mintQtyIndex)
-                    lstrValue = pobjRecordHelper.getField(5, mintValueIndex)
+                    lstrQty = If(.GetItemAt(lintCount, mintQtyIndex), String.Empty)
+                    lstrValue = If(.GetItemAt(lintCount, mintValueIndex), String.Empty)
                     lstrInstrument = pobjRecordHelper.getField(5, mintInstrumentIndex)
                     lstrExchId = pobjRecordHelper.getField(5, mintExchIndex)
                     lstrMarket = pobjRecordHelper.getField(5, mintMarketIndex)

@@ -495,6 +495,31 @@ Public Class BooksTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A self user's trade book, empty, lists its first trade with a totals row of that trade's
+    ''' quantity and value; each trade after it adds its own to that row once.
+    ''' </summary>
+    <Fact>
+    Public Sub ASelfUsersTradeBookAddsEachNewTradeToItsTotalsRowOnce()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjBook As New frmListTrades
+            modMDI.gfrmMDIMain = lobjMDI
+            WithBookColumns(Sub()
+                lobjBook.Show()
+                modMDI.gblnZALROROSelf = True
+                Try
+                    For Each lstrTrade As String In {"1|2000000001|ZALVITRO|Equity|EQUITY|BUY|10|24500|1", "2|2000000002|ZALVITRO|Equity|EQUITY|BUY|3|7350|1"}
+                        GetType(frmListTrades).GetMethod("addTrdEntry", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjBook, {"0||1|9|0~TRID|Trd No.|Exch|Market|Inst Type|Buy/Sell|Qty|Value|MarketLot~N|S|S|S|S|S|N|N|N~40|80|80|80|60|60|40|60|40~1|2|3|4|5|6|7|8|9~" & lstrTrade, Nothing})
+                    Next
+                    Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                    Assert.Equal({"13", "31850"}, {"Qty", "Value"}.Select(Function(c) lobjList.GetItemAt(lobjList.GetItemCount - 1, lobjList.GetColumnIndex(c))).ToArray)
+                Finally
+                    modMDI.gblnZALROROSelf = False
+                End Try
+            End Sub)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PartialSquareOffOfAShortPositionHandsOnTheChosenQuantity()
         ' A net position of -300 may be closed by up to 300; 300 itself is allowed.
