@@ -303,9 +303,12 @@ Partial Public Class frmListTrades
     End Function
 
     Public Sub RefreshForm(ByVal pstrResult As String)
-        ' This switches off the cross-thread check for every control in the process, not just this
-        ' form, so this callback can touch controls without an exception.
-        Control.CheckForIllegalCrossThreadCalls = False
+        ' A call from another thread is passed to the UI thread, so this callback can touch
+        ' controls safely.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New Action(Of String)(AddressOf RefreshForm), pstrResult)
+            Return
+        End If
         ' Responses that arrive before the form finishes loading are dropped.
         If mblnLoadComplete Then
             Logger.WriteLog("Inside TradeBook RefreshForm : " & DateTime.Now.ToString("hh:mm:ss fff"))
