@@ -113,8 +113,8 @@ Partial Public Class frmListTrades
                             End If
                         End If
                         mobjModifyTrade.SetModifyTradeExchMkt(strExchange, strMarket)
-                        ' CLng throws on a non-numeric id. The outer Catch only logs it, so the
-                        ' user sees no message.
+                        ' CLng throws on a non-numeric id. The outer Catch logs it and tells the
+                        ' user.
                         strResult = mobjModifyTrade.EditTrade(CLng(lngTradeIds))
                     End If
 
@@ -133,6 +133,7 @@ Partial Public Class frmListTrades
             End If
         Catch ex As Exception
             Logger.WriteLog("Error while Modify Trade : " & ex.Message)
+            MessageBox_Show(Me, "Trade modification could not be done : " & ex.Message, gstrMyTitle, Me.Text, Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
