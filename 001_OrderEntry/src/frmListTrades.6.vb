@@ -279,7 +279,7 @@ Partial Public Class frmListTrades
                 mstrValueParameters(8) = CStr(gobjUtilityLoginDetails.UserId)
             End If
         Else
-            If mstrValueParameters(8) IsNot Nothing Then
+            If mstrValueParameters(8) IsNot Nothing AndAlso pstrBackOfficeId <> "OWN" Then
                 If mstrValueParameters(8).Length = 0 Then
                     mstrValueParameters(8) = pstrBackOfficeId
                 End If
