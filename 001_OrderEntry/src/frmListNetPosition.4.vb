@@ -60,7 +60,7 @@ Partial Public Class frmListNetPosition
                     End Try
                 Else
                     Try
-                        ShiftBetweenPopupWindows(True)
+                        If gblnFocusMWfrmBks Then ShiftBetweenPopupWindows(True)
                     Catch ex As Exception
                         Logger.WriteLog("frmListNetPosition_KeyDown1 " & ex.Message)
                     End Try

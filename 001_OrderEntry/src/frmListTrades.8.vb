@@ -334,7 +334,7 @@ Partial Public Class frmListTrades
                     gfrmSwitchPopupWinColl.Remove(Me)
                     Me.Close()
                 Else
-                    ShiftBetweenPopupWindows(True)
+                    If gblnFocusMWfrmBks Then ShiftBetweenPopupWindows(True)
                 End If
                 If Not gblnFocusMWfrmBks Then
                     ShiftBetweenPopupWindows(True)
