@@ -145,7 +145,13 @@ Partial Public Class frmListUserAlerts
                 Logger.WriteLog("Some thing went wrong while caching Alerts in frmListUserAlerts." & ex.Message)
             Finally
                 If Not lobjDataAdapter Is Nothing Then
+                    lobjDataAdapter.Dispose()
                     lobjDataAdapter = Nothing
+                End If
+
+                If Not lobjSQLiteCommand Is Nothing Then
+                    lobjSQLiteCommand.Dispose()
+                    lobjSQLiteCommand = Nothing
                 End If
 
                 If Not lobjDataSet Is Nothing Then
@@ -383,7 +389,10 @@ Partial Public Class frmListUserAlerts
         If ctlInheritedList.GetItemCount > 0 And ctlInheritedList.SelectedItems.Count > 0 Then
 
             Dim stralertId As String = ctlInheritedList.SelectedItems(0).Text
-            DeleteAlert(stralertId)
+            If Not DeleteAlert(stralertId) Then
+                MyMessage.Show("Alert could not be deleted", gstrMyTitle, Text, CustomDialogIcons.Information)
+                Exit Sub
+            End If
 
             If ctlInheritedList.GetItemCount > 0 Then
                 ctlInheritedList.SuspendLayout()
@@ -410,24 +419,26 @@ Partial Public Class frmListUserAlerts
     ''' A non-numeric id makes CLng throw. That exception is caught and logged here like any
     ''' database error.
     ''' </summary>
-    Public Shared Sub DeleteAlert(ByVal lstrAlertId As String)
+    Public Shared Function DeleteAlert(ByVal lstrAlertId As String) As Boolean
         Try
             SyncLock gobjUserAlertConnection
-                Dim lobjSQLiteCommand As SQLiteCommand = Nothing
-                lobjSQLiteCommand = gobjUserAlertConnection.CreateCommand()
-                lobjSQLiteCommand.CommandType = CommandType.Text
-                ' Detail rows are removed before the alert itself. The controller is told only
-                ' after both deletes run, since an exception skips the call.
-                lobjSQLiteCommand.CommandText = "Delete from UserAlertDetail Where UADUAID = " & CLng(lstrAlertId)
-                lobjSQLiteCommand.ExecuteNonQuery()
-                lobjSQLiteCommand.CommandText = "Delete from UserAlerts Where UAID = " & CLng(lstrAlertId)
-                lobjSQLiteCommand.ExecuteNonQuery()
-                gobjUserAlertController.AlertDeleted(CLng(lstrAlertId))
+                Using lobjSQLiteCommand As SQLiteCommand = gobjUserAlertConnection.CreateCommand()
+                    lobjSQLiteCommand.CommandType = CommandType.Text
+                    ' Detail rows are removed before the alert itself. The controller is told only
+                    ' after both deletes run, since an exception skips the call.
+                    lobjSQLiteCommand.CommandText = "Delete from UserAlertDetail Where UADUAID = " & CLng(lstrAlertId)
+                    lobjSQLiteCommand.ExecuteNonQuery()
+                    lobjSQLiteCommand.CommandText = "Delete from UserAlerts Where UAID = " & CLng(lstrAlertId)
+                    lobjSQLiteCommand.ExecuteNonQuery()
+                    gobjUserAlertController.AlertDeleted(CLng(lstrAlertId))
+                End Using
             End SyncLock
+            Return True
         Catch ex As Exception
             Logger.WriteLog("DeleteAlerts : " & ex.Message)
+            Return False
         End Try
-    End Sub
+    End Function
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Close()
