@@ -24,7 +24,11 @@ Public Class frmLockTerminal
         If mblnTrnsPwdValidation = True Then
             If Me.txtPassword.Text.Trim <> "" Then
                 CheckTransPassword()
-                Me.Close()
+                If mblnCanCloseWindow = True Then
+                    Me.Close()
+                Else
+                    Me.txtPassword.Focus()
+                End If
             Else
                 MyMessage.Show("Please Enter the Correct Transaction Password", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
                 Me.txtPassword.Focus()
@@ -52,9 +56,11 @@ Public Class frmLockTerminal
                 Exit Sub
             Else
                 gstrTransactionPwd = Me.txtPassword.Text.Trim
+                mblnCanCloseWindow = True
                 Exit Sub
             End If
         Catch ex As Exception
+            MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
         End Try
 
     End Sub
