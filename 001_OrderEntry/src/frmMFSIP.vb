@@ -157,37 +157,40 @@ Public Class frmMFSIP
         cmbamc.Enabled = False
         cmbSchemeName.Enabled = False
         btnSubmit.Enabled = False
-        Me.cmbfreqtype.Items.Clear()
-        SchemeDetailList = New List(Of SchemeDetail)
-        Dim objStrResult As String = GetDataFromServer("GetSIPSchemeDetails", objString, objStringValues, False, Nothing, False, "")
-        Dim objRecordHelper As New RecordHelper(objStrResult)
-        ' A zero in field 0 of record 0 means success and rows begin at record 1. Otherwise field
-        ' 1 holds the message that is shown. A non-numeric status makes CDbl throw.
-        If CDbl(objRecordHelper.getField(0, 0)) = 0 Then
-            For i As Integer = 1 To objRecordHelper.records.Length - 1
-                Dim objSchemeDetail As New SchemeDetail
-                objSchemeDetail.SIP_SCHEMECODE = Me.cmbSchemeCode.Text
-                objSchemeDetail.SIP_FREQUENCY = objRecordHelper.getField(i, 0)
-                objSchemeDetail.SIP_DATES = objRecordHelper.getField(i, 1)
-                objSchemeDetail.SIP_MINIMUM_INSTALLMENT_AMOUNT = CLng(objRecordHelper.getField(i, 2))
-                objSchemeDetail.SIP_MAXIMUM_INSTALLMENT_AMOUNT = CLng(objRecordHelper.getField(i, 3))
-                objSchemeDetail.SIP_MINIMUM_INSTALLMENT_NUMBERS = CLng(objRecordHelper.getField(i, 4))
-                objSchemeDetail.SIP_MAXIMUM_INSTALLMENT_NUMBERS = CLng(objRecordHelper.getField(i, 5))
-                objSchemeDetail.SIP_MULTIPLIER_AMOUNT = CLng(objRecordHelper.getField(i, 6))
-                ' The reply can hold several rows for one frequency. The combo lists each
-                ' frequency once, and the full list keeps every row.
-                If Not Me.cmbfreqtype.Items.Contains(objSchemeDetail.SIP_FREQUENCY) Then
-                    Me.cmbfreqtype.Items.Add(objSchemeDetail.SIP_FREQUENCY)
-                End If
-                SchemeDetailList.Add(objSchemeDetail)
-            Next
-        Else
-            MessageBox_Show(Me, objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
-        End If
-        Cursor = Cursors.Default
-        cmbamc.Enabled = True
-        cmbSchemeName.Enabled = True
-        btnSubmit.Enabled = True
+        Try
+            Me.cmbfreqtype.Items.Clear()
+            SchemeDetailList = New List(Of SchemeDetail)
+            Dim objStrResult As String = GetDataFromServer("GetSIPSchemeDetails", objString, objStringValues, False, Nothing, False, "")
+            Dim objRecordHelper As New RecordHelper(objStrResult)
+            ' A zero in field 0 of record 0 means success and rows begin at record 1. Otherwise field
+            ' 1 holds the message that is shown. A non-numeric status makes CDbl throw.
+            If CDbl(objRecordHelper.getField(0, 0)) = 0 Then
+                For i As Integer = 1 To objRecordHelper.records.Length - 1
+                    Dim objSchemeDetail As New SchemeDetail
+                    objSchemeDetail.SIP_SCHEMECODE = Me.cmbSchemeCode.Text
+                    objSchemeDetail.SIP_FREQUENCY = objRecordHelper.getField(i, 0)
+                    objSchemeDetail.SIP_DATES = objRecordHelper.getField(i, 1)
+                    objSchemeDetail.SIP_MINIMUM_INSTALLMENT_AMOUNT = CLng(objRecordHelper.getField(i, 2))
+                    objSchemeDetail.SIP_MAXIMUM_INSTALLMENT_AMOUNT = CLng(objRecordHelper.getField(i, 3))
+                    objSchemeDetail.SIP_MINIMUM_INSTALLMENT_NUMBERS = CLng(objRecordHelper.getField(i, 4))
+                    objSchemeDetail.SIP_MAXIMUM_INSTALLMENT_NUMBERS = CLng(objRecordHelper.getField(i, 5))
+                    objSchemeDetail.SIP_MULTIPLIER_AMOUNT = CLng(objRecordHelper.getField(i, 6))
+                    ' The reply can hold several rows for one frequency. The combo lists each
+                    ' frequency once, and the full list keeps every row.
+                    If Not Me.cmbfreqtype.Items.Contains(objSchemeDetail.SIP_FREQUENCY) Then
+                        Me.cmbfreqtype.Items.Add(objSchemeDetail.SIP_FREQUENCY)
+                    End If
+                    SchemeDetailList.Add(objSchemeDetail)
+                Next
+            Else
+                MessageBox_Show(Me, objRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
+            End If
+        Finally
+            Cursor = Cursors.Default
+            cmbamc.Enabled = True
+            cmbSchemeName.Enabled = True
+            btnSubmit.Enabled = True
+        End Try
     End Sub
 
     Private Sub cmbfreqtype_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbfreqtype.SelectedIndexChanged
@@ -351,7 +354,7 @@ Public Class frmMFSIP
         ResultArray(15) = cmbEuinDecl.Text
         ResultArray(16) = txtRemarks.Text
         ResultArray(17) = cmbDPC.Text
-        ResultArray(19) = ""
+        ResultArray(18) = ""
         ResultArray(19) = ""
         ResultArray(20) = ""
         ResultArray(21) = "0"
