@@ -284,7 +284,7 @@ Public Class frmMTMPL
         mstrValueParameters(Net_Pos_Parameters.BroughtForward) = "Y"
         mstrValueParameters(Net_Pos_Parameters.CarryForward) = "Y"
         mstrValueParameters(Net_Pos_Parameters.DaysPosition) = "Y"
-        mstrNameParameters(Net_Pos_Parameters.USID) = ""
+        mstrValueParameters(Net_Pos_Parameters.USID) = ""
     End Sub
 
     ''' <summary>
@@ -388,7 +388,7 @@ Public Class frmMTMPL
                 End If
             End If
         Catch ex As Exception
-
+            Logger.WriteLog("Error in MTM ToolBar in AutoRefreshForZALRORO " & ex.Message)
         End Try
     End Sub
 
@@ -1229,6 +1229,7 @@ Public Class frmMTMPL
                                 ' reaches the table only through the write-back further down.
                                 Dim udtStoredValues As DataHashValues = CType(mobjDataHash.Item(strKey), DataHashValues)
                                 dblBuyNet = udtStoredValues.MTM
+                                dblPL = udtStoredValues.PL
                                 ' One instrument prefix covers every user and both Del/Intra
                                 ' entries of that instrument, so a single tick updates all of
                                 ' them.
