@@ -231,22 +231,30 @@ Public Class frmMaintainArbritrageMarketWatch
 
                                                     Return GetDataFromServer(mURL, lstrKeys, lstrValues, False, Nothing, False, "")
                                                 End Function)
-        ' The continuation runs on the UI thread and only when the request completed without
-        ' fault; a failed request leaves mLoaded False and the form unfilled. An exception thrown
-        ' inside the continuation, including the PRE_ADD_EDIT one, faults the continuation task
-        ' and does not reach the Load handler's Catch.
+        ' The continuation runs on the UI thread whether the request completed or failed. A
+        ' failed request, or an exception thrown inside the continuation, including the
+        ' PRE_ADD_EDIT one, is shown to the user, disables Save and leaves mLoaded False.
         PreviousTask.ContinueWith(Function(pobjPreviouTask)
-                                      mobjRecordHelper = New RecordHelper(pobjPreviouTask.Result)
-                                      If CInt(mobjRecordHelper.getField(0, 0)) <> 0 Then
-                                          Throw New Exception("PRE_ADD_EDIT : " & mobjRecordHelper.getField(0, 1))
-                                      End If
-                                      LoadMarketWatch()
-                                      mLoaded = True
-                                      ' Add mode builds the initial leg controls from the default
-                                      ' leg count, as the local path does in Load.
-                                      If mlngMarketWatchId = 0 Then txtNoOfLegs_LostFocus(Nothing, Nothing)
+                                      Try
+                                          mobjRecordHelper = New RecordHelper(pobjPreviouTask.Result)
+                                          If CInt(mobjRecordHelper.getField(0, 0)) <> 0 Then
+                                              Throw New Exception("PRE_ADD_EDIT : " & mobjRecordHelper.getField(0, 1))
+                                          End If
+                                          LoadMarketWatch()
+                                          mLoaded = True
+                                          ' Add mode builds the initial leg controls from the default
+                                          ' leg count, as the local path does in Load.
+                                          If mlngMarketWatchId = 0 Then txtNoOfLegs_LostFocus(Nothing, Nothing)
+                                      Catch ex As Exception
+                                          Dim lobjEx As Exception = ex
+                                          If TypeOf ex Is AggregateException AndAlso ex.InnerException IsNot Nothing Then lobjEx = ex.InnerException
+                                          cmdSave.Enabled = False
+                                          Me.AcceptButton = Me.cmdCancel
+                                          mLoaded = False
+                                          MyMessage.Show(lobjEx.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
+                                      End Try
                                       Return ""
-                                  End Function, Threading.CancellationToken.None, TaskContinuationOptions.OnlyOnRanToCompletion, TaskScheduler.FromCurrentSynchronizationContext)
+                                  End Function, Threading.CancellationToken.None, TaskContinuationOptions.None, TaskScheduler.FromCurrentSynchronizationContext)
         PreviousTask.Start()
 
     End Sub
@@ -773,13 +781,15 @@ Public Class frmMaintainArbritrageMarketWatch
                 End If
             Next
         Next
-        ' After Reverse, the last element is the first saved column collected, and its Position is
-        ' the base for the new ones.
+        ' The highest Position among the saved columns is the base for the new ones.
         lobjListAll.Reverse()
 
-        ' Requires at least one checked saved column; with none, Count - 1 is -1 and the index
-        ' throws. Worked example: a base Position of "5" with two new columns gives them 6 and 7.
-        lintposition = lobjListAll(lobjListAll.Count - 1).Position
+        ' With no checked saved column the base is 0. Worked example: a base Position of "5" with
+        ' two new columns gives them 6 and 7.
+        lintposition = 0
+        For Each lobjSaved As MarketWatchFieldParameter In lobjListAll
+            If CInt(lobjSaved.Position) > lintposition Then lintposition = CInt(lobjSaved.Position)
+        Next
         lintArraySize = lobjList.Count
 
         For lintCount = 0 To lintArraySize - 1
@@ -1180,9 +1190,9 @@ Public Class frmMaintainArbritrageMarketWatch
         Dim lstrLegNo As String
         Dim arrchk As Char() = {"0", "1", "2", "3", "4", "5", "6", "7", "8", "9"}
         Dim lsrt1 As String = CType(sender, Button).Name.Trim.ToUpper
-        lstrLegNo = lsrt1.Substring(lsrt1.IndexOfAny(arrchk), 1)
+        If lsrt1.IndexOfAny(arrchk) >= 0 Then lstrLegNo = lsrt1.Substring(lsrt1.IndexOfAny(arrchk), 1) Else lstrLegNo = ""
         If Not IsNumeric(lstrLegNo) Then objListView = lvwFormulaColumns
-        objListView = GetListViewControl(lstrLegNo)
+        If IsNumeric(lstrLegNo) Then objListView = GetListViewControl(lstrLegNo)
 
         If Not objListView Is Nothing Then
             If lsrt1.IndexOfAny("UP") > 0 Then
@@ -1378,7 +1388,7 @@ Public Class frmMaintainArbritrageMarketWatch
                     Return False
                 Else
                     If mlngMarketWatchId <= 0 Then
-                        If gintNumberOfMarketWatch <= gintMaxNoOfMWsCreatable Then
+                        If gintNumberOfMarketWatch < gintMaxNoOfMWsCreatable Then
 
                             ' Id 0 marks a new watch for AddMarketWatch.
                             mobjMarketWatchController.MarketWatch.Id = 0
@@ -1395,6 +1405,9 @@ Public Class frmMaintainArbritrageMarketWatch
                                 ' success.
                                 gobjMarketWatchColl.Add(mobjMarketWatchController.MarketWatch)
                                 gintNumberOfMarketWatch = gintNumberOfMarketWatch + 1
+                            Else
+                                MyMessage.Show("Market Watch could not be saved.", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
+                                Return False
                             End If
                         Else
                             MyMessage.Show("Number of Market Watches exceed the Max Limit of " & gintMaxNoOfMWsCreatable, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
@@ -1406,7 +1419,9 @@ Public Class frmMaintainArbritrageMarketWatch
                         mobjMarketWatchController.MarketWatch.Field4 = lstrMWname
                         mobjMarketWatchController.MarketWatchSelectedFormulas = mobjFormulaCollection
 
-                        If mobjMarketWatchController.EditMarketWatch() Then
+                        If Not mobjMarketWatchController.EditMarketWatch() Then
+                            MyMessage.Show("Market Watch could not be saved.", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
+                            Return False
                         End If
                         ' The update event is raised only when the tokens are saved and the watch
                         ' is in gobjMarketWatchColl.
