@@ -105,9 +105,8 @@ Public Class frmMaintainIPAddress
         Else
             optAllow.Select()
         End If
-        ' This replaces the designer's AcceptButton, so Enter on this form triggers Cancel, not
-        ' Save.
-        Me.AcceptButton = cmdCancel
+        ' This replaces the designer's AcceptButton, so Enter on this form triggers Save.
+        Me.AcceptButton = cmdSave
         ' The handler is added in Load, so it is attached once per form instance.
         AddHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
         txtIP11.Focus()
@@ -332,6 +331,11 @@ Public Class frmMaintainIPAddress
     Private Sub frmMaintainIPAddress_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
         ' This runs on every close path, including Cancel and the error close in Load.
         If mobjFrmListIPAddress IsNot Nothing Then mobjFrmListIPAddress.Visible = True
+    End Sub
+
+    Private Sub frmMaintainIPAddress_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        RemoveHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
+        mobjFrmUserSearch.Dispose()
     End Sub
 
     ''' <summary>
