@@ -205,6 +205,8 @@ Public Class frmMasters
                     Me.mstrMWIDfromFile = strFileRecord.Split("|"c)(0)
                     Me.mstrMWNameFromFile = strFileRecord.Split("|"c)(1)
                 Catch ex As Exception
+                    If Not objFileReader Is Nothing Then objFileReader.Close()
+                    If Not objFile Is Nothing Then objFile.Close()
                     Logger.WriteLog("Error:While reading and applying Panels size from file " & ex.Message.ToString)
                 End Try
             End If
@@ -274,6 +276,8 @@ Public Class frmMasters
                     objFile = Nothing
 
                 Catch ex As Exception
+                    If Not objFileReader Is Nothing Then objFileReader.Close()
+                    If Not objFile Is Nothing Then objFile.Close()
                     Logger.WriteLog("Error:While reading MyHomePageFormsSeqFile " & ex.Message.ToString)
                 End Try
             End If
@@ -281,7 +285,7 @@ Public Class frmMasters
                 mstrFormSeq = DEFAULTFORMSEQ
             End If
             ' At least five items are needed. A shorter list throws on a missing index, and the
-            ' empty catch at the end leaves the layout partly built.
+            ' catch at the end logs it and leaves the layout partly built.
             mstrFormSeqArr = mstrFormSeq.Split(","c)
 
             ' Panel names key the forms in mPnlFrmRel. Hashtable.Add rejects a duplicate key, so
@@ -499,7 +503,7 @@ Public Class frmMasters
             End If
 
         Catch ex As Exception
-
+            Logger.WriteLog("Error:While opening forms in My HomePage " & ex.Message.ToString)
         End Try
     End Sub
     ''' <summary>
@@ -628,6 +632,7 @@ Public Class frmMasters
 
 #Region "Open MarketWatch in MultilegMw form"
     Public Sub OpenMarketWatch(ByVal pintNewMarketwatchId As Integer, ByVal pstrNewMarketName As String)
+        Dim blnIsTracked As Boolean = False
         Try
             Dim intIndex As Integer
             Dim intCount As Integer
@@ -688,10 +693,16 @@ Public Class frmMasters
                 End If
                 gfrmMstrChilds.Add("frmMultiLegMW", mobjFrmMultiLegMW)
                 gintNoOfMWOpen = gintNoOfMWOpen + 1
+                blnIsTracked = True
             End If
 
         Catch ex As Exception
-
+            Logger.WriteLog("Error: While Opening MW in Master Screen " & ex.Message.ToString)
+            If Not blnIsTracked AndAlso Not mobjFrmMultiLegMW Is Nothing AndAlso mobjFrmMultiLegMW.MarketWatchId = pintNewMarketwatchId Then
+                CType(mobjFrmMultiLegMW, System.Windows.Forms.Form).Dispose()
+                mobjFrmMultiLegMW = Nothing
+                Me.mintCurrentOpenMWID = 0
+            End If
         End Try
 
     End Sub

@@ -466,6 +466,10 @@ Public Class frmMultipleMW
 
         Catch ex As Exception
             Logger.WriteLog("Error while opening MW in Multiple MW form " + ex.Message.ToString())
+            If Not pobjname Is Nothing AndAlso pobjname.MarketWatchId = pintNewMarketwatchId AndAlso Not gfrmMarketWatch.Contains(pobjname) Then
+                pobjname.Dispose()
+                pintCurrMWID = 0
+            End If
         End Try
         Return Nothing
     End Function
