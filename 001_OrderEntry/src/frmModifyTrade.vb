@@ -173,6 +173,7 @@ Public Class frmModifyTrade
                 cboCPCode.Text = strParticipantCode
 
             Else
+                Me.Cursor = Cursors.Default
                 Return objEditRH.getField(0, 1).ToString
             End If
             Me.Cursor = Cursors.Default
@@ -279,6 +280,7 @@ Public Class frmModifyTrade
 
 
             Catch ex As Exception
+                Me.Cursor = Cursors.Default
                 CommonDialog.MyMessage.Show(ex.Message, Me.Text, CStr(0))
 
             End Try
