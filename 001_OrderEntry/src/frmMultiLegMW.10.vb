@@ -79,7 +79,7 @@ Partial Public Class frmMultiLegMW
                     For lintLeg = 0 To lintNoOfLegs - 1
                         If Not arrMWToken(lintRow)(lintLeg) Is Nothing Then ''would be nothing if blank row has not yet been picked up
                             objStrBuilder.Append(GetTokenInfo(arrMWToken(lintRow)(lintLeg)))
-                            If Not lintLeg = lintNoOfLegs Then
+                            If Not lintLeg = lintNoOfLegs - 1 Then
                                 objStrBuilder.Append("|")
                             End If
                         End If
@@ -261,9 +261,9 @@ Partial Public Class frmMultiLegMW
                         lstrMWTokenInfo(57) = objScript.Id & "^" & objScript.ExchangeId & "^" & objScript.MarketId
                     End If
                 End If
-                ' This is an exact type comparison, so derived script types match neither branch
-                ' and get no type-specific fields.
-                If objScript.GetType() Is GetType(SecurityBase) Then
+                ' Derived script types match their base type's branch and get its type-specific
+                ' fields. A contract is a SecurityBase too, so it is kept out of the first branch.
+                If TypeOf objScript Is SecurityBase AndAlso Not TypeOf objScript Is ContractBase Then
                     objSecurityBase = objScript
 
                     If 38 <= lintLastScreenField Then
@@ -281,7 +281,7 @@ Partial Public Class frmMultiLegMW
                     If 45 <= lintLastScreenField Then
                         lstrMWTokenInfo(45) = objSecurityBase.Name
                     End If
-                ElseIf objScript.GetType() Is GetType(ContractBase) Then
+                ElseIf TypeOf objScript Is ContractBase Then
                     objContractBase = objScript
                     If 39 <= lintLastScreenField Then
                         lstrMWTokenInfo(39) = objContractBase.InstrumentName

@@ -564,7 +564,7 @@ Partial Public Class frmMultiLegMW
                 For iLegs As Integer = 0 To lintLegs - 1
                     If pobjMWTokens(iRow)(iLegs) IsNot Nothing Then
                         lstrValue.Append(GetTokenInfo(pobjMWTokens(iRow)(iLegs)))
-                        If iLegs <> lintLegs Then
+                        If iLegs <> lintLegs - 1 Then
                             lstrValue.Append("|")
                         End If
                     End If

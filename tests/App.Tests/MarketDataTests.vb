@@ -359,6 +359,10 @@ Public Class MarketDataTests
                     Dim larrListed() As String = larrOrders.Skip(CInt(larrButton(1))).Take(CInt(larrButton(2))).Select(Function(o) o(0)).ToArray()
                     Assert.True(lobjWatch IsNot Nothing, larrButton(0) & ": " & lstrMessage)
                     Assert.Subset(Held(lobjWatch, larrListed), New HashSet(Of String)(larrListed))
+                    ' Each contract's row shows its instrument name, place 39 of its message.
+                    For Each lstrKey As String In Enumerable.Range(0, lobjWatch.ctlMarketWatchControl.MaxRow).Select(Function(i) lobjWatch.ctlMarketWatchControl.GetRowInfo(i).KeysTEM(0)).Where(Function(k) Not k.EndsWith("^1"))
+                        Assert.NotEmpty(CType(lobjWatch.MarketWatchHelper.MW_Datahash(lstrKey), MultiLegMW.MWRef).MWDataArray(39).Value)
+                    Next
                 Next
                 ' The other tests' orders find the last prices of the stand-in's start again.
                 Place({({"700101", "2", "1", "2", "1250"}), ({"420004", "1", "4", "2", "0.45"}), ({"410003", "5", "3", "2", "6500"}), ({"500401", "2", "2", "2", "62.5", "250"}), ({"532540", "1", "1", "1", "3980.75"}), ({"410002", "4", "3", "1", "52000"})})
