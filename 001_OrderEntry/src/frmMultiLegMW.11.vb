@@ -15,6 +15,7 @@ Partial Class frmMultiLegMW
         Dim lngRowNo As Integer
         Dim lngCurrentRow As Integer
         Dim intLoop As Integer
+        Dim blnRowOpen As Boolean
         Dim objScriptColl As Utilities.ScriptCollection
         Dim objMarketWatchToken As ZALRORO.LocalMarketWatch.MarketWatchToken
         Dim alNames As ArrayList = New ArrayList
@@ -88,21 +89,29 @@ Partial Class frmMultiLegMW
                     ' row. Four contracts starting at row 5 land on rows 5, 5, 6, 6, and lngNewRow
                     ' ends at 2. This step sits inside the add branch, so an item rejected at an
                     ' odd index leaves the row unchanged and the next item shares that row.
+                    blnRowOpen = True
                     If intLoop Mod 2 <> 0 Then
                         lngCurrentRow += 1
                         mintMaxRowEver += 1
                         lngNewRow += 1
+                        blnRowOpen = False
                     End If
                 End If
                 mobjSearchedScript = Nothing
             Next
+            ' A row holding an unpaired item is still counted as used.
+            If blnRowOpen Then
+                lngCurrentRow += 1
+                mintMaxRowEver += 1
+                lngNewRow += 1
+            End If
             If gblnMarketWatchLocal OrElse mblnIsTemporaryMarketWatch Then
                 mobjMarketWatchController.MarketWatchTokens.Add(objMarketWatchTokens)
                 mobjMarketWatchController.SaveMarketWatchTokens()
                 strMarketWatchTokenId = GetAddedTokensForLocal(ctlMarketWatchControl.MaxRow)
                 ZALRORO.LocalMarketWatch.MarketWatchToken.AddTokens(gobjSQLLiteUserScreenFieldsCon, mobjMWTokenCollection)
             Else
-                ' rowcount carries the number of completed pairs, not the item count. alNames and
+                ' rowcount carries the number of rows used, not the item count. alNames and
                 ' alValues are sent as parallel arrays, so they must grow in step, including the
                 ' two blank pairs at the end.
                 alNames.Add("rowcount")
@@ -490,6 +499,12 @@ Partial Class frmMultiLegMW
     End Sub
     Private Sub OpenMarketWatch()
 
+        ' An invalid contract is reported and no temporary watch is created.
+        If GetValue("MARKET") = Constants.General.MKT_SLB_VALUE Then
+            CommonDialog.MyMessage.Show("This is not a valid Contract To open derivative Watch.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
+            Exit Sub
+        End If
+
         PopulateScripColl()
         If mobjScripColl IsNot Nothing AndAlso mobjScripColl.Count > 0 Then
             mobjSearchEventArg = New Search.SearchEventArgs(mobjScripColl, Nothing, "")
@@ -497,12 +512,6 @@ Partial Class frmMultiLegMW
 
             mobjTempMW = New TemporaryMW("MarketWatch For Symbol " & GetValue("SYMBOL"), mobjSearchEventArg, "Default", False, False, True)
 
-        End If
-
-        ' This check runs after the temporary watch has been created, so it only shows a message
-        ' and does not prevent the watch.
-        If GetValue("MARKET") = Constants.General.MKT_SLB_VALUE Then
-            CommonDialog.MyMessage.Show("This is not a valid Contract To open derivative Watch.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End If
     End Sub
 End Class
