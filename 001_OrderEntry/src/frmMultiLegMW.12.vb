@@ -303,8 +303,8 @@ Partial Public Class frmMultiLegMW
         mstrOrderValuesParameters(14) = ""
         mstrOrderValuesParameters(16) = ""
         mstrOrderValuesParameters(17) = ""
-        mstrOrderValuesParameters(18) = "StartTime"
-        mstrOrderValuesParameters(19) = "EndTime"
+        mstrOrderValuesParameters(18) = ""
+        mstrOrderValuesParameters(19) = ""
     End Sub
 
     Public Sub SetTradeBookInExcelSheet(ByRef oWB As Object)
