@@ -229,8 +229,8 @@ Partial Public Class frmMultiLegMW
                                 'strexchange,strmarket,strtoken
                                 lngExchangeId = gobjUtilityEMS.GetExchangeId(objScriptToSplit(0))
                                 lngMarketId = gobjUtilityEMS.GetMarketId(objScriptToSplit(1))
-                                ' A non-numeric token makes CLng throw. The catch only logs it,
-                                ' and the scrips read before that line are still added below.
+                                ' A non-numeric token makes CLng throw. The catch logs it, tells
+                                ' the user and skips adding the scrips read before that line.
                                 objScript = gobjBusinessLogic.ScriptDetails.GetScriptByToken(lngExchangeId, CLng(objScriptToSplit(2)), lngMarketId, False)
 
                             ElseIf objScriptToSplit.Length = 1 Then
@@ -258,6 +258,8 @@ Partial Public Class frmMultiLegMW
 
             Catch ex As Exception
                 Logger.WriteLog("Error in mntAddScripsFromFile_Click" & ex.Message)
+                MyMessage.Show("Unable to add scrip.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
+                Exit Sub
             Finally
 
                 If Not objSR Is Nothing Then
@@ -266,7 +268,7 @@ Partial Public Class frmMultiLegMW
                 End If
 
             End Try
-            ' Exceptions while adding the scrips or refreshing colours are swallowed.
+            ' Exceptions while adding the scrips or refreshing colours are logged and shown to the user.
             Try
                 AddSearchedScrips(Nothing, objScripCollection, False)
                 RefreshColorSettings()
@@ -275,7 +277,8 @@ Partial Public Class frmMultiLegMW
                 objScripCollection = Nothing
 
             Catch ex As Exception
-
+                Logger.WriteLog("Error in mntAddScripsFromFile_Click" & ex.Message)
+                MyMessage.Show("Unable to add scrip.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
             End Try
 
         End If
