@@ -493,7 +493,9 @@ Partial Public Class frmMultiLegMW
             Else
                 mobjMWColumns(ll).Width = CInt(mobjRecordHelper.getField(3, ll))
             End If
-            mobjMWColumns(ll).Position = CInt(mobjRecordHelper.getField(5, ll))
+            If mobjRecordHelper.numberOfRecords >= 6 Then
+                mobjMWColumns(ll).Position = CInt(mobjRecordHelper.getField(5, ll))
+            End If
             If ll = 0 Then
 
                 mobjMWColumns(ll).StartingPosition = 0
