@@ -578,7 +578,6 @@ Partial Public Class frmMultiLegMW
 
         If gfrmActiveMarketWatch IsNot Nothing Then
             gfrmActiveMarketWatch.SendOpenBroadcastMsg()
-            gfrmActiveMarketWatch.SendOpenBroadcastMsg()
         End If
     End Sub
 
