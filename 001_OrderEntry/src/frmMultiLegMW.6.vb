@@ -261,12 +261,12 @@ Partial Public Class frmMultiLegMW
         'Try to check the form open and close
         If gfrmDetailsSecurityContract IsNot Nothing Then
             If Not (gfrmDetailsSecurityContract.IsDisposed()) AndAlso gfrmDetailsSecurityContract.Name = "frmContractZALVITROCurrency" Then
-                DirectCast(gfrmDetailsSecurityContract, Search.frmContractZALVITROCurrency).ShowContracts(pstrSymbol, pstrInstrument, pstrExpiryDate, pstrOptionType, plngToken, 0)
                 ' frmContractZALVITROCurrency serves both ZALVITRO and USE currency, and both methods match
                 ' the same Name, so a window opened for one exchange is reused for the other.
                 ' Exchange therefore has to be set again on every call, not only when the window
                 ' is created.
                 DirectCast(gfrmDetailsSecurityContract, Search.frmContractZALVITROCurrency).Exchange = EX_ZALVITRO
+                DirectCast(gfrmDetailsSecurityContract, Search.frmContractZALVITROCurrency).ShowContracts(pstrSymbol, pstrInstrument, pstrExpiryDate, pstrOptionType, plngToken, 0)
                 gfrmDetailsSecurityContract.Show()
                 gfrmDetailsSecurityContract.Activate()
                 Exit Sub
@@ -311,8 +311,8 @@ Partial Public Class frmMultiLegMW
                 ' This is the same shared window as in ShowZALVITROCurrencyContracts. Only the last
                 ' argument (-1 here, 0 there) and the Exchange value differ between the two
                 ' methods.
-                DirectCast(gfrmDetailsSecurityContract, Search.frmContractZALVITROCurrency).ShowContracts(pstrSymbol, pstrInstrument, pstrExpiryDate, pstrOptionType, plngToken, -1)
                 DirectCast(gfrmDetailsSecurityContract, Search.frmContractZALVITROCurrency).Exchange = EX_USE
+                DirectCast(gfrmDetailsSecurityContract, Search.frmContractZALVITROCurrency).ShowContracts(pstrSymbol, pstrInstrument, pstrExpiryDate, pstrOptionType, plngToken, -1)
                 gfrmDetailsSecurityContract.Show()
                 gfrmDetailsSecurityContract.Activate()
                 Exit Sub
