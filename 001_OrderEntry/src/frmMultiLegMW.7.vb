@@ -225,6 +225,8 @@ Partial Public Class frmMultiLegMW
             If Not objfrmMaintainArbritrageMarketWatch.mLoaded Then
                 objfrmMaintainArbritrageMarketWatch.Close()
             End If
+            RemoveHandler objfrmMaintainArbritrageMarketWatch.MarketWatchUpdated, AddressOf LoadMultiLegMW
+            objfrmMaintainArbritrageMarketWatch.Dispose()
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Warning)
         End Try
@@ -235,11 +237,9 @@ Partial Public Class frmMultiLegMW
     End Sub
 
     Private Sub mntSaveSymbolSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mntSaveSymbolSettings.Click
-        ' SaveSymbolSettings returns before the save runs. The flag is cleared and this message
-        ' shown without waiting for the result.
+        ' SaveSymbolSettings returns before the save runs. The flag is cleared and the message
+        ' shown by the save itself once it succeeds.
         SaveSymbolSettings()
-        mblnHasRowsAddedMoved = False
-        CommonDialog.MyMessage.Show("Symbol Setting in MarketWatch Saved", modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Warning)
     End Sub
 
     ''' <summary>
@@ -249,12 +249,12 @@ Partial Public Class frmMultiLegMW
     Private Sub SaveSymbolSettings(Optional ByVal pblnShowMessage As Boolean = True)
         Dim l_objTask As Task(Of String)
 
-        ' The save runs on a thread-pool thread and the task result is always "Success". An
-        ' exception inside the save stays in the task and is never observed here.
+        ' The save is queued to the UI thread and the task result is "Success" when it completes.
+        ' An exception inside the save is reported by the continuation.
         l_objTask = Task(Of String).Factory.StartNew(Function()
                                                          SaveSymbolSettingsLocal(pblnShowMessage)
                                                          Return New String("Success")
-                                                     End Function)
+                                                     End Function, System.Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext())
 
         ' Marshalled back to the UI thread because Me.Cursor cannot be set from a pool thread.
         l_objTask.ContinueWith(Sub(resultTask)
@@ -262,12 +262,15 @@ Partial Public Class frmMultiLegMW
                                        Me.Cursor = Cursors.Default
                                    Catch objException As Exception
                                    End Try
+                                   If resultTask.IsFaulted Then
+                                       CommonDialog.MyMessage.Show(resultTask.Exception.GetBaseException().Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Warning)
+                                   End If
                                End Sub, TaskScheduler.FromCurrentSynchronizationContext())
 
     End Sub
 
     ''' <summary>
-    ''' Runs on a worker thread when called through SaveSymbolSettings. With the default argument it
+    ''' Runs on the UI thread when queued through SaveSymbolSettings. With the default argument it
     ''' shows its own success message.
     ''' </summary>
     Private Sub SaveSymbolSettingsLocal(Optional ByVal pblnShowMessage As Boolean = True)
@@ -287,6 +290,7 @@ Partial Public Class frmMultiLegMW
         If mobjMarketWatchController.MarketWatchTokens.Count > 0 Then
 
             If mobjMarketWatchController.SaveMarketWatchTokens() Then
+                mblnHasRowsAddedMoved = False
                 If pblnShowMessage Then
                     CommonDialog.MyMessage.Show("Symbol Settings Successfully Saved.", modMDI.gstrMyTitle, "Symbol Settings", CustomDialogIcons.Information)
                 End If
@@ -405,8 +409,8 @@ Partial Public Class frmMultiLegMW
 
     Private Sub mntAddReutersFeed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mntAddReutersFeed.Click
         Try
-            ' Any failure while fetching or adding the currency contracts is ignored without a
-            ' message.
+            ' Any failure while fetching or adding the currency contracts is shown as a
+            ' warning.
             Dim lcolCurrencyScrips As Utilities.ScriptCollection = gobjBusinessLogic.ScriptDetails.GetContracts(gobjUtilityEMS.GetExchangeId(Constants.General.EX_USE), Constants.General.MKT_CURRENCY_VALUE, "31 Dec 1969", 10000000)
             If lcolCurrencyScrips IsNot Nothing AndAlso lcolCurrencyScrips.Count > 0 Then
                 ' Colours are refreshed only when at least one contract was added.
@@ -416,7 +420,7 @@ Partial Public Class frmMultiLegMW
                 lcolCurrencyScrips = Nothing
             End If
         Catch ex As Exception
-
+            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Warning)
         End Try
     End Sub
 
@@ -457,7 +461,7 @@ Partial Public Class frmMultiLegMW
     End Sub
 
     Private Sub ctlMarketWatchControl_GridRowShifted(ByVal RowKey() As String, ByVal OldPosition As Integer, ByVal NewPosition As Integer) Handles ctlMarketWatchControl.GridRowShifted
-        ' Marks the row order as unsaved. Only the Save Symbol Settings menu clears this.
+        ' Marks the row order as unsaved. Only a successful symbol settings save clears this.
         mblnHasRowsAddedMoved = True
     End Sub
 
@@ -473,8 +477,8 @@ Partial Public Class frmMultiLegMW
     End Sub
 
     Private Sub ctlMarketWatchControl_RowsShuffled(ByVal Rows() As MultiLegMW.MWRow) Handles ctlMarketWatchControl.RowsShuffled
-        ' Row shuffles are written at once only for a local market watch. This save runs on the UI
-        ' thread, unlike SaveSymbolSettings.
+        ' Row shuffles are written at once only for a local market watch. This save runs at once,
+        ' while SaveSymbolSettings queues its save.
         If gblnMarketWatchLocal Then
             mobjMarketWatchController.MarketWatchTokens.Clear()
             mobjMarketWatchController.MarketWatchTokens = ConstructTokensFromControl()
@@ -728,7 +732,7 @@ Partial Public Class frmMultiLegMW
                 frmMasters.OpenTrd("frmListTrades", gstrCMSymbol, gstrCMSeries, gstrFNOSymbol, gstrFNOInstrumentName)
             End If
         Catch ex As Exception
-
+            CommonDialog.MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CustomDialogIcons.Warning)
         End Try
 
         Me.Cursor = Cursors.Default
