@@ -479,7 +479,7 @@ Partial Public Class frmMultiLegMW
     ''' Builds a "~"-separated watch-list message. The sections are, in order: header "0||19", watch
     ''' info, "0||fieldCount|14" with one column entry per field, "0||rows*legs|maxPosition" with
     ''' one 61 message per leg, and "0||rows|6*legs" with token info per row. Any exception is
-    ''' swallowed and the text built so far is returned.
+    ''' logged and an empty string is returned.
     ''' </summary>
     Public Shared Function GetDataFromLocalDB(ByRef pobjMarketWatchController As ZALRORO.LocalMarketWatch.MarketWatchController, Optional ByVal pobjMWTokensRowWise As ZALRORO.LocalMarketWatch.MarketWatchToken()() = Nothing) As String
 
@@ -573,7 +573,8 @@ Partial Public Class frmMultiLegMW
             Next
 
         Catch ex As Exception
-
+            Logger.WriteLog("Error in GetDataFromLocalDB() " & ex.Message)
+            Return ""
         End Try
 
         Return lstrValue.ToString()
