@@ -54,6 +54,7 @@ Public Class frmMulticastSettings
             ' Entries with any other key are ignored.
             Dim nodeList As XmlNodeList = configXmlDoc.SelectSingleNode("configuration/appSettings").ChildNodes
             For Each node As XmlNode In nodeList
+                If node.NodeType <> XmlNodeType.Element Then Continue For
 
                 If node.Attributes().Item("key").Value.Trim().ToUpper() = ("BSEEQMultiCastIP").ToUpper() Then
                     strEQMulticastIP = node.Attributes().Item("value").Value
@@ -266,13 +267,13 @@ Public Class frmMulticastSettings
                 ErrMsg = "Enter valid Currency MulticastAddress!"
             ElseIf ckbCommodityMulticast.Checked = True AndAlso IsValidIPAddress(txtCommMulticastIP.Text) = False Then
                 ErrMsg = "Enter valid Commodity MulticastAddress!"
-            ElseIf ckbEQMulticast.Checked = True AndAlso IsNumeric(txtEQMulticastPort.Text) = False Then
+            ElseIf ckbEQMulticast.Checked = True AndAlso IsValidPort(txtEQMulticastPort.Text) = False Then
                 ErrMsg = "Enter valid Equity MulticastPort!"
-            ElseIf ckbDerivativeMulticast.Checked = True AndAlso IsNumeric(txtDerMulticastPort.Text) = False Then
+            ElseIf ckbDerivativeMulticast.Checked = True AndAlso IsValidPort(txtDerMulticastPort.Text) = False Then
                 ErrMsg = "Enter valid Derivative MulticastPort!"
-            ElseIf ckbCurrencyMulticast.Checked = True AndAlso IsNumeric(txtCurrMulticastPort.Text) = False Then
+            ElseIf ckbCurrencyMulticast.Checked = True AndAlso IsValidPort(txtCurrMulticastPort.Text) = False Then
                 ErrMsg = "Enter valid Currency MulticastPort!"
-            ElseIf ckbCommodityMulticast.Checked = True AndAlso IsNumeric(txtCommMulticastPort.Text) = False Then
+            ElseIf ckbCommodityMulticast.Checked = True AndAlso IsValidPort(txtCommMulticastPort.Text) = False Then
                 ErrMsg = "Enter valid Commodity MulticastPort!"
             ElseIf ckbEQMulticast.Checked AndAlso cboEQInterfaceIP.SelectedItem IsNot Nothing AndAlso Not IsValidIPAddress(cboEQInterfaceIP.SelectedItem.ToString()) Then
                 ErrMsg = "Enter valid Equity InterfaceAddress!"
@@ -284,7 +285,7 @@ Public Class frmMulticastSettings
                 ErrMsg = "Enter valid Commodity InterfaceAddress!"
             ElseIf IsValidIPAddress(txtClientListenIP.Text) = False Then
                 ErrMsg = "Enter valid Client Listen Address!"
-            ElseIf IsNumeric(txtClientListenPort.Text) = False Then
+            ElseIf IsValidPort(txtClientListenPort.Text) = False Then
                 ErrMsg = "Enter valid Client ListenPort!"
             End If
 
@@ -322,6 +323,7 @@ Public Class frmMulticastSettings
                 ' Only keys that already exist in appSettings are updated. A key absent from the
                 ' file is never added.
                 For Each node As XmlNode In nodeList
+                    If node.NodeType <> XmlNodeType.Element Then Continue For
 
                     If node.Attributes().Item("key").Value.Trim().ToUpper() = ("BSEEQMultiCastIP").ToUpper Then
                         node.Attributes().Item("value").Value = strEQMulticastIP
@@ -407,6 +409,11 @@ Public Class frmMulticastSettings
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
+
+    Private Function IsValidPort(ByVal strPort As String) As Boolean
+        Dim intPort As Integer
+        Return Integer.TryParse(strPort, intPort) AndAlso intPort >= 0 AndAlso intPort <= 65535
+    End Function
 
 
     Public Function IsValidIPAddress(strIPAddress As String) As Boolean

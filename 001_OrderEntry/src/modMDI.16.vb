@@ -223,6 +223,7 @@ Partial Module modMDI
             Dim element As Xml.XmlNode
             ' Only existing entries are updated. A key missing from the file is not added.
             For Each element In cnfSetting
+                If element.NodeType <> Xml.XmlNodeType.Element Then Continue For
 
                 If (element.Attributes("key").Value.Trim().ToUpper() = "BSEEQMultiCastInterfaceIP".ToUpper()) Then
                     element.Attributes("value").Value = strBSEEQMultiCastInterfaceIP
