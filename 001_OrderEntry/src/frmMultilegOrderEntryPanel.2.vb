@@ -109,7 +109,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Dim strUniqueIDentifier As String = objEquityBase.Id.ToString & "^" & objEquityBase.ExchangeId.ToString & "^" & objEquityBase.MarketId.ToString
                                 If mobjTokenList.Contains(strUniqueIDentifier) = False Then
                                     If Not MarketID = objEquityBase.MarketId Then
-                                        If objScrip.MarketId = MKT_DERIVATIVE_VALUE OrElse objScrip.MarketId = MKT_EQUITY_VALUE Then
+                                        If MarketID = MKT_DERIVATIVE_VALUE OrElse MarketID = MKT_EQUITY_VALUE Then
                                         Else
                                             CommonDialog.MyMessage.Show("Cross Market Contracts are not allowed.", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
                                             Exit Sub
