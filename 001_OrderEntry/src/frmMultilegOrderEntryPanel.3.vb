@@ -31,6 +31,10 @@ Partial Public Class frmMultilegOrderEntryPanel
         ' Rows are visited from the highest index down. For intCount 1 to 4, legrowno is 4, 3, 2,
         ' 1, so row 4 is always checked first and the later rows can compare against the price,
         ' quantity and symbol it stored.
+        symbol1 = Nothing
+        symbol2 = Nothing
+        symbol3 = Nothing
+        symbol4 = Nothing
         For intCount = intTotal To pnlBase.Controls.Count - 1
             Dim legrowno As Integer = mintmultiplier - intCount
             ' Reset for each leg. The final percentage is chosen further down.
@@ -146,14 +150,14 @@ Partial Public Class frmMultilegOrderEntryPanel
                 If mintExchangeId <> EX_MCX_VALUE AndAlso mintExchangeId <> EX_DGCX_VALUE AndAlso mintExchangeId <> EX_USE_VALUE AndAlso ctlScript.ScriptDetail.MarketId <> MKT_CURRENCY_VALUE Then
                     If ctlScript.txtRQty.Text.Trim.Length > 0 AndAlso Long.Parse(ctlScript.txtRQty.Text) > 0 Then
                         If ctlScript.ScriptDetail.MarketId <> MKT_EQUITY_VALUE Then
-                            If Long.Parse(ctlScript.txtRQty.Text) Mod Long.Parse(ctlScript.txtRQty.Text) <> 0 Then
+                            If Not objContract Is Nothing AndAlso Long.Parse(ctlScript.txtRQty.Text) Mod objContract.BoardLotQuantity <> 0 Then
                                 strError = "Please enter a valid Disclosed Qty which is multiple of " & objContract.BoardLotQuantity
                                 pstrError = strError
                                 ctlScript.txtRQty.Focus()
                                 Return False
                             End If
                         Else
-                            If Long.Parse(ctlScript.txtRQty.Text) Mod Long.Parse(ctlScript.txtRQty.Text) <> 0 Then
+                            If Long.Parse(ctlScript.txtRQty.Text) Mod objEquity.BoardLotQuantity <> 0 Then
                                 strError = "Please enter a valid Disclosed Qty which is multiple of " & objEquity.BoardLotQuantity
                                 pstrError = strError
                                 ctlScript.txtRQty.Focus()
@@ -329,10 +333,9 @@ Partial Public Class frmMultilegOrderEntryPanel
                 End If
 
                 If Not objContract Is Nothing Then
-                    ' Each row stores its symbol in a form-level field and compares it only with
-                    ' the row before it. Row 1 is compared with row 2 but not with rows 3 or 4.
-                    ' Because these fields are kept on the form, a hidden row keeps the value from
-                    ' an earlier call.
+                    ' Each row stores its symbol in a form-level field and compares it with every
+                    ' row checked before it. The fields are cleared at the start of each call, so
+                    ' a hidden row holds no symbol.
                     If objContract.Id < 50000000 Then
                         If legrowno = 4 Then
                             mkt4 = modMDI.gobjUtilityEMS.GetMarketId(ctlScript.Market)
@@ -360,7 +363,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                             Else
                                 symbol2 = objContract.Name
                             End If
-                            If symbol4 = symbol3 OrElse symbol3 = symbol2 Then
+                            If symbol2 = symbol4 OrElse symbol2 = symbol3 Then
                                 strError = "Scrips can't be same for different legs. "
                                 pstrError = strError
                                 Return False
@@ -372,7 +375,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                             Else
                                 symbol1 = objContract.Name
                             End If
-                            If symbol4 = symbol3 OrElse symbol3 = symbol2 OrElse symbol2 = symbol1 Then
+                            If symbol1 = symbol4 OrElse symbol1 = symbol3 OrElse symbol1 = symbol2 Then
                                 strError = "Scrips can't be same for different legs. "
                                 pstrError = strError
                                 Return False
@@ -411,7 +414,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                         Else
                             symbol2 = objContract.Name
                         End If
-                        If symbol4 = symbol3 OrElse symbol3 = symbol2 Then
+                        If symbol2 = symbol4 OrElse symbol2 = symbol3 Then
                             strError = "Scrips can't be same for different legs. "
                             pstrError = strError
                             Return False
@@ -423,7 +426,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                         Else
                             symbol1 = objContract.Name
                         End If
-                        If symbol4 = symbol3 OrElse symbol3 = symbol2 OrElse symbol2 = symbol1 Then
+                        If symbol1 = symbol4 OrElse symbol1 = symbol3 OrElse symbol1 = symbol2 Then
                             strError = "Scrips can't be same for different legs. "
                             pstrError = strError
                             Return False

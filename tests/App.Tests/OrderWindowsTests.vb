@@ -64,6 +64,11 @@ Partial Public Class OrderEntryTests
                     modMDI.lobjMultiLegOrderEntryControl1.Qty = "500" : modMDI.lobjMultiLegOrderEntryControl1.Rate = "805"
                     Assert.Equal({"1500", "810"}, {modMDI.lobjMultiLegOrderEntryControl.Qty, modMDI.lobjMultiLegOrderEntryControl.Rate})
                     Dim lstrError As String = ""
+                    ' A disclosed quantity that is no whole number of lots is refused.
+                    Find(Of Windows.Forms.Control)(modMDI.lobjMultiLegOrderEntryControl, "txtRQty").Text = "300"
+                    Assert.False(modMDI.gobjfrmmultilegorderEntry.ValidateOrderContract(lstrError))
+                    Assert.Contains("multiple of", lstrError)
+                    Find(Of Windows.Forms.Control)(modMDI.lobjMultiLegOrderEntryControl, "txtRQty").Text = ""
                     Assert.True(modMDI.gobjfrmmultilegorderEntry.ValidateOrderContract(lstrError), lstrError)
                     Dim lobjRequests As New List(Of String)
                     Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|Order refused")
