@@ -44,8 +44,8 @@ Partial Public Class frmMultilegOrderEntryPanel
 #Region "Submit Click"
 
     Private Sub btnSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubmit.Click
-        ' The panel holds two controls besides the legs, so more than two controls means at least
-        ' one leg has been added.
+        ' The panel holds one control besides the legs, so more than two controls means at least
+        ' two legs have been added.
         If pnlBase.Controls.Count <= 2 Then
             MyMessage.Show("Minimum Two Leg Required.", gstrMyTitle, Me.Text, CustomDialogIcons.Exclamation)
             btnAddLeg.Focus()
@@ -362,9 +362,9 @@ Partial Public Class frmMultilegOrderEntryPanel
                             arrCntrlValues(12) = ""
                             If mintExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso (objMultilegOrdContrl.ScriptDetail.MarketId = Constants.General.MKT_DERIVATIVE_VALUE OrElse objMultilegOrdContrl.ScriptDetail.MarketId = Constants.General.MKT_CURRENCY_VALUE) AndAlso CDec(objMultilegOrdContrl.txtrate.Text) > 0 Then
                                 If objOrderScriptDetail.IsDefaultOrdSettings AndAlso IsNumeric(objOrderScriptDetail.defaultProtPer) AndAlso CDbl(objOrderScriptDetail.defaultProtPer) > 0 Then
-                                    arrCntrlValues(36) = CDbl(objOrderScriptDetail.defaultProtPer) * 100000000
+                                    arrCntrlValues(16) = CDbl(objOrderScriptDetail.defaultProtPer) * 100000000
                                 ElseIf glngDefaultProtectionPercentage > 0 Then
-                                    arrCntrlValues(36) = glngDefaultProtectionPercentage * 100000000
+                                    arrCntrlValues(16) = glngDefaultProtectionPercentage * 100000000
                                 Else
                                     arrCntrlValues(16) = ""
                                 End If
@@ -426,7 +426,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                 arrCntrlValues(17) = "BROKER"
                 arrCntrlValues(31) = "PRO"
             Else
-                arrCntrlValues(20) = "1"
+                arrCntrlValues(23) = "1"
                 arrCntrlValues(28) = cboClientType.Text.Trim
                 ' When the text shown equals the sub-user detail, the sub-user's back office id is
                 ' sent in place of the text shown.

@@ -80,7 +80,7 @@ Partial Public Class OrderEntryTests
                         Next
                     End Using
                     Assert.Contains("Order refused", Find(Of Windows.Forms.Control)(lobjMDI, "txtBroadcast").Text)
-                    For Each lstrField As String In {"OEVolume=1500&", "OEPrice=810&", "OEVolume2=500&", "OEPrice2=805&"}
+                    For Each lstrField As String In {"OEVolume=1500&", "OEPrice=810&", "OEVolume2=500&", "OEPrice2=805&", "OEProClientIndicator=1&"}
                         Assert.Contains(lstrField, lobjRequests.Single() & "&")
                     Next
                     modMDI.gobjfrmmultilegorderEntry.Close()
