@@ -94,7 +94,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                 If lintOrderLoop.Visible = True Then
                     Counter = Counter + 1
                     ' Anything that is not equity is cast to ContractBase. A ScriptDetail of any
-                    ' other type throws and is caught below, leaving the array partly filled.
+                    ' other type throws and is caught below, and no array is returned.
                     If lintOrderLoop.ScriptDetail.MarketId = Constants.General.MKT_EQUITY_VALUE Then
                         Dim objequity As Utilities.SecurityBase
                         objequity = CType(lintOrderLoop.ScriptDetail, Utilities.SecurityBase)
@@ -223,6 +223,7 @@ Partial Public Class frmMultilegOrderEntryPanel
             mstrArr(Brokerage.AdminUsId) = CType(gobjUtilityLoginDetails.UserId, String)
         Catch ex As Exception
             Logger.WriteLog("Multileg OrderEntry GetValuesForBroker" & ex.Message)
+            Return Nothing
         End Try
 
 
@@ -269,6 +270,10 @@ Partial Public Class frmMultilegOrderEntryPanel
     ''' </summary>
     Public Function ValidateOrderForBrokerage(Optional ByRef pstrReturnMessage As String = "") As Boolean
         Try
+            symbol1 = Nothing
+            symbol2 = Nothing
+            symbol3 = Nothing
+            symbol4 = Nothing
             For intContractCounter As Integer = 1 To pnlBase.Controls.Count - 1
                 Dim Counter As Integer = 5
                 Counter = Counter - intContractCounter
@@ -394,8 +399,8 @@ Partial Public Class frmMultilegOrderEntryPanel
                         'Check for Same Scrips
                         If objContract.Id < 50000000 Then
                             ' Legs are visited from 4 down to 1, so symbol4 is set before symbol3
-                            ' is compared. Comparisons are made only between neighbouring legs:
-                            ' 4/3, 3/2 and 2/1.
+                            ' is compared. Each leg is compared with every leg recorded before it
+                            ' in this call.
                             If Counter = 4 Then
                                 mkt4 = CInt(gobjUtilityEMS.GetMarketId(objebCtlOrderEntryLoop.Market))
                                 If mkt4 = Constants.General.MKT_EQUITY_VALUE Then
@@ -411,9 +416,8 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Else
                                     symbol3 = objContract.Name
                                 End If
-                                ' The symbol fields are class members and keep their values
-                                ' between calls. A leg that is hidden or skipped this time is
-                                ' still compared using the value left from an earlier call.
+                                ' The symbol fields are class members. They are cleared at the
+                                ' start of each call, so a hidden leg holds no symbol.
                                 If symbol4 = symbol3 Then
                                     Dim strMsg As String = "Scrips can't be same for different legs. "
                                     pstrReturnMessage = strMsg
@@ -426,7 +430,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Else
                                     symbol2 = objContract.Name
                                 End If
-                                If symbol4 = symbol3 OrElse symbol3 = symbol2 Then
+                                If symbol2 = symbol4 OrElse symbol2 = symbol3 Then
                                     Dim strMsg As String = "Scrips can't be same for different legs. "
                                     pstrReturnMessage = strMsg
                                     Return False
@@ -438,7 +442,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                 Else
                                     symbol1 = objContract.Name
                                 End If
-                                If symbol4 = symbol3 OrElse symbol3 = symbol2 OrElse symbol2 = symbol1 Then
+                                If symbol1 = symbol4 OrElse symbol1 = symbol3 OrElse symbol1 = symbol2 Then
                                     Dim strMsg As String = "Scrips can't be same for different legs. "
                                     pstrReturnMessage = strMsg
                                     Return False
@@ -478,7 +482,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                             Else
                                 symbol2 = objContract.Name
                             End If
-                            If symbol4 = symbol3 OrElse symbol3 = symbol2 Then
+                            If symbol2 = symbol4 OrElse symbol2 = symbol3 Then
                                 Dim strMsg As String = "Scrips can't be same for different legs. "
                                 pstrReturnMessage = strMsg
                                 Return False
@@ -490,7 +494,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                             Else
                                 symbol1 = objContract.Name
                             End If
-                            If symbol4 = symbol3 OrElse symbol3 = symbol2 OrElse symbol2 = symbol1 Then
+                            If symbol1 = symbol4 OrElse symbol1 = symbol3 OrElse symbol1 = symbol2 Then
                                 Dim strMsg As String = "Scrips can't be same for different legs. "
                                 pstrReturnMessage = strMsg
                                 Return False
@@ -501,6 +505,8 @@ Partial Public Class frmMultilegOrderEntryPanel
             Next
         Catch ex As Exception
             Logger.WriteLog("Error in ValidateOrderForBrokerage of FrmMultilegOrderEntryPanel " & ex.Message.ToString())
+            pstrReturnMessage = "Unable to validate the order."
+            Return False
         End Try
 
         Return True
