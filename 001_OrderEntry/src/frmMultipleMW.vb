@@ -104,10 +104,12 @@ Public Class frmMultipleMW
         ' folder.
         Dim pstrBODBKFilePath As String = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\" & MWsSIZEFILE
         If (File.Exists(pstrBODBKFilePath)) Then
+            Dim objFS As FileStream = Nothing
+            Dim pobjStrmReader As StreamReader = Nothing
             Try
                 File.SetAttributes(pstrBODBKFilePath, FileAttributes.Normal)
-                Dim objFS As FileStream = File.Open(pstrBODBKFilePath, FileMode.Open, FileAccess.Read)
-                Dim pobjStrmReader As StreamReader = New StreamReader(objFS)
+                objFS = File.Open(pstrBODBKFilePath, FileMode.Open, FileAccess.Read)
+                pobjStrmReader = New StreamReader(objFS)
                 Dim pstrReadLn As String = pobjStrmReader.ReadLine()
                 pstrReadLn = pobjStrmReader.ReadLine()
                 If pstrReadLn.Trim <> "" Then
@@ -144,6 +146,9 @@ Public Class frmMultipleMW
                 objFS = Nothing
             Catch ex As Exception
                 Logger.WriteLog("Error:While restoring MWs Size in Multiple MWs form " + ex.Message.ToString())
+            Finally
+                If Not pobjStrmReader Is Nothing Then pobjStrmReader.Close()
+                If Not objFS Is Nothing Then objFS.Close()
             End Try
         End If
     End Sub
