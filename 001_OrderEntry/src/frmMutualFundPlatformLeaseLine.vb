@@ -50,7 +50,7 @@ Public Class frmMutualFundPlatformLeaseLine
                 mstrReportUrl &= "=" & "T" & gstrExchLimitTrdCd
             End If
             If GUI.Constants.WEB_MFLL_PLATFORM_REPORT_PARAM3.Trim <> "" Then
-                mstrReportUrl &= GUI.Constants.WEB_HISTORY_REPORT_PARAM3
+                mstrReportUrl &= GUI.Constants.WEB_MFLL_PLATFORM_REPORT_PARAM3
             End If
         Else
             CommonDialog.MyMessage.Show("Mandatory Parameter 'URL' Missing.", gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Information)
