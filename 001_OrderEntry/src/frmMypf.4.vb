@@ -32,7 +32,7 @@ Partial Public Class frmMypf
         ctlInheritedList.Columns(0).Width = 20
 
         ' The "Total" row is a summary line, not a holding, so it can never be edited.
-        If ctlInheritedList.CheckedItems(0).SubItems(1).Text = "Total" Then
+        If ctlInheritedList.CheckedItems.Count = 0 OrElse ctlInheritedList.CheckedItems(0).SubItems(1).Text = "Total" Then
             MyMessage.Show("Please select proper Symbol!!", gstrMyTitle, Text, CustomDialogIcons.Exclamation)
             Exit Sub
         ElseIf ctlInheritedList.CheckedItems.Count > 1 Then
@@ -459,7 +459,7 @@ Partial Public Class frmMypf
                 m_StreamWriter.WriteLine(sbData.ToString)
                 sbData.Remove(0, sbData.Length)
                 'Write data to file
-                strInputRecord = ctlInheritedList.Items.Item(0).SubItems.Item(0).Text
+                If ctlInheritedList.Items.Count > 0 Then strInputRecord = ctlInheritedList.Items.Item(0).SubItems.Item(0).Text
                 For intItemIndex = 0 To ctlInheritedList.Items.Count - 1
                     ' Cell text is written as it is, and every row ends with a trailing comma, the
                     ' same as the header.
