@@ -90,6 +90,10 @@ Public Class frmNew52HidhlowReport
 
 
     Private Sub DisplayDataHigh(ByVal pstrResult As String)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of String)(AddressOf DisplayDataHigh), pstrResult)
+            Return
+        End If
         CheckForIllegalCrossThreadCalls = False
         ' The list and note are cleared first, so an earlier result never stays next to a new one.
         Me.ctlInheritedListViewHigh.ClearObjects()
@@ -107,6 +111,10 @@ Public Class frmNew52HidhlowReport
     End Sub
 
     Private Sub DisplayDataLow(ByVal pstrResult As String)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of String)(AddressOf DisplayDataLow), pstrResult)
+            Return
+        End If
         CheckForIllegalCrossThreadCalls = False
         Me.ctlInheritedListViewLow.ClearObjects()
         Me.lblNoteLow.Text = ""
