@@ -72,7 +72,7 @@ Public Class frmListOrderTradeMessages
             lstrSQL.Append("@MarketId")
             lobjParameters.Add("@MarketId", ctlSearchControl.SelectedMarketId)
         End If
-        If ctlSearchControl.SelectedSegmentId <> 0 Then
+        If Val(ctlSearchControl.SelectedSegmentId) <> 0 Then
             lstrSQL.Append(" AND  ")
             lstrSQL.Append(Constants.OrderTradeMessages.f_OTMSegmentId)
             lstrSQL.Append(" = ")

@@ -138,7 +138,7 @@ Public Class frmNewListUserDeposit
         If ctlSearchControl.SelectedMarketId() <> 0 Then
             mstrFetchParameterValues(UserDepositParam.Market) = ctlSearchControl.SelectedMarketId()
         End If
-        If ctlSearchControl.SelectedSegmentId <> 0 Then
+        If Val(ctlSearchControl.SelectedSegmentId) <> 0 Then
             mstrFetchParameterValues(UserDepositParam.Segment) = ctlSearchControl.SelectedSegmentId()
         End If
         mstrFetchParameterValues(UserDepositParam.Account) = ctlSearchControl.SelectedAccount()
@@ -154,8 +154,8 @@ Public Class frmNewListUserDeposit
         End Try
 
         'Fetch the Record
-        objRecH = New RecordHelper(strResponseString)
         Try
+            objRecH = New RecordHelper(strResponseString)
             Dim fetchData As Boolean
             ' The first field of the first record is "1", or its second field is "NULL", when the
             ' server has no rows; that second field then holds the message shown to the user.
@@ -183,6 +183,8 @@ Public Class frmNewListUserDeposit
             Me.Focus()
         Catch excp As Exception
             MyMessage.Show(excp.Message, gstrMyTitle, [Text], CommonDialog.CustomDialogIcons.Exclamation)
+        Finally
+            Cursor = Cursors.Default
         End Try
 
     End Sub
