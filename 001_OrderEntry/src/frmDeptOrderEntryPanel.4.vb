@@ -130,7 +130,12 @@ Partial Public Class frmDeptOrderEntryPanel
         ' The quantity is checked before this comparison, so it parses as a number here. An empty
         ' disclosed quantity skips the comparison.
         If txtDisclosedVolume.Text.Trim.Length > 0 AndAlso txtVolume.Text.Trim.Length > 0 Then
-            If Long.Parse(txtDisclosedVolume.Text) > Long.Parse(txtVolume.Text) Then
+            Dim llngDisclosedVolume As Long
+            If Not Long.TryParse(txtDisclosedVolume.Text, llngDisclosedVolume) Then
+                txtDisclosedVolume.Focus()
+                Return "Please enter a valid Disclosed quantity."
+            End If
+            If llngDisclosedVolume > Long.Parse(txtVolume.Text) Then
                 txtDisclosedVolume.Focus()
                 Return "The Disclosed quantity cannot be greater than the actual quantity."
             End If
@@ -156,6 +161,11 @@ Partial Public Class frmDeptOrderEntryPanel
                 txtDisclosedValue.Focus()
                 Return "The Disclosed Value cannot be greater than the Actual Value."
             End If
+        End If
+
+        If String.IsNullOrWhiteSpace(txtValue.Text) Then
+            txtValue.Focus()
+            Return "Value Can Not Be Blank"
         End If
 
         ' Segment "I" orders must be whole multiples of the contract face value. With a face value
