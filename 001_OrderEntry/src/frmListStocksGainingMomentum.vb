@@ -74,9 +74,10 @@ Public Class frmListStocksGainingMomentum
     End Sub
 
     Private Sub DisplayData(ByVal pstrResult As String)
-        ' This is a shared setting, so once this runs it stays off for every control in the
-        ' application.
-        Control.CheckForIllegalCrossThreadCalls = False
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult)
+            Return
+        End If
         ctlInheritedList.ClearObjects()
 
         Dim objMWRecords As New RecordSplitter.RecordHelper(pstrResult)
