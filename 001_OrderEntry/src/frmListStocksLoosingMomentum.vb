@@ -49,7 +49,10 @@ Public Class frmListStocksLoosingMomentum
   End Sub
 
   Private Sub DisplayData(ByVal pstrResult As String)
-    Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
+    If Me.InvokeRequired Then
+      Me.BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf DisplayData), pstrResult)
+      Return
+    End If
     ' Cleared first, so when the server reports an error the list stays empty instead of keeping
     ' the previous result.
     Me.ctlInheritedList.ClearObjects()
