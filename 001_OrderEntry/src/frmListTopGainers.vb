@@ -80,7 +80,7 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
     End Sub
 
     ''' <summary>
-    ''' The first fetch runs before Top is set to "20", so it is sent with an empty Top.
+    ''' The first fetch runs after Top is set to "20", so it is sent with that Top.
     ''' </summary>
     Private Sub frmListTopGainers_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -235,62 +235,68 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
                 SetColumnDtlsFrmFile()
                 Exit Sub
             End If
-            Dim strLine As String
-            strLine = m_streamReader.ReadLine()
+            Try
+                Dim strLine As String
+                strLine = m_streamReader.ReadLine()
 
-            If strLine IsNot Nothing AndAlso strLine.Trim() <> "" Then
-                Dim colRec() As String
-                colRec = strLine.Split("|")
+                If strLine IsNot Nothing AndAlso strLine.Trim() <> "" Then
+                    Dim colRec() As String
+                    colRec = strLine.Split("|")
 
-                If colRec.Length > 0 Then
-                    Dim strListOfHeaders As ArrayList = New ArrayList
-                    Dim flag As Boolean
+                    If colRec.Length > 0 Then
+                        Dim strListOfHeaders As ArrayList = New ArrayList
+                        Dim flag As Boolean
 
-                    ctlInheritedList.BeginUpdate()
-                    For Each strCol As String In colRec
-                        Dim strCoumnDetails() As String
-                        strCoumnDetails = strCol.Split(",")
-                        If strCoumnDetails.Length >= 4 Then
-                            Dim Iterator As IEnumerator
-                            Iterator = ctlInheritedList.Columns.GetEnumerator()
+                        ctlInheritedList.BeginUpdate()
+                        Try
+                            For Each strCol As String In colRec
+                                Dim strCoumnDetails() As String
+                                strCoumnDetails = strCol.Split(",")
+                                If strCoumnDetails.Length >= 4 Then
+                                    Dim Iterator As IEnumerator
+                                    Iterator = ctlInheritedList.Columns.GetEnumerator()
 
-                            While Iterator.MoveNext()
-                                Dim col As System.Windows.Forms.ColumnHeader = CType(Iterator.Current, System.Windows.Forms.ColumnHeader)
-                                ' Matching is trimmed and case-insensitive against the header
-                                ' text, and only the first matching column is used.
-                                If strCoumnDetails(0).Trim.ToUpper = col.Text.Trim.ToUpper Then
+                                    While Iterator.MoveNext()
+                                        Dim col As System.Windows.Forms.ColumnHeader = CType(Iterator.Current, System.Windows.Forms.ColumnHeader)
+                                        ' Matching is trimmed and case-insensitive against the header
+                                        ' text, and only the first matching column is used.
+                                        If strCoumnDetails(0).Trim.ToUpper = col.Text.Trim.ToUpper Then
 
-                                    Dim objLVCOLUMN As LV_COLUMN = New LV_COLUMN
-                                    ' With only LVCF_ORDER in the mask, the native list reads just
-                                    ' iOrder, so the other fields can stay empty.
-                                    objLVCOLUMN.mask = LVCF_ORDER
-                                    objLVCOLUMN.iOrder = CInt(strCoumnDetails(1))
-                                    flag = (SendMessage(ctlInheritedList.Handle, LVM_SETCOLUMN, col.Index, objLVCOLUMN) <> 0)
+                                            Dim objLVCOLUMN As LV_COLUMN = New LV_COLUMN
+                                            ' With only LVCF_ORDER in the mask, the native list reads just
+                                            ' iOrder, so the other fields can stay empty.
+                                            objLVCOLUMN.mask = LVCF_ORDER
+                                            objLVCOLUMN.iOrder = CInt(strCoumnDetails(1))
+                                            flag = (SendMessage(ctlInheritedList.Handle, LVM_SETCOLUMN, col.Index, objLVCOLUMN) <> 0)
 
-                                    ' Columns in the hide list are kept at zero width whatever
-                                    ' width the file gives.
-                                    If Not mobjHideColList.Contains(col.Text) Then
-                                        col.Width = CInt(strCoumnDetails(2))
-                                    Else
-                                        col.Width = 0
-                                    End If
+                                            ' Columns in the hide list are kept at zero width whatever
+                                            ' width the file gives.
+                                            If Not mobjHideColList.Contains(col.Text) Then
+                                                col.Width = CInt(strCoumnDetails(2))
+                                            Else
+                                                col.Width = 0
+                                            End If
 
-                                    strListOfHeaders.Add(col.Text)
-                                    Exit While
+                                            strListOfHeaders.Add(col.Text)
+                                            Exit While
+
+                                        End If
+                                    End While
 
                                 End If
-                            End While
+                            Next
 
-                        End If
-                    Next
+                        Finally
+                            ctlInheritedList.EndUpdate()
+                        End Try
 
-                    ctlInheritedList.EndUpdate()
+                        mobjTopGainerPosColHeaders = strListOfHeaders.ToArray(GetType(String))
 
-                    mobjTopGainerPosColHeaders = strListOfHeaders.ToArray(GetType(String))
-
+                    End If
                 End If
-            End If
-            m_streamReader.Close()
+            Finally
+                m_streamReader.Close()
+            End Try
             m_streamReader = Nothing
         Catch ex As Exception
 
@@ -311,7 +317,7 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
 
     ''' <summary>
     ''' Arrow keys step the high band by 0.05: Up on 2 gives 2.05, Down on 1 gives 0.95. Down leaves
-    ''' exactly 0.05 unchanged, and a value that was already negative becomes "0". Non-numeric text
+    ''' exactly 0.05 unchanged, and a result below zero becomes "0". Non-numeric text
     ''' is ignored entirely.
     ''' </summary>
     Private Sub tbhigh_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tbhigh.KeyDown
@@ -331,7 +337,7 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
                     If (dblCurrVal <> dblTickBy) Then
                         tbhigh.Text = CStr(dblCurrVal - dblTickBy)
                     End If
-                    If (dblCurrVal < 0) Then
+                    If (dblCurrVal - dblTickBy < 0) Then
                         tbhigh.Text = "0"
                     End If
                 ElseIf (dblTickBy > 0) AndAlso (e.KeyCode = Keys.Up) Then
@@ -350,7 +356,7 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
 
     ''' <summary>
     ''' Same stepping rules as the high band: steps of 0.05, Down leaves exactly 0.05 unchanged, a
-    ''' negative value becomes "0", and non-numeric text is ignored.
+    ''' negative result becomes "0", and non-numeric text is ignored.
     ''' </summary>
     Private Sub tbLow_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tbLow.KeyDown
 
@@ -369,7 +375,7 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
                     If (dblCurrVal <> dblTickBy) Then
                         tbLow.Text = CStr(dblCurrVal - dblTickBy)
                     End If
-                    If (dblCurrVal < 0) Then
+                    If (dblCurrVal - dblTickBy < 0) Then
                         tbLow.Text = "0"
                     End If
                 ElseIf (dblTickBy > 0) AndAlso (e.KeyCode = Keys.Up) Then
