@@ -185,7 +185,7 @@ Partial Public Class frmMultilegOrderEntryPanel
 
     'This sub is used to send the close message to the server
     Private Sub SendCloseMessage()
-        For i As Integer = 0 To mobjTokenList.Count - 1
+        For i As Integer = mobjTokenList.Count - 1 To 0 Step -1
             Dim lstrSendCloseMsg As String = ""
             Try
                 Dim strToken As String()
@@ -300,8 +300,8 @@ Partial Public Class frmMultilegOrderEntryPanel
             symbol3 = Nothing
             symbol4 = Nothing
             Me.Hide()
-            ' ResetControl runs on a separate thread after the form is hidden. It reads
-            ' chkRetainControl from that thread.
+            ' ResetControl is started on a separate thread after the form is hidden. It hands
+            ' its work back to the UI thread before reading chkRetainControl.
             gobjResetControlThread = New Threading.Thread(AddressOf ResetControl)
             gobjResetControlThread.Name = "ResetControl"
             gobjResetControlThread.Start()
@@ -348,6 +348,10 @@ Partial Public Class frmMultilegOrderEntryPanel
     'Function to Reset the Control if Retain Client is unCheched
     Private Sub ResetControl()
         ' CapacityGroup and MarketID are cleared only when Retain Control is unchecked.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf ResetControl))
+            Exit Sub
+        End If
         If chkRetainControl.Checked = False Then
             CapacityGroup = ""
             MarketID = 0
@@ -409,7 +413,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                 ' Leg type index 1 on an outright contract (id below 50000000) switches to key
                 ' 50000001 on the selected exchange.
                 If cboLegType.SelectedIndex = 1 AndAlso lobjCont.Id < 50000000 Then
-                    lstrScriptKey = "50000001" & "^" & gobjUtilityEMS.GetExchangeId(cboExchange.Text) & "^" & IIf(MarketID = 200, 2, lobjCont.MarketId)
+                    lstrScriptKey = "50000001" & "^" & gobjUtilityEMS.GetExchangeId(cboExchange.Text) & "^" & IIf(lobjCont.MarketId = 200, 2, lobjCont.MarketId)
                 Else
                     ' A contract whose NCNSPNCNID1 and NCNSPNCNID2 are both 0 reloads itself.
                     ' Otherwise it reloads by NCNSPNCNID1.
