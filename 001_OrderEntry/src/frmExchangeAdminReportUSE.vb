@@ -200,10 +200,6 @@ Public Class frmExchangeAdminReportUSE
             Exit Sub
         End If
         Try
-
-            ' This is a shared Form setting, so it turns off cross-thread checks for every form,
-            ' not just this one.
-            Form.CheckForIllegalCrossThreadCalls = False
             Dim objRecordHelper As RecordHelper
 
             objRecordHelper = New RecordHelper(pstrResult)

@@ -94,7 +94,6 @@ Public Class frmNew52HidhlowReport
             Me.Invoke(New Action(Of String)(AddressOf DisplayDataHigh), pstrResult)
             Return
         End If
-        CheckForIllegalCrossThreadCalls = False
         ' The list and note are cleared first, so an earlier result never stays next to a new one.
         Me.ctlInheritedListViewHigh.ClearObjects()
         Me.lblNotehigh.Text = ""
@@ -115,7 +114,6 @@ Public Class frmNew52HidhlowReport
             Me.Invoke(New Action(Of String)(AddressOf DisplayDataLow), pstrResult)
             Return
         End If
-        CheckForIllegalCrossThreadCalls = False
         Me.ctlInheritedListViewLow.ClearObjects()
         Me.lblNoteLow.Text = ""
         Dim objRecordHelper = New RecordSplitter.RecordHelper(pstrResult)
