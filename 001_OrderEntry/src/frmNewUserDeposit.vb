@@ -594,6 +594,15 @@ Public Class frmNewUserDeposit
                 Next
                 mtxtDepositAmount(i).Tag = larrTag
 
+                mtxtDepositAmount(i).Enabled = True
+                mtxtMultiplicationFactor(i).Enabled = True
+                mtxtActualDepositAmount(i).Enabled = True
+                mtxtAdhocDeposit(i).Enabled = True
+                mtxtCASHDeposit(i).Enabled = True
+                mtxtDERDeposit(i).Enabled = True
+                mtxtCOMMDeposit(i).Enabled = True
+                mtxtCURRDeposit(i).Enabled = True
+
                 ' Blocking compares upper-cased text, so a configured entry blocks any row whose
                 ' label contains it, regardless of case.
                 lstrDepositType = UCase(lstrDepositType).Trim()
