@@ -79,6 +79,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
             ' "*M" records are tested against fixed market names and not against their segment.
             ' Only ALL, MutualFund or SLB let them pass.
             If pobjRecordHelper.getField(0, MsgOrderIndex.INSTRUMENT_TYPE) = "*M" Then
+                lstrSegmentID = New RecordHelper(pobjRecordHelper.GetActualData()).getField(0, ExchangeSegment.SEGMENT)
                 If (Not mstrFilterParam(6) Is Nothing) AndAlso mstrFilterParam(6).Trim().Length > 0 Then    'Filter For Market in MF
                     If Not (UCase(mstrFilterParam(6)) = "ALL" OrElse "MutualFund".Trim().ToUpper() = mstrFilterParam(6).Trim().ToUpper() OrElse "SLB".Trim().ToUpper() = mstrFilterParam(6).Trim().ToUpper()) Then
                         lblnFilter = False
