@@ -133,6 +133,9 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                             If lngOrdNum.Length > 0 AndAlso intSelItmIndx > 0 Then
                                                 CalculateTotals(intSelItmIndx, True)
                                                 ctlInheritedList.RemoveObjectAt(intSelItmIndx)
+                                                For intLater As Integer = index + 1 To astrMatchingOrdNumIndexes.Length - 1
+                                                    If astrMatchingOrdNumIndexes(intLater) > intSelItmIndx Then astrMatchingOrdNumIndexes(intLater) -= 1
+                                                Next
                                                 blnOrderNumberFound = False
                                             Else
                                                 blnOrderNumberFound = True
@@ -337,16 +340,15 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                                         End If
                                                     End If
                                                     If strTotalOrderValue.Trim.Length > 0 AndAlso IsNumeric(strTotalOrderValue) AndAlso strTradeValue.Trim.Length > 0 AndAlso IsNumeric(strTradeValue) Then
-                                                        ' CInt rounds both values to whole numbers before
-                                                        ' subtracting. For example 1000.4 - 250.6 becomes
-                                                        ' 1000 - 251 = 749.
-                                                        strTotalOrderValue = CStr(CInt(strTotalOrderValue) - CInt(strTradeValue))
+                                                        ' Both values are subtracted as Decimal, so
+                                                        ' fractions are kept. For example 1000.4 - 250.6
+                                                        ' becomes 749.8.
+                                                        strTotalOrderValue = CStr(CDec(strTotalOrderValue) - CDec(strTradeValue))
                                                         If CDbl(strTotalOrderValue) > 0 Then
                                                             mdmlTotalOrderValue = CDec(strTotalOrderValue)
                                                         ElseIf CDbl(strTotalOrderValue) < 0 Then
-                                                            ' A negative difference leaves the total at the
-                                                            ' trade's own value, not zero.
-                                                            mdmlTotalOrderValue = CDec(strTradeValue)
+                                                            ' A negative difference sets the total to zero.
+                                                            mdmlTotalOrderValue = 0
                                                         Else
                                                             mdmlTotalOrderValue = 0
                                                         End If
@@ -388,7 +390,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                                         End If
                                                     End If
                                                     If strTotalOrderValue.Trim.Length > 0 AndAlso IsNumeric(strTotalOrderValue) AndAlso strTradeValue.Trim.Length > 0 AndAlso IsNumeric(strTradeValue) Then
-                                                        strTotalOrderValue = CStr(CInt(strTotalOrderValue) - CInt(strTradeValue))
+                                                        strTotalOrderValue = CStr(CDec(strTotalOrderValue) - CDec(strTradeValue))
                                                         If CDbl(strTotalOrderValue) > 0 Then
                                                             mdmlTotalOrderValue = CDec(strTotalOrderValue)
                                                         Else
@@ -429,6 +431,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                         End If
                                         ctlInheritedList.RefreshRow(intSelItmIndx)
                                     ElseIf CDbl(pobjTradeRecordHelper.getField(0, 1)) = ORDER_PRICE_CONFIRMATION Then
+                                        Dim strOldValue As String = If(mintValueColumnIndex > -1, ctlInheritedList.GetItemAt(intSelItmIndx, mintValueColumnIndex), "")
                                         If mintOrderIDIndex > -1 Then
                                             ' Price-confirmation fields are looked up by name
                                             ' through the order map, so their positions can vary
@@ -442,8 +445,8 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                             ctlInheritedList.SetModifiedValueToRecord(pobjTradeRecordHelper.getField(0, mobjOrderNameLocationMap.Item("Value".ToUpper)), intSelItmIndx, mintValueColumnIndex, False, True)
                                         End If
                                         ctlInheritedList.RefreshRow(intSelItmIndx)
-                                        ' The confirmation's Value is added to the running total.
-                                        mdmlTotalOrderValue = CDec(CDbl(mdmlTotalOrderValue) + CDbl(pobjTradeRecordHelper.getField(0, mobjOrderNameLocationMap.Item("Value".ToUpper))))
+                                        ' The confirmation's Value replaces the row's old value in the running total.
+                                        mdmlTotalOrderValue = CDec(CDbl(mdmlTotalOrderValue) - If(IsNumeric(strOldValue), CDbl(strOldValue), 0) + CDbl(pobjTradeRecordHelper.getField(0, mobjOrderNameLocationMap.Item("Value".ToUpper))))
                                         sbpValue.Text = "Tot.Ord.Val = " & mdmlTotalOrderValue.ToString
                                     End If
                                 End If
@@ -472,12 +475,14 @@ Partial Public Class frmOFSBulkOrderModificationBook
 
                         End If
                     Catch ex As Exception
-
+                        Logger.WriteLog("Error in UpdateReqOrdEntry while applying a trade." & ex.Message)
+                        Logger.WriteLog("Error in UpdateReqOrdEntry while applying a trade." & ex.StackTrace)
                     End Try
                 End If
             End SyncLock
         Catch ex As Exception
-
+            Logger.WriteLog("Error in UpdateReqOrdEntry." & ex.Message)
+            Logger.WriteLog("Error in UpdateReqOrdEntry." & ex.StackTrace)
         End Try
     End Sub
 #End Region
