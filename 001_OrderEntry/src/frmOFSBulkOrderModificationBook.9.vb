@@ -326,10 +326,23 @@ Partial Public Class frmOFSBulkOrderModificationBook
                 MessageBox_Show(Me, lstrResultArray(1).ToString, gstrMyTitle, Me.Text, MessageBoxIcon.Warning)
             Else
 
-                ' On success, only the row at the first selected index is removed and the record
-                ' count is lowered by one.
-                ctlInheritedList.DecrementRecordCount()
-                ctlInheritedList.RemoveObjectAt(ctlInheritedList.SelectedIndices(0))
+                ' On success, every released row (checked or selected) is removed, highest index
+                ' first, and the record count is lowered once per row.
+                Dim lobjReleasedIndices As New System.Collections.Generic.List(Of Integer)
+                If ctlInheritedList.CheckBoxes = True Then
+                    For Each lintIndex As Integer In ctlInheritedList.CheckedIndices
+                        lobjReleasedIndices.Add(lintIndex)
+                    Next
+                Else
+                    For Each lintIndex As Integer In ctlInheritedList.SelectedIndices
+                        lobjReleasedIndices.Add(lintIndex)
+                    Next
+                End If
+                lobjReleasedIndices.Sort()
+                For lintCounter As Integer = lobjReleasedIndices.Count - 1 To 0 Step -1
+                    ctlInheritedList.DecrementRecordCount()
+                    ctlInheritedList.RemoveObjectAt(lobjReleasedIndices(lintCounter))
+                Next
             End If
         Catch Ex As Exception
             Logger.WriteLog("Exception " & Ex.Message)
