@@ -622,18 +622,20 @@ Partial Public Class frmOFSBulkOrderModificationBook
                 Me.Cursor = Cursors.Default
             End If
         Catch ex As Exception
+            Infrastructure.Logger.WriteLog("Error in GetDataFromZALRORO" & ex.Message)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
     Private Sub GetTradeDataFromZALRORO(ByVal pstrListMessage As String, ByRef pobjClassInstance As FetchDataFromZALRORO, ByRef pobjThreadReference As Thread)
         If pstrListMessage IsNot Nothing AndAlso pstrListMessage.Trim.Length > 0 Then
             mblnTradeFetching = False
-            RemoveHandler pobjClassInstance.ReturnZALROROData, AddressOf GetDataFromZALRORO
+            RemoveHandler pobjClassInstance.ReturnZALROROData, AddressOf GetTradeDataFromZALRORO
             RefreshTradeBook(pstrListMessage)
             Me.Cursor = Cursors.Default
         End If
         Try
-            If pobjThreadReference Is Nothing Then pobjThreadReference.Abort()
+            If pobjThreadReference IsNot Nothing Then pobjThreadReference.Abort()
         Catch ex As Exception
         End Try
     End Sub
