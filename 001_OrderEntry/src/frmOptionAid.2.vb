@@ -255,6 +255,12 @@ Partial Public Class frmOptionAid
 
     'updating from Broadcast
     Public Sub MessageArrived(ByVal pstrMessage As String)
+        If Me.InvokeRequired Then
+            If Not Me.IsDisposed AndAlso Me.IsHandleCreated Then
+                Me.BeginInvoke(New Action(Of String)(AddressOf MessageArrived), pstrMessage)
+            End If
+            Return
+        End If
         Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
 
         ' Broadcasts are applied only in real-time mode and outside the manual tab.
@@ -270,13 +276,13 @@ Partial Public Class frmOptionAid
 
                 ' Fields 4, 2 and 3 form the key in the same order as the token strings. Field 8
                 ' carries the last traded price. An empty price leaves the label unchanged.
-                If Not String.IsNullOrEmpty(CurrentFAOTokenString) AndAlso CurrentFAOTokenString.Contains(Rec(4) + "^" + Rec(2) + "^" + Rec(3)) Then
+                If Not String.IsNullOrEmpty(CurrentFAOTokenString) AndAlso CurrentFAOTokenString = (Rec(4) + "^" + Rec(2) + "^" + Rec(3)) Then
                     If Rec(8).ToString() <> "" Then ' if the price is not empty then update
                         UpdateRuntimeLabelValue(lblDispFuturePrice, CDec(Rec(8)))
                     End If
                 End If
 
-                If Not String.IsNullOrEmpty(CurrentEQTokenString) AndAlso CurrentEQTokenString.Contains(Rec(4) + "^" + Rec(2) + "^" + Rec(3)) Then
+                If Not String.IsNullOrEmpty(CurrentEQTokenString) AndAlso CurrentEQTokenString = (Rec(4) + "^" + Rec(2) + "^" + Rec(3)) Then
                     If Rec(8).ToString() <> "" Then ' if the price is not empty then update
                         UpdateRuntimeLabelValue(lblDispCashPrice, CDec(Rec(8)))
                     End If
@@ -295,7 +301,7 @@ Partial Public Class frmOptionAid
 
                 ' Field 16 is bid and field 19 is ask. Empty fields keep the prices from earlier
                 ' messages, so calculations run on the last known values.
-                If Not String.IsNullOrEmpty(CurrentTokenString) AndAlso CurrentTokenString.Contains(Rec(4) + "^" + Rec(2) + "^" + Rec(3)) Then
+                If Not String.IsNullOrEmpty(CurrentTokenString) AndAlso CurrentTokenString = (Rec(4) + "^" + Rec(2) + "^" + Rec(3)) Then
                     If Rec(16).ToString() <> "" Then
                         ldblBidPrice = CDbl(Rec(16).ToString)
                     End If
