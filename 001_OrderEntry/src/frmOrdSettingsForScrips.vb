@@ -344,9 +344,9 @@ Public Class frmOrdSettingsForScrips
                         End If
                     End If
                 End If
-                ' This runs only when a DQ is entered. A non-empty result from ValidateDQ rejects
-                ' the DQ against the quantity.
-                If OrderEntry.CashOrderEntry.ValidateDQ(CLng(txtDefaultQty.Text), CLng(txtDefaultDQ.Text)) <> "" Then
+                ' This runs only when a DQ and a quantity are entered. A non-empty result from
+                ' ValidateDQ rejects the DQ against the quantity.
+                If txtDefaultQty.Text.Trim.Length > 0 AndAlso OrderEntry.CashOrderEntry.ValidateDQ(CLng(txtDefaultQty.Text), CLng(txtDefaultDQ.Text)) <> "" Then
                     MyMessage.Show("DQ should be minimum 10% ", gstrMyTitle, Text, CustomDialogIcons.Exclamation)
                     Return False
                 End If
