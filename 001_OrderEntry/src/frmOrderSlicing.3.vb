@@ -129,9 +129,11 @@ Partial Public Class frmOrderSlicing
 
         mstrBuySellString = cboBuySell.Text
         mstrSliceType = cboSliceType.Text
-        ' The text is converted implicitly to Long. Blank or non-numeric text throws, because the
-        ' key handler limits the characters typed but not an empty box.
-        mlngQuantityToSlice = txtQuantity.Text
+        ' The text is converted implicitly to Long. A blank box leaves the quantity at 0 from
+        ' ClearVariables.
+        If Not String.IsNullOrWhiteSpace(txtQuantity.Text) Then
+            mlngQuantityToSlice = txtQuantity.Text
+        End If
 
         If Not String.IsNullOrWhiteSpace(txtMaxSliceQuantity.Text) Then
             ' A blank box leaves the limit at 0 from ClearVariables.
@@ -400,8 +402,13 @@ Partial Public Class frmOrderSlicing
 #End Region
 
 #Region "Follower Membmers"
-    Private Sub frmQuoteOrderEntry_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmQuoteOrderEntry_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
+        ' A running job keeps its form: the user's close only hides it, while closing the main
+        ' window still closes it.
+        If Not mobjThread Is Nothing AndAlso mobjThread.IsAlive = True AndAlso e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+        End If
         Me.Hide()
     End Sub
 #End Region
