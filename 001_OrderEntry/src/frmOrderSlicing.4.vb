@@ -284,13 +284,14 @@ Partial Public Class frmOrderSlicing
                     pstrMessage = lstrResult
                     Return False
                 End If
-            ElseIf gobjUtilityEMS.GetExchangeId(cboExchange.Text) <> EX_ZALVITRO_VALUE Then
+            ElseIf gobjUtilityEMS.GetExchangeId(cboExchange.Text) <> EX_ZALVITRO_VALUE AndAlso Not String.IsNullOrWhiteSpace(txtTriggerPrice.Text) AndAlso CDec(txtTriggerPrice.Text) <> 0 Then
                 ' Prices are compared as Long values scaled by 100, so two decimal places count
                 ' and finer digits are rounded away. Example: 100.50 becomes 10050. This branch
-                ' runs only for order types other than stop loss on exchanges other than ZALVITRO.
+                ' runs only for order types other than stop loss on exchanges other than ZALVITRO,
+                ' and only when a non-zero trigger is entered.
                 lintTriggerPriceInTicks = txtTriggerPrice.Text * 100
 
-                ' A trigger of zero or less is refused, and a price of zero skips the comparison.
+                ' A trigger that comes to zero ticks or less is refused, and a price of zero skips the comparison.
                 ' A buy needs the trigger at or below the price, and a sell at or above it.
                 If lintTriggerPriceInTicks > 0 Then
                     lintPriceInTicks = txtPrice.Text * 100
@@ -378,7 +379,7 @@ Partial Public Class frmOrderSlicing
                     'Scenario: Quantity is 50 and max slice quanity is 10. 
                     'In this case number of rounds defaulted would be 51, and this would be an infinite loop as 50/51 =0 so quantity will never finish 
                     'Hence by default the number of rounds should be 6.
-                    If CLng(txtMaxSliceQuantity.Text) <> 0 Then
+                    If Not String.IsNullOrWhiteSpace(txtMaxSliceQuantity.Text) AndAlso CLng(txtMaxSliceQuantity.Text) <> 0 Then
                         If lngSliceQty > CLng(txtMaxSliceQuantity.Text) Then
                             lblnMaxSliceSatisfied = True
                             ' Adds rounds until a slice fits under the maximum. Example: total 50,
@@ -413,8 +414,8 @@ Partial Public Class frmOrderSlicing
                                 lngSliceQty = CLng(txtQuantity.Text) / lngNoOfRounds
 
                                 ' Undoes the reduction for as long as the slice would exceed the
-                                ' maximum slice quantity.
-                                Do While lngSliceQty > CLng(txtMaxSliceQuantity.Text)
+                                ' maximum slice quantity, when one is set.
+                                Do While Not String.IsNullOrWhiteSpace(txtMaxSliceQuantity.Text) AndAlso CLng(txtMaxSliceQuantity.Text) <> 0 AndAlso lngSliceQty > CLng(txtMaxSliceQuantity.Text)
                                     lvarMaxRoundAllowed = True
                                     lngNoOfRounds += 1
                                     lngSliceQty = CLng(txtQuantity.Text) / lngNoOfRounds

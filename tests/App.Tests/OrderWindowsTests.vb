@@ -23,6 +23,34 @@ Partial Public Class OrderEntryTests
         OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = False
     End Sub
 
+    ''' <summary>
+    ''' Slice checks a plain limit order in rounds with no trigger price and no maximum slice, and
+    ''' offers the count of rounds that divides its quantity.
+    ''' </summary>
+    <Fact>
+    Public Sub ASlicedOrderWithoutTriggerOrMaximumSliceIsOfferedRoundsThatDivideIt()
+        Using lobjFolder As New RunnerFolder()
+            Try
+                ScripChoicesTests.LogInOnMasters("1^1^1^1")
+                Using lobjForm As New frmOrderSlicing
+                    lobjForm.ctlLoginBackOfficeID.LoginDetails = modMDI.gobjUtilityLoginDetails
+                    For Each lobjField As Object() In {New Object() {"mintExchangeId", 1}, New Object() {"mintMarketId", 1}, New Object() {"mstrSymbol", "ALPHA"}, New Object() {"mstrSeries", "EQ"}, New Object() {"mintBoardLotQty", 1}}
+                        GetType(frmOrderSlicing).GetField(CStr(lobjField(0)), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(lobjForm, lobjField(1))
+                    Next
+                    For Each lobjText As String() In {New String() {"ctlSymbol", "ALPHA"}, New String() {"ctlSeries", "EQ"}, New String() {"txtPrice", "100"}, New String() {"txtQuantity", "50"},
+                                                      New String() {"cboSliceType", "Limited Rounds"}, New String() {"txtRounds", "6"}}
+                        lobjForm.Controls.Find(lobjText(0), True)(0).Text = lobjText(1)
+                    Next
+                    Dim lobjArguments As Object() = {""}
+                    Assert.False(CBool(GetType(frmOrderSlicing).GetMethod("ValidateControls", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjForm, lobjArguments)))
+                    Assert.Contains("The best bet for you would be 10 number of slices.", CStr(lobjArguments(0)))
+                End Using
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>An order entry made after Manual Quote or Order Slicing set control on order entry is sent on its first save.</summary>
     <Fact>
     Public Sub AnOrderMadeAfterAScreenWithControlOnOrderEntryIsSentOnItsFirstSave()
