@@ -87,11 +87,12 @@ Partial Public Class frmOrderSlicing
             End With
         End If
 
-        ' The entry is added only when the key is absent. If the key already holds an entry with
-        ' TOKEN 0, the prices just fetched serve this call only and the cached entry is left as it
-        ' was.
+        ' The entry is added when the key is absent. If the key already holds an entry with
+        ' TOKEN 0, it is replaced by the prices just fetched.
         If Not DynamicMBPDataCollection.ContainsKey(mlngToken & "^" & mintExchangeId & "^" & mintMarketId) Then
             DynamicMBPDataCollection.Add(mlngToken & "^" & mintExchangeId & "^" & mintMarketId, objPriceTypePrice)
+        Else
+            DynamicMBPDataCollection(mlngToken & "^" & mintExchangeId & "^" & mintMarketId) = objPriceTypePrice
         End If
 
         If objPriceTypePrice IsNot Nothing Then
@@ -111,7 +112,7 @@ Partial Public Class frmOrderSlicing
                     ' The mid is moved onto the tick grid, and mdecPriceTick must be non-zero.
                     ' Example: bid 100.00, ask 100.15, tick 0.05 gives mid 100.075 and tail 0.025,
                     ' which is 50%, so the result is 100.05 + 0.05 = 100.10. A mid of 100.06 has a
-                    ' 20% tail and gives 100.05 - 0.05 = 100.00.
+                    ' 20% tail and gives 100.05.
                     Dim tickTail As Decimal = CDec(GetPrice Mod mdecPriceTick)
                     Dim convertedPercentage = (tickTail * 100) / mdecPriceTick
                     'If the tickTail percentage is >= 0.5 Of Tick.
@@ -123,8 +124,6 @@ Partial Public Class frmOrderSlicing
                     Else
                         'Substract tickTail from price.
                         GetPrice -= tickTail
-                        'Substract tick from price.
-                        GetPrice -= mdecPriceTick
                     End If
                 ElseIf objPriceTypePrice.BEST_SELL_PRICE > 0 AndAlso objPriceTypePrice.BEST_BUY_PRICE < 0 Then
                     'Buy Best Price not found, take the Best Sell Price.
@@ -323,7 +322,7 @@ Partial Public Class frmOrderSlicing
 
                         txt.Text = CStr(dblPrice - dblIncrement)
                     End If
-                    If dblPrice < 0 Then
+                    If CDbl(txt.Text) < 0 Then
                         txt.Text = "0"
                     End If
                 ElseIf dblIncrement > 0 AndAlso e.KeyCode = Keys.Up Then
