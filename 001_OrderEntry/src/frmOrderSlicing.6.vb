@@ -165,10 +165,10 @@ Partial Public Class frmOrderSlicing
                     End If
                 Else
 
-                    ' Placing in Limited Time mode runs only if the start time is still ahead when
+                    ' Placing in Limited Time mode runs only if the end time is still ahead when
                     ' this method is entered. If it has already passed, nothing is sent and only
                     ' the stopped message is raised.
-                    If mobjStartTime > Now Then
+                    If Now <= mobjEndTime Then
 
 
                         If mlngSliceIntervalInSeconds = 0 Then
@@ -425,11 +425,12 @@ Partial Public Class frmOrderSlicing
         If pblnPlaceOrder Then
             RaiseEvent SlicedOrders_Undetermenistic(SlicingStopped)
         Else
-            ' The control updates below run on the slicing thread. This turns off the check that
-            ' would otherwise throw on them.
+            ' The control updates below are posted to the UI thread.
             CheckForIllegalCrossThreadCalls = False
-            Me.btnPlace.Enabled = True
-            pnlSlicingIndicator.Visible = False
+            Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub()
+                                                                      Me.btnPlace.Enabled = True
+                                                                      pnlSlicingIndicator.Visible = False
+                                                                  End Sub))
         End If
     End Sub
 
@@ -451,9 +452,8 @@ Partial Public Class frmOrderSlicing
                 lobjTextBox.Text = ldecPrice - CType(mdecPriceTick, Double)
             End If
 
-            ' This tests the value before the step, so going below the tick gives a negative value
-            ' first. For example, tick 0.05 and value 0.03 give -0.02, and the next Down sets 0.
-            If ldecPrice < 0 Then
+            ' This tests the value after the step, so going below the tick sets 0.
+            If ldecPrice - CType(mdecPriceTick, Double) < 0 Then
                 lobjTextBox.Text = 0
             End If
 
