@@ -53,6 +53,8 @@ Public Class frmPartialSquareOffQtyForm
         ' Blank becomes 0 so CInt below does not fail.
         If txtQty.Text.Trim.Length = 0 Then
             txtQty.Text = 0
+        ElseIf CDbl(txtQty.Text) > mintMaxQty Then
+            txtQty.Text = -1
         End If
         ' Raised on every close, so handlers must read -1 as cancelled and 0 as blank.
         RaiseEvent QtySelected(CInt(txtQty.Text))

@@ -15,7 +15,11 @@ Public Class BooksTests
             AddHandler lobjForm.QtySelected, Sub(pintQty) lintSelected = pintQty
             lobjForm.Show()
             lobjForm.Controls.Find("txtQty", True)(0).Text = pstrQty
-            AdminTests.MessageOf(Sub() lobjForm.GetType.GetMethod(pstrButton & "_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty}))
+            If pstrButton Is Nothing Then
+                lobjForm.Close()
+            Else
+                AdminTests.MessageOf(Sub() lobjForm.GetType.GetMethod(pstrButton & "_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty}))
+            End If
             Application.DoEvents()
         End Using
         Return lintSelected
@@ -530,6 +534,8 @@ Public Class BooksTests
     <Fact>
     Public Sub CancellingThePartialSquareOffReportsMinusOne()
         Assert.Equal(-1, SquareOffWith(300, "50", "btnCancel"))
+        ' Closing the window, not by OK, over more than the carried quantity is a cancel too.
+        Assert.Equal(-1, SquareOffWith(300, "500", Nothing))
     End Sub
 
     ''' <summary>
