@@ -90,4 +90,11 @@ Public Class frmPerfMon
         ' StartFetchingQueue takes no parameters.
         timerperf = New Threading.Timer(New TimerCallback(AddressOf StartFetchingQueue), Nothing, 0, 100)
     End Sub
+
+    Private Sub frmPerfMon_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If timerperf IsNot Nothing Then
+            timerperf.Dispose()
+            timerperf = Nothing
+        End If
+    End Sub
 End Class
