@@ -112,9 +112,9 @@ Public Class frmPositionConversion
                 lstrMarketFields(3) = "USID"
                 lstrMarketValues(3) = Me.mstrUSID
                 lstrMarketFields(4) = "ADMINUSID"
-                lstrMarketValues(4) = IIf(str.Length >= 6, str(6), "")
+                lstrMarketValues(4) = If(str.Length > 6, str(6), "")
                 lstrMarketFields(5) = "MarginToDelivery"
-                lstrMarketValues(5) = IIf(str.Length >= 5, str(5), "")
+                lstrMarketValues(5) = If(str.Length > 5, str(5), "")
                 lstrMarketFields(6) = "ConsolidatedNetposition"
                 ' The detailed view asks for the non-consolidated net position ("N"). Every other
                 ' view asks for the consolidated one.
@@ -172,6 +172,10 @@ Public Class frmPositionConversion
         Dim str() As String
 
         Dim lstrMessageToDisplay As String = ""
+        If Me.mobjIScrip Is Nothing Then
+            modMDI.MessageBox_Show(Me, "There is no available qty for conversion", Me.Text, MessageBoxIcon.Information)
+            Exit Sub
+        End If
         ' The market lot is read lazily from the scrip's board lot the first time a submit runs,
         ' and it is reused afterwards.
         If Me.mintMarketLot <= 0 Then
@@ -185,13 +189,13 @@ Public Class frmPositionConversion
             lstrMessageToDisplay = "Please enter Buy Quantity for position conversion"
         ElseIf Integer.Parse(Me.lblSellQtyVal.Text) > 0 AndAlso Me.txtSellQty.Text = "" Then
             lstrMessageToDisplay = "Please enter Sell Quantity for position conversion"
-        ElseIf Integer.Parse(Me.lblBuyQtyVal.Text) > 0 AndAlso Me.txtBuyQty.Text <> "" AndAlso Integer.Parse(Me.txtBuyQty.Text) <= 0 Then
+        ElseIf Integer.Parse(Me.lblBuyQtyVal.Text) > 0 AndAlso Me.txtBuyQty.Text <> "" AndAlso Not IsPositiveQty(Me.txtBuyQty.Text) Then
             lstrMessageToDisplay = "Please enter Buy Quantity for position conversion"
-        ElseIf Integer.Parse(Me.lblSellQtyVal.Text) > 0 AndAlso Me.txtSellQty.Text <> "" AndAlso Integer.Parse(Me.txtSellQty.Text) <= 0 Then
+        ElseIf Integer.Parse(Me.lblSellQtyVal.Text) > 0 AndAlso Me.txtSellQty.Text <> "" AndAlso Not IsPositiveQty(Me.txtSellQty.Text) Then
             lstrMessageToDisplay = "Please enter Sell Quantity for position conversion"
         End If
         Me.mobjTradeModification = New TradeModification()
-        If IsNumeric(Me.txtBuyQty.Text) AndAlso Integer.Parse(Me.txtBuyQty.Text) > 0 Then
+        If IsNumeric(Me.txtBuyQty.Text) AndAlso IsPositiveQty(Me.txtBuyQty.Text) Then
             Dim lintQty As Integer = CInt(Me.txtBuyQty.Text)
             If CDbl(Me.lblBuyQtyVal.Text) < lintQty Then
                 lstrMessageToDisplay = "Buy Quantity should be lessthan or equal to available qty"
@@ -214,7 +218,7 @@ Public Class frmPositionConversion
                 End If
             End If
         End If
-        If IsNumeric(Me.txtSellQty.Text) AndAlso Integer.Parse(Me.txtSellQty.Text) > 0 Then
+        If IsNumeric(Me.txtSellQty.Text) AndAlso IsPositiveQty(Me.txtSellQty.Text) Then
             Dim lintQty As Integer = CInt(Me.txtSellQty.Text)
             If CDbl(Me.lblSellQtyVal.Text) < lintQty Then
                 lstrMessageToDisplay = "Sell Quantity should be lessthan or equal to available qty"
@@ -260,14 +264,14 @@ Public Class frmPositionConversion
             lstrMarketValues(6) = Me.mstrUSID
 
             lstrMarketFields(7) = "ADMINUSID"
-            lstrMarketValues(7) = IIf(str.Length >= 6, str(6), "")
+            lstrMarketValues(7) = If(str.Length > 6, str(6), "")
             Dim hrr As New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf ChangeMarginForDelivery)
             btnSubmit.Enabled = False
             Dim lstrResponse As String = modMDI.GetDataFromServer("ChangeMarginForDelivery", lstrMarketFields, lstrMarketValues, False, hrr, False, "")
             Dim objnRecordHelper As New RecordHelper(lstrResponse)
             If objnRecordHelper.getField(0, 0) = "0" Or objnRecordHelper.getField(0, 0) = "" Then
             Else
-                modMDI.MessageBox_Show(Me, lstrMessageToDisplay, Me.Text, MessageBoxIcon.Information)
+                modMDI.MessageBox_Show(Me, objnRecordHelper.getField(0, 1), Me.Text, MessageBoxIcon.Information)
 
             End If
         Else
@@ -311,6 +315,11 @@ Public Class frmPositionConversion
 
         End Try
     End Sub
+
+    Private Function IsPositiveQty(ByVal pstrQty As String) As Boolean
+        Dim lintQty As Integer
+        Return Integer.TryParse(pstrQty, lintQty) AndAlso lintQty > 0
+    End Function
 
 #Region "HTTP Response Methods"
     Public Delegate Sub del_OpenMessageBoxInMainThread(ByVal pstrMessage As String)
@@ -445,8 +454,6 @@ Public Class frmPositionConversion
     ''' response text is shown.
     ''' </summary>
     Private Sub ChangeMarginForDelivery(ByVal lstrResults As String)
-        btnSubmit.Enabled = True
-        btnBFSubmit.Enabled = True
         If Me.InvokeRequired = True Then
             Dim objWait As IAsyncResult
             Dim d As New del_OpenMessageBoxInMainThread(AddressOf ChangeMarginForDelivery)
@@ -456,10 +463,13 @@ Public Class frmPositionConversion
             Loop
             Me.EndInvoke(objWait)
         Else
+            btnSubmit.Enabled = True
+            btnBFSubmit.Enabled = True
             Dim objRecordHelper As New RecordHelper(lstrResults)
             If objRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
                 modMDI.MessageBox_Show(Me, lstrResults, modMDI.gstrMyTitle, Me.Text, MessageBoxIcon.Information)
             Else
+                Me.SDID = ""
                 Me.Close()
             End If
         End If
@@ -474,7 +484,7 @@ Public Class frmPositionConversion
     Private Sub btnBFSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBFSubmit.Click
         Dim str() As String
         Dim lstrMessageToDisplay As String = ""
-        If Me.mintMarketLot <= 0 Then
+        If Me.mintMarketLot <= 0 AndAlso Me.mobjIScrip IsNot Nothing Then
             Me.mintMarketLot = Me.mobjIScrip.BoardLotQuantity
         End If
         ' The brought-forward conversion has no quantity box. It always sends the whole available
@@ -532,10 +542,9 @@ Public Class frmPositionConversion
             lstrMarketFields(8) = "SDID"
             lstrMarketValues(8) = Me.SDID
             lstrMarketFields(9) = "ADMINUSID"
-            lstrMarketValues(9) = IIf(str.Length >= 6, str(6), "")
-            ' The SDID is cleared once it has been copied into the request. A second submit
-            ' without a fresh server response sends it empty.
-            Me.SDID = ""
+            lstrMarketValues(9) = If(str.Length > 6, str(6), "")
+            ' The SDID is kept until a conversion succeeds, so a submit after a rejection
+            ' sends it again.
             Dim hrr As New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf ChangeMarginForDelivery)
             ' The button stays disabled until ChangeMarginForDelivery runs and re-enables both
             ' submit buttons.

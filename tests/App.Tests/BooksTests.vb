@@ -266,6 +266,8 @@ Public Class BooksTests
             LoginTests.LogIn()
             Try
                 Using lobjForm As New frmPositionConversion("500325", "1", "1", "7", "500325^1^1^1^CLIENT1^N^7", False)
+                    ' Submit before the quantities have come is refused with a message.
+                    Assert.NotNull(AdminTests.MessageOf(Sub() GetType(frmPositionConversion).GetMethod("btnSubmit_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})))
                     GetType(frmPositionConversion).GetMethod("PreEditChangeMarginResponse", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {"0|~3|0|0|0"})
                     Assert.Equal("3", lobjForm.Controls.Find("lblBuyQtyVal", True)(0).Text)
                     Assert.Equal("Intraday", lobjForm.Controls.Find("lblBuyPositionValue", True)(0).Text)
