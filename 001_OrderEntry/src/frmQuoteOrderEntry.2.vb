@@ -5,6 +5,8 @@ Imports Infrastructure
 Partial Public Class frmQuoteOrderEntry
     Inherits GUI.cmpForm
 
+    Private mintListsExchangeId As Integer
+
     ''' <summary>
     ''' Setting true also hides the scheme, summary, button and name panels and shrinks the form to
     ''' match. Setting false shows them again but does not restore the height.
@@ -201,6 +203,7 @@ Partial Public Class frmQuoteOrderEntry
         ' The market list must have at least one item after the exchange change, or setting index
         ' 0 throws.
         cboMarket.SelectedIndex = 0
+        cboMarket_SelectedIndexChanged(cboMarket, EventArgs.Empty)
     End Sub
 
     Private Sub cboMarket_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarket.SelectedIndexChanged
@@ -208,9 +211,8 @@ Partial Public Class frmQuoteOrderEntry
         Dim intThisMarketId As Integer
 
         intThisMarketId = gobjUtilityEMS.GetMarketId(cboMarket)
-        ' Reloading happens only when the market id changes. If an exchange change keeps the same
-        ' market id, the symbol choices and contract selector keep the previous exchange's lists.
-        If (Not intThisMarketId = mintMarketId) Then
+        ' Reloading happens only when the market id or the exchange of the loaded lists changes.
+        If (Not intThisMarketId = mintMarketId OrElse Not mintExchangeId = mintListsExchangeId) Then
 
             If (intThisMarketId = Constants.General.MKT_EQUITY_VALUE) Then
 
@@ -232,6 +234,7 @@ Partial Public Class frmQuoteOrderEntry
             ' This is updated last, so the comparison above sees the previous market during the
             ' reload.
             mintMarketId = gobjUtilityEMS.GetMarketId(cboMarket)
+            mintListsExchangeId = mintExchangeId
         End If
     End Sub
 
