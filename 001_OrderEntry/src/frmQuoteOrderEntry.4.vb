@@ -191,10 +191,10 @@ Partial Public Class frmQuoteOrderEntry
         ' Frequency and strategy checks apply only to automatic quoting. Frequency names are
         ' compared without regard to case.
         If Not mblnIsManualEntry Then
-            If cboFrequency.Text.Trim.ToUpper = "Limited Time".Trim.ToUpper AndAlso CDbl(txtDuration.Text) <= 0 Then
+            If cboFrequency.Text.Trim.ToUpper = "Limited Time".Trim.ToUpper AndAlso (txtDuration.Text.Trim.Length = 0 OrElse CDbl(txtDuration.Text) <= 0) Then
                 pstrMessage = "Madatory Parameter : Duration should be Greater than 0. "
                 Return False
-            ElseIf cboFrequency.Text.Trim.ToUpper = "Limited Rounds".Trim.ToUpper AndAlso CDbl(txtRounds.Text) <= 0 Then
+            ElseIf cboFrequency.Text.Trim.ToUpper = "Limited Rounds".Trim.ToUpper AndAlso (txtRounds.Text.Trim.Length = 0 OrElse CDbl(txtRounds.Text) <= 0) Then
                 pstrMessage = "Madatory Parameter : Number of Rounds should be Greater than 0. "
                 Return False
             ElseIf txtStrategyName.Text.Trim.Length = 0 Then
@@ -234,7 +234,7 @@ Partial Public Class frmQuoteOrderEntry
         ' This handler serves both the buy price and the difference box. Writing 0 into an empty
         ' buy price raises TextChanged once more before the sell price is worked out.
         If txtBuyPrice.Text.Trim.Length = 0 Then txtBuyPrice.Text = 0
-        If txtSellPriceDiff.Text.Trim.Length > 0 Then
+        If Double.TryParse(txtSellPriceDiff.Text, Nothing) AndAlso Double.TryParse(txtBuyPrice.Text, Nothing) Then
             ' Sell price is buy price plus the difference, for example 100.5 + 0.25 = 100.75. An
             ' empty difference leaves the sell price as it was.
             txtSellPrice.Text = CDbl(txtBuyPrice.Text) + CDbl(txtSellPriceDiff.Text)
@@ -492,6 +492,7 @@ Partial Public Class frmQuoteOrderEntry
                     lblTime.Text = Now.ToString
                 End If
             Else
+                blnReturnVal = False
                 CommonDialog.MyMessage.Show("Duration should be greater than 0 if " & _
                         "Limited Rounds selected.", gstrMyTitle, _
                         Me.Text, CommonDialog.CustomDialogIcons.Information)
