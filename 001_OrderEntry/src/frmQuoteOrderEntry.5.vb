@@ -378,7 +378,7 @@ Partial Public Class frmQuoteOrderEntry
                     Catch ex2 As Exception
 
                     End Try
-                    If txtDuration.Text.Trim.Length > 0 AndAlso CInt(txtDuration.Text) > 0 Then
+                    If txtDuration.Text.Trim.Length > 0 AndAlso CInt(txtDuration.Text) > 0 AndAlso lblTime.Text.Trim.Length > 0 Then
                         Dim lstrStrategyKey As String
                         lstrStrategyKey = txtUserID.Text & "^" & mintExchangeId & "^" & mintMarketId & "^" & mlngToken
                         Dim lobjStrategy As Strategy
