@@ -94,6 +94,7 @@ Public Class frmRepoOrderEntry
         Me.SuspendLayout()
         RaiseEvent OrderSent(True)
         Me.Hide()
+        Me.ResumeLayout()
         e.Cancel = True
     End Sub
     Private Sub RepoOrder_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -171,8 +172,9 @@ Public Class frmRepoOrderEntry
                         tstxtRepoAmount.Text = (CInt(CInt(tstxtRepoAmount.Text) / lngBoardLot - 1) * lngBoardLot).ToString
 
                     End If
-                    ' A step below zero, e.g. Down from 0 giving -10, is reset to one board lot.
-                    If (CInt(tstxtRepoAmount.Text) < 0) Then
+                    ' A step below one board lot, e.g. Down from 0 giving -10 or from 15 giving 0,
+                    ' is reset to one board lot.
+                    If (CInt(tstxtRepoAmount.Text) < lngBoardLot) Then
                         tstxtRepoAmount.Text = lngBoardLot.ToString
                     End If
                 End If
@@ -707,6 +709,9 @@ Public Class frmRepoOrderEntry
 
         pstrCurrentKey = Me.CurrentKey
 
+        If Me.mobjRepoOrderEntry.Mode = OrderEntry.OrderEntryParameters.enumMode.EXPLORER_Mode AndAlso GetRepoContractBasedOnExchange(ctlRepoContractSelector, mobjRepoOrderEntry.ExchangeID) Is Nothing Then
+            Return pblnResult
+        End If
         SetValuesFromControl()
 
         pblnResult = Me.mobjRepoOrderEntry.SaveOrder(pstrError, plngErrorCode, False, False, True, False)
