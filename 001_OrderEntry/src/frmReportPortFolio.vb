@@ -43,12 +43,12 @@ Public Class frmReportPortFolio
    End Sub
 
    Private Sub GenerateUrl()
-      ' A configured address is used as is and must include its own scheme. The fallback is always
-      ' http, whatever gblnSecureConnection holds.
+      ' A configured address is used as is and must include its own scheme. The fallback uses
+      ' https when gblnSecureConnection is set, otherwise http.
       If (WEB_PORTFOLIO_REPORT.Trim.Length > 0) Then
          mstrReportUrl = WEB_PORTFOLIO_REPORT
       Else
-         mstrReportUrl = "http://" & _
+         mstrReportUrl = If(gblnSecureConnection, "https://", "http://") & _
                               HTTPRequestHelper.HTTPHelper.ServerCurrent
       End If
 
