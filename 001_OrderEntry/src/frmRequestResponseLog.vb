@@ -22,9 +22,9 @@ Public Class frmRequestResponseLog
 
         arrRequestObject = HTTPHelper.Request.GetAllKeys
 
-        For intCount = 1 To arrRequestObject.Count - 1
+        For intCount = 0 To arrRequestObject.Count - 1
 
-            objMyRequest = DirectCast(HTTPHelper.Request(intCount), MyRequest)
+            objMyRequest = DirectCast(HTTPHelper.Request(CInt(arrRequestObject(intCount))), MyRequest)
 
             strServletName = objMyRequest.ServletName
 
@@ -242,6 +242,10 @@ Public Class frmRequestResponseLog
         Dim objMyRequest As MyRequest
 
         lbxServlet.Items.Clear()
+
+        If cboServlet.SelectedItem Is Nothing Then
+            Exit Sub
+        End If
 
         strServletName = cboServlet.SelectedItem.Trim
         ' The lookup relies on the combo items being the same strings used as keys in
