@@ -456,9 +456,9 @@ Public Class frmRoleUsers
 
         EnableAddUserButtons()
         mobjRecordHelper = Nothing
-        ' Starting a user search also replaces both pending-change tables with empty ones.
-        mobjAddedUsersCollection = New Hashtable
-        mobjRemovedUsersCollection = New Hashtable
+        ' Starting a user search creates the pending-change tables if none are loaded yet.
+        If mobjAddedUsersCollection Is Nothing Then mobjAddedUsersCollection = New Hashtable
+        If mobjRemovedUsersCollection Is Nothing Then mobjRemovedUsersCollection = New Hashtable
 
         Try
             lstrSearchString = Trim(txtSearchUsersForEdit.Text)
@@ -626,12 +626,6 @@ Public Class frmRoleUsers
         Dim lstrData As String
 
         mobjRecordHelper = Nothing
-        mobjRemovedUsersCollection = Nothing
-        mobjAddedUsersCollection = Nothing
-        ' A fresh pair of tables per role keeps pending changes from one role out of another's
-        ' save.
-        mobjRemovedUsersCollection = New Hashtable
-        mobjAddedUsersCollection = New Hashtable
 
         Try
 
@@ -653,6 +647,12 @@ Public Class frmRoleUsers
 
                 End If
             End If
+            mobjRemovedUsersCollection = Nothing
+            mobjAddedUsersCollection = Nothing
+            ' A fresh pair of tables per role keeps pending changes from one role out of another's
+            ' save.
+            mobjRemovedUsersCollection = New Hashtable
+            mobjAddedUsersCollection = New Hashtable
             ' If no radio button is checked, the search falls back to first name. The designer
             ' checks none by default.
             If Me.radBackOfficeID.Checked Then
@@ -866,14 +866,19 @@ Public Class frmRoleUsers
             larrByValue(2) = lstrDeletedUsers
 
             lstrData = GetDataFromServer(Constants.UserRoleBean.SERVLET_SAVE_ROLE_USERS, larrByField, larrByValue, False, Nothing, False, "")
-            ' Success is reported whenever the call returns without throwing.
+            mobjRecordHelper = New RecordSplitter.RecordHelper(lstrData)
+            If mobjRecordHelper.getField(0, 0) <> 0 Then
+                CommonDialog.MyMessage.Show(mobjRecordHelper.getField(0, 1).ToString(), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
+                Return
+            End If
+            ' Success is reported only when the reply header's status code is zero.
             CommonDialog.MyMessage.Show("Changes has been Saved SuccessFully", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
 
             lvwAssociatedUsers.Items.Clear()
         Catch lobjException As Exception
             CommonDialog.MyMessage.Show(lobjException.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
-        ' These resets run whether or not the save succeeded. A failed save also drops the pending
+        ' These resets also run when the save throws. A thrown save also drops the pending
         ' tables and the role, so the role's users must be reloaded before any further change.
         btnSave.Enabled = False
         btnCancel.Enabled = False
