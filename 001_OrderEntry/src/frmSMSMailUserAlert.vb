@@ -132,8 +132,8 @@ Partial Public Class frmSMSMailUserAlert
             End If
 
 
-            ' Sends 0 for no SMS box, 1 for all three, 2 for order only and 3 for trade only. For
-            ' example, order and trade ticked together match none of these.
+            ' Sends 0 for no SMS box, 2 for order only, 3 for trade only and 1 for any other mix,
+            ' such as all three or order and trade together.
             If CBool((chkEveryTransactionSMS.Checked = False) AndAlso (chkOrderTransactionSMS.Checked = False) AndAlso (chkTraderTransactionSMS.Checked = False)) Then
                 lstrParameterValues(3) = 0
             Else
@@ -145,13 +145,15 @@ Partial Public Class frmSMSMailUserAlert
                     Else
                         If (chkTraderTransactionSMS.Checked = True) AndAlso (chkEveryTransactionSMS.Checked = False) AndAlso (chkOrderTransactionSMS.Checked = False) Then
                             lstrParameterValues(3) = 3
+                        Else
+                            lstrParameterValues(3) = 1
                         End If
                     End If
                 End If
             End If
 
-            ' Mail mode, with the same codes as SMS. Code 1 needs all three mail boxes ticked and
-            ' 2 and 3 need exactly one.
+            ' Mail mode, with the same codes as SMS. Codes 2 and 3 need exactly one mail box and
+            ' code 1 covers any other mix with at least one box ticked.
             If CBool((chkEveryTransactionMail.Checked = False) AndAlso (chkTradeTransactionMail.Checked = False) AndAlso (chkOrderTransactionMail.Checked = False)) Then
                 lstrParameterValues(4) = 0
             Else
@@ -163,6 +165,8 @@ Partial Public Class frmSMSMailUserAlert
                     Else
                         If (chkEveryTransactionMail.Checked = False) AndAlso (chkTradeTransactionMail.Checked = True) AndAlso (chkOrderTransactionMail.Checked = False) Then
                             lstrParameterValues(4) = 3
+                        Else
+                            lstrParameterValues(4) = 1
                         End If
                     End If
                 End If
