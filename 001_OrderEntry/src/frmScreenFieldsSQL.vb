@@ -261,6 +261,7 @@ Public Class frmScreenFieldsSQL
             lvwScreenFields.CheckBoxes = True
 
             Dim fintNoOfRows, i As Integer
+            mintNumberOfShowRecords = 0
             fintNoOfRows = Convert.ToInt16(mobjRecordHelper.getField(0, 2))
             For i = 1 To fintNoOfRows
                 lvwScreenFields.Items.Add("")
@@ -382,7 +383,7 @@ Public Class frmScreenFieldsSQL
                 'RowState
                 lstData.Append("0||")
                 'Row Count
-                lstData.Append(fintRecordsSelected)
+                lstData.Append(Math.Max(fintRecordsSelected, mintNumberOfShowRecords))
                 lstData.Append("~")
                 For fintIndex = 0 To fstrFieldValues.Length - 1
                     ' The 15 here must equal the block width (UserScreenFields.SIZE), or rows
@@ -449,7 +450,7 @@ Public Class frmScreenFieldsSQL
     ''' </summary>
     Private Function IsRemovable(ByVal pstrFieldId As String) As Boolean
         Dim i As Integer
-        For i = 2 To mintNumberOfRecords - 1
+        For i = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(i, UserScreenFields.USFSFID) = pstrFieldId Then
                 If mobjRecordHelper.getField(i, 16) = "Y" Then
                     Return True
@@ -466,7 +467,7 @@ Public Class frmScreenFieldsSQL
     ''' </summary>
     Private Function GetWidth(ByVal pstrFieldId As String) As Integer
         Dim i As Integer
-        For i = 1 To mintNumberOfRecords - 1
+        For i = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(i, UserScreenFields.USFSFID) = pstrFieldId Then
                 Return CInt(mobjRecordHelper.getField(i, UserScreenFields.USFFIELD3))
             End If
