@@ -369,7 +369,7 @@ Public Class ConnectionSettings
         mobjConnSettings.Server = txtMainServerIP1.Text
         If (txtProxyServerIP1.Text.Trim.Length > 0) Then mobjConnSettings.ProxyServer = txtProxyServerIP1.Text Else mobjConnSettings.ProxyServer = ""
         ' Blank proxy ports fall back to 80 for HTTP and 1080 for SOCKS.
-        If (txtProxyServerPort.Text.Trim.Length > 0) Then mobjConnSettings.ProxyPort = Convert.ToInt16(txtProxyServerPort.Text.Trim) Else mobjConnSettings.ProxyPort = 80
+        If (txtProxyServerPort.Text.Trim.Length > 0) Then mobjConnSettings.ProxyPort = Convert.ToInt32(txtProxyServerPort.Text.Trim) Else mobjConnSettings.ProxyPort = 80
         If (txtProxyServerSocksPort.Text.Trim.Length > 0) Then mobjConnSettings.ProxySocksPort = Convert.ToInt16(txtProxyServerSocksPort.Text.Trim) Else mobjConnSettings.ProxySocksPort = 1080
         mobjConnSettings.ProxyUser = txtProxyUser.Text.Trim
         mobjConnSettings.ProxyPassword = txtProxyPassword.Text.Trim

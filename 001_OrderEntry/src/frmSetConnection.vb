@@ -146,7 +146,7 @@ Public Class frmSetConnection
         ' is cleared.
         If txtProxyServerIP1.Text.Trim.Length > 0 Then mobjConnSettings.ProxyServer = Me.txtProxyServerIP1.Text & "." & Me.txtProxyServerIP2.Text & "." & Me.txtProxyServerIP3.Text & "." & Me.txtProxyServerIP4.Text Else mobjConnSettings.ProxyServer = ""
         ' A blank port saves 80.
-        If txtProxyServerPort.Text.Trim.Length > 0 Then mobjConnSettings.ProxyPort = Convert.ToInt16(txtProxyServerPort.Text.Trim) Else mobjConnSettings.ProxyPort = 80
+        If txtProxyServerPort.Text.Trim.Length > 0 Then mobjConnSettings.ProxyPort = Convert.ToInt32(txtProxyServerPort.Text.Trim) Else mobjConnSettings.ProxyPort = 80
         mobjConnSettings.ProxyUser = txtProxyUser.Text.Trim
         mobjConnSettings.ProxyPassword = txtProxyPassword.Text.Trim
         mobjConnSettings.FtpServer = Me.txtFTPServerIp.Text
