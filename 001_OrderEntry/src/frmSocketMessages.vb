@@ -83,7 +83,15 @@ Public Class frmSocketMessages
     End Sub
 
     Public Sub SelectedListview()
-        Dim msg As ListView
+        Dim msg As ListView = Nothing
+        For Each lobjControl As Control In Me.pnlTabs.Controls
+            If TypeOf lobjControl Is TabControl AndAlso CType(lobjControl, TabControl).SelectedTab IsNot Nothing Then
+                For Each lobjCntrl As Control In CType(lobjControl, TabControl).SelectedTab.Controls
+                    If TypeOf lobjCntrl Is ListView Then msg = CType(lobjCntrl, ListView)
+                Next
+            End If
+        Next
+        If msg Is Nothing Then Exit Sub
         MyMessage.Show(msg.Name.ToString, gstrMyTitle, Me.Text, CustomDialogIcons.Information)
     End Sub
 
@@ -93,7 +101,14 @@ Public Class frmSocketMessages
         Dim lobjctrlTab As New TabControl
         ' Only one TabControl should sit in the panel. The export, clear and fill routines take
         ' every TabControl they find there.
-        If (Me.pnlTabs.Controls.Count > 0) Then Me.pnlTabs.Controls.Clear()
+        If (Me.pnlTabs.Controls.Count > 0) Then
+            Dim lobjOldControls(Me.pnlTabs.Controls.Count - 1) As Control
+            Me.pnlTabs.Controls.CopyTo(lobjOldControls, 0)
+            Me.pnlTabs.Controls.Clear()
+            For Each lobjOldControl As Control In lobjOldControls
+                If TypeOf lobjOldControl Is TabControl Then lobjOldControl.Dispose()
+            Next
+        End If
         Me.pnlTabs.Controls.Add(lobjctrlTab)
 
         lobjctrlTab.Name = "tabMessages"
@@ -400,11 +415,13 @@ Public Class frmSocketMessages
                 Dim lobjTabControl As TabControl = CType(lobjCntrlTab, TabControl)
                 Dim lobjTabPage As TabPage = lobjTabControl.SelectedTab
 
-                For Each lobjCntrl As Control In lobjTabPage.Controls
-                    If TypeOf lobjCntrl Is ListView Then
-                        lobjListView = CType(lobjCntrl, ListView)
-                    End If
-                Next
+                If lobjTabPage IsNot Nothing Then
+                    For Each lobjCntrl As Control In lobjTabPage.Controls
+                        If TypeOf lobjCntrl Is ListView Then
+                            lobjListView = CType(lobjCntrl, ListView)
+                        End If
+                    Next
+                End If
 
             End If
         Next
