@@ -47,7 +47,7 @@ Partial Class frmSplash
         Me.lblCopyright.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.lblCopyright.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblCopyright.ForeColor = System.Drawing.Color.White
-        Me.lblCopyright.Location = New System.Drawing.Point(528, 223)
+        Me.lblCopyright.Location = New System.Drawing.Point(346, 164)
         Me.lblCopyright.Name = "lblCopyright"
         Me.lblCopyright.Size = New System.Drawing.Size(284, 16)
         Me.lblCopyright.TabIndex = 8
