@@ -190,6 +190,14 @@ Public Class frmStarMF
 
     Private Sub mobjScriptMasterBW_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
 
+        If e.Error IsNot Nothing Then
+            Infrastructure.Logger.WriteLog("Error in frmStarMF.mobjScriptMasterBW_RunWorkerCompleted : " & e.Error.Message)
+            CommonDialog.MyMessage.Show(e.Error.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            mblnsearchincomplete = False
+            Return
+        End If
+
         InheritedVirtualList1.BeginUpdate()
 
         InheritedVirtualList1.ColumnsChanged = True
@@ -236,6 +244,7 @@ Public Class frmStarMF
             If System.IO.File.Exists(lstrFilePath) Then
 
                 startReadFile = New System.IO.StreamReader(lstrFilePath)
+                Try
                 Dim lstrData As String
                 lstrData = startReadFile.ReadLine()
 
@@ -291,8 +300,10 @@ Public Class frmStarMF
                     End If
                 End If
 
+                Finally
                 startReadFile.Close()
                 startReadFile = Nothing
+                End Try
             Else
                 ' File.Copy does not create the user folder, so a missing folder ends in the empty
                 ' catch. After a copy the recursion runs once, since the file now exists.
