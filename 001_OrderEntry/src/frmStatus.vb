@@ -79,6 +79,7 @@ Public Class frmStatus
         Catch ex As Exception
             MyMessage.Show(ex.Message, Me.Text, CStr(0))
             Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
         Me.Cursor = Cursors.Default
         mobjRecordHelper = New RecordSplitter.RecordHelper(strData)
@@ -109,8 +110,11 @@ Public Class frmStatus
                         ctlInheritedList.Items(e.Index).Checked = False
                         Exit Sub
                     Else
-                        ' Any answer other than Cancel puts the old status text back on the
-                        ' checked row before the check moves.
+                        ' On Yes the edit is sent first. Then any answer other than Cancel puts
+                        ' the old status text back on a row still checked before the check moves.
+                        If pResults = CustomDialogResults.YES Then
+                            btnEdit_Click(sender, EventArgs.Empty)
+                        End If
                         For intListViewCnt = 0 To ctlInheritedList.Items.Count - 1
                             If ctlInheritedList.Items.Item(intListViewCnt).Checked Then
                                 ctlInheritedList.Items.Item(intListViewCnt).SubItems(INDEX.STATUS).Text = mstrPreviousStatus
@@ -213,6 +217,7 @@ Public Class frmStatus
         ' anywhere else in the list view hides it.
         If e.X > intXMin And e.X < intXMax And e.Y > intYMin And e.Y < intYMax Then
             lbxStatus.Visible = True
+            RemoveHandler lbxStatus.SelectedIndexChanged, AddressOf SetSelectedStatus
             AddHandler lbxStatus.SelectedIndexChanged, AddressOf SetSelectedStatus
         Else
             lbxStatus.Visible = False
