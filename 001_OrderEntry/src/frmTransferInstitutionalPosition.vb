@@ -145,8 +145,9 @@ Public Class frmTransferInstitutionalPosition
             End If
 
         Catch e1 As Exception
-            ' Exceptions are only logged, so the user gets no message when this path throws.
+            ' Exceptions are logged and the user is told the transfer did not complete.
             Logger.WriteLog("Error while Transferring Institutional Positions." + e1.Message)
+            MyMessage.Show("Error while Transferring Institutional Positions.", gstrMyTitle, Me.Text, CustomDialogIcons.Error)
         End Try
 
     End Sub
