@@ -66,15 +66,14 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
                 If ofdBulkOrder.FileName.Trim.Length > 0 Then
                     Me.Cursor = Cursors.WaitCursor
                     lstOrdersNotConsidered.Items.Clear()
+                    bIsInvalid = False
                     Dim objstream As New StreamReader(ofdBulkOrder.FileName)
                     Dim strData As String = objstream.ReadToEnd
                     ' Commas become pipes because list rows are split on "|". A quoted CSV field
                     ' that contains a comma therefore turns into two columns.
                     strData = strData.Replace(",", "|")
-                    ' CChar keeps only the first character of CrLf, so lines are split on carriage
-                    ' return alone. Every line after the first still starts with its line feed,
-                    ' and a file with bare line-feed endings reads as a single line.
-                    Dim strlines() As String = strData.Trim.Split(CChar(ControlChars.CrLf))
+                    ' Lines are split on CRLF, a bare line feed or a bare carriage return.
+                    Dim strlines() As String = strData.Trim.Split(New String() {vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
                     Dim iRowCnt As Integer
                     For iRowCnt = 0 To strlines.Length - 1
                         If Not String.IsNullOrEmpty(strlines(iRowCnt).Trim) Then
@@ -89,6 +88,8 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
                 ' The count includes rows that were refused or moved to the unconsidered list.
                 lblNote.Text = "ORDERS LOADED FROM FILE : " & intNoOfOrdersInTxtFile
             Catch ex As Exception
+                Logger.WriteLog("Error while loading bulk order file " & ex.Message)
+                MessageBox_Show(Me, "Error while loading file. " & ex.Message, gstrMyTitle, Me.Text, MessageBoxIcon.Exclamation)
             End Try
             Me.Cursor = Cursors.Default
             ' Any change to the rows resets the toggle so the next click ticks everything.
@@ -130,6 +131,9 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
                 GetDataFromServer(Constants.OrderConstants.URL_UPLOAD_BULK_ORDERS, strParameter, strStream, False, objResponse, False, "")
             End If
         Catch ex As Exception
+            Logger.WriteLog("Error while uploading bulk orders " & ex.Message)
+            Me.btnUploadOrder.Enabled = True
+            MessageBox_Show(Me, "Error while uploading orders. " & ex.Message, gstrMyTitle, Me.Text, MessageBoxIcon.Exclamation)
         End Try
         If mbSelectAll = False Then
             btnSelectAll.Text = "Select All"
@@ -152,10 +156,12 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
     ''' </summary>
     Private Sub UploadResponse(ByVal pstrResponse As String)
         Dim strFileName As String
+        If Me.InvokeRequired Then
+            ' The reply can arrive on a worker thread, so the handler is rerun on the UI thread.
+            Me.BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf UploadResponse), pstrResponse)
+            Exit Sub
+        End If
         Try
-            ' This is a shared Control setting, so it turns off the cross-thread check for every
-            ' control in the process, not just this form.
-            CheckForIllegalCrossThreadCalls = False
             Select Case pstrResponse.Trim.Substring(0, 1)
                 Case Constants.General.SUCCESS_FLAG
                     Dim strData As String = pstrResponse
@@ -183,7 +189,7 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
     Public Function SaveDataToTextFileForBatch(ByRef pstrData As String, ByVal pstrFileNameAddition As String) As String
         Dim str2Return As String = Nothing
         Dim iStartIndex As Integer = 0
-        Dim iEndIndex, iLineEndIndex As Integer
+        Dim iEndIndex, iLineEndIndex, iSlashIndex As Integer
         Dim strinput As String
         Dim strDirectory As String = ""
         Dim objOutFile As StreamWriter = Nothing
@@ -216,9 +222,9 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
                     If (String.IsNullOrEmpty(Me.lblFile.Text)) Then
                         strFileName = "BulkUpload.csv"
                     Else
-                        iEndIndex = Me.lblFile.Text.LastIndexOf("\")
-                        strDirectory = Me.lblFile.Text.Substring(0, iEndIndex)
-                        strFileName = Me.lblFile.Text.Substring(iEndIndex, Me.lblFile.Text.Length - iEndIndex)
+                        iSlashIndex = Me.lblFile.Text.LastIndexOf("\")
+                        strDirectory = Me.lblFile.Text.Substring(0, iSlashIndex)
+                        strFileName = Me.lblFile.Text.Substring(iSlashIndex, Me.lblFile.Text.Length - iSlashIndex)
                     End If
                     If strFileName.LastIndexOf(".") > 0 Then
                         strFileName = strFileName.Insert(strFileName.LastIndexOf("."), pstrFileNameAddition)
@@ -241,6 +247,8 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
             If str2Return Is Nothing Then
                 str2Return = ex.Message
             End If
+        Finally
+            If objOutFile IsNot Nothing Then objOutFile.Close()
         End Try
         Return str2Return
     End Function
@@ -411,6 +419,7 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
         Dim strExpiryDate As String
         Dim strMCXStr As String
         Try
+            bIsInvalid = False
             ' The shared buffer is emptied before and after each build, so a row that fails
             ' part-way does not leak into the next one.
             mstrOrderValues.Length = 0
@@ -895,7 +904,7 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
 
     Private Sub LvwOrdDetails_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LvwOrdDetails.MouseDoubleClick
         ' This needs a selected row; double-clicking empty space leaves SelectedItems empty.
-        LvwOrdDetails.SelectedItems(0).BeginEdit()
+        If LvwOrdDetails.SelectedItems.Count > 0 Then LvwOrdDetails.SelectedItems(0).BeginEdit()
     End Sub
 
     Private Sub btnsaveunConsidered_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsaveunConsidered.Click
