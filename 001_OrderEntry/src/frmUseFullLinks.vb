@@ -18,10 +18,10 @@ Public Class frmUseFullLinks
     End Sub
 
     ''' <summary>
-    ''' Activated fires on every refocus, so returning to this window reloads mstrURL and loses the
+    ''' Shown fires only on first display, so returning to this window keeps the
     ''' current page.
     ''' </summary>
-    Private Sub frmUseFullLinks_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmUseFullLinks_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Me.Cursor = Cursors.WaitCursor
         ctlWebBrowser.Navigate(mstrURL)
         Me.Cursor = Cursors.Default
