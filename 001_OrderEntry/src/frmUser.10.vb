@@ -60,8 +60,8 @@ Partial Public Class frmUser
                 arrValues = mobjRecordHelper.getRecord(6)
             Else
                 FillValuesFromControl(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, mobjRecordHelper, 6, 4, 1)
-                mobjRecordHelper.setFieldByName(3, Constants.AddressBean.f_Type, cboADType1.Text, 4)
-                mobjRecordHelper.setFieldByName(3, Constants.AddressBean.f_EntityType, cboADEntityType1.Text, 4)
+                mobjRecordHelper.setFieldByName(6, Constants.AddressBean.f_Type, cboADType1.Text, 4)
+                mobjRecordHelper.setFieldByName(6, Constants.AddressBean.f_EntityType, cboADEntityType1.Text, 4)
                 arrRequest = mobjRecordHelper.getRecord(4)
                 arrValues = mobjRecordHelper.getRecord(6)
             End If
@@ -78,6 +78,7 @@ Partial Public Class frmUser
                 End If
             Catch ex As Exception
                 MyMessage.Show(ex.Message, modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
+                Return
             End Try
 
             mobjRecordHelper1 = New RecordSplitter.RecordHelper(strResponse)
@@ -126,7 +127,7 @@ Partial Public Class frmUser
             CType(btnSearchUser, System.Windows.Forms.Button).Enabled = False
             Me.ResetControls(CType(tapAddress1, System.Windows.Forms.TabPage).Controls)
         ElseIf (flgEditUserAddress1) Then
-            If lstUsers.SelectedItems.Item(0) IsNot Nothing Then
+            If lstUsers.SelectedItems.Count > 0 Then
                 ' Cancel on an edit puts back the values held in mobjRecordHelper and throws away
                 ' what was typed.
                 FillConrolsWithValues(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, 6, 4, 1)
