@@ -47,6 +47,13 @@ Partial Public Class frmUser
 
         ' Preserve keeps the controls already built, so only new slots are created, added to the
         ' tab page and given a click handler. Redisplaying never attaches the handler twice.
+        If mlblProfileType IsNot Nothing Then
+            For lintProfile = lintCount To mlblProfileType.Length - 1
+                tapUserProfiles.Controls.Remove(mlblProfileType(lintProfile))
+                tapUserProfiles.Controls.Remove(mtxtProfileName(lintProfile))
+                tapUserProfiles.Controls.Remove(mbtnProfileSearch(lintProfile))
+            Next lintProfile
+        End If
         ReDim Preserve mlblProfileType(lintCount - 1), mtxtProfileName(lintCount - 1), mbtnProfileSearch(lintCount - 1)
         For lintProfile = 0 To lintCount - 1
             If mlblProfileType(lintProfile) Is Nothing Then
@@ -561,8 +568,8 @@ Partial Public Class frmUser
                 End If
                 ctlListMarkToMarket.LoginId = mstrUSLOGINID
                 ctlListMarkToMarket.BackofficeId = mstrUSBackofficeId
-                AcceptButton = ctlListMarkToMarket.GetAcceptButton
             End If
+            AcceptButton = ctlListMarkToMarket.GetAcceptButton
             mblnMarkToMarket = False
         ElseIf tabUserDetails.SelectedTab Is tapUserProfiles Then
             ' And binds tighter than Or, so this reads as flgAdd Or (both ids Nothing). A user
@@ -575,7 +582,13 @@ Partial Public Class frmUser
             Else
                 ' Loading must come first because DisplayUserProfiles reads the record it fills.
                 LoadUserProfiles()
-                DisplayUserProfiles()
+                If CInt(mobjUserProfileRecords.getField(0, 0)) = 1 Then
+                    btnSaveUserProfiles.Enabled = False
+                    btnEditUserProfiles.Enabled = False
+                    btnCancelUserProfiles.Enabled = False
+                Else
+                    DisplayUserProfiles()
+                End If
                 mblnUserProfiles = False
             End If
             AcceptButton = btnSaveUserProfiles
