@@ -79,6 +79,8 @@ Partial Public Class frmUser
             Next
         End If
 
+        lstUsers.ResumeLayout()
+
     End Sub
 
     'Find MTM admin user
@@ -175,6 +177,9 @@ Partial Public Class frmUser
 
         Catch ex As Exception
             MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Warning)
+        Finally
+            'Set the mouse pointer to the default
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -184,7 +189,7 @@ Partial Public Class frmUser
 
 
         ' The trimmed text of txtMTMUser is sent as the id of the user to make MTM admin.
-        If Not txtMTMUser.Text.Trim Is Nothing Then
+        If txtMTMUser.Text.Trim() <> "" Then
             'ADDED FOR MTM
             MTMUSID = txtMTMUser.Text.Trim()
             If Not MTMUSID Is Nothing Then
@@ -201,9 +206,9 @@ Partial Public Class frmUser
         Dim objregexObj As Regex
         Dim pattern As String
 
-        ' The pattern is case-sensitive and unanchored. "ABCDE1234F" matches, and so does any
-        ' longer string that contains such a run, while lowercase letters fail.
-        pattern = "[A-Z]{5}\d{4}[A-Z]{1}"
+        ' The pattern is case-sensitive and anchored. "ABCDE1234F" matches, while any longer
+        ' string that contains such a run fails, as do lowercase letters.
+        pattern = "^[A-Z]{5}\d{4}[A-Z]{1}$"
 
         objregexObj = New Regex(pattern)
 
