@@ -331,9 +331,8 @@ Partial Public Class frmUser
                         End If
 
                     Else
-                        ' Either field without a dash hides the trade code box, so its visibility
-                        ' depends on which of the two is visited last.
-                        txtTrdCode.Visible = False
+                        ' A login id without a dash hides the trade code box.
+                        If lobjControl.Name = "txtUSLOGINID" Then txtTrdCode.Visible = False
                     End If
                 Else
                     lobjControl.Text = mobjRecordHelper.getFieldByName(pintRecordNumber _
@@ -610,6 +609,7 @@ Partial Public Class frmUser
         ' A search window the user has closed is disposed, so a new one is created in its place.
         If mobjFrmUserSearch.IsDisposed Then
             mobjFrmUserSearch = New frmUserSearch
+            AddHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
         End If
         mobjFrmUserSearch.MultiSelect = False
         mobjFrmUserSearch.Clear()
