@@ -39,12 +39,14 @@ Partial Public Class frmUser
                     Else
                         strTemp = ""
                     End If
+                    pobjRecordHelper.setFieldByName(pintRecordNumber, objControl.Name.Substring(3, objControl.Name.Substring(3).Length - pintLengthToRemove), strTemp, pintNameRow)
                 ElseIf CType(objControl, TextBox).Tag = Constants.General.PERCENTAGE_TAG Then
                     If objControl.Text.Trim.Length > 0 Then
                         strTemp = CDbl(objControl.Text.Trim) * Constants.General.PERCENTAGE_FACTOR
                     Else
                         strTemp = ""
                     End If
+                    pobjRecordHelper.setFieldByName(pintRecordNumber, objControl.Name.Substring(3, objControl.Name.Substring(3).Length - pintLengthToRemove), strTemp, pintNameRow)
                 ElseIf CType(objControl, TextBox).Tag = "" Then
                     ' txtTrdCode is never written as a field of its own. While it is visible, its
                     ' text is appended to the login id and back office id instead, so "ABC" and
@@ -275,8 +277,11 @@ Partial Public Class frmUser
                 tabUserDetails.Focus()
 
                 If Not mobjRecordHelper Is Nothing Then
-                    SetDepositPrefPermissionsControls(mobjRecordHelper.getFieldByName(3, Constants.UserBean.f_MarginProductPref).ToString(), mobjRecordHelper.getFieldByName(3, Constants.UserBean.f_DeliveryProductPref).ToString())
+                    ' The IntraDay value is stored first, as SetDepositPrefPermissionsControls shows it.
+                    ' The Delivery boxes' handlers add onto the held Delivery value, so that one is
+                    ' stored after them.
                     ValDepositPreference = CLng(mobjRecordHelper.getFieldByName(3, Constants.UserBean.f_MarginProductPref))
+                    SetDepositPrefPermissionsControls(mobjRecordHelper.getFieldByName(3, Constants.UserBean.f_MarginProductPref).ToString(), mobjRecordHelper.getFieldByName(3, Constants.UserBean.f_DeliveryProductPref).ToString())
                     ValDepositPreference_Del = CLng(mobjRecordHelper.getFieldByName(3, Constants.UserBean.f_DeliveryProductPref))
                 End If
             End If
