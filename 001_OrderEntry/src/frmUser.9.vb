@@ -254,7 +254,7 @@ Partial Public Class frmUser
         ElseIf flgEdit = True Then
             ' The saved values are restored only when the list has a selected user. Access rights
             ' are reset in either case.
-            If lstUsers.Items.Count > 0 AndAlso lstUsers.SelectedItems(0) Is Nothing = False Then
+            If lstUsers.Items.Count > 0 AndAlso lstUsers.SelectedItems.Count > 0 AndAlso lstUsers.SelectedItems(0) Is Nothing = False Then
                 FillConrolsWithValues(tapUser.Controls, 3, 2)
                 SetStatusId(cboUSStatus, mobjRecordHelper.getFieldByName(3, UserBean.f_Status))
                 SetTypeId(cboUSType, mobjRecordHelper.getFieldByName(3, UserBean.f_Type))
@@ -446,7 +446,7 @@ Partial Public Class frmUser
         ElseIf flgEditUserAddress = True Then
             ' This restores the address from the record last loaded into mobjRecordHelper, then
             ' leaves edit mode.
-            If lstUsers.SelectedItems(0) Is Nothing = False Then
+            If lstUsers.SelectedItems.Count > 0 AndAlso lstUsers.SelectedItems(0) Is Nothing = False Then
                 FillConrolsWithValues(tapAddress.Controls, 5, 4)
                 cboADType.Text = mobjRecordHelper.getFieldByName(5, AddressBean.f_Type, 4)
                 cboADEntityType.Text = mobjRecordHelper.getFieldByName(5, AddressBean.f_EntityType, 4)
