@@ -425,12 +425,15 @@ Public Class frmUserAlertMessages
 
             ' Only slot 0 of the recall parameter arrays is ever filled.
             mstrReCallParameterNames(0) = "RECALLIDS"
-            lblSendBy.Visible = False
-            btnReCallMsg.Visible = False
-            btnReCallMsg.Visible = False
-            ctlSendBy.Visible = False
+            lblSendBy.Visible = True
+            btnReCallMsg.Visible = True
+            ctlSendBy.Visible = True
             ctlSendBy.LoginDetails = gobjUtilityLoginDetails
 
+        Else
+            lblSendBy.Visible = False
+            btnReCallMsg.Visible = False
+            ctlSendBy.Visible = False
         End If
 
         FillComboWithValues()

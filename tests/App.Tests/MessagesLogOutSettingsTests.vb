@@ -34,6 +34,25 @@ Public Class MessagesLogOutSettingsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' An administrator's alert message list offers the sender filter and Recall.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAdministratorsAlertMessageListOffersTheSenderAndRecall()
+        LoginTests.LogIn()
+        Dim lstrUserType As String = modMDI.gobjUtilityLoginDetails.UserType
+        modMDI.gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_ADMINISTRATOR
+        Try
+            Using lobjList As New frmUserAlertMessages
+                lobjList.Show()
+                Assert.True(lobjList.Controls.Find("btnReCallMsg", True)(0).Visible)
+                Assert.True(lobjList.Controls.Find("ctlSendBy", True)(0).Visible)
+            End Using
+        Finally
+            modMDI.gobjUtilityLoginDetails.UserType = lstrUserType
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ContactUsShowsTheContactDetailsOfTheSettings()
         Using lobjContact As New frmContactUs
