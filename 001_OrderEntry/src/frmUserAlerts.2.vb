@@ -225,7 +225,7 @@ Partial Public Class frmUserAlerts
                             ctlContractSelector.InstrumentName = contract.InstrumentName
                             ctlContractSelector.Symbol = contract.Symbol
                             ctlContractSelector.ExpiryDate = contract.DisplayExpiryDate
-                            ctlContractSelector.DisplayStrikePrice = contract.StrikePrice
+                            ctlContractSelector.DisplayStrikePrice = contract.DisplayStrikePrice
                             ctlContractSelector.OptionType = contract.OptionType
                         Else
                             txtUASymbol.Text = objScript.Symbol
