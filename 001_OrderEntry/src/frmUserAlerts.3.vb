@@ -183,7 +183,12 @@ Partial Public Class frmUserAlerts
                 Logger.WriteLog("Error in GetAlertDetails." & ex.Message)
             Finally
                 If (lsdaUserAlert IsNot Nothing) Then
+                    lsdaUserAlert.Dispose()
                     lsdaUserAlert = Nothing
+                End If
+                If (lcmdUserAlert IsNot Nothing) Then
+                    lcmdUserAlert.Dispose()
+                    lcmdUserAlert = Nothing
                 End If
                 If (dstUserAlert IsNot Nothing) Then
                     dstUserAlert = Nothing
