@@ -47,6 +47,7 @@ Partial Public Class frmUserAlerts
                 mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString().Substring(3), lstrValue)
             End If
             If lobjControl.GetType().ToString() = TYPE_COMBO_BOX Then
+                lstrValue = lobjControl.Text.Trim()
                 ' Exchange and segment are stored as ids from gobjUtilityEMS, not as the displayed
                 ' text.
                 If lobjControl.Name.ToString() = "cboUASegmentId" Then lstrValue = gobjUtilityEMS.GetMarketId(cboUASegmentId)
