@@ -183,6 +183,7 @@ Partial Public Class frmUserDeposit : Inherits GUI.cmpForm
                 mchkManualCollateral(i).Name = "chkManualCollateral1_" & CStr(i)
                 mchkManualCollateral(i).TabIndex = i + 10
                 mchkManualCollateral(i).Visible = True
+                RemoveHandler Me.mchkManualCollateral(i).CheckedChanged, AddressOf Me.ComputeDepositAmount
                 AddHandler Me.mchkManualCollateral(i).CheckedChanged, AddressOf Me.ComputeDepositAmount
 
 
@@ -218,6 +219,7 @@ Partial Public Class frmUserDeposit : Inherits GUI.cmpForm
                 mchkOtherDeposits(i).Name = "chkOtherDeposits1_" & CStr(i)
                 mchkOtherDeposits(i).TabIndex = i + 10
                 mchkOtherDeposits(i).Visible = True
+                RemoveHandler Me.mchkOtherDeposits(i).CheckedChanged, AddressOf Me.ComputeDepositAmount
                 AddHandler Me.mchkOtherDeposits(i).CheckedChanged, AddressOf Me.ComputeDepositAmount
 
                 If mtxtOtherDeposits(i) Is Nothing Then
@@ -307,6 +309,7 @@ Partial Public Class frmUserDeposit : Inherits GUI.cmpForm
                 mchkAddManualCollToMTM(i).Name = "chkAddManualCollToMTM1_" & CStr(i)
                 mchkAddManualCollToMTM(i).TabIndex = i + 10
                 mchkAddManualCollToMTM(i).Visible = True
+                RemoveHandler Me.mchkAddManualCollToMTM(i).CheckedChanged, AddressOf Me.ComputeDepositAmount
                 AddHandler Me.mchkAddManualCollToMTM(i).CheckedChanged, AddressOf Me.ComputeDepositAmount
 
                 If mchkAddOtherDepToMTM(i) Is Nothing Then
@@ -322,6 +325,7 @@ Partial Public Class frmUserDeposit : Inherits GUI.cmpForm
                 mchkAddOtherDepToMTM(i).Name = "chkAddOtherDepToMTM1_" & CStr(i)
                 mchkAddOtherDepToMTM(i).TabIndex = i + 10
                 mchkAddOtherDepToMTM(i).Visible = True
+                RemoveHandler Me.mchkAddOtherDepToMTM(i).CheckedChanged, AddressOf Me.ComputeDepositAmount
                 AddHandler Me.mchkAddOtherDepToMTM(i).CheckedChanged, AddressOf Me.ComputeDepositAmount
 
                 If mtxtMTMFactor(i) Is Nothing Then
