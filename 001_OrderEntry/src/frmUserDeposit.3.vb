@@ -151,6 +151,7 @@ Partial Public Class frmUserDeposit
             mchkUserAddAdhoc(lintCtr).Name = "chkAddAdhoc0_" & lintCtr
             mchkUserAddAdhoc(lintCtr).TabIndex = lintCtr + 10
             mchkUserAddAdhoc(lintCtr).Visible = True
+            RemoveHandler mchkUserAddAdhoc(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
             AddHandler mchkUserAddAdhoc(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
 
             ' Create the textbox "AdhocDeposit"
@@ -195,6 +196,7 @@ Partial Public Class frmUserDeposit
             mchkUserManualCollateral(lintCtr).Name = "mchkUserManualCollateral0_" & lintCtr
             mchkUserManualCollateral(lintCtr).TabIndex = lintCtr + 10
             mchkUserManualCollateral(lintCtr).Visible = True
+            RemoveHandler mchkUserManualCollateral(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
             AddHandler mchkUserManualCollateral(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
 
             ' Create the textbox "UserManualCollateral"
@@ -237,6 +239,7 @@ Partial Public Class frmUserDeposit
             mchkUserOtherDeposits(lintCtr).Name = "mchkUserOtherDeposits0_" & lintCtr
             mchkUserOtherDeposits(lintCtr).TabIndex = lintCtr + 10
             mchkUserOtherDeposits(lintCtr).Visible = True
+            RemoveHandler mchkUserOtherDeposits(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
             AddHandler mchkUserOtherDeposits(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
 
             ' Create the textbox "UserOtherDeposits"
@@ -325,6 +328,7 @@ Partial Public Class frmUserDeposit
             mchkUserAddAdhocToMTM(lintCtr).Name = "chkAddAdhocToMTM0_" & lintCtr
             mchkUserAddAdhocToMTM(lintCtr).TabIndex = lintCtr + 10
             mchkUserAddAdhocToMTM(lintCtr).Visible = True
+            RemoveHandler mchkUserAddAdhocToMTM(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
             AddHandler mchkUserAddAdhocToMTM(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
 
 
@@ -343,6 +347,7 @@ Partial Public Class frmUserDeposit
             mchkUserAddManualCollToMTM(lintCtr).Name = "chkUserAddManualCollToMTM0_" & lintCtr
             mchkUserAddManualCollToMTM(lintCtr).TabIndex = lintCtr + 10
             mchkUserAddManualCollToMTM(lintCtr).Visible = True
+            RemoveHandler mchkUserAddManualCollToMTM(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
             AddHandler mchkUserAddManualCollToMTM(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
 
 
@@ -361,6 +366,7 @@ Partial Public Class frmUserDeposit
             mchkUserAddOtherDepToMTM(lintCtr).Name = "chkUserAddOtherDepToMTM0_" & lintCtr
             mchkUserAddOtherDepToMTM(lintCtr).TabIndex = lintCtr + 10
             mchkUserAddOtherDepToMTM(lintCtr).Visible = True
+            RemoveHandler mchkUserAddOtherDepToMTM(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
             AddHandler mchkUserAddOtherDepToMTM(lintCtr).CheckedChanged, AddressOf ComputeUserDepositAmount
 
 
@@ -475,7 +481,7 @@ Partial Public Class frmUserDeposit
             ' mode it stays editable so a new deposit can still be entered.
             If mblnAllowToChangeAmt = False AndAlso mlngId <> Constants.General.ADD_MODE Then
 
-                mtxtActualDepositAmount(lintCtr).Enabled = False
+                mtxtUserActualDepositAmount(lintCtr).Enabled = False
 
             End If
 
