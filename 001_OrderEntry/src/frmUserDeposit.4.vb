@@ -90,6 +90,7 @@ Partial Public Class frmUserDeposit
                     ' clears all three.
                     If CDbl(lstrAmount) = 1 OrElse _
                     CDbl(lstrAmount) = 3 OrElse _
+                    CDbl(lstrAmount) = 5 OrElse _
                     CDbl(lstrAmount) = 7 Then
                         mchkUserAddAdhoc(lintCounter).Checked = True
                     End If
@@ -103,6 +104,7 @@ Partial Public Class frmUserDeposit
 
                     If CDbl(lstrAmount) = 4 OrElse _
                     CDbl(lstrAmount) = 6 OrElse _
+                    CDbl(lstrAmount) = 5 OrElse _
                     CDbl(lstrAmount) = 7 Then
                         mchkUserOtherDeposits(lintCounter).Checked = True
                     End If
@@ -120,6 +122,7 @@ Partial Public Class frmUserDeposit
                     ' and only 0 clears them.
                     If CDbl(lstrAmount) = 1 OrElse _
                     CDbl(lstrAmount) = 3 OrElse _
+                    CDbl(lstrAmount) = 5 OrElse _
                     CDbl(lstrAmount) = 7 Then
                         mchkUserAddAdhocToMTM(lintCounter).Checked = True
                     End If
@@ -133,6 +136,7 @@ Partial Public Class frmUserDeposit
 
                     If CDbl(lstrAmount) = 4 OrElse _
                     CDbl(lstrAmount) = 6 OrElse _
+                    CDbl(lstrAmount) = 5 OrElse _
                     CDbl(lstrAmount) = 7 Then
                         mchkUserAddOtherDepToMTM(lintCounter).Checked = True
                     End If
