@@ -200,7 +200,8 @@ Partial Public Class frmUserDeposit
 
             If mchkUserManualCollateral(intRowNo).Checked = True And Not mtxtUserManualCollateral(intRowNo).Text.Trim = "" Then
 
-                If Not mtxtUserManualCollateral(intRowNo).Text = "" AndAlso mtxtUserDepositAmount(intRowNo).Text <> "" Then
+                If Not mtxtUserManualCollateral(intRowNo).Text = "" AndAlso mtxtUserDepositAmount(intRowNo).Text <> "" _
+                        AndAlso Decimal.TryParse(mtxtUserMultiplicationFactor(intRowNo).Text.Trim, decVal) Then
                     dblCashDepositX = CDbl(mtxtUserManualCollateral(intRowNo).Text.Trim)
                     dblMta = CDbl(mtxtUserDepositAmount(intRowNo).Text.Trim)
                     dblCashDeposit = CDbl(mtxtUserMultiplicationFactor(intRowNo).Text.Trim)
@@ -218,7 +219,8 @@ Partial Public Class frmUserDeposit
 
             If mchkUserOtherDeposits(intRowNo).Checked = True And Not mtxtUserOtherDeposits(intRowNo).Text.Trim = "" Then
 
-                If Not mtxtUserOtherDeposits(intRowNo).Text = "" AndAlso mtxtUserDepositAmount(intRowNo).Text <> "" Then
+                If Not mtxtUserOtherDeposits(intRowNo).Text = "" AndAlso mtxtUserDepositAmount(intRowNo).Text <> "" _
+                        AndAlso Decimal.TryParse(mtxtUserMultiplicationFactor(intRowNo).Text.Trim, decVal) Then
                     dblCashDepositX = CDbl(mtxtUserOtherDeposits(intRowNo).Text.Trim)
                     dblMta = CDbl(mtxtUserDepositAmount(intRowNo).Text.Trim)
                     dblCashDeposit = CDbl(mtxtUserMultiplicationFactor(intRowNo).Text.Trim)
@@ -236,7 +238,8 @@ Partial Public Class frmUserDeposit
 
             If mchkUserAddManualCollToMTM(intRowNo).Checked = True And Not mtxtUserManualCollateral(intRowNo).Text.Trim = "" Then
 
-                If Not mtxtUserManualCollateral(intRowNo).Text = "" AndAlso mtxtUserMTMEffAmt(intRowNo).Text <> "" Then
+                If Not mtxtUserManualCollateral(intRowNo).Text = "" AndAlso mtxtUserMTMEffAmt(intRowNo).Text <> "" _
+                        AndAlso Decimal.TryParse(mtxtUserMTMFactor(intRowNo).Text.Trim, decVal) Then
                     dblMtdiCashX = CDbl(mtxtUserManualCollateral(intRowNo).Text)
                     dblMtdiCash = CDbl(mtxtUserMTMEffAmt(intRowNo).Text)
                     dblCashDeposit = CDbl(mtxtUserMTMFactor(intRowNo).Text)
@@ -254,7 +257,8 @@ Partial Public Class frmUserDeposit
 
             If mchkUserAddOtherDepToMTM(intRowNo).Checked = True And Not mtxtUserOtherDeposits(intRowNo).Text.Trim = "" Then
 
-                If Not mtxtUserOtherDeposits(intRowNo).Text = "" AndAlso mtxtUserMTMEffAmt(intRowNo).Text <> "" Then
+                If Not mtxtUserOtherDeposits(intRowNo).Text = "" AndAlso mtxtUserMTMEffAmt(intRowNo).Text <> "" _
+                        AndAlso Decimal.TryParse(mtxtUserMTMFactor(intRowNo).Text.Trim, decVal) Then
                     dblMtdiCashX = CDbl(mtxtUserOtherDeposits(intRowNo).Text)
                     dblMtdiCash = CDbl(mtxtUserMTMEffAmt(intRowNo).Text)
                     dblCashDeposit = CDbl(mtxtUserMTMFactor(intRowNo).Text)
