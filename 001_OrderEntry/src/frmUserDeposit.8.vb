@@ -112,6 +112,13 @@ Partial Public Class frmUserDeposit
 
         End If
 
+        If mtxtAdhocDeposit(intRowCounter).Text.Trim() <> "" AndAlso _
+            Not Decimal.TryParse(mtxtAdhocDeposit(intRowCounter).Text.Trim(), decDummy) Then
+
+            Exit Sub
+
+        End If
+
         If Decimal.TryParse(mtxtActualDepositAmount(intRowCounter).Text.Trim(), decDummy) Then
             If mtxtActualDepositAmount(intRowCounter).Text.Trim() = "" Then
                 dblActualDepositAmount = 0
@@ -133,7 +140,7 @@ Partial Public Class frmUserDeposit
 
             If mchkAddAdhocToMTM(intRowCounter).Checked And Not mtxtAdhocDeposit(intRowCounter).Text.Trim() = "" Then
 
-                If mtxtMTMFactor(intRowCounter).Text <> "" Or mtxtMTMFactor(intRowCounter).Text <> "0" Or mtxtMTMFactor(intRowCounter).Text <> "-1" Then
+                If mtxtMTMFactor(intRowCounter).Text <> "" And mtxtMTMFactor(intRowCounter).Text <> "0" And mtxtMTMFactor(intRowCounter).Text <> "-1" Then
 
                     mtxtMTMEffAmt(intRowCounter).Text = ""
                     ' Example: (1000 actual + 200 ad hoc) * 0.5 MTM factor = 600, rounded to 2
@@ -145,7 +152,7 @@ Partial Public Class frmUserDeposit
 
             Else
 
-                If mtxtMTMFactor(intRowCounter).Text <> "" Or mtxtMTMFactor(intRowCounter).Text <> "0" Or mtxtMTMFactor(intRowCounter).Text <> "-1" Then
+                If mtxtMTMFactor(intRowCounter).Text <> "" And mtxtMTMFactor(intRowCounter).Text <> "0" And mtxtMTMFactor(intRowCounter).Text <> "-1" Then
 
                     mtxtMTMEffAmt(intRowCounter).Text = ""
                     dblMTMEffectiveDepositAmount = CDbl(mtxtMTMFactor(intRowCounter).Text) * dblActualDepositAmount
@@ -193,7 +200,7 @@ Partial Public Class frmUserDeposit
         If Decimal.TryParse(mtxtActualDepositAmount(intRowCounter).Text.Trim(), decDummy) And _
             Decimal.TryParse(mtxtManualCollateral(intRowCounter).Text.Trim(), decDummy) Then
             If mchkManualCollateral(intRowCounter).Checked And Not mtxtManualCollateral(intRowCounter).Text.Trim() = "" Then
-                If Not (mtxtManualCollateral(intRowCounter).Text = String.Empty OrElse mtxtDepositAmount(intRowCounter).Text = String.Empty) Then
+                If Not (mtxtManualCollateral(intRowCounter).Text = String.Empty OrElse mtxtDepositAmount(intRowCounter).Text = String.Empty OrElse mtxtMultiplicationFactor(intRowCounter).Text.Trim() = String.Empty) Then
                     dblDepositAmount = CDbl(mtxtManualCollateral(intRowCounter).Text.Trim())
                     mtxtDepositAmount(intRowCounter).Text = CStr(Math.Round(CDbl(mtxtDepositAmount(intRowCounter).Text.Trim()) + Math.Round(dblDepositAmount, 2) * CDbl(mtxtMultiplicationFactor(intRowCounter).Text), 2))
                 End If
@@ -205,7 +212,7 @@ Partial Public Class frmUserDeposit
         If Decimal.TryParse(mtxtActualDepositAmount(intRowCounter).Text.Trim(), decDummy) And _
             Decimal.TryParse(mtxtOtherDeposits(intRowCounter).Text.Trim(), decDummy) Then
             If mchkOtherDeposits(intRowCounter).Checked And Not mtxtOtherDeposits(intRowCounter).Text.Trim() = "" Then
-                If Not (mtxtOtherDeposits(intRowCounter).Text = String.Empty OrElse mtxtDepositAmount(intRowCounter).Text = String.Empty) Then
+                If Not (mtxtOtherDeposits(intRowCounter).Text = String.Empty OrElse mtxtDepositAmount(intRowCounter).Text = String.Empty OrElse mtxtMultiplicationFactor(intRowCounter).Text.Trim() = String.Empty) Then
                     dblDepositAmount = CDbl(mtxtOtherDeposits(intRowCounter).Text.Trim())
                     mtxtDepositAmount(intRowCounter).Text = CStr(Math.Round(CDbl(mtxtDepositAmount(intRowCounter).Text.Trim()) + CDbl(Math.Round(CDbl(dblDepositAmount), 2)) * CDbl(mtxtMultiplicationFactor(intRowCounter).Text), 2))
                 End If
@@ -217,7 +224,7 @@ Partial Public Class frmUserDeposit
         If Decimal.TryParse(mtxtActualDepositAmount(intRowCounter).Text.Trim(), decDummy) And _
             Decimal.TryParse(mtxtManualCollateral(intRowCounter).Text.Trim(), decDummy) Then
             If mchkAddManualCollToMTM(intRowCounter).Checked And Not mtxtManualCollateral(intRowCounter).Text.Trim() = "" Then
-                If Not (mtxtManualCollateral(intRowCounter).Text = String.Empty OrElse mtxtMTMEffAmt(intRowCounter).Text = String.Empty) Then
+                If Not (mtxtManualCollateral(intRowCounter).Text = String.Empty OrElse mtxtMTMEffAmt(intRowCounter).Text = String.Empty OrElse mtxtMTMFactor(intRowCounter).Text.Trim() = String.Empty) Then
                     dblDepositAmount = CDbl(mtxtManualCollateral(intRowCounter).Text)
                     mtxtMTMEffAmt(intRowCounter).Text = CStr(Math.Round(CDbl(mtxtMTMEffAmt(intRowCounter).Text.Trim()) + CDbl(Math.Round(CDbl(dblDepositAmount), 2)) * CDbl(mtxtMTMFactor(intRowCounter).Text), 2))
                 End If
@@ -227,7 +234,7 @@ Partial Public Class frmUserDeposit
         If Decimal.TryParse(mtxtActualDepositAmount(intRowCounter).Text.Trim(), decDummy) And _
             Decimal.TryParse(mtxtOtherDeposits(intRowCounter).Text.Trim(), decDummy) Then
             If mchkAddOtherDepToMTM(intRowCounter).Checked And Not mtxtOtherDeposits(intRowCounter).Text.Trim() = "" Then
-                If Not (mtxtOtherDeposits(intRowCounter).Text = String.Empty OrElse mtxtMTMEffAmt(intRowCounter).Text = String.Empty) Then
+                If Not (mtxtOtherDeposits(intRowCounter).Text = String.Empty OrElse mtxtMTMEffAmt(intRowCounter).Text = String.Empty OrElse mtxtMTMFactor(intRowCounter).Text.Trim() = String.Empty) Then
                     dblDepositAmount = CDbl(mtxtOtherDeposits(intRowCounter).Text)
                     mtxtMTMEffAmt(intRowCounter).Text = CStr(Math.Round(CDbl(mtxtMTMEffAmt(intRowCounter).Text.Trim()) + CDbl(Math.Round(CDbl(dblDepositAmount), 2)) * CDbl(mtxtMTMFactor(intRowCounter).Text), 2))
                 End If
