@@ -183,6 +183,10 @@ Public Class frmUserExchangeIdentifier
                 MyMessage.Show("Please enter the 4 digits Branch Code", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                 txtBrCode.Select()
                 Exit Sub
+            ElseIf txtBrCode.Text.Length < FIELDLENGTHS.BRCODE - 1 Then
+                MyMessage.Show("Please enter the 3 digits Branch Code", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
+                txtBrCode.Select()
+                Exit Sub
             End If
         ElseIf txtBrCode.Text.Length = FIELDLENGTHS.BRCODE Then
             If cmbExchange.Text <> EX_ZALVITRO AndAlso cmbExchange.Text <> EX_USE Then
@@ -467,7 +471,7 @@ Public Class frmUserExchangeIdentifier
 
                     txtPrgCode.Text = ""
 
-                    txtPincode.Text = pstrDataForControls.Substring(FIELDLENGTHS.VENDERCODE + shtBrCodeLen + FIELDLENGTHS.TERMINALID, FIELDLENGTHS.PINCODE)
+                    txtPincode.Text = pstrDataForControls.Substring(FIELDLENGTHS.VENDERCODE + shtBrCodeLen + FIELDLENGTHS.TERMINALID + 1, FIELDLENGTHS.PINCODE)
 
                 ElseIf (cmbExchange.Text = EX_ZALVITRO OrElse cmbExchange.Text = EX_USE) Then
                     ' ZALVITRO/USE offsets are pin 0-5, branch 6-9, terminal 10-12, program code 13,
@@ -573,6 +577,8 @@ Public Class frmUserExchangeIdentifier
                 End If
                 Me.Cursor = Cursors.Default
             Catch ex As Exception
+                Me.Cursor = Cursors.Default
+                MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CustomDialogIcons.Error)
                 mobjEditRH = Nothing
                 ToggleButtonVisibility(False)
             End Try
@@ -651,8 +657,8 @@ Public Class frmUserExchangeIdentifier
         ' The branch code is cleared on every exchange change because its width differs by
         ' exchange.
         txtBrCode.Text = ""
-        ' MaxLength follows the branch code width: 4 for ZALVITRO, 3 for all others.
-        If cmbExchange.Text = EX_ZALVITRO Then
+        ' MaxLength follows the branch code width: 4 for ZALVITRO and USE, 3 for all others.
+        If cmbExchange.Text = EX_ZALVITRO OrElse cmbExchange.Text = EX_USE Then
             txtBrCode.MaxLength = 4
         Else
             txtBrCode.MaxLength = 3
