@@ -141,7 +141,7 @@ Public Class frmUserMarginDetail
                     If arrResult.Length > 0 Then
                         arrHeader = arrResult(0).Split(CChar("|"))
                         'Getting the number of deposits
-                        If arrHeader.Length >= 2 Then
+                        If arrHeader.Length >= 3 Then
                             ' The third '|' field of the first record is the deposit count. It
                             ' stays 0 when absent.
                             pintNoOfDeposits = CInt(arrHeader(2))
@@ -228,8 +228,8 @@ Public Class frmUserMarginDetail
                         ByVal pintStartIndex As Integer, _
                         ByVal pintEndIndex As Integer) As String
         Dim pstrSB As New StringBuilder
-        ' When the array has fewer elements than pintEndIndex, an empty string is returned.
-        If pstrArray.Length < pintEndIndex Then
+        ' When pintEndIndex is not a valid index of the array, an empty string is returned.
+        If pstrArray.Length <= pintEndIndex Then
             Return pstrSB.ToString()
         End If
         For pintCounter As Integer = pintStartIndex To pintEndIndex Step 1
@@ -256,7 +256,7 @@ Public Class frmUserMarginDetail
                     pstrKeyToCheck = ""
                     'geting the margin details of all the users based upon bof and login id
                     If mstrMarginDetailsData(intCounter).Trim.Length > 0 Then
-                        pstrKeyToCheck = mstrMarginDetailsData(intCounter).Substring(0, mstrMarginDetailsData(intCounter).IndexOf("|") - 1)
+                        pstrKeyToCheck = mstrMarginDetailsData(intCounter).Split(CChar("|"))(0)
                         If IsKeyProper(pstrKeyIdentifier, pstrKeyValue, pstrKeyToCheck) Then
                             lvwMarginDetails.AddRow(mstrMarginDetailsData(intCounter))
                         End If

@@ -252,8 +252,8 @@ namespace BrokerServer
         /// ListMarginPositionNew: the client's deposits (header with their count, names, types,
         /// lengths, positions, a row each: key flags "YY" and key "back office id^login id" in
         /// fields 1 and 2), then the margin list in the same layout, one row per open position
-        /// keyed "back office id^login id^" (the screen drops the last character of the key), its
-        /// margin the position's value (B. Val less S. Val), as Used counts it.
+        /// keyed "back office id^login id^" (the screen takes the key up to the first bar and
+        /// compares its parts), its margin the position's value (B. Val less S. Val), as Used counts it.
         /// </summary>
         string MarginPositions(Dictionary<string, string> pobjUser, bool pblnAdmin, NameValueCollection pobjParameters)
         {
