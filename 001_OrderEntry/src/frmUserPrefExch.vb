@@ -222,7 +222,7 @@ Partial Public Class frmUserPrefExch
         Dim objRecHelper1 As New RecordHelper(strEditPrefExchResponse)
         iErrCode = CInt(objRecHelper1.getField(0, 0))
         strErrMessage = objRecHelper1.getField(0, 1)
-        strErrMessage.Trim()
+        strErrMessage = strErrMessage.Trim()
         ' An empty reply message ends the save silently.
         If strErrMessage = Nothing OrElse strErrMessage = "" Then
             Exit Sub
