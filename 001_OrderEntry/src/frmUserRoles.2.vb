@@ -159,10 +159,12 @@ Partial Public Class frmUserRoles
         lstUserActions.Columns.Clear()
         lstUserActions.Columns.Add("ACTIONS", 200, HorizontalAlignment.Center)
 
-        For Each objAction In mobjActionCollection
-            objListViewAction = New Action(objAction.ActionId, objAction.Text)
-            lstUserActions.Items.Add(objListViewAction)
-        Next objAction
+        If mobjActionCollection IsNot Nothing Then
+            For Each objAction In mobjActionCollection
+                objListViewAction = New Action(objAction.ActionId, objAction.Text)
+                lstUserActions.Items.Add(objListViewAction)
+            Next objAction
+        End If
     End Sub
 
     Private Sub EnableUserActionsSelectButtons(ByVal pEnabled As Boolean)
@@ -591,10 +593,10 @@ Partial Public Class frmUserRoles
             EnableRoleActionLists(False)
             txtRoleName.Enabled = False
             lstActions.Enabled = False
+            btnEditRole.Enabled = True
         End If
         ' The role selection is cleared, so loading again needs a fresh pick in lstRoles.
         lstRoles.SelectedItems.Clear()
-        btnEditRole.Enabled = True
         Me.Cursor = Cursors.Default
 
     End Sub
