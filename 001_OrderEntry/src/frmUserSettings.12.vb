@@ -7,9 +7,9 @@ Partial Public Class frmUserSettings
 
     ''' <summary>
     ''' Writes the on-screen values into the 31-slot settings array for one exchange/segment key,
-    ''' and creates that array if the key has none. It returns False only for an empty key. When an
-    ''' exception is caught and logged it still returns True, and the slots after the failing step
-    ''' keep their old values.
+    ''' and creates that array if the key has none. It returns False for an empty key, or when an
+    ''' exception is caught and logged, in which case the slots after the failing step keep their
+    ''' old values.
     ''' </summary>
     Private Function ApplyDataFortheKey(ByVal lstrExchSegTransKey As String) As Boolean
         Try
@@ -34,7 +34,10 @@ Partial Public Class frmUserSettings
             'mobile end modification starts here
             If (arrOrdSettings Is Nothing) OrElse arrOrdSettings.Length = 1 Then
                 If mstrOrdSettingsMap.ContainsKey(lstrExchSegTransKey) Then
-                    arrOrdSettings = CType(mstrOrdSettingsMap(lstrExchSegTransKey), String())
+                    arrOrdSettings = New String() {" ", " ", " ", " ", " ", " ", " ", " ", " ", " ", " ", _
+                                                     " ", " ", " ", " ", " ", " ", " ", " ", " ", " ", _
+                                                      " ", " ", " ", " ", " ", " ", " ", " ", " ", " "}
+                    mstrOrdSettingsMap(lstrExchSegTransKey) = arrOrdSettings
                     arrOrdSettings(0) = "1"
                 Else
                     ' Creates a blank 31-element array (slots 0 to 30) so every index written
@@ -182,6 +185,7 @@ Partial Public Class frmUserSettings
             arrOrdSettings(30) = cboOrderEntryControls.Text.Trim
         Catch ex As System.Exception
             Infrastructure.Logger.WriteLog(" FrmUserSettings : ApplyDataFortheKey " & ex.StackTrace)
+            Return False
         End Try
         Return True
     End Function
