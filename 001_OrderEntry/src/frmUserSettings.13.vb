@@ -55,8 +55,8 @@ Partial Public Class frmUserSettings
     End Sub
     Private Sub txtFocusOnFrac_KeyDown(sender As Object, e As KeyEventArgs) Handles txtFocusOnFrac.KeyDown
         'Check if the entered key is a Number
-        If Not (e.KeyData = Keys.D0 OrElse (e.KeyData = Keys.D1 OrElse (e.KeyData = Keys.D2 OrElse e.KeyData = Keys.D4))) Then
-            e.Handled = False
+        If Not (e.KeyData = Keys.D0 OrElse e.KeyData = Keys.D1 OrElse e.KeyData = Keys.D2 OrElse e.KeyData = Keys.D3 OrElse e.KeyData = Keys.D4 OrElse (e.KeyData >= Keys.NumPad0 AndAlso e.KeyData <= Keys.NumPad4) OrElse e.KeyData = Keys.Back OrElse e.KeyData = Keys.Delete OrElse e.KeyData = Keys.Left OrElse e.KeyData = Keys.Right) Then
+            e.SuppressKeyPress = True
         End If
     End Sub
     Private Sub txtFocusOnFrac_TextChanged(sender As Object, e As EventArgs) Handles txtFocusOnFrac.TextChanged
@@ -72,7 +72,8 @@ Partial Public Class frmUserSettings
             ' An empty box passes and is stored as empty in slot 20. Only whole values from 0 to 4
             ' are kept.
             If Not String.IsNullOrEmpty(txtFocusOnFrac.Text.Trim()) Then
-                If Not IsNumeric(txtFocusOnFrac.Text.Trim()) OrElse CInt(txtFocusOnFrac.Text.Trim()) < 0 Then
+                Dim intFrac As Integer
+                If Not Integer.TryParse(txtFocusOnFrac.Text.Trim(), intFrac) OrElse intFrac < 0 Then
                     MessageBox_Show(Me, "Highlighted Decimal Value is Invalid ", gstrMyTitle, Text, MessageBoxIcon.Exclamation)
                     ' Clearing the text runs this handler again with an empty box, so slot 20 ends
                     ' up empty. For example, typing 7 shows the message and leaves slot 20 as "".
@@ -80,7 +81,7 @@ Partial Public Class frmUserSettings
                     txtFocusOnFrac.Focus()
                     Return
                 End If
-                If CInt(txtFocusOnFrac.Text.Trim()) > 4 Then
+                If intFrac > 4 Then
                     MessageBox_Show(Me, "Highlighted Decimal should not be greater than 4 ", gstrMyTitle, Text, MessageBoxIcon.Exclamation)
                     txtFocusOnFrac.Text = ""
                     txtFocusOnFrac.Focus()
