@@ -96,7 +96,7 @@ Partial Public Class frmUserSettings
         End If
 
         chkAlwaysUseDefaultEx.Checked = False
-        cboDefaultExchnage.Text = (gstrDefaultExchange = "")
+        cboDefaultExchnage.Text = gstrDefaultExchange
         chkBeepOnTrade.Checked = gblnBeepOnTrade
         chkDownloadAllTradesOnQuery.Checked = gblnDownloadAllTradesOnQuery
         chkRowSelectionChangeOnAR.Checked = gblnRowSelectionChangeOnAutoRefresh
