@@ -111,6 +111,8 @@ Partial Public Class frmUserSettings
             Me.cboOrderEntryControls.Text = "LoginId"
         ElseIf gstrSetFocusOnControl.Trim.ToUpper = "BOOK TYPE" Then
             Me.cboOrderEntryControls.Text = "Book Type"
+        ElseIf gstrSetFocusOnControl.Trim.ToUpper = "ORDER TYPE" Then
+            Me.cboOrderEntryControls.Text = "Order Type"
         Else
             Me.cboOrderEntryControls.Text = ""
         End If
