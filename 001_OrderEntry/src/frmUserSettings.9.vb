@@ -483,7 +483,7 @@ Partial Public Class frmUserSettings
 
     Private Sub btnSaveDefaultKeyMapping_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveDefaultKeyMapping.Click
         Try
-            If DialogResult.Yes = MessageBox_Show(Me, "This action will overwrite existing keymapping settings with current selection.\n New settings will be effected from next login.\n ", gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) Then
+            If DialogResult.Yes = MessageBox_Show(Me, "This action will overwrite existing keymapping settings with current selection." & vbCrLf & " New settings will be effected from next login." & vbCrLf & " ", gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) Then
                 ' The combo text must be a KeyMaaping member name, or Parse throws and the catch
                 ' below reports it; CStr turns the enum into its numeric value, which picks the
                 ' keymap file.
