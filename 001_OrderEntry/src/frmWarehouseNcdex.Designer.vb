@@ -360,7 +360,7 @@ Partial Class frmWareHouseNCDEX
         Me.lblSymbolFromServer.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.lblSymbolFromServer.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.lblSymbolFromServer.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblSymbolFromServer.Location = New System.Drawing.Point(16, 49)
+        Me.lblSymbolFromServer.Location = New System.Drawing.Point(176, 24)
         Me.lblSymbolFromServer.Name = "lblSymbolFromServer"
         Me.lblSymbolFromServer.Size = New System.Drawing.Size(42, 16)
         Me.lblSymbolFromServer.SkipBackColorOverride = False
@@ -377,7 +377,7 @@ Partial Class frmWareHouseNCDEX
         Me.lblLocationName.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.lblLocationName.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.lblLocationName.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblLocationName.Location = New System.Drawing.Point(176, 24)
+        Me.lblLocationName.Location = New System.Drawing.Point(8, 49)
         Me.lblLocationName.Name = "lblLocationName"
         Me.lblLocationName.Size = New System.Drawing.Size(47, 16)
         Me.lblLocationName.SkipBackColorOverride = False
