@@ -150,7 +150,7 @@ Public Class frmWareHouseNCDEX
                         ' records share a location and symbol, and the Catch below reports it.
                         strKey = strWarehouseLocationName & "," & strWarehouseSymbol
 
-                        mobjWarehouseDetailsBean = New WarehouseDetails(strWarehouseID, strWarehouseSymbol, strWarehouseLocationName, strWarehouseSeries, strDeleteflag)
+                        mobjWarehouseDetailsBean = New WarehouseDetails(strWarehouseID, strWarehouseLocationName, strWarehouseSymbol, strWarehouseSeries, strDeleteflag)
                         mobjWarehouseDetails.Add(strKey, mobjWarehouseDetailsBean)
                     Next
 
@@ -202,11 +202,10 @@ Public Class frmWareHouseNCDEX
         Me.Close()
     End Sub
     ''' <summary>
-    ''' This flips the button rather than setting it, so its state depends on how many calls have
-    ''' happened since Load disabled it.
+    ''' This enables the button only while the list holds rows, whatever the number of earlier calls.
     ''' </summary>
     Sub EnableDisableButtons()
-        btnClearAll.Enabled = Not btnClearAll.Enabled
+        btnClearAll.Enabled = ctlInheritedList.Items.Count > 0
 
     End Sub
 

@@ -310,7 +310,7 @@ Public Class ItemScreensTests
 
     ''' <summary>
     ''' NCDEX Warehouse Details finds a symbol's warehouse, listed under its location and symbol,
-    ''' whose id and series the row chosen shows.
+    ''' whose id, location, symbol and series the row chosen shows, each in its own box.
     ''' </summary>
     <Fact>
     Public Sub NCDEXWarehouseDetailsFindsTheWarehousesOfASymbol()
@@ -324,7 +324,7 @@ Public Class ItemScreensTests
                 Dim lobjRow As ListViewItem = Find(Of ListView)(lobjForm, "ctlInheritedList").Items.Cast(Of ListViewItem).Single()
                 Assert.Equal({"INDORE", "SOYBEAN"}, {lobjRow.SubItems(1).Text, lobjRow.SubItems(3).Text})
                 lobjRow.Selected = True
-                Assert.Equal({"1", "FUTCOM"}, {Find(Of TextBox)(lobjForm, "txtWarehouseID").Text, Find(Of TextBox)(lobjForm, "txtSeries").Text})
+                Assert.Equal({"1", "INDORE", "SOYBEAN", "FUTCOM"}, {"txtWarehouseID", "txtLocationName", "txtSymbol", "txtSeries"}.Select(Function(n) Find(Of TextBox)(lobjForm, n).Text))
             Finally
                 modMDI.gfrmMDIMain = Nothing
             End Try
