@@ -21,7 +21,7 @@ Partial Public Class frmMypf
         ' digit is needed.
         Dim intPattern As Regex = New Regex("^[.][0-9]+$|[0-9]*[.]*[0-9]+$")
         Dim floatExpr = New Regex("[0-9]*[.][0-9]*[.][0-9]*")
-        Return (Not notIntPattern.IsMatch(strNumber) AndAlso intPattern.IsMatch(strNumber))
+        Return (Not notIntPattern.IsMatch(strNumber) AndAlso intPattern.IsMatch(strNumber) AndAlso Not floatExpr.IsMatch(strNumber))
     End Function
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Me.btnSecuritySearch.Enabled = True
@@ -130,7 +130,7 @@ Partial Public Class frmMypf
 
         End If
         ' Rejects trade dates after today.
-        If txtSaudaDate.Value > Date.Today Then
+        If txtSaudaDate.Value.Date > Date.Today Then
             MyMessage.Show("Date should not be greater than Today's date!!", gstrMyTitle, Text, CustomDialogIcons.Information)
             txtSaudaDate.Focus()
             Me.Cursor = Cursors.Default
@@ -224,7 +224,7 @@ Partial Public Class frmMypf
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
-        If frmdate.Value > todate.Value Then
+        If frmdate.Value.Date > todate.Value.Date Then
             MyMessage.Show("From date should not be greater than To date!!", gstrMyTitle, Text, CustomDialogIcons.Information)
             frmdate.Focus()
             Me.Cursor = Cursors.Default
@@ -400,7 +400,7 @@ Partial Public Class frmMypf
             Me.Cursor = Cursors.Default
             Return ""
         End If
-        If frmdate.Value > todate.Value Then
+        If frmdate.Value.Date > todate.Value.Date Then
             MyMessage.Show("From date should not be greater than To date!!", gstrMyTitle, Text, CustomDialogIcons.Information)
             frmdate.Focus()
             Me.Cursor = Cursors.Default
