@@ -91,12 +91,12 @@ Partial Module modMDI
     Public Sub setCurrSettingsFile()
         Try
 
-            Dim findFileWriter As New System.IO.StreamWriter(CURRENT_SETTINGS_FILE)
-            ' Clears attributes on the copy under the startup folder. The writer above uses the
+            ' Clears attributes on the copy under the startup folder. The writer below uses the
             ' relative path.
             If File.Exists(Application.StartupPath & "\CurrentConnSettings.txt") Then
                 File.SetAttributes(Application.StartupPath & "\CurrentConnSettings.txt", IO.FileAttributes.Normal)
             End If
+            Dim findFileWriter As New System.IO.StreamWriter(CURRENT_SETTINGS_FILE)
             findFileWriter.WriteLine(gstrCurrSettingsFile)
             findFileWriter.Flush()
             findFileWriter.Close()
@@ -152,7 +152,7 @@ Partial Module modMDI
     Public Sub saveLastLoggedUser()
         Try
             ' Leaves the existing file unchanged when the login ID is empty.
-            If gobjUtilityLoginDetails IsNot Nothing AndAlso String.IsNullOrEmpty(gobjUtilityLoginDetails.UserLoginId) Then
+            If If(gobjUtilityLoginDetails Is Nothing, gblnRetainLastLoginInfo, String.IsNullOrEmpty(gobjUtilityLoginDetails.UserLoginId)) Then
                 Exit Sub
             End If
             Dim findFileWriter As New StreamWriter(LAST_LOGGED_USER_FILE)
