@@ -49,7 +49,7 @@ Partial Module modMDI
         ' commands on it at the same time.
         SyncLock gobjUserAlertConnection
             If Not pobjUserAlertHitNotification Is Nothing Then
-                Dim cmd As SQLiteCommand
+                Dim cmd As SQLiteCommand = Nothing
                 Dim sbUpdateQuery As StringBuilder
                 Try
                     sbUpdateQuery = New StringBuilder()
@@ -84,6 +84,8 @@ Partial Module modMDI
                     ' Errors are logged and swallowed, so EndInvoke in HandleUpdateCallBack does
                     ' not rethrow them.
                     Logger.WriteLog("Error in UpdateAlert " & ex.Message)
+                Finally
+                    If cmd IsNot Nothing Then cmd.Dispose()
                 End Try
             End If
         End SyncLock
@@ -586,9 +588,9 @@ Partial Module modMDI
             End If
 
             alsPackages.Add(gobjUtilityConnParameters.LoginKeyName)
-            alsPackages.Add(gobjUtilityConnParameters.LoginKeyValue)
+            alsValues.Add(gobjUtilityConnParameters.LoginKeyValue)
 
-            alsValues.Add(gobjUtilityConnParameters.ThickClientParameter)
+            alsPackages.Add(gobjUtilityConnParameters.ThickClientParameter)
 
             alsValues.Add(gobjUtilityConnParameters.ThickClientValue)
 
