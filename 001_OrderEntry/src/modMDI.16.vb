@@ -196,7 +196,8 @@ Partial Module modMDI
     End Function
 
     ''' <summary>
-    ''' All four interface keys receive the same first address of this host. Keys are matched after
+    ''' All four interface keys receive the same address of this host, its first IPv4 address when
+    ''' there is one, else its first address. Keys are matched after
     ''' trimming, ignoring case. Any exception is swallowed, leaving the file as it was, and the
     ''' caller still starts the process.
     ''' </summary>
@@ -209,10 +210,17 @@ Partial Module modMDI
             strZALVITROCommodityMultiCastInterfaceIP = ""
             Dim host As IPHostEntry
             host = Dns.GetHostEntry(Dns.GetHostName())
-            strBSEEQMultiCastInterfaceIP = host.AddressList(0).ToString
-            strZALVITRODerivativeMultiCastInterfaceIP = host.AddressList(0).ToString
-            strZALVITROCurrencyMultiCastInterfaceIP = host.AddressList(0).ToString
-            strZALVITROCommodityMultiCastInterfaceIP = host.AddressList(0).ToString
+            Dim hostAddress As IPAddress = host.AddressList(0)
+            For Each addr As IPAddress In host.AddressList
+                If addr.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork Then
+                    hostAddress = addr
+                    Exit For
+                End If
+            Next
+            strBSEEQMultiCastInterfaceIP = hostAddress.ToString
+            strZALVITRODerivativeMultiCastInterfaceIP = hostAddress.ToString
+            strZALVITROCurrencyMultiCastInterfaceIP = hostAddress.ToString
+            strZALVITROCommodityMultiCastInterfaceIP = hostAddress.ToString
 
             Dim conFilePath As String = System.Windows.Forms.Application.StartupPath + "/DirectController.exe.config"
             Dim configSettings As System.Configuration.ConfigXmlDocument = New System.Configuration.ConfigXmlDocument
@@ -224,6 +232,7 @@ Partial Module modMDI
             ' Only existing entries are updated. A key missing from the file is not added.
             For Each element In cnfSetting
                 If element.NodeType <> Xml.XmlNodeType.Element Then Continue For
+                If element.Attributes("key") Is Nothing Then Continue For
 
                 If (element.Attributes("key").Value.Trim().ToUpper() = "BSEEQMultiCastInterfaceIP".ToUpper()) Then
                     element.Attributes("value").Value = strBSEEQMultiCastInterfaceIP
