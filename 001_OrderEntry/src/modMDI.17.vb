@@ -137,7 +137,7 @@ Partial Module modMDI
             objStackTrace = New StackTrace()
             ' The log entry is written before the message box is shown, so it is recorded even if
             ' the dialog is never dismissed.
-            Infrastructure.Logger.WriteLog("Error in SaveUserSettings " & objStackTrace.ToString())
+            Infrastructure.Logger.WriteLog("Error in SaveUserSettings " & ex.ToString() & vbCrLf & objStackTrace.ToString())
             ' MessageBox.Show is modal. The caller does not get False back until the user closes
             ' the dialog.
             MessageBox.Show("Some Thing Nasty Happened " & vbCrLf & " Stack Trace : - " & objStackTrace.ToString())
