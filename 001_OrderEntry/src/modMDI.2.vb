@@ -542,8 +542,9 @@ Partial Module modMDI
             If Not lobjHTTPResponseDelegate Is Nothing Then
                 AddHandler pobjHTTPHelper.OnHTTPResponseCompleted, lobjHTTPResponseDelegate
                 pobjHTTPHelper.sendThread()
+            Else
+                pobjHTTPHelper.send()
             End If
-            pobjHTTPHelper.send()
         Catch exp As Exception
             Logger.WriteLog("Error while sending Message Over Http." & exp.Message)
         End Try
