@@ -344,7 +344,7 @@ Partial Module modMDI
 
             ' For example, the key "2^1^1001" with pblnOpen True returns "OPENMBP|<user id>|<login
             ' key>|2^1^1001". A blank message is logged and returns "".
-            If Not String.IsNullOrWhiteSpace(lstrMessage) Then
+            If Not String.IsNullOrWhiteSpace(lstrMessage.Trim("~"c)) Then
                 If pblnOpen Then
                     lstrOpenClose = "OPENMBP|"
                 Else
@@ -474,7 +474,7 @@ Partial Module modMDI
 
             If gobjUserAlertController IsNot Nothing AndAlso gobjUserAlertController.TokenColl() IsNot Nothing Then
                 For j As Integer = 0 To gobjUserAlertController.TokenColl().Count - 1
-                    If Not colMessages.Contains(CStr(gobjUserAlertController.TokenColl().Item(j))) Then
+                    If Not colMessages.Contains(CStr(gobjUserAlertController.TokenColl().Item(j)).Trim.ToUpper) Then
                         colMessages.Add(CStr(gobjUserAlertController.TokenColl().Item(j)).Trim.ToUpper)
                         colMessages.Add("~")
                     End If
@@ -617,9 +617,9 @@ Partial Module modMDI
             End If
             Return pobjDFS
         Catch ex As Exception
-
+            Logger.WriteLog("Error while initialising GetDataForStocks " + ex.Message.ToString)
         End Try
-        ' Any initialisation error is swallowed, so callers must check for Nothing.
+        ' Any initialisation error is logged and not rethrown, so callers must check for Nothing.
         Return Nothing
     End Function
     Private Function IsServletInSecureList(ByVal pstrServlet As String) As Boolean
