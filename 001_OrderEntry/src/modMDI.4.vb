@@ -427,7 +427,7 @@ Partial Module modMDI
                 ' The global is cleared and the method calls itself once to open a new connection.
                 If Not (gobjSQLScreensConn.State = ConnectionState.Open) Then
                     gobjSQLScreensConn = Nothing
-                    ConnectToSQLExpressScreens()
+                    Return ConnectToSQLExpressScreens()
                 End If
             End If
             Return True
@@ -449,7 +449,7 @@ Partial Module modMDI
                 If Not (gobjSQLLiteScreensCon.State = ConnectionState.Open) Then
 
                     gobjSQLLiteScreensCon = Nothing
-                    ConnectToSQLLiteScreens()
+                    Return ConnectToSQLLiteScreens()
                 End If
             End If
             Return True
@@ -527,13 +527,13 @@ Partial Module modMDI
                 Catch ex As Exception
                     Return False
                 Finally
-                    ' The command is disposed only when a reader was created.
+                    ' The reader is closed when one was created, and the command is always disposed.
                     If Not drReader Is Nothing Then
                         drReader.Close()
-                        If Not (cmdGetSql Is Nothing) Then
-                            cmdGetSql.Dispose()
-                        End If
                         drReader = Nothing
+                    End If
+                    If Not (cmdGetSql Is Nothing) Then
+                        cmdGetSql.Dispose()
                     End If
                     cmdGetSql = Nothing
                 End Try
