@@ -265,8 +265,10 @@ Partial Module modMDI
                             End If
                         Next
 
-                        If objStringBuilder.Length > 0 Then
+                        If objStringBuilder.Length > iMsgLength Then
                             objStringBuilder.Remove(objStringBuilder.Length - 1, 1)
+                        Else
+                            objStringBuilder.Clear()
                         End If
                         ' If no key went to the standard feed, the whole standard message is
                         ' cleared, header included. That way no request with only a header is
@@ -490,13 +492,13 @@ Partial Module modMDI
                 ' The pump thread must be assigned before this call. If it is Nothing, this line
                 ' throws after listening has already started, and the queue is never created.
                 gobjServerSocket.Listen(gstrServerSocketIP, gstrServerSocketPort)
-                If gobjExcelAndChartMsgMessagePumpThread.ThreadState <> System.Threading.ThreadState.SuspendRequested Then
+                If (gobjExcelAndChartMsgMessagePumpThread.ThreadState And System.Threading.ThreadState.Unstarted) = System.Threading.ThreadState.Unstarted Then
                     mobjSocketExcelAndChartMsgQueue = New Queue
                     ' Producers and the pump thread share the queue only through this synchronized
                     ' wrapper.
                     gobjSync_ExcelAndChartMsgQueue = Queue.Synchronized(mobjSocketExcelAndChartMsgQueue)
-                    ' Start on a thread that has already run throws ThreadStateException, which
-                    ' the Catch logs. The queues have been replaced by then.
+                    ' Start is reached only for a thread that has not been started yet, so a
+                    ' running pump keeps its queues.
                     gobjExcelAndChartMsgMessagePumpThread.Start()
                 End If
 

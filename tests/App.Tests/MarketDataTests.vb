@@ -67,6 +67,8 @@ Public Class MarketDataTests
                     Using lobjReceiver As Net.Sockets.TcpClient = lobjListener.AcceptTcpClient(), lobjLines As New IO.StreamReader(lobjReceiver.GetStream())
                         lobjReceiver.ReceiveTimeout = 5000
                         Assert.Equal("CONNECT|7|abc123", lobjLines.ReadLine())
+                        ' A scrip of the standard feed alone sends no header-only request to the receiver.
+                        modMDI.SendMessagesOverSocket("OPEN|7|abc123|5|500325^2^2")
                         lobjWatch.MarketWatchId = 5
                         lobjWatch.Show()
                         lobjWatch.SetMessage(lstrWatch)
