@@ -65,7 +65,7 @@ Partial Module modMDI
         If (pobjMessageString.MessageCode = "60") Then
             Dim lobjMBPMessageRecordHelper As New RecordSplitter.RecordHelper(pobjMessageString.MessageString)
             lstrMessageString = AddScripDataToMBPMessage(lobjMBPMessageRecordHelper)
-            SendAsynchDataToExcel(lstrMessageString)
+            If lstrMessageString IsNot Nothing Then SendAsynchDataToExcel(lstrMessageString)
         Else
             SendAsynchDataToExcel(pobjMessageString.MessageString)
         End If
@@ -110,7 +110,7 @@ Partial Module modMDI
                                 lstrDisplaystring.Append("|")
                             End If
                         Case 8
-                            lstrDisplaystring.Append(lobjScript.Symbol)
+                            If lobjScript IsNot Nothing Then lstrDisplaystring.Append(lobjScript.Symbol)
                             lstrDisplaystring.Append("|")
                         Case 9
                             ' Series is filled only for the equity market itself.
@@ -156,8 +156,9 @@ Partial Module modMDI
                 End If
             Next
         Catch ex As Exception
-            ' On an exception, the fields appended so far are returned and still sent.
+            ' On an exception, Nothing is returned and no line is sent.
             Logger.WriteLog("Error In Add scriptDataToMBPMessage : " & ex.Message)
+            Return Nothing
         End Try
 
         Return lstrDisplaystring.ToString
