@@ -195,10 +195,11 @@ Partial Module modMDI
     ''' </summary>
     Public Sub SerializeBO()
         Try
-            Dim fs As New FileStream(Application.StartupPath & CHART_EXE_BO_FILE_NAME, FileMode.Create)
-            Dim formatter As New BinaryFormatter
-            formatter.Serialize(fs, gobjbusinesslogic)
-            fs.Close()
+            Using fs As New FileStream(Application.StartupPath & CHART_EXE_BO_FILE_NAME, FileMode.Create)
+                Dim formatter As New BinaryFormatter
+                formatter.Serialize(fs, gobjbusinesslogic)
+                fs.Close()
+            End Using
         Catch ex As Exception
             logger.WriteLog("Error in SerializeBO " & ex.Message)
         End Try
@@ -265,7 +266,7 @@ Partial Module modMDI
             logger.WriteLog("Error in OpenChartWindow.   " & ex.Message)
             logger.WriteLog("Error in OpenChartWindow.   " & ex.StackTrace)
 
-            If objProcess.StartInfo.WorkingDirectory IsNot Nothing Then
+            If objProcess IsNot Nothing AndAlso objProcess.StartInfo.WorkingDirectory IsNot Nothing Then
                 logger.WriteLog("Working Directory = " & objProcess.StartInfo.WorkingDirectory.ToString)
             End If
         End Try
