@@ -186,11 +186,11 @@ Partial Module modMDI
                     UserSettingsSQL.SetValueForKey(gobjUserScreenFieldsConn, gobjUtilityLoginDetails.UserId, UserSettings.ShowAddScripControl, CStr(gblnIsFIXAddScrip))
 
                 End If
-            Catch
+            Catch exInner As Exception
                 ' The StackTrace is created inside the handler, so it records the path to this
                 ' point, not the frames of whatever threw.
                 Dim t As StackTrace = New StackTrace
-                Infrastructure.Logger.WriteLog("Error in SaveUserSettings " & t.ToString)
+                Infrastructure.Logger.WriteLog("Error in SaveUserSettings " & exInner.ToString)
                 ' The outer empty Catch swallows any failure of this logging or message box, so
                 ' the sub never throws to its caller.
                 MessageBox.Show("Some Thing Nasty Happened " & vbCrLf & " Stack Trace : - " & t.ToString)
