@@ -15,7 +15,7 @@ Partial Module modMDI
     ''' Reports whether mouse or keyboard messages are waiting in the calling thread's queue, so it
     ''' tells nothing when called from a thread that owns no windows.
     ''' </summary>
-    Public Declare Function GetInputState Lib "user32" () As Long
+    Public Declare Function GetInputState Lib "user32" () As Integer
     ''' <summary>
     ''' SetFocus only moves focus to a window attached to the calling thread's message queue, so it
     ''' works only on the UI thread; it returns the previously focused handle, or IntPtr.Zero on
