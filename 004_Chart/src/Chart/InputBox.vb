@@ -42,60 +42,64 @@ Public Class InputBox
     End Sub
 
     Public Shared Function ShowInputBox(ByVal isNumeric As Boolean, ByVal Title As String, ByVal Description As String) As String
-        Dim frmInput As New InputBox
-        frmInput.IsNumeric = isNumeric
-        ' Numeric entry keeps the designer limit of 8 characters; text entry allows up to 100.
-        If Not isNumeric Then
-            frmInput.textBox1.MaxLength = 100
-        End If
-        frmInput.Text = Title
-        frmInput.lblDescription.Text = Description
-        frmInput.ShowDialog()
-        Return frmInput.textBox1.Text
+        Using frmInput As New InputBox
+            frmInput.IsNumeric = isNumeric
+            ' Numeric entry keeps the designer limit of 8 characters; text entry allows up to 100.
+            If Not isNumeric Then
+                frmInput.textBox1.MaxLength = 100
+            End If
+            frmInput.Text = Title
+            frmInput.lblDescription.Text = Description
+            frmInput.ShowDialog()
+            Return frmInput.textBox1.Text
+        End Using
     End Function
 
     Public Shared Function ShowInputBox(ByVal isNumeric As Boolean, ByVal Description As String) As String
-        Dim frmInput As New InputBox
-        frmInput.IsNumeric = isNumeric
-        If Not isNumeric Then
-            frmInput.textBox1.MaxLength = 100
-        End If
-        frmInput.lblDescription.Text = Description
-        frmInput.ShowDialog()
-        Return frmInput.textBox1.Text
+        Using frmInput As New InputBox
+            frmInput.IsNumeric = isNumeric
+            If Not isNumeric Then
+                frmInput.textBox1.MaxLength = 100
+            End If
+            frmInput.lblDescription.Text = Description
+            frmInput.ShowDialog()
+            Return frmInput.textBox1.Text
+        End Using
     End Function
 
     Public Shared Function ShowInputBox(ByVal isNumeric As Boolean, ByVal Title As String, ByVal Description As String, ByVal [Default] As String) As String
-        Dim frmInput As New InputBox
-        frmInput.IsNumeric = isNumeric
-        If Not isNumeric Then
-            frmInput.textBox1.MaxLength = 100
-        End If
-        frmInput.Text = Title
-        frmInput.textBox1.Text = [Default]
-        frmInput.lblDescription.Text = Description
-        frmInput.ShowDialog()
-        Return frmInput.textBox1.Text
+        Using frmInput As New InputBox
+            frmInput.IsNumeric = isNumeric
+            If Not isNumeric Then
+                frmInput.textBox1.MaxLength = 100
+            End If
+            frmInput.Text = Title
+            frmInput.textBox1.Text = [Default]
+            frmInput.lblDescription.Text = Description
+            frmInput.ShowDialog()
+            Return frmInput.textBox1.Text
+        End Using
     End Function
 
 
     Public Shared Function ShowMissingDates(ByVal pstrDates As String) As Boolean
-        Dim frmInput As New InputBox
-        frmInput.cmdDownload.Visible = True
-        frmInput.listDates.Visible = True
-        ' OK acts as Cancel here and returns False; Download returns True.
-        frmInput.cmdOK.Text = "&Cancel"
-        frmInput.textBox1.Visible = False
-        frmInput.Text = "Data Missing For Dates"
-        frmInput.lblDescription.Visible = False
-        ' "~" marks are removed and entries are split on "|". The text before the first "|" is
-        ' never listed, so "x|a|b" lists only "a" and "b".
-        pstrDates = pstrDates.Replace("~", "").Trim()
-        For inti As Int16 = 1 To pstrDates.Split("|"c).Length - 1
-            frmInput.listDates.Items.Add("  -  " & pstrDates.Split("|"c)(inti))
-        Next
-        frmInput.ShowDialog()
-        Return InputBox.retVal
+        Using frmInput As New InputBox
+            frmInput.cmdDownload.Visible = True
+            frmInput.listDates.Visible = True
+            ' OK acts as Cancel here and returns False; Download returns True.
+            frmInput.cmdOK.Text = "&Cancel"
+            frmInput.textBox1.Visible = False
+            frmInput.Text = "Data Missing For Dates"
+            frmInput.lblDescription.Visible = False
+            ' "~" marks are removed and entries are split on "|". The text before the first "|" is
+            ' never listed, so "x|a|b" lists only "a" and "b".
+            pstrDates = pstrDates.Replace("~", "").Trim()
+            For inti As Int16 = 1 To pstrDates.Split("|"c).Length - 1
+                frmInput.listDates.Items.Add("  -  " & pstrDates.Split("|"c)(inti))
+            Next
+            frmInput.ShowDialog()
+            Return InputBox.retVal
+        End Using
     End Function
 
     Private Sub cmdDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
