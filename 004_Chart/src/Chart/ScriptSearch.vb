@@ -470,12 +470,16 @@ Public Class ScriptSearch
             For llngCounter As Integer = 0 To mobjBusinessLogic.EMS.ValidExhangeIDs.Length - 1
                 For llngCounter1 As Integer = 0 To mobjBusinessLogic.EMS.MARKETS.Length - 1
                     If mobjBusinessLogic.EMS.ValidMarketIDs(llngCounter, llngCounter1) <> 0 Then
-                        mobjBusinessLogic.ScriptDetails.Initialize(mobjBusinessLogic.EMS.ValidExhangeIDs(llngCounter), CStr(mobjBusinessLogic.EMS.ValidMarketIDs(llngCounter, llngCounter1)))
+                        Try
+                            mobjBusinessLogic.ScriptDetails.Initialize(mobjBusinessLogic.EMS.ValidExhangeIDs(llngCounter), CStr(mobjBusinessLogic.EMS.ValidMarketIDs(llngCounter, llngCounter1)))
+                        Catch ex As Exception
+                            Infrastructure.Logger.WriteLog("Error In InitializeUtilityScripts : " & ex.Message)
+                        End Try
                     End If
                 Next llngCounter1
             Next llngCounter
         Catch ex As Exception
-
+            Infrastructure.Logger.WriteLog("Error In InitializeUtilityScripts : " & ex.Message)
         End Try
     End Sub
 
