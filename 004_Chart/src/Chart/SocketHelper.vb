@@ -56,9 +56,14 @@ Public Class SocketHelper
             tcpClient = New TcpClient()
 
             Dim reader As New AppSettingsReader()
-            ' The ChartPort setting replaces the 2222 default. If the key is missing, GetValue
+            ' The port given through setServerPort is used when set. Otherwise the ChartPort setting
+            ' replaces the 2222 default. If the key is missing, GetValue
             ' throws and the catch leaves the helper unconnected.
-            mstrPort = CType(reader.GetValue("ChartPort", GetType(String)), String)
+            If String.IsNullOrEmpty(mstrServerPort) Then
+                mstrPort = CType(reader.GetValue("ChartPort", GetType(String)), String)
+            Else
+                mstrPort = mstrServerPort
+            End If
 
 
             tcpClient.Connect("127.0.0.1", CInt(mstrPort))
@@ -89,6 +94,7 @@ Public Class SocketHelper
                 tcpStream.Flush()
             End If
         Catch e As Exception
+            Infrastructure.Logger.WriteLog("Failed to send " & e.Message)
         End Try
     End Sub
 
@@ -132,22 +138,27 @@ Public Class SocketHelper
         Dim data As String = ""
  
         While Not mblnStop
-            If Not tcpClient Is Nothing Then
-                If (Not tcpStream Is Nothing AndAlso tcpStream.DataAvailable) Then
-                    ' Receiv the message which is sent by remote machine
+            Try
+                If Not tcpClient Is Nothing Then
+                    If (Not tcpStream Is Nothing AndAlso tcpStream.DataAvailable) Then
+                        ' Receiv the message which is sent by remote machine
 
-                    Dim strLen As Int16 = tcpStream.Read(bytes, 0, bytes.Length)
-                    ' One read can hold part of a message or several messages. Each chunk is
-                    ' raised as it is.
-                    data = System.Text.Encoding.ASCII.GetString(bytes, 0, strLen)
-                    ' Empty and one-character chunks are dropped.
-                    If data.Length > 1 Then
-                        RaiseEvent MessageArrived(data)
+                        Dim strLen As Int16 = tcpStream.Read(bytes, 0, bytes.Length)
+                        ' One read can hold part of a message or several messages. Each chunk is
+                        ' raised as it is.
+                        data = System.Text.Encoding.ASCII.GetString(bytes, 0, strLen)
+                        ' Empty and one-character chunks are dropped.
+                        If data.Length > 1 Then
+                            RaiseEvent MessageArrived(data)
+                        End If
+                        tcpStream.Flush()
                     End If
-                    tcpStream.Flush()
                 End If
-            End If
  
+            Catch ex As Exception
+                Infrastructure.Logger.WriteLog("Receive stopped " & ex.Message)
+                Exit While
+            End Try
             Threading.Thread.Sleep(5)
 
         End While
