@@ -107,6 +107,8 @@ Public Class ZALRORO
 
 
                     Catch ex As Exception
+                        Logger.WriteLog("Error in GetMissingData. " & ex.Message)
+                        CreateTokenDtString(objListData, pFrmDt, pTodt, ZALRORO.ConvertedFileNameBackToOrignal(ZALRORO.ConvertedFileName(strTokenVal)), Nothing)
                     Finally
                         If objOLEReader IsNot Nothing Then
                             objOLEReader.Close()
@@ -171,6 +173,8 @@ Public Class ZALRORO
                     objBarDataList = Nothing
                 End If
             Catch ex As Exception
+                Logger.WriteLog("Error in getHistDataFrmZalroro. " & ex.Message)
+                objBarDataList = Nothing
             Finally
                 If objDReader IsNot Nothing Then
                     objDReader.Close()
@@ -218,7 +222,7 @@ Public Class ZALRORO
         pstrToken = ZALRORO.ConvertedFileName(pstrToken)
         If ZALRORO.DoseFileExists(System.Windows.Forms.Application.StartupPath & HISTORICAL_DATEWISE_FOLDER & "\" & pstrToken) AndAlso ZALRORO.IsFileEmpty(System.Windows.Forms.Application.StartupPath & HISTORICAL_DATEWISE_FOLDER & "\" & pstrToken) = False Then
             Try
-                Dim strSql As String = "SELECT Max(" & 0 & ") FROM " & pstrToken & ".TXT"
+                Dim strSql As String = "SELECT Max(" & HistTblColName.id & ") FROM " & pstrToken & ".TXT"
                 objCon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & System.Windows.Forms.Application.StartupPath & HISTORICAL_DATEWISE_FOLDER & "\" & _
                         ";Extended Properties=""text;HDR=YES;FMT=Delimited""")
                 objCon.Open()
@@ -267,6 +271,7 @@ Public Class ZALRORO
             End If
         Catch ex As Exception
             Logger.WriteLog("Error In IsFileEmpty :" + ex.Message)
+            Return True
         End Try
 
     End Function
@@ -361,6 +366,7 @@ Public Class ZALRORO
                                             Logger.WriteLog("Date Time " & objDReader("IDateTime"))
                                             Logger.WriteLog("When ever the system time is other then dd/MM/yyyy HH:mm:ss or dd-MM-yyyy HH:mm:ss the conversion fails.")
                                             Logger.WriteLog("In such a case please change the system datetime Format.")
+                                            Throw
                                         End Try
                                     End Try
                                     ibar.OpenPrice = objDReader(IntraTblColName.IntraLtp)
@@ -392,6 +398,9 @@ Public Class ZALRORO
                     If objCmd IsNot Nothing Then
                         objCmd.Dispose()
                     End If
+                    If objConnection IsNot Nothing Then
+                        objConnection.Close()
+                    End If
                 End Try
             End If
 
@@ -413,7 +422,7 @@ Public Class ZALRORO
         Dim year As String = DateVal.Trim.Substring(0, 4)
         Dim day As String = DateVal.Trim.Substring(DateVal.IndexOf(":") - 2, 2)
         Dim min As String = DateVal.Trim.Substring(DateVal.IndexOf(":", DateVal.IndexOf(":")) + 1, 2)
-        Dim sec As String = DateVal.Substring(DateVal.Length - 2, 2)
+        Dim sec As String = DateVal.Substring(DateVal.LastIndexOf(":") + 1, 2)
         Dim ReturnDate As New DateTime(year, objDate(1), objDate(0), day, min, sec)
         Return ReturnDate
     End Function
