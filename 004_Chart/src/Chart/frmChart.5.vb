@@ -294,7 +294,7 @@ Namespace Chart
                     ' sets no decimals rather than the default. Out-of-range values such as 7
                     ' become 2.
                     If lstrMsg = "" Then lstrMsg = "0"
-                    lintNewVal = Integer.Parse(lstrMsg)
+                    If Not Integer.TryParse(lstrMsg, lintNewVal) Then lintNewVal = 2
                     If Not (lintNewVal >= 0 AndAlso lintNewVal <= 4) Then lintNewVal = 2
                     StockChartX1.ScalePrecision = lintNewVal
 
@@ -304,7 +304,7 @@ Namespace Chart
                     ' Blank input becomes 0, which is outside 1 to 300, so a blank entry ends up
                     ' as the default 75. Out-of-range values such as 500 become 75 as well.
                     If lstrOption = "" Then lstrOption = "0"
-                    lintStrtSpace = Integer.Parse(lstrOption)
+                    If Not Integer.TryParse(lstrOption, lintStrtSpace) Then lintStrtSpace = 75
                     If Not (lintStrtSpace >= 1 AndAlso lintStrtSpace <= 300) Then lintStrtSpace = 75
                     StockChartX1.RightDrawingSpacePixels = lintStrtSpace
 
@@ -336,7 +336,8 @@ Namespace Chart
                     StockChartX1.DisplayInfoText = Not StockChartX1.DisplayInfoText
 
                 Case UCase$(mntCntxtCrossHrs.Text.Trim())
-                    StockChartX1.CrossHairs = True
+                    pobjMenu.Checked = Not StockChartX1.CrossHairs
+                    StockChartX1.CrossHairs = Not StockChartX1.CrossHairs
 
             End Select
         End Sub
@@ -348,10 +349,10 @@ Namespace Chart
 
             lstrYScale = InputBox.ShowInputBox(True, "Y Axis Zoom", "Please Insert the Upper Bound Price.")
             If lstrYScale = "" Then lstrYScale = "0"
-            dblUpperBound = Double.Parse(lstrYScale)
+            If Not Double.TryParse(lstrYScale, dblUpperBound) Then dblUpperBound = 0
             lstrYScale = InputBox.ShowInputBox(True, "Y Axis Zoom", "Please Insert the Lower Bound Price.")
             If lstrYScale = "" Then lstrYScale = "0"
-            dblLowerBound = Double.Parse(lstrYScale)
+            If Not Double.TryParse(lstrYScale, dblLowerBound) Then dblLowerBound = 0
 
             ' This locks the same object as DrawingMenusHandler, so a scale change and a drawing
             ' action never run on the control at the same time.
@@ -478,6 +479,7 @@ Namespace Chart
                             lobjDlgResult.Multiselect = False
                             lobjDlgResult.ShowDialog()
                             Dim lstrFileName As String = lobjDlgResult.FileName
+                            lobjDlgResult.Dispose()
                             ' Cancelling the file dialog leaves FileName empty, so a bitmap named
                             ' smiley.bmp in the current directory is used instead.
                             If String.IsNullOrWhiteSpace(lstrFileName) Then lstrFileName = System.Environment.CurrentDirectory & "\smiley.bmp"    'loads a image file
@@ -513,6 +515,7 @@ Namespace Chart
                             lColorDialog.ShowDialog()
                             'set the color of the annotation to the selected color 
                             StockChartX1.set_ObjectColor(STOCKCHARTXLib.ObjectType.otStaticTextObject, "My Text", CUInt(System.Drawing.ColorTranslator.ToOle(lColorDialog.Color)))
+                            lColorDialog.Dispose()
                             StockChartX1.Focus()
 
                     End Select
