@@ -32,7 +32,11 @@ Public Class BarDivisionTests
     ''' open, high, low, close, volume rows.
     ''' </summary>
     Private Shared Function Divide(ByVal pintInterval As Integer, ByVal ParamArray pobjBars() As modStartUp.BarData) As List(Of Double())
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")
+        Return DivideUnder("en-GB", pintInterval, pobjBars)
+    End Function
+
+    Private Shared Function DivideUnder(ByVal pstrCulture As String, ByVal pintInterval As Integer, ByVal ParamArray pobjBars() As modStartUp.BarData) As List(Of Double())
+        Thread.CurrentThread.CurrentCulture = New CultureInfo(pstrCulture)
         Using frmMain As New frmChartsExe, frmView As New frmChart
             modStartUp.gstrActiveChartKey = ""
             frmMain.CboIntraData.SelectedIndex = pintInterval
@@ -89,6 +93,15 @@ Public Class BarDivisionTests
         Assert.Equal(2, objRows.Count)
         Assert.Equal(New Double() {100, 101, 99, 100, 1000}, objRows(0))
         Assert.Equal(New Double() {100, 104, 100, 103, 1200}, objRows(1))
+    End Sub
+
+    <Fact>
+    Public Sub TickByTick_KeepsEachBarsDateUnderAMonthFirstCulture()
+        ' On the 25th under en-US, each bar must still get its own date, not share one.
+        Dim objFirst = Bar("09:15", 100, 101, 99, 100, 1000), objSecond = Bar("09:16", 100, 104, 100, 103, 1200)
+        objFirst.jDateVal = objFirst.jDateVal.AddDays(20)
+        objSecond.jDateVal = objSecond.jDateVal.AddDays(20)
+        Assert.Equal(2, DivideUnder("en-US", 6, objFirst, objSecond).Count)
     End Sub
 
 End Class

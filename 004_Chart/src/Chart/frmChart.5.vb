@@ -510,11 +510,11 @@ Namespace Chart
                             StockChartX1.AddUserDefinedText("My Text")
                             'show the color dialog
                             Dim lColorDialog As New ColorDialog()
-                            ' The dialog result is not checked, so Cancel still applies the
-                            ' dialog's current color, which is black by default.
-                            lColorDialog.ShowDialog()
-                            'set the color of the annotation to the selected color 
-                            StockChartX1.set_ObjectColor(STOCKCHARTXLib.ObjectType.otStaticTextObject, "My Text", CUInt(System.Drawing.ColorTranslator.ToOle(lColorDialog.Color)))
+                            ' Cancel keeps the text's own color.
+                            If lColorDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                                'set the color of the annotation to the selected color 
+                                StockChartX1.set_ObjectColor(STOCKCHARTXLib.ObjectType.otStaticTextObject, "My Text", CUInt(System.Drawing.ColorTranslator.ToOle(lColorDialog.Color)))
+                            End If
                             lColorDialog.Dispose()
                             StockChartX1.Focus()
 

@@ -17,19 +17,19 @@ Partial Public Class frmChart
                 Dim lobjColorDialog As New System.Windows.Forms.ColorDialog
                 Select Case UCase(pobjMenu.Text.Trim)
                     Case UCase(Me.mntCntxtForeclr.Text)
-                        lobjColorDialog.ShowDialog()
+                        If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         StockChartX1.ChartForeColor = lobjColorDialog.Color
                     Case UCase(Me.mntBackClr.Text)
-                        lobjColorDialog.ShowDialog()
+                        If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         StockChartX1.ChartBackColor = lobjColorDialog.Color
                     Case UCase(Me.mntCntxtGrodClr.Text)
-                        lobjColorDialog.ShowDialog()
+                        If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         StockChartX1.Gridcolor = lobjColorDialog.Color
                     Case UCase(Me.mntUptckColr.Text)
-                        lobjColorDialog.ShowDialog()
+                        If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         StockChartX1.UpColor = lobjColorDialog.Color
                     Case UCase(Me.mntCntxtDwnTckClr.Text)
-                        lobjColorDialog.ShowDialog()
+                        If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         StockChartX1.DownColor = lobjColorDialog.Color
                     Case UCase(Me.mntCntxtSeriesclr.Text)
                         SetSeriesColor(lobjColorDialog)
@@ -43,23 +43,23 @@ Partial Public Class frmChart
                         ' Bar 0 or a number above RecordCount leaves without opening the colour
                         ' dialog. Exit Sub releases the lock.
                         If bnro = 0 OrElse bnro > StockChartX1.RecordCount Then Exit Sub
-                        lobjColorDialog.ShowDialog()
+                        If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         ' BarColor takes an OLE colour and is applied only to the symbol's close
                         ' series.
                         StockChartX1.BarColor(bnro, StockChartX1.Symbol + ".close") = ColorTranslator.ToOle(lobjColorDialog.Color)
                     Case UCase(Me.mntCntxtGradientTop.Text)
-                        lobjColorDialog.ShowDialog()
+                        If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         StockChartX1.BackGradientTop = lobjColorDialog.Color
                         StockChartX1.Update()
                     Case UCase(Me.mntCntxtGradientBtm.Text)
-                        lobjColorDialog.ShowDialog()
+                        If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                         StockChartX1.BackGradientBottom = lobjColorDialog.Color
                         StockChartX1.Update()
                     Case UCase(Me.mntCntxtGradientValVw.Text)
                         ' Failures here are swallowed, so they never reach the log in the outer
                         ' Catch.
                         Try
-                            lobjColorDialog.ShowDialog()
+                            If lobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                             StockChartX1.ValueViewGradientTop = lobjColorDialog.Color
                             StockChartX1.ValueViewGradientBottom = lobjColorDialog.Color
                             StockChartX1.Update()
@@ -69,15 +69,16 @@ Partial Public Class frmChart
                         Try
                             If mblnIsTechnicalChart Then
                                 StockChartX1.AddIndicatorSeries(STOCKCHARTXLib.Indicator.indSimpleMovingAverage, "My SMA", 0, False)
-                                StockChartX1.IndPropStr("My SMA", 1) = "MSFT.close"
+                                StockChartX1.IndPropStr("My SMA", 1) = mstrSymbolClose
                                 StockChartX1.IndPropInt("My SMA", 2) = 4
                                 StockChartX1.Update()
                                 Dim redColor As UInt32 = Convert.ToUInt32(System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.Red))
                                 Dim whiteColor As UInt32 = Convert.ToUInt32(System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.White))
-                                StockChartX1.SetSeriesUpDownColors("RELIANCEEQN.close", redColor, whiteColor)
+                                StockChartX1.SetSeriesUpDownColors(mstrSymbolClose, redColor, whiteColor)
 
                             End If
                         Catch ex As Exception
+                            Logger.WriteLog("Error in ColorMenusHandler." & ex.Message)
                         End Try
                 End Select
             Catch ex As Exception
@@ -97,7 +98,8 @@ Partial Public Class frmChart
         SyncLock StockChartX1
             Dim lfrmSeriesSelector As New frmSeriesSelector(StockChartX1, -1, "")
             lfrmSeriesSelector.ShowDialog()
-            pobjColorDialog.ShowDialog()
+            If String.IsNullOrWhiteSpace(lfrmSeriesSelector.SelectedSeries) Then Exit Sub
+            If pobjColorDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             StockChartX1.SeriesColor(lfrmSeriesSelector.SelectedSeries) = ColorTranslator.ToOle(pobjColorDialog.Color)
         End SyncLock
     End Sub
@@ -233,6 +235,7 @@ Partial Public Class frmChart
             Application.DoEvents()
             Dim lobjImage As Bitmap = CreateBitmap(StockChartX1)
             lobjImage.Save(lfrmSave.FileName)
+            lobjImage.Dispose()
             lobjImage = Nothing
         End If
 
@@ -342,7 +345,7 @@ Partial Public Class frmChart
                 StockChartX1.AppendValue(mstrSymbolLTP, ldblJDate, lobjBarData.Ltp)
             Next
             ' Only the last bar of the loop is added to the tool-tip data.
-            If Not mobjToolTipData Is Nothing Then mobjToolTipData.Add(lobjBarData)
+            If Not mobjToolTipData Is Nothing AndAlso mobjDividedData.Count > 0 Then mobjToolTipData.Add(lobjBarData)
         Catch ex As Exception
             Logger.WriteLog("Error while updating the Chart on Brodcast inside loop." & ex.Message)
         End Try
@@ -386,9 +389,11 @@ Partial Public Class frmChart
             ' This needs at least one price style to have been enumerated. On an empty list,
             ' setting the index throws and the error is logged.
             Me.cboPriceStyles.SelectedIndex = 0
-            ' AddHandler does not look for an existing subscription. Each call of this method,
-            ' including each RefreshChart, adds one more.
+            ' Any earlier subscription is removed first, so each call of this method, including
+            ' each RefreshChart, leaves exactly one.
+            RemoveHandler frmEmail.SetEmailParams, AddressOf getEmailParams
             AddHandler frmEmail.SetEmailParams, AddressOf getEmailParams
+            RemoveHandler frmCombinationalCharts.onChartTypeSelection, AddressOf SetCombinationalCharts
             AddHandler frmCombinationalCharts.onChartTypeSelection, AddressOf SetCombinationalCharts
         Catch ex As Exception
             Logger.WriteLog("Error in LoadInitialSettings " & ex.Message)
@@ -398,7 +403,7 @@ Partial Public Class frmChart
     Sub LoadTechChartData()
 
         SyncLock StockChartX1
-            ' Errors outside the append loop are swallowed without logging.
+            ' Errors outside the append loop are logged by the outer Catch.
             Try
                 ' Tool-tip data is emptied here and refilled from DividedData only at the end,
                 ' after the chart is built.
@@ -426,7 +431,7 @@ Partial Public Class frmChart
                 StockChartX1.ChartBackColor() = Color.FromArgb(255, 255, 128, 128)
 
                 ' A Key ending in "^0" gets no volume panel. A Key shorter than two characters
-                ' throws, and the outer Catch swallows it.
+                ' throws, and the outer Catch logs it.
                 If Key.Substring(Key.Length - 2, 2) <> "^0" Then
                     lintPanelIndex = StockChartX1.AddChartPanel()
                     StockChartX1.AddSeries(mstrSymbolVolume, STOCKCHARTXLib.SeriesType.stVolumeChart, lintPanelIndex)
@@ -447,9 +452,9 @@ Partial Public Class frmChart
                 Try
                     For lLngData = 0 To lobjChartData.Count - 1
                         Dim lobjBar = lobjChartData(lLngData)
-                        ' The date is rendered with milliseconds and then parsed back by GetJDate
-                        ' under the current culture's rules.
-                        Dim ldecJDate As Decimal = GetJDate(lobjBar.jDateVal.ToString("dd/MM/yyyy " + " " + "HH:mm:ss.fff"))
+                        ' The date is rendered in ISO form with milliseconds, which GetJDate parses
+                        ' back the same under any culture.
+                        Dim ldecJDate As Decimal = GetJDate(lobjBar.jDateVal.ToString("yyyy-MM-dd HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture))
                         StockChartX1.AppendValue(mstrSymbolOpen, CType(ldecJDate, Double), lobjBar.OpenPrice)
                         StockChartX1.AppendValue(mstrSymbolHigh, CType(ldecJDate, Double), lobjBar.HighPrice)
                         StockChartX1.AppendValue(mstrSymbolLow, CType(ldecJDate, Double), lobjBar.LowPrice)
@@ -479,6 +484,8 @@ Partial Public Class frmChart
                 StockChartX1.RealTimeXLabels = True
                 mobjToolTipData.AddRange(DividedData)
             Catch ex As Exception
+                Logger.WriteLog("Error in LoadTechChartData." & ex.Message)
+                Logger.WriteLog("Error in LoadTechChartData." & ex.StackTrace)
             End Try
         End SyncLock
     End Sub
