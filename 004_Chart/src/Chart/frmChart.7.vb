@@ -403,7 +403,7 @@ Partial Public Class frmChart
     Private Sub mniSeriesColor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mniSeriesColor.Click
 
         Dim ColorDlg As Object = New ColorDialog
-        ColorDlg.ShowDialog()
+        If ColorDlg.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim c As System.Drawing.Color
         SyncLock StockChartX1
             ' The colour goes to mstrCurrentlySelectedSeries, not the right-clicked m_name.
