@@ -221,7 +221,7 @@ Namespace Chart
         ''' can be locked at a time, and passing 0 unlocks it. Every lock therefore needs a matching
         ''' unlock, even on an error path, or the window stops repainting.
         ''' </summary>
-        Private Declare Ansi Function LockWindowUpdate Lib "User32" (ByVal hWnd As Long) As Long
+        Private Declare Ansi Function LockWindowUpdate Lib "User32" (ByVal hWnd As IntPtr) As Integer
         ''' <summary>
         ''' Returns nonzero when mouse-button or keyboard messages are waiting in the calling
         ''' thread's queue. It only reports pending input and does not remove or process any
