@@ -49,5 +49,9 @@ Public Class frmSeriesSelector
         Close()
     End Sub
 
+    Private Sub frmSeriesSelector_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        RemoveHandler mobjStockChartX.EnumSeriesEvent, AddressOf StockChartX1_EnumSeriesEvent
+    End Sub
+
 End Class
 End Namespace
