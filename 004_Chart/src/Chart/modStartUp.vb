@@ -200,10 +200,10 @@ Friend Module modStartUp
                 sb.Append(vbNewLine)
                 sb.Append("[" & gobjOpenTokenColl.Item(intPtr) & FileExtention & "]")
             Next
-            gobjOpenTokenColl.Add(pstrToken)
             objStmWriter = New StreamWriter(System.Windows.Forms.Application.StartupPath & "\" & INTRADAY_DATEWISE_FOLDER & "\Schema.ini")
             objStmWriter.WriteLine(GetSchema(sb.ToString))
             objStmWriter.Close()
+            gobjOpenTokenColl.Add(pstrToken)
 
         Catch ex As Exception
             Logger.WriteLog("Error in UpdateSchema " & ex.Message)
@@ -224,14 +224,16 @@ Friend Module modStartUp
             If (File.Exists(System.Windows.Forms.Application.StartupPath & mstrDataFile) = True) Then
 
                 objFileStream = New FileStream(System.Windows.Forms.Application.StartupPath & mstrDataFile, FileMode.Open)
-                objBinaryFormatter = New BinaryFormatter
-                mobjBusinessLogic = CType(objBinaryFormatter.Deserialize(objFileStream), Utilities.BusinessLogic)
-
-                If Not objFileStream Is Nothing Then
-                    objFileStream.Flush()
-                    objFileStream.Close()
-                    objFileStream = Nothing
-                End If
+                Try
+                    objBinaryFormatter = New BinaryFormatter
+                    mobjBusinessLogic = CType(objBinaryFormatter.Deserialize(objFileStream), Utilities.BusinessLogic)
+                Finally
+                    If Not objFileStream Is Nothing Then
+                        objFileStream.Flush()
+                        objFileStream.Close()
+                        objFileStream = Nothing
+                    End If
+                End Try
             End If
 
             If args.Length > 0 Then
