@@ -35,7 +35,7 @@ Public Class AlertWindow
     Public Shared ReadOnly HitTimeProperty As DependencyProperty = DependencyProperty.Register("HitTime", GetType(String), GetType(AlertWindow), New FrameworkPropertyMetadata(DateTime.Now.ToLongTimeString()))
     Public Shared ReadOnly ClickHitProperty As DependencyProperty = DependencyProperty.Register("HitCount", GetType(String), GetType(AlertWindow), New FrameworkPropertyMetadata("0/0"))
     ''' <summary>
-    ''' Open notices, newest at index 0; a window is removed only after its fade-out finishes.
+    ''' Open notices, newest at index 0; a window is removed when its fade-out finishes or it closes.
     ''' </summary>
     Public Shared AlertForms As New List(Of Window)
 #End Region
@@ -227,6 +227,11 @@ Public Class AlertWindow
         RemoveHandler AlertWindow.AllFormClose, AddressOf Window1_AllFormClose
         AlertForms.Remove(Me)
         Me.Close()
+    End Sub
+    Private Sub Alert_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Closed
+        ' Any close path, with or without the fade-out, releases the shared subscription and list entry.
+        RemoveHandler AlertWindow.AllFormClose, AddressOf Window1_AllFormClose
+        AlertForms.Remove(Me)
     End Sub
     Private Sub Alert_GotFocus(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles Me.GotFocus
         ' Focused notices show a fully opaque background; unfocused ones drop to 0.6 in the
