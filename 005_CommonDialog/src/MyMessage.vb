@@ -118,9 +118,9 @@ Public Class MyMessage
                                                       "Programmer did not program for this selection.")
         End Select
         Select Case pobjMyDialogInfo.DefaultButton
-            ' When Cancel is the default, IsCancel is not set, so no button is bound to Escape.
+            ' When Cancel is the default, btnCancel is bound to both Enter and Escape.
             Case CustomDialogResults.Cancel
-                obj.btnCancel.IsDefault = True
+                obj.btnCancel.IsDefault = True : obj.btnCancel.IsCancel = True
             Case CustomDialogResults.No
                 ' For No, OK or Yes as the default, Escape is always bound to btnCancel.
                 obj.btnNo.IsDefault = True : obj.btnCancel.IsCancel = True
