@@ -137,7 +137,6 @@ Public Class frmPortfolio
     Private Sub SetRecord()
         If btnEditRecord.Text = "&Save" Then
             SavePortfolioDetails()
-            FillPortfolios(True)
         ElseIf btnEditRecord.Text = "&Edit" Then
             PreEditPortfolioDetails()
             FillPortfolios(False)
@@ -209,7 +208,7 @@ Public Class frmPortfolio
                 mobjArbitragePortfolioDetails = lobjArbitragePortfolioDetails
                 cboPContract.SelectedIndex = System.Convert.ToInt16(lobjArbitragePortfolio.FutureLeg)
             Catch ex As Exception
-                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
+                Throw
             End Try
         Else
             Throw New Exception("Please Select Row for Edit")
@@ -251,7 +250,7 @@ Public Class frmPortfolio
                     ' selection can move after Edit was pressed, so when the selected row is not
                     ' the edited one the list is searched by ID in column 0 and only the first
                     ' match from the end is removed.
-                    If CDbl(lstPortfolioDetails.SelectedItems(0).Text.Trim) = mobjArbitragePortfolioDetails.mintID Then
+                    If lstPortfolioDetails.SelectedItems.Count > 0 AndAlso CDbl(lstPortfolioDetails.SelectedItems(0).Text.Trim) = mobjArbitragePortfolioDetails.mintID Then
                         lstPortfolioDetails.SelectedItems(0).Remove()
                     Else
                         For I As Integer = lstPortfolioDetails.Items.Count - 1 To 0 Step -1
@@ -263,6 +262,7 @@ Public Class frmPortfolio
                     End If
 
                     lstPortfolioDetails.AddListViewRows(lobjDOR)
+                    FillPortfolios(True)
                 Else
                     ' A new line carries zeros for all IDs, token and row state.
                     lobjArbitragePortfolioDetails = New ArbitragePortfolioDetails(lobjArbitragePortfolio.ID, lintIndexFlag, 0, 0, 0, 0, 0, txtSymbolIndex.Text.Trim, txtSeries.Text.Trim, CDbl(txtWeightage.Text.Trim), 0, cboPContract.SelectedIndex + 1)
@@ -296,14 +296,14 @@ Public Class frmPortfolio
             pnlPortfolio.Visible = False
             txtName.Text = mobjArbitragePortfolioDetails.mintToken
             txtSeries.Text = mobjArbitragePortfolioDetails.mstrSeries
-            txtSymbolIndex.Text = mobjArbitragePortfolioDetails.mstrSysmbolIndex
-            txtWeightage.Text = mobjArbitragePortfolioDetails.mdblWeightage
             ' Any other flag value leaves the option buttons as they were.
             If mobjArbitragePortfolioDetails.mintIndexStockFlag = 2 Then
                 optIndex.Checked = True
             ElseIf mobjArbitragePortfolioDetails.mintIndexStockFlag = 1 Then
                 optSymbol.Checked = True
             End If
+            txtSymbolIndex.Text = mobjArbitragePortfolioDetails.mstrSysmbolIndex
+            txtWeightage.Text = mobjArbitragePortfolioDetails.mdblWeightage
             btnAddRecord.Visible = False
         End If
     End Sub

@@ -92,4 +92,34 @@ Partial Public Class PortfolioTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub EditRecordShowsTheStoredLineAndSavesItBack()
+        Dim lobjForm As New Global.Portfolio.frmPortfolio(Serve(
+            Function(pstrServlet, pstrBody)
+                Select Case pstrServlet
+                    Case "/ListArbitragePortfolio" : Return Table("APID|APName|APFutureLeg", "4|Banks|2")
+                    Case "/ListArbitragePortfolioDetail", "/EditArbitragePortfolioDetail" : Return Table("APDID|APDAPID|APDSymbolIndex", "9|4|BANKNIFTY")
+                    Case "/PreEditArbitragePortfolioDetail" : Return "0||~1|~APDID|APDAPID|APDIndexStockFlag|APDIDExchange|APDIDMarket|APDIDSegment|APDToken|APDSymbolIndex|APDSeries|APDWeightage|APDRowState|APDFutureLeg" &
+                                                                     "~9|4|2|0|0|0|0|BANKNIFTY|EQ|30|0|2"
+                End Select
+                Return "1|Unknown servlet|0"
+            End Function))
+        Try
+            lobjForm.Show()
+            Find(Of ListView)(lobjForm, "lstPortfolioDetails").Items(0).Selected = True
+            Dim lobjEdit As Button = Find(Of Button)(lobjForm, "btnEditRecord")
+            lobjEdit.PerformClick()
+
+            ' Checking Index for the loaded line must not replace its symbol with the "Nifty" prefill.
+            Assert.Equal("BANKNIFTY", Find(Of TextBox)(lobjForm, "txtSymbolIndex").Text)
+            lobjEdit.PerformClick()
+            Assert.StartsWith("/EditArbitragePortfolioDetail?APDID=9&APDAPID=4&APDIndexStockFlag=2&", mobjPosted.Last)
+            Assert.Contains("&APDSymbolIndex=BANKNIFTY&APDSeries=EQ&APDWeightage=30&", mobjPosted.Last)
+            Assert.Equal("&Edit", lobjEdit.Text)
+        Finally
+            lobjForm.Close()
+            mobjListener.Close()
+        End Try
+    End Sub
+
 End Class
