@@ -110,7 +110,7 @@ Partial Public Class frmPortfolioMapping
             ' A record-5/field-11 value of 2 is refused for the second portfolio. By this point
             ' its list is already filled, and the panels stay hidden because the throw skips the
             ' rest.
-            If rdo.getField(5, 11) = 2 Then IsNiftyContains = True : txtQuantity.Text = rdo.getField(5, 2) : Throw New Exception("You can not select 2Ed Portfolio as Nifty.")
+            If rdo.getField(5, 11) = 2 Then IsNiftyContains = True : txtQuantity.Text = rdo.getField(5, 2) : mTEMKeyHash.Clear() : Throw New Exception("You can not select 2Ed Portfolio as Nifty.")
 
             ' If either list has exactly one row, the screen uses quantity mode: quantity is
             ' editable and amount is read-only. Otherwise it uses amount mode. btnCalculate_Click
@@ -180,9 +180,9 @@ Partial Public Class frmPortfolioMapping
                         x.SubItems(PortfolioItems.ActualLots).Text = 0
                     Next
                     ' A positive cash price in the label is passed on; otherwise -1 is passed. The
-                    ' label is filled only by a quantity-mode calculation. While it is empty, CInt
-                    ' throws and the message box reports it.
-                    If CInt(lblCashPriceVal.Text) > 0 Then
+                    ' label is filled only by a quantity-mode calculation. While it is empty, -1
+                    ' is passed.
+                    If Val(lblCashPriceVal.Text) > 0 Then
                         txtTotal2.Text = CalculatePortfolio(lstPortfolio2, CDbl(lblCashPriceVal.Text)).ToString
                     Else
                         txtTotal2.Text = CalculatePortfolio(lstPortfolio2, -1).ToString
@@ -320,7 +320,7 @@ Partial Public Class frmPortfolioMapping
                 If txtAmount.Text.Trim <> "" Then
                     ' Uses the same cash-price rule as the portfolio 2 weightage change: the label
                     ' value when positive, otherwise -1.
-                    If CInt(lblCashPriceVal.Text) > 0 Then
+                    If Val(lblCashPriceVal.Text) > 0 Then
                         txtTotal2.Text = CalculatePortfolio(lstPortfolio2, CDbl(lblCashPriceVal.Text)).ToString
                     Else
                         txtTotal2.Text = CalculatePortfolio(lstPortfolio2, -1).ToString
