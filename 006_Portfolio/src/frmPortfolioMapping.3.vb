@@ -431,12 +431,12 @@ Partial Public Class frmPortfolioMapping
         Dim lstrContraTrans As String
         Try
             Me.Cursor = Cursors.WaitCursor
-            ' On buy, both lists get price code 0 whatever was chosen. On sell, only lstPortfolio2
-            ' gets pEnumPrice. List 1 takes side "1" on buy and "2" on sell, and list 2 takes the
+            ' On buy and on sell, lstPortfolio1 gets price code 0 and lstPortfolio2 gets
+            ' pEnumPrice. List 1 takes side "1" on buy and "2" on sell, and list 2 takes the
             ' reverse.
             If pblnIsBuy = True Then
                 lstrDisplayData1 = getListviewValues(lstPortfolio1, "1", 0, txtClientCode.Text)
-                lstrDisplayData2 = getListviewValues(lstPortfolio2, "2", 0, txtClientCode.Text)
+                lstrDisplayData2 = getListviewValues(lstPortfolio2, "2", pEnumPrice, txtClientCode.Text)
                 lstrTransationType = "BuyOrders"
                 lstrContraTrans = "SellOrders"
             Else
