@@ -187,8 +187,11 @@ Partial Public Class frmPortfolioMapping
                     ' This constructor overwrites any existing file of the same name rather than
                     ' appending.
                     mfileorders = New StreamWriter(mstrFileName)
-                    mfileorders.WriteLine(pstrAllValues & "Error -" & lobjResponseHelper.getField(1, ErrorTemplateFields.ErrorMessage))
-                    mfileorders.Close()
+                    Try
+                        mfileorders.WriteLine(pstrAllValues & "Error -" & lobjResponseHelper.getField(1, ErrorTemplateFields.ErrorMessage))
+                    Finally
+                        mfileorders.Close()
+                    End Try
                     mfileorders = Nothing
                 End If
             End If
