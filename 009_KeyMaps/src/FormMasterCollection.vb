@@ -20,6 +20,16 @@ Public Class FormMasterCollection
 
     End Sub
 
+    Public Sub Remove(ByVal pstrFormName As String)
+
+        If MyBase.Contains(pstrFormName) Then
+
+            MyBase.Remove(pstrFormName)
+
+        End If
+
+    End Sub
+
     Public Sub Remove(ByVal pstrFormName As Integer)
 
         If MyBase.Contains(pstrFormName) Then
