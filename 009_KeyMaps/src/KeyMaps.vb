@@ -132,11 +132,13 @@ Public Class FormColumnMapCollection
 
     Public ReadOnly Property GetValues(ByVal pintFormID As Integer) As FormColumnMap
         Get
-            If Me.List.Contains(pintFormID) Then
-                Return Me.List.Item(pintFormID)
-            Else
-                Return Nothing
-            End If
+            Dim objFormcolumnMap As FormColumnMap
+            For Each objFormcolumnMap In Me.List
+                If objFormcolumnMap.FormId = pintFormID Then
+                    Return objFormcolumnMap
+                End If
+            Next
+            Return Nothing
         End Get
     End Property
 End Class
@@ -216,8 +218,9 @@ Public Class ActionMasterCollection
     End Sub
 
     Public Sub Remove(ByVal pintKey As Integer)
-        If Me.List.Contains(pintKey) Then
-            Me.List.Remove(pintKey)
+        Dim objActionMaster As ActionMaster = Me.ActionMaster(pintKey)
+        If objActionMaster IsNot Nothing Then
+            Me.List.Remove(objActionMaster)
         End If
     End Sub
 
@@ -410,9 +413,9 @@ Public Class FormKeyMapping
                 Dim strSQL As String
 
                 objCommand = pobjConnection.CreateCommand()
-                strSQL = "Select * from FormKeyMappings where MenuId =" & CStr(pintMenuID)
+                strSQL = "Select F.*,A.Name from FormKeyMappings F ,ActionMaster A where F.ActionCode = A.ActionID and F.MenuId =" & CStr(pintMenuID)
                 If Not pblnShowAll Then
-                    strSQL &= " and Upper(Show) = Upper(" & CStr(pblnShowAll) & ")"
+                    strSQL &= " and Upper(F.Show) = 'TRUE'"
                 End If
 
                 objCommand.CommandText = strSQL
