@@ -146,6 +146,9 @@ Public Class frmFormMaster
         objFormKeyMapping = CType(lstFormKeyMapping.SelectedItem, FormKeyMapping)
         If objFormKeyMapping Is Nothing Then
             Exit Sub
+        ElseIf Not objFormKeyMapping.IsModifiable Then
+            MyMessage.Show("This Key Cannot Be Modified", "", Me.MyText, CommonDialog.CustomDialogIcons.Exclamation)
+            Exit Sub
         End If
         ' Removing stores an empty key code and key data 0, then saves at once.
         objFormKeyMapping.KeyCode = ""
