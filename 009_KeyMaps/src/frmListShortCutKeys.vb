@@ -147,6 +147,8 @@ Public Class frmListShortCutKeys
                 objCommand = Nothing
                 If objDataReader IsNot Nothing Then objDataReader.Close()
                 objDataReader = Nothing
+                mobjConnection.Close()
+                mobjConnection = Nothing
             End Try
 
 
@@ -309,7 +311,7 @@ Public Class frmListShortCutKeys
                                                 lstitems(intindex2).BackColor = Color.Orange
                                             End If
                                         End If
-                                    Else
+                                    ElseIf lstitems(intindex2).Tag = strAction Then
                                         lstitems(intindex2).SubItems.Add(lstitems(intindex2).SubItems(2).Text)
                                     End If
                                 Next
@@ -386,7 +388,7 @@ Public Class frmListShortCutKeys
                                         lstitems(intindex2).BackColor = Color.Orange
                                     End If
                                 End If
-                            Else
+                            ElseIf lstitems(intindex2).Tag = strAction Then
                                 lstitems(intindex2).SubItems.Add(lstitems(intindex2).SubItems(2).Text)
                             End If
                         Next
