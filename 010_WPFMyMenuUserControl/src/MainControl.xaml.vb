@@ -171,7 +171,7 @@ Partial Public Class UserControl1
         Select Case intResolution
             Case "1024"
                 If File.Exists(pstrPath + "\" + struser + "\QuickMenus" + intResolution.ToString + ".txt") Then
-                    File.Delete(pstrPath + "\" + struser + "QuickMenus" + intResolution.ToString + ".txt")
+                    File.Delete(pstrPath + "\" + struser + "\QuickMenus" + intResolution.ToString + ".txt")
                 End If
                 ' The path constructor creates or overwrites the file, and the folder
                 ' pstrPath\struser must already exist.
@@ -180,7 +180,7 @@ Partial Public Class UserControl1
                 sw1.Close()
             Case Else
                 If File.Exists(pstrPath + "\" + struser + "\QuickMenus.txt") Then
-                    File.Delete(pstrPath + "\" + struser + "QuickMenus.txt")
+                    File.Delete(pstrPath + "\" + struser + "\QuickMenus.txt")
                 End If
                 Dim sw1 As StreamWriter = New StreamWriter(pstrPath + "\" + struser + "\QuickMenus.txt")
                 sw1.WriteLine(strQuickMenus)
