@@ -530,7 +530,6 @@ Partial Public Class UserControl1
                     End If
                 Next
 
-                Exit For
             End If
 
         Next
@@ -566,7 +565,6 @@ Partial Public Class UserControl1
                     End If
                 Next
 
-                Exit For
             End If
 
         Next
@@ -602,7 +600,6 @@ Partial Public Class UserControl1
                     End If
                 Next
 
-                Exit For
             End If
 
         Next
@@ -638,7 +635,6 @@ Partial Public Class UserControl1
                     End If
                 Next
 
-                Exit For
             End If
 
         Next
@@ -674,7 +670,6 @@ Partial Public Class UserControl1
                     End If
                 Next
 
-                Exit For
             End If
 
         Next
@@ -707,7 +702,6 @@ Partial Public Class UserControl1
                         Exit For
                     End If
                 Next
-                Exit For
             End If
         Next
 
