@@ -147,8 +147,7 @@ Partial Public Class UserControl1
                             CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header, ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
                         End If
                     Next
-                    ' mntMarketReport and mntMutualFund are visited only in this branch. The False
-                    ' branch leaves their headers unchanged.
+                    ' mntMarketReport and mntMutualFund are visited in both branches.
                     For lintItem = 0 To mntMarketReport.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketReport.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
@@ -276,6 +275,18 @@ Partial Public Class UserControl1
                     Next
                     For lintItem = 0 To mntMarketAnalytics.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketAnalytics.Items(lintItem)
+                        If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                        End If
+                    Next
+                    For lintItem = 0 To mntMarketReport.Items.Count - 1
+                        Dim lobjMenuItemF As Object = mntMarketReport.Items(lintItem)
+                        If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                        End If
+                    Next
+                    For lintItem = 0 To mntMutualFund.Items.Count - 1
+                        Dim lobjMenuItemF As Object = mntMutualFund.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
                             CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
                         End If
