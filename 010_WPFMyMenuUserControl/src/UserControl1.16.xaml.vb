@@ -184,8 +184,8 @@ Partial Public Class UserControl1
             ' Keyboard.Focus and SetFocusedElement set keyboard and logical focus together, and
             ' BringIntoView scrolls the target into sight. Keys other than M, Q, F, V, S, A, E and
             ' T only focus the ribbon.
-            Keyboard.Focus(MyRibbon)
-            FocusManager.SetFocusedElement(MyRibbon, MyRibbon)
+            Keyboard.Focus(rAppMenu)
+            FocusManager.SetFocusedElement(rAppMenu, rAppMenu)
             rAppMenu.BringIntoView()
         ElseIf e.KeyCode = System.Windows.Forms.Keys.Q Then
             Keyboard.Focus(rgQuickAccess)
