@@ -453,7 +453,8 @@ Partial Public Class UserControl1
         Try
             Dim objappMenuItem As RibbonApplicationMenuItem
             ' If no item was recorded or it is not a RibbonApplicationMenuItem, this or the next
-            ' line throws, and the Catch clears the state without adding anything.
+            ' line throws, and the Catch clears the state and shows the error without adding
+            ' anything.
             objappMenuItem = DirectCast(mobjappMenuItem, RibbonApplicationMenuItem)
             ' The derived name, for example "mntCharts" -> "rmiChartsQuickAccess", is the key used
             ' below to detect duplicates.
@@ -505,6 +506,7 @@ Partial Public Class UserControl1
             mobjappMenuItem = Nothing
         Catch ex As Exception
             mobjappMenuItem = Nothing
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 #End Region

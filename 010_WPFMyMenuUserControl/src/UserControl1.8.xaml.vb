@@ -150,6 +150,7 @@ Partial Public Class UserControl1
             mobjappMenuItem = Nothing
         Catch ex As Exception
             mobjappMenuItem = Nothing
+            System.Windows.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
