@@ -918,6 +918,7 @@ Partial Public Class UserControl1
             ' part of the visible tab when it receives focus.
             rgQuickAccess.Focus()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
