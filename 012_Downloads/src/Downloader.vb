@@ -34,12 +34,13 @@ Public Class Downloader
     Public Function DownloadScripts(ByVal pobjGetDataForStocks As DataForStocks.GetDataForStocks) As Boolean
         Try
             mobjGetDataForStocks = pobjGetDataForStocks
-            Dim objOutlookReminders As New frmDeltaDownload(mobjGetDataForStocks)
-            ' Proxy password precedes proxy user, as in SetDownloadParameters.
-            objOutlookReminders.SetDownloadParameters(mstrFtpMastersFileName, mstrFtpScreensFileName, mstrFtpServer, _
-                mstrFtpPath, mstrFtpUserName, mstrFtpPassword, mstrHttpScriptFileLocation, mstrProxyPassword, mstrProxyUser)
-            objOutlookReminders.ShowDialog()
-            Return objOutlookReminders.mblnIsCancelDwdMastersClicked
+            Using objOutlookReminders As New frmDeltaDownload(mobjGetDataForStocks)
+                ' Proxy password precedes proxy user, as in SetDownloadParameters.
+                objOutlookReminders.SetDownloadParameters(mstrFtpMastersFileName, mstrFtpScreensFileName, mstrFtpServer, _
+                    mstrFtpPath, mstrFtpUserName, mstrFtpPassword, mstrHttpScriptFileLocation, mstrProxyPassword, mstrProxyUser)
+                objOutlookReminders.ShowDialog()
+                Return objOutlookReminders.mblnIsCancelDwdMastersClicked
+            End Using
         Catch ex As Exception
             MyMessage.Show("Error in Download : " & ex.Message, My_Title, My_Title, CustomDialogIcons.Error)
         End Try
