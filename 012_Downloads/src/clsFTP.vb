@@ -220,8 +220,12 @@ Public Class clsFTP
             requestLength.UsePassive = True
             requestLength.UseBinary = True
             requestLength.KeepAlive = True
+            requestLength.EnableSsl = mblnUseSecureFTP
             ' ContentLength is a Long and CInt narrows it to Integer.
-            Dim totalBytes As Integer = CInt(requestLength.GetResponse().ContentLength)
+            Dim totalBytes As Integer
+            Using sizeResponse As WebResponse = requestLength.GetResponse()
+                totalBytes = CInt(sizeResponse.ContentLength)
+            End Using
 
             RaiseEvent EInitialize(RemoteFileName)
 
@@ -236,6 +240,7 @@ Public Class clsFTP
             request.UsePassive = False
             request.UseBinary = True
             request.KeepAlive = False
+            request.EnableSsl = mblnUseSecureFTP
 
             'Ref to the response stream
             Dim response As FtpWebResponse = TryCast(request.GetResponse(), FtpWebResponse)
@@ -310,6 +315,7 @@ Public Class clsFTP
         ' Resets the buffer so a previous download's data is never saved if this one fails
         ' early.
         downloadedData = New Byte() {}
+        Dim response As FtpWebResponse = Nothing
         Try
             If Not FTPAddress.Contains("//") Then
                 FTPAddress = "ftp://" + FTPAddress
@@ -322,7 +328,10 @@ Public Class clsFTP
             requestLength.UsePassive = True
             requestLength.UseBinary = True
             requestLength.KeepAlive = True
-            Dim totalBytes As Integer = CInt(requestLength.GetResponse().ContentLength)
+            Dim totalBytes As Integer
+            Using sizeResponse As WebResponse = requestLength.GetResponse()
+                totalBytes = CInt(sizeResponse.ContentLength)
+            End Using
 
             Dim totalRecieved As Integer = 0
 
@@ -338,7 +347,7 @@ Public Class clsFTP
             request.KeepAlive = False
 
             'Ref to the response stream
-            Dim response As FtpWebResponse = TryCast(request.GetResponse(), FtpWebResponse)
+            response = TryCast(request.GetResponse(), FtpWebResponse)
 
             Dim responseStream As Stream = response.GetResponseStream()
 
@@ -389,6 +398,10 @@ Public Class clsFTP
             SaveDownloadedData(filename)
 
         Catch ex As Exception
+            Try
+                If response IsNot Nothing Then response.Close()
+            Catch
+            End Try
 
             RaiseEvent EShowDownLoadRate(-1, "", "")
             If Not worker Is Nothing Then
@@ -511,6 +524,7 @@ Public Class clsFTP
                     ' Each entry is written under the startup folder by its own name,
                     ' overwriting any existing file. Only the most recent entry stream is kept
                     ' in d for the final close.
+                    If Not d Is Nothing Then d.Close()
                     d = New FileStream(ResolveEntryPath(theEntry.Name), FileMode.Create, FileAccess.Write)
 
                     ' The read loop ends when Read returns 0 at the end of the current entry.
@@ -674,7 +688,7 @@ Public Class clsFTP
             End If
 
         Catch ex As Exception
-            RaiseEvent EShowDownLoadRate(100, "", "")
+            RaiseEvent EShowDownLoadRate(0, "", "")
             If Not worker Is Nothing Then
                 worker.ReportProgress(0)
             Else

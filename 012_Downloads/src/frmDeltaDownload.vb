@@ -455,6 +455,7 @@ Partial Public Class frmDeltaDownload
             pobjFileItem = lzipinstren.GetNextEntry
             While Not pobjFileItem Is Nothing
                 Try
+                    If Not ifileOutStream Is Nothing Then ifileOutStream.Close()
                     ifileOutStream = New IO.FileStream(GetExtractPath(Application.StartupPath, pobjFileItem.Name), FileMode.Create, System.IO.FileAccess.Write)
                     ' Read returns 0 at the end of the current entry. That last pass writes zero
                     ' bytes and ends the loop.
