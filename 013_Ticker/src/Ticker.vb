@@ -143,6 +143,7 @@ Partial Public Class Ticker
     Private mintTextBottom As Integer = Me.Height
 
     Private mobjGraphics As Graphics
+    Private mobjGraphicsLock As New Object
     Private mlngDelay As Long
     Private mlngXDelta As Long
     Private mlngCurrentX As Long
@@ -170,11 +171,11 @@ Partial Public Class Ticker
             mobjMoveThread.Start()
         End If
 
-        ' Start throws on a thread that has stopped or been aborted. The catch then replaces it
-        ' with a new thread.
-        If mobjMoveThread.ThreadState = Threading.ThreadState.Aborted Or _
-           mobjMoveThread.ThreadState = Threading.ThreadState.Stopped Or _
-           mobjMoveThread.ThreadState = Threading.ThreadState.Suspended Then
+        ' Start throws on a thread that has stopped, been aborted or is still being aborted. The
+        ' catch then replaces it with a new thread.
+        If (mobjMoveThread.ThreadState And (Threading.ThreadState.Aborted Or _
+           Threading.ThreadState.AbortRequested Or Threading.ThreadState.Stopped Or _
+           Threading.ThreadState.Suspended)) <> 0 Then
             Try
                 mobjMoveThread.Start()
             Catch el As Exception
@@ -185,9 +186,9 @@ Partial Public Class Ticker
         End If
 
         If bgUpColor IsNot Nothing Then
-
-            mobjGraphics.FillRectangle(bgUpColor, 0, 0, Width, Height)
-
+            SyncLock mobjGraphicsLock
+                mobjGraphics.FillRectangle(bgUpColor, 0, 0, Width, Height)
+            End SyncLock
         End If
     End Sub
 
@@ -233,34 +234,36 @@ Partial Public Class Ticker
                 If mData Then
                     ' LoadNewData returns the Boolean as the string "True" or "False", and this If
                     ' converts it back to a Boolean.
-                    Do Until (-1 * mlngCurrentX) > intStartX And mblnMove
+                    Do Until (-1 * mlngCurrentX) > intStartX Or mlngCurrentX > Width Or mlngXDelta = 0 Or Not mblnMove
                         intStartX = 0
-                        For l = 0 To mclsData.Length - 1
-                            ' Load Size into memory to improve Performance
-                            objSymbolSize = mobjGraphics.MeasureString(mclsData(l).DisplaySymbol, mobjFont)
-                            objLTPSize = mobjGraphics.MeasureString(mclsData(l).DisplayLTP, mobjFont)
-                            objLTQSize = mobjGraphics.MeasureString(mclsData(l).DisplayLTQ, mobjFont)
+                        SyncLock mobjGraphicsLock
+                            For l = 0 To mclsData.Length - 1
+                                ' Load Size into memory to improve Performance
+                                objSymbolSize = mobjGraphics.MeasureString(mclsData(l).DisplaySymbol, mobjFont)
+                                objLTPSize = mobjGraphics.MeasureString(mclsData(l).DisplayLTP, mobjFont)
+                                objLTQSize = mobjGraphics.MeasureString(mclsData(l).DisplayLTQ, mobjFont)
 
-                            ' The extra 17 equals the 9 and 8 pixel gaps added below. Adding
-                            ' mlngXDelta widens each fill by one step so it also covers where the
-                            ' strip was drawn one frame earlier.
-                            mobjGraphics.FillRectangle(GetBGColor(l), mlngCurrentX + intStartX, mintTextTop, objSymbolSize.Width + objLTQSize.Width + objLTPSize.Width + mobjArrowSize.Width + 17 + mlngXDelta, mintTextBottom)
+                                ' The extra 17 equals the 9 and 8 pixel gaps added below. Adding
+                                ' mlngXDelta widens each fill by one step so it also covers where the
+                                ' strip was drawn one frame earlier.
+                                mobjGraphics.FillRectangle(GetBGColor(l), mlngCurrentX + intStartX, mintTextTop, objSymbolSize.Width + objLTQSize.Width + objLTPSize.Width + mobjArrowSize.Width + 17 + mlngXDelta, mintTextBottom)
 
-                            mobjGraphics.DrawString(mclsData(l).DisplaySymbol, TextFont, GetScriptColor(l), mlngCurrentX + intStartX, 0)
-                            intStartX += objSymbolSize.Width
-                            mobjGraphics.DrawString(mclsData(l).DisplayLTP, TextFont, GetLTPColor(l), mlngCurrentX + intStartX, 0)
-                            intStartX += objLTPSize.Width
-                            mobjGraphics.DrawString(mclsData(l).DisplayArrow(), mobjArrowFont, GetFGColor(l), mlngCurrentX + intStartX, 0)
-                            ' The arrow width was measured once, using the up character, so all
-                            ' three arrows take the same width.
-                            intStartX += mobjArrowSize.Width
+                                mobjGraphics.DrawString(mclsData(l).DisplaySymbol, TextFont, GetScriptColor(l), mlngCurrentX + intStartX, 0)
+                                intStartX += objSymbolSize.Width
+                                mobjGraphics.DrawString(mclsData(l).DisplayLTP, TextFont, GetLTPColor(l), mlngCurrentX + intStartX, 0)
+                                intStartX += objLTPSize.Width
+                                mobjGraphics.DrawString(mclsData(l).DisplayArrow(), mobjArrowFont, GetFGColor(l), mlngCurrentX + intStartX, 0)
+                                ' The arrow width was measured once, using the up character, so all
+                                ' three arrows take the same width.
+                                intStartX += mobjArrowSize.Width
 
-                            mobjGraphics.DrawString("(" + mclsData(l).DisplayLTQ + ") ", TextFont, GetCPColor(l), mlngCurrentX + intStartX, 0)
-                            intStartX += objLTQSize.Width + 9
+                                mobjGraphics.DrawString("(" + mclsData(l).DisplayLTQ + ") ", TextFont, GetCPColor(l), mlngCurrentX + intStartX, 0)
+                                intStartX += objLTQSize.Width + 9
 
-                            mobjGraphics.DrawString("| ", TextFont, GetScriptColor(l), mlngCurrentX + intStartX, 0)
-                            intStartX += 8
-                        Next
+                                mobjGraphics.DrawString("| ", TextFont, GetScriptColor(l), mlngCurrentX + intStartX, 0)
+                                intStartX += 8
+                            Next
+                        End SyncLock
                         ' A positive delta moves the strip left. A negative delta set by Slower
                         ' moves it right.
                         mlngCurrentX -= mlngXDelta
@@ -268,12 +271,14 @@ Partial Public Class Ticker
                     Loop
                 End If
                 If mlngXDelta > 0 Then
-                    ' The next pass enters from the right edge. With a delta of zero or below, the
-                    ' position is kept.
+                    ' The next pass enters from the right edge. With a delta below zero it enters
+                    ' from the left edge. With a delta of zero, the position is kept.
                     mlngCurrentX = Width
+                ElseIf mlngXDelta < 0 Then
+                    mlngCurrentX = -intStartX
                 End If
             Catch e As Exception
-
+                System.Diagnostics.Trace.WriteLine(e.ToString())
             End Try
             ' This runs after every pass, including one that threw, so new quotes are seen at most
             ' once per pass plus 3 seconds.
@@ -444,13 +449,16 @@ Partial Public Class Ticker
     End Sub
 
     Private Sub Ticker_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        mobjGraphics = Nothing
-        ' A new Graphics is taken so that drawing covers the control's new size.
-        mobjGraphics = Me.CreateGraphics
+        SyncLock mobjGraphicsLock
+            If mobjGraphics IsNot Nothing Then mobjGraphics.Dispose()
+            mobjGraphics = Nothing
+            ' A new Graphics is taken so that drawing covers the control's new size.
+            mobjGraphics = Me.CreateGraphics
 
-        If bgColor IsNot Nothing Then
-            mobjGraphics.FillRectangle(bgColor, 0, 0, Width, Height)
-        End If
+            If bgColor IsNot Nothing Then
+                mobjGraphics.FillRectangle(bgColor, 0, 0, Width, Height)
+            End If
+        End SyncLock
 
     End Sub
 End Class
