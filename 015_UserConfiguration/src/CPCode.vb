@@ -490,6 +490,7 @@ Public Class CPCode
 
                 Catch ex As Exception
                     MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Information)
+                    Exit Sub
                 End Try
                 Dim br As String
                 br = lstrResults
@@ -528,7 +529,7 @@ Public Class CPCode
                         Dim lstrarray() As String = lstrData.Split("^")
                         lstrData = lstrarray(0) + " - " + lstrarray(1)
                         lstSelCPCode.Items.Add(lstrData)
-                        If Not lstrarray(2) Is Nothing Then
+                        If lstrarray.Length > 2 Then
                             ' Only a third field of exactly "Y" marks the mapped default; empty or
                             ' any other value leaves the entry as a plain mapping.
                             If Not (lstrarray(2) = "" OrElse lstrarray(2) <> "Y") Then
@@ -599,13 +600,13 @@ Public Class CPCode
         Dim lobjCode As Object
         Try
             If lstSelCPCode.SelectedIndex > -1 Then
-                For i = 0 To lstCPCode.Items.Count - 1
-                    lobjCode = lstCPCode.Items.Item(i)
+                For i = lstSelCPCode.Items.Count - 1 To 0 Step -1
+                    lobjCode = lstSelCPCode.Items.Item(i)
                     If lobjCode.ToString <> "INST" Then
                         If lstSelCPCode.SelectedItems.Contains(lobjCode) Then
+                            strRemovedRecord = strRemovedRecord + lobjCode.ToString + "|"
                             lstSelCPCode.Items.Remove(lobjCode.ToString)
 
-                            strRemovedRecord = strRemovedRecord + lstSelCPCode.SelectedItem + "|"
 
                         End If
                     Else
@@ -670,6 +671,13 @@ Public Class CPCode
         ' This is reached when no table entry matches, and also when an exception was logged
         ' above, so a failed id lookup reads as an invalid combination.
         Return "Invalid Combination Of Exchange And Market"
+    End Function
+    Private Function ReplaceFirstHyphen(ByVal pstrEntry As String) As String
+        Dim lintPos As Integer = pstrEntry.IndexOf("-")
+        If lintPos < 0 Then
+            Return pstrEntry
+        End If
+        Return pstrEntry.Substring(0, lintPos) & "^" & pstrEntry.Substring(lintPos + 1)
     End Function
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim i As Integer
@@ -746,10 +754,10 @@ Public Class CPCode
                 For i = 0 To lstSelCPCode.Items.Count - 1
                     count = count + 1
                     If count < lstSelCPCode.Items.Count Then
-                        lstrCpCodes1 = lstrCpCodes1 + lstSelCPCode.Items(i).Replace("-", "^") + "|"
+                        lstrCpCodes1 = lstrCpCodes1 + ReplaceFirstHyphen(lstSelCPCode.Items(i).ToString) + "|"
 
                     Else
-                        lstrCpCodes1 = lstrCpCodes1 + lstSelCPCode.Items(i).Replace("-", "^")
+                        lstrCpCodes1 = lstrCpCodes1 + ReplaceFirstHyphen(lstSelCPCode.Items(i).ToString)
 
                     End If
 

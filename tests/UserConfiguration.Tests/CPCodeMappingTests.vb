@@ -30,6 +30,14 @@ Partial Public Class ScreenRulesTests
 
         Press(lobjMapping, "btnView")
         Assert.Equal({lobjCodes.Items(1), lobjCodes.Items(2)}, lobjMapped.Items.Cast(Of String))
+
+        ' A mapped code that the filter keeps out of the available list is removed as well.
+        Dim lstrKept As String = lobjMapped.Items(0)
+        Part(Of TextBox)(lobjMapping, "txtCpCode").Text = "ZZZ"
+        Press(lobjMapping, "btnView")
+        lobjMapped.SetSelected(1, True)
+        Press(lobjMapping, "btnRemove")
+        Assert.Equal({lstrKept}, lobjMapped.Items.Cast(Of String))
         lobjMapping.ParentForm.Close()
     End Sub
 
