@@ -583,6 +583,7 @@ Public Class DealerCertificate
                     End If
                 Catch objException As Exception
                     CommonDialog.MyMessage.Show(objException.Message, "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Error)
+                    Exit Sub
                 End Try
 
                 ' The reply is pipe-separated. Item 0 is the status flag, item 1 is the message to
@@ -619,6 +620,7 @@ Public Class DealerCertificate
                                     ' the next save builds a fresh one from MakeDataString.
                                     ResetControls(Me.Controls)
                                     mobjRecordHelper = Nothing
+                                    mlngId = 0
                                     If Not (mobjListDealerCertificate Is Nothing) Then
                                     End If
 
@@ -667,6 +669,7 @@ Public Class DealerCertificate
         Catch objException As Exception
             CommonDialog.MyMessage.Show(objException.Message, "", mobjGetControlParent.Text, CommonDialog.CustomDialogIcons.Error)
             mobjRecordHelper = Nothing
+            Exit Sub
         End Try
         mobjRecordHelper = New RecordSplitter.RecordHelper(strMessage)
     End Sub
