@@ -167,6 +167,10 @@ Public Class ListContractMargin
             ' bottom and disables the search fields while editing.
             If mblnShowContractMargin = False Then
                 pnlSearch.Enabled = True
+                ' The fields stay disabled while the list is bound to an account or profile.
+                If btnFind.Enabled Then
+                    ctlSearchControl.EnableControls(True)
+                End If
                 pnlContractMargin.BorderStyle = BorderStyle.None
                 pnlContractMargin.Dock = DockStyle.None
             Else
@@ -321,6 +325,7 @@ Public Class ListContractMargin
             Return True
         Catch ex As Exception
             WriteLog("frmListActivityLog GetDataByCallingServlet Exception " & ex.Message)
+            Me.Cursor = Cursors.Default
             Return False
         End Try
     End Function

@@ -197,10 +197,13 @@ Public Class ListDealerCertificate
         End Get
         Set(ByVal Value As Boolean)
             mblnShowDealerCertificate = Value
-            ' Hiding only undocks the panel and re-enables the find panel. It leaves the search
-            ' fields as they were.
+            ' Hiding undocks the panel and re-enables the find panel, and the search fields
+            ' unless the list is bound to an account or profile.
             If mblnShowDealerCertificate = False Then
                 pnlFind.Enabled = True
+                If btnFind.Enabled Then
+                    ctlSearchControl.EnableControls(True)
+                End If
 
                 pnlDealerCertificate.BorderStyle = BorderStyle.None
                 pnlDealerCertificate.Dock = DockStyle.None
@@ -342,6 +345,7 @@ Public Class ListDealerCertificate
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MyMessage.Show(ex.Message, "", MY_TITLE, CustomDialogIcons.Warning)
         End Try
 

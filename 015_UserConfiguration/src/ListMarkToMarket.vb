@@ -160,10 +160,14 @@ Public Class ListMarkToMarket
         Set(ByVal Value As Boolean)
             mblnShowMarkToMarket = Value
 
-            ' False frees the panel from docking. True docks it at the bottom and disables the
+            ' False frees the panel from docking and re-enables the search fields, unless the list
+            ' is bound to an account or profile. True docks it at the bottom and disables the
             ' search fields while an entry is edited.
             If mblnShowMarkToMarket = False Then
                 pnlSearch.Enabled = True
+                If btnRefresh.Enabled Then
+                    Me.ctlSearch.EnableControls(True)
+                End If
                 Me.pnlMarkToMarket.BorderStyle = BorderStyle.None
                 Me.pnlMarkToMarket.Dock = DockStyle.None
             Else

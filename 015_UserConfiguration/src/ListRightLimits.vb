@@ -200,8 +200,9 @@ Public Class ListRightLimits
     End Property
 
     ''' <summary>
-    ''' False re-enables the search panel and undocks the editor panel. True locks the product combo
-    ''' and search control and docks the editor with a border at the bottom.
+    ''' False re-enables the search panel and the product combo, and the search control unless the
+    ''' list is bound to an account or profile, and undocks the editor panel. True locks the product
+    ''' combo and search control and docks the editor with a border at the bottom.
     ''' </summary>
     Public Property ShowRightsLimits() As Boolean
         Get
@@ -213,6 +214,11 @@ Public Class ListRightLimits
             If mblnShowRightsLimits = False Then
 
                 Me.pnlSearch.Enabled = True
+                Me.cboProduct.Enabled = True
+                ' The search fields stay disabled while the list is bound to an account or profile.
+                If Me.btnFind.Enabled Then
+                    Me.ctlLimitsSearchControl.EnableControls(True)
+                End If
                 Me.pnlRightLimits.BorderStyle = BorderStyle.None
                 Me.pnlRightLimits.Dock = DockStyle.None
             Else

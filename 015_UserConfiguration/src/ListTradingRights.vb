@@ -169,6 +169,13 @@ Public Class ListTradingRights
 
 
                 pnlFind.Enabled = True
+                cboProduct.Enabled = True
+                cboTRLevel.Enabled = True
+                cboTRPermission.Enabled = True
+                ' The search fields stay disabled while the list is bound to an account or profile.
+                If btnFind.Enabled Then
+                    ctlSearchControl.EnableControls(True)
+                End If
                 pnlTradingRights.BorderStyle = BorderStyle.None
                 pnlTradingRights.Dock = DockStyle.None
 
@@ -360,6 +367,7 @@ Public Class ListTradingRights
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Error)
 
         End Try

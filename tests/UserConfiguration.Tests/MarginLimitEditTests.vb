@@ -34,6 +34,21 @@ Partial Public Class ScreenRulesTests
     End Sub
 
     ''' <summary>
+    ''' Add locks the list's search fields while the editor is open; Cancel gives them back.
+    ''' </summary>
+    <Fact>
+    Public Sub ListContractMargin_CancelGivesTheSearchFieldsBack()
+        BrokerStandIn.LogIn("admin1")
+        Dim lobjList As ListContractMargin = Open(New ListContractMargin)
+        Dim lobjSymbol As Control = Part(Of Control)(Part(Of Control)(lobjList, "ctlSearchControl"), "txtSymbol")
+        Press(lobjList, "btnAdd")
+        Assert.False(lobjSymbol.Enabled)
+        Press(lobjList, "btnCancel")
+        Assert.True(lobjSymbol.Enabled)
+        lobjList.ParentForm.Close()
+    End Sub
+
+    ''' <summary>
     ''' A user limit added for CLIENT1 on NSE's futures and edited from the list, on the server
     ''' stand-in: the edit shows the instrument type saved (the save keeps its first three letters);
     ''' the seeded limit of CLIENT1 opens for Edit and saves as well. The list's RLLimit shows each
