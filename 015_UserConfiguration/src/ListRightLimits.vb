@@ -379,7 +379,7 @@ Public Class ListRightLimits
         If CInt(lobjRecordHelper.getField(0, 0)) = 0 Then
             'Disabled the Auto Size Property
             ctlInheritedList.AutoAdjustSize = False
-            For lintCount = ROW_DATA_START To lobjRecordHelper.records.Length
+            For lintCount = ROW_DATA_START To lobjRecordHelper.records.Length - 1
                 ' Blank values in columns 5 to 9 are shown as "ALL", meaning that criterion does
                 ' not restrict the record.
                 If lobjRecordHelper.getField(lintCount, 5) = "" Then lobjRecordHelper.setField(lintCount, 5, "ALL")
@@ -705,7 +705,11 @@ Public Class ListRightLimits
                     End If
             End Select
         Catch ex As Exception
-            MyMessage.Show(lobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.STOP)
+            If lobjRecordHelper Is Nothing Then
+                MyMessage.Show(ex.Message, "", MY_TITLE, CustomDialogIcons.STOP)
+            Else
+                MyMessage.Show(lobjRecordHelper.getField(0, 1), "", MY_TITLE, CustomDialogIcons.STOP)
+            End If
         End Try
     End Sub
 

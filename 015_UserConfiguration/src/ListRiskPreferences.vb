@@ -335,7 +335,7 @@ Public Class ListRiskPreferences
         ' shown to the user.
         If CInt(objRecord.getField(0, 0)) = 0 Then
             Dim ctr As Integer
-            For ctr = Constants.General.ROW_DATA_START To objRecord.records.Length
+            For ctr = Constants.General.ROW_DATA_START To objRecord.records.Length - 1
                 ' Blank values in columns 2 to 4 are displayed as "ALL".
                 If objRecord.getField(ctr, 2) = "" Then
                     objRecord.setField(ctr, 2, "ALL")
