@@ -159,9 +159,8 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                 Dim objDetailsRecord As RecordHelper = New RecordHelper(strTotals)
                                 objDetailsRecord.records(1) = objCurrentTradeBook.getRecord(1)
                                 objDetailsRecord.records(5) = objDetailsRecord.records(2)
-                                ' There is no empty-string fallback here. A blank value throws,
-                                ' which skips SetMessage for the trade list.
-                                mdmlTotalTradeValue = CDec(objDetailsRecord.getFieldByName(5, "Value", 1))
+                                ' An empty field counts as 0.
+                                mdmlTotalTradeValue = CDec(IIf(objDetailsRecord.getFieldByName(5, "Value", 1) <> "", objDetailsRecord.getFieldByName(5, "Value", 1), 0))
                             End If
                             ctlTradeInheritedListview.SetMessage(objCurrentTradeBook)
                             If ctlTradeInheritedListview.GetItemCount >= 0 Then
@@ -206,9 +205,16 @@ Partial Public Class frmOFSBulkOrderModificationBook
                             Dim polArgs(0) As Object
                             polArgs(0) = objCurrentOrdList
                             Dim tempResult As IAsyncResult = Me.BeginInvoke(delSetMessage, polArgs)
-                            While Not tempResult.IsCompleted
-                                Threading.Thread.Sleep(5)
-                            End While
+                            ' The form lock is released while waiting so a posted refresh on
+                            ' the UI thread can take it.
+                            Threading.Monitor.Exit(Me)
+                            Try
+                                While Not tempResult.IsCompleted
+                                    Threading.Thread.Sleep(5)
+                                End While
+                            Finally
+                                Threading.Monitor.Enter(Me)
+                            End Try
                             Me.EndInvoke(tempResult)
                         End If
                     Else
@@ -230,9 +236,16 @@ Partial Public Class frmOFSBulkOrderModificationBook
                         Dim polArgs(0) As Object
                         polArgs(0) = objCurrentOrdList
                         Dim tempResult As IAsyncResult = Me.BeginInvoke(delSetMessage, polArgs)
-                        While Not tempResult.IsCompleted
-                            Threading.Thread.Sleep(5)
-                        End While
+                        ' The form lock is released while waiting so a posted refresh on
+                        ' the UI thread can take it.
+                        Threading.Monitor.Exit(Me)
+                        Try
+                            While Not tempResult.IsCompleted
+                                Threading.Thread.Sleep(5)
+                            End While
+                        Finally
+                            Threading.Monitor.Enter(Me)
+                        End Try
                         Me.EndInvoke(tempResult)
                     End If
                 Catch ex As Exception
@@ -414,6 +427,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
         Dim strOrderQueryStringValues(5) As String
         Dim strReturnString As String
         Dim blnIsCancelAttempt As Boolean
+        Dim blnConfirmed As Boolean = False
 
         strReturnString = Nothing
         litem = Nothing
@@ -432,13 +446,14 @@ Partial Public Class frmOFSBulkOrderModificationBook
             End If
         End If
         ' When called from outside with nothing chosen, the first row is picked and confirmed
-        ' here. Unless gblnDisableConfirmationPopUp is set, the prompt below asks again.
+        ' here, unless gblnDisableConfirmationPopUp is set. The prompt below then does not ask again.
         If pblnIsCalledFromOutSide Then
             If lintCount = 0 AndAlso ctlInheritedList.GetItemCount > 0 Then
                 ctlInheritedList.SetFocusNSelection(0, True)
                 litem = ctlInheritedList.Items(0)
                 lintCount = 1
-                If MessageBox_Show(CType(Me, Form), "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.Yes Then Exit Sub
+                If Not gblnDisableConfirmationPopUp AndAlso MessageBox_Show(CType(Me, Form), "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.Yes Then Exit Sub
+                blnConfirmed = True
             End If
         End If
         If lintCount = 0 Then
@@ -456,7 +471,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
             Exit Sub
         End If
 
-        If Not gblnDisableConfirmationPopUp Then
+        If Not gblnDisableConfirmationPopUp AndAlso Not blnConfirmed Then
             If MessageBox_Show(CType(Me, Form), "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
