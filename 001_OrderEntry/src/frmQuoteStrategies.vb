@@ -138,6 +138,7 @@ Partial Public Class frmQuoteStrategies
                     lobjOrderEntryForm.IsManulaEntry = False
                     lobjOrderEntryForm.Mode = 3
                     lobjOrderEntryForm.StrategyDetails = lobjStrategyDetails
+                    RemoveHandler lobjOrderEntryForm.ForceFullOrderSent, AddressOf OrderSent
                     AddHandler lobjOrderEntryForm.ForceFullOrderSent, AddressOf OrderSent
 
                     Try
@@ -721,7 +722,7 @@ Partial Public Class frmQuoteStrategies
     End Sub
     ''' <summary>
     ''' SyncLock on the shared connection serialises saves. It throws if the connection is Nothing,
-    ''' so the connection must exist first. Errors are swallowed, and failures reach the caller only
+    ''' so the connection must exist first. Failures, thrown ones included, reach the caller only
     ''' through pstrErrorMessage.
     ''' </summary>
     Private Sub SaveStrategyToDatabase(ByRef pobjStrategyDetails As ZALRORO.StrategyDetails, ByRef pstrErrorMessage As String, ByVal plngStrategyId As Long)
@@ -730,7 +731,7 @@ Partial Public Class frmQuoteStrategies
             Try
                 ZALRORO.AutoQuoteOrder.SaveStrategyToDatabase(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, pobjStrategyDetails, pstrErrorMessage, plngStrategyId)
             Catch ex As Exception
-
+                pstrErrorMessage = ex.Message
             End Try
         End SyncLock
 
