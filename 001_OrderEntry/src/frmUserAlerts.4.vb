@@ -259,13 +259,16 @@ Partial Public Class frmUserAlerts
                         Catch ex As Exception
                             Logger.WriteLog("Query " & strCommandText)
                             Logger.WriteLog("Error while inserting UserDetail." & ex.Message)
+                            Throw
                         End Try
                     End If
                 Next
             Catch ex As Exception
                 Logger.WriteLog("Error in AddNewAlert." & ex.Message)
+                Throw
             Finally
                 If Not objSQLiteCommand Is Nothing Then
+                    objSQLiteCommand.Dispose()
                     objSQLiteCommand = Nothing
                 End If
             End Try
@@ -342,6 +345,7 @@ Partial Public Class frmUserAlerts
             sbQuery.Append("1)")
         Catch ex As Exception
             Logger.WriteLog(" Error in GetInsertQuery ")
+            Throw
         End Try
         Return sbQuery.ToString
     End Function
