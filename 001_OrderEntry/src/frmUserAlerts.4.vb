@@ -246,9 +246,12 @@ Partial Public Class frmUserAlerts
     Private Sub AddNewAlert(ByRef plngUAID As Long)
         SyncLock gobjUserAlertConnection
             Dim objSQLiteCommand As Finisar.SQLite.SQLiteCommand = gobjUserAlertConnection.CreateCommand()
+            Dim objTransaction As System.Data.Common.DbTransaction = Nothing
             Try
                 objSQLiteCommand.CommandType = CommandType.Text
                 objSQLiteCommand.CommandText = GetAlertInsertQuery(plngUAID)
+                objTransaction = gobjUserAlertConnection.BeginTransaction()
+                objSQLiteCommand.Transaction = objTransaction
                 objSQLiteCommand.ExecuteNonQuery()
                 For i As Integer = 1 To 14
                     Dim strCommandText As String = GetInsertQueryForSelectedTypes(plngUAID, i)
@@ -263,8 +266,10 @@ Partial Public Class frmUserAlerts
                         End Try
                     End If
                 Next
+                objTransaction.Commit()
             Catch ex As Exception
                 Logger.WriteLog("Error in AddNewAlert." & ex.Message)
+                If Not objTransaction Is Nothing Then objTransaction.Rollback()
                 Throw
             Finally
                 If Not objSQLiteCommand Is Nothing Then

@@ -226,6 +226,7 @@ Partial Public Class frmUserAlerts
     Private Sub EditAlert()
 
         Dim lobjCommand As Finisar.SQLite.SQLiteCommand
+        Dim lobjTransaction As System.Data.Common.DbTransaction = Nothing
         Dim lstrUserDetailInsertQuery As String
         Dim lintPriceType As Integer
         Dim lstr As StringBuilder
@@ -236,6 +237,8 @@ Partial Public Class frmUserAlerts
             lobjCommand = gobjUserAlertConnection.CreateCommand()
             Try
 
+                lobjTransaction = gobjUserAlertConnection.BeginTransaction()
+                lobjCommand.Transaction = lobjTransaction
                 lobjCommand.CommandType = CommandType.Text
                 lobjCommand.CommandText = GetAlertUpdateQuery()
                 lobjCommand.ExecuteNonQuery()
@@ -245,15 +248,14 @@ Partial Public Class frmUserAlerts
                 For lintPriceType = 1 To 14
 
                     ' An exception thrown here, such as CDbl on an empty or non-numeric text box,
-                    ' escapes to the outer Catch and ends the loop, so the remaining price types
-                    ' are left as they were while the header update has already run.
+                    ' escapes to the outer Catch and ends the loop, and the header update and
+                    ' earlier detail changes are rolled back.
                     lstrUserDetailInsertQuery = GetMiddlePartForSelectedTypes(lintPriceType, True)
 
                     If Not String.IsNullOrWhiteSpace(lstrUserDetailInsertQuery) Then
 
-                        ' Each detail statement has its own Try, so one failing price type is
-                        ' logged and the loop moves on to the next. Nothing here undoes the header
-                        ' update or earlier detail rows.
+                        ' A failing detail statement is logged and thrown on, so the edit is
+                        ' rolled back as a whole.
                         Try
 
                             lobjCommand.CommandText = lstrUserDetailInsertQuery
@@ -273,6 +275,7 @@ Partial Public Class frmUserAlerts
                                     Catch ex As Exception
                                         Logger.WriteLog("Query " & lstrUserDetailInsertQuery)
                                         Logger.WriteLog("Error while inserting UserDetail." & ex.Message)
+                                        Throw
                                     End Try
 
                                 End If
@@ -281,6 +284,7 @@ Partial Public Class frmUserAlerts
                         Catch ex As Exception
                             Logger.WriteLog("Query " & lstrUserDetailInsertQuery)
                             Logger.WriteLog("Error while inserting UserDetail." & ex.Message)
+                            Throw
                         End Try
                     Else
                         lstr = New StringBuilder
@@ -301,11 +305,23 @@ Partial Public Class frmUserAlerts
 
                 Next
 
+                lobjTransaction.Commit()
 
             Catch ex As Exception
                 Logger.WriteLog("Error in AddNewAlert." & ex.Message)
+                If Not lobjTransaction Is Nothing Then
+                    Try
+                        lobjTransaction.Rollback()
+                    Catch exRollback As Exception
+                        Logger.WriteLog("Error in AddNewAlert rollback." & exRollback.Message)
+                    End Try
+                End If
+                Throw
             Finally
-                If Not lobjCommand Is Nothing Then lobjCommand = Nothing
+                If Not lobjCommand Is Nothing Then
+                    lobjCommand.Dispose()
+                    lobjCommand = Nothing
+                End If
             End Try
         End SyncLock
 
