@@ -117,8 +117,7 @@ Public Class LocalDbUtility
                     lstrReturn = Double.Parse((Convert.ToDouble(lstrReturn) / lintTemp))
                 End If
             Else
-                ' With no precision, the value is used as given, without the division.
-                lstrReturn = pobjValue
+                ' With no precision, the checked value is kept as it is, without the division.
             End If
 
             'If the Data Type is Double then Formatting the same based on the presion
@@ -137,7 +136,7 @@ Public Class LocalDbUtility
         If (pintDataType = ScreensConstants.DataType.DATA_TYPE_DATE) Or (pintDataType = ScreensConstants.DataType.DATA_TYPE_DATE_TIME) Or (pintDataType = ScreensConstants.DataType.DATA_TYPE_TIME) Or (pintDataType = ScreensConstants.DataType.DATA_TYPE_PURE_DATE) Or (pintDataType = ScreensConstants.DataType.DATA_TYPE_PURE_DATE_TIME) Then
 
             ' DBNull and zero or negative seconds show as blank.
-            If (pobjValue Is DBNull.Value) Or (pobjValue <= 0) Then
+            If (pobjValue Is DBNull.Value) OrElse (pobjValue <= 0) Then
                 lstrReturn = ""
             Else
 
@@ -315,8 +314,8 @@ Public Class LocalDbUtility
             'create a new database connection:
 
             lstrDBNew = "False"
-            ' A connection passed in is reused as it is; only a missing one is built and opened
-            ' here.
+            ' A connection passed in is reused, and opened again if it is closed; only a missing
+            ' one is built here.
             If (pobjConnection Is Nothing) Then
                 pobjConnection = New Finisar.SQLite.SQLiteConnection()
                 If (pblnCreateNewFile) Then
@@ -327,6 +326,8 @@ Public Class LocalDbUtility
                 ' asked for.
                 pobjConnection.ConnectionString = "Data Source=" + Application.StartupPath() + "\" + pstrDataSource + ".db" + ";New=" + lstrDBNew + ";Compress=True;Synchronous=False"
                 pobjConnection.Open()
+            ElseIf (pobjConnection.State = ConnectionState.Closed) Then
+                pobjConnection.Open()
             End If
 
             If (pobjConnection.State = ConnectionState.Open) Then
@@ -334,8 +335,7 @@ Public Class LocalDbUtility
                 ' return value.
                 Return CreateSysInfoTable(pobjConnection)
             Else
-                ' A connection that exists but isn't open is reported as success without being
-                ' opened.
+                ' A connection that is still not open is reported as success.
                 Return True
             End If
 
@@ -408,6 +408,7 @@ Public Class LocalDbUtility
             Return False
         Finally
             If Not lobjCommand Is Nothing Then
+                lobjCommand.Dispose()
                 lobjCommand = Nothing
             End If
         End Try
@@ -614,6 +615,10 @@ Public Class LocalDbUtility
             Logger.WriteLog("Error in ExecuteInsertQuery : " + ex.Message)
             Logger.WriteLog("Error in ExecuteInsertQuery :  Query : " + pstrInsertQuery)
             Return False
+        Finally
+            If (pobjCommand Is Nothing) AndAlso (Not lobjCommand Is Nothing) Then
+                lobjCommand.Dispose()
+            End If
         End Try
     End Function
 
@@ -637,6 +642,10 @@ Public Class LocalDbUtility
             Logger.WriteLog("Error in ExecuteUpdateQuery : " + ex.Message)
             Logger.WriteLog("Error in ExecuteUpdateQuery :  Query : " + pstrUpdateQuery)
             Return False
+        Finally
+            If (pobjCommand Is Nothing) AndAlso (Not lobjCommand Is Nothing) Then
+                lobjCommand.Dispose()
+            End If
         End Try
     End Function
 
