@@ -183,6 +183,21 @@ Partial Public Class frmOFSBulkOrderModificationBook
     End Sub
 
     ''' <summary>
+    ''' Waits for a call posted to the UI thread with the form lock released, so a posted refresh
+    ''' on the UI thread can take it; the lock is taken again before returning.
+    ''' </summary>
+    Private Sub WaitUnlocked(ByVal pobjResult As IAsyncResult)
+        Threading.Monitor.Exit(Me)
+        Try
+            While Not pobjResult.IsCompleted
+                Threading.Thread.Sleep(5)
+            End While
+        Finally
+            Threading.Monitor.Enter(Me)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' gets the response  for the Cancel ALL Asynchronously
     ''' </summary>
     ''' <param name="pstrResult"></param>
@@ -205,16 +220,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                             Dim polArgs(0) As Object
                             polArgs(0) = objCurrentOrdList
                             Dim tempResult As IAsyncResult = Me.BeginInvoke(delSetMessage, polArgs)
-                            ' The form lock is released while waiting so a posted refresh on
-                            ' the UI thread can take it.
-                            Threading.Monitor.Exit(Me)
-                            Try
-                                While Not tempResult.IsCompleted
-                                    Threading.Thread.Sleep(5)
-                                End While
-                            Finally
-                                Threading.Monitor.Enter(Me)
-                            End Try
+                            WaitUnlocked(tempResult)
                             Me.EndInvoke(tempResult)
                         End If
                     Else
@@ -236,16 +242,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                         Dim polArgs(0) As Object
                         polArgs(0) = objCurrentOrdList
                         Dim tempResult As IAsyncResult = Me.BeginInvoke(delSetMessage, polArgs)
-                        ' The form lock is released while waiting so a posted refresh on
-                        ' the UI thread can take it.
-                        Threading.Monitor.Exit(Me)
-                        Try
-                            While Not tempResult.IsCompleted
-                                Threading.Thread.Sleep(5)
-                            End While
-                        Finally
-                            Threading.Monitor.Enter(Me)
-                        End Try
+                        WaitUnlocked(tempResult)
                         Me.EndInvoke(tempResult)
                     End If
                 Catch ex As Exception
