@@ -591,7 +591,7 @@ Public Class ListRiskPreferences
                         End If
                     End If
                 Catch ex As Exception
-                    MyMessage.Show(objRetVal.getField(0, 1), "", GUI.Constants.MY_TITLE, CustomDialogIcons.Information)
+                    MyMessage.Show(If(objRetVal Is Nothing, ex.Message, objRetVal.getField(0, 1)), "", GUI.Constants.MY_TITLE, CustomDialogIcons.Information)
                 End Try
             End If
         End If
