@@ -188,9 +188,9 @@ Public Class ListUserConfiguration : Inherits cmpUserControl
                     If mobjUserConfiguration IsNot Nothing Then
 
                         mobjUserConfiguration.CallingForm = mobjGetControlParent
-                        ' The Id text must fit Int16 (-32768 to 32767), or Convert throws
-                        ' OverflowException.
-                        mobjUserConfiguration.Id = CInt(Convert.ToInt16(ctlInheritedList.SelectedItems(0).Text))
+                        ' The first column of the selected row holds the numeric
+                        ' configuration Id.
+                        mobjUserConfiguration.Id = CInt(ctlInheritedList.SelectedItems(0).Text)
                         mobjUserConfiguration.ListUserConfiguration = Me
                         mobjUserConfiguration.SetUserConfigurationDetails()
 
@@ -272,6 +272,7 @@ Public Class ListUserConfiguration : Inherits cmpUserControl
 
                 ' Field (0,0) of the reply is the status and field (0,1) is the server's message.
                 If Convert.ToInt16(objRecordHelper.getField(0, 0)) = SUCCESS_FLAG Then
+                    objRecordHelper = Nothing
                     FillListView()
 
                 Else
