@@ -142,7 +142,7 @@ Public Class ListUserLicences
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         pnlUserControl.Visible = False
         lstListView.Visible = False
-        btnAdd.Enabled = True
+        btnAdd.Enabled = Not mblnOpenedInUserTab
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
