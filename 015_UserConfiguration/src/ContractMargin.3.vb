@@ -464,8 +464,10 @@ Partial Public Class ContractMargin
 	Private Sub txtUSBackOfficeId_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUSBackOfficeId.TextChanged
 		'Issue 38590: if id filled from search form, then do not clear the rest of controls
 		If Not mblnFillingFromSearch And Not mblnLoading Then
+			mblnFillingFromSearch = True
 			Me.txtUSLOGINID.Text = ""
 			Me.txtCMUSID.Text = ""
+			mblnFillingFromSearch = False
 		End If
 	End Sub
 
@@ -473,8 +475,10 @@ Partial Public Class ContractMargin
 	Private Sub txtUSLOGINID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUSLOGINID.TextChanged
 		'Issue 38590: if id filled from search form, then do not clear the rest of controls
 		If Not mblnFillingFromSearch And Not mblnLoading Then
+			mblnFillingFromSearch = True
 			Me.txtUSBackOfficeId.Text = ""
 			Me.txtCMUSID.Text = ""
+			mblnFillingFromSearch = False
 		End If
 	End Sub
 

@@ -1093,13 +1093,17 @@ Public Class MarkToMarket
         ' Once mblnLoaded is set, typing in one id box clears the other. CheckMode clears
         ' mblnLoaded before it fills both boxes, so they do not wipe each other.
         If mblnFillingFromSearch = False And mblnLoaded = True Then
+            mblnFillingFromSearch = True
             txtLoginID.Text = ""
+            mblnFillingFromSearch = False
         End If
     End Sub
 
     Private Sub txtLoginID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLoginID.TextChanged
         If mblnFillingFromSearch = False And mblnLoaded = True Then
+            mblnFillingFromSearch = True
             txtBackOfficeID.Text = ""
+            mblnFillingFromSearch = False
         End If
     End Sub
 

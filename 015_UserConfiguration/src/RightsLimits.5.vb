@@ -353,6 +353,7 @@ Partial Public Class RightsLimits
         ' The user search form is rebuilt if it was disposed.
         If Me.mobjFrmUserSearch.IsDisposed Then
             Me.mobjFrmUserSearch = New Search.frmUserSearch
+            AddHandler Me.mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
         End If
         Me.mobjFrmUserSearch.MultiSelect = False
         Me.mobjFrmUserSearch.Clear()
@@ -450,15 +451,19 @@ Partial Public Class RightsLimits
     ''' </summary>
     Private Sub txtUSBackOfficeID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUSBackOfficeId.TextChanged
         If Not mblnFillingFromSearch And mblnLoaded Then
+            mblnFillingFromSearch = True
             txtRLUSID.Text = ""
             txtUSLOGINID.Text = ""
+            mblnFillingFromSearch = False
         End If
     End Sub
 
     Private Sub txtUSLOGINID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUSLOGINID.TextChanged
         If Not mblnFillingFromSearch And mblnLoaded Then
+            mblnFillingFromSearch = True
             txtRLUSID.Text = ""
             txtUSBackOfficeId.Text = ""
+            mblnFillingFromSearch = False
         End If
     End Sub
 

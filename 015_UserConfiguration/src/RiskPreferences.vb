@@ -813,16 +813,20 @@ Partial Public Class RiskPreferences : Inherits cmpUserControl
         'This code needs to be present so that if the user changes the User Name, we
         'need to re-check the User Name when we hit the Submit button.
         If Not mblnFillingFromSearch And mblnLoaded Then
+            mblnFillingFromSearch = True
             txtUSLOGINID.Text = ""
             txtURPUSID.Text = ""
+            mblnFillingFromSearch = False
         End If
     End Sub
     Private Sub txtUSLOGINID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUSLOGINID.TextChanged
         'This code needs to be present so that if the user changes the User Name, we
         'need to re-check the User Name when we hit the Submit button.
         If Not mblnFillingFromSearch And mblnLoaded Then
+            mblnFillingFromSearch = True
             txtUSBackOfficeId.Text = ""
             txtURPUSID.Text = ""
+            mblnFillingFromSearch = False
         End If
     End Sub
 
