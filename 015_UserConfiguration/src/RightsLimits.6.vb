@@ -10,7 +10,7 @@ Partial Public Class RightsLimits
 
     ''' <summary>
     ''' Clears only enabled controls unless pValue is True. The recursive calls for group boxes and
-    ''' panels drop pValue, so disabled controls inside them are never cleared. Types are matched by
+    ''' panels pass pValue on, so nested controls follow the same rule. Types are matched by
     ''' their exact full type name, so a derived control type with another name is skipped.
     ''' </summary>
     Private Sub ResetControls(ByRef pobjControls As Control.ControlCollection, Optional ByVal pValue As Boolean = False)
@@ -29,13 +29,13 @@ Partial Public Class RightsLimits
                     CType(lobjctrl, ComboBox).SelectedIndex = -1
                 End If
                 If lobjctrl.GetType().ToString() = Constants.General.TYPE_GROUP_BOX Then
-                    ResetControls(lobjctrl.Controls)
+                    ResetControls(lobjctrl.Controls, pValue)
                 End If
                 If lobjctrl.GetType().ToString() = Constants.General.TYPE_LIST_BOX Then
                     CType(lobjctrl, ListBox).ClearSelected()
                 End If
                 If lobjctrl.GetType().ToString() = Constants.General.TYPE_PANEL Then
-                    ResetControls(lobjctrl.Controls)
+                    ResetControls(lobjctrl.Controls, pValue)
                 End If
             End If
         Next
