@@ -1171,7 +1171,7 @@ Public Class MarkToMarket
         Dim i As Integer = 0
         Try
 
-            If pstrValue Is Nothing OrElse pstrValue.Trim.Length = 0 OrElse pstrValue.Trim = 0 Then
+            If pstrValue Is Nothing OrElse pstrValue.Trim.Length = 0 OrElse pstrValue.Trim = "0" Then
                 pcboProduct.Text = strProductId
                 Exit Sub
             End If

@@ -406,10 +406,8 @@ Partial Public Class RightsLimits
         lstrSearch = InstType(0)
 
         Try
-            ' With Option Strict Off the trimmed text is compared numerically with 0. "0" counts
-            ' as unset, and non-numeric text throws into the Catch, which leaves the fallback in
-            ' place.
-            If pstrValue Is Nothing OrElse pstrValue.Trim.Length = 0 OrElse pstrValue.Trim = 0 Then
+            ' The trimmed text "0" counts as unset.
+            If pstrValue Is Nothing OrElse pstrValue.Trim.Length = 0 OrElse pstrValue.Trim = "0" Then
                 pcboCommInst.Text = lstrSearch
                 Exit Sub
             End If
@@ -439,7 +437,7 @@ Partial Public Class RightsLimits
         lstrSearch = Product(0)
 
         Try
-            If pstrValue Is Nothing OrElse pstrValue.Trim.Length = 0 OrElse pstrValue.Trim = 0 Then
+            If pstrValue Is Nothing OrElse pstrValue.Trim.Length = 0 OrElse pstrValue.Trim = "0" Then
                 pcboProduct.Text = lstrSearch
                 Exit Sub
             End If

@@ -234,6 +234,7 @@ Partial Public Class RiskPreferences : Inherits cmpUserControl
                 End If
             End If
         Next
+        mblnLoaded = True
         ' Exchange must be set before market, and market before product. A selection change on the
         ' exchange combo runs cboRPExchange_SelectedIndexChanged, which resets market and product.
         ' A change on the market combo resets product again. Setting them in another order can
@@ -271,7 +272,7 @@ Partial Public Class RiskPreferences : Inherits cmpUserControl
         Dim strProduct As String = Product(0) ' Default to be set at the END! 
         Try
             ' Nothing, a blank value or a value equal to 0 falls back to Product(0).
-            If (pstrValue Is Nothing) OrElse (pstrValue.Trim().Length = 0) OrElse (pstrValue.Trim() = 0) Then
+            If (pstrValue Is Nothing) OrElse (pstrValue.Trim().Length = 0) OrElse (pstrValue.Trim() = "0") Then
                 'Set Default and exit from the function
                 pcboProduct.Text = strProduct
                 Return
@@ -478,6 +479,7 @@ Partial Public Class RiskPreferences : Inherits cmpUserControl
                 pstrValueStockRow = mobjGetDataFromServer.GetDataFromServer(Constants.RiskPreferences.SERVLET_NAME_PREEDIT_RISKPREFERENCES, pastrValueColumnParameter, pastrValueColumn, False, Nothing)
             Catch exp As Exception
                 MyMessage.Show(exp.Message, "", Me.Text, CustomDialogIcons.Information)
+                Exit Sub
             End Try
             mobjRecordHelper = New RecordSplitter.RecordHelper(pstrValueStockRow)
             FillControlsWithValues()
@@ -490,6 +492,7 @@ Partial Public Class RiskPreferences : Inherits cmpUserControl
                 mblnLoaded = False
                 Me.txtUSLOGINID.Text = mobjListRiskPreferences.LoginId
                 Me.txtUSBackOfficeId.Text = mobjListRiskPreferences.BackofficeId
+                mblnLoaded = True
             End If
             Me.btnFindUser.Enabled = True
         End If
@@ -576,7 +579,9 @@ Partial Public Class RiskPreferences : Inherits cmpUserControl
         pastrMessageArr = pstrReturnValue.Split("|"c)
         If pastrMessageArr(0) <> Constants.General.SUCCESS_FLAG Then
             MyMessage.Show(pastrMessageArr(1).ToString(), "", Me.mobjGetControlParent.Text, CustomDialogIcons.Exclamation)
-            mobjListRiskPreferences.DoRefresh = False
+            If Not mobjListRiskPreferences Is Nothing Then
+                mobjListRiskPreferences.DoRefresh = False
+            End If
         Else
             If mlngId = Constants.General.ADD_MODE Then
                 MyMessage.Show("Successfully Added", "", Me.mobjGetControlParent.Text, CustomDialogIcons.Information)
@@ -738,6 +743,7 @@ Partial Public Class RiskPreferences : Inherits cmpUserControl
 
         If mobjFrmUserSearch.IsDisposed Then
             mobjFrmUserSearch = New frmUserSearch
+            AddHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
         End If
         mobjFrmUserSearch.MultiSelect = False
         mobjFrmUserSearch.Clear()
