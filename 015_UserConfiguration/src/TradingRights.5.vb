@@ -251,7 +251,7 @@ Partial Public Class TradingRights
             mobjGetDataFromServer = GetDataForStocks.GetInstance()
 
             ' Errors from InitializeEMS propagate out of Load. Errors from InitializeTradingRights
-            ' are swallowed, which leaves the profile panel and level combo as they were.
+            ' are shown, and leave the profile panel and level combo as they were.
             InitializeEMS()
             Try
                 InitializeTradingRights()
@@ -269,6 +269,7 @@ Partial Public Class TradingRights
                     Me.cboUserLevel.Enabled = True
                 End If
             Catch ex As Exception
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
                 Exit Sub
             End Try
         End If
