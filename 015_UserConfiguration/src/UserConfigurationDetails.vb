@@ -281,6 +281,7 @@ Public Class UserConfigurationDetails
         ' A disposed form cannot be shown again, so a new instance is created.
         If mobjFrmUserSearch.IsDisposed Then
             mobjFrmUserSearch = New Search.frmUserSearch
+            AddHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
         End If
 
         mobjFrmUserSearch.MultiSelect = False
@@ -577,7 +578,8 @@ Public Class UserConfigurationDetails
         Try
             strResult = mobjGetDataFromServer.GetDataFromServer(SERVLET_NAME_PREEDIT_USERCONFIGURATION, lstrColumns, lstrValue, False, Nothing)
         Catch ex As Exception
-
+            CommonDialog.MyMessage.Show(ex.Message, "", MY_TITLE, CommonDialog.CustomDialogIcons.Error)
+            Return
         End Try
         mobjRecordHelper = New RecordSplitter.RecordHelper(strResult)
 
@@ -642,7 +644,7 @@ Public Class UserConfigurationDetails
             EnableBackOfficeId(False)
         ElseIf Not mstrUserId Is Nothing AndAlso mstrUserId.Trim <> "" Then
             cboUserProfileLevel.Text = LEVEL_USER
-            txtUCUsId.Text = mstrUCId
+            txtUCUsId.Text = mstrUserId
 
             txtUSBackOfficeId.Text = mstrUSBackofficeId
             txtUSLOGINID.Text = mstrUSLoginId

@@ -244,4 +244,25 @@ Public Class ScreenRulesTests
         End Using
         lobjScreen.ParentForm.Close()
     End Sub
+
+    ''' <summary>
+    ''' The user screen opens the configuration of its user, who has none yet: the save sends it
+    ''' under that user's id.
+    ''' </summary>
+    <Fact>
+    Public Sub UserConfigurationDetails_ForAUserSavesUnderThatUsersId()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|No user configuration|0", "0|User configuration saved|0")
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(UtilityConnParameters.GetInstance, Nothing)
+            Dim lobjScreen As UserConfigurationDetails = Open(New UserConfigurationDetails)
+            lobjScreen.Id = ""
+            lobjScreen.UserId = "7"
+            lobjScreen.BackofficeId = "CLIENT1"
+            lobjScreen.GetDataFromServer = DataForStocks.GetDataForStocks.GetInstance
+            lobjScreen.SetUserConfigurationDetails()
+            Press(lobjScreen, "btnSave")
+            Assert.Contains("UCUsId=7&", Uri.UnescapeDataString(lobjRequests(1)))
+            lobjScreen.ParentForm.Close()
+        End Using
+    End Sub
 End Class
