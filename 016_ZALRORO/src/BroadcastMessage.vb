@@ -59,6 +59,7 @@ Public Class BroadcastMessage
                 Return (False)
             End If
         Catch ex As Exception
+            Infrastructure.Logger.WriteLog("Error in CreateTable : " & ex.Message)
             Return False
         End Try
     End Function
@@ -90,7 +91,7 @@ Public Class BroadcastMessage
             strColumnValues(BroadcastMessageFields.BMLastUpdatedBy) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentBroadcastMessage(BroadcastMessageFields.BMLastUpdatedBy))
             strColumnValues(BroadcastMessageFields.BMLastUpdatedByLoginId) = LocalDbUtilitySQL.GetSQLStringValue(CurrentBroadcastMessage(BroadcastMessageFields.BMLastUpdatedByLoginId))
             strColumnValues(BroadcastMessageFields.BMLastUpdatedAt) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentBroadcastMessage(BroadcastMessageFields.BMLastUpdatedAt))
-            strColumnValues(BroadcastMessageFields.BMFIELD1) = LocalDbUtilitySQL.GetSQLDateValue(CurrentBroadcastMessage(BroadcastMessageFields.BMFIELD1))
+            strColumnValues(BroadcastMessageFields.BMFIELD1) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentBroadcastMessage(BroadcastMessageFields.BMFIELD1))
             strColumnValues(BroadcastMessageFields.BMFIELD2) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentBroadcastMessage(BroadcastMessageFields.BMFIELD2))
             strColumnValues(BroadcastMessageFields.BMFIELD3) = LocalDbUtilitySQL.GetSQLStringValue(CurrentBroadcastMessage(BroadcastMessageFields.BMFIELD3))
             strColumnValues(BroadcastMessageFields.BMFIELD4) = LocalDbUtilitySQL.GetSQLStringValue(CurrentBroadcastMessage(BroadcastMessageFields.BMFIELD4))
