@@ -154,6 +154,7 @@ Public Class CurrentMarketByPrice
                 Return strSQLStatement
             End If
         Catch ex As Exception
+            Throw
         End Try
 
         Return strSQLStatement
