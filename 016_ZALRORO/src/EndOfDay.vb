@@ -252,13 +252,14 @@ Public Class EndOfDay
 
         Catch ex As Exception
             mstrErrorMessage &= vbCrLf & "ACTION DONE: " & ex.Message
+            blnActionDone = True
         Finally
             objBuilder = Nothing
         End Try
 
         ' The result is inverted. This returns True when at least one row exists for the action
         ' and date, so True means the step is already done. If the query throws, blnActionDone
-        ' stays False and this returns True, so the caller skips that step.
+        ' is set to True and this returns False, so the caller runs that step.
         Return Not blnActionDone
     End Function
 
@@ -450,6 +451,8 @@ Public Class EndOfDay
                             ' the change.
                             arrstrParamValues(0) = CStr(objSOP.SDId)
                         End If
+                    Else
+                        blnBreak = True
                     End If
                 Catch ex As Exception
                     ' Only exceptions use up a try. A successful fetch resets the count, so the
@@ -528,6 +531,8 @@ Public Class EndOfDay
                             ' stored.
                             arrstrParamValues(0) = CStr(objUD.UDSequenceId)
                         End If
+                    Else
+                        blnBreak = True
                     End If
                 Catch ex As Exception
                     intTries -= 1
@@ -602,6 +607,8 @@ Public Class EndOfDay
                             ' id stored.
                             arrstrParamValues(0) = CStr(objMP.MPSequenceId)
                         End If
+                    Else
+                        blnBreak = True
                     End If
                 Catch ex As Exception
                     intTries -= 1
