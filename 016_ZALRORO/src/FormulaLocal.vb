@@ -244,7 +244,7 @@ Public Class FormulaLocal
 
 #End Region
     Private Shared Function MaxId(ByRef pobjConnection As SQLiteConnection) As Integer
-        Dim lobjSQLiteDataReader As SQLiteDataReader
+        Dim lobjSQLiteDataReader As SQLiteDataReader = Nothing
         Dim lobjSQLiteCmd As SQLiteCommand
         Dim lstrQuery As String
         Try
@@ -264,6 +264,10 @@ Public Class FormulaLocal
             Debug.Write("Error in MaxId " & ex.Message)
             Return 0
         Finally
+            If lobjSQLiteDataReader IsNot Nothing Then
+                lobjSQLiteDataReader.Close()
+            End If
+            lobjSQLiteDataReader = Nothing
             lobjSQLiteCmd = Nothing
         End Try
         Return 0
