@@ -182,13 +182,20 @@ Public Class MarketWatchController
     End Function
 
     ''' <summary>
-    ''' The formulas are appended on every call and are never replaced. mobjMWFields must already
+    ''' Each formula is appended once and is never replaced. mobjMWFields must already
     ''' exist when formulas are selected.
     ''' </summary>
     Private Sub ADDFormulaANDFields()
         If Not mobjMWSelectedFormulas Is Nothing AndAlso mobjMWSelectedFormulas.Count > 0 Then
             For i As Integer = 0 To mobjMWSelectedFormulas.Count - 1
-                mobjMWFields.Add(mobjMWSelectedFormulas.Item(i))
+                Dim blnFound As Boolean = False
+                For Each objExisting As MarketWatchField In mobjMWFields
+                    If objExisting Is mobjMWSelectedFormulas.Item(i) Then
+                        blnFound = True
+                        Exit For
+                    End If
+                Next
+                If Not blnFound Then mobjMWFields.Add(mobjMWSelectedFormulas.Item(i))
             Next
         End If
     End Sub
@@ -258,8 +265,8 @@ Public Class MarketWatchController
                 MarketWatchToken.DeleteTokens(mobjConnection, intMarketWatchId)
                 MarketWatchField.DeleteFields(mobjConnection, intMarketWatchId)
                 MarketWatch.DeleteMarketWatch(mobjConnection, intMarketWatchId)
-                ' This clears the cached state only when the controller holds an id.
-                If mintMarketWatchId > 0 Then 'only if there is a marketwatchid we will clear the object and token, fields collections
+                ' This clears the cached state only when the deleted id is the controller's own.
+                If mintMarketWatchId > 0 AndAlso intMarketWatchId = mintMarketWatchId Then 'only if there is a marketwatchid we will clear the object and token, fields collections
                     mobjMWTokens = Nothing
                     mobjMWTokensRowWise = Nothing
                     mobjMWActualFields = Nothing
@@ -302,12 +309,13 @@ Public Class MarketWatchController
         mobjMWFieldColl = New MarketWatchFieldsCollection
         Try
             For Each objField In mobjMWFields
-                If objField.Selected Then mobjMWFieldColl.Add(objField)
+                If Not objField Is Nothing AndAlso objField.Selected Then mobjMWFieldColl.Add(objField)
             Next
             Return mobjMWFieldColl
         Catch ex As Exception
+            Throw
         End Try
-        ' Reached only on an exception, and the caller then receives Nothing.
+        ' Not reached, because an exception is passed on to the caller.
         Return Nothing
     End Function
 
@@ -400,16 +408,18 @@ Public Class MarketWatchController
         Dim intCount As Integer, lintRow As Integer
         If Not mobjMWTokens Is Nothing AndAlso Not mobjMarketWatch Is Nothing Then
             ' The token count divided by NoOfLegs gives the row count, so NoOfLegs must be above
-            ' zero. The division yields a Double that is rounded to the Integer. For example, 6
+            ' zero. The division yields a Double that is rounded up to the Integer. For example, 6
             ' tokens over 2 legs give 3 rows of 2 slots each.
-            intCount = (mobjMWTokens.Count / mobjMarketWatch.NoOfLegs)
+            intCount = CInt(Math.Ceiling(mobjMWTokens.Count / mobjMarketWatch.NoOfLegs))
             Dim RowData() As MarketWatchToken
 
             Try
-                ' With no full row, the array from the previous fill is left as it was. Otherwise
+                ' With no tokens, the array is reset to one empty row slot. Otherwise
                 ' ReDim without Preserve drops all earlier rows.
                 If intCount > 0 Then
                     ReDim mobjMWTokensRowWise(intCount - 1)
+                Else
+                    ReDim mobjMWTokensRowWise(0)
                 End If
 
                 For lintRow = 0 To intCount - 1
@@ -419,9 +429,12 @@ Public Class MarketWatchController
 
                 For Each objToken As MarketWatchToken In mobjMWTokens
                     ' RowNumber and LegId are used as zero-based indexes, so each must be below
-                    ' the row count and NoOfLegs. The first token outside that range ends the loop
-                    ' in the Catch, and the remaining tokens are not placed.
-                    mobjMWTokensRowWise(objToken.RowNumber)(objToken.LegId) = objToken
+                    ' the row count and NoOfLegs. A token outside that range is skipped, and the
+                    ' remaining tokens are still placed.
+                    Try
+                        mobjMWTokensRowWise(objToken.RowNumber)(objToken.LegId) = objToken
+                    Catch exToken As Exception
+                    End Try
 
                 Next
             Catch ex As Exception
