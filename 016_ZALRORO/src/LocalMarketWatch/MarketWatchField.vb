@@ -298,9 +298,8 @@ Namespace LocalMarketWatch
                     If pblnFixPosition = True Then
                         objField.Position = intPosition
                     End If
-                    ' The result of AddField is not checked, so True means the loop finished, not
-                    ' that every row was inserted.
-                    AddField(pobjConnection, objField)
+                    ' A failed insert stops the loop and the method returns False.
+                    If Not AddField(pobjConnection, objField) Then Return False
                     intPosition = intPosition + CType(1, Short)
                 Next
                 Return True
@@ -387,7 +386,7 @@ Namespace LocalMarketWatch
             Catch ex As Exception
                 Return False
             Finally
-                If Not clsCommand Is Nothing Then clsCommand = Nothing
+                If Not clsCommand Is Nothing Then clsCommand.Dispose()
             End Try
             Return False
         End Function
@@ -418,15 +417,15 @@ Namespace LocalMarketWatch
                         ' Writes every field Id to the log before the field is handled.
                         Logger.WriteLog(CStr(pobjMWField.Id))
                         If pobjMWField.Selected AndAlso pobjMWField.Id > 0 Then
-                            EditField(pobjConnection, pobjMWField)
+                            If Not EditField(pobjConnection, pobjMWField) Then Return False
                         ElseIf pobjMWField.Selected AndAlso pobjMWField.Id <= 0 Then
                             ' Set directly, so AddField inserts the field at this next free
                             ' position.
                             pobjMWField.mintPosition = intPosition
-                            AddField(pobjConnection, pobjMWField)
+                            If Not AddField(pobjConnection, pobjMWField) Then Return False
                             intPosition = intPosition + 1
                         ElseIf pobjMWField.Selected = False AndAlso pobjMWField.Id > 0 Then
-                            DeleteField(pobjConnection, pobjMWField.Id)
+                            If Not DeleteField(pobjConnection, pobjMWField.Id) Then Return False
                         End If
                     Next
                 Catch ex As Exception
