@@ -124,9 +124,9 @@ Public Class MarketWatchFieldsCollection : Inherits CollectionBase
     End Function
 
     Public Function Add(ByVal pobjMarketWatchField As MarketWatchField) As Boolean
-        ' List.Add returns the new item's index, so this is False when the collection was empty
-        ' before the call.
-        Return (List.Add(pobjMarketWatchField) <> 0)
+        ' List.Add returns the new item's index, so this is True whenever the item was added,
+        ' including when the collection was empty before the call.
+        Return (List.Add(pobjMarketWatchField) >= 0)
     End Function
 
     Public Sub Remove(ByVal pobjMarketWatchField As MarketWatchField)
