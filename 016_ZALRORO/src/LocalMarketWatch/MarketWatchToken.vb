@@ -198,12 +198,13 @@ Namespace LocalMarketWatch
                              ByRef pobjTokens As MarketWatchTokensCollection) As Boolean
             If pobjConnection Is Nothing OrElse pobjTokens Is Nothing Then Return False
             Try
-                ' The result of each AddToken is not checked. AddToken catches its own exceptions,
-                ' so True here only means the loop finished.
+                ' AddToken catches its own exceptions, so its result is collected while every
+                ' token is still tried. True here means every AddToken succeeded.
+                Dim blnResult As Boolean = True
                 For Each objToken As MarketWatchToken In pobjTokens
-                    AddToken(pobjConnection, objToken)
+                    If Not AddToken(pobjConnection, objToken) Then blnResult = False
                 Next
-                Return True
+                Return blnResult
             Catch ex As Exception
                 Return False
             Finally
@@ -275,6 +276,7 @@ Namespace LocalMarketWatch
                 Return False
             Finally
                 If objCommand IsNot Nothing Then
+                    objCommand.Dispose()
                     objCommand = Nothing
                 End If
             End Try
@@ -284,22 +286,23 @@ Namespace LocalMarketWatch
 
 #Region " Edit Method "
         ''' <summary>
-        ''' Result of each AddToken or EditToken is not checked. True only means the loop finished.
+        ''' Every token is tried. Returns False if any AddToken or EditToken fails.
         ''' </summary>
         Shared Function EditTokens(ByRef pobjConnection As SQLiteConnection, _
                             ByRef pobjTokens As MarketWatchTokensCollection) As Boolean
             If pobjConnection Is Nothing OrElse pobjTokens Is Nothing Then Return False
             Try
+                Dim blnResult As Boolean = True
                 For Each objToken As MarketWatchToken In pobjTokens
                     ' An Id of zero or below marks a token that was never stored. AddToken then
                     ' assigns it a fresh Id.
                     If objToken.Id <= 0 Then
-                        AddToken(pobjConnection, objToken)
+                        If Not AddToken(pobjConnection, objToken) Then blnResult = False
                     Else
-                        EditToken(pobjConnection, objToken)
+                        If Not EditToken(pobjConnection, objToken) Then blnResult = False
                     End If
                 Next
-                Return True
+                Return blnResult
             Catch ex As Exception
                 Return False
             Finally
@@ -365,6 +368,7 @@ Namespace LocalMarketWatch
                 Return False
             Finally
                 If objCommand IsNot Nothing Then
+                    objCommand.Dispose()
                     objCommand = Nothing
                 End If
             End Try
@@ -392,6 +396,7 @@ Namespace LocalMarketWatch
                 Return False
             Finally
                 If objCommand IsNot Nothing Then
+                    objCommand.Dispose()
                     objCommand = Nothing
                 End If
             End Try
@@ -431,6 +436,7 @@ Namespace LocalMarketWatch
                 Return False
             Finally
                 If objCommand IsNot Nothing Then
+                    objCommand.Dispose()
                     objCommand = Nothing
                 End If
             End Try
@@ -454,6 +460,7 @@ Namespace LocalMarketWatch
                 Return False
             Finally
                 If objCommand IsNot Nothing Then
+                    objCommand.Dispose()
                     objCommand = Nothing
                 End If
             End Try
@@ -480,6 +487,7 @@ Namespace LocalMarketWatch
                 Return False
             Finally
                 If objCommand IsNot Nothing Then
+                    objCommand.Dispose()
                     objCommand = Nothing
                 End If
             End Try
@@ -506,6 +514,7 @@ Namespace LocalMarketWatch
                 Return False
             Finally
                 If objCommand IsNot Nothing Then
+                    objCommand.Dispose()
                     objCommand = Nothing
                 End If
             End Try
@@ -539,6 +548,7 @@ Namespace LocalMarketWatch
                 Return False
             Finally
                 If objCommand IsNot Nothing Then
+                    objCommand.Dispose()
                     objCommand = Nothing
                 End If
             End Try
@@ -578,15 +588,16 @@ Namespace LocalMarketWatch
                     End If
                 Catch ex As Exception
                 Finally
-                    If objCommand IsNot Nothing Then
-                        objCommand = Nothing
-                    End If
                     If objReader IsNot Nothing Then
                         ' Any rows not yet consumed are read through before the reader is closed.
                         Do While objReader.Read()
                         Loop
                         objReader.Close()
                         objReader = Nothing
+                    End If
+                    If objCommand IsNot Nothing Then
+                        objCommand.Dispose()
+                        objCommand = Nothing
                     End If
                 End Try
             End If
