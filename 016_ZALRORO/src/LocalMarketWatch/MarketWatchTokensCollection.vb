@@ -117,7 +117,7 @@ Public Class MarketWatchTokensCollection
 
     Public Function Add(ByVal pobjMarketWatchToken As MarketWatchToken) As Boolean
 
-        Return (List.Add(pobjMarketWatchToken))
+        Return (List.Add(pobjMarketWatchToken) >= 0)
 
     End Function
 
