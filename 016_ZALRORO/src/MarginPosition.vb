@@ -653,7 +653,7 @@ Public Class MarginPosition
                         CurrentMarginPosition(68) = objRecordHelper.getField(0, 44) 'MPFIELD3
                         CurrentMarginPosition(69) = objRecordHelper.getField(0, 45) 'MPFIELD4
                         CurrentMarginPosition(70) = objRecordHelper.getField(0, 46) 'MPROWSTATE
-                        CurrentMarginPosition(71) = objRecordHelper.getField(0, 49) 'Identifier
+                        CurrentMarginPosition(71) = objRecordHelper.getField(0, 47) 'Identifier
                         If Not String.IsNullOrWhiteSpace(objRecordHelper.getField(0, 58)) Then
                             CurrentMarginPosition(72) = objRecordHelper.getField(0, 58) 'Admin usid
                             CurrentMarginPosition(73) = objRecordHelper.getField(0, 59) 'Admin Login
@@ -925,9 +925,8 @@ Public Class MarginPosition
                     objRecordHelper = New RecordHelper(strRecords)
                     tryCount = gintDeltaMaxTries
                     If objRecordHelper.getField(0, 0).Equals("0") Then
-                        SetMarginPosition(pobjConnection, plngUserId, strRecords, plngCount)
-                        PerformDeltaDownload = True
-                        If gintDeltaBatchSize = 0 Or Integer.Parse(objRecordHelper.getField(0, 2)) < gintDeltaBatchSize Or tryCount = 0 Then
+                        PerformDeltaDownload = SetMarginPosition(pobjConnection, plngUserId, strRecords, plngCount)
+                        If Not PerformDeltaDownload OrElse gintDeltaBatchSize = 0 Or Integer.Parse(objRecordHelper.getField(0, 2)) < gintDeltaBatchSize Or tryCount = 0 Then
                             DatadownloadComplete = True
                         Else
                             strParamValue(0) = CurrentMarginPosition(2)
@@ -972,7 +971,7 @@ Public Class MarginPosition
             While objDataReader.Read
                 ReDim strMarginPositionValues(NUMBER_OF_COLUMNS)
                 For intCount = 1 To NUMBER_OF_COLUMNS
-                    strMarginPositionValues(intCount) = GetStringValue(objDataReader.GetString(intCount - 1))
+                    strMarginPositionValues(intCount) = GetStringValue(Convert.ToString(objDataReader.GetValue(intCount - 1)))
                 Next
                 Try
                     arrlstMarginPositions.Add(strMarginPositionValues)
