@@ -218,7 +218,7 @@ Public Class NetPositions
                 " MPBuyTradingLimitAmount - ISNULL(StartOfDayPositions.SDBuyAmount, 0) AS BuyAmount, " & _
                 " MPSellTradingLimitQuantity - ISNULL(StartOfDayPositions.SDSellQuantity, 0) AS SellQuantity, " & _
                 " MPSellTradingLimitAmount - ISNULL(StartOfDayPositions.SDSellAmount, 0) AS SellAmount, " & _
-                " MPBuyTradingLimitQuantity - MPSellTradingLimitQuantity - ISNULL(SDNetQuantity, 0) AS NetQuantity, " & _
+                " MPBuyTradingLimitQuantity - MPSellTradingLimitQuantity + ISNULL(SDNetQuantity, 0) AS NetQuantity, " & _
                 " MPSellTradingLimitAmount - MPBuyTradingLimitAmount + ISNULL(SDNetAmount, 0) AS NetAmount, " & _
                 " MPSellTradingLimitAmount - MPBuyTradingLimitAmount - MPProfitLoss AS MTMAmt, " & _
                 " MPSellTradingLimitQuantity - MPBuyTradingLimitQuantity AS MTMQty, " & _
