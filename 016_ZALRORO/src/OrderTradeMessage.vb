@@ -111,6 +111,7 @@ Public Class OrderTradeMessage
                         Return True
                     End If
                 End If
+                Return False
             End If
             Return True
         Catch ex As Exception
@@ -242,7 +243,7 @@ Public Class OrderTradeMessage
 
     ''' <summary>
     ''' Returns 0 for an empty table, because MAX gives NULL and that arrives as DBNull. It also
-    ''' returns 0 for a Nothing result or any error. The first id is then 1.
+    ''' returns 0 for a Nothing result, and passes any error to the caller. The first id is then 1.
     ''' </summary>
     Private Shared Function GetMaxOTMId(ByRef pobjConnection As SqlClient.SqlConnection) As Long
         Dim objCommand As SqlClient.SqlCommand = Nothing
@@ -266,7 +267,7 @@ Public Class OrderTradeMessage
             End If
 
         Catch ex As Exception
-            Return 0
+            Throw
 
         Finally
             ' Only the command is disposed. The connection belongs to the caller and stays open.
