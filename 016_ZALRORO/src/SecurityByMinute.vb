@@ -92,7 +92,7 @@ Public Class SecurityByMinute
         arrFields(Security_By_Minute.PercentageChangeInPrice) = Constants.SecurityByMinute.f_PercentageChangeInPrice & " int NOT NULL"
         arrFields(Security_By_Minute.NumberOfTradesToday) = Constants.SecurityByMinute.f_NumberOfTradesToday & " int NOT NULL"
         arrFields(Security_By_Minute.CreatedBy) = Constants.SecurityByMinute.f_CreatedBy & " int NOT NULL"
-        arrFields(Security_By_Minute.CreatedAt) = Constants.SecurityByMinute.f_CreatedAt & " bigint NOT NULL"
+        arrFields(Security_By_Minute.CreatedAt) = Constants.SecurityByMinute.f_CreatedAt & " datetime NOT NULL"
         arrFields(Security_By_Minute.LastUpdatedBy) = Constants.SecurityByMinute.f_LastUpdatedBy & " bigint "
         arrFields(Security_By_Minute.LastUpdatedAt) = Constants.SecurityByMinute.f_LastUpdatedAt & " datetime "
         arrFields(Security_By_Minute.FIELD1) = Constants.SecurityByMinute.f_Field1 & " bigint"
