@@ -140,9 +140,9 @@ Public Class ServerMWToLDBMWController
         lstrRequestValue.Add(pintMarketWatchID.ToString)
 
         lstrRequestParam.Add(gobjZALROROUtilityConnParameters.LoginKeyName)
-        lstrRequestParam.Add(gobjZALROROUtilityConnParameters.LoginKeyValue)
+        lstrRequestValue.Add(gobjZALROROUtilityConnParameters.LoginKeyValue)
 
-        lstrRequestValue.Add(gobjZALROROUtilityConnParameters.ThickClientParameter)
+        lstrRequestParam.Add(gobjZALROROUtilityConnParameters.ThickClientParameter)
         lstrRequestValue.Add(gobjZALROROUtilityConnParameters.ThickClientValue)
 
         Try
