@@ -210,9 +210,9 @@ Public Class StartOfDayPositions
             ' Date fields go through the date formatter and text fields through the string
             ' formatter. Each slot's formatter has to agree with its column type in CreateTable.
             lstrData(c.SDCreatedAt) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentStartOfDayPositions(c.SDCreatedAt))
-            lstrData(c.SDCreatedBy) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentStartOfDayPositions(c.SDCreatedBy))
+            lstrData(c.SDCreatedBy) = LocalDbUtilitySQL.GetSQLStringValue(CurrentStartOfDayPositions(c.SDCreatedBy))
             lstrData(c.SDLastUpdatedAt) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentStartOfDayPositions(c.SDLastUpdatedAt))
-            lstrData(c.SDLastUpdatedBy) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentStartOfDayPositions(c.SDLastUpdatedBy))
+            lstrData(c.SDLastUpdatedBy) = LocalDbUtilitySQL.GetSQLStringValue(CurrentStartOfDayPositions(c.SDLastUpdatedBy))
             lstrData(c.SDField1) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentStartOfDayPositions(c.SDField1))
             lstrData(c.SDField2) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentStartOfDayPositions(c.SDField2))
             lstrData(c.SDField3) = LocalDbUtilitySQL.GetSQLStringValue(CurrentStartOfDayPositions(c.SDField3))
