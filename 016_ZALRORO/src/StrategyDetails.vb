@@ -425,9 +425,13 @@ Public Class StrategyDetails
             mstrStrategy_Name = pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.StrategyName).Text
             mstrUser_For_Strategy = pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.BackOfficeId).Text
             mlngUserId = pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.UserId).Text
-            ' The cell text is converted to Boolean for this call, so it must read as "True",
-            ' "False" or a number; any nonzero number counts as True.
-            mintPro_Cli = GetProClientIndicator(pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.ProClient).Text)
+            ' Numeric cell text is taken as the indicator itself. Other text is converted to
+            ' Boolean for this call, so it must read as "True" or "False".
+            If IsNumeric(pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.ProClient).Text) Then
+                mintPro_Cli = CShort(pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.ProClient).Text)
+            Else
+                mintPro_Cli = GetProClientIndicator(pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.ProClient).Text)
+            End If
             mstrExchangeString = pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.ExhangeString).Text
             ' The CInt result is narrowed into a Short field, so an id above 32767 throws
             ' OverflowException.
@@ -450,8 +454,12 @@ Public Class StrategyDetails
             ' The optional columns below are read only when non-blank. A blank cell keeps whatever
             ' value the field already had rather than resetting it to zero.
             If pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.Frequency).Text.Trim.Length > 0 Then
-                ' Text that matches no known frequency name gives 0.
-                mlngFrequency = GetFrequecyId(pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.Frequency).Text)
+                ' Numeric text is taken as the id. Other text that matches no known frequency name gives 0.
+                If IsNumeric(pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.Frequency).Text) Then
+                    mlngFrequency = CShort(pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.Frequency).Text)
+                Else
+                    mlngFrequency = GetFrequecyId(pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.Frequency).Text)
+                End If
             End If
             If pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.NoOfRounds).Text.Trim.Length > 0 Then
                 mlngNo_of_Rounds = pobjctlInheritedListView.CheckedItems.Item(0).SubItems(QuoteStrategyColumns.NoOfRounds).Text
@@ -518,9 +526,8 @@ Public Class StrategyDetails
                 ' one index.
                 objListViewItem = .Items.Insert(0, CStr(mlngStrategy_Id))
 
-                objListViewItem.SubItems.Add(CStr(mlngStrategy_Id))
-                objListViewItem.SubItems.Add(mstrStatus)
                 objListViewItem.SubItems.Add(mstrStrategy_Name)
+                objListViewItem.SubItems.Add(mstrStatus)
                 objListViewItem.SubItems.Add(mstrUser_For_Strategy)
                 ' Numeric fields become subitem text through implicit conversion with the current
                 ' culture.
