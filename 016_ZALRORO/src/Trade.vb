@@ -1575,6 +1575,7 @@ Public Class Trade
                                                                     objRecordHelper.getField(i, 4), _
                                                                     objRecordHelper.getField(i, 5), _
                                                                     "2222")
+                                If strTradeId Is Nothing OrElse strTradeId.Trim().Length = 0 Then
                                 ' The old participant code and back-office id must be copied
                                 ' before the lines below overwrite them with the message values.
                                 ' The rest of the loaded row is kept, including symbol, price and
@@ -1599,6 +1600,9 @@ Public Class Trade
                                     If ExecuteInsertQuery(pobjConnection, strQuery, pobjCommand, False) = False Then
                                         Logger.WriteLog("For TransactionCode 5445, TRId = " & objRecordHelper.getField(i, 2) & "  INSERT Failed ")
                                     End If
+                                End If
+                                Else
+                                    Logger.WriteLog("For TransactionCode 5445, TRId = " & objRecordHelper.getField(i, 2) & "  Not found ")
                                 End If
                             ElseIf objRecordHelper.getField(i, 1) = Constants.StockConstants.TRADE_MODIFICATION_CONFIRMATION Then
                                 ' Same lookup as for the modification request: the newest live
@@ -2048,9 +2052,6 @@ Public Class Trade
             Do While Not blnExit
                 Try
                     strResult = pobjGetDataForStocks.GetDataFromServer(Constants.OrderConstants.URL_DELTA_DOWNLOAD_TRADES, strParams, strValues, False, Nothing)
-                    ' Reset after every successful call, so intMaxCount counts consecutive
-                    ' failures only.
-                    intMaxCount = modGlobal.gintDeltaMaxTries
 
                     objRecordHelper = New RecordHelper(strResult)
 
@@ -2069,6 +2070,13 @@ Public Class Trade
                             ' record SetTrade loaded.
                             blnExit = True
                         Else
+                            ' intMaxCount is restored when the start id moves forward and drops by
+                            ' one when it stays the same, so it counts failures and stalled batches.
+                            If strValues(0) = CurrentTrade(TRADES.TRID) Then
+                                intMaxCount = intMaxCount - 1
+                            Else
+                                intMaxCount = modGlobal.gintDeltaMaxTries
+                            End If
                             'Required in case of repeat query for every batch of records.
                             strValues(0) = CurrentTrade(TRADES.TRID)
                         End If
@@ -2185,9 +2193,10 @@ Public Class Trade
             Return ""
 
         Catch ex As Exception
-
+            Logger.WriteLog("Error in GetTrade : " & ex.Message)
+            Return "1|" & ex.Message & "|"
         Finally
-            If rdr.IsClosed = False Then
+            If rdr IsNot Nothing AndAlso rdr.IsClosed = False Then
                 rdr.Close()
             End If
             rdr = Nothing
@@ -2237,9 +2246,10 @@ Public Class Trade
             Return ""
 
         Catch ex As Exception
-
+            Logger.WriteLog("Error in GetTrade : " & ex.Message)
+            Return "1|" & ex.Message & "|"
         Finally
-            If rdr.IsClosed = False Then
+            If rdr IsNot Nothing AndAlso rdr.IsClosed = False Then
                 rdr.Close()
             End If
             rdr = Nothing
