@@ -39,9 +39,9 @@ Public Class TradeMessageProcessor
     Dim mstrMessage As String
 
     Public Sub SetTradeMessage(ByVal pstrTradeMsgArr() As String)
-        ' Only trade confirmations and stop-loss notifications fill the fields. For any other
+        ' Only trade confirmations, stop-loss notifications and trade modifications fill the fields. For any other
         ' code, the fields from the previous call are kept.
-        If (pstrTradeMsgArr(19) = Constants.StockConstants.TRADE_CONFIRMATION) Or (pstrTradeMsgArr(19) = Constants.StockConstants.ON_STOP_NOTIFICATION) Then
+        If (pstrTradeMsgArr(19) = Constants.StockConstants.TRADE_CONFIRMATION) Or (pstrTradeMsgArr(19) = Constants.StockConstants.ON_STOP_NOTIFICATION) Or (pstrTradeMsgArr(19) = "1111") Then
             mintBuySell = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(24))
             mintExchangeId = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(2))
             mintSegmentId = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(4))
@@ -82,7 +82,7 @@ Public Class TradeMessageProcessor
 
             End If
             mstrOrderNo = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(27))
-            mstrOrderTime = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(35))
+            mstrTradeTime = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(35))
             mstrErrorMsg = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(51))
 
         End If

@@ -69,6 +69,7 @@ Public Class SelfSessionTests
                     Assert.True(lobjReader.Read())
                     Assert.Equal("BROKER", lobjReader(0).ToString)
                     Assert.Contains("TRADE CONFIRMATION  BUY  SCRIP: ALPHA - EQ QTY: 2 AT PRICE : 2500", lobjReader(1).ToString)
+                    Assert.Contains("ORD NO. : 1000000005 PLACED AT 15-DEC-2026 14:07:45 TRADED", lobjReader(1).ToString)
                 End Using
             End Sub, "0|1 trades|1~" & lstrTrade, "0|0 trades|0")
     End Sub
