@@ -265,6 +265,7 @@ Public Class User
                 ' the first line.
                 myConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + mstrFilePath + "\" + ";Extended Properties=""text;HDR=YES;FMT=Delimited""")
 
+                myConnection.Open()
                 objCommand = myConnection.CreateCommand()
                 objCommand.CommandText = "Delete from Users.txt"
 
@@ -398,8 +399,8 @@ Public Class User
                                 mobjSubUser.FirstName = Utilities.LocalDbUtility.GetStringValue(parts(1))
                                 mobjSubUser.LastName = Utilities.LocalDbUtility.GetStringValue(parts(2))
                                 mobjSubUser.OFSCATEGORY = Utilities.LocalDbUtility.GetStringValue(parts(10))
-                                mobjSubUser.OFSCPCODE = Utilities.LocalDbUtility.GetStringValue(parts(4))
-                                mobjSubUser.OFSCUSTODIANCODE = Utilities.LocalDbUtility.GetStringValue(parts(4))
+                                mobjSubUser.OFSCPCODE = Utilities.LocalDbUtility.GetStringValue(parts(11))
+                                mobjSubUser.OFSCUSTODIANCODE = Utilities.LocalDbUtility.GetStringValue(parts(12))
                                 ' ParticipantCode is set only when the line has at least 10 fields
                                 ' (index 9 exists).
                                 If Not (parts.Length - 1 < 9) Then
@@ -526,7 +527,7 @@ Public Class User
                 ' branches. For example, "AB" becomes "AB%". A % or _ typed by the user also acts
                 ' as a wildcard.
                 For lintParameter As Integer = 1 To 4
-                    dadapter.SelectCommand.Parameters.AddWithValue("?", pstrCharactersPressed + "%")
+                    dadapter.SelectCommand.Parameters.AddWithValue("?", pstrCharactersPressed.ToUpper + "%")
                 Next
                 dadapter.Fill(download_data, "Users")
                 For lintCounter As Integer = 0 To download_data.Tables(0).Rows.Count - 1
