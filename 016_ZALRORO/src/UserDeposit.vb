@@ -157,8 +157,8 @@ Public Class UserDeposit
 			pstrFieldValues(d.UDLastUpdatedAt) = GetSQLITEDateValue(CurrentUserDeposit(d.UDLastUpdatedAt))
 			pstrFieldValues(d.UDFIELD1) = GetSQLNumericValue(CurrentUserDeposit(d.UDFIELD1))
 			pstrFieldValues(d.UDFIELD2) = GetSQLITEDateValue(CurrentUserDeposit(d.UDFIELD2))
-			pstrFieldValues(d.UDFIELD3) = GetSQLNumericValue(CurrentUserDeposit(d.UDFIELD3))
-			pstrFieldValues(d.UDFIELD4) = GetSQLNumericValue(CurrentUserDeposit(d.UDFIELD4))
+			pstrFieldValues(d.UDFIELD3) = GetSQLStringValue(CurrentUserDeposit(d.UDFIELD3))
+			pstrFieldValues(d.UDFIELD4) = GetSQLStringValue(CurrentUserDeposit(d.UDFIELD4))
 			pstrFieldValues(d.UDROWSTATE) = GetSQLNumericValue(CurrentUserDeposit(d.UDROWSTATE))
 			If pblnInsert Then
 				GetInsertQuery = Utilities.LocalDbUtilitySQL.GetInsertQuery(General.TABLE_USER_DEPOSITS, pstrFieldNames, pstrFieldValues, NUMBER_OF_COLUMNS, True)
@@ -289,6 +289,7 @@ Public Class UserDeposit
 						' An existing row with this Id means update, otherwise insert.
 						Dim pstrExecuteQuery As String = "SELECT " & Constants.UserDepositBean.f_Id & " FROM " & General.TABLE_USER_DEPOSITS & " WHERE " & Constants.UserDepositBean.f_Id & " = @Id"
 						Dim pobjSqlCommand As SqlCommand = pobjConnection.CreateCommand()
+						pobjSqlCommand.Transaction = pobjSqlTransaction
 						pobjSqlCommand.CommandText = pstrExecuteQuery.ToString
 						' The Id goes in as text and SQL Server converts it for the bigint
 						' comparison. A non-numeric Id throws and rolls back the whole call.
@@ -306,7 +307,7 @@ Public Class UserDeposit
 							mstrQuery = GetInsertQuery(True)
 						End If
 						If mstrQuery <> "" Then
-							ExecuteInsertQuery(pobjConnection, mstrQuery)
+							ExecuteInsertQuery(pobjConnection, mstrQuery, pobjSqlCommand)
 							' Counts both inserts and updates.
 							plngCount = plngCount + 1
 						Else
@@ -470,15 +471,14 @@ Public Class UserDeposit
 					pintTriesLeft = gintDeltaMaxTries
 					pobjRecordHelper = New RecordHelper(pstrDeltaUserDeposits)
 					If pobjRecordHelper.getField(0, 0).Equals("0") Then 'zeroeth record is always for messages / notifications, it's field '0' is always the status field. for success it contains '0', otherwise it contains the error message
-						SetUserDeposit(pobjConnection, plngUserId, pstrDeltaUserDeposits, plngCount)
-						PerformDeltaDownload = True
+						PerformDeltaDownload = SetUserDeposit(pobjConnection, plngUserId, pstrDeltaUserDeposits, plngCount, "")
 						' Batch size 0 means a single request. Field 2 of the header is
 						' compared with the batch size: with a batch size of 500, a count of
 						' 500 fetches again and 320 stops. pintTriesLeft was just reset, so it
 						' is 0 here only when gintDeltaMaxTries is 0. A non-numeric count
 						' throws into the retry path; the same batch is then fetched again,
 						' and its stored rows are updated in place.
-						If gintDeltaBatchSize = 0 Or Integer.Parse(pobjRecordHelper.getField(0, 2)) < gintDeltaBatchSize Or pintTriesLeft = 0 Then
+						If Not PerformDeltaDownload Or gintDeltaBatchSize = 0 Or Integer.Parse(pobjRecordHelper.getField(0, 2)) < gintDeltaBatchSize Or pintTriesLeft = 0 Then
 							pblnDone = True
 						Else
 							' Slot 2 is d.UDSEQUENCEID. The next request starts from the
