@@ -80,7 +80,7 @@ Public Class FrmServerMWtoLDBMW
                 For Each lObjMW As LocalMarketWatch.MarketWatch In ServerMWToLDBMWController.mobjLDBMWCollection
                     ' Names are compared case-insensitively, with only the server name trimmed. A
                     ' clash ends the whole copy and leaves the server items checked.
-                    If lObjMW.Name.ToUpper = LstrName.Trim.ToUpper Then
+                    If lObjMW.Id <> LintId AndAlso lObjMW.Name.ToUpper = LstrName.Trim.ToUpper Then
                         Call MyMessage.Show(LstrName & " Name already exists : Please change the Marketwatch Name", "", Me.Text, CustomDialogIcons.Information)
                         'Select the Item in ZALRORO ListBox
                         Me.lstLDBMW.SelectedValue = lObjMW.Id
@@ -100,6 +100,7 @@ Public Class FrmServerMWtoLDBMW
                 Else
                     If MyMessage.Show("Market Watch With Same Id Is Present in Local DataBase Do you want to overwrite it", "", Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes Then
                         mobjServerMWToLDBMWController.DeleteEntryFromLDBMW(LintId)
+                        mintNoOfCreatableLocalMW -= 1
                         If mobjServerMWToLDBMWController.AddServerMWToLDBMW(LintId, mobjGetDataForStocks) Then
                             mintNoOfCreatableLocalMW += 1
                             mintNoOfCreatableLocalMW = mintNoOfCreatableLocalMW
