@@ -146,10 +146,12 @@ Public Class frmExport
             Me.EndInvoke(asyncResult)
         Else
 
+            Dim objExcelApp As Object = Nothing
             Try
                 Dim emptyColList As New ArrayList
                 Dim ColNextLvw As Short = 0
-                Dim objExcelApp, objWB, objWS As Object
+                Dim intLvw2Rows As Short = 0
+                Dim objWB, objWS As Object
 
                 objExcelApp = CreateObject("Excel.Application")
                 objWB = objExcelApp.Workbooks.Add()
@@ -166,18 +168,20 @@ Public Class frmExport
                 CreateExcelDataRows(objWS, mlobjLvw1, 2)
 
                 If Not (mlobjLvw2 Is Nothing) Then
+                    DeleteEmptyCells(objWS, emptyColList, 2, ColNextLvw + 2)
                     emptyColList.Clear()
                     ColNextLvw += 5 ' Gap between 2nd list
-                    ' Nothing is passed for the ByRef row output, so the second list's row count
-                    ' is discarded.
-                    CreateExcelHeaderRow(objWS, mlobjLvw2, emptyColList, ColNextLvw, Nothing)
+                    ' The second list's row count comes back in intLvw2Rows.
+                    CreateExcelHeaderRow(objWS, mlobjLvw2, emptyColList, ColNextLvw, intLvw2Rows)
 
                     CreateExcelDataRows(objWS, mlobjLvw2, ColNextLvw)
+                    DeleteEmptyCells(objWS, emptyColList, ColNextLvw, ColNextLvw + intLvw2Rows)
+                    emptyColList.Clear()
                 End If
 
-                ' When a second list exists, the hidden-column list was cleared before its header,
-                ' so only its hidden columns are deleted. Deletion removes whole sheet columns
-                ' under both lists.
+                ' When a second list exists, each list's hidden columns were already removed
+                ' from its own rows, so the list is empty here. Otherwise deletion removes whole
+                ' sheet columns.
                 DeleteEmptyColumns(objWS, emptyColList)
 
                 ' The titles are written after the column deletion, so deleting sheet column 1
@@ -228,6 +232,18 @@ Public Class frmExport
                 objWB = Nothing
                 GC.Collect()
             Catch ex As Exception
+                If Not (objExcelApp Is Nothing) Then
+                    Try
+                        ' Once shown, the workbook is the user's to keep.
+                        If Not objExcelApp.Visible Then
+                            objExcelApp.DisplayAlerts = False
+                            objExcelApp.Quit()
+                        End If
+                        Runtime.InteropServices.Marshal.ReleaseComObject(objExcelApp)
+                    Catch
+                    End Try
+                    objExcelApp = Nothing
+                End If
                 ' Show any error message
                 Invoke(mEvtSuccessFailure, "Excel")
                 Logger.WriteLog("Error while exporting data for " & FormName & " " & ex.Message.ToString)
@@ -308,7 +324,7 @@ Public Class frmExport
                             If (strItemValue.IndexOf(".") > -1) Then
                                 pobjExcelSheet.Cells(RowIndex, intLvwCol + 1).numberformat = "#.0000"
                             Else
-                                pobjExcelSheet.Cells(RowIndex, intLvwCol + 1).numberformat = "##"
+                                pobjExcelSheet.Cells(RowIndex, intLvwCol + 1).numberformat = "0"
                             End If
                         End If
                     End If
@@ -331,6 +347,16 @@ Public Class frmExport
         pobjEmptyColList.Clear()
         pobjEmptyColList = Nothing
     End Sub
+
+    Private Sub DeleteEmptyCells(ByRef pobjExcelSheet As Object, ByVal pobjEmptyColList As ArrayList, _
+                                 ByVal pintFirstRow As Integer, ByVal pintLastRow As Integer)
+        For lintCount As Integer = 0 To pobjEmptyColList.Count - 1
+            Dim lintCol As Integer = CInt(pobjEmptyColList(lintCount)) - lintCount
+            ' -4159 is Excel's xlShiftToLeft, so only cells in these rows move left.
+            pobjExcelSheet.Range(pobjExcelSheet.Cells(pintFirstRow, lintCol), _
+                                 pobjExcelSheet.Cells(pintLastRow, lintCol)).Delete(-4159)
+        Next
+    End Sub
 #End Region
 
 #Region "Export to word"
@@ -347,8 +373,9 @@ Public Class frmExport
             End While
             Me.EndInvoke(asyncResult)
         Else
+            Dim objWDApp As Object = Nothing
             Try
-                Dim objWDApp, objWDDoc, objWDSelection As Object
+                Dim objWDDoc, objWDSelection As Object
                 objWDApp = CreateObject("Word.Application")
                 objWDApp.Caption = FormName
                 objWDDoc = objWDApp.Documents.Add()
@@ -382,6 +409,14 @@ Public Class frmExport
                 objWDDoc = Nothing
                 GC.Collect()
             Catch ex As Exception
+                If Not (objWDApp Is Nothing) Then
+                    Try
+                        If Not objWDApp.Visible Then objWDApp.Quit(0)
+                        Runtime.InteropServices.Marshal.ReleaseComObject(objWDApp)
+                    Catch
+                    End Try
+                    objWDApp = Nothing
+                End If
                 ' Show any error message
                 Invoke(mEvtSuccessFailure, "Word")
                 Logger.WriteLog("Error while exporting data to Word " & FormName & " " & ex.Message.ToString)

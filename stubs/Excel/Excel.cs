@@ -78,10 +78,11 @@ namespace Excel
         public Range Rows(int pintRow) { return new Range(this, pintRow, 0); }
         public Range Columns(int pintColumn) { return new Range(this, 0, pintColumn); }
         public Range UsedRange { get { return new Range(this, 0, 0); } }
+        public Range Range(Range pobjFirst, Range pobjLast) { return pobjFirst.Through(pobjLast); }
 
-        internal void DeleteColumn(int pintColumn)
+        internal void DeleteColumn(int pintColumn, int pintFirstRow = int.MinValue, int pintLastRow = int.MaxValue)
         {
-            foreach (SortedDictionary<int, object> lobjRow in Cells_.Values)
+            foreach (SortedDictionary<int, object> lobjRow in Cells_.Where(r => r.Key >= pintFirstRow && r.Key <= pintLastRow).Select(r => r.Value))
             {
                 SortedDictionary<int, object> lobjShifted = new SortedDictionary<int, object>();
                 foreach (KeyValuePair<int, object> lobjCell in lobjRow)
@@ -120,19 +121,24 @@ namespace Excel
         }
     }
 
-    /// <summary>A cell (row and column), a whole row (column 0), a whole column (row 0) or the used range (both 0).</summary>
+    /// <summary>A cell (row and column), a whole row (column 0), a whole column (row 0), the used range (both 0)
+    /// or the cells of one column from a row to a last row.</summary>
     public class Range
     {
         private readonly Worksheet mobjSheet;
         private readonly int mintRow;
         private readonly int mintColumn;
+        private readonly int mintLastRow;
 
-        internal Range(Worksheet pobjSheet, int pintRow, int pintColumn)
+        internal Range(Worksheet pobjSheet, int pintRow, int pintColumn, int pintLastRow = -1)
         {
             mobjSheet = pobjSheet;
             mintRow = pintRow;
             mintColumn = pintColumn;
+            mintLastRow = pintLastRow < 0 ? pintRow : pintLastRow;
         }
+
+        internal Range Through(Range pobjLast) { return new Range(mobjSheet, mintRow, mintColumn, pobjLast.mintRow); }
 
         public object Value
         {
@@ -174,6 +180,9 @@ namespace Excel
         {
             if (mintRow == 0 && mintColumn > 0) mobjSheet.DeleteColumn(mintColumn);
         }
+
+        // The export shifts only to the left (xlShiftToLeft): the range's cells go, the rest of their rows moves left.
+        public void Delete(object pobjShift) { mobjSheet.DeleteColumn(mintColumn, mintRow, mintLastRow); }
     }
 
     public class Font
