@@ -71,7 +71,9 @@ Public Class OtherMarketIndices
             mparentForm.EndInvoke(IAsyncResult)
 
         Catch ex As Exception
-
+            If Not TypeOf ex Is System.Threading.ThreadAbortException Then
+                System.Diagnostics.Trace.TraceError("Asian indices fetch failed: " & ex.ToString())
+            End If
         End Try
 
     End Sub
@@ -89,7 +91,9 @@ Public Class OtherMarketIndices
             mparentForm.EndInvoke(IAsyncResult)
 
         Catch ex As Exception
-
+            If Not TypeOf ex Is System.Threading.ThreadAbortException Then
+                System.Diagnostics.Trace.TraceError("US indices fetch failed: " & ex.ToString())
+            End If
         End Try
 
     End Sub
