@@ -72,6 +72,8 @@ Public Class MenuColor
     Private Declare Function GetMenu Lib "user32" (ByVal hwnd As Integer) As Integer
     Private Declare Function SetMenuInfo Lib "user32" (ByVal hmenu As Integer, ByRef mi As MENUINFO) As Integer
     Private Declare Function CreateSolidBrush Lib "gdi32" (ByVal crColor As Integer) As Integer
+    ' One brush per colour, kept for the life of the process and shared by all menus.
+    Private Shared ReadOnly mobjBrushes As New System.Collections.Generic.Dictionary(Of Integer, Integer)
     Private Structure MENUINFO
         Dim cbSize As Integer
         Dim fMask As Integer
@@ -105,7 +107,10 @@ Public Class MenuColor
         mi.fMask = dwFlags
         ' Each API call has its own Try, so a failure is logged and the later calls still run.
         Try
-            mi.hbrBack = CreateSolidBrush(hBrush)
+            If Not mobjBrushes.TryGetValue(hBrush, mi.hbrBack) Then
+                mi.hbrBack = CreateSolidBrush(hBrush)
+                If mi.hbrBack <> 0 Then mobjBrushes(hBrush) = mi.hbrBack
+            End If
 
         Catch ex As Exception
             LogErrorInApi(ex.Message)
