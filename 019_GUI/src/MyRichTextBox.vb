@@ -48,7 +48,7 @@ Public Class MyRichTextBox
                     ' 21 below.
                     If mintMaxLineCount > 0 Then
                         If mintCurrentLineCount > mintMaxLineCount - 20 Then
-                            mobjMessageArchieve.Add(pstrText & vbCrLf)
+                            mobjMessageArchieve.Add(pstrText)
                             ' The current selection font and colour are what AppendText uses for
                             ' this line, so they are recorded alongside it at the same index.
                             mobjMessageFont.Add(SelectionFont)
