@@ -176,7 +176,7 @@ Public Class cmpButton
                 ' instead.
                 sf.HotkeyPrefix = Drawing.Text.HotkeyPrefix.Show
                 mobjDeselectedBorderColor = Color.FromArgb(gintMajorGrade1R, gintMajorGrade1G, gintMajorGrade1B)
-                ControlPaint.DrawBorder(Me.CreateGraphics(), rct, mobjOnMouseBorderColor, ButtonBorderStyle.Solid)
+                ControlPaint.DrawBorder(e.Graphics, rct, mobjOnMouseBorderColor, ButtonBorderStyle.Solid)
                 e.Graphics.DrawString(Me.Text, Me.Font, lpBrushText, rct, sf)
 
                 rctSrc = Nothing
@@ -200,6 +200,7 @@ Public Class cmpButton
     Protected Overrides Sub OnMouseHover(ByVal e As System.EventArgs)
 
         Dim lpBrushText As System.Drawing.SolidBrush = Nothing
+        Dim lpGraphics As Graphics = Nothing
 
         Try
             If mblnShowBackCustomizedColor Then
@@ -209,8 +210,9 @@ Public Class cmpButton
                 sf.LineAlignment = System.Drawing.StringAlignment.Center
                 ' Reset to False before returning, so a later OnPaint draws the normal look.
                 mblnHovering = True
-                Me.CreateGraphics().Clear(Me.BackColor)
-                Me.CreateGraphics().SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+                lpGraphics = Me.CreateGraphics()
+                lpGraphics.Clear(Me.BackColor)
+                lpGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 Dim rctSrc As New Point(0, 0)
                 Dim rctDest As New Point(0, rct.Height)
 
@@ -224,10 +226,10 @@ Public Class cmpButton
                 mobjDeSelectedBackColorGrad2 = Color.FromArgb(gintMajorGrade2R, gintMajorGrade2G, gintMajorGrade2B)
 
                 Dim lpBrushBack As New System.Drawing.Drawing2D.LinearGradientBrush(rctSrc, rctDest, mobjDeSelectedBackColorGrad1, mobjDeSelectedBackColorGrad2)
-                Me.CreateGraphics().FillRectangle(lpBrushBack, rct)
+                lpGraphics.FillRectangle(lpBrushBack, rct)
 
-                ControlPaint.DrawBorder(Me.CreateGraphics(), rct, mobjOnMouseBorderColor, ButtonBorderStyle.Solid)
-                Me.CreateGraphics().DrawString(Me.Text.Replace("&", ""), Me.Font, lpBrushText, rct, sf)
+                ControlPaint.DrawBorder(lpGraphics, rct, mobjOnMouseBorderColor, ButtonBorderStyle.Solid)
+                lpGraphics.DrawString(Me.Text.Replace("&", ""), Me.Font, lpBrushText, rct, sf)
 
                 mblnHovering = False
                 mblnFocus = False
@@ -245,8 +247,12 @@ Public Class cmpButton
             If lpBrushText IsNot Nothing Then
                 lpBrushText.Dispose()
             End If
+            If lpGraphics IsNot Nothing Then
+                lpGraphics.Dispose()
+            End If
 
         End Try
+        MyBase.OnMouseHover(e)
 
     End Sub
 
@@ -256,6 +262,10 @@ Public Class cmpButton
     ''' </summary>
     Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
         Dim lpBrushText As System.Drawing.SolidBrush = Nothing
+        Dim lpGraphics As Graphics = Nothing
+        MyBase.OnGotFocus(e)
+        ' The base repaint it asks for is done now, so the focus look drawn below stays on screen.
+        Me.Update()
 
         Try
             If mblnShowBackCustomizedColor Then
@@ -264,8 +274,9 @@ Public Class cmpButton
                 sf.Alignment = System.Drawing.StringAlignment.Center
                 sf.LineAlignment = System.Drawing.StringAlignment.Center
                 mblnHovering = True
-                Me.CreateGraphics().Clear(Me.BackColor)
-                Me.CreateGraphics().SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+                lpGraphics = Me.CreateGraphics()
+                lpGraphics.Clear(Me.BackColor)
+                lpGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 Dim rctSrc As New Point(0, 0)
                 Dim rctDest As New Point(0, rct.Height)
 
@@ -278,10 +289,10 @@ Public Class cmpButton
                 mobjDeSelectedBackColorGrad2 = Color.FromArgb(gintMajorGrade2R, gintMajorGrade2G, gintMajorGrade2B)
 
                 Dim lpBrushBack As New System.Drawing.Drawing2D.LinearGradientBrush(rctSrc, rctDest, mobjDeSelectedBackColorGrad1, mobjDeSelectedBackColorGrad2)
-                Me.CreateGraphics().FillRectangle(lpBrushBack, rct)
+                lpGraphics.FillRectangle(lpBrushBack, rct)
 
-                ControlPaint.DrawBorder(Me.CreateGraphics(), rct, mobjOnMouseBorderColor, ButtonBorderStyle.Solid)
-                Me.CreateGraphics().DrawString(Me.Text.Replace("&", ""), Me.Font, lpBrushText, rct, sf)
+                ControlPaint.DrawBorder(lpGraphics, rct, mobjOnMouseBorderColor, ButtonBorderStyle.Solid)
+                lpGraphics.DrawString(Me.Text.Replace("&", ""), Me.Font, lpBrushText, rct, sf)
 
                 rctSrc = Nothing
                 rctDest = Nothing
@@ -291,6 +302,13 @@ Public Class cmpButton
 
         Catch ex As Exception
             Logger.WriteLog("Error in OnMouseHover." & ex.Message)
+        Finally
+            If lpBrushText IsNot Nothing Then
+                lpBrushText.Dispose()
+            End If
+            If lpGraphics IsNot Nothing Then
+                lpGraphics.Dispose()
+            End If
 
         End Try
 
@@ -298,5 +316,6 @@ Public Class cmpButton
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
         mblnHovering = False
         mblnFocus = False
+        MyBase.OnLostFocus(e)
     End Sub
 End Class
