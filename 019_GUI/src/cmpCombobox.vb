@@ -113,13 +113,15 @@ Public Class cmpCombobox
 
     'bug fix - dont trust combobox.selectedindex
     Protected Overrides Sub OnSelectionChangeCommitted(ByVal e As EventArgs)
-        ' The index is captured on both events so the value restored on close follows the latest
-        ' change.
+        ' The index is captured here and on index changes made while the list is closed, so the
+        ' value restored on close follows the latest committed change.
         _windows7CorrectedSelectedIndex = SelectedIndex
         MyBase.OnSelectionChangeCommitted(e)
     End Sub
     Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
-        _windows7CorrectedSelectedIndex = SelectedIndex
+        If Not DroppedDown Then
+            _windows7CorrectedSelectedIndex = SelectedIndex
+        End If
         MyBase.OnSelectedIndexChanged(e)
     End Sub
     Protected Overrides Sub OnDropDownClosed(ByVal e As EventArgs)
