@@ -39,7 +39,7 @@ Public Class cmpGroupBox
         Get
             Dim clrBack As New Color
             clrBack = Color.FromArgb(gintMinorR, gintMinorG, gintMinorB)
-            Return clrBack
+            Return MyBase.BackColor
         End Get
         Set(value As Color)
             ' With the flag clear, the assigned value is discarded and the parent's back colour is
