@@ -71,9 +71,11 @@ Public Class cmpPanel
             If Not mblnSkipBackColorOverride Then
                 MyBase.BackColor = Me.Parent.BackColor
             End If
-            ' The fore colour and the bold font are reapplied on every parent change, whatever
-            ' SkipForeColorOverride holds.
-            MyBase.ForeColor = Color.FromArgb(gintFontR, gintFontG, gintFontB)
+            ' The bold font is reapplied on every parent change; the fore colour is reapplied
+            ' unless SkipForeColorOverride is set.
+            If Not mblnSkipForeColorOverride Then
+                MyBase.ForeColor = Color.FromArgb(gintFontR, gintFontG, gintFontB)
+            End If
             MyBase.Font = New Font(Me.Parent.Font, FontStyle.Bold)
         End If
         MyBase.OnParentChanged(e)
