@@ -33,7 +33,9 @@ Partial Class InheritedList
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.cmPersistInfo = New Vs2010Renderers.Controls.Vs2010ContextMenu()
+        Me.components.Add(Me.cmPersistInfo)
         Me.mntCopy = New System.Windows.Forms.ToolStripMenuItem()
         Me.mntSaveSettings = New System.Windows.Forms.ToolStripMenuItem()
         Me.mntSelectColumns = New System.Windows.Forms.ToolStripMenuItem()
