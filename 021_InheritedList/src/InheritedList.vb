@@ -174,7 +174,9 @@ Public Class InheritedList
                     End If
                     Dim brushBack As New SolidBrush(lobjBackColor)
                     '// Fill the dc
-                    g.FillRegion(brushBack, g.Clip)
+                    Dim lobjClip As Drawing.Region = g.Clip
+                    g.FillRegion(brushBack, lobjClip)
+                    lobjClip.Dispose()
                     '// Release the dc
                     g.Dispose()
                     brushBack.Dispose()
@@ -1189,7 +1191,7 @@ Public Class InheritedList
         Logger.WriteLog("----------------------")
 
         For Each lobjColumnHeader In Me.Columns
-            lsbColWidths.Append(lobjColumnHeader.Text & " = " & lobjColumnHeader.Width)
+            lsbColWidths.AppendLine(lobjColumnHeader.Text & " = " & lobjColumnHeader.Width)
             Logger.WriteLog(lobjColumnHeader.Text & " = " & lobjColumnHeader.Width)
         Next
 
@@ -1413,7 +1415,7 @@ Public Class InheritedList
                     ' fill the empty slots from 1 upward. Example: four rules with priorities 1,
                     ' 2, 2 and 9 fill slots 1 and 2 directly, then the second 2 goes to slot 3 and
                     ' the 9 to slot 4.
-                    If lobjColorInfo.Priority <= larrColorInfo.Length AndAlso larrColorInfo(lobjColorInfo.Priority) Is Nothing Then
+                    If lobjColorInfo.Priority < larrColorInfo.Length AndAlso larrColorInfo(lobjColorInfo.Priority) Is Nothing Then
                         larrColorInfo(lobjColorInfo.Priority) = lobjColorInfo
                     Else
                         If lobjColorInfoQ Is Nothing Then
@@ -1460,7 +1462,7 @@ Public Class InheritedList
                                             Try
 
                                                 If Not lobjColorInfo.BackColor.Equals(Nothing) Then Me.Items(Ctr).BackColor = lobjColorInfo.BackColor
-                                                If Not lobjColorInfo.Equals(Nothing) Then Me.Items(Ctr).ForeColor = lobjColorInfo.ForeColor
+                                                If Not lobjColorInfo.ForeColor.IsEmpty Then Me.Items(Ctr).ForeColor = lobjColorInfo.ForeColor
 
                                             Catch ex As Exception
                                                 Logger.WriteLog("Error in ApplyColorToListView while setting color: " & ex.Message)
@@ -1483,7 +1485,7 @@ Public Class InheritedList
                                     Try
 
                                         If Not lobjColorInfo.BackColor.Equals(Nothing) Then Me.Items(pintRowNum).BackColor = lobjColorInfo.BackColor
-                                        If Not lobjColorInfo.Equals(Nothing) Then Me.Items(pintRowNum).ForeColor = lobjColorInfo.ForeColor
+                                        If Not lobjColorInfo.ForeColor.IsEmpty Then Me.Items(pintRowNum).ForeColor = lobjColorInfo.ForeColor
 
                                     Catch ex As Exception
                                         Logger.WriteLog("Error in ApplyColorToListView while setting color: " & ex.Message)
@@ -1537,27 +1539,27 @@ Public Class InheritedList
                     Return (pstrLHSValue = pstrRHSValue)
                 End If
             Case ">"
-                ' A blank cell counts as 0. Both sides must parse as Int32, so a cell such as
-                ' "12.5" or "1,200" throws FormatException out of this function.
+                ' A blank cell counts as 0. Both sides are parsed as Double, so a cell such as
+                ' "12.5" or "1,200" compares by its numeric value.
                 If pstrLHSValue.Trim.Length = 0 Then
                     pstrLHSValue = "0"
                 End If
-                Return (Convert.ToInt32(pstrLHSValue) > Convert.ToInt32(pstrRHSValue))
+                Return (Convert.ToDouble(pstrLHSValue) > Convert.ToDouble(pstrRHSValue))
             Case "<"
                 If pstrLHSValue.Trim.Length = 0 Then
                     pstrLHSValue = "0"
                 End If
-                Return (Convert.ToInt32(pstrLHSValue) < Convert.ToInt32(pstrRHSValue))
+                Return (Convert.ToDouble(pstrLHSValue) < Convert.ToDouble(pstrRHSValue))
             Case "<="
                 If pstrLHSValue.Trim.Length = 0 Then
                     pstrLHSValue = "0"
                 End If
-                Return (Convert.ToInt32(pstrLHSValue) <= Convert.ToInt32(pstrRHSValue))
+                Return (Convert.ToDouble(pstrLHSValue) <= Convert.ToDouble(pstrRHSValue))
             Case ">="
                 If pstrLHSValue.Trim.Length = 0 Then
                     pstrLHSValue = "0"
                 End If
-                Return (Convert.ToInt32(pstrLHSValue) >= Convert.ToInt32(pstrRHSValue))
+                Return (Convert.ToDouble(pstrLHSValue) >= Convert.ToDouble(pstrRHSValue))
             ' An unknown condition never matches.
             Case Else
                 Return False
@@ -1569,6 +1571,7 @@ Public Class InheritedList
 
     'Created Solely to Merge the Copy Rows Context Menu with the parent form.
     Protected Overrides Sub OnParentChanged(ByVal e As System.EventArgs)
+        MyBase.OnParentChanged(e)
         If Not Me.FindForm() Is Nothing Then
             If Not Me.ContextMenu Is Nothing Then
                 ' This merges the older ContextMenu property, which is separate from the
@@ -1590,9 +1593,9 @@ Public Class InheritedList
 
     Private Sub mntToggleCheckBox_Popup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntToggleCheckBox.DropDownOpening
         If Me.CheckBoxes Then
-            Me.Text = "Hide CheckBoxes"
+            Me.mntToggleCheckBox.Text = "Hide CheckBoxes"
         Else
-            Me.Text = "Show CheckBoxes"
+            Me.mntToggleCheckBox.Text = "Show CheckBoxes"
         End If
     End Sub
 

@@ -107,6 +107,10 @@ Public Class InheritedListTests
         ' An unknown condition never matches.
         Assert.Equal(Color.Green.ToArgb(), objBacks(0).ToArgb())
         Assert.DoesNotContain(objBacks.Skip(1), Function(c) c.ToArgb() = Color.Green.ToArgb() OrElse c.ToArgb() = Color.Blue.ToArgb())
+
+        ' A value with decimals compares by its number.
+        objBacks = Backs({Rule("Qty", Constants.General.GreatorThen, "39.5", 1, Color.Red)})
+        Assert.Equal({False, True, True}, objBacks.Select(Function(c) c.ToArgb() = Color.Red.ToArgb()).ToArray())
     End Sub
 
 End Class
