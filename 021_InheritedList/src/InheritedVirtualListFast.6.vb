@@ -427,10 +427,11 @@ Partial Public Class InheritedVirtualListfast
                         End If
                         'Commodity Market
                         'CRUDEOIL Market have wrong series (Which is DI) So just for BULK Order for CRUDEOIL market only we have to change the DI to *D As Per Exchange Instructions ON HH, 11th Nov 2013
+                        Dim strSeriesField As String = mstrSeries
                         If intScript = EX_DGCX_VALUE AndAlso intMktSegmntID = MKT_COMMODITIES_VALUE Then
                             ' The field is written after the scrip in place of a series taken from
                             ' the row.
-                            mstrSeries = "*D"
+                            strSeriesField = "*D"
                         End If
 
                         If Not ContractInfo Is Nothing Then
@@ -449,7 +450,7 @@ Partial Public Class InheritedVirtualListfast
                             Else
                                 sbOrdStr.Append(appendBlankSpaces(itmBulkOrd.SubItems.Item(3).Text.Trim, 20)) '30,99
                             End If
-                            sbOrdStr.Append(mstrSeries)
+                            sbOrdStr.Append(strSeriesField)
                             sbOrdStr.Append(appendBlankSpaces(sExpiryDate, 10)) ' 42,10
                             sbOrdStr.Append(appendBlankSpaces(StrikePriceVal, 20)) ' 52,20
                             sbOrdStr.Append(appendBlankSpaces(OType, 10)) ' 72,10
@@ -555,11 +556,11 @@ Partial Public Class InheritedVirtualListfast
 
                             sbOrdStr.Append("0|") 'Stamo duty paid flag
 
-                            ' Protection here applies only when Exchange equals EX_ZALVITRO_VALUE, Sym
-                            ' is the derivative or currency value, and the order type is market.
+                            ' Protection here applies only when the exchange id is EX_ZALVITRO_VALUE, the
+                            ' market id is the derivative or currency value, and the order type is market.
                             ' There is no stop-loss source; the contract default comes before
                             ' DefaultProtectionPercentage, and both are scaled by 100000000.
-                            If Exchange = EX_ZALVITRO_VALUE AndAlso (Sym = MKT_DERIVATIVE_VALUE OrElse Sym = MKT_CURRENCY_VALUE) AndAlso OrdType = ORDER_TYPE_MKT_VALUE Then
+                            If intScript = EX_ZALVITRO_VALUE AndAlso (intMktSegmntID = MKT_DERIVATIVE_VALUE OrElse intMktSegmntID = MKT_CURRENCY_VALUE) AndAlso OrdType = ORDER_TYPE_MKT_VALUE Then
                                 If ContractInfo.IsDefaultOrdSettings AndAlso IsNumeric(ContractInfo.defaultProtPer) AndAlso CDbl(ContractInfo.defaultProtPer) > 0 Then
                                     sbOrdStr.Append(CDbl(ContractInfo.defaultProtPer) * 100000000)
                                 Else
@@ -660,9 +661,9 @@ Partial Public Class InheritedVirtualListfast
                             sbOrdStr.Append(User & "^|") ''User
 
                             If intScript = EX_ZALVITRO_VALUE Then
-                                ' Sym is the segment text from column 1. Only ZALVITRO SLB rows leave
+                                ' intMktSegmntID is the market id of the segment in column 1. Only ZALVITRO SLB rows leave
                                 ' the first disclosed-quantity field empty.
-                                If Sym <> MKT_SLB_VALUE Then
+                                If intMktSegmntID <> MKT_SLB_VALUE Then
                                     sbOrdStr.Append("0|0|||0|0|") '' limit disclosed qty, stop loss disctosed str id, Tmark
                                 Else
                                     sbOrdStr.Append("|0|||0|0|") '' limit disclosed qty, stop loss disctosed str id, Tmark
@@ -714,8 +715,8 @@ Partial Public Class InheritedVirtualListfast
                     ' leaves only its "~" separator in the text.
                     nPartOrdItmCnt = nPartOrdItmCnt + 1
 
-                    ' The batch is closed with "~" and returned only when the last index of the
-                    ' window is a processed row. For ItemCount 5 and DefBulkOrdCount 1 with both
+                    ' The batch is closed with "~" and returned here when the last index of the
+                    ' window is a processed row, otherwise after the loop. For ItemCount 5 and DefBulkOrdCount 1 with both
                     ' rows checked, the text reads "5~<row 5>~<row 6>~".
                     If idxCOunt = (ItemCount + DefBulkOrdCount) Then
                         sbOrdStr.Append("~")
@@ -725,6 +726,10 @@ Partial Public Class InheritedVirtualListfast
             Next
 
             Cursor = Cursors.Default
+            If sbOrdStr.Length > 0 Then
+                sbOrdStr.Append("~")
+            End If
+            Return sbOrdStr.ToString()
         Catch exp1 As Exception
             Cursor = Cursors.Default
             ' Any failure discards the whole batch, including ones already built. Examples are a
@@ -736,9 +741,7 @@ Partial Public Class InheritedVirtualListfast
             ' Resets the cursor on every path, including the returns from inside the loop.
             Cursor = Cursors.Default
         End Try
-        ' Reached only when the loop runs out without returning. That happens when the last index
-        ' in the window is unchecked or is the skipped row 0, and the text built so far is then
-        ' dropped.
+        ' Reached only if the Try block ends without returning.
         Return String.Empty
     End Function
 
