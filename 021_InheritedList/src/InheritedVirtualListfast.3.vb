@@ -154,11 +154,17 @@ Partial Public Class InheritedVirtualListfast
                     End If
 
                 End If
-            Catch exce As ArgumentException
-                ' This retry is outside the Try, so a conversion failure here reaches the caller
-                ' instead of being logged.
-                field(lintLoopCounter).SetValue(mobjInstance, GetTypedObject(pstrColumnNames(lintLoopCounter), pstrRecord(lintLoopCounter)), BindingFlags.SetField, Nothing, Nothing)
             Catch ex As Exception
+                ' A value that the field does not take as it is (ArgumentException) is set once more
+                ' through GetTypedObject; a failure of that retry is logged and handled like any other.
+                If TypeOf ex Is ArgumentException Then
+                    Try
+                        field(lintLoopCounter).SetValue(mobjInstance, GetTypedObject(pstrColumnNames(lintLoopCounter), pstrRecord(lintLoopCounter)), BindingFlags.SetField, Nothing, Nothing)
+                        Continue For
+                    Catch retryEx As Exception
+                        ex = retryEx
+                    End Try
+                End If
                 WriteLog("2 Error in evaluateexpression. Field Name " & field(lintLoopCounter).Name.ToString & "  Field Type " & field(lintLoopCounter).FieldType.ToString & "  Actual Value " & pstrRecord(lintLoopCounter))
                 WriteLog("2 Error in evaluateexpression." & ex.Message)
                 WriteLog("2 Error in evaluateexpression." & ex.StackTrace)
@@ -375,7 +381,12 @@ Partial Public Class InheritedVirtualListfast
                         End If
                     End If
                 Catch argex As ArgumentException
-                    field(lintLoopCounter).SetValue(mobjInstance, GetTypedObject(Me.Columns(lintLoopCounter).Text, lstrResult(lintLoopCounter)))
+                    Try
+                        field(lintLoopCounter).SetValue(mobjInstance, GetTypedObject(Me.Columns(lintLoopCounter).Text, lstrResult(lintLoopCounter)))
+                    Catch retryEx As Exception
+                        WriteLog("Error while casting  in InheritedVirtualListFast1." & retryEx.Message)
+                        WriteLog("Error while casting  in InheritedVirtualListFast1." & retryEx.StackTrace)
+                    End Try
                 Catch ex As Exception
                     WriteLog("Error while casting  in InheritedVirtualListFast1." & ex.Message)
                     WriteLog("Error while casting  in InheritedVirtualListFast1." & ex.StackTrace)
