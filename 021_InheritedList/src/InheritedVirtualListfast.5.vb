@@ -186,16 +186,19 @@ Partial Public Class InheritedVirtualListfast
                 End If
                 Me.SuspendLayout()
                 Me.BeginUpdate()
-                Me.Items.Clear()
-                FillListViewColumns(pData)
-                mblnMessageSet = True
-                If mblnAutoAdjustSize = True Then
-                    SizeToFitGrid()
-                End If
-                AutoAdjustColumns()
-                ForeColor = Color.FromArgb(CByte(gintFontR), CByte(gintFontG), CByte(gintFontB))
-                Me.EndUpdate()
-                Me.ResumeLayout()
+                Try
+                    Me.Items.Clear()
+                    FillListViewColumns(pData)
+                    mblnMessageSet = True
+                    If mblnAutoAdjustSize = True Then
+                        SizeToFitGrid()
+                    End If
+                    AutoAdjustColumns()
+                    ForeColor = Color.FromArgb(CByte(gintFontR), CByte(gintFontG), CByte(gintFontB))
+                Finally
+                    Me.EndUpdate()
+                    Me.ResumeLayout()
+                End Try
             End If
 
         Catch lobjException As Exception
@@ -414,6 +417,7 @@ Partial Public Class InheritedVirtualListfast
 
         ' Dropping the reference makes the next menu click build a fresh form through
         ' InitializeScreenFieldsForm.
+        lobjFrmScreenFields.Dispose()
         lobjFrmScreenFields = Nothing
         ' In Visual Basic a Nothing reply compares equal to "", so only a non-empty reply
         ' resets the resize flag and raises ColumnResizePositionComplete.
@@ -442,7 +446,9 @@ Partial Public Class InheritedVirtualListfast
             lobjFrmScreenFields.ColumnsForNetPosition = Me.Columns
         End If
         lobjFrmScreenFields.ShowInTaskbar = False
-        lobjFrmScreenFields.ShowDialog(Me)
+        Using lobjDialog As frmScreenFields = lobjFrmScreenFields
+            lobjDialog.ShowDialog(Me)
+        End Using
 
     End Sub
 
@@ -515,6 +521,7 @@ Partial Public Class InheritedVirtualListfast
         ' fire.
         lobjFrmScreenFields.frmScreenFields_Load(Nothing, Nothing)
         lobjFrmScreenFields.SaveColumnsWithoutopenForm()
+        lobjFrmScreenFields.Dispose()
         RaiseEvent ColumnResizePositionComplete()
         Me.Parent.Visible = True
 
