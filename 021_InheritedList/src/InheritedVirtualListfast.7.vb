@@ -137,7 +137,7 @@ Partial Public Class InheritedVirtualListfast
         Infrastructure.Logger.WriteLog("COLUMN WIDTH")
         Infrastructure.Logger.WriteLog("----------------------")
         For Each lobjColumn As ColumnHeader In Columns
-            m_Text.Append(lobjColumn.Text & " = " & lobjColumn.Width)
+            m_Text.AppendLine(lobjColumn.Text & " = " & lobjColumn.Width)
             Infrastructure.Logger.WriteLog(lobjColumn.Text & " = " & lobjColumn.Width)
         Next lobjColumn
         Infrastructure.Logger.WriteLog("----------------------")
@@ -345,6 +345,7 @@ Partial Public Class InheritedVirtualListfast
 #Region "ContextMenu"
 
     Protected Overrides Sub OnParentChanged(ByVal e As System.EventArgs)
+        MyBase.OnParentChanged(e)
         If Not Me.FindForm Is Nothing Then
             If Not Me.ContextMenu Is Nothing Then
                 ' The form's menu is merged between two separators only when both menus exist
@@ -366,9 +367,9 @@ Partial Public Class InheritedVirtualListfast
 
     Private Sub mntToggleCheckBox_Popup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntToggleCheckBox.DropDownOpening
         If Me.CheckBoxes Then
-            Me.Text = "Hide CheckBoxes"
+            mntToggleCheckBox.Text = "Hide CheckBoxes"
         Else
-            Me.Text = "Show CheckBoxes"
+            mntToggleCheckBox.Text = "Show CheckBoxes"
         End If
     End Sub
 
