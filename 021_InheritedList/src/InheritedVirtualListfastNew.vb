@@ -129,6 +129,8 @@ Partial Public Class InheritedVirtualListfast
                 Clipboard.SetDataObject(strB.ToString, True)
             End If
         Catch ex As Exception
+            Logger.WriteLog("Error in copySelitemsToClipboard() : " & ex.Message)
+            MessageBox.Show("Unable to copy the selected rows " & vbCrLf & ex.Message, MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -146,7 +148,7 @@ Partial Public Class InheritedVirtualListfast
     End Property
     Public Sub mntListviewColorSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntListviewColorSettings.Click
         Try
-            ' This throws if the container is not a Form; the empty Catch then swallows it and no
+            ' This throws if the container is not a Form; the Catch then logs it and no
             ' dialog is shown.
             Dim lstrFormName As String = CType(Me.GetContainerControl, Form).Name
             ' frmOrdTrdSummary shares the colour settings stored for frmListOrders.
@@ -176,6 +178,8 @@ Partial Public Class InheritedVirtualListfast
             IsChangeColorSetting = True
 
         Catch ex As Exception
+            Logger.WriteLog("Error in mntListviewColorSettings_Click() : " & ex.Message)
+            MessageBox.Show("Unable to open the colour settings " & vbCrLf & ex.Message, MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -216,12 +220,11 @@ Partial Public Class InheritedVirtualListfast
                 Dim lstrFileName As String = lsfdGetSaveFile.FileName
                 ' Any path containing ".xlsx" takes the Excel branch, whichever filter was picked.
                 If lstrFileName.Contains(".xlsx") Then ''For MS Office 2007 and above
-                    Dim xlApp As Object
+                    Dim xlApp As Object = Nothing
                     Dim xlWB As Object
                     Dim xlWorksheet As Object
                     Try
                         '/ create instances of the application & workbook
-                        xlApp = CType(Activator.CreateInstance(System.Type.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))), Microsoft.Office.Interop.Excel.Application)
                         xlApp = CType(Activator.CreateInstance(System.Type.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))), Microsoft.Office.Interop.Excel.Application)
 
                         ' hide excel
@@ -284,6 +287,15 @@ Partial Public Class InheritedVirtualListfast
                         xlApp.Visible = True
                     Catch ex As Exception
                         Logger.WriteLog("WriteToExcel error:" & ex.Message & ex.StackTrace)
+                        If xlApp IsNot Nothing Then
+                            Try
+                                xlApp.DisplayAlerts = False
+                                xlApp.Quit()
+                            Catch qex As Exception
+                                Logger.WriteLog("WriteToExcel: Unable to quit Excel " & qex.Message)
+                            End Try
+                        End If
+                        MessageBox.Show("Some Error Occured While Saving the File " & vbCrLf & ex.Message, MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
 
                 Else
@@ -316,17 +328,9 @@ Partial Public Class InheritedVirtualListfast
 
                                 ' Values are trimmed and commas are removed because fields are not
                                 ' quoted. Every written cell is followed by a comma, so each row
-                                ' ends with one.
+                                ' ends with one, and "" then "5" gives ",5,".
                                 lstrbRowData.Append(Replace(lstrData.Trim, ",", ""))
-                                ' Only on the last row when TotalIncluded is set: if nothing has
-                                ' been written yet, a comma is added so the row still starts with
-                                ' an empty first field. Elsewhere, leading empty cells add no
-                                ' comma, so "" then "5" gives "5," and not ",5,".
-                                If TotalIncluded = True AndAlso lintRowCount = Me.Items.Count - 1 AndAlso lstrbRowData.Length = 0 Then
-                                    lstrbRowData.Append(",")
-                                Else
-                                    If lstrbRowData.Length > 0 Then lstrbRowData.Append(",")
-                                End If
+                                lstrbRowData.Append(",")
                             End If
                         Next
                         lobjFile.WriteLine(lstrbRowData.ToString)
@@ -375,6 +379,7 @@ Partial Public Class InheritedVirtualListfast
             lsbrString.Clear()
             For lintRowCount As Integer = 0 To Me.Items.Count - 1 ''should be count in filtered list 
                 Dim lrowDetails As System.Windows.Forms.ListViewItem = Me.Items(lintRowCount)
+                Dim lblnRowStarted As Boolean = False
 
                 For lintColCount As Integer = 0 To lrowDetails.SubItems.Count - 1
                     If Me.Columns(lintColCount).Width > 0 Then
@@ -387,15 +392,16 @@ Partial Public Class InheritedVirtualListfast
                         If lrowDetails.Checked = False Then
                             Exit For
                         Else
-                            ' A line break is written only when column 0 of a later row is
-                            ' appended; in every other case values are joined with a comma, with
-                            ' no trailing comma.
-                            If lintRowCount > 0 AndAlso lintColCount = 0 Then
+                            ' A line break is written only before the first value of a later row
+                            ' is appended; in every other case values are joined with a comma,
+                            ' with no trailing comma.
+                            If lintRowCount > 0 AndAlso lblnRowStarted = False Then
                                 lsbrString.Append(vbCrLf)
                             ElseIf lsbrString.Length > 0 Then
                                 lsbrString.Append(",")
                             End If
                             lsbrString.Append(Replace(lrowDetails.SubItems(lintColCount).Text, ",", ""))
+                            lblnRowStarted = True
                         End If
                     End If
                 Next
