@@ -428,8 +428,8 @@ Namespace LocalDb
             ' The header is "0||", then the row count including the totals row, a record
             ' delimiter, the column count, "|", the row count minus one, a row delimiter, and the
             ' four header rows. Three data rows give counts 4 and 3. When no data string was
-            ' built, mintDataRows keeps its earlier value (0 on first use), and the second count
-            ' is -1.
+            ' built because no data connection was supplied, mintDataRows is 0, and the second
+            ' count is -1.
             mstrHeaderFull = "0" & "||" & mintDataRows & ScreensConstants.DisplayColumnNamesConstants.recordDelimiter & GetScreenFieldsCount() & "|" & mintDataRows - 1 & ScreensConstants.DisplayColumnNamesConstants.rowDelimiter & mstrHeaderPartial
             Return True
         End Function
@@ -468,14 +468,15 @@ Namespace LocalDb
                     End SyncLock
                 Else
                     mstrDataString = ""
+                    mintDataRows = 0
                 End If
 
                 SetHeader()
                 Me.mstrReturnString = Me.mstrHeaderFull & ScreensConstants.DisplayColumnNamesConstants.rowDelimiter & mstrDataString
             Catch ex As Exception
-                ' On failure mstrReturnString is not reassigned, so FullData keeps the result of
-                ' the previous call.
+                ' On failure mstrReturnString is cleared, so FullData returns an empty string.
                 Logger.WriteLog(" Error in ProcessData() : " & ex.Message)
+                mstrReturnString = ""
             Finally
 
             End Try
@@ -592,7 +593,7 @@ Namespace LocalDb
                                             lstrStringValue.Trim.ToUpper = "MAX" Then
 
                                         If lstrStringValue = "AVG" Then
-                                            lintTotalRows(lintScreenFieldsIndex) = lintScreenFieldsIndex
+                                            lintTotalRows(lintScreenFieldsIndex) = lintTotalRows(lintScreenFieldsIndex) + 1
                                             lintAverageRowCount = lintAverageRowCount + 1
                                         End If
 
@@ -614,10 +615,12 @@ Namespace LocalDb
                                             Else
                                                 lstringTotal = CDbl(lstrTotalStringArray(lintScreenFieldsIndex))
                                             End If
+                                        ElseIf lstrStringValue = "MAX" AndAlso lstrTotalStringArray(lintScreenFieldsIndex) Is Nothing Then
+                                            ' A MAX total starts from its first value.
+                                            lstringTotal = lstringAggregateValue
                                         Else
                                             ' Every other total starts at 0, because CDbl of
-                                            ' Nothing is 0. A MAX over values that are all
-                                            ' negative therefore stays 0.
+                                            ' Nothing is 0.
                                             lstringTotal = CDbl(lstrTotalStringArray(lintScreenFieldsIndex))
                                         End If
                                         ldoubleTotalRow = GetAggregateValuesBasedOnFunctionType(lstrStringValue, lstringAggregateValue, lstringTotal)
@@ -641,12 +644,11 @@ Namespace LocalDb
                     ' aggregate columns.
                     If Not lstrTotalStringArray Is Nothing Then
                         lstrScreenFieldsData.Append(ScreensConstants.DisplayColumnNamesConstants.rowDelimiter)
-                        ' The accumulator starts as an empty string and is never Nothing, so a
-                        ' record delimiter is written before every cell, including the first.
+                        ' A record delimiter is written before every cell but the first.
                         Dim lstringAggregateRowData = ""
 
                         For lintScreenFieldsIndex = 0 To mobjUserScreenFieldsColl.Count - 1
-                            If lstringAggregateRowData IsNot Nothing Then
+                            If lintScreenFieldsIndex > 0 Then
                                 lstringAggregateRowData = lstringAggregateRowData & ScreensConstants.DisplayColumnNamesConstants.recordDelimiter
                             Else
                                 lstringAggregateRowData = lstringAggregateRowData & ""
@@ -658,11 +660,9 @@ Namespace LocalDb
                             If CDbl(lstrTotalStringArray(lintScreenFieldsIndex)) = 0 Then
                                 lstringAggregateRowData = lstringAggregateRowData & " "
                             ElseIf lintTotalRows(lintScreenFieldsIndex) Then
-                                ' lintAverageRowCount counts every AVG cell read, across all AVG
-                                ' columns, so it equals rows times AVG columns. With 3 rows and 2
-                                ' AVG columns the divisor is 6, and a column whose values sum to
-                                ' 30 shows 5.
-                                lstringAggregateRowData = lstringAggregateRowData & Convert.ToDouble(CDbl(lstrTotalStringArray(lintScreenFieldsIndex)) / lintAverageRowCount)
+                                ' lintTotalRows holds the number of AVG cells read in this
+                                ' column, so the sum is divided by that column's own row count.
+                                lstringAggregateRowData = lstringAggregateRowData & Convert.ToDouble(CDbl(lstrTotalStringArray(lintScreenFieldsIndex)) / lintTotalRows(lintScreenFieldsIndex))
                             Else
                                 lstringAggregateRowData = lstringAggregateRowData + lstrTotalStringArray(lintScreenFieldsIndex)
                             End If
@@ -842,6 +842,10 @@ Namespace LocalDb
                 If Not lreader Is Nothing Then
                     While lreader.Read
                         lintFieldCount = lreader.FieldCount
+                        ' A saved row whose field id is missing from the hash (an inactive field)
+                        ' is skipped.
+                        lobjScreenField = mobjScreenFieldsHashColl.Item(lreader.Item(UserScreenFieldBean.f_SfId))
+                        If lobjScreenField Is Nothing Then Continue While
                         ' Each saved row writes every table column followed by a COLUMNSEPARATOR.
                         ' The record shape therefore relies on the table having the 15 columns
                         ' listed in UserScreenFields.
@@ -850,9 +854,6 @@ Namespace LocalDb
                             lnewstrReturnString.Append(LocalDbUtility.GetStringValue(lreader.Item(j)))
                             lnewstrReturnString.Append(Constants.StockConstants.COLUMNSEPARATOR)
                         Next
-                        ' A saved row whose field id is missing from the hash makes DisplayName
-                        ' throw, and the whole call returns "False".
-                        lobjScreenField = mobjScreenFieldsHashColl.Item(lreader.Item(UserScreenFieldBean.f_SfId))
                         lnewstrReturnString.Append(lobjScreenField.DisplayName)
                         lnewstrReturnString.Append(Constants.StockConstants.COLUMNSEPARATOR)
                         If lobjScreenField.IsRemovable Then
@@ -960,16 +961,14 @@ Namespace LocalDb
                 End If
 
                 lobjUserScreenFieldCommand = mobjUserScreenFieldsConn.CreateCommand
-                ' The delete runs and commits in its own transaction before any insert. A failure
-                ' during the inserts leaves the screen with no rows, and the next load seeds the
-                ' default columns again.
+                ' The delete and the inserts run in one transaction, so a failure during the
+                ' inserts rolls back the delete as well.
                 mobjUserScreenFieldsConn.BeginTransaction()
                 ' This removes every row for the screen in this database, whatever its user id.
                 lobjUserScreenFieldCommand.CommandText = " DELETE FROM " & General.TABLE_USER_SCREEN_FIELDS & _
                                                  " WHERE " & UserScreenFieldBean.f_ScrId & " = " & mintScreenId
 
                 lobjUserScreenFieldCommand.ExecuteNonQuery()
-                lobjUserScreenFieldCommand.Transaction.Commit()
 
                 ' Getting the Max ID
                 lstringId = Nothing
@@ -984,7 +983,6 @@ Namespace LocalDb
                 Catch lExep As System.Exception
 
                 End Try
-                mobjUserScreenFieldsConn.BeginTransaction()
                 ' Records are numbered from 1; record 0 is the header that holds the count.
                 For i = 1 To lintRecords
                     lstrRecord = lobjRecordhelper.getRecord(i)
@@ -1031,11 +1029,13 @@ Namespace LocalDb
                 End If
 
             Catch ex As Exception
+                Logger.WriteLog("Error in SetPreEditUserScreenFields() : " & ex.Message)
                 If Not lobjUserScreenFieldCommand Is Nothing Then
                     If Not lobjUserScreenFieldCommand.Transaction Is Nothing Then
                         lobjUserScreenFieldCommand.Transaction.Rollback()
                     End If
                 End If
+                Throw
             End Try
         End Sub
 
@@ -1514,7 +1514,7 @@ Namespace LocalDb
 
                 If Not mstrSCRWhereClause Is Nothing Then
                     If mstrSCRWhereClause <> "" Then
-                        If pstrWhereClause.Trim = "" Then
+                        If pstrWhereClause Is Nothing OrElse pstrWhereClause.Trim = "" Then
                             lstrQuery.Append(" WHERE ")
                         Else
                             lstrQuery.Append(" AND ")
