@@ -43,6 +43,7 @@ Public Class UploadUserScreenFields
     Public Sub New(ByVal plngUserId As Long, ByRef pobjUserScreenFieldsConn As SQLiteConnection, Optional ByVal pblnCreateNewScreensFile As Boolean = False)
         mlngUserId = plngUserId
         mobjUserScreenFieldsConn = pobjUserScreenFieldsConn
+        mblnCreateNewFile = pblnCreateNewScreensFile
     End Sub
 
     ''' <summary>
