@@ -200,7 +200,7 @@ Public Class frmScreenFields
         mobjSQLLiteUserScreenFieldsCon = pobjUserScreenFieldsConnections
     End Sub
     ''' <summary>
-    ''' Each line of ScreenId.txt is "id,name". Items are appended, not replaced, on every call. A
+    ''' Each line of ScreenId.txt is "id,name". Items are replaced on every call. A
     ''' line without a comma throws, and the catch stops reading the rest of the file.
     ''' </summary>
     Private Sub ReadScreenNames()
@@ -210,6 +210,7 @@ Public Class frmScreenFields
             Dim strSperator As String = ","
             Dim strArray As String()
             objStreamReader = New StreamReader(Application.StartupPath & "\ScreenId.txt")
+            cboScreenName.Items.Clear()
             ' The loop ends only through the Nothing check at the end of the file.
             Do While Not IsDBNull(strTempData)
                 strTempData = objStreamReader.ReadLine
@@ -437,6 +438,8 @@ Public Class frmScreenFields
     End Sub
 
     Private Function SaveNetColumnListToFile(ByVal pstrFileName As String, Optional ByRef pobjColumnHeader As ListView.ColumnHeaderCollection = Nothing) As String
+        Dim fsStream As FileStream = Nothing
+        Dim swStream As StreamWriter = Nothing
         Try
             If pstrFileName Is Nothing Then
                 Return Nothing
@@ -451,8 +454,8 @@ Public Class frmScreenFields
                 File.Delete(strFullPath)
             End If
 
-            Dim fsStream As New FileStream(strFullPath, FileMode.Append, FileAccess.Write)
-            Dim swStream As New StreamWriter(fsStream)
+            fsStream = New FileStream(strFullPath, FileMode.Append, FileAccess.Write)
+            swStream = New StreamWriter(fsStream)
 
             Dim strBuilder As New Text.StringBuilder
             Dim i As Integer
@@ -523,6 +526,12 @@ Public Class frmScreenFields
             Return "Successfully Saved"
         Catch objException As Exception
             Return "Unable to save column details"
+        Finally
+            If Not swStream Is Nothing Then
+                swStream.Close()
+            ElseIf Not fsStream Is Nothing Then
+                fsStream.Close()
+            End If
         End Try
     End Function
     Public Property ScreenId() As Long
@@ -760,13 +769,14 @@ Public Class frmScreenFields
         For intClmnCounter = 0 To lvwScreenFields.Items.Count - 1
             'priority should be given to IsRemovable field
             If Not (lvwScreenFields.Items(intClmnCounter).SubItems(4).Text <> IsColumnSelected.Selected AndAlso AdditionalCheckForIsRemovable(lvwScreenFields.Items(intClmnCounter).SubItems(1).Text)) Then
+                Dim intRecordIndex As Integer = GetScreenFieldRecordIndex(lvwScreenFields.Items(intClmnCounter).SubItems(2).Text, intClmnCounter + 1)
                 For intRowIndexInUserSelectionArr = 0 To Constants.UserScreenFieldBean.NUMBER_OF_USERSCREENFIELD_PARAMETERS
                     ' Parameter names get the record index as a suffix, for example f_Id & "0" for
                     ' the first record and f_Id & "1" for the second.
                     arrResponse(lntSaveRecordCounter * Constants.UserScreenFieldBean.NUMBER_OF_USERSCREENFIELD_PARAMETERS + intRowIndexInUserSelectionArr) = mstrSaveParameterNames(intRowIndexInUserSelectionArr) & lntSaveRecordCounter
-                    ' List row i is filled from response record i + 1, because record 0 is the
-                    ' header.
-                    arrSaveParameterValues(lntSaveRecordCounter * Constants.UserScreenFieldBean.NUMBER_OF_USERSCREENFIELD_PARAMETERS + intRowIndexInUserSelectionArr) = mobjRecordHelper.getField((intClmnCounter + 1), intRowIndexInUserSelectionArr)
+                    ' Each list row is filled from the response record with the same field id;
+                    ' record 0 is the header.
+                    arrSaveParameterValues(lntSaveRecordCounter * Constants.UserScreenFieldBean.NUMBER_OF_USERSCREENFIELD_PARAMETERS + intRowIndexInUserSelectionArr) = mobjRecordHelper.getField(intRecordIndex, intRowIndexInUserSelectionArr)
                 Next
 
                 arrSaveParameterValues((lntSaveRecordCounter * UserScreenFieldBean.NUMBER_OF_USERSCREENFIELD_PARAMETERS) + UserScreenFieldsPosition.USID) = mlngUserId
@@ -895,6 +905,15 @@ Public Class frmScreenFields
         End If
         Return (Nothing)
     End Function
+    Private Function GetScreenFieldRecordIndex(ByVal pstrScreenFieldId As String, ByVal pintDefaultIndex As Integer) As Integer
+        Dim intRowIndex As Integer
+        For intRowIndex = 1 To mobjRecordHelper.getRecords.Length - 1
+            If mobjRecordHelper.getField(intRowIndex, UserScreenFieldsPosition.SFId) = pstrScreenFieldId Then
+                Return intRowIndex
+            End If
+        Next
+        Return pintDefaultIndex
+    End Function
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim strMsg As String
         IsCalledFromButtonClick = True
@@ -911,10 +930,7 @@ Public Class frmScreenFields
             Next
             strMsg = SaveColumnSettingsToLocalFile()
         Else
-            Dim objRecordHelper As RecordSplitter.RecordHelper
             strMsg = SaveData(Nothing)
-            objRecordHelper = New RecordSplitter.RecordHelper(strMsg)
-            strMsg = objRecordHelper.getField(0, 1)
         End If
         If strMsg Is Nothing OrElse strMsg.Trim.Length = 0 Then
             strMsg = " Saved Successfully"
@@ -927,9 +943,8 @@ Public Class frmScreenFields
         IsCalledFromButtonClick = True
         Dim strMsg As String
         strMsg = Nothing
-        ' Same as btnSave_Click but without a message box. MarketMovement is not in this list, so
-        ' it goes through SaveData.
-        If (mlngScreenId = ScreenFieldsMapping.NetPosition OrElse mlngScreenId = ScreenFieldsMapping.NetPositionCons OrElse mlngScreenId = ScreenFieldsMapping.TopGainers OrElse mlngScreenId = ScreenFieldsMapping.TopLosers OrElse mlngScreenId = ScreenFieldsMapping.Most_Active_by_Value OrElse mlngScreenId = ScreenFieldsMapping.Most_Active_by_Volume OrElse _
+        ' Same as btnSave_Click but without a message box.
+        If (mlngScreenId = ScreenFieldsMapping.NetPosition OrElse mlngScreenId = ScreenFieldsMapping.NetPositionCons OrElse mlngScreenId = ScreenFieldsMapping.MarketMovement OrElse mlngScreenId = ScreenFieldsMapping.TopGainers OrElse mlngScreenId = ScreenFieldsMapping.TopLosers OrElse mlngScreenId = ScreenFieldsMapping.Most_Active_by_Value OrElse mlngScreenId = ScreenFieldsMapping.Most_Active_by_Volume OrElse _
         mlngScreenId = ScreenFieldsMapping.StrarMF) AndAlso FetchNSaveToZALRORO = False Then
 
             Dim intRowIndex As Integer
@@ -1058,7 +1073,7 @@ Public Class frmScreenFields
     Private Function IsRemovable(ByVal pstrFieldId As String) As Boolean
         Dim intRowIndex As Integer
 
-        For intRowIndex = 2 To mintNumberOfRecords
+        For intRowIndex = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(intRowIndex, UserScreenFieldsPosition.SFId) = pstrFieldId Then
 
                 If mobjRecordHelper.getField(intRowIndex, UserScreenFieldsPosition.IsRemovable) = "Y" AndAlso AdditionalCheckForIsRemovable(mobjRecordHelper.getField(intRowIndex, UserScreenFieldsPosition.DisplayName)) Then
@@ -1459,21 +1474,19 @@ Public Class frmScreenFields
                 Next
 
                 If pblnIsTotalLineIncluded Then
-                    ' Workers append rows under a lock in whatever order they finish, so the order
-                    ' of data rows in the result is not fixed. Only the header lines and the total
-                    ' line have fixed places.
-                    Parallel.For(4, lintRowCount + 4, Sub(lintRowNo)
-                                                          CreateMessageFromColumnWiseData(lintRowNo, listColumnWiseDataValues, objFullData)
-                                                      End Sub)
+                    ' Data rows are appended in response order after the header lines.
+                    For lintRowNo As Integer = 4 To lintRowCount + 3
+                        CreateMessageFromColumnWiseData(lintRowNo, listColumnWiseDataValues, objFullData)
+                    Next
 
-                    ' The total line is written after the parallel loop so that it always comes
+                    ' The total line is written after the loop so that it always comes
                     ' last.
                     CreateMessageFromColumnWiseData(lintRowCount + 4, listColumnWiseDataValues, objFullData)
                 Else
 
-                    Parallel.For(4, lintRowCount + 4, Sub(lintRowNo)
-                                                          CreateMessageFromColumnWiseData(lintRowNo, listColumnWiseDataValues, objFullData)
-                                                      End Sub)
+                    For lintRowNo As Integer = 4 To lintRowCount + 3
+                        CreateMessageFromColumnWiseData(lintRowNo, listColumnWiseDataValues, objFullData)
+                    Next
 
                 End If
 
@@ -1503,8 +1516,7 @@ Public Class frmScreenFields
             If objOneLine.Length > 0 Then
                 objOneLine.Remove(objOneLine.Length - 1, 1)
             End If
-            ' The builder is shared by the parallel workers, so each whole line is appended under
-            ' the lock to keep lines from interleaving.
+            ' Each whole line is appended under the lock to keep lines from interleaving.
             SyncLock pobjFullData
                 pobjFullData.Append(objOneLine.ToString & "~")
 
