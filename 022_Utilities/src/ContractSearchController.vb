@@ -289,6 +289,7 @@ Public Class ContractSearchController
             ' and is only logged.
             Logger.WriteLog("Error while Creating the MyContracts View" & ex.Message)
         Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
             cmd = Nothing
         End Try
     End Sub
@@ -454,6 +455,7 @@ Public Class ContractSearchController
             ' fails here and only gets logged.
             Logger.WriteLog("Error while Creating the MyExpiryDates View" & ex.Message)
         Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
             cmd = Nothing
         End Try
     End Sub
@@ -604,6 +606,7 @@ Public Class ContractSearchController
         Catch ex As Exception
             Logger.WriteLog("Error while Creating the MyContracts View" & ex.Message)
         Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
             cmd = Nothing
         End Try
     End Sub
