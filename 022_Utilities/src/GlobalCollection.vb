@@ -7,6 +7,7 @@ Imports System.Timers
 Public Class GlobalCollection
     Private mobjScriptCollecction As Dictionary(Of String, Script)
     Private mobjTimer As Timer
+    Private ReadOnly mobjCollectionLock As New Object
     Private lintClearCollectionTime As Integer = 5
     Private lintTimerTick As Integer = 5
     Public Property ClearCollectionTimeInMinute() As Integer
@@ -38,49 +39,56 @@ Public Class GlobalCollection
             ' Removing before adding keeps exactly one handler subscribed.
             RemoveHandler mobjTimer.Elapsed, AddressOf GCHandledOccure
             AddHandler mobjTimer.Elapsed, AddressOf GCHandledOccure
+            mobjTimer.Start()
         End If
     End Sub
     Public Sub AddScript(ByVal pstrKey As String, pobjScript As IScript)
         ' Before InitializeCollection, adds are ignored and GetScript returns Nothing.
-        If mobjScriptCollecction IsNot Nothing Then
-            ' A duplicate key keeps its first script, and the new one is discarded.
-            If Not mobjScriptCollecction.ContainsKey(pstrKey) Then
-                Dim lobjstScript As New Script
-                lobjstScript.Script = pobjScript
-                lobjstScript.Time = DateTime.Now
-                mobjScriptCollecction.Add(pstrKey, lobjstScript)
+        SyncLock mobjCollectionLock
+            If mobjScriptCollecction IsNot Nothing Then
+                ' A duplicate key keeps its first script, and the new one is discarded.
+                If Not mobjScriptCollecction.ContainsKey(pstrKey) Then
+                    Dim lobjstScript As New Script
+                    lobjstScript.Script = pobjScript
+                    lobjstScript.Time = DateTime.Now
+                    mobjScriptCollecction.Add(pstrKey, lobjstScript)
+                End If
             End If
-        End If
+        End SyncLock
     End Sub
     Public Function GetScript(ByVal pstrKey As String) As IScript
-        If mobjScriptCollecction IsNot Nothing Then
-            If mobjScriptCollecction.ContainsKey(pstrKey) Then
-                Dim lobjstScript As New Script
-                lobjstScript = mobjScriptCollecction(pstrKey)
-                ' Each read refreshes the timestamp, so scripts in use stay cached.
-                mobjScriptCollecction(pstrKey).Time = DateTime.Now
-                Return lobjstScript.Script
+        SyncLock mobjCollectionLock
+            If mobjScriptCollecction IsNot Nothing Then
+                If mobjScriptCollecction.ContainsKey(pstrKey) Then
+                    Dim lobjstScript As New Script
+                    lobjstScript = mobjScriptCollecction(pstrKey)
+                    ' Each read refreshes the timestamp, so scripts in use stay cached.
+                    mobjScriptCollecction(pstrKey).Time = DateTime.Now
+                    Return lobjstScript.Script
+                End If
             End If
-        End If
+        End SyncLock
         Return Nothing
     End Function
     Public Sub HandleGCInCollection()
-        If mobjScriptCollecction IsNot Nothing Then
-            ' Keys are collected first because a Dictionary cannot be modified while it is being
-            ' enumerated.
-            Dim lobjExpiredKeys As New List(Of String)
-            For Each lobjKeys As KeyValuePair(Of String, Script) In mobjScriptCollecction
-                Dim ldtDate As DateTime = lobjKeys.Value.Time
-                Dim lobjSpan As TimeSpan = DateTime.Now.Subtract(ldtDate)
-                ' With the default of 5, an entry last touched 5 or more minutes ago is removed.
-                If lobjSpan.TotalMinutes >= ClearCollectionTimeInMinute Then
-                    lobjExpiredKeys.Add(lobjKeys.Key)
-                End If
-            Next
-            For Each lstrKey As String In lobjExpiredKeys
-                mobjScriptCollecction.Remove(lstrKey)
-            Next
-        End If
+        SyncLock mobjCollectionLock
+            If mobjScriptCollecction IsNot Nothing Then
+                ' Keys are collected first because a Dictionary cannot be modified while it is being
+                ' enumerated.
+                Dim lobjExpiredKeys As New List(Of String)
+                For Each lobjKeys As KeyValuePair(Of String, Script) In mobjScriptCollecction
+                    Dim ldtDate As DateTime = lobjKeys.Value.Time
+                    Dim lobjSpan As TimeSpan = DateTime.Now.Subtract(ldtDate)
+                    ' With the default of 5, an entry last touched 5 or more minutes ago is removed.
+                    If lobjSpan.TotalMinutes >= ClearCollectionTimeInMinute Then
+                        lobjExpiredKeys.Add(lobjKeys.Key)
+                    End If
+                Next
+                For Each lstrKey As String In lobjExpiredKeys
+                    mobjScriptCollecction.Remove(lstrKey)
+                Next
+            End If
+        End SyncLock
     End Sub
     Private Sub GCHandledOccure(ByVal sender As Object, ByVal e As ElapsedEventArgs)
         ' Cleanup runs as a Task rather than on the timer's callback thread.
