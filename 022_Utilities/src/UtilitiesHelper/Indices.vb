@@ -74,7 +74,7 @@ Public Class Indices
         Set(ByVal value As String)
             ' A blank label or "0" falls back to the current Name, so set Name before Label.
             ' Changing Name later does not update the label.
-            If value.Trim.Length = 0 OrElse value = "0" Then
+            If value Is Nothing OrElse value.Trim.Length = 0 OrElse value = "0" Then
                 mstrLabel = mstrName
             Else
                 mstrLabel = value
