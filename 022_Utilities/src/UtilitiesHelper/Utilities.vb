@@ -46,7 +46,7 @@ Public Class MyExpiryDatesHash
             If (Not lobjLongExpiryDates.Contains(pobjMyExpiryDates.LongExpiryDate)) Then
                 lobjLongExpiryDates.Add(pobjMyExpiryDates.LongExpiryDate, pobjMyExpiryDates)
                 lobjStringExpiryDates = mobjStringExpiryDates(pstrExchangeId + "|" + pstrMarketId)
-                lobjStringExpiryDates.Add(pobjMyExpiryDates.StringExpiryDate.ToUpper(), pobjMyExpiryDates)
+                lobjStringExpiryDates.Add(pobjMyExpiryDates.StringExpiryDate.Trim.ToUpper(), pobjMyExpiryDates)
             End If
         End If
     End Sub
