@@ -223,7 +223,7 @@ Namespace UtilitiesHelper
             ' exchange row are merged, with Contains keeping each name once.
             If strExchID = "" OrElse strExchID = "0" Then
                 For i = 0 To mArrExchangesID.Length - 1
-                    For j = 0 To mintMaxMarketId - 1
+                    For j = 0 To mintMaxMarketId
                         If pobjCategory IsNot Nothing AndAlso (pobjCategory.Text <> "" AndAlso pobjCategory.Text <> "ALL") Then
                             ' GetCategory returns the category code as text, and CInt turns it
                             ' into the third table index. An unrecognised category gives "", and
@@ -607,7 +607,7 @@ Namespace UtilitiesHelper
 
             For i = 1 To mArrExchangesID.Length - 1
                 'Add Market
-                For j = 1 To mintMaxMarketId - 1
+                For j = 1 To mintMaxMarketId
 
                     For k = 1 To mArrExMktCat.Length - 1
                         'ExMktCat is present
