@@ -58,8 +58,10 @@ Public Class ColorController
             End If
             ' Removing first keeps this instance from being subscribed twice. Handlers added
             ' by other instances stay attached to the shared connection.
-            RemoveHandler mobjSQLConnection.StateChange, AddressOf Connection_StateChanged
-            AddHandler mobjSQLConnection.StateChange, AddressOf Connection_StateChanged
+            If Not mobjSQLConnection Is Nothing Then
+                RemoveHandler mobjSQLConnection.StateChange, AddressOf Connection_StateChanged
+                AddHandler mobjSQLConnection.StateChange, AddressOf Connection_StateChanged
+            End If
         End If
         ' Runs after the connection step so that both collections are loaded before any
         ' lookup.
@@ -116,6 +118,7 @@ Public Class ColorController
                 mobjColorInfoCollection = ColorInfo.GetColorInfo(mobjSQLConnection)
             End If
         End If
+        Return blnCancelled
     End Function
 
     Public Function EditInfo(ByVal pobjColorInfo As ColorInfo) As Boolean
