@@ -691,8 +691,8 @@ Public Class ColorInfo
                 ElseIf strParams(FontParameters.FontStyle) = FontStyle.Strikeout Then
                     objFontstyle += FontStyle.Strikeout
                 End If
-                ' The stored size is applied in pixels, with character set 0.
-                newFont = New Font(strParams(FontParameters.FontFamilyName), strParams(FontParameters.FontSize), objFontstyle, GraphicsUnit.Pixel, 0)
+                ' The stored size is applied in points, with character set 0.
+                newFont = New Font(strParams(FontParameters.FontFamilyName), strParams(FontParameters.FontSize), objFontstyle, GraphicsUnit.Point, 0)
                 Return newFont
             End If
         End If

@@ -54,6 +54,14 @@ Public Class ColorRuleTests
     End Sub
 
     <Fact>
+    Public Sub RuleFont_IsReadBackInThePointsTheFontDialogGives()
+        Dim objRule As ColorInfo = Rule(3, "Qty", "=", "5", 1)
+        objRule.Font = New Font(FontFamily.GenericSansSerif, 12, FontStyle.Bold)
+        Assert.True(ColorInfo.AddInfo(mobjConnection, objRule, New ColorInfoCollection))
+        Assert.Equal(12.0F, DirectCast(ColorInfo.GetColorInfo(mobjConnection)(0), ColorInfo).Font.SizeInPoints)
+    End Sub
+
+    <Fact>
     Public Sub NewRules_TakeTheNextId_AndHiddenRulesAreNotLoaded()
         Dim colAdded As New ColorInfoCollection
         Assert.Equal(1, ColorInfo.GetMaxID(mobjConnection))
