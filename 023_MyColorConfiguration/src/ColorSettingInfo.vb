@@ -139,7 +139,7 @@ Public Class ColorSettingInfo
             lngFontStyle = lngFontStyle + FontStyle.Bold
         End If
         Try
-            lblFont.Font = New Font(pstrFont, CSng(pstrValue), lngFontStyle, GraphicsUnit.Pixel)
+            lblFont.Font = New Font(pstrFont, CSng(pstrValue), lngFontStyle, GraphicsUnit.Point)
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, GUI.Constants.MY_TITLE, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try

@@ -194,7 +194,7 @@ Partial Public Class ColorSettingInfoTemp
         ' leaves lblFont as it was.
         Try
             lblFont.Font = New Drawing.Font(pstrFont, CSng(pstrValue), objFontStyle, _
-                                             GraphicsUnit.Pixel)
+                                             GraphicsUnit.Point)
         Catch ex As Exception
             MyMessage.Show(ex.Message, GUI.Constants.MY_TITLE, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
