@@ -20,8 +20,8 @@ Public Class FormMaster
             Dim objFormMaster As FormMaster = Nothing
             Dim objCmd As SQLiteCommand = Nothing
 
-            ' Any exception, including a non-numeric Id, ends the loop, and the rows loaded so far
-            ' are returned without an error.
+            ' Any exception, including a non-numeric Id, ends the loop and is passed on to the
+            ' caller.
             Try
                 objCmd = pobjConnection.CreateCommand()
                 strSQL = "SELECT * FROM FormMaster "
@@ -44,6 +44,7 @@ Public Class FormMaster
                     End While
                 End If
             Catch ex As Exception
+                Throw
             Finally
                 If Not objCmd Is Nothing Then
                     objCmd = Nothing
@@ -94,6 +95,7 @@ Public Class FormMaster
                     End While
                 End If
             Catch ex As Exception
+                Throw
             Finally
                 If Not objCmd Is Nothing Then
                     objCmd = Nothing
@@ -155,7 +157,7 @@ Public Class FormMasterCollection
     End Function
 
     Public Shadows Function Contains(pobjFormMaster As FormMaster) As Boolean
-        Return MyBase.Contains(pobjFormMaster)
+        Return MyBase.ContainsValue(pobjFormMaster)
     End Function
 
     Public Shadows Function ContainsKey(pstrFormName As String) As Boolean
