@@ -378,9 +378,8 @@ Public Class ContractSelector
         ' contract is found. Exceptions are logged and leave both tokens unchanged.
         If mblnLoadingComplete = True Then
             Try
-                ' The check uses the strSymNAME field, but the lookup below uses the symbol
-                ' text box.
-                If CheckParameters(CInt(mstrExchangeId), CInt(mstrMarketId), strSymNAME, Me.cmbInstrumentName.Text _
+                ' The check and the lookup below both use the symbol text box.
+                If CheckParameters(CInt(mstrExchangeId), CInt(mstrMarketId), Me.txtSymbol.Text, Me.cmbInstrumentName.Text _
                     , Me.ctlExpiryDate.ExpiryDate, Me.cboStrikePrices.Text, Me.cmbOptionType.Text) = True Then
 
                     lngStrikePrice = UtilitiesHelper.UtilityScript.GetActualStrikePrice(Me.DisplayStrikePrice(), CInt(mstrMarketId))
@@ -627,7 +626,8 @@ Public Class ContractSelector
                 ctlExpiryDate.ExpiryDates = mobjUtilityScip.GetExpiryDates(CInt(mstrExchangeId), CInt(mstrMarketId), Me.txtSymbol.Text, Me.cmbInstrumentName.Text, False, False)
             End If
         Catch ex As Exception
-
+            Logger.WriteLog("Error in ContractSelector.SetExpiryDates() : " & ex.Message)
+            ctlExpiryDate.ClearExpiry()
         End Try
     End Sub
 
@@ -937,7 +937,7 @@ Public Class ContractSelector
                 End If
             End If
         Catch ex As Exception
-
+            Logger.WriteLog("Error in ContractSelector.InitializeComponentCustom() : " & ex.Message)
         End Try
     End Sub
 
@@ -1142,7 +1142,8 @@ Public Class ContractSelector
                     ' and stays that way after this handler returns. The symbol handler turns
                     ' it back into 400 or 200 for NSE spreads before it loads expiries, so the
                     ' two rewrites must be changed together.
-                    If Me.mstrMarketId = 400 OrElse Me.mstrMarketId = 200 Then
+                    If Me.mstrMarketId = 400 OrElse Me.mstrMarketId = 200 OrElse _
+                       (mstrIsSpread AndAlso (Me.mstrMarketId = 4 OrElse Me.mstrMarketId = 2)) Then
 
                         If Me.mstrMarketId = 400 Then
                             Me.mstrMarketId = 4
@@ -1286,7 +1287,7 @@ Public Class ContractSelector
                 If mblnChangeControlsOnLostFocus = True Then
                     Me.SetStrikePrices()
                     If Me.cboStrikePrices.Items.Contains(Me.mstrStrikePrices1) = False Then
-                        Me.cboStrikePrices.SelectedIndex = 1
+                        Me.cboStrikePrices.SelectedIndex = Math.Min(1, Me.cboStrikePrices.Items.Count - 1)
                     Else
                         Me.cboStrikePrices.Text = Me.mstrStrikePrices1
                     End If
@@ -1385,7 +1386,7 @@ Public Class ContractSelector
                     If Me.cmbInstrumentName.Text.Trim.ToUpper.StartsWith("OPT") Then
                         If mblnChangeControlsOnLostFocus = True Then
                             Me.SetStrikePrices()
-                            If Me.cboStrikePrices.Items.Count > 0 Then
+                            If Me.cboStrikePrices.Items.Count > 1 Then
                                 Me.cboStrikePrices.SelectedIndex = 1
                             End If
                             Me.SetOptionTypes()
