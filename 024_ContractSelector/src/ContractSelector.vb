@@ -1020,10 +1020,8 @@ Public Class ContractSelector
                         ' Any table bound here must have a Symbol column.
                         Me.txtSymbol.DisplayMember = "Symbol"
 
-                        ' IndexOf returns -1 for an unknown key. Only a position of 1 or
-                        ' higher is bound, so a table at position 0 is never used as a symbol
-                        ' source.
-                        If lngSymbolIndex > 0 Then
+                        ' IndexOf returns -1 for an unknown key; any other position is bound.
+                        If lngSymbolIndex >= 0 Then
 
                             Me.mblnDoNotFireAnyEvent = True
                             If lbIsSymDisabled = False Then
@@ -1163,7 +1161,7 @@ Public Class ContractSelector
                     Me.txtSymbol.DisplayMember = "Symbol"
 
 
-                    If intSymbolIndex > 0 Then
+                    If intSymbolIndex >= 0 Then
                         Me.txtSymbol.DataSource = mobjUtilityScip.DTEXMKTINSTNMwise.Tables(intSymbolIndex)
                     End If
                 End If
@@ -1198,7 +1196,7 @@ Public Class ContractSelector
 
                 intSymbolIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(Me.mstrExchangeId & "|" & Me.mstrMarketId & "|" & Me.strInstNAME)
                 Me.txtSymbol.DisplayMember = "Symbol"
-                If intSymbolIndex > 0 Then
+                If intSymbolIndex >= 0 Then
                     ' The binding is queued rather than run now, so it lands after the symbol,
                     ' expiry, strike and option type below have been set.
                     Me.BeginInvoke(New MethodInvoker(Sub() Me.txtSymbol.DataSource = mobjUtilityScip.DTEXMKTINSTNMwise.Tables(intSymbolIndex)))

@@ -100,7 +100,7 @@ Public Class ContractSelectorNew
                             Return "Please select option"
                         End If
                         If (Me.cmbInstrumentName.SelectedItem.StartsWith("FUT")) Then
-                            If (Me.cmbOptionType.SelectedItem <> "XX" And Me.cmbOptionType.SelectedValue <> "") Then
+                            If (Me.cmbOptionType.SelectedItem <> "XX" And Me.cmbOptionType.SelectedItem <> "") Then
                                 Return "Invalid Contract"
                             End If
                         End If
@@ -306,10 +306,12 @@ Public Class ContractSelectorNew
                 End If
 
             Catch ex As Exception
-                ' Exceptions are logged only, and mintToken keeps whatever value it had before the
-                ' call.
+                ' Exceptions are logged, and the token and contract are cleared so no earlier
+                ' contract is kept.
                 Infrastructure.Logger.WriteLog("ContractSelectorNew: Error in Current Token" & ex.Message)
                 Infrastructure.Logger.WriteLog("ContractSelectorNew: Error in Current Token" & ex.StackTrace)
+                mintToken = 0
+                mobjCurrentContract = Nothing
             End Try
         End If
     End Sub
@@ -525,8 +527,12 @@ Public Class ContractSelectorNew
                 Me.ctlExpiryDate.Enabled = True
             End If
         Catch ex As Exception
-
-
+            Infrastructure.Logger.WriteLog("ContractSelectorNew: Error in SetExpiryDates " & ex.Message)
+            Dim blnOldDoNotFire As Boolean = mblnDoNotFireAnyEvent
+            mblnDoNotFireAnyEvent = True
+            Me.ctlExpiryDate.ExpiryDates = Nothing
+            mblnDoNotFireAnyEvent = blnOldDoNotFire
+            Me.ctlExpiryDate.Enabled = False
         End Try
     End Sub
 
@@ -820,6 +826,7 @@ Public Class ContractSelectorNew
                 End If
             End If
         Catch ex As Exception
+            Infrastructure.Logger.WriteLog("ContractSelectorNew: Error in InitializeComponentCustom " & ex.Message)
         End Try
 
     End Sub
@@ -844,10 +851,10 @@ Public Class ContractSelectorNew
                     Index = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId & "|" & mstrMarketId & "|" & Me.cmbInstrumentName.Text.Trim.ToUpper())
                 End If
 
-                ' A match at position 0 is treated the same as no match and retried with the key
-                ' that has no product type. If that key is absent too, Index becomes -1 and the
+                ' When no table matches, the lookup is retried with the key that has no product
+                ' type. If that key is absent too, Index becomes -1 and the
                 ' lists below are cleared.
-                If Index <= 0 Then
+                If Index < 0 Then
                     Index = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(mstrExchangeId & "|" & mstrMarketId & "|" & Me.cmbInstrumentName.Text.Trim.ToUpper())
                 End If
                 If Index >= 0 Then
@@ -936,7 +943,7 @@ Public Class ContractSelectorNew
                 ' Events stay suppressed while the expiry list is reloaded, so the expiry handler
                 ' does not run its own refresh. Strikes and options are then refreshed once,
                 ' below, after the flag is cleared. An exception before the flag is cleared is
-                ' caught at the end of this method and the flag stays True.
+                ' caught at the end of this method, where the flag is cleared.
                 Me.mblnDoNotFireAnyEvent = True
 
                 ' This sets the expiry control's flag directly without touching
@@ -983,6 +990,7 @@ Public Class ContractSelectorNew
             End If
         Catch ex As Exception
             Infrastructure.Logger.WriteLog("Error in ContractSelector.txtSymbol_LostFocus() : " & ex.Message)
+            Me.mblnDoNotFireAnyEvent = False
         End Try
     End Sub
 
