@@ -669,9 +669,9 @@ Public Class EQContractSelector
         If (mblnLoadingComplete = True) Then
 
             Try
-                If (CheckParameters(mstrExchangeId, mstrMarketId, txtSymbol.Text, _
+                If (CheckParameters(mstrExchangeId, mstrMarketId, Symbol, _
                                                     "", "", "", "") = True) Then
-                    mobjCurrentContract = mobjUtilityScip.GetScript(mstrExchangeId, mstrMarketId, txtSymbol.Text, _
+                    mobjCurrentContract = mobjUtilityScip.GetScript(mstrExchangeId, mstrMarketId, Symbol, _
                                                                             "", "", "", "", ShowNameInSymbol)
 
                     If (Not mobjCurrentContract Is Nothing) Then
