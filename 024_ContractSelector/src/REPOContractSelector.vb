@@ -339,8 +339,8 @@ Partial Public Class REPOContractSelector
         ' loading security types fails.
         mstrExchangeId = pstrExchangeId
         mstrMarketId = pstrMarketId
-        ' Any failure here, such as a non-numeric id in CInt, is swallowed. The security type list
-        ' then stays cleared or keeps its old items.
+        ' Any failure here, such as a non-numeric id in CInt, is logged and the security type list
+        ' is cleared.
         Try
             If mstrExchangeId.Trim.Length > 0 AndAlso mstrMarketId.Trim.Length > 0 Then
                 cboSecurityType.Items.Clear()
@@ -352,7 +352,9 @@ Partial Public Class REPOContractSelector
                 cboSecurityType.SelectedIndex = 0
             End If
         Catch ex As Exception
-            'Do Nothing
+            Logger.WriteLog("Error in REPOContractSelector.SetExchangeMarket : " & ex.Message)
+            cboSecurityType.Items.Clear()
+            cboSecurityType.Text = ""
         End Try
 
         ' This call is outside the Try block, so its exceptions reach the caller.
@@ -387,7 +389,7 @@ Partial Public Class REPOContractSelector
     Public Sub PopulateCurrentToken()
         Try
             ' The CInt conversions throw on a blank or non-numeric id before CheckParameters runs.
-            ' The handler below then logs the error and mintToken keeps its previous value.
+            ' The handler below then logs the error and resets mintToken to 0.
             If CheckParameters(CInt(mstrExchangeId), CInt(mstrMarketId), txtSymbol.Text, cboSecurityType.Text, ctlExpiryDate.ExpiryDate) Then
                 ' The maturity is passed as the string form of GetIntMaturityDate, not the date
                 ' text shown in the control.
@@ -404,6 +406,8 @@ Partial Public Class REPOContractSelector
 
         Catch ex As Exception
             Logger.WriteLog("Error in Current RepoToken" & ex.Message)
+            mobjCurrentContract = Nothing
+            mintToken = 0
         End Try
 
     End Sub
