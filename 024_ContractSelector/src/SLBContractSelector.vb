@@ -18,6 +18,7 @@ Public Partial Class SLBContractSelector : Inherits GUI.cmpUserControl
     Private Sub ContractSelector_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Puts the forms on the drop down controls
         SetDrpdowns()
+        mblnLoadingComplete = True
     End Sub
 #Region "Declarations"
     ''' <summary>
@@ -138,7 +139,7 @@ Public Partial Class SLBContractSelector : Inherits GUI.cmpUserControl
             Else
                 If cmbOptionType.SelectedItem Is Nothing Then Return "Please select option"
                 If cmbInstrumentName.SelectedItem.StartsWith("FUT") Then
-                    If cmbOptionType.SelectedItem <> "XX" And cmbOptionType.SelectedValue <> "" Then
+                    If cmbOptionType.SelectedItem <> "XX" And cmbOptionType.SelectedItem <> "" Then
                         Return "Invalid Contract"
                     End If
                 End If
@@ -525,6 +526,7 @@ Public Partial Class SLBContractSelector : Inherits GUI.cmpUserControl
     End Sub
     Private Sub InitializeComponentCustom()
         Try
+            RemoveHandler txtSymbol.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_AvoidSpecialChars_KeyPress
             AddHandler txtSymbol.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_AvoidSpecialChars_KeyPress
             If cboMCFMNF.Items.Count = 0 OrElse cboRollOver.Items.Count = 0 Then
                 SetDrpdowns()
@@ -541,7 +543,7 @@ Public Partial Class SLBContractSelector : Inherits GUI.cmpUserControl
             End If
 
         Catch ex As Exception
-
+            Logger.WriteLog("Error in SLBContractSelector.InitializeComponentCustom() : " + ex.Message)
         End Try
         If (cmbInstrumentName.Items.Count > 0) Then
             cmbInstrumentName.SelectedIndex = 0
@@ -658,7 +660,7 @@ Public Partial Class SLBContractSelector : Inherits GUI.cmpUserControl
         cboMCFMNF.Items.Clear()
         ' The MCF/MNF list always comes from the ZALVITRO SLB data, whatever exchange this selector was
         ' given.
-        cboMCFMNF.Items.AddRange(Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetDistinctSLB_MCF_MNF(EX_ZALVITRO_VALUE, MKT_SLB_VALUE, False))
+        cboMCFMNF.Items.AddRange(mobjUtilityScip.GetDistinctSLB_MCF_MNF(EX_ZALVITRO_VALUE, MKT_SLB_VALUE, False))
 
     End Sub
 
@@ -698,7 +700,7 @@ Public Partial Class SLBContractSelector : Inherits GUI.cmpUserControl
             ' With more than one strike price the second entry is selected, replacing the
             ' first-entry selection made by the StrikePrices setter. For example, three entries
             ' leave index 1 selected.
-            If StrikePrices.Length > 1 Then
+            If StrikePrices IsNot Nothing AndAlso StrikePrices.Length > 1 Then
                 cboStrikePrices.Enabled = True
                 cboStrikePrices.SelectedIndex = 1
             Else
@@ -757,17 +759,19 @@ Public Partial Class SLBContractSelector : Inherits GUI.cmpUserControl
                     ' handler does not also compute strike prices and option types. They are
                     ' computed once, just below, after the flag is cleared.
                     mblnDoNotFireAnyEvent = True
-                    ' A newly loaded list always starts on its first expiry date, so the strike
-                    ' and option lookups below have a date to work from.
-                    ctlExpiryDate.SelectFirstExpiryDate = True
-                    If ShowNameInSymbol AndAlso mstrExchangeId = EX_ZALVITRO_VALUE AndAlso _
-                            (mstrMarketId = MKT_DERIVATIVE_VALUE OrElse mstrMarketId = MKT_SLB_VALUE) Then
-                        ctlExpiryDate.ExpiryDates = mobjUtilityScip.GetExpiryDates(mstrExchangeId, mstrMarketId, txtSymbol.Text, cmbInstrumentName.Text, False, True)
-                    Else
-                        ctlExpiryDate.ExpiryDates = mobjUtilityScip.GetExpiryDates(mstrExchangeId, mstrMarketId, txtSymbol.Text, cmbInstrumentName.Text, False, False)
-                    End If
-
-                    mblnDoNotFireAnyEvent = False
+                    Try
+                        ' A newly loaded list always starts on its first expiry date, so the strike
+                        ' and option lookups below have a date to work from.
+                        ctlExpiryDate.SelectFirstExpiryDate = True
+                        If ShowNameInSymbol AndAlso mstrExchangeId = EX_ZALVITRO_VALUE AndAlso _
+                                (mstrMarketId = MKT_DERIVATIVE_VALUE OrElse mstrMarketId = MKT_SLB_VALUE) Then
+                            ctlExpiryDate.ExpiryDates = mobjUtilityScip.GetExpiryDates(mstrExchangeId, mstrMarketId, txtSymbol.Text, cmbInstrumentName.Text, False, True)
+                        Else
+                            ctlExpiryDate.ExpiryDates = mobjUtilityScip.GetExpiryDates(mstrExchangeId, mstrMarketId, txtSymbol.Text, cmbInstrumentName.Text, False, False)
+                        End If
+                    Finally
+                        mblnDoNotFireAnyEvent = False
+                    End Try
                     SetStrikePrices()
                     SetOptionTypes()
                 End If
