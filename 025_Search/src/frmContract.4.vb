@@ -281,6 +281,10 @@ Partial Public Class frmContract
                     strAllData = mobjGetDataForStock.GetDataFromServer(Constants.NSEContractBean.SERVLET_NAME_CONTRACTS_SEARCH, arrParams, arrValues, False, Nothing)
                 Catch ex
                     Infrastructure.Logger.WriteLog("Error in frmContract inside btnFind_Click" + ex.Message)
+                    Me.lstContract.Items.Clear()
+                    Me.btnGetSelectedContract.Enabled = False
+                    Call MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
+                    Exit Sub
                 Finally
                     Me.Cursor = Cursors.Default
                 End Try
@@ -288,7 +292,7 @@ Partial Public Class frmContract
                 ' The first character "1" marks a server error, and characters 2 to 5 reading
                 ' "NULL" mean no match. VB's And evaluates both sides, so the reply must be at
                 ' least 6 characters long or Substring throws. If the server call above threw,
-                ' strAllData is still "" and the outer Catch only logs.
+                ' the list has been cleared and the sub has already returned.
                 If strAllData.Substring(0, 1) <> "1" And strAllData.Substring(2, 4).ToUpper <> "NULL" Then
                     ' Puts a header with a 7-column count and the column names after the first "~"
                     ' segment, so RecordHelper can find fields by name. For example, "0~r1~r2"
@@ -301,6 +305,8 @@ Partial Public Class frmContract
 
                     Call FillContractListBox(objRecordHelper)
                 Else
+                    Me.lstContract.Items.Clear()
+                    Me.btnGetSelectedContract.Enabled = False
                     ' Skips the status character and the character after it, leaving only the
                     ' server's message text.
                     Call MyMessage.Show(strAllData.Substring(2), "", Me.Text, CustomDialogIcons.Error)

@@ -286,6 +286,7 @@ Partial Public Class frmContractDGCX
                 ' the injected names.
                 FillContractListBox(objRecordHelper)
             Else
+                lstContract.Items.Clear()
                 MyMessage.Show(strOutput.Substring(2), "", Text, CustomDialogIcons.Error)
             End If
         Catch ex As Exception

@@ -298,6 +298,7 @@ Partial Public Class frmContractMCX
                 btnGetSelectedContract.Enabled = True
                 FillContractListBox(lobjRecordHelper)
             Else
+                lstContract.Items.Clear()
                 MyMessage.Show(lstrResult.Substring(2), "", Me.Text, CustomDialogIcons.Information)
             End If
 

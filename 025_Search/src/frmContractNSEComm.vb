@@ -372,6 +372,7 @@ Public Class frmContractNSEComm
                 btnGetSelectedContract.Enabled = True
                 FillContractListBox(lpobjRecordHelper)
             Else
+                lstContract.Items.Clear()
                 MyMessage.Show(lpstrServerResponse.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             End If
 

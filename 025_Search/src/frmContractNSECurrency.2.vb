@@ -256,6 +256,7 @@ Partial Public Class frmContractNseCurrency
                 FillContractListBox(objModifyRecord)
 
             Else
+                lstContract.Items.Clear()
                 ' The message text for this branch starts at index 2.
                 MyMessage.Show(strReturned.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             End If

@@ -304,6 +304,7 @@ Partial Public Class frmContractZALVITROComm
                 btnGetSelectedContract.Enabled = True
                 FillContractListBox(objRecordHelper)
             Else
+                lstContract.Items.Clear()
                 MyMessage.Show(strReturn.Substring(2), "", Me.Text, _
                         CustomDialogIcons.Error)
             End If

@@ -356,6 +356,7 @@ Partial Public Class frmContractMCXCurrency
 
             'Check if the data returned from the server is ok or not
             If lstrData.Substring(0, 1) = "1" OrElse lstrData.Substring(2, 4).ToUpper = "NULL" Then
+                lstContract.Items.Clear()
                 MyMessage.Show(lstrData.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             Else
                 ' The server rows carry no column-name record, so a "7" column count and seven

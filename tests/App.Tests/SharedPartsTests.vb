@@ -102,7 +102,7 @@ Public Class SharedPartsTests
     ''' The contract screens that the menu's items open show a contract's expiry as the date the server
     ''' answers, in the list their search fills and in the details of the contract picked there, and
     ''' the contract's strike and option type in the list's columns of those names; a search that
-    ''' finds nothing shows the server's message.
+    ''' finds nothing shows the server's message and leaves no earlier contract listed.
     ''' </summary>
     <Fact>
     Public Sub TheContractsScreensShowTheExpiryAsADate()
@@ -132,6 +132,7 @@ Public Class SharedPartsTests
                             Assert.Equal({larrItem(0), larrItem(3), larrItem(3), larrItem(4), larrItem(5)}, {larrItem(0), lobjItem.SubItems(3).Text, lobjForm.Controls.Find(larrItem(2), True).Single().Text, lobjItem.SubItems(4).Text, lobjItem.SubItems(5).Text})
                             lobjForm.Controls.Find("txtSymbol", True).Single().Text = "XYZ"
                             Assert.Contains("|No records found||", AdminTests.MessageOf(Sub() CType(lobjForm.Controls.Find("btnFind", True).Single(), Button).PerformClick()))
+                            Assert.Empty(CType(lobjForm.Controls.Find("lstContract", True).Single(), ListView).Items)
                         End Using
                     Next
                 Finally
