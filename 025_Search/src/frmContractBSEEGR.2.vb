@@ -199,6 +199,9 @@ Partial Public Class frmContractBSEEGR
                 mintSelectedCol = e.Column
             End If
 
+            CType(sender, System.Windows.Forms.ListView).ListViewItemSorter = [sort]
+            CType(sender, System.Windows.Forms.ListView).Sort()
+
         Catch ex As Exception
             Logger.WriteLog("Error in frmContractZALVITRO inside lstContract_ColumnClick" & ex.Message)
         Finally
