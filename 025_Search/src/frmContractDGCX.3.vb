@@ -265,12 +265,15 @@ Partial Public Class frmContractDGCX
                 strOutput = mobjGetDataForStock.GetDataFromServer(DGCXContractBean.SERVLET_NAME_DGCX_CONTRACTS_SEARCH, strParams, strValues)
             Catch ex As Exception
                 Logger.WriteLog("Error in FillListView in frmContractDGCX " & ex.Message)
+                Me.Cursor = Cursors.Default
+                MyMessage.Show(ex.Message, "", Text, CustomDialogIcons.Error)
+                Exit Sub
             End Try
             Me.Cursor = Cursors.Default
 
             ' Anything other than a leading "1" with no "NULL" at offset 2 counts as failure, and
-            ' the text from offset 2 is shown as the message. If the server call threw, strOutput
-            ' is still "", so Substring throws and the outer Catch only logs it.
+            ' the text from offset 2 is shown as the message. If the server call threw, the error
+            ' was already shown and this point is not reached.
             If strOutput.Substring(0, 1) <> "1" AndAlso strOutput.Substring(2, 4).ToUpper <> "NULL" Then
                 ' Here we are modifying the header...
                 strErrMsg = strOutput.Substring(0, strOutput.IndexOf("~"))
