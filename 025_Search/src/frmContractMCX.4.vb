@@ -280,6 +280,11 @@ Partial Public Class frmContractMCX
                 lstrResult = mobjGetDataForStock.GetDataFromServer(MCXContractBean.SERVLET_NAME_MCX_CONTRACTS_SEARCH, lstrContractStr, lstrOuputContractStr, False, Nothing)
             Catch ex As Exception
                 Logger.WriteLog("Error in frmContractMCX inside btnFind_Click" & ex.Message)
+                lstContract.Items.Clear()
+                btnGetSelectedContract.Enabled = False
+                Me.Cursor = Cursors.Default
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Information)
+                Return
             Finally
                 Me.Cursor = Cursors.Default
             End Try
