@@ -1637,7 +1637,7 @@ Partial Class frmContractMCX
         Me.txtMCMaxOrderQuantity.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtMCMaxOrderQuantity.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.txtMCMaxOrderQuantity.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.txtMCMaxOrderQuantity.Location = New System.Drawing.Point(487, 475)
+        Me.txtMCMaxOrderQuantity.Location = New System.Drawing.Point(487, 449)
         Me.txtMCMaxOrderQuantity.Name = "txtMCMaxOrderQuantity"
         Me.txtMCMaxOrderQuantity.Size = New System.Drawing.Size(125, 20)
         Me.txtMCMaxOrderQuantity.TabIndex = 262
@@ -1649,7 +1649,7 @@ Partial Class frmContractMCX
         Me.txtMCMaxOrderValue.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtMCMaxOrderValue.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.txtMCMaxOrderValue.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.txtMCMaxOrderValue.Location = New System.Drawing.Point(487, 449)
+        Me.txtMCMaxOrderValue.Location = New System.Drawing.Point(487, 475)
         Me.txtMCMaxOrderValue.Name = "txtMCMaxOrderValue"
         Me.txtMCMaxOrderValue.Size = New System.Drawing.Size(125, 20)
         Me.txtMCMaxOrderValue.TabIndex = 261
