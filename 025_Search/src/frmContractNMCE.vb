@@ -100,6 +100,8 @@ Public Class frmContractNMCE
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 Infrastructure.Logger.WriteLog("Error in frmContractNMCE inside FetchAllData" & ex.Message)
+                ResetAllControls()
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
                 Return False
             Finally
                 Me.Cursor = Cursors.Default
@@ -110,6 +112,7 @@ Public Class frmContractNMCE
             ' user.
             If strData.Substring(0, 1) = "1" Then
                 Me.Cursor = Cursors.Default
+                ResetAllControls()
                 MyMessage.Show(strData.Substring(1), "", Me.Text, CustomDialogIcons.Error)
                 Return False
             Else
