@@ -341,6 +341,10 @@ Public Class frmContractNSEComm
                 lpstrServerResponse = mobjGetDataForStock.GetDataFromServer(Constants.NSECommContractBean.SERVLET_NAME_NSECOMM_CONTRACTS_SEARCH, lpstrSearchParams, lpstrSearchValues, False, Nothing)
             Catch Ex As Exception
                 Logger.WriteLog("Error in frmContractNSECOMM inside btnFind_Click" & Ex.Message)
+                lstContract.Items.Clear()
+                Me.Cursor = Cursors.Default
+                MyMessage.Show(Ex.Message, "", Me.Text, CustomDialogIcons.Error)
+                Exit Sub
             Finally
                 Me.Cursor = Cursors.Default
             End Try
