@@ -330,6 +330,7 @@ Partial Public Class frmContractNseCurrency
             End If
 
             dockmanger.HideAllContents()
+            lstContract.Items.Clear()
 
             'call find button
             btnFind.PerformClick()

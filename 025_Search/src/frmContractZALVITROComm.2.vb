@@ -229,6 +229,7 @@ Partial Public Class frmContractZALVITROComm
                 txtToken.Text = plngToken
             End If
             dockmanger.HideAllContents()
+            lstContract.Items.Clear()
             FillListView()
             ' Opens the first match straight away. An empty list clears the detail controls. This
             ' also covers FillListView leaving early when the symbol is empty.
@@ -279,13 +280,15 @@ Partial Public Class frmContractZALVITROComm
 
             strParameters(FetchParameters.ContractID) = PARAMCONTRACTID
             strFieldName(FetchParameters.ContractID) = txtToken.Text
-            ' If this call fails, strReturn stays empty, and the check below throws into the outer
-            ' handler, which only logs.
+            ' If this call fails, the error is shown, the list is cleared and the search stops.
             Try
                 strReturn = mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_BSECOMM_CONTRACTS_SEARCH, _
                     strParameters, strFieldName, False, Nothing)
             Catch ex As Exception
                 WriteLog("Error in frmContractZALVITROComm inside btnFind_Click" & ex.Message)
+                lstContract.Items.Clear()
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
+                Exit Sub
             Finally
                 Cursor = Cursors.Default
             End Try
