@@ -364,7 +364,7 @@ Public Class frmContractZALVITRORepo
         If Not mobjUtilityScrip Is Nothing Then
             ' This replaces the expiry list loaded at start with one for the typed symbol and
             ' instrument.
-            ctlExpiryDate.ExpiryDates = mobjUtilityScrip.GetExpiryDates(General.EX_ZALVITRO_VALUE, MKT_DERIVATIVE_VALUE, txtSymbol.Text, txtInstrumentName.Text, False, False)
+            ctlExpiryDate.ExpiryDates = mobjUtilityScrip.GetExpiryDates(General.EX_ZALVITRO_VALUE, MKT_REPO_VALUE, txtSymbol.Text, txtInstrumentName.Text, False, False)
         End If
     End Sub
 
