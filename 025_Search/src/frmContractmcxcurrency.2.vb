@@ -286,6 +286,7 @@ Partial Public Class frmContractMCXCurrency
             ' The search panel is hidden before searching. The first match is then selected and
             ' loaded, and when there is none, the form is cleared.
             dockmanger.HideAllContents()
+            lstContract.Items.Clear()
             FillListView()
             If lstContract.Items.Count > 0 Then
                 lstContract.Items(0).Selected = True
@@ -313,8 +314,8 @@ Partial Public Class frmContractMCXCurrency
         Dim lstrQueryParamsNames(7) As String
         Dim lstrData As String
         Dim lstrFilteredData As String
-        ' If the server call fails, lstrData stays empty, so the check below raises and the outer
-        ' Catch logs it instead of listing stale data.
+        ' If the server call fails, the error is shown, the list is cleared and the search stops
+        ' instead of listing stale data.
         lstrData = ""
 
         Me.Cursor = Cursors.WaitCursor
@@ -350,6 +351,9 @@ Partial Public Class frmContractMCXCurrency
                 lstrData = mobjGetDataForStock.GetDataFromServer(MCXCurrencyContractBean.SERVLET_NAME_MCX_CURRENCY_CONTRACTS_SEARCH, lstrQueryParamsNames, lstrQueryParamsValues)
             Catch ex As Exception
                 Logger.WriteLog("Error in frmContractMCXCURRENCY inside btnFind_Click" & ex.Message)
+                lstContract.Items.Clear()
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
+                Return
             Finally
                 Me.Cursor = Cursors.Default
             End Try
