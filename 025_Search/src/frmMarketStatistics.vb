@@ -238,7 +238,7 @@ Public Class frmMarketStatistics
                     RaiseEvent SelectionFinished(Me, lobjSearchEventArgs)
                     RaiseEvent SelectionFinishedOnInterface(Me, lobjSearchEventArgs)
                     mobjSecurities.Clear()
-                    Me.Close()
+                    Me.Hide()
                 Else
                     MyMessage.Show("Select a Security", "", GUI.Constants.MY_TITLE, CustomDialogIcons.Exclamation)
                 End If
@@ -253,7 +253,7 @@ Public Class frmMarketStatistics
                     RaiseEvent SelectionFinished(Me, lobjSearchEventArgsByContractSelector)
                     RaiseEvent SelectionFinishedOnInterface(Me, lobjSearchEventArgsByContractSelector)
                     mobjContracts.Clear()
-                    Me.Close()
+                    Me.Hide()
                 End If
 
             End If
@@ -326,6 +326,11 @@ Public Class frmMarketStatistics
     End Sub
 
     Private Sub DisplayMarketStatistics(ByVal pstrResult As String)
+
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New Action(Of String)(AddressOf DisplayMarketStatistics), pstrResult)
+            Exit Sub
+        End If
 
         Control.CheckForIllegalCrossThreadCalls = False
         lvwMarketStatistics.ClearObjects()
