@@ -238,14 +238,15 @@ Partial Public Class frmContractNseCurrency
                 strReturned = mobjGetDataForStock.GetDataFromServer("NseCurrencyContractSearch", pstrParameterName, pstrParameterValue)
             Catch ex As Exception
                 Logger.WriteLog("Error in frmContractNSECurrency inside  btnFind_Click" & ex.Message)
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
+                Exit Sub
             Finally
                 Cursor = Cursors.Default
             End Try
 
-            ' A reply starting with "1" is an error, and "NULL" at index 2 means no match. And
-            ' evaluates both sides, so a reply shorter than six characters, including the empty
-            ' one left by a failed server call, throws. The outer Catch only logs that.
-            If strReturned.Substring(0, 1) <> "1" And strReturned.Substring(2, 4).ToUpper() <> "NULL" Then
+            ' A reply starting with "1" is an error, and "NULL" at index 2 means no match. AndAlso
+            ' skips the "NULL" test when the reply starts with "1".
+            If strReturned.Substring(0, 1) <> "1" AndAlso strReturned.Substring(2, 4).ToUpper() <> "NULL" Then
                 ' Splices a column-count and column-name row into the reply after its first "~" so
                 ' that RecordHelper can look up fields by name. For example, "0~a|b~..." becomes
                 ' "0~7|~NCNID|...|NCNOptionType~a|b~...", the names FillContractListBox reads. The count 7

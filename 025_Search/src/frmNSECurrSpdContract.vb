@@ -246,14 +246,15 @@ Public Class frmNSECurrSpdContract
                 strServerResponse = mobjGetDataForStock.GetDataFromServer(NSECurrencyContractBean.SERVLET_NAME_NSE_CURR_SPD_CONTRACTS_SEARCH, arrstrParam, arrstrValues)
             Catch ex As Exception
                 Logger.WriteLog("Error in frmNSECurrSpdContract inside btnFind_Click" & ex.Message)
+                MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
+                Exit Sub
             Finally
                 Me.Cursor = System.Windows.Forms.Cursors.Default
             End Try
             ' A leading "1" marks a server error, and "NULL" in characters 2 to 5 means no
-            ' matches. Both show the text from character 2 on. A reply shorter than six characters
-            ' throws here. So does the empty string left after a failed server call. In both cases
-            ' the error is only logged.
-            If strServerResponse.Substring(0, 1) <> "1" And strServerResponse.Substring(2, 4).ToUpper <> "NULL" Then
+            ' matches. Both show the text from character 2 on. AndAlso skips the "NULL" test when
+            ' the reply starts with "1".
+            If strServerResponse.Substring(0, 1) <> "1" AndAlso strServerResponse.Substring(2, 4).ToUpper <> "NULL" Then
                 ' Splices a header into the reply just before the first "~": a column count of 7
                 ' and seven column names. The records can then be read by field name. The count
                 ' must match the number of names. A reply with no "~" makes IndexOf return -1, so
