@@ -311,15 +311,16 @@ Public Class frmNSEDerSpdContract
 
             Catch Exp As Exception
                 Logger.WriteLog("Error in frmContract inside btnFind_Click" & Exp.Message)
+                MyMessage.Show(Exp.Message, "", Me.Text, CustomDialogIcons.Error)
+                Exit Sub
             Finally
                 Me.Cursor = System.Windows.Forms.Cursors.Default
             End Try
 
             ' A leading "1" marks a server error, and "NULL" at offset 2 means no match. The text
-            ' from offset 2 is shown as the message. And evaluates both sides, so a reply shorter
-            ' than six characters throws. This includes the empty reply left when the call above
-            ' failed.
-            If strServerResponse.Substring(0, 1) <> "1" And strServerResponse.Substring(2, 4).ToUpper <> "NULL" Then
+            ' from offset 2 is shown as the message. AndAlso skips the "NULL" test when the reply
+            ' starts with "1". A failed call above has already shown its error and left the sub.
+            If strServerResponse.Substring(0, 1) <> "1" AndAlso strServerResponse.Substring(2, 4).ToUpper <> "NULL" Then
                 ' The search reply carries no column-name row, so one is spliced in after the
                 ' first "~" segment. RecordHelper can then resolve fields by name. The "7" equals
                 ' the count of names that follow, so change both together. A reply with no "~"

@@ -327,9 +327,8 @@ Partial Public Class frmSecurity
 
 
             ' The match path needs a first character other than "1" and characters 2 to 5 other
-            ' than "NULL". Both Substrings are always evaluated, so a response shorter than six
-            ' characters raises and the Catch shows that message.
-            If strResponse.Substring(0, 1) <> "1" And strResponse.Substring(2, 4).ToUpper <> "NULL" Then
+            ' than "NULL". AndAlso skips the "NULL" test when the response starts with "1".
+            If strResponse.Substring(0, 1) <> "1" AndAlso strResponse.Substring(2, 4).ToUpper <> "NULL" Then
 
                 ' Splices a six-field header row after the first "~" segment, so "0~rows" becomes
                 ' "0~6|~SCID|SCSymbol|SCCompanyName|SCSeries|NSCID|BSCID~rows". If the response
@@ -418,7 +417,7 @@ Partial Public Class frmSecurity
 
         Try
 
-            If pstrResult.Substring(0, 1) <> "1" And pstrResult.Substring(2, 4).ToUpper <> "NULL" Then
+            If pstrResult.Substring(0, 1) <> "1" AndAlso pstrResult.Substring(2, 4).ToUpper <> "NULL" Then
 
                 strServerResponse = pstrResult.Substring(0, pstrResult.IndexOf("~")) + _
                 "~6|~SCID|SCSymbol|SCCompanyName|SCSeries|NSCID|BSCID" + pstrResult.Substring(pstrResult.IndexOf("~"))
