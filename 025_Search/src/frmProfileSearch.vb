@@ -83,6 +83,7 @@ Public Class frmProfileSearch
         Dim objEventArgs As ProfileSearchEventArgs
         ' Only single-select mode reads the list's current selection here.
         If mblnMultiSelect = False Then
+            mobjProfiles = New Collection
             AddToSelectedProfiles()
         End If
         ' With nothing selected no event is raised, and the dialog stays open with a prompt.
