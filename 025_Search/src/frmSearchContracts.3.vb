@@ -407,6 +407,8 @@ Partial Public Class frmSearchContracts
                 Else
                     Me.Cursor = Cursors.Default
                 End If
+            Else
+                Me.Cursor = Cursors.Default
             End If
         Catch objexp As Exception
 
@@ -440,6 +442,8 @@ Partial Public Class frmSearchContracts
                 Else
                     Me.Cursor = Cursors.Default
                 End If
+            Else
+                Me.Cursor = Cursors.Default
             End If
         Catch objexp As Exception
 
