@@ -585,7 +585,7 @@ Partial Public Class frmSearchContracts
             If (mintMarketID = MKT_EQUITY_VALUE _
                 OrElse mintMarketID = MKT_EGR_VALUE) Then
 
-                Call SearchSecurities(mintExchangeID, mintMarketID, pstrSymbol, "", pstrSeries, "")
+                Call SearchSecurities(mintExchangeID, mintMarketID, pstrSymbol, If(mintExchangeID = EX_ZALVITRO_VALUE, "", pstrSeries), If(mintExchangeID = EX_ZALVITRO_VALUE, pstrSeries, ""), "")
             Else
 
                 Call SearchContract(mintExchangeID, mintMarketID, pstrInstrumentName, pstrOptionType, pstrExpiryDate, pstrSymbol, Nothing, Nothing, Nothing, Nothing)

@@ -21,7 +21,9 @@ Public Class SearchContractsTests
             lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & _
                 "INSERT INTO Contracts VALUES (1, 35001, 'FUTSTK', 'ACC', 1356566400, '27 Dec 2012', -1, 'XX', 250, 5, 'ACC', 0, 0, 0, 1);" & _
                 "INSERT INTO Contracts VALUES (2, 35002, 'FUTSTK', 'ACC', 1359158400, '31 Jan 2013', -1, 'XX', 250, 5, 'ACC', 0, 0, 0, 2);" & _
-                "INSERT INTO Contracts VALUES (3, 35003, 'FUTIDX', 'NIFTY', 1356566400, '27 Dec 2012', -1, 'XX', 50, 5, 'NIFTY', 0, 0, 0, 3);"
+                "INSERT INTO Contracts VALUES (3, 35003, 'FUTIDX', 'NIFTY', 1356566400, '27 Dec 2012', -1, 'XX', 50, 5, 'NIFTY', 0, 0, 0, 3);" & _
+                "INSERT INTO Securities VALUES (11, 'ACC', 'EQ', 'ACC LTD', 'INE012A01025', 0, 22, 0, 1, 0, 5, '', '', '', 11);" & _
+                "INSERT INTO Securities VALUES (12, 'ACC', 'BE', 'ACC LTD', 'INE012A01025', 0, 23, 0, 1, 0, 5, '', '', '', 12);"
             lobjCommand.ExecuteNonQuery()
         End Using
         ' The views ContractSearchController makes when the terminal's Masters.db exists.
@@ -45,13 +47,13 @@ Public Class SearchContractsTests
         Search.frmSearchContracts.BusinessLogic = lobjLogic
     End Sub
 
-    ''' <summary>Opens the form on NSE derivatives, runs FindScrip and waits for the list.</summary>
-    Private Shared Function Find(ByVal pstrSymbol As String, ByVal pstrInstrument As String, ByVal pstrExpiry As String) As Search.frmSearchContracts
+    ''' <summary>Opens the form on NSE derivatives (or the market given), runs FindScrip and waits for the list.</summary>
+    Private Shared Function Find(ByVal pstrSymbol As String, ByVal pstrInstrument As String, ByVal pstrExpiry As String, Optional ByVal pintMarket As Integer = Constants.General.MKT_DERIVATIVE_VALUE, Optional ByVal pstrSeries As String = "") As Search.frmSearchContracts
         Dim lobjForm As New Search.frmSearchContracts
         lobjForm.Show()
         lobjForm.ExchangeId = Constants.General.EX_NSE_VALUE
-        lobjForm.MarketId = Constants.General.MKT_DERIVATIVE_VALUE
-        lobjForm.FindScrip(pstrSymbol, pstrInstrument, "", pstrExpiry)
+        lobjForm.MarketId = pintMarket
+        lobjForm.FindScrip(pstrSymbol, pstrInstrument, "", pstrExpiry, pstrSeries)
         Dim lobjWatch As Stopwatch = Stopwatch.StartNew()
         While lobjWatch.ElapsedMilliseconds < 5000 AndAlso lobjForm.Cursor.Handle = Cursors.WaitCursor.Handle
             Application.DoEvents()
@@ -86,6 +88,13 @@ Public Class SearchContractsTests
     Public Sub AnUnknownSymbolFindsNothing()
         Dim lobjForm As Search.frmSearchContracts = Find("XYZ", "", "")
         Assert.Empty(Rows(lobjForm))
+        lobjForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AGivenSeriesNarrowsTheSecurities()
+        Dim lobjForm As Search.frmSearchContracts = Find("ACC", "", "", Constants.General.MKT_EQUITY_VALUE, "BE")
+        Assert.Equal({"12"}, Rows(lobjForm))
         lobjForm.Close()
     End Sub
 End Class
