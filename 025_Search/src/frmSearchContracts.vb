@@ -168,7 +168,7 @@ Partial Public Class frmSearchContracts
     ''' GetInputState from user32 reports whether mouse or keyboard input is waiting in the calling
     ''' thread's queue. It lets a long loop check for pending user input without pumping messages.
     ''' </summary>
-    Public Declare Function GetInputState Lib "user32" () As Long
+    Public Declare Function GetInputState Lib "user32" () As Integer
 
 #End Region
 
