@@ -104,6 +104,7 @@ Public Class frmSecurityGroupDetails
             ClearControls()
             EnableDisableSelectionButtons(False)
             txtSGName.Enabled = False
+            btnEditSecurityGroup.Enabled = False
 
             ' Pass The ParameterName And Values in the form of A Array to The DLL file 
             larrParameters(0) = PARAMSECURITYGROUPNAME
@@ -447,7 +448,7 @@ Public Class frmSecurityGroupDetails
                 For Each lobjSecurityContractAdditem In lbxAssignedSecurities.Items
                     Select Case lobjSecurityContractAdditem.MarketId
                         Case MKT_EQUITY_VALUE
-                            If lstrEquitySecuritiesAdd Is Nothing Then
+                            If lstrEquitySecuritiesAdd = "" Then
                                 lstrEquitySecuritiesAdd = lobjSecurityContractAdditem.Id
                             Else
                                 ' Each Id is put in front of the list, so the ids are sent comma
@@ -455,13 +456,13 @@ Public Class frmSecurityGroupDetails
                                 lstrEquitySecuritiesAdd = lobjSecurityContractAdditem.Id & "," & lstrEquitySecuritiesAdd
                             End If
                         Case MKT_DERIVATIVE_VALUE
-                            If lstrContractAdd Is Nothing Then
+                            If lstrContractAdd = "" Then
                                 lstrContractAdd = lobjSecurityContractAdditem.Id
                             Else
                                 lstrContractAdd = lobjSecurityContractAdditem.Id & "," & lstrContractAdd
                             End If
                         Case MKT_COMMODITIES_VALUE
-                            If lstrNCDEXAdd Is Nothing Then
+                            If lstrNCDEXAdd = "" Then
                                 lstrNCDEXAdd = lobjSecurityContractAdditem.Id
                             Else
                                 lstrNCDEXAdd = lobjSecurityContractAdditem.Id & "," & lstrNCDEXAdd
@@ -490,19 +491,19 @@ Public Class frmSecurityGroupDetails
                     If lblnAlreadyPresent = False Then
                         Select Case lobjSecurityContractAdditem.MarketId
                             Case MKT_EQUITY_VALUE
-                                If lstrEquitySecuritiesAdd Is Nothing Then
+                                If lstrEquitySecuritiesAdd = "" Then
                                     lstrEquitySecuritiesAdd = lobjSecurityContractAdditem.Id
                                 Else
                                     lstrEquitySecuritiesAdd = lobjSecurityContractAdditem.Id & "," & lstrEquitySecuritiesAdd
                                 End If
                             Case MKT_DERIVATIVE_VALUE
-                                If lstrContractAdd Is Nothing Then
+                                If lstrContractAdd = "" Then
                                     lstrContractAdd = lobjSecurityContractAdditem.Id
                                 Else
                                     lstrContractAdd = lobjSecurityContractAdditem.Id & "," & lstrContractAdd
                                 End If
                             Case MKT_COMMODITIES_VALUE
-                                If lstrNCDEXAdd Is Nothing Then
+                                If lstrNCDEXAdd = "" Then
                                     lstrNCDEXAdd = lobjSecurityContractAdditem.Id
                                 Else
                                     lstrNCDEXAdd = lobjSecurityContractAdditem.Id & "," & lstrNCDEXAdd
@@ -527,19 +528,19 @@ Public Class frmSecurityGroupDetails
                         If lblnAlreadyPresent = False Then
                             Select Case lobjCollSecurityContractItem.MarketId
                                 Case MKT_EQUITY_VALUE
-                                    If lstrEquitySecuritiesDelete Is Nothing Then
+                                    If lstrEquitySecuritiesDelete = "" Then
                                         lstrEquitySecuritiesDelete = lobjCollSecurityContractItem.Id
                                     Else
                                         lstrEquitySecuritiesDelete = lobjCollSecurityContractItem.Id & "," & lstrEquitySecuritiesDelete
                                     End If
                                 Case MKT_DERIVATIVE_VALUE
-                                    If lstrContractDelete Is Nothing Then
+                                    If lstrContractDelete = "" Then
                                         lstrContractDelete = lobjCollSecurityContractItem.Id
                                     Else
                                         lstrContractDelete = lobjCollSecurityContractItem.Id & "," & lstrContractDelete
                                     End If
                                 Case MKT_COMMODITIES_VALUE
-                                    If lstrNCDEXDelete Is Nothing Then
+                                    If lstrNCDEXDelete = "" Then
                                         lstrNCDEXDelete = lobjCollSecurityContractItem.Id
                                     Else
                                         lstrNCDEXDelete = lobjCollSecurityContractItem.Id & "," & lstrNCDEXDelete
@@ -957,8 +958,8 @@ Public Class frmSecurityGroupDetails
     End Sub
 
     ''' <summary>
-    ''' Checks whether an item with the same Id is already in the assigned list. Only Id is
-    ''' compared, not MarketId. The assign buttons call this so that an item is never added twice.
+    ''' Checks whether an item with the same Id is already in the assigned list. Id and MarketId
+    ''' are both compared. The assign buttons call this so that an item is never added twice.
     ''' </summary>
     Public Function IsSecurityAssigned(ByVal pobjSecurity As SecurityContractItem) As Boolean
         Dim lblnPresent As Boolean
@@ -968,7 +969,7 @@ Public Class frmSecurityGroupDetails
         lblnPresent = False
         For lintIndex = 0 To lbxAssignedSecurities.Items.Count - 1
             lobjAddedSecurity = CType(lbxAssignedSecurities.Items(lintIndex), SecurityContractItem)
-            If lobjAddedSecurity.Id = pobjSecurity.Id Then
+            If lobjAddedSecurity.Id = pobjSecurity.Id And lobjAddedSecurity.MarketId = pobjSecurity.MarketId Then
                 lblnPresent = True
                 Exit For
             End If

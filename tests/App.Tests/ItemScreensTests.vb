@@ -305,6 +305,9 @@ Public Class ItemScreensTests
             Assert.Contains("Do you really want to remove Selected Securities?", lobjAnswered.Single())
             Press(lobjForm, "btnSaveSecurityGroupDetails")
             Assert.Equal({"BETA"}, Listed())
+            ' Found again, the group shows no securities, so it can't be edited until its details are.
+            Press(lobjForm, "btnFindSecurityGroups")
+            Assert.False(Find(Of Button)(lobjForm, "btnEditSecurityGroup").Enabled)
         End Using
     End Sub
 
