@@ -182,9 +182,8 @@ Module modGeneric
                 wc = pobjdockmanger.AddContentWithState(lobjContent, dockstyle)
                 pobjdockmanger.AddContentToWindowContent(lobjContent, wc)
 
-                ' Index 0 is the first content the manager holds. It is this panel's content
-                ' only when the manager held none before the Add above.
-                pobjdockmanger.Contents(0).Docked = True
+                ' Dock the content added by this call.
+                lobjContent.Docked = True
 
             End If
         Catch ex As Exception
