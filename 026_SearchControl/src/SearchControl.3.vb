@@ -227,9 +227,9 @@ Partial Public Class SearchControl
 
     Public Property SelectedMarketId() As String
         Get
-            ' This branches on DesignMode rather than on a null check, and yields "0" in the
-            ' designer.
-            If Not Me.DesignMode Then
+            ' This branches on DesignMode and on a null check, and yields "0" in the designer or
+            ' when the utilities are absent.
+            If Not Me.DesignMode AndAlso mobjUtilityEMS IsNot Nothing Then
                 Return mobjUtilityEMS.GetMarketId(cmbMarket.Text)
             Else
                 Return "0"
