@@ -22,7 +22,7 @@ Partial Public Class SearchControl
             Me.cmbOptionType.SelectedIndex = 0
         ElseIf txtInstrumentName.Text.ToUpper.StartsWith("OPT") Then
             Me.cmbOptionType.Items.Clear()
-            Me.cmbOptionType.Items.Add("PA")
+            Me.cmbOptionType.Items.Add("CE")
             Me.cmbOptionType.Items.Add("PE")
         Else
             Me.cmbOptionType.Items.Clear()
