@@ -830,8 +830,8 @@ Public Class BackOffice
         Dim lobjUsers As UserDetails = mobjUser.GetDataWithBackOfficeId(pstrBackOfficeId.ToUpper)
         Dim lintSelectedIndex As Integer
         If Not lobjUsers Is Nothing Then
-            ' FindString matches a prefix of an item's text, ignoring case.
-            lintSelectedIndex = cboBackOfficeId.FindString(lobjUsers.ToString)
+            ' FindStringExact matches an item's whole text, ignoring case.
+            lintSelectedIndex = cboBackOfficeId.FindStringExact(lobjUsers.ToString)
 
             If cboBackOfficeId.Items.Count > 0 AndAlso lintSelectedIndex > -1 Then
                 cboBackOfficeId.SelectedIndex = lintSelectedIndex
@@ -952,6 +952,11 @@ Public Class BackOffice
         cboBackOfficeId.Visible = False
         mblnShowTxtBackOfficeId = True
         mblnShowCboBackOfficeId = False
+    End Sub
+
+    Private Sub BackOffice_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        RemoveHandler User.LoginDetailsChanged, AddressOf HandleLoginDetailsChanged
+        RemoveHandler IVRS_UserChanged, AddressOf IVRSUserChanged
     End Sub
 
     Public Sub UserAlert()

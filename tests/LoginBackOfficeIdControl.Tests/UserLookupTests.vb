@@ -43,4 +43,24 @@ Public Class UserLookupTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A client typed that is not in the drop-down is picked by its whole back office id, not by
+    ''' the first listed client whose id starts with it.
+    ''' </summary>
+    <Fact>
+    Public Sub ATypedClientOutsideTheListIsPickedByItsWholeId()
+        Dim lobjShort As New UserDetails With {.UserId = 7, .LoginId = "ravi", .BackOfficeId = "AB1"}
+        Dim lobjLong As New UserDetails With {.UserId = 8, .LoginId = "meena", .BackOfficeId = "AB12"}
+        GetType(LoginBackOfficeIdControl.User).GetField("mdctUsers", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing,
+            New Dictionary(Of Long, UserDetails) From {{7, lobjShort}, {8, lobjLong}})
+        Using lctlBackOffice As New LoginBackOfficeIdControl.BackOffice
+            Dim lobjLogin As UtilitiesHelper.UtilityLoginDetails = UtilitiesHelper.UtilityLoginDetails.GETInstance
+            lobjLogin.UserType = CStr(Constants.UserBean.USER_TYPE_NORMAL) : lobjLogin.HasSubUsers = True : lobjLogin.NumberOfSubUsers = 1
+            lobjLogin.SubUserBackOfficeIds = {"AB12"} : lobjLogin.SubUserDetailsForSmartSearch = {lobjLong}
+            lctlBackOffice.LoginDetails = lobjLogin
+            lctlBackOffice.SetTxtBackOfficeId = "ab1"
+            Assert.Equal("AB1", lctlBackOffice.SubUserBackOfficeId)
+        End Using
+    End Sub
+
 End Class
