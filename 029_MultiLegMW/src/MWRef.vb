@@ -582,6 +582,10 @@ Public Class MWRef
         If Not mobjMWData Is Nothing AndAlso mobjMWData.Length > 0 Then
             ' Keeping the timer in a field holds a reference until the callback runs; an
             ' unreferenced System.Threading.Timer can be collected before it fires.
+            Dim lobjOldTimer As Timer = mobjTimer
+            If Not lobjOldTimer Is Nothing Then
+                lobjOldTimer.Dispose()
+            End If
             mobjTimer = New System.Threading.Timer(AddressOf StopAlertSelection, Nothing, AlertSelectionDuration * 1000, Timeout.Infinite)
             For Each obj As MWData In MWDataArray
                 If Not obj Is Nothing Then
