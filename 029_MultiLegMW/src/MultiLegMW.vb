@@ -151,6 +151,9 @@ Public Class MultiLegMW
     ''Patch drawn in the corner between the two scroll bars
     Private lblScrollPatch As New Label
 
+    ''Tooltips of the column header labels
+    Private mobjHeaderToolTip As New ToolTip
+
     ''Column header labels
     Private mobjButtons() As Label
     Private mobjButtonImage As Image
@@ -1023,6 +1026,10 @@ Public Class MultiLegMW
     Private Sub MarketWatchControl_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         HandleResize()
     End Sub
+
+    Private Sub MarketWatchControl_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        mobjHeaderToolTip.Dispose()
+    End Sub
     Public Sub HandleResize()
 
         ' Runs only after Load and once cell data exists. It rebuilds the Graphics and scroll
@@ -1145,6 +1152,7 @@ Public Class MultiLegMW
     Private Sub ColumnButtonDragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
         ' The payload is the dragged label's text, and both positions come from name lookups, so
         ' column names must be unique ignoring case.
+        If GetColumnIndexFromName(e.Data.GetData(DataFormats.Text).ToString) < 0 Then Return
         OnColumnShifted(e.Data.GetData(DataFormats.Text).ToString, _
                         CType(GetColumnIndexFromName(e.Data.GetData(DataFormats.Text).ToString), Int16), _
                         CType(GetColumnIndexFromName(CType(sender, Label).Text), Int16))
@@ -2220,6 +2228,7 @@ Public Class MultiLegMW
             ' row found.
             For lintRow = 0 To mobjMWRows.Length - 1
                 lstrkey = mobjMWRows(lintRow).KeysTEM
+                If lstrkey Is Nothing Then Continue For
                 For lintleg = 0 To lstrkey.Length - 1
                     If String.Compare(lstrkey(lintleg).ToUpper, Key.ToUpper) = 0 Then
                         Return lintRow
@@ -2898,7 +2907,7 @@ Public Class MultiLegMW
                     ' last row is filled with the grid background so rows drawn earlier do not
                     ' stay on screen.
                     GetGraphics(7)
-                    mobjGraphics.FillRectangle(GetBGColor, mlngXOffset, ((mobjCellData.Length - 1) * mintRowHeight) + mintRowHeight - mlngYOffset + mlngHeaderHeight + 1, mlngXOffset + mlngAvailableWidth, mlngYOffset + mlngAvailableHeight - ((mobjCellData.Length - 1) * mintRowHeight))
+                    mobjGraphics.FillRectangle(GetBGColor, 0, ((mobjCellData.Length - 1) * mintRowHeight) + mintRowHeight - mlngYOffset + mlngHeaderHeight + 1, mlngAvailableWidth, mlngYOffset + mlngAvailableHeight - ((mobjCellData.Length - 1) * mintRowHeight))
                     ReleaseGraphics(7)
                 End If
 
@@ -2963,7 +2972,9 @@ Public Class MultiLegMW
         GetGraphics(11)
         Try
             'get the latest graphics from the screen rather than any precreated graphics
+            Dim lobjOldGraphics As System.Drawing.Graphics = mobjGraphics
             mobjGraphics = Me.CreateGraphics
+            If lobjOldGraphics IsNot Nothing Then lobjOldGraphics.Dispose()
         Catch ex As Exception
         End Try
         ReleaseGraphics(11)
@@ -3021,7 +3032,7 @@ Public Class MultiLegMW
         ShuffleRows(pintOldPosition, pintNewPosition)
 
         'Raise event to the caller that a row has been shuffled
-        RaiseEvent GridRowShifted(mobjMWRows(pintOldPosition).KeysTEM, pintOldPosition, pintNewPosition)
+        RaiseEvent GridRowShifted(mobjMWRows(pintNewPosition).KeysTEM, pintOldPosition, pintNewPosition)
 
         'Raise event to the caller the updated rows collection to refresh user defined column sort order
         RaiseEvent RowsShuffled(mobjMWRows)
@@ -3237,7 +3248,7 @@ Public Class MultiLegMW
                 'Store the column name within the lable
 
                 mobjButtons(lintColCtr).Text = mobjMWColumns(lintColCtr).Name
-                Dim mytoolTip As ToolTip = New ToolTip
+                Dim mytoolTip As ToolTip = mobjHeaderToolTip
                 mytoolTip.SetToolTip(mobjButtons(lintColCtr), mobjMWColumns(lintColCtr).Name)
                 mobjButtons(lintColCtr).Width = CType(mobjMWColumns(lintColCtr).Width, Int32)
             Next
@@ -3583,6 +3594,20 @@ Public Class MultiLegMW
             End If
         Next
 
+        ' The corner patch is also a Label, so it is added back after the header labels go.
+        If mblnControlLoaded AndAlso lblScrollPatch.Parent Is Nothing Then
+            Me.Controls.Add(lblScrollPatch)
+        End If
+
+        If Not mobjButtons Is Nothing Then
+            mobjHeaderToolTip.RemoveAll()
+            For Each lobjOldButton As Label In mobjButtons
+                If Not lobjOldButton Is Nothing Then
+                    lobjOldButton.Font.Dispose()
+                    lobjOldButton.Dispose()
+                End If
+            Next
+        End If
 
         ' One label per column, at the same index as in mobjMWColumns.
         ReDim mobjButtons(mobjMWColumns.Length - 1)
@@ -3903,6 +3928,7 @@ Public Class MultiLegMW
 
         ''Need to iterate thru rows and columns and find the visible columns
         If pblnReAdjustControl Then
+            Me.ResumeLayout(True)
             Me.Refresh()
         Else
 

@@ -65,7 +65,7 @@ Public Class ScreenOverWatchTests
                                                                                    Application.DoEvents()
                                                                                End While
                                                                                Assert.Equal(2, pobjWatch.ctlMarketWatchControl.MaxRow)
-                                                                               Dim lobjHeader As Label = pobjWatch.ctlMarketWatchControl.Controls.OfType(Of Label).First
+                                                                               Dim lobjHeader As Label = pobjWatch.ctlMarketWatchControl.Controls.OfType(Of Label).First(Function(pobjLabel) pobjLabel.Text <> "")
                                                                                Assert.True(Math.Abs(lobjHeader.ForeColor.GetBrightness - lobjHeader.BackColor.GetBrightness) > 0.5, lobjHeader.ForeColor.ToString & " on " & lobjHeader.BackColor.ToString)
                                                                                Dim lblnDrawn As Boolean = False
                                                                                AddHandler lobjHeader.Paint, Sub() lblnDrawn = True

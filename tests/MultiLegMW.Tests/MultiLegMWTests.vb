@@ -105,6 +105,17 @@ Public Class MarketWatchRowTests
         Assert.Null(lobjMWRow.FormulaContext.GetVarValue("2.LastTradePrice"))
     End Sub
 
+    <Fact>
+    Public Sub AMovedRowIsReportedWithItsOwnKeysAndKeyLookupsPassRowsWithoutKeys()
+        Dim lctlGrid As New MultiLegMW
+        lctlGrid.MW_Rows_Array = {New MWRow With {.KeysTEM = {"A^1^1"}}, New MWRow, New MWRow With {.KeysTEM = {"C^1^1"}}}
+        Dim lstrShifted() As String = Nothing
+        AddHandler lctlGrid.GridRowShifted, Sub(pstrKeys, pintOld, pintNew) lstrShifted = pstrKeys
+        lctlGrid.OnRowShifted(0, 2)
+        Assert.Equal({"A^1^1"}, lstrShifted)
+        Assert.Equal(1, lctlGrid.GetRowPositionOfKey("c^1^1"))
+    End Sub
+
     ''' A two-leg watch as the local database answers it: one column per leg (the last price)
     ''' and a spread formula column.
     Private Function SpreadWatch(Optional ByVal pstrSpread As String = "Far.LastTradePrice - Near.LastTradePrice") As String
