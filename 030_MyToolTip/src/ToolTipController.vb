@@ -58,16 +58,26 @@ Public Class MyToolTipController
     End Function
 
     Private Sub FillToolTipData()
+        mHashControlHandles = New MyControlHandles
         Dim mobjCommand As New SQLiteCommand
-        Dim mobjsqlReader As SQLiteDataReader
+        Dim mobjsqlReader As SQLiteDataReader = Nothing
+        Dim objConnection As SQLiteConnection = mobjconnection
         ' The table name is quoted as an identifier with inner quotes doubled, so my"tips becomes
         ' "my""tips".
         Dim strSelect As String = "Select * from """ & mstrTableName.Replace("""", """""") & """;"
-        mobjCommand.Connection = mobjconnection
-        mobjCommand.CommandText = strSelect
-        mobjsqlReader = mobjCommand.ExecuteReader
-        Call GetClassTT(mobjsqlReader)
-        mHashControlHandles = New MyControlHandles
+        Try
+            mobjCommand.Connection = mobjconnection
+            mobjCommand.CommandText = strSelect
+            mobjsqlReader = mobjCommand.ExecuteReader
+            Call GetClassTT(mobjsqlReader)
+        Finally
+            If mobjsqlReader IsNot Nothing Then mobjsqlReader.Close()
+            mobjCommand.Dispose()
+            If objConnection IsNot Nothing Then
+                objConnection.Close()
+                objConnection.Dispose()
+            End If
+        End Try
     End Sub
 
     Public Sub SetBalloonToolTip(ByVal pobjForm As Form)
@@ -329,6 +339,7 @@ Public Class MyToolTipController
             If Not mobjTooltipOnDemand Is Nothing Then
                 mobjTooltipOnDemand.Destroy()
                 mobjTooltipOnDemand = Nothing
+                mobjPopupTimer.Enabled = False
             End If
 
             If mHashControlHandles.ContainsKey(objControl.Handle.ToInt32) Then
