@@ -67,7 +67,9 @@ Public Class clsDownLoadVersion
             request.UsePassive = True
             request.UseBinary = True
             request.KeepAlive = True
-            intDataSize = request.GetResponse.ContentLength
+            Using sizeResponse As System.Net.WebResponse = request.GetResponse
+                intDataSize = sizeResponse.ContentLength
+            End Using
             If intDataSize <= 0 Then
                 RaiseEvent EShowDownLoadStatus(False, "Error While Downloading ")
                 System.Diagnostics.Debug.WriteLine("Version Download Error : Unable to Unlock Component")
@@ -93,7 +95,7 @@ Public Class clsDownLoadVersion
             Dim stream As System.IO.Stream
 
             'Get the Response stream
-            Dim response As System.Net.FtpWebResponse = rqst.GetResponse()
+            Using response As System.Net.FtpWebResponse = rqst.GetResponse()
             stream = response.GetResponseStream()
 
 
@@ -119,6 +121,7 @@ Public Class clsDownLoadVersion
             stream.Close()
             msTmp.Close()
             response.Close()
+            End Using
 
             SaveDownloadedData(strZipFile)
         Catch ex As Exception
@@ -220,6 +223,8 @@ Public Class clsDownLoadVersion
 
                 Catch ex As Exception
                     Trace.WriteLine(" Error while unzipping the file  " & entity.Name)
+                    ' An entry that GetExtractPath refuses is skipped; any other failure ends the update.
+                    If Not ex.Message.StartsWith("Entry lies outside the application folder") Then Throw
 
                 Finally
                     If Not ofldstream Is Nothing Then

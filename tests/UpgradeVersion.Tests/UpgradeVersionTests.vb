@@ -87,6 +87,27 @@ Public Class UpgradeFileStepsTests
     End Sub
 
     ''' <summary>
+    ''' An entry that cannot be written (here a folder of that name stands beside the program) fails
+    ''' the unpack instead of leaving the upgrade half done.
+    ''' </summary>
+    <Fact>
+    Public Sub UnzipFailsWhenAnEntryCannotBeWritten()
+        Dim lstrName As String = "upgrade_" & Guid.NewGuid.ToString("N")
+        Dim lstrZip As String = Path.Combine(Path.GetTempPath(), lstrName & ".zip")
+        Directory.CreateDirectory(Path.Combine(Application.StartupPath, lstrName))
+        Using lobjZip As New ZipOutputStream(File.Create(lstrZip))
+            lobjZip.PutNextEntry(New ZipEntry(lstrName))
+            lobjZip.Write(New Byte() {52}, 0, 1)
+        End Using
+        Try
+            Assert.ThrowsAny(Of Exception)(Function() clsDownLoadVersion.UnzipFile(lstrZip, 1024))
+        Finally
+            File.Delete(lstrZip)
+            Directory.Delete(Path.Combine(Application.StartupPath, lstrName))
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' An upgrade whose instructions ask to update the databases, unpacked while the current folder
     ''' is another: its folder cleaner (DeleteSubDirectories.exe, here one that leaves a mark) runs
     ''' from the program's folder, and it and the instructions are removed from there.
