@@ -351,7 +351,6 @@ Partial Public Class cmpForm
                 MyBase.BackColor = value
             End If
 
-            If blnValueChanged Then MyBase.OnBackColorChanged(EventArgs.Empty)
         End Set
     End Property
 
@@ -411,18 +410,22 @@ Partial Public Class cmpForm
     End Sub
     Private Sub InitializeCustomizedItems()
 
-        ' Same config write as the shared constructor, but without a Try: a missing
-        ' FormBackColor key or a failed save throws out of the form's constructor. Only the
+        ' Same config write as the shared constructor: if writing fails, the error is logged
+        ' and the colours already in the config are used. Only the
         ' back colour is reloaded per form. Fore colour and font keep the values read when the
         ' type was loaded.
-        ReadColorSettingsInGlobalVars()
-        Dim conf As System.Configuration.Configuration
-        conf = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None)
-        conf.AppSettings.Settings("FormBackColorR").Value = gintMinorR
-        conf.AppSettings.Settings("FormBackColorG").Value = gintMinorG
-        conf.AppSettings.Settings("FormBackColorB").Value = gintMinorB
-        conf.Save(System.Configuration.ConfigurationSaveMode.Modified)
-        System.Configuration.ConfigurationManager.RefreshSection("appSettings")
+        Try
+            ReadColorSettingsInGlobalVars()
+            Dim conf As System.Configuration.Configuration
+            conf = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None)
+            conf.AppSettings.Settings("FormBackColorR").Value = gintMinorR
+            conf.AppSettings.Settings("FormBackColorG").Value = gintMinorG
+            conf.AppSettings.Settings("FormBackColorB").Value = gintMinorB
+            conf.Save(System.Configuration.ConfigurationSaveMode.Modified)
+            System.Configuration.ConfigurationManager.RefreshSection("appSettings")
+        Catch ex As Exception
+            Infrastructure.Logger.WriteLog("Error while Applying the Theme " & ex.Message)
+        End Try
 
         LoadBackColor()
         If mblnShowFormBackColor Then
