@@ -510,7 +510,7 @@ Public Class ScreenSQL
                         lstrDataString.Append("~")
                         Dim lstrAggregateRowData As String = ""
                         For lintColIdx = 0 To mobjUserScreenFieldsColl.Count - 1
-                            If lstrAggregateRowData Is Nothing Then
+                            If lintColIdx = 0 Then
                                 lstrAggregateRowData += ""
                             Else
                                 lstrAggregateRowData += "|"
@@ -710,7 +710,7 @@ Public Class ScreenSQL
                 End If
                 If Not pobjValue Is Nothing Then
                     lstrarrLastTradedPrice = pobjValue.Split("^")
-                    If lstrarrLastTradedPrice.Length >= 2 Then
+                    If lstrarrLastTradedPrice.Length >= 3 Then
                         ' Have the price value
                         If lstrarrLastTradedPrice(2) = Constants.General.MKT_CURRENCY_VALUE Then
                             lstrValue = Utilities.LocalDbUtilitySQL.GetFormattedValue(GetValue(lstrarrLastTradedPrice, True) * 10000, pobjScreenField.DataType, 4, pobjScreenField.Field3)
@@ -1035,6 +1035,7 @@ Public Class ScreenSQL
                 lintBeginIndex = CInt(myRH.getField(0, 2))
             End If
             lobjSqlCommand = mobjUserScreenFieldsConn.CreateCommand()
+            lobjSqlCommand.Transaction = mobjUserScreenFieldsConn.BeginTransaction()
             'clean specifc user's userscreenfields data 
             lobjSqlCommand.CommandText = " DELETE FROM " & General.TABLE_USER_SCREEN_FIELDS & " WHERE " & Constants.UserScreenFieldBean.f_ScrId & " = " & CStr(mintScreenId) & " and " & Constants.UserScreenFieldBean.f_UsId & " = " & mlngUsId
             lobjSqlCommand.ExecuteNonQuery()
@@ -1042,7 +1043,7 @@ Public Class ScreenSQL
             Dim lstrPrimaryKey As Object = Nothing
             Try
                 Dim lstrQuery As String = " SELECT Max(" & Constants.UserScreenFieldBean.f_Id & ") FROM " & General.TABLE_USER_SCREEN_FIELDS
-                lobjSqlCommand = mobjUserScreenFieldsConn.CreateCommand()
+                lobjSqlCommand = New SqlCommand(lstrQuery, mobjUserScreenFieldsConn, lobjSqlCommand.Transaction)
 
                 lobjSqlCommand.CommandText = lstrQuery
                 lstrPrimaryKey = lobjSqlCommand.ExecuteScalar()
@@ -1070,12 +1071,14 @@ Public Class ScreenSQL
             Next
 
             If Not lobjSqlCommand Is Nothing Then
-
+                lobjSqlCommand.Transaction.Commit()
             End If
         Catch ex As Exception
-            If Not lobjSqlCommand Is Nothing Then
-
+            Logger.WriteLog("Error in SetPreEditUserScreenFields() : " & ex.Message())
+            If Not lobjSqlCommand Is Nothing AndAlso Not lobjSqlCommand.Transaction Is Nothing Then
+                lobjSqlCommand.Transaction.Rollback()
             End If
+            Throw
         End Try
     End Sub
     Private Function GetUserScreenFieldsQuery(ByVal lstrRecord() As String) As String
