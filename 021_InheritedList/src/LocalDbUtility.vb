@@ -161,9 +161,9 @@ Public Class LocalDbUtility
 
                 End If
             Else
-                ' With no precision, the value is used as received, after a DBNull has already
-                ' been turned into "0".
-                strFormattedString = pobjValue
+                ' With no precision, a numeric value is used as received; a DBNull or other
+                ' non-numeric value stays "0".
+                If IsNumeric(pobjValue) Then strFormattedString = pobjValue
             End If
 
 
@@ -512,6 +512,7 @@ Public Class LocalDbUtility
     Public Shared Function GetCreateQuery(ByVal pstrTableName As String, ByVal pstrNames() As String, ByVal pintNumberOfColumns As Integer) As String
 
         Dim strCreateQuery As New StringBuilder
+        Dim blnFirstColumn As Boolean = True
         Dim intCounter As Integer
 
         Try
@@ -524,8 +525,9 @@ Public Class LocalDbUtility
             ' ( ID INTEGER, NAME TEXT ) ".
             For intCounter = 1 To pintNumberOfColumns
                 If pstrNames(intCounter) <> "" Then
+                    If Not blnFirstColumn Then strCreateQuery.Append(", ")
                     strCreateQuery.Append(pstrNames(intCounter))
-                    If intCounter <> pintNumberOfColumns Then strCreateQuery.Append(", ")
+                    blnFirstColumn = False
                 End If
             Next
 
@@ -693,7 +695,7 @@ Public Class LocalDbUtility
     ''' <remarks></remarks>
     Public Shared Function ExecuteInsertQuery(ByRef pobjConnection As SQLiteConnection, ByVal pstrInsertQuery As String, ByRef pobjCommand As SQLiteCommand) As Boolean
 
-        Dim objCommand As SQLiteCommand
+        Dim objCommand As SQLiteCommand = Nothing
         Try
             ' A supplied command is reused and its CommandText overwritten; otherwise a new one is
             ' made from the connection.
@@ -714,6 +716,8 @@ Public Class LocalDbUtility
 
             ' Failures are logged with the query text and returned as False rather than thrown.
             Return False
+        Finally
+            If pobjCommand Is Nothing AndAlso Not objCommand Is Nothing Then objCommand.Dispose()
         End Try
 
     End Function
@@ -728,7 +732,7 @@ Public Class LocalDbUtility
     ''' <remarks></remarks>
     Public Shared Function ExecuteUpdateQuery(ByRef pobjConnection As SQLiteConnection, ByVal pstrUpdateQuery As String, ByRef pobjCommand As SQLiteCommand) As Boolean
 
-        Dim objCommand As SQLiteCommand
+        Dim objCommand As SQLiteCommand = Nothing
         Try
             ' Uses the same command reuse and error handling as ExecuteInsertQuery.
             If pobjCommand Is Nothing Then
@@ -747,6 +751,8 @@ Public Class LocalDbUtility
             WriteLog("Error in ExecuteUpdateQuery :  Query : " & pstrUpdateQuery)
 
             Return False
+        Finally
+            If pobjCommand Is Nothing AndAlso Not objCommand Is Nothing Then objCommand.Dispose()
         End Try
 
     End Function

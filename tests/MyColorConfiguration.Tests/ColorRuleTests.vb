@@ -54,6 +54,14 @@ Public Class ColorRuleTests
     End Sub
 
     <Fact>
+    Public Sub RuleWithAQuoteInItsDescription_IsStored()
+        Dim objRule As ColorInfo = Rule(3, "Side", "=", "BUY", 1)
+        objRule.Description = "Buyer's orders"
+        Assert.True(ColorInfo.AddInfo(mobjConnection, objRule, New ColorInfoCollection))
+        Assert.Equal("BUYER'S ORDERS", DirectCast(ColorInfo.GetColorInfo(mobjConnection)(0), ColorInfo).Description)
+    End Sub
+
+    <Fact>
     Public Sub RuleFont_IsReadBackInThePointsTheFontDialogGives()
         Dim objRule As ColorInfo = Rule(3, "Qty", "=", "5", 1)
         objRule.Font = New Font(FontFamily.GenericSansSerif, 12, FontStyle.Bold)
