@@ -36,7 +36,7 @@ Public Class LocalDbUtility
         If pstrValue.Trim = "" Then
             Return " Null "
         Else
-            Return " '" & pstrValue.Trim.ToUpper() & "' "
+            Return " '" & Replace(pstrValue.Trim.ToUpper(), "'", "''") & "' "
         End If
     End Function
 
@@ -148,7 +148,7 @@ Public Class LocalDbUtility
 
         '*** Date/DateTime : Double
         If pintDataType = DataType.DATA_TYPE_DATE Or pintDataType = DataType.DATA_TYPE_DATE_TIME Or pintDataType = DataType.DATA_TYPE_TIME Or pintDataType = DataType.DATA_TYPE_PURE_DATE Or pintDataType = DataType.DATA_TYPE_PURE_DATE_TIME Then
-            If pobjValue Is DBNull.Value Or pobjValue <= 0 Then
+            If pobjValue Is DBNull.Value OrElse pobjValue <= 0 Then
                 lstrReplacedValue = ""
             Else
                 Try
@@ -228,6 +228,9 @@ Public Class LocalDbUtility
                 Return CStr(pobjValue)
             ElseIf pobjValue.GetType Is GetType(Date) Then
                 Return CStr(pobjValue)
+            ElseIf pobjValue.GetType Is GetType(Double) Or pobjValue.GetType Is GetType(Single) _
+                    Or pobjValue.GetType Is GetType(Decimal) Then
+                Return Convert.ToString(pobjValue, CultureInfo.InvariantCulture)
             ElseIf pobjValue.GetType Is GetType(Boolean) Then
                 If Boolean.Parse(CStr(pobjValue)) Then Return "1"
                 Return "0"
@@ -296,7 +299,7 @@ Public Class LocalDbUtility
             lobjCommand.CommandText = lstrQuery
             lobjReader = lobjCommand.ExecuteReader
             While lobjReader.Read
-                lar.Add(lobjReader.GetString(0) & "-" & lobjReader.GetString(1) & "-" & lobjReader.GetString(2))
+                If Not lobjReader.IsDBNull(1) Then lar.Add(lobjReader.GetString(0) & "-" & lobjReader.GetString(1) & "-" & lobjReader.GetString(2))
             End While
         Catch ex As Exception
             Logger.WriteLog("Error while fetching Master Database Details " & ex.Message)
@@ -357,6 +360,8 @@ Public Class LocalDbUtility
                 End If
             End While
         Catch ex As Exception
+            Logger.WriteLog("Error while fetching rows from " & pstrTableName & " : " & ex.Message)
+            Throw
         Finally
             If lobjReader IsNot Nothing Then
                 lobjReader.Close()
@@ -814,7 +819,7 @@ Public Class LocalDbUtility
             lobjTableCreation = Nothing
             Return False
         End Try
-        Return False
+        Return lblnCreateRequired
     End Function
 
 
