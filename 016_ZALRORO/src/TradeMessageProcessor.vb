@@ -14,7 +14,6 @@ Public Class TradeMessageProcessor
     Dim mintExchangeId As Integer
     Dim mlngTransactionCode As Long
     Dim mstrOrderNo As String
-    Dim mstrOrderTime As String
     Dim mstrTradeNo As String
     Dim mstrTradeTime As String
     Dim mlngQuantity As Long

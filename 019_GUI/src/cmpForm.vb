@@ -340,14 +340,9 @@ Partial Public Class cmpForm
             Return MyBase.BackColor
         End Get
         Set(ByVal value As Color)
-            Dim blnValueChanged As Boolean = False
-
             ' Outside InitializeComponent the value is dropped unless SkipBackColorOverride is
-            ' True. The changed event is raised only when the stored colour actually differed.
+            ' True. The base setter raises the changed event when the stored colour differs.
             If mblnInitializeComponent OrElse mblnSkipBackColorOverride Then
-                If Not Me.BackColor.Equals(value) Then
-                    blnValueChanged = True
-                End If
                 MyBase.BackColor = value
             End If
 

@@ -37,8 +37,6 @@ Public Class cmpGroupBox
 
     Public Overrides Property BackColor() As Color
         Get
-            Dim clrBack As New Color
-            clrBack = Color.FromArgb(gintMinorR, gintMinorG, gintMinorB)
             Return MyBase.BackColor
         End Get
         Set(value As Color)
