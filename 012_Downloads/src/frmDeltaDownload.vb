@@ -208,7 +208,7 @@ Partial Public Class frmDeltaDownload
                 Task.Factory.StartNew(Sub() DeltaDownload())
             End If
         Else
-            'If both unchecked - Send warning msg - Changes for issue ID 237
+            'If both unchecked - Send warning msg
             CommonDialog.MyMessage.Show("Select the files to download", "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Information)
         End If
 
@@ -350,13 +350,11 @@ Partial Public Class frmDeltaDownload
                     Else
                         CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Exclamation)
                     End If
-                    'changes for Issue id 60 Start
                     If IO.File.Exists(DATABASE_FILE_MASTERS) = False Then
                         If IO.File.Exists(MASTERS_OLD_FILE) Then
                             IO.File.Move(MASTERS_OLD_FILE, DATABASE_FILE_MASTERS)
                         End If
                     End If
-                    'changes for Issue id 60 End
                 End Try
                 Me.Cursor = Cursors.Default
             End If
@@ -410,13 +408,11 @@ Partial Public Class frmDeltaDownload
                     Else
                         CommonDialog.MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CommonDialog.CustomDialogIcons.Exclamation)
                     End If
-                    'changes for Issue id 60 Start
                     If IO.File.Exists(DATABASE_FILE_SCREENS) = False Then
                         If IO.File.Exists(SCREENS_OLD_FILE) Then
                             IO.File.Move(SCREENS_OLD_FILE, DATABASE_FILE_SCREENS)
                         End If
                     End If
-                    'changes for Issue id 60 End
                 End Try
 
                 If Not lblnSucess Then
@@ -508,7 +504,6 @@ Partial Public Class frmDeltaDownload
     ''' restored, since this runs on a task.
     ''' </summary>
     Private Sub DeltaDownload()
-        'Added for issue id 60
         Try
             Dim ldddf As DownloadScript = New DownloadScript(mobjGetDataForStocks)
             ldddf.DeltaDownloadSecuritiesAndContracts()

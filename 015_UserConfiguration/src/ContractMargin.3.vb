@@ -20,7 +20,7 @@ Partial Public Class ContractMargin
 	''' 
 	''' </remarks>
 	''' <history>
-	'''     Modified 5th Jan 09  CR12     
+	'''     Modified 5th Jan 09
 	''' </history>
 	''' -------------------------------------------------------------------
 	Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
@@ -231,7 +231,7 @@ Partial Public Class ContractMargin
 	''' 
 	''' </remarks>
 	''' <history>
-	'''     Modified 5th Jan 09  CR12     
+	'''     Modified 5th Jan 09
 	''' </history>
 	''' -------------------------------------------------------------------
 	Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -264,7 +264,7 @@ Partial Public Class ContractMargin
 	''' 
 	''' </remarks>
 	''' <history>
-	'''     2nd Jan 09  CR12     
+	'''     2nd Jan 09
 	''' </history>
 	''' -------------------------------------------------------------------
 	Private Sub ComboBox_Custom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
@@ -408,11 +408,10 @@ Partial Public Class ContractMargin
 	''' <param name="pintExchangeId"></param>
 	''' <param name="pintMarketId"></param>
 	''' <remarks>
-	''' Issue Id : 41949
 	''' </remarks>
 	''' <history>
 	'''     10 Dec 2008
-	''' Issue Id :  - 42864 Textboxes are provided for expiry and strike price in the contract selector control. 
+	''' Textboxes are provided for expiry and strike price in the contract selector control. 
 	'''     in select script, if any of the either strike or exp date is entered user will be able to search 
 	'''     the option types accordingly
 	''' </history>
@@ -462,7 +461,7 @@ Partial Public Class ContractMargin
 
 	'To reset the Login ID and User ID field on changed of back office ID
 	Private Sub txtUSBackOfficeId_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUSBackOfficeId.TextChanged
-		'Issue 38590: if id filled from search form, then do not clear the rest of controls
+		'if id filled from search form, then do not clear the rest of controls
 		If Not mblnFillingFromSearch And Not mblnLoading Then
 			mblnFillingFromSearch = True
 			Me.txtUSLOGINID.Text = ""
@@ -473,7 +472,7 @@ Partial Public Class ContractMargin
 
 	' reset the BackOfficeID field and the User ID field on changed of LoginID
 	Private Sub txtUSLOGINID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUSLOGINID.TextChanged
-		'Issue 38590: if id filled from search form, then do not clear the rest of controls
+		'if id filled from search form, then do not clear the rest of controls
 		If Not mblnFillingFromSearch And Not mblnLoading Then
 			mblnFillingFromSearch = True
 			Me.txtUSBackOfficeId.Text = ""

@@ -329,7 +329,7 @@ Partial Public Class ContractMargin
             Me.ctlContractSelector.Symbol = Me.txtCMSymbol.Text
             Me.txtCMSymbol.Text = ""
         End If
-        Me.ctlContractSelector.ExpiryDates = mobjUtilityScript.FetchScriptExpiryDates(lstrExchange)   'Bug ID 21842
+        Me.ctlContractSelector.ExpiryDates = mobjUtilityScript.FetchScriptExpiryDates(lstrExchange)
         If Me.txtCMExpiryDate.Text.Trim.Length > 0 Then
             ' A stored expiry must be numeric, and so must the exchange field read from the
             ' record. Otherwise CInt or CLng throws.

@@ -130,7 +130,6 @@ Partial Public Class TradingRights
             ctlContractSelector.SetExchangeMarket(mobjUtilityEMS.GetExchangeId(cboTRGExchange.Text.Trim), mobjUtilityEMS.GetMarketId(cboTRGMarket.Text.Trim), "")
             mobjUtilityEMS.OnExchangesChangedNEW(cboTRGExchange, cboTRGMarket, cboTRGSegment, True, cboTRGCategory)
             ctlContractSelector.ExpiryDates = mobjUtilityScript.FetchScriptExpiryDates(mobjUtilityEMS.GetExchangeId(cboTRGExchange.Text.Trim))
-            ' ERA-1167
             If (mobjUtilityEMS.GetExchangeId(cboTRGExchange.Text.Trim) = EX_ZALVITRO_VALUE) Then
                 Me.txtTRGSeries.DataSource = ContractSelector.ContractSelector.mobjUtilityScip.GetDistinctGroup(EX_ZALVITRO_VALUE, MKT_EQUITY_VALUE, True)
                 ' To group the labels and textboxes 
@@ -262,7 +261,7 @@ Partial Public Class TradingRights
             txtTRGSymbol.Enabled = False
             txtTRGSeries.Enabled = False
         ElseIf (mobjUtilityEMS.GetMarketId(cboTRGMarket.Text) = 0 AndAlso mobjUtilityEMS.GetExchangeId(cboTRGExchange.Text)) Then
-            ' ERA-1030 To disable the btn and pnl for cash exch with ALL mkt 
+            ' To disable the btn and pnl for cash exch with ALL mkt 
             ClearContract(ctlContractSelector)
             ctlContractSelector.Enabled = False
             btnFindContract.Enabled = False

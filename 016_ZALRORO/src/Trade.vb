@@ -2108,7 +2108,6 @@ Public Class Trade
 
     End Function
 
-    'FB-14740
     Public Function SetTrade(ByRef pobjConnection As SqlConnection, _
                         ByVal plngUserIdForConnection As Long, _
                         ByRef pobjTradeCache As Collection) As Boolean

@@ -49,7 +49,7 @@ Public Class Screen
 
     Public Event GetDatabaseConnection(ByRef pobjDatabaseConn As SqlConnection, ByVal pintScreenId As Integer)
     Public Shared mobjUtilityEMS As Utilities.UtilitiesHelper.UtilityEMS
-    Public Shared gbln_ForceFullDatabase_Search As Boolean = True 'Added for Bug 1577-BackOfficeClient Explorer tab:Clicking on Contract group and then clicking on any instrum
+    Public Shared gbln_ForceFullDatabase_Search As Boolean = True 'BackOfficeClient Explorer tab:Clicking on Contract group and then clicking on any instrum
 
     Public Sub New(ByVal plngUsId As Long, ByVal pintScreenId As Integer, ByRef pobjScreensConn As SQLiteConnection, ByRef pobjUserScreenFieldConn As SQLiteConnection)
         mlngUsId = plngUsId
@@ -784,7 +784,7 @@ Public Class Screen
                     End If
 
 
-                    'Name="LTP" because by default LTP should come from CMBP to avoid calculation errors. Bug id 1267
+                    'Name="LTP" because by default LTP should come from CMBP to avoid calculation errors.
                     If lblnIsLastTradedPriceCalculated Then
                         lobjLtp = ZALRORO.CurrentMarketByPrice.GetLTP(Nothing, mlngUsId, lintCurrentExchId, lintMarket, lintCurrentSegment, False)
                         llngLastTradedPrice_10000 = Convert.ToInt64(lobjLtp.LTP)
