@@ -482,7 +482,7 @@ Public Class ListContractMargin
                     ctlContractMargin.CheckMode()
                 End If
             Else
-                MyMessage.Show("There is no Contract Selected", "", CType(GUI.Constants.MY_TITLE, String), CustomDialogIcons.Error)
+                MyMessage.Show("There is no Contract Selected", "", GUI.Constants.MY_TITLE, CustomDialogIcons.Error)
             End If
         End If
     End Sub
@@ -610,10 +610,10 @@ Public Class ListContractMargin
         Dim mstrResult As String
         If ctlInheritedList.Items.Count > 0 Then
             If (ctlInheritedList.SelectedItems.Count = 0) Then
-                MyMessage.Show("Please Select a Margin to be deleted", "", CType(GUI.Constants.MY_TITLE, String), CustomDialogIcons.Information)
+                MyMessage.Show("Please Select a Margin to be deleted", "", GUI.Constants.MY_TITLE, CustomDialogIcons.Information)
             Else
                 Try
-                    If (MyMessage.Show("Are you sure you want to Delete the selected Contract Margin Record ?", "", CType(GUI.Constants.MY_TITLE, String), CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes) Then
+                    If (MyMessage.Show("Are you sure you want to Delete the selected Contract Margin Record ?", "", GUI.Constants.MY_TITLE, CustomDialogButtons.YesNo, CustomDialogIcons.Question) = CustomDialogResults.Yes) Then
                         mstrListMarginFields(0) = ContractMarginBean.f_Id
                         mstrListMarginValues(0) = ctlInheritedList.SelectedItems.Item(0).Text
                         ' Synchronous call with no callback: the result string is returned and
@@ -626,16 +626,16 @@ Public Class ListContractMargin
                         If (CInt(objRecordSet.getField(0, 0)) = General.SUCCESS_FLAG) Then
                             FillListView()
                         Else
-                            MyMessage.Show(objRecordSet.getField(0, 1), "", CType(GUI.Constants.MY_TITLE, String), CustomDialogIcons.Information)
+                            MyMessage.Show(objRecordSet.getField(0, 1), "", GUI.Constants.MY_TITLE, CustomDialogIcons.Information)
                         End If
                     End If
                 Catch ex As Exception
                     ' A non-null record set means the reply was parsed, so the server's own
                     ' message is shown instead of the exception text.
                     If objRecordSet IsNot Nothing Then
-                        MyMessage.Show(objRecordSet.getField(0, 1), "", CType(GUI.Constants.MY_TITLE, String), CustomDialogIcons.Error)
+                        MyMessage.Show(objRecordSet.getField(0, 1), "", GUI.Constants.MY_TITLE, CustomDialogIcons.Error)
                     Else
-                        MyMessage.Show(ex.Message, "", CType(GUI.Constants.MY_TITLE, String), CustomDialogIcons.Error)
+                        MyMessage.Show(ex.Message, "", GUI.Constants.MY_TITLE, CustomDialogIcons.Error)
                     End If
                 End Try
             End If
