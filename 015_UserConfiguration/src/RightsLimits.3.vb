@@ -64,28 +64,28 @@ Partial Public Class RightsLimits
 
             If lobjControl.GetType.ToString() = TYPE_COMBO_BOX Then
                 If lobjControl.Name.ToString = "cboRLCommInstType" Then
-                    If CType(cboRLCommInstType, ComboBox).Text.Trim <> "" Then
+                    If cboRLCommInstType.Text.Trim <> "" Then
                         ' Stores only the first three letters, uppercased. Trimmed text shorter
                         ' than three characters makes Substring throw.
-                        mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString.Substring(3), CType(cboRLCommInstType, ComboBox).Text.Trim.Substring(0, 3).ToUpper)
+                        mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString.Substring(3), cboRLCommInstType.Text.Trim.Substring(0, 3).ToUpper)
                     End If
                 End If
 
                 If lobjControl.Name.ToString = "cboRLSegment" Then
-                    If CType(cboRLSegment, ComboBox).Text.Trim <> "" Then
+                    If cboRLSegment.Text.Trim <> "" Then
                         ' The segment is stored as its index in Product, which is -1 when the text
                         ' is not found.
-                        mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString.Substring(3), System.Array.IndexOf(Product, CType(cboRLSegment, ComboBox).Text.Trim))
+                        mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString.Substring(3), System.Array.IndexOf(Product, cboRLSegment.Text.Trim))
                     End If
                 End If
                 If lobjControl.Name.ToString = "cboRLExchange" Then
-                    If CType(cboRLExchange, ComboBox).Text.Trim <> "" Then
+                    If cboRLExchange.Text.Trim <> "" Then
                         mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString.Substring(3), mobjUtilityEMS.GetExchangeId(cboRLExchange))
                     End If
                 End If
 
                 If lobjControl.Name.ToString = "cboRLMarket" Then
-                    If CType(cboRLMarket, ComboBox).Text.Trim <> "" Then
+                    If cboRLMarket.Text.Trim <> "" Then
                         mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString.Substring(3), mobjUtilityEMS.GetMarketId(cboRLMarket))
                     End If
 
@@ -94,9 +94,9 @@ Partial Public Class RightsLimits
                 If lobjControl.Name.ToString = "cboRLCategory" Then
 
                     ' "ALL" writes nothing for the category.
-                    If CType(cboRLCategory, ComboBox).Text.Trim <> "ALL" Then
-                        If CType(cboRLCategory, ComboBox).Text.Trim <> "" Then
-                            mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString.Substring(3), GetCategoryTypeId(CType(cboRLCategory, ComboBox).Text.Trim))
+                    If cboRLCategory.Text.Trim <> "ALL" Then
+                        If cboRLCategory.Text.Trim <> "" Then
+                            mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString.Substring(3), GetCategoryTypeId(cboRLCategory.Text.Trim))
                         End If
                     End If
 
