@@ -98,14 +98,14 @@ Partial Public Class TradingRights
             ' AcceptButton is never replaced.
             If ParentForm.AcceptButton Is Nothing Then
                 If mblnUseAcceptButton Then ParentForm.AcceptButton = btnSave
-            ElseIf CType(ParentForm.AcceptButton, Button).Handle.ToInt32 = CType(btnSave, Control).Handle.ToInt32 Then
+            ElseIf CType(ParentForm.AcceptButton, Button).Handle.ToInt32 = btnSave.Handle.ToInt32 Then
                 If Not mblnUseAcceptButton Then ParentForm.AcceptButton = Nothing
             End If
             ' Cancel follows the same rule as Save: it is assigned only when the form has no
             ' CancelButton and cleared only when it is ours.
             If ParentForm.CancelButton Is Nothing Then
                 If mblnUseCancelButton Then ParentForm.CancelButton = btnCancel
-            ElseIf CType(ParentForm.CancelButton, Button).Handle.ToInt32 = CType(btnCancel, Control).Handle.ToInt32 Then
+            ElseIf CType(ParentForm.CancelButton, Button).Handle.ToInt32 = btnCancel.Handle.ToInt32 Then
                 If Not mblnUseCancelButton Then ParentForm.CancelButton = Nothing
             End If
         End If
