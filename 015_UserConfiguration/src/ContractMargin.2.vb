@@ -204,7 +204,7 @@ Partial Public Class ContractMargin
             ' Hiding the search form and showing the parent again happens in Finally, so the
             ' parent comes back even when filling fails.
             If Not sender Is Nothing Then
-                CType(sender, Object).Hide()
+                sender.Hide()
             End If
 
             If Not (mobjGetControlParent Is Nothing) Then
@@ -237,7 +237,7 @@ Partial Public Class ContractMargin
             MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.Exclamation)
         Finally
             If Not sender Is Nothing Then
-                CType(sender, Object).Hide()
+                sender.Hide()
             End If
 
             mobjGetControlParent.Visible = True
@@ -300,7 +300,7 @@ Partial Public Class ContractMargin
             MyMessage.Show(excpExce.Message, MY_TITLE, Me.Text, CustomDialogIcons.Exclamation)
         Finally
             If Not sender Is Nothing Then
-                CType(sender, Object).Hide()
+                sender.Hide()
             End If
 
             If Not (mobjGetControlParent Is Nothing) Then
