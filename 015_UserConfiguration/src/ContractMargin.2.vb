@@ -260,7 +260,7 @@ Partial Public Class ContractMargin
                     objSecurity = objScripts.Item(0)
                     ' Markets at or above the derivative value go to the contract selector, except
                     ' EGR, which is handled with the cash-style securities below.
-                    If objSecurity.MarketId >= CType(Constants.General.MKT_DERIVATIVE_VALUE, Double) AndAlso objSecurity.MarketId <> CType(Constants.General.MKT_EGR_VALUE, Double) Then
+                    If objSecurity.MarketId >= Constants.General.MKT_DERIVATIVE_VALUE AndAlso objSecurity.MarketId <> Constants.General.MKT_EGR_VALUE Then
                         objContract = CType(objSecurity, ContractBase)
                         ctlContractSelector.InstrumentName = objContract.InstrumentName
                         ctlContractSelector.Symbol = objContract.Symbol
@@ -275,15 +275,15 @@ Partial Public Class ContractMargin
                         ctlContractSelector.OptionType = objContract.OptionType
 
                         ' The token is kept only for commodity contracts.
-                        If objSecurity.MarketId = CType(Constants.General.MKT_COMMODITIES_VALUE, Double) Then
+                        If objSecurity.MarketId = Constants.General.MKT_COMMODITIES_VALUE Then
                             mstrToken = CStr(objSecurity.Token)
                         End If
                     Else
-                        If objSecurity.ExchangeId = CType(Constants.General.EX_ZALVITRO_VALUE, Double) Then
+                        If objSecurity.ExchangeId = Constants.General.EX_ZALVITRO_VALUE Then
                             txtCMSymbol.Text = objSecurity.Symbol
                             ' For ZALVITRO, the group is read through a different type depending on
                             ' whether the market is EGR, so the cast must follow the market id.
-                            If objSecurity.MarketId <> CType(Constants.General.MKT_EGR_VALUE, Double) Then
+                            If objSecurity.MarketId <> Constants.General.MKT_EGR_VALUE Then
                                 txtCMSeries.Text = (CType(objSecurity, ZALVITROSecurity)).Group
                             Else
                                 txtCMSeries.Text = (CType(objSecurity, BSEEGR)).Group
