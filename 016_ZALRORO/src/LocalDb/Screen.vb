@@ -276,7 +276,7 @@ Public Class Screen
                 Logger.WriteLog(" Error in GetHeaderInfo : " & ex.Message)
             End Try
         Next
-        If mintScreenId = CType(Constants.General.VIEW_VVNETPOSITON_ID, Integer) Then
+        If mintScreenId = Constants.General.VIEW_VVNETPOSITON_ID Then
             mobjDtResult.Columns.Add("SDBuyQuantity", GetType(String))
             mobjDtResult.Columns.Add("SDBuyAmount", GetType(String))
             mobjDtResult.Columns.Add("SDSellAmount", GetType(String))
@@ -446,7 +446,7 @@ Public Class Screen
 
                                     End If
                                 End If
-                                If lobjScreenField.SCRID = CType(Constants.General.VIEW_VVNETPOSITON_ID, Integer) Then
+                                If lobjScreenField.SCRID = Constants.General.VIEW_VVNETPOSITON_ID Then
                                     If UCase(lobjScreenField.DisplayName) = "EXCH" OrElse UCase(lobjScreenField.DisplayName) = "USERID" OrElse UCase(lobjScreenField.DisplayName) = "SELECT" OrElse UCase(lobjScreenField.DisplayName) = "MKT" OrElse UCase(lobjScreenField.DisplayName) = "DEALER ID" Then
                                         lhashTotalRowElements.Add(UCase(lobjScreenField.DisplayName), objRow(lintColScreenFeldsCount))
                                     End If
@@ -461,7 +461,7 @@ Public Class Screen
                         End If
                     Next
                     mintDataRows += 1
-                    If lobjScreenField.SCRID = CType(Constants.General.VIEW_VVNETPOSITON_ID, Integer) Then
+                    If lobjScreenField.SCRID = Constants.General.VIEW_VVNETPOSITON_ID Then
                         Dim lintLoopLimit As Integer = objRow.ItemArray.Length
                         ZALRORO.StartOfDayPositions.storeSDBSQtyNAmnt(lhashTotalRowElements("USERID"), lhashTotalRowElements("EXCH"), lhashTotalRowElements("MKT"), lhashTotalRowElements("SELECT"), CLng(objRow.ItemArray(lintLoopLimit - 4)), CLng(objRow.ItemArray(lintLoopLimit - 3)), CLng(objRow.ItemArray(lintLoopLimit - 2)), CLng(objRow.ItemArray(lintLoopLimit - 1)), lhashTotalRowElements("DEALER ID"), "Y")
                         lhashTotalRowElements.Clear()
@@ -1502,7 +1502,7 @@ Public Class Screen
                 End If
                 If lintScreenFieldsCount - 1 <> lintCount Then lstrQuery.Append(" , ")
             Next
-            If mintScreenId = CType(Constants.General.VIEW_VVNETPOSITON_ID, Integer) Then lstrQuery.Append(",SDBuyQuantity,SDBuyAmount,SDSellAmount,SDSellQuantity")
+            If mintScreenId = Constants.General.VIEW_VVNETPOSITON_ID Then lstrQuery.Append(",SDBuyQuantity,SDBuyAmount,SDSellAmount,SDSellQuantity")
             lstrQuery.Append(" FROM ")
             lstrQuery.Append(mstrSCRTable & "  ")
 
