@@ -352,7 +352,7 @@ Namespace LocalMarketWatch
                 strValues(MWFAdd.MWFMWID) = GetSQLNumericValue(CStr(pobjMWField.MarketWatchId))
                 strValues(MWFAdd.MWFFieldId) = GetSQLNumericValue(CStr(pobjMWField.FieldId))
                 'if field is NAME field keep its position always -1
-                If pobjMWField.FieldId <> CType("2287", Double) Then
+                If pobjMWField.FieldId <> 2287 Then
                     strValues(MWFAdd.MWFPosition) = GetSQLNumericValue(CStr(pobjMWField.Position))
                 Else
                     ' Field id 2287 is stored at position -1 whatever Position holds. GetFields
