@@ -1722,8 +1722,7 @@ Public Class Screen
         End Function
 
         Private Shared Function ReplaceSQLConvertFunctionForSqlite(ByVal pstrString As String) As String
-            Dim lstrTmpResult As String = ReplaceConvertForSqlite(pstrString)
-            Return lstrTmpResult
+            Return ReplaceConvertForSqlite(pstrString)
         End Function
 
         Private Shared Function ReplaceConvertForSqlite(ByVal pstrString As String) As String
