@@ -18,9 +18,9 @@ Partial Public Class frmPortfolioMapping
             ' and enlarges it to 456.
             Me.Height = 120
 
-            Dim ls As New ArrayList, lsv As New ArrayList
-            ls.Add("checkWeightage") : lsv.Add(1)
-            ArbitragePortfolio.ListShared(cboPortfolios1, ls, lsv)
+            Dim lobjNames As New ArrayList, lobjValues As New ArrayList
+            lobjNames.Add("checkWeightage") : lobjValues.Add(1)
+            ArbitragePortfolio.ListShared(cboPortfolios1, lobjNames, lobjValues)
 
             ' Both combos hold the same ArbitragePortfolio objects. An empty first list gives a
             ' zero-length array, so the second combo is also empty.
