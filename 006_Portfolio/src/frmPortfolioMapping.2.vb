@@ -147,8 +147,8 @@ Partial Public Class frmPortfolioMapping
             ' Changing a weightage in portfolio 1 zeroes actual lots on every row of portfolio 2,
             ' before the selected row is checked.
             For i As Int16 = 0 To lstPortfolio2.Items.Count - 1
-                Dim x As ListViewItem = lstPortfolio2.Items(i)
-                x.SubItems(PortfolioItems.ActualLots).Text = 0
+                Dim lobjListViewItem As ListViewItem = lstPortfolio2.Items(i)
+                lobjListViewItem.SubItems(PortfolioItems.ActualLots).Text = 0
             Next
 
             ' The edit continues only when CheckSelectedRowIsTotalRow returns True.
@@ -176,8 +176,8 @@ Partial Public Class frmPortfolioMapping
                 RemoveTotal(lstPortfolio2)
                 If txtAmount.Text.Trim <> "" Then
                     For i As Int16 = 0 To lstPortfolio2.Items.Count - 1
-                        Dim x As ListViewItem = lstPortfolio2.Items(i)
-                        x.SubItems(PortfolioItems.ActualLots).Text = 0
+                        Dim lobjListViewItem As ListViewItem = lstPortfolio2.Items(i)
+                        lobjListViewItem.SubItems(PortfolioItems.ActualLots).Text = 0
                     Next
                     ' A positive cash price in the label is passed on; otherwise -1 is passed. The
                     ' label is filled only by a quantity-mode calculation. While it is empty, -1
@@ -260,8 +260,8 @@ Partial Public Class frmPortfolioMapping
                 ' Portfolio 2 restarts from zero actual lots. It is then sized with the cash price
                 ' taken from the first row of portfolio 1.
                 For i As Int16 = 0 To lstPortfolio2.Items.Count - 1
-                    Dim x As ListViewItem = lstPortfolio2.Items(i)
-                    x.SubItems(PortfolioItems.ActualLots).Text = 0
+                    Dim lobjListViewItem As ListViewItem = lstPortfolio2.Items(i)
+                    lobjListViewItem.SubItems(PortfolioItems.ActualLots).Text = 0
                 Next
 
                 txtTotal2.Text = CalculatePortfolio(lstPortfolio2, cashPrice)
@@ -314,8 +314,8 @@ Partial Public Class frmPortfolioMapping
         Try
             If TxtActulLot2.Text.Trim = "" Then CommonDialog.MyMessage.Show("Please Enter Actual Lot", "", Me.Text, CustomDialogIcons.Information) : Exit Sub
             If CheckSelectedRowIsTotalRow(lstPortfolio2) Then
-                Dim x As ListViewItem = lstPortfolio2.SelectedItems(0)
-                x.SubItems(PortfolioItems.ActualLots).Text = TxtActulLot2.Text
+                Dim lobjListViewItem As ListViewItem = lstPortfolio2.SelectedItems(0)
+                lobjListViewItem.SubItems(PortfolioItems.ActualLots).Text = TxtActulLot2.Text
                 RemoveTotal(lstPortfolio2)
                 If txtAmount.Text.Trim <> "" Then
                     ' Uses the same cash-price rule as the portfolio 2 weightage change: the label
