@@ -189,34 +189,34 @@ Partial Public Class frmPortfolioMapping
         Dim lintRowCount As Integer = pobjListView.Items.Count - 1
         Dim lintColCount As Integer = pobjListView.Items(0).SubItems.Count - 1
 
-        Dim lobjListViewItem As System.Windows.Forms.ListViewItem.ListViewSubItem
+        Dim lobjListViewSubItem As System.Windows.Forms.ListViewItem.ListViewSubItem
         For lintRowsIndex As Integer = 0 To lintRowCount
             For lintColIndex As Integer = 0 To lintColCount
                 Dim lstrColumnName As String = pobjListView.Columns(lintColIndex).Text
-                lobjListViewItem = pobjListView.Items(lintRowsIndex).SubItems(lintColIndex)
+                lobjListViewSubItem = pobjListView.Items(lintRowsIndex).SubItems(lintColIndex)
 
                 Select Case lstrColumnName.Trim.ToUpper
                     Case "WEIGHTAGE"
-                        dblWeight = CType(lobjListViewItem.Text, Double)
+                        dblWeight = CType(lobjListViewSubItem.Text, Double)
                         dblTotalWeight += dblWeight
 
                     Case "CASH PRICE"
-                        dblCashPrice = CType(lobjListViewItem.Text, Double)
+                        dblCashPrice = CType(lobjListViewSubItem.Text, Double)
                         dblTotalActual += dblCashPrice
                     Case "FUTURE PRICE"
-                        dblFuturePricePrice = CType(lobjListViewItem.Text, Double)
+                        dblFuturePricePrice = CType(lobjListViewSubItem.Text, Double)
                         dblTotalQuanity += dblFuturePricePrice
                     Case "BUY PRICE"
-                        dblBuyPrice = CType(lobjListViewItem.Text, Double)
+                        dblBuyPrice = CType(lobjListViewSubItem.Text, Double)
                         dblLastBuyPrice = dblBuyPrice
                     Case "SELL PRICE"
-                        dblSellPrice = CType(lobjListViewItem.Text, Double)
+                        dblSellPrice = CType(lobjListViewSubItem.Text, Double)
                         dblLastSellPrice = dblSellPrice
                     Case "LOT SIZE"
-                        dblCalculatedLotSize = CType(lobjListViewItem.Text, Double)
+                        dblCalculatedLotSize = CType(lobjListViewSubItem.Text, Double)
                         dblTotalCalculatedLots += dblCalculatedLotSize
                     Case "ACTUAL LOTS"
-                        lintActualLot = CType(lobjListViewItem.Text, Int32)
+                        lintActualLot = CType(lobjListViewSubItem.Text, Int32)
                     Case Else
                 End Select
             Next
@@ -262,20 +262,20 @@ Partial Public Class frmPortfolioMapping
             dblActualAmount = lintActualLot * dblCalculatedLotSize * dblFuturePricePrice
             For lintColIndex As Integer = 0 To lintColCount
                 Dim lstrColumnName As String = pobjListView.Columns(lintColIndex).Text
-                lobjListViewItem = pobjListView.Items(lintRowsIndex).SubItems(lintColIndex)
+                lobjListViewSubItem = pobjListView.Items(lintRowsIndex).SubItems(lintColIndex)
 
                 Select Case lstrColumnName.Trim.ToUpper
                     Case "CALCULATED AMOUNT"
-                        lobjListViewItem.Text = Format(dblCalculatedAmount, ".00")
+                        lobjListViewSubItem.Text = Format(dblCalculatedAmount, ".00")
 
                     Case "CALCULATED QUANTITY"
-                        lobjListViewItem.Text = Format(dblCalculatedQnt, ".00")
+                        lobjListViewSubItem.Text = Format(dblCalculatedQnt, ".00")
                     Case "CALCULATED LOTS"
-                        lobjListViewItem.Text = Format(dblCalculatedLots, "0.00")
+                        lobjListViewSubItem.Text = Format(dblCalculatedLots, "0.00")
                     Case "ACTUAL LOTS"
-                        lobjListViewItem.Text = Format(lintActualLot, ".00")
+                        lobjListViewSubItem.Text = Format(lintActualLot, ".00")
                     Case "ACTUAL AMOUNT"
-                        lobjListViewItem.Text = Format(dblActualAmount, ".00")
+                        lobjListViewSubItem.Text = Format(dblActualAmount, ".00")
                     Case Else
                 End Select
             Next
