@@ -103,11 +103,11 @@ Public Class ServerMWToLDBMWController
         pobjTable.Columns.Add(MarketWatchName)
         pobjTable.Columns.Add(MarketWatchID)
 
-        Dim m As IEnumerator = pobjCollection.GetEnumerator()
+        Dim lobjEnum As IEnumerator = pobjCollection.GetEnumerator()
 
-        While m.MoveNext
+        While lobjEnum.MoveNext
             pobjRow = pobjTable.NewRow
-            Dim MWConnection As ZALRORO.LocalMarketWatch.MarketWatch = CType(m.Current, ZALRORO.LocalMarketWatch.MarketWatch)
+            Dim MWConnection As ZALRORO.LocalMarketWatch.MarketWatch = CType(lobjEnum.Current, ZALRORO.LocalMarketWatch.MarketWatch)
             pobjRow(MarketWatchName) = MWConnection.Name
             pobjRow(MarketWatchID) = MWConnection.Id
             pobjTable.Rows.Add(pobjRow)
