@@ -107,9 +107,9 @@ Public Class ServerMWToLDBMWController
 
         While lobjEnum.MoveNext
             pobjRow = pobjTable.NewRow
-            Dim MWConnection As ZALRORO.LocalMarketWatch.MarketWatch = CType(lobjEnum.Current, ZALRORO.LocalMarketWatch.MarketWatch)
-            pobjRow(MarketWatchName) = MWConnection.Name
-            pobjRow(MarketWatchID) = MWConnection.Id
+            Dim lobjMWObj As ZALRORO.LocalMarketWatch.MarketWatch = CType(lobjEnum.Current, ZALRORO.LocalMarketWatch.MarketWatch)
+            pobjRow(MarketWatchName) = lobjMWObj.Name
+            pobjRow(MarketWatchID) = lobjMWObj.Id
             pobjTable.Rows.Add(pobjRow)
         End While
 
