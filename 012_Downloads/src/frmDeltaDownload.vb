@@ -221,13 +221,13 @@ Partial Public Class frmDeltaDownload
     ''' from the UI thread.
     ''' </summary>
     Private Sub FTPDownload()
-        Dim lasynchResult2 As IAsyncResult
+        Dim lasynchResult As IAsyncResult
         If Me.InvokeRequired Then
-            lasynchResult2 = BeginInvoke(New del_FTPDownLoad(AddressOf FTPDownload))
-            While Not (lasynchResult2.IsCompleted)
+            lasynchResult = BeginInvoke(New del_FTPDownLoad(AddressOf FTPDownload))
+            While Not (lasynchResult.IsCompleted)
                 Thread.Sleep(5)
             End While
-            EndInvoke(lasynchResult2)
+            EndInvoke(lasynchResult)
             Exit Sub
         End If
 
@@ -580,15 +580,15 @@ Partial Public Class frmDeltaDownload
 
     Private Delegate Sub del_ShowPbar(ByVal pstrFileName As String)
     Private Sub ShowPbar(ByVal pstrFileName As String)
-        Dim lasynchResult2 As IAsyncResult
+        Dim lasynchResult As IAsyncResult
         If Me.InvokeRequired Then
             ' From another thread the call is posted to the UI thread, and the caller polls every
             ' 5 ms until it has run. EndInvoke then rethrows any exception raised there.
-            lasynchResult2 = BeginInvoke(New del_ShowPbar(AddressOf ShowPbar), pstrFileName)
-            While Not (lasynchResult2.IsCompleted)
+            lasynchResult = BeginInvoke(New del_ShowPbar(AddressOf ShowPbar), pstrFileName)
+            While Not (lasynchResult.IsCompleted)
                 Thread.Sleep(5)
             End While
-            EndInvoke(lasynchResult2)
+            EndInvoke(lasynchResult)
             Exit Sub
         End If
         btnDownload.Visible = False
@@ -616,13 +616,13 @@ Partial Public Class frmDeltaDownload
 
     Private Delegate Sub del_ShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrMsg As String, ByVal pstrFileName As String)
     Private Sub ShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrMsg As String, ByVal pstrFileName As String)
-        Dim lasynchResult2 As IAsyncResult
+        Dim lasynchResult As IAsyncResult
         If Me.InvokeRequired Then
-            lasynchResult2 = BeginInvoke(New del_ShowDownLoadRate(AddressOf ShowDownLoadRate), pstrDownloadRate, pstrMsg, pstrFileName)
-            While Not (lasynchResult2.IsCompleted)
+            lasynchResult = BeginInvoke(New del_ShowDownLoadRate(AddressOf ShowDownLoadRate), pstrDownloadRate, pstrMsg, pstrFileName)
+            While Not (lasynchResult.IsCompleted)
                 Thread.Sleep(5)
             End While
-            EndInvoke(lasynchResult2)
+            EndInvoke(lasynchResult)
             Exit Sub
         End If
         Select Case UCase(pstrFileName)
@@ -644,13 +644,13 @@ Partial Public Class frmDeltaDownload
     ''' to expect.
     ''' </summary>
     Private Sub ShowDownloadStatus(ByVal pblnStatus As Boolean, ByVal pstrMsg As String, ByVal pstrFileName As String)
-        Dim lasynchResult2 As IAsyncResult
+        Dim lasynchResult As IAsyncResult
         If Me.InvokeRequired Then
-            lasynchResult2 = BeginInvoke(New del_ShowDownloadStatus(AddressOf ShowDownloadStatus), pblnStatus, pstrMsg, pstrFileName)
-            While Not (lasynchResult2.IsCompleted)
+            lasynchResult = BeginInvoke(New del_ShowDownloadStatus(AddressOf ShowDownloadStatus), pblnStatus, pstrMsg, pstrFileName)
+            While Not (lasynchResult.IsCompleted)
                 Thread.Sleep(5)
             End While
-            EndInvoke(lasynchResult2)
+            EndInvoke(lasynchResult)
             Exit Sub
         End If
         Try
@@ -722,13 +722,13 @@ Partial Public Class frmDeltaDownload
 
     Private Delegate Sub del_DisableAbortDownload()
     Private Sub DisableAbortDownload()
-        Dim lasynchResult2 As IAsyncResult
+        Dim lasynchResult As IAsyncResult
         If Me.InvokeRequired Then
-            lasynchResult2 = BeginInvoke(New del_DisableAbortDownload(AddressOf DisableAbortDownload), New Object() {})
-            While Not (lasynchResult2.IsCompleted)
+            lasynchResult = BeginInvoke(New del_DisableAbortDownload(AddressOf DisableAbortDownload), New Object() {})
+            While Not (lasynchResult.IsCompleted)
                 Thread.Sleep(5)
             End While
-            EndInvoke(lasynchResult2)
+            EndInvoke(lasynchResult)
             Exit Sub
         End If
         ' Cancel stays disabled until ShowDownloadStatus re-enables it.
@@ -768,13 +768,13 @@ Partial Public Class frmDeltaDownload
     ''' Can be called from any thread; the close always happens on the UI thread.
     ''' </summary>
     Public Sub CloseForm()
-        Dim lasynchResult2 As IAsyncResult
+        Dim lasynchResult As IAsyncResult
         If Me.InvokeRequired Then
-            lasynchResult2 = BeginInvoke(New del_closeform(AddressOf CloseForm), New Object() {})
-            While Not (lasynchResult2.IsCompleted)
+            lasynchResult = BeginInvoke(New del_closeform(AddressOf CloseForm), New Object() {})
+            While Not (lasynchResult.IsCompleted)
                 Thread.Sleep(5)
             End While
-            EndInvoke(lasynchResult2)
+            EndInvoke(lasynchResult)
             Exit Sub
         End If
         Me.Close()
@@ -784,13 +784,13 @@ Partial Public Class frmDeltaDownload
 
     Private Delegate Sub del_ShowMEssageBox(ByVal MessageText As String, ByVal Title As String, ByVal MessageHeading As String, ByVal Icon As CommonDialog.CustomDialogIcons)
     Private Sub ShowMessage(ByVal MessageText As String, ByVal Title As String, ByVal MessageHeading As String, ByVal Icon As CommonDialog.CustomDialogIcons)
-        Dim lasynchResult2 As IAsyncResult
+        Dim lasynchResult As IAsyncResult
         If Me.InvokeRequired Then
-            lasynchResult2 = BeginInvoke(New del_ShowMEssageBox(AddressOf ShowMessage), MessageText, Title, MessageHeading, Icon)
-            While Not (lasynchResult2.IsCompleted)
+            lasynchResult = BeginInvoke(New del_ShowMEssageBox(AddressOf ShowMessage), MessageText, Title, MessageHeading, Icon)
+            While Not (lasynchResult.IsCompleted)
                 Thread.Sleep(5)
             End While
-            EndInvoke(lasynchResult2)
+            EndInvoke(lasynchResult)
             Exit Sub
         End If
         CommonDialog.MyMessage.Show(MessageText, Title, MessageHeading, Icon)
