@@ -505,8 +505,8 @@ Partial Public Class frmDeltaDownload
     ''' </summary>
     Private Sub DeltaDownload()
         Try
-            Dim ldddf As DownloadScript = New DownloadScript(mobjGetDataForStocks)
-            ldddf.DeltaDownloadSecuritiesAndContracts()
+            Dim lobjDownloadScript As DownloadScript = New DownloadScript(mobjGetDataForStocks)
+            lobjDownloadScript.DeltaDownloadSecuritiesAndContracts()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             btnDownload.Enabled = True
