@@ -505,8 +505,8 @@ Public Class clsFTP
         ' caller instead of raising the status events. In the FTP overload with a worker, that
         ' exception triggers the HTTP fallback.
         Dim fs As New FileStream(SrcFile, FileMode.Open, FileAccess.Read)
-        Dim s As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(fs)
-        Dim d As FileStream = Nothing
+        Dim ZIn As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(fs)
+        Dim FWriter As FileStream = Nothing
         Dim data() As Byte
         Dim theEntry As ICSharpCode.SharpZipLib.Zip.ZipEntry
         Dim tempFile As IO.FileInfo
@@ -518,23 +518,23 @@ Public Class clsFTP
 
             ReDim data(BufferSize - 1)
 
-            theEntry = s.GetNextEntry()
+            theEntry = ZIn.GetNextEntry()
             Do Until theEntry Is Nothing
                 Try
                     ' Each entry is written under the startup folder by its own name,
                     ' overwriting any existing file. Only the most recent entry stream is kept
-                    ' in d for the final close.
-                    If Not d Is Nothing Then d.Close()
-                    d = New FileStream(ResolveEntryPath(theEntry.Name), FileMode.Create, FileAccess.Write)
+                    ' in FWriter for the final close.
+                    If Not FWriter Is Nothing Then FWriter.Close()
+                    FWriter = New FileStream(ResolveEntryPath(theEntry.Name), FileMode.Create, FileAccess.Write)
 
                     ' The read loop ends when Read returns 0 at the end of the current entry.
                     ' The last Write then writes nothing.
                     Do
-                        size = s.Read(data, 0, data.Length)
-                        d.Write(data, 0, size)
+                        size = ZIn.Read(data, 0, data.Length)
+                        FWriter.Write(data, 0, size)
                     Loop While size > 0
 
-                    theEntry = s.GetNextEntry()
+                    theEntry = ZIn.GetNextEntry()
                 Catch exc As Exception
                     ' Exit Sub still runs the Finally block below, so the streams are closed
                     ' even when an entry fails part-way.
@@ -545,8 +545,8 @@ Public Class clsFTP
                 End Try
             Loop
 
-            If Not s Is Nothing Then s.Close()
-            If Not d Is Nothing Then d.Close()
+            If Not ZIn Is Nothing Then ZIn.Close()
+            If Not FWriter Is Nothing Then FWriter.Close()
             If Not fs Is Nothing Then fs.Close()
 
             ' Resets the attributes of masters.db to Normal so that a read-only or hidden copy
@@ -565,8 +565,8 @@ Public Class clsFTP
             RaiseEvent EShowDownLoadStatus(False, "Problem in unzipping the master file", SrcFile)
             Logger.WriteLog("Error while unzipping the files." & exc.Message)
         Finally
-            If Not s Is Nothing Then s.Close()
-            If Not d Is Nothing Then d.Close()
+            If Not ZIn Is Nothing Then ZIn.Close()
+            If Not FWriter Is Nothing Then FWriter.Close()
             If Not fs Is Nothing Then fs.Close()
         End Try
 
