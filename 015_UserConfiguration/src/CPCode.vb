@@ -492,8 +492,6 @@ Public Class CPCode
                     MyMessage.Show(ex.Message, "", mobjGetControlParent.Text, CustomDialogIcons.Information)
                     Exit Sub
                 End Try
-                Dim br As String
-                br = lstrResults
                 ' The view reply is split on "~". Section 0 starts with the status flag, and on
                 ' failure it reads "flag|message". Section 1 lists available codes and the
                 ' optional section 2 lists mapped codes. Entries are separated by "|", with fields
