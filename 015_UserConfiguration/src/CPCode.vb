@@ -680,10 +680,10 @@ Public Class CPCode
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim i As Integer
         Dim count As Integer = 0
-        Dim lstrCpCodes1, strCPCode As String
+        Dim lstrCpCodes, strCPCode As String
         Dim lstrDBA() As String
         Try
-            lstrCpCodes1 = ""
+            lstrCpCodes = ""
             strCPCode = ""
             If IsINSTClient = False Then
                 ' Non-institutional clients are blocked only for EX_ZALVITRO_VALUE with the derivative,
@@ -703,7 +703,7 @@ Public Class CPCode
                     lstCPCode.Focus()
                     Exit Sub
                 End If
-                lstrCpCodes1 = ""
+                lstrCpCodes = ""
             Else
                 If cboSetDefault.Checked = False Then
                     lblChangeDefaultCPCode.Text = ""
@@ -752,10 +752,10 @@ Public Class CPCode
                 For i = 0 To lstSelCPCode.Items.Count - 1
                     count = count + 1
                     If count < lstSelCPCode.Items.Count Then
-                        lstrCpCodes1 = lstrCpCodes1 + ReplaceFirstHyphen(lstSelCPCode.Items(i).ToString) + "|"
+                        lstrCpCodes = lstrCpCodes + ReplaceFirstHyphen(lstSelCPCode.Items(i).ToString) + "|"
 
                     Else
-                        lstrCpCodes1 = lstrCpCodes1 + ReplaceFirstHyphen(lstSelCPCode.Items(i).ToString)
+                        lstrCpCodes = lstrCpCodes + ReplaceFirstHyphen(lstSelCPCode.Items(i).ToString)
 
                     End If
 
@@ -771,7 +771,7 @@ Public Class CPCode
             larrParameterValue(0) = CStr(mobjUtilityEMS.GetExchangeId(cboExchange.SelectedItem))
             larrParameterValue(1) = CStr(mobjUtilityEMS.GetMarketId(cboMarket.SelectedItem))
             larrParameterValue(2) = ctlBackOfficeId.SubUserBackOfficeId.Trim
-            larrParameterValue(3) = lstrCpCodes1
+            larrParameterValue(3) = lstrCpCodes
             If (cboSetDefault.Checked = True) Then
                 larrParameterName(4) = "PUField3"
                 strCPCode = ""
