@@ -107,7 +107,7 @@ Partial Public Class TradingRights
         Dim strResult() As String
         Dim strMarketId As String
         Dim strSegmentId As String
-        Dim strData1 As String = ""
+        Dim strReply As String = ""
 
 
         strMarketId = mobjUtilityEMS.GetMarketId(cboTRGMarket)
@@ -245,10 +245,10 @@ Partial Public Class TradingRights
         Try
             If mlngId = 0 Then
 
-                strData1 = mobjGetDataFromServer.GetDataFromServer(SERVLET_NAME_ADD_TRADING_RIGHT, strColName, strData, False, Nothing)
+                strReply = mobjGetDataFromServer.GetDataFromServer(SERVLET_NAME_ADD_TRADING_RIGHT, strColName, strData, False, Nothing)
             Else
 
-                strData1 = mobjGetDataFromServer.GetDataFromServer(SERVLET_NAME_EDIT_TRADING_RIGHT, strColName, strData, False, Nothing)
+                strReply = mobjGetDataFromServer.GetDataFromServer(SERVLET_NAME_EDIT_TRADING_RIGHT, strColName, strData, False, Nothing)
 
             End If
         Catch ex As Exception
@@ -260,7 +260,7 @@ Partial Public Class TradingRights
 
         ' The server reply is pipe-separated: field 0 is the status flag, field 1 the message to
         ' show, and on failure an optional field 2 carries the id of an existing matching record.
-        strResult = strData1.Split("|")
+        strResult = strReply.Split("|")
 
         If strResult(0) <> SUCCESS_FLAG Then
             CommonDialog.MyMessage.Show(strResult(1).ToString(), "", mobjGetControlParent.Text, _
