@@ -353,25 +353,25 @@ Module modGeneralUtility
         End If
 
 
-        Dim cont1 As New Content(dockmanger)
+        Dim lobjContent As New Content(dockmanger)
 
-        cont1.Control = pobjControlOfInterest
-        cont1.Title = pstrTitle
-        cont1.FullTitle = pstrTitle
+        lobjContent.Control = pobjControlOfInterest
+        lobjContent.Title = pstrTitle
+        lobjContent.FullTitle = pstrTitle
         ' With no close button and with ContentHiding and the context menu cancelled below, the
         ' user cannot hide the panel.
-        cont1.CloseButton = False
-        cont1.Control.BackColor = pobjContainerControl.BackColor
+        lobjContent.CloseButton = False
+        lobjContent.Control.BackColor = pobjContainerControl.BackColor
 
         ' Docked and auto-hidden size is 250 by 100; floating size is 250 by 450.
-        cont1.AutoHideSize = New Size(250, 100)
-        cont1.DisplaySize = New Size(250, 100)
-        cont1.FloatingSize = New Size(250, 450)
+        lobjContent.AutoHideSize = New Size(250, 100)
+        lobjContent.DisplaySize = New Size(250, 100)
+        lobjContent.FloatingSize = New Size(250, 450)
 
-        dockmanger.Contents.Add(cont1)
-        wc = dockmanger.AddContentWithState(cont1, dockstyle)
+        dockmanger.Contents.Add(lobjContent)
+        wc = dockmanger.AddContentWithState(lobjContent, dockstyle)
 
-        dockmanger.AddContentToWindowContent(cont1, wc)
+        dockmanger.AddContentToWindowContent(lobjContent, wc)
 
         dockmanger.AutoResize = False
         dockmanger.ShowAllContents()
