@@ -163,14 +163,12 @@ Partial Public Class ContractMargin
                 Me.lblCMSeries.Text = "Group"
                 Dim strGroup() As String = New String() {}
                 strGroup = ctlContractSelector.mobjUtilityScip.GetDistinctGroup(EX_ZALVITRO_VALUE, MKT_EQUITY_VALUE, True)
-                Dim tempStr As String
                 Dim intCount As Integer
                 ' Entries longer than two characters are set to Nothing rather than removed, so
                 ' the array keeps its length. For example, "A" and "BE" stay while "ABC" becomes
                 ' an empty slot.
                 For intCount = 0 To strGroup.Length - 1
                     If strGroup(intCount).Length > 2 Then
-                        tempStr = strGroup(intCount)
                         strGroup.SetValue(Nothing, intCount)
                     End If
                 Next
@@ -179,11 +177,9 @@ Partial Public Class ContractMargin
                 Me.lblCMSeries.Text = "Series"
                 Dim strSeries() As String = New String() {}
                 strSeries = ctlContractSelector.mobjUtilityScip.GetDistinctSeries(True)
-                Dim tempStr As String
                 Dim intCount As Integer
                 For intCount = 0 To strSeries.Length - 1
                     If strSeries(intCount).Length > 2 Then
-                        tempStr = strSeries(intCount)
                         strSeries.SetValue(Nothing, intCount)
                     End If
                 Next
