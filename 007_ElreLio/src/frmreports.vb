@@ -105,31 +105,31 @@ Public Class frmreports
             arrParamNames(4) = "TOCREATEDAT"
             arrParamValues(4) = dtpto.Value.Date.ToString("MMM dd yyyy")
             Dim strLoginDetails As String = mobjGetDataForStocks.GetDataFromServer("UserPinDetails", arrParamNames, arrParamValues, False, Nothing)
-            Dim objstring As New RecordHelper(strLoginDetails)
+            Dim objRecordHelper As New RecordHelper(strLoginDetails)
             ' Rows are cleared before the reply is checked, so a failed or non-"0" reply shows an
             ' empty report instead of the previous results.
             dt.Rows.Clear()
-            If objstring.getField(0, 0).Equals("0") Then
+            If objRecordHelper.getField(0, 0).Equals("0") Then
                 Dim introwno As Integer
 
                 ' Record 0 is a status header whose field 0 must be "0"; user records start at
                 ' index 1, so a reply with only the header gives an empty report.
-                For introwno = 1 To objstring.numberOfRecords() - 1
+                For introwno = 1 To objRecordHelper.numberOfRecords() - 1
                     Dim dr As DataRow = dt.NewRow()
-                    dr("Usloginid") = objstring.getField(introwno, 1)
-                    dr("Password") = objstring.getField(introwno, 2)
-                    dr("MailID") = objstring.getField(introwno, 4)
-                    Dim strFirstName As String = objstring.getField(introwno, 0)
+                    dr("Usloginid") = objRecordHelper.getField(introwno, 1)
+                    dr("Password") = objRecordHelper.getField(introwno, 2)
+                    dr("MailID") = objRecordHelper.getField(introwno, 4)
+                    Dim strFirstName As String = objRecordHelper.getField(introwno, 0)
                     ' Firstname carries the whole address block: fields 5 to 8 and 9 each start a
                     ' new line, while 11 and 10 join the line before with a space. Fields blank
                     ' after trimming are skipped, so no empty lines appear.
-                    If Not String.IsNullOrEmpty(objstring.getField(introwno, 5).Trim()) Then strFirstName = strFirstName + vbNewLine + objstring.getField(introwno, 5)
-                    If Not String.IsNullOrEmpty(objstring.getField(introwno, 6).Trim()) Then strFirstName = strFirstName + vbNewLine + objstring.getField(introwno, 6)
-                    If Not String.IsNullOrEmpty(objstring.getField(introwno, 7).Trim()) Then strFirstName = strFirstName + vbNewLine + objstring.getField(introwno, 7)
-                    If Not String.IsNullOrEmpty(objstring.getField(introwno, 8).Trim()) Then strFirstName = strFirstName + vbNewLine + objstring.getField(introwno, 8)
-                    If Not String.IsNullOrEmpty(objstring.getField(introwno, 11).Trim()) Then strFirstName = strFirstName + " " + objstring.getField(introwno, 11)
-                    If Not String.IsNullOrEmpty(objstring.getField(introwno, 9).Trim()) Then strFirstName = strFirstName + vbNewLine + objstring.getField(introwno, 9)
-                    If Not String.IsNullOrEmpty(objstring.getField(introwno, 10).Trim()) Then strFirstName = strFirstName + " " + objstring.getField(introwno, 10)
+                    If Not String.IsNullOrEmpty(objRecordHelper.getField(introwno, 5).Trim()) Then strFirstName = strFirstName + vbNewLine + objRecordHelper.getField(introwno, 5)
+                    If Not String.IsNullOrEmpty(objRecordHelper.getField(introwno, 6).Trim()) Then strFirstName = strFirstName + vbNewLine + objRecordHelper.getField(introwno, 6)
+                    If Not String.IsNullOrEmpty(objRecordHelper.getField(introwno, 7).Trim()) Then strFirstName = strFirstName + vbNewLine + objRecordHelper.getField(introwno, 7)
+                    If Not String.IsNullOrEmpty(objRecordHelper.getField(introwno, 8).Trim()) Then strFirstName = strFirstName + vbNewLine + objRecordHelper.getField(introwno, 8)
+                    If Not String.IsNullOrEmpty(objRecordHelper.getField(introwno, 11).Trim()) Then strFirstName = strFirstName + " " + objRecordHelper.getField(introwno, 11)
+                    If Not String.IsNullOrEmpty(objRecordHelper.getField(introwno, 9).Trim()) Then strFirstName = strFirstName + vbNewLine + objRecordHelper.getField(introwno, 9)
+                    If Not String.IsNullOrEmpty(objRecordHelper.getField(introwno, 10).Trim()) Then strFirstName = strFirstName + " " + objRecordHelper.getField(introwno, 10)
                     dr("Firstname") = strFirstName
                     dt.Rows.Add(dr)
                 Next
