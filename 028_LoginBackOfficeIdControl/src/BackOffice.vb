@@ -756,9 +756,9 @@ Public Class BackOffice
         If Me.InvokeRequired Then
             ' The method is bound by its name as a string, so renaming
             ' HandleSelectedUsersOnMainThread fails at run time rather than at compile time.
-            Dim lobjSelectedUserChangedDelegate As [Delegate] = [Delegate].CreateDelegate(GetType(mobjDel_HandleUsers), Me, "HandleSelectedUsersOnMainThread")
+            Dim lobjSelectedUserChangedDelegate As [Delegate] = [Delegate].CreateDelegate(GetType(delHandleUsers), Me, "HandleSelectedUsersOnMainThread")
             If lobjSelectedUserChangedDelegate IsNot Nothing Then
-                Dim lobjDelegate As mobjDel_HandleUsers = CType(lobjSelectedUserChangedDelegate, mobjDel_HandleUsers)
+                Dim lobjDelegate As delHandleUsers = CType(lobjSelectedUserChangedDelegate, delHandleUsers)
                 ' The results are marshalled to the UI thread, and the raising thread polls every
                 ' 5 ms until the list is filled, so it never runs ahead of the combo update.
                 Dim lobjResult As IAsyncResult = Me.BeginInvoke(lobjDelegate, New Object() {pobjUsers})
@@ -968,7 +968,7 @@ Public Class BackOffice
 
 #Region "Delegates"
     Private Delegate Sub delBackOfficeControlUpdate()
-    Private Delegate Sub mobjDel_HandleUsers(ByVal pobjUsers() As UserDetails)
+    Private Delegate Sub delHandleUsers(ByVal pobjUsers() As UserDetails)
 #End Region
 
 
