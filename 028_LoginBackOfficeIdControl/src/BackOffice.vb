@@ -918,7 +918,6 @@ Public Class BackOffice
     End Sub
 
     Private Sub cboBackOfficeId_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBackOfficeId.LostFocus
-        Dim st As New System.Diagnostics.StackTrace()
         RaiseEvent BackOfficeLostFocus()
     End Sub
 
