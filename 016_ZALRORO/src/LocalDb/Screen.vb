@@ -668,7 +668,7 @@ Public Class Screen
         Dim lintNumPow, lintDenomPow As Integer
         Dim pstrGetIt As String = "0"
         Dim lintDecimals As Integer
-        Dim ldblAttackDksDenom As Double
+        Dim ldblCurrencyDenom As Double
         Dim llngTradAbleMarketLotQty, lintNumerator, lintDenominator As Long
         Dim lobjLtp As ZALRORO.CurrentMarketByPrice.structLTPValues
         Dim lblnIsPriceConverted As Boolean
@@ -681,7 +681,7 @@ Public Class Screen
                     lintNumPow = 100000
                     lintDenomPow = 10000
                     lintDecimals = 100
-                    ldblAttackDksDenom = 10000000
+                    ldblCurrencyDenom = 10000000
                     If Not Is_LTP Then
                         If Not pobjArr(0) Is Nothing AndAlso pobjArr(0).Trim.Length > 0 Then lintMarket = CInt(pobjArr(0).Trim)
                         If Not pobjArr(1) Is Nothing AndAlso pobjArr(1).Trim.Length > 0 Then lintCurrentSegment = CInt(pobjArr(1).Trim)
@@ -804,9 +804,9 @@ Public Class Screen
 
                         If lintCurrentExchId = mobjUtilityEMS.GetExchangeId(Constants.General.EX_USE) AndAlso lintMarket = CDbl(Constants.General.MKT_CURRENCY_VALUE) Then
                             If llngLastTradedPrice_10000 <= 0 Then
-                                pstrGetIt = CStr(llngTradedValue / ldblAttackDksDenom * 100)
+                                pstrGetIt = CStr(llngTradedValue / ldblCurrencyDenom * 100)
                             Else
-                                pstrGetIt = CStr((llngTradedValue - lintQuantity * llngLastTradedPrice_10000 * llngTradAbleMarketLotQty) / ldblAttackDksDenom * 10)
+                                pstrGetIt = CStr((llngTradedValue - lintQuantity * llngLastTradedPrice_10000 * llngTradAbleMarketLotQty) / ldblCurrencyDenom * 10)
                             End If
                         ElseIf lintCurrentExchId = CDbl(Constants.General.EX_MCX_VALUE) AndAlso lintMarket = CDbl(Constants.General.MKT_COMMODITIES_VALUE) Then ' MCX
                             If llngLastTradedPrice_10000 <= 0 Then
@@ -841,9 +841,9 @@ Public Class Screen
                         lobjLtp = ZALRORO.CurrentMarketByPrice.GetLTP(Nothing, mlngUsId, lintCurrentExchId, lintMarket, lintCurrentSegment, False)
                         llngLastTradedPrice_10000 = Convert.ToInt64(lobjLtp.LTP)
                         If lintCurrentExchId = mobjUtilityEMS.GetExchangeId(Constants.General.EX_USE) AndAlso lintMarket = CDbl(Constants.General.MKT_CURRENCY_VALUE) Then
-                            pstrGetIt = CStr(llngLastTradedPrice_10000 * 10 / ldblAttackDksDenom)
+                            pstrGetIt = CStr(llngLastTradedPrice_10000 * 10 / ldblCurrencyDenom)
                         ElseIf lintCurrentExchId = CDbl(Constants.General.EX_NSE_VALUE) AndAlso lintMarket = CDbl(Constants.General.MKT_CURRENCY_VALUE) Then
-                            pstrGetIt = CStr(llngLastTradedPrice_10000 * 10 / ldblAttackDksDenom)
+                            pstrGetIt = CStr(llngLastTradedPrice_10000 * 10 / ldblCurrencyDenom)
                         Else
                             pstrGetIt = CStr(llngLastTradedPrice_10000 / lintDenomPow)
                         End If
