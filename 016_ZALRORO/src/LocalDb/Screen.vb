@@ -681,7 +681,7 @@ Public Class Screen
                     lintNumPow = 100000
                     lintDenomPow = 10000
                     lintDecimals = 100
-                    ldblCurrencyDenom = 10000000
+                    ldblCurrencyDenom = Constants.General.Currency_Divisor
                     If Not Is_LTP Then
                         If Not pobjArr(0) Is Nothing AndAlso pobjArr(0).Trim.Length > 0 Then lintMarket = CInt(pobjArr(0).Trim)
                         If Not pobjArr(1) Is Nothing AndAlso pobjArr(1).Trim.Length > 0 Then lintCurrentSegment = CInt(pobjArr(1).Trim)
