@@ -34,31 +34,31 @@ Public Class FormulaLocal
             Dim lobjSQLiteCmd As SQLiteCommand
             Dim lstrQuery As String
             ' Index 0 is unused. Slots 1 to 7 pair a column name with its value by position.
-            Dim llstrFields(7) As String
-            Dim llstrValues(7) As String
+            Dim lstrFields(7) As String
+            Dim lstrValues(7) As String
             Try
                 lobjSQLiteCmd = pobjConnection.CreateCommand()
 
-                llstrFields(1) = Constants.Formula.f_Id
-                llstrFields(2) = Constants.Formula.f_UsBackOfficeid
-                llstrFields(3) = Constants.Formula.f_Name
-                llstrFields(4) = Constants.Formula.f_FormuLa
-                llstrFields(5) = Constants.Formula.f_NoofleGs
-                llstrFields(6) = Constants.Formula.f_LastUpdatedBy
-                llstrFields(7) = Constants.Formula.f_RowState
+                lstrFields(1) = Constants.Formula.f_Id
+                lstrFields(2) = Constants.Formula.f_UsBackOfficeid
+                lstrFields(3) = Constants.Formula.f_Name
+                lstrFields(4) = Constants.Formula.f_FormuLa
+                lstrFields(5) = Constants.Formula.f_NoofleGs
+                lstrFields(6) = Constants.Formula.f_LastUpdatedBy
+                lstrFields(7) = Constants.Formula.f_RowState
 
-                llstrValues(1) = lobjFormulaData.Id
-                llstrValues(3) = GetSQLStringValue(lobjFormulaData.FormulaName)
-                llstrValues(4) = GetSQLStringValue(lobjFormulaData.Formula)
-                llstrValues(5) = lobjFormulaData.NoOfLegs
-                llstrValues(6) = ""
-                llstrValues(2) = GetSQLStringValue(lobjFormulaData.BackOfficeId)
+                lstrValues(1) = lobjFormulaData.Id
+                lstrValues(3) = GetSQLStringValue(lobjFormulaData.FormulaName)
+                lstrValues(4) = GetSQLStringValue(lobjFormulaData.Formula)
+                lstrValues(5) = lobjFormulaData.NoOfLegs
+                lstrValues(6) = ""
+                lstrValues(2) = GetSQLStringValue(lobjFormulaData.BackOfficeId)
 
                 ' Each edit stores the current row state plus one, so the value counts revisions.
                 ' A row added with 1 reads 2 after its first edit.
-                llstrValues(7) = GetRowState(pobjConnection, lobjFormulaData.Id) + 1
+                lstrValues(7) = GetRowState(pobjConnection, lobjFormulaData.Id) + 1
 
-                lstrQuery = GetUpdateQuery("FormulaMaster", llstrFields, llstrValues, 1, 7, True)
+                lstrQuery = GetUpdateQuery("FormulaMaster", lstrFields, lstrValues, 1, 7, True)
                 lobjSQLiteCmd.CommandText = lstrQuery
                 lobjSQLiteCmd.ExecuteNonQuery()
                 Return True
@@ -107,34 +107,34 @@ Public Class FormulaLocal
             Dim lstrQuery As String
             ' Index 0 is left unused. Names and values are matched by index, so each field must
             ' sit at the same position in both arrays.
-            Dim llstrFields(8) As String
-            Dim llstrValues(8) As String
+            Dim lstrFields(8) As String
+            Dim lstrValues(8) As String
             Try
                 lobjSQLiteCmd = pobjConnection.CreateCommand()
 
-                llstrFields(1) = Constants.Formula.f_Id
-                llstrFields(3) = Constants.Formula.f_Name
-                llstrFields(4) = Constants.Formula.f_FormuLa
-                llstrFields(5) = Constants.Formula.f_NoofleGs
-                llstrFields(6) = Constants.Formula.f_CreatedBy
-                llstrFields(7) = Constants.Formula.f_CreatedAt
-                llstrFields(2) = Constants.Formula.f_UsBackOfficeid
-                llstrFields(8) = Constants.Formula.f_RowState
+                lstrFields(1) = Constants.Formula.f_Id
+                lstrFields(3) = Constants.Formula.f_Name
+                lstrFields(4) = Constants.Formula.f_FormuLa
+                lstrFields(5) = Constants.Formula.f_NoofleGs
+                lstrFields(6) = Constants.Formula.f_CreatedBy
+                lstrFields(7) = Constants.Formula.f_CreatedAt
+                lstrFields(2) = Constants.Formula.f_UsBackOfficeid
+                lstrFields(8) = Constants.Formula.f_RowState
 
                 ' The new number is one above the highest active Id. For example, if rows 3 and 5
                 ' are active, the new Id is 6. Because DeleteFormula removes rows outright,
                 ' deleting the top row lets its number be handed out again.
-                llstrValues(1) = MaxId(pobjConnection) + 1
-                llstrValues(3) = GetSQLStringValue(lobjFormulaData.FormulaName)
-                llstrValues(4) = GetSQLStringValue(lobjFormulaData.Formula)
-                llstrValues(5) = lobjFormulaData.NoOfLegs
-                llstrValues(6) = lobjFormulaData.CreatedBy
-                llstrValues(7) = GetSQLDateValue(Date.Now)
-                llstrValues(2) = GetSQLStringValue(lobjFormulaData.BackOfficeId)
+                lstrValues(1) = MaxId(pobjConnection) + 1
+                lstrValues(3) = GetSQLStringValue(lobjFormulaData.FormulaName)
+                lstrValues(4) = GetSQLStringValue(lobjFormulaData.Formula)
+                lstrValues(5) = lobjFormulaData.NoOfLegs
+                lstrValues(6) = lobjFormulaData.CreatedBy
+                lstrValues(7) = GetSQLDateValue(Date.Now)
+                lstrValues(2) = GetSQLStringValue(lobjFormulaData.BackOfficeId)
                 ' Row state starts at 1 so the new row passes the "> 0" filter in GetFormulas and
                 ' MaxId.
-                llstrValues(8) = 1
-                lstrQuery = GetInsertQuery("FormulaMaster", llstrFields, llstrValues, 8, True)
+                lstrValues(8) = 1
+                lstrQuery = GetInsertQuery("FormulaMaster", lstrFields, lstrValues, 8, True)
                 lobjSQLiteCmd.CommandText = lstrQuery
                 lobjSQLiteCmd.ExecuteNonQuery()
                 Return True
