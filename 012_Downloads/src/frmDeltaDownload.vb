@@ -443,12 +443,12 @@ Partial Public Class frmDeltaDownload
         ' File.Exists first.
         objFileStr = New IO.FileStream(mstrFtpMastersFileName, IO.FileMode.Open, System.IO.FileAccess.Read)
 
-        Dim lzipinstren As ICSharpCode.SharpZipLib.Zip.ZipInputStream
+        Dim lobjZipInputStream As ICSharpCode.SharpZipLib.Zip.ZipInputStream
         Dim count As Integer, pobjFileItem As ICSharpCode.SharpZipLib.Zip.ZipEntry
-        lzipinstren = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(objFileStr)
+        lobjZipInputStream = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(objFileStr)
         Dim data(1023) As Byte
         Try
-            pobjFileItem = lzipinstren.GetNextEntry
+            pobjFileItem = lobjZipInputStream.GetNextEntry
             While Not pobjFileItem Is Nothing
                 Try
                     If Not ifileOutStream Is Nothing Then ifileOutStream.Close()
@@ -456,10 +456,10 @@ Partial Public Class frmDeltaDownload
                     ' Read returns 0 at the end of the current entry. That last pass writes zero
                     ' bytes and ends the loop.
                     Do
-                        count = lzipinstren.Read(data, 0, data.Length)
+                        count = lobjZipInputStream.Read(data, 0, data.Length)
                         ifileOutStream.Write(data, 0, count)
                     Loop While (count > 0)
-                    pobjFileItem = lzipinstren.GetNextEntry
+                    pobjFileItem = lobjZipInputStream.GetNextEntry
                 Catch ex As Exception
                     Infrastructure.Logger.WriteLog("Error while Unzipping the file " & pobjFileItem.Name)
                     UnZip = False
@@ -472,7 +472,7 @@ Partial Public Class frmDeltaDownload
             Infrastructure.Logger.WriteLog("Error while unzipping the file." & ex.Message)
             UnZip = False
         Finally
-            lzipinstren.Close()
+            lobjZipInputStream.Close()
             If Not ifileOutStream Is Nothing Then
                 ifileOutStream.Close()
             End If
