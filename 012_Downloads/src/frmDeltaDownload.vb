@@ -438,7 +438,7 @@ Partial Public Class frmDeltaDownload
     ''' </summary>
     Public Function UnZip() As Boolean
         Dim objFileStr As IO.FileStream
-        Dim ifileOutStream As IO.FileStream = Nothing
+        Dim lobjFileOutStream As IO.FileStream = Nothing
         ' Opened outside the Try, so a missing archive raises to the caller; both callers check
         ' File.Exists first.
         objFileStr = New IO.FileStream(mstrFtpMastersFileName, IO.FileMode.Open, System.IO.FileAccess.Read)
@@ -451,13 +451,13 @@ Partial Public Class frmDeltaDownload
             pobjFileItem = lobjZipInputStream.GetNextEntry
             While Not pobjFileItem Is Nothing
                 Try
-                    If Not ifileOutStream Is Nothing Then ifileOutStream.Close()
-                    ifileOutStream = New IO.FileStream(GetExtractPath(Application.StartupPath, pobjFileItem.Name), FileMode.Create, System.IO.FileAccess.Write)
+                    If Not lobjFileOutStream Is Nothing Then lobjFileOutStream.Close()
+                    lobjFileOutStream = New IO.FileStream(GetExtractPath(Application.StartupPath, pobjFileItem.Name), FileMode.Create, System.IO.FileAccess.Write)
                     ' Read returns 0 at the end of the current entry. That last pass writes zero
                     ' bytes and ends the loop.
                     Do
                         count = lobjZipInputStream.Read(data, 0, data.Length)
-                        ifileOutStream.Write(data, 0, count)
+                        lobjFileOutStream.Write(data, 0, count)
                     Loop While (count > 0)
                     pobjFileItem = lobjZipInputStream.GetNextEntry
                 Catch ex As Exception
@@ -473,8 +473,8 @@ Partial Public Class frmDeltaDownload
             UnZip = False
         Finally
             lobjZipInputStream.Close()
-            If Not ifileOutStream Is Nothing Then
-                ifileOutStream.Close()
+            If Not lobjFileOutStream Is Nothing Then
+                lobjFileOutStream.Close()
             End If
             objFileStr.Close()
         End Try
