@@ -79,7 +79,7 @@ Partial Public Class frmPortfolioMapping
         Dim lstrPrice As String = "0"
         Dim lstrQuantity As String = "100"
         Dim lstrToken As String = "07701"
-        Dim lsrtSymbol As String = "NIFTY"
+        Dim lstrSymbol As String = "NIFTY"
         Dim lstrValue As String
         Dim lobjSortClass As New InheritedList.InheritedList.SortClass
         Dim lintProClient As Short
@@ -102,7 +102,7 @@ Partial Public Class frmPortfolioMapping
         pListView.Sorting = SortOrder.Descending
         pListView.Sort()
         For i = 0 To pListView.Items.Count - 1
-            lsrtSymbol = pListView.Items(i).SubItems(0).Text
+            lstrSymbol = pListView.Items(i).SubItems(0).Text
             lstrScripCode = pListView.Items(i).SubItems(14).Text
             lstrExchange = pListView.Items(i).SubItems(21).Text
             Dim lstrStrikePrice As String = pListView.Items(i).SubItems(16).Text
@@ -125,7 +125,7 @@ Partial Public Class frmPortfolioMapping
             lstrToken = pListView.Items(i).SubItems(18).Text
             ' lstrNewLine is empty before the first row and a newline afterwards. This gives one
             ' line per row with no trailing newline, and an empty list returns "".
-            lstrOrderValues = lstrOrderValues & lstrNewLine & "1,O,U,1,0," & pstrBuySell & "," & lstrScripCode & "," & lsrtSymbol & "," & lstrExchange & ", " & lstrStrikePrice & " ," & lstrOptionType & ",1,,,,"
+            lstrOrderValues = lstrOrderValues & lstrNewLine & "1,O,U,1,0," & pstrBuySell & "," & lstrScripCode & "," & lstrSymbol & "," & lstrExchange & ", " & lstrStrikePrice & " ," & lstrOptionType & ",1,,,,"
             lstrOrderValues = lstrOrderValues & lstrPrice & ",,"
             lstrOrderValues = lstrOrderValues & lstrQuantity & ",,"
             lstrOrderValues = lstrOrderValues & lstrToken & "," & lintProClient & "," & pstrClientCode & ",,"
