@@ -266,8 +266,6 @@ Public Class DealerCertificate
         Dim strDate As String = ""
         For Each objControl In Me.Controls
             If objControl.GetType().ToString() = TYPE_TEXT_BOX Then
-                Dim strTestField As String
-                strTestField = mobjRecordHelper.getFieldByName(ROW_DATA_START, objControl.Name.Substring(3))
                 objControl.Text = mobjRecordHelper.getFieldByName(ROW_DATA_START, objControl.Name.Substring(3))
             ElseIf objControl.GetType().ToString() = TYPE_COMBO_BOX Then
                 If objControl.Name.ToString() = "cboUCEExchange" Then
