@@ -26,11 +26,9 @@ Partial Public Class RightsLimits
     ''' locks it, so symbols are filtered by instrument type instead.
     ''' </summary>
     Private Sub cboRLCommInstType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRLCommInstType.SelectedIndexChanged
-        Dim arlSymbolList As ArrayList
         Dim istrInstSplit As String()
         ctlContractSelector.ShowInstrumentName = True
         If cboRLCommInstType.SelectedIndex > 0 Then
-            arlSymbolList = New ArrayList
             cboRLSegment.SelectedIndex = 0
             cboRLSegment.Enabled = False
             ctlContractSelector.SetOptionType = Nothing
