@@ -396,7 +396,7 @@ Partial Public Class frmSearchContracts
         Try
             Me.Cursor = Cursors.WaitCursor
             If pintExchangeID > 0 AndAlso pintMarketId > 0 Then
-                'removed objsearchscrips.symbol<>""  to fix the jira issue.LINEX-168
+                'removed objsearchscrips.symbol<>""
 
                 FillListViewHeaders(pintExchangeID, pintMarketId)
                 Me.Invalidate()
@@ -434,7 +434,7 @@ Partial Public Class frmSearchContracts
         Try
             Me.Cursor = Cursors.WaitCursor
             If pintExchangeID > 0 AndAlso pintMarketId > 0 Then
-                'removed objsearchscrips.symbol<>""  to fix the jira issue.LINEX-168
+                'removed objsearchscrips.symbol<>""
                 FillListViewHeaders(pintExchangeID, pintMarketId)
                 Me.Invalidate()
                 If (Not (objSearchScrips Is Nothing)) Then
