@@ -57,7 +57,7 @@ Partial Public Class frmContractBSEEGR
 #Region "Private Methods"
 
     Private Sub InitializeComponentCustom()
-        MapSpecialKeyPressEvent(CType(Controls, System.Windows.Forms.Control.ControlCollection))
+        MapSpecialKeyPressEvent(Controls)
     End Sub
 
     Private Sub SetCheckControlValue(ByRef chkControl As System.Windows.Forms.CheckBox, ByVal strData As String)

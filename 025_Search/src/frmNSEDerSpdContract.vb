@@ -288,7 +288,7 @@ Public Class frmNSEDerSpdContract
             strArrValues(0) = txtSymbol.Text
 
             strArrKeys(1) = SearchConstants.PARAMINSTRUMENTTYPE
-            strArrValues(1) = CType(txtInstrumentName.Text, String)
+            strArrValues(1) = txtInstrumentName.Text
 
             strArrKeys(2) = SearchConstants.PARAMEXPIRYDATE
             ' The picked expiry is converted to the long NSE form expected by the search call.

@@ -142,7 +142,7 @@ Public Class frmUserSearch
             ' In multi-select mode the list, just filled to the client width, is narrowed by the
             ' list box width plus 10, and the form is widened to make room for lbxAdded.
             ctlFoundList.Width = ctlFoundList.Width - (lbxAdded.Width + 10)
-            Me.Width = CType(ctlFoundList.Width + (lbxAdded.Width + 30), Integer)
+            Me.Width = ctlFoundList.Width + (lbxAdded.Width + 30)
             ctlFoundList.Dock = DockStyle.None
             ctlFoundList.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left
         End If

@@ -83,7 +83,7 @@ Partial Public Class SearchControl
         End If
         If sender IsNot Nothing Then
             ' Late-bound call, so sender must expose a hide method at run time or this throws.
-            CType(sender, Object).hide()
+            sender.hide()
         End If
         ' Shown again whether or not a selection arrived.
         If Me.ParentForm IsNot Nothing Then
@@ -104,7 +104,7 @@ Partial Public Class SearchControl
             End If
         End If
         If sender IsNot Nothing Then
-            CType(sender, Object).hide()
+            sender.hide()
         End If
         If Me.ParentForm IsNot Nothing Then
             Me.ParentForm.Visible = True
