@@ -377,7 +377,7 @@ Public Class frmMarketStatistics
         ' back when they are passed as ids further down.
         marrParavalue(0) = mobjBusinessLogic.EMS.GetExchangeId(cboExchange.Text)
         marrParavalue(1) = mobjBusinessLogic.EMS.GetMarketId(cboMarket.Text)
-        marrParavalue(2) = txtSymbol.Text.Trim.ToString
+        marrParavalue(2) = txtSymbol.Text.Trim
         marrParavalue(3) = cboInstType.Text
 
         ' A blank expiry is sent as 0. Otherwise the displayed expiry is turned into its long form

@@ -548,7 +548,7 @@ Partial Public Class frmSearchContracts
                          Optional ByVal pblnAutoRefresh As Boolean = True)
 
         Dim lstrExchange As String = mobjBusinessLogic.EMS.GetExchangeString(mintExchangeID.ToString())
-        Dim lStrMarket As String = mobjBusinessLogic.EMS.GetMarketString(mintMarketID).ToString.Trim
+        Dim lStrMarket As String = mobjBusinessLogic.EMS.GetMarketString(mintMarketID).Trim
 
         txtSymbol.Text = pstrSymbol.Trim.ToUpper
         cboExchange.Text = lstrExchange

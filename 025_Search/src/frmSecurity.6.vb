@@ -41,7 +41,7 @@ Partial Public Class frmSecurity
                 ' The first three characters of the control name are dropped to get the column
                 ' name, so "txtSCSymbol" becomes "SCSymbol". A control name shorter than three
                 ' characters makes Substring throw.
-                strColumnNames = strColumnNames & pobjControl.Name.ToString.Substring(3) & "|"
+                strColumnNames = strColumnNames & pobjControl.Name.Substring(3) & "|"
                 strColumnValues = strColumnValues & "|"
             End If
         Next pobjControl
@@ -56,18 +56,18 @@ Partial Public Class frmSecurity
         For Each pobjControl As Control In pobjControls
             If (pobjControl.GetType.ToString = TYPE_TEXT_BOX) Then
                 ' Text is trimmed before storing. Combo and group boxes are not written back.
-                pobjRecordHelper.setFieldByName(pintRecordNumber, pobjControl.Name.ToString.Substring(3), pobjControl.Text.Trim, pintNameRow)
+                pobjRecordHelper.setFieldByName(pintRecordNumber, pobjControl.Name.Substring(3), pobjControl.Text.Trim, pintNameRow)
             End If
             If pobjControl.GetType.ToString = TYPE_DATE_TIME_PICKER Then
                 ' Dates are sent in CUSTOM_DATE_FORMAT, the same format the pickers display.
-                pobjRecordHelper.setFieldByName(pintRecordNumber, pobjControl.Name.ToString.Substring(3), Format(CType(pobjControl, DateTimePicker).Value, CUSTOM_DATE_FORMAT), pintNameRow)
+                pobjRecordHelper.setFieldByName(pintRecordNumber, pobjControl.Name.Substring(3), Format(CType(pobjControl, DateTimePicker).Value, CUSTOM_DATE_FORMAT), pintNameRow)
             End If
             If pobjControl.GetType.ToString = TYPE_CHECK_BOX Then
                 If CType(pobjControl, CheckBox).Checked Then
                     ' Check boxes are stored as "Y" or "N".
-                    pobjRecordHelper.setFieldByName(pintRecordNumber, pobjControl.Name.ToString.Substring(3), "Y", pintNameRow)
+                    pobjRecordHelper.setFieldByName(pintRecordNumber, pobjControl.Name.Substring(3), "Y", pintNameRow)
                 Else
-                    pobjRecordHelper.setFieldByName(pintRecordNumber, pobjControl.Name.ToString.Substring(3), "N", pintNameRow)
+                    pobjRecordHelper.setFieldByName(pintRecordNumber, pobjControl.Name.Substring(3), "N", pintNameRow)
                 End If
             End If
         Next pobjControl
@@ -362,7 +362,7 @@ Partial Public Class frmSecurity
                 Catch objException As Exception
                     ' flgAdd and flgEdit are left set here, so Save can be pressed again with the
                     ' same input.
-                    MyMessage.Show(objException.Message.ToString(), "", Me.Text, CustomDialogIcons.Error)
+                    MyMessage.Show(objException.Message, "", Me.Text, CustomDialogIcons.Error)
                     btnAddSecurity.Enabled = True
                     btnEditSecurity.Enabled = True
                     Exit Sub
@@ -372,7 +372,7 @@ Partial Public Class frmSecurity
                 ' message when the call fails.
                 arrResponseData = strResponse.Split("|"c)
                 If Not (arrResponseData(0) = SUCCESS_FLAG) Then
-                    MyMessage.Show(arrResponseData(1).ToString(), "", Me.Text, CustomDialogIcons.Error)
+                    MyMessage.Show(arrResponseData(1), "", Me.Text, CustomDialogIcons.Error)
                     Exit Sub
                 Else
                     If txtSCID.Text.Trim = "" Then

@@ -203,23 +203,23 @@ Module modGeneric
             Dim lstrSplitRGBValues() As String = lobjForm.StrThemeRGBs.Split("|"c)
             ' Text is converted to Integer implicitly. A non-numeric part, or fewer parts than
             ' expected, throws, and any channels not yet assigned keep their previous values.
-            gintMinorR = lstrSplitRGBValues(0).ToString()
-            gintMinorG = lstrSplitRGBValues(1).ToString()
-            gintMinorB = lstrSplitRGBValues(2).ToString()
-            gintMajorGrade1R = lstrSplitRGBValues(3).ToString()
-            gintMajorGrade1G = lstrSplitRGBValues(4).ToString()
-            gintMajorGrade1B = lstrSplitRGBValues(5).ToString()
-            gintMajorGrade2R = lstrSplitRGBValues(6).ToString()
-            gintMajorGrade2G = lstrSplitRGBValues(7).ToString()
-            gintMajorGrade2B = lstrSplitRGBValues(8).ToString()
+            gintMinorR = lstrSplitRGBValues(0)
+            gintMinorG = lstrSplitRGBValues(1)
+            gintMinorB = lstrSplitRGBValues(2)
+            gintMajorGrade1R = lstrSplitRGBValues(3)
+            gintMajorGrade1G = lstrSplitRGBValues(4)
+            gintMajorGrade1B = lstrSplitRGBValues(5)
+            gintMajorGrade2R = lstrSplitRGBValues(6)
+            gintMajorGrade2G = lstrSplitRGBValues(7)
+            gintMajorGrade2B = lstrSplitRGBValues(8)
 
             ' Font colour uses its own string with exactly three channels used, in red, green,
             ' blue order.
             Dim lstrSplitFontRGBValues() As String = lobjForm.StrThemeFontRGBs.Split("|"c)
 
-            gintFontR = lstrSplitFontRGBValues(0).ToString()
-            gintFontG = lstrSplitFontRGBValues(1).ToString()
-            gintFontB = lstrSplitFontRGBValues(2).ToString()
+            gintFontR = lstrSplitFontRGBValues(0)
+            gintFontG = lstrSplitFontRGBValues(1)
+            gintFontB = lstrSplitFontRGBValues(2)
 
         Catch ex As Exception
             Infrastructure.Logger.WriteLog("Error in ReadThemeSettingsInGlobalVars : " & ex.Message)

@@ -492,7 +492,7 @@ Partial Public Class SearchControl
                 For intIndex = 0 To Me.cboSecurityType.Items.Count - 1
                     ' Exact, case-sensitive match against the trimmed value; the items themselves
                     ' are not trimmed.
-                    If Me.cboSecurityType.Items(intIndex) = Value.ToString.Trim Then
+                    If Me.cboSecurityType.Items(intIndex) = Value.Trim Then
                         Me.cboSecurityType.SelectedIndex = intIndex
                         Exit For
                     End If

@@ -85,7 +85,7 @@ Partial Public Class SearchControl
         lstrExchangeID = mobjUtilityEMS.GetExchangeId(cmbExchanges.Text)
         lstrMarketId = mobjUtilityEMS.GetMarketId(cmbMarket.Text)
         txtRepoSymbol.Text = ""
-        If Not String.IsNullOrEmpty(cboSecurityType.Text.ToString()) AndAlso cboSecurityType.Text.Trim().Length > 0 Then
+        If Not String.IsNullOrEmpty(cboSecurityType.Text) AndAlso cboSecurityType.Text.Trim().Length > 0 Then
             ' Both ids must be numeric and above zero, or the previous choices stay in place.
             If (lstrExchangeID.Trim.Length > 0 AndAlso IsNumeric(lstrExchangeID) AndAlso CDbl(lstrExchangeID) > 0) AndAlso (lstrMarketId.Trim.Length > 0 AndAlso IsNumeric(lstrMarketId) AndAlso CDbl(lstrMarketId) > 0) Then
                 txtRepoSymbol.Choices = mobjUtilityScript.GetScriptRepoSymbols(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim)

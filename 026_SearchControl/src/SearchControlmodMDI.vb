@@ -42,23 +42,23 @@ Module SearchControlmodMDI
             ' Each part becomes an Integer on assignment. A missing or non-numeric part throws and
             ' is logged. Fields set before that part keep their new values and the rest keep their
             ' old ones.
-            gintMinorR = RGB_array(0).ToString()
-            gintMinorG = RGB_array(1).ToString()
-            gintMinorB = RGB_array(2).ToString()
-            gintMajorGrade1R = RGB_array(3).ToString()
-            gintMajorGrade1G = RGB_array(4).ToString()
-            gintMajorGrade1B = RGB_array(5).ToString()
-            gintMajorGrade2R = RGB_array(6).ToString()
-            gintMajorGrade2G = RGB_array(7).ToString()
-            gintMajorGrade2B = RGB_array(8).ToString()
+            gintMinorR = RGB_array(0)
+            gintMinorG = RGB_array(1)
+            gintMinorB = RGB_array(2)
+            gintMajorGrade1R = RGB_array(3)
+            gintMajorGrade1G = RGB_array(4)
+            gintMajorGrade1B = RGB_array(5)
+            gintMajorGrade2R = RGB_array(6)
+            gintMajorGrade2G = RGB_array(7)
+            gintMajorGrade2B = RGB_array(8)
 
             ' Font colours are read after the theme colours, so a bad theme string leaves the font
             ' colours unchanged.
             Dim lstrFontRGBs As String = lobjSettings.StrThemeFontRGBs
             Dim FontRGB_array As String() = lstrFontRGBs.Split(New Char() {"|"c})
-            gintFontR = FontRGB_array(0).ToString()
-            gintFontG = FontRGB_array(1).ToString()
-            gintFontB = FontRGB_array(2).ToString()
+            gintFontR = FontRGB_array(0)
+            gintFontG = FontRGB_array(1)
+            gintFontB = FontRGB_array(2)
         Catch ex As Exception
             Logger.WriteLog("Error in ReadThemeSettingsInGlobalVars : " & ex.Message)
         Finally
