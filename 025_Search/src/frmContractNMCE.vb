@@ -175,7 +175,6 @@ Public Class frmContractNMCE
 
     Private Sub GetSelectedNMCEContractDetails()
         Dim objContract As ContractItem
-        Dim ctlControl As Control.ControlCollection
 
         Try
 
@@ -185,8 +184,7 @@ Public Class frmContractNMCE
                 objContract = lstContract.SelectedItems(0)
                 mlngNMCEContractId = objContract.Id
                 If FetchAllData() Then
-                    ctlControl = tapNMCEContract.Controls
-                    FillConrolsWithValues(ctlControl, General.ROW_DATA_START, General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
+                    FillConrolsWithValues(tapNMCEContract.Controls, General.ROW_DATA_START, General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
                 End If
 
             End If

@@ -72,11 +72,9 @@ Public Class frmNSEDerSpdContract
         ctlExpiryDate.ExpiryDates = mobjUtiliytScrip.FetchScriptExpiryDates(CStr(General.EX_NSE_VALUE), General.MKT_DERIVATIVE_VALUE)
         txtSymbol.Choices = mobjUtiliytScrip.GetScriptSymbols(CStr(General.EX_NSE_VALUE))
 
-        Dim ctls As Control.ControlCollection
-        ctls = tapNSEContract.Controls()
         ' Detail controls start disabled so the panel stays read-only. Enabling the tab page later
         ' does not re-enable them.
-        Call modGeneric.EnableDisableControls(ctls, False)
+        Call modGeneric.EnableDisableControls(tapNSEContract.Controls, False)
         ShowDockableMsgPnl(Me, pnlFindContract, "NSEContract Search.", 3, pnlAllControls, Me.dockmanger)
 
     End Sub
@@ -98,12 +96,9 @@ Public Class frmNSEDerSpdContract
 
         btnGetSelectedContract.Enabled = False
 
-        Dim c As Control.ControlCollection
-        c = tapNSEContract.Controls
-        Call EnableDisableControls(c, False)
+        Call EnableDisableControls(tapNSEContract.Controls, False)
 
-        c = Controls
-        Call UtilityKeyEvents.MapSpecialKeyPressEvent(c)
+        Call UtilityKeyEvents.MapSpecialKeyPressEvent(Controls)
 
     End Sub
 #End Region
@@ -111,9 +106,7 @@ Public Class frmNSEDerSpdContract
 #Region "Reset Controls"
 
     Private Sub ResetAllControls()
-        Dim c As Control.ControlCollection
-        c = tapNSEContract.Controls
-        Call ResetControls(c)
+        Call ResetControls(tapNSEContract.Controls)
     End Sub
 
     Public Sub ResetSearchPanel()
@@ -250,9 +243,7 @@ Public Class frmNSEDerSpdContract
                 If FetchAllData() = False Then Return
 
 
-                Dim ctrlCollection As Control.ControlCollection
-                ctrlCollection = tapNSEContract.Controls
-                FillConrolsWithValues(ctrlCollection, General.ROW_DATA_START, General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
+                FillConrolsWithValues(tapNSEContract.Controls, General.ROW_DATA_START, General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
 
             End If
 
@@ -412,9 +403,7 @@ Public Class frmNSEDerSpdContract
             mlngNSEContractId = plngToken
             If FetchAllData() = False Then Return
 
-            Dim ctrlCollection As Control.ControlCollection
-            ctrlCollection = tapNSEContract.Controls
-            FillConrolsWithValues(ctrlCollection, General.ROW_DATA_START, General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
+            FillConrolsWithValues(tapNSEContract.Controls, General.ROW_DATA_START, General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
 
         Catch exp As Exception
             Logger.WriteLog("Error in frmNSEDerSpdContract inside ShowContracts" & exp.Message)

@@ -325,8 +325,7 @@ Partial Public Class frmSearchContracts
         End If
         ' Symbols are refreshed here only once an MCFMNF value is chosen.
         If cboMCFMNF.Text <> "" Then
-            Dim objUtilityScript As Utilities.UtilitiesHelper.UtilityScript = Utilities.UtilitiesHelper.UtilityScript.GetInstance
-            txtSymbol.ChoiceswithBlank = objUtilityScript.GetScriptSymbols(mobjBusinessLogic.EMS.GetExchangeId(cboExchange.Text), mobjBusinessLogic.EMS.GetMarketId(cboMarket.Text), "", "", False, False, cboMCFMNF.Text, strRollOver)
+            txtSymbol.ChoiceswithBlank = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetScriptSymbols(mobjBusinessLogic.EMS.GetExchangeId(cboExchange.Text), mobjBusinessLogic.EMS.GetMarketId(cboMarket.Text), "", "", False, False, cboMCFMNF.Text, strRollOver)
             txtSymbol.Text = ""
         End If
     End Sub
@@ -338,9 +337,8 @@ Partial Public Class frmSearchContracts
                 strRollOver = "R,"
             Else : strRollOver = ","
             End If
-            Dim objUtilityScript As Utilities.UtilitiesHelper.UtilityScript = Utilities.UtilitiesHelper.UtilityScript.GetInstance
             ' Unlike the MCFMNF handler, this refreshes even when cboMCFMNF is empty.
-            txtSymbol.ChoiceswithBlank = objUtilityScript.GetScriptSymbols(mobjBusinessLogic.EMS.GetExchangeId(cboExchange.Text), mobjBusinessLogic.EMS.GetMarketId(cboMarket.Text), "", "", False, False, cboMCFMNF.Text, strRollOver)
+            txtSymbol.ChoiceswithBlank = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetScriptSymbols(mobjBusinessLogic.EMS.GetExchangeId(cboExchange.Text), mobjBusinessLogic.EMS.GetMarketId(cboMarket.Text), "", "", False, False, cboMCFMNF.Text, strRollOver)
             txtSymbol.Text = ""
         End If
     End Sub

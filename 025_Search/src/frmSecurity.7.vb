@@ -129,7 +129,6 @@ Partial Public Class frmSecurity
 
         Dim l_strNSETitle As String
         Dim l_strZALVITROTitle As String
-        Dim chgControlCollection As Control.ControlCollection
         Dim lblnIsvalidExchange As Boolean
 
         ShowDockableMsgPnl(Me, pnlFindSecurity, "Security Search.", 3, pnlAllControls, dockmanger)
@@ -177,8 +176,7 @@ Partial Public Class frmSecurity
             Else
                 tabSecurity.SelectedTab = tapNSESecurity
             End If
-            chgControlCollection = tapZALVITROSecurity.Controls
-            EnableDisableControls(chgControlCollection, True)
+            EnableDisableControls(tapZALVITROSecurity.Controls, True)
         Else
             tabSecurity.SelectedTab = tapZALVITROSecurity
 

@@ -314,8 +314,7 @@ Partial Public Class SearchControl
         ' Invoke is synchronous, so the worker does not finish until PopulateSLBSymbol has
         ' returned on the UI thread.
         If Me.InvokeRequired Then
-            Dim d As New PopulateSLBSymbol_Delegate(AddressOf PopulateSYM_ThreadSafe)
-            Me.Invoke(d)
+            Me.Invoke(New PopulateSLBSymbol_Delegate(AddressOf PopulateSYM_ThreadSafe))
         Else
             Me.PopulateSLBSymbol()
         End If

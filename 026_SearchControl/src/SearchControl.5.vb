@@ -112,8 +112,7 @@ Partial Public Class SearchControl
             lstrMarketId = mobjUtilityEMS.GetMarketId(cmbMarket.Text)
 
             If cboSecurityType.Text.Trim.Length > 0 AndAlso txtRepoSymbol.Text.Trim.Length > 0 Then
-                Dim strarrRepoSettlementTypes() As String = mobjUtilityScript.GetRepoSettlementType(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim, txtRepoSymbol.Text.Trim)
-                SetSettlementType = strarrRepoSettlementTypes
+                SetSettlementType = mobjUtilityScript.GetRepoSettlementType(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim, txtRepoSymbol.Text.Trim)
             End If
         End If
     End Sub
@@ -131,8 +130,7 @@ Partial Public Class SearchControl
             lstrMarketId = mobjUtilityEMS.GetMarketId(cmbMarket.Text)
 
             If cboSecurityType.Text.Trim.Length > 0 AndAlso txtRepoSymbol.Text.Trim.Length > 0 AndAlso cboSettlementType.Text.Trim.Length > 0 Then
-                Dim strRepoTransferable() As String = mobjUtilityScript.GetRepoTransferable(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim, txtRepoSymbol.Text.Trim, cboSettlementType.Text.Trim)
-                SetTransferable = strRepoTransferable
+                SetTransferable = mobjUtilityScript.GetRepoTransferable(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim, txtRepoSymbol.Text.Trim, cboSettlementType.Text.Trim)
             End If
         End If
     End Sub
@@ -149,8 +147,7 @@ Partial Public Class SearchControl
             lstrMarketId = mobjUtilityEMS.GetMarketId(cmbMarket.Text)
 
             If cboSecurityType.Text.Trim.Length > 0 AndAlso txtRepoSymbol.Text.Trim.Length > 0 AndAlso cboSettlementType.Text.Trim.Length > 0 AndAlso cboRepoType.Text.Trim.Length > 0 Then
-                Dim strRepoTenure() As String = mobjUtilityScript.GetRepoTenure(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim, txtRepoSymbol.Text.Trim, cboSettlementType.Text.Trim, cboRepoType.Text.Trim)
-                SetRepoTenure = strRepoTenure
+                SetRepoTenure = mobjUtilityScript.GetRepoTenure(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim, txtRepoSymbol.Text.Trim, cboSettlementType.Text.Trim, cboRepoType.Text.Trim)
             End If
         End If
     End Sub
@@ -166,8 +163,7 @@ Partial Public Class SearchControl
             lstrMarketId = mobjUtilityEMS.GetMarketId(cmbMarket.Text)
 
             If cboSecurityType.Text.Trim.Length > 0 AndAlso txtRepoSymbol.Text.Trim.Length > 0 AndAlso cboSettlementType.Text.Trim.Length > 0 AndAlso cboRepoType.Text.Trim.Length > 0 AndAlso cboRepoTenure.Text.Trim.Length > 0 Then
-                Dim strExpiryDates() As String = mobjUtilityScript.GetRepoExpiryDates(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim, txtRepoSymbol.Text.Trim, cboSettlementType.Text.Trim, cboRepoType.Text.Trim, cboRepoTenure.Text.Trim)
-                SetMaturityDates = strExpiryDates
+                SetMaturityDates = mobjUtilityScript.GetRepoExpiryDates(CInt(lstrExchangeID), CInt(lstrMarketId), cboSecurityType.Text.Trim, txtRepoSymbol.Text.Trim, cboSettlementType.Text.Trim, cboRepoType.Text.Trim, cboRepoTenure.Text.Trim)
             End If
         End If
     End Sub
