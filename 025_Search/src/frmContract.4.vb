@@ -33,7 +33,7 @@ Partial Public Class frmContract
 
         ' The details fields stay disabled until a contract is chosen.
         Call modGeneric.EnableDisableControls(tapNSEContract.Controls, False)
-        Call modGeneric.ShowDockableMsgPnl(Me, pnlFindContract, "NSEContract Search.", 3, pnlAllControls, dockmanger)
+        Call modGeneric.ShowDockableMsgPnl(Me, pnlFindContract, "NSEContract Search.", FormDockManager.epnlSearchCriteria, pnlAllControls, dockmanger)
     End Sub
 
 #End Region

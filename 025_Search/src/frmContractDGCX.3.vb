@@ -37,7 +37,7 @@ Partial Public Class frmContractDGCX
         'And all controls of tab page are disabled by default.
         EnableDisableControls(tapDGCXContract.Controls, False)
         'Displays the docking panel.
-        ShowDockableMsgPnl(Me, pnlFindContract, "DGCXContracts Search", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, "DGCXContracts Search", FormDockManager.epnlSearchCriteria, pnlAllControls, dockmanger)
     End Sub
 
     Public Property Id() As Long

@@ -31,7 +31,7 @@ Partial Public Class frmContractNCDEX
         ' only after a search succeeds.
         EnableDisableControls(tapNCDEXContract.Controls, False)
         btnGetSelectedContract.Enabled = False
-        ShowDockableMsgPnl(Me, pnlFindContract, mstrFormNameUse & " Search", 3, pnlAllControls, Me.dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, mstrFormNameUse & " Search", FormDockManager.epnlSearchCriteria, pnlAllControls, Me.dockmanger)
     End Sub
 
     Public Property Id() As Long

@@ -33,7 +33,7 @@ Public Class frmContractNMCE
         EnableDisableControls(tapNMCEContract.Controls, False)
         ' This stays disabled until a successful Find has put rows in the list.
         btnGetSelectedContract.Enabled = False
-        ShowDockableMsgPnl(Me, pnlFindContract, "NMCEContracts Search.", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, "NMCEContracts Search.", FormDockManager.epnlSearchCriteria, pnlAllControls, dockmanger)
     End Sub
 
     Public Shadows Property Id() As Long

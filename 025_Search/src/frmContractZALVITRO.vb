@@ -361,7 +361,7 @@ Public Class frmContractZALVITRO
         strExchangeText = mobjUtilityEMS.GetExchangeString(Constants.General.EX_ZALVITRO_VALUE)
         tapZALVITROContract.Text = strExchangeText & " Contracts"
 
-        ShowDockableMsgPnl(Me, pnlFindContract, strExchangeText & " Contract Search", 3, pnlAllControls, Me.dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, strExchangeText & " Contract Search", FormDockManager.epnlSearchCriteria, pnlAllControls, Me.dockmanger)
 
     End Sub
 

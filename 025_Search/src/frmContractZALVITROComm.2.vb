@@ -46,7 +46,7 @@ Partial Public Class frmContractZALVITROComm
         ' enables it.
         btnGetSelectedContract.Enabled = False
         EnableDisableControls(tapBSECOMMContract.Controls, False)
-        ShowDockableMsgPnl(Me, pnlFindContract, "BSECOMMContracts Search", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, "BSECOMMContracts Search", FormDockManager.epnlSearchCriteria, pnlAllControls, dockmanger)
 
     End Sub
 

@@ -59,7 +59,7 @@ Public Class frmContractZALVITRORepo
         ' the search panel caption.
         strExchange = mobjUtilityEMS.GetExchangeString(EX_ZALVITRO_VALUE) & " " & MKT_REPO
         tapZALVITRORepoContract.Text = strExchange & " Contracts"
-        ShowDockableMsgPnl(Me, pnlFindContract, strExchange & " Contract Search", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, strExchange & " Contract Search", FormDockManager.epnlSearchCriteria, pnlAllControls, dockmanger)
         ' The search panel starts hidden until the user opens it.
         Me.dockmanger.HideAllContents()
     End Sub

@@ -33,7 +33,7 @@ Partial Public Class frmContractMCXCurrency
         btnGetSelectedContract.Enabled = False
         ' Detail controls stay disabled until a contract is picked and its details are loaded.
         modGeneric.EnableDisableControls(tapMCXCurrencyContract.Controls, False)
-        modGeneric.ShowDockableMsgPnl(Me, pnlFindContract, "MCXCurrencyContracts Search", 3, Me.pnlAllControls, Me.dockmanger)
+        modGeneric.ShowDockableMsgPnl(Me, pnlFindContract, "MCXCurrencyContracts Search", FormDockManager.epnlSearchCriteria, Me.pnlAllControls, Me.dockmanger)
 
     End Sub
 

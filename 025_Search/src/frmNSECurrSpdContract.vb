@@ -51,7 +51,7 @@ Public Class frmNSECurrSpdContract
         txtSymbol.Choices = mobjUtiliytScrip.GetScriptSymbols(EX_NSE_VALUE, MKT_CURRENCY_VALUE)
         ' Detail controls stay disabled, which keeps the contract details read-only.
         modGeneric.EnableDisableControls(Me.tapNSEContract.Controls, False)
-        ShowDockableMsgPnl(Me, pnlFindContract, " NSE Currency Spread Contract Search.", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, " NSE Currency Spread Contract Search.", FormDockManager.epnlSearchCriteria, pnlAllControls, dockmanger)
     End Sub
 
     ''' <summary>

@@ -75,7 +75,7 @@ Public Class frmNSEDerSpdContract
         ' Detail controls start disabled so the panel stays read-only. Enabling the tab page later
         ' does not re-enable them.
         Call modGeneric.EnableDisableControls(tapNSEContract.Controls, False)
-        ShowDockableMsgPnl(Me, pnlFindContract, "NSEContract Search.", 3, pnlAllControls, Me.dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, "NSEContract Search.", FormDockManager.epnlSearchCriteria, pnlAllControls, Me.dockmanger)
 
     End Sub
 

@@ -131,7 +131,7 @@ Partial Public Class frmSecurity
         Dim l_strZALVITROTitle As String
         Dim lblnIsvalidExchange As Boolean
 
-        ShowDockableMsgPnl(Me, pnlFindSecurity, "Security Search.", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindSecurity, "Security Search.", FormDockManager.epnlSearchCriteria, pnlAllControls, dockmanger)
 
         pnlFindSecurity.Visible = True
 

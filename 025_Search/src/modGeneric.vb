@@ -322,7 +322,7 @@ Module modGeneric
 
 End Module
 
-''' <summary>Dock positions some contract forms name for their search panel: the same position (3) the other forms pass.</summary>
+''' <summary>Dock position (3) the contract and security forms give their search panel.</summary>
 Public Enum FormDockManager
     epnlSearchCriteria = 3
 End Enum
