@@ -319,7 +319,7 @@ Partial Public Class frmContractMCX
     Public Sub GetSelectedContractDetails()
 
         Try
-            Dim larrcontractItem As ContractItem
+            Dim lobjContractItem As ContractItem
             If lstContract.SelectedItems.Count = 0 Then
                 MyMessage.Show("Please select some contract first.", "", Me.Text, CustomDialogIcons.Exclamation)
                 Exit Sub
@@ -327,9 +327,9 @@ Partial Public Class frmContractMCX
             If lstContract.SelectedItems.Count > 0 Then
                 ' The tab page is enabled once a contract is selected.
                 tapMCXContract.Enabled = True
-                larrcontractItem = lstContract.SelectedItems(0)
+                lobjContractItem = lstContract.SelectedItems(0)
                 ' FetchAllData reads this field, so the id must be stored before that call.
-                mlngMCXContractId = larrcontractItem.Id
+                mlngMCXContractId = lobjContractItem.Id
                 If FetchAllData() Then
                     ' The controls are filled from the first data row, using the column-name
                     ' row to match fields to controls.

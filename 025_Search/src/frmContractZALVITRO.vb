@@ -127,7 +127,7 @@ Public Class frmContractZALVITRO
         Try
             Dim strId As String
             Dim strExpiryDate As String
-            Dim intInstrumentType As String
+            Dim strInstrumentType As String
             Dim strSeriesCode As String
             Dim strStrikePrice As String
             Dim strOptionType As String
@@ -142,12 +142,12 @@ Public Class frmContractZALVITRO
                 For intCount = Constants.General.ROW_DATA_START To pobjRecordHelper.numberOfRecords - 1
                     strId = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_Id)
                     strToken = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_Token)
-                    intInstrumentType = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_InstrumentType)
+                    strInstrumentType = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_InstrumentType)
                     strSeriesCode = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_SeriesCode)
                     strExpiryDate = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_ExpiryDate)
                     strStrikePrice = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_StrikePrice)
                     strOptionType = pobjRecordHelper.getFieldByName(intCount, Constants.ZALVITROContractBean.f_OptionStyle)
-                    lstContract.Items.Add(New ContractItem(strId, strSeriesCode, intInstrumentType, strExpiryDate, strStrikePrice, strOptionType, strToken))
+                    lstContract.Items.Add(New ContractItem(strId, strSeriesCode, strInstrumentType, strExpiryDate, strStrikePrice, strOptionType, strToken))
                 Next
             End If
             lstContract.ResumeLayout()
@@ -164,17 +164,17 @@ Public Class frmContractZALVITRO
 #Region " btnGetSelectedContract_Click "
 
     Private Sub GetSelectedZALVITROContractDetails()
-        Dim lstContractItem As ContractItem
+        Dim objContractItem As ContractItem
 
         Try
             If lstContract.SelectedItems.Count > 0 Then
                 ' The detail page is disabled on Load and only becomes usable once a contract is
                 ' picked.
                 tapZALVITROContract.Enabled = True
-                lstContractItem = lstContract.SelectedItems.Item(0)
+                objContractItem = lstContract.SelectedItems.Item(0)
                 ' A non-numeric Id throws here and is logged by the handler below, so no details
                 ' are loaded.
-                mlngZALVITROContractId = CLng(lstContractItem.Id)
+                mlngZALVITROContractId = CLng(objContractItem.Id)
 
                 If FetchAllData() Then
                     ' Field names are taken from row ROW_COLUMN_NAME and values from row

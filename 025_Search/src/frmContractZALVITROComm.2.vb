@@ -117,8 +117,8 @@ Partial Public Class frmContractZALVITROComm
     End Function
 
     Private Sub FillContractListBox(ByRef pobjRecordHelper As RecordSplitter.RecordHelper)
-        Dim lngIdx As Integer
-        Dim lngCount As Integer
+        Dim intIdx As Integer
+        Dim intCount As Integer
         Dim strContractcode As String
         Dim strExpiryDate As String
         Dim strInstrument As String
@@ -132,17 +132,17 @@ Partial Public Class frmContractZALVITROComm
             ' Columns are rebuilt on every fill, so each search starts from the same layout.
             FillUserHeader()
             If pobjRecordHelper.numberOfRecords > General.ROW_DATA_START Then
-                lngCount = pobjRecordHelper.numberOfRecords
+                intCount = pobjRecordHelper.numberOfRecords
                 ' Rows before ROW_DATA_START hold header data, so nothing is listed unless the
                 ' count goes past it.
-                For lngIdx = General.ROW_DATA_START To lngCount - 1
-                    strId = pobjRecordHelper.getFieldByName(lngIdx, f_Id)
-                    strToken = pobjRecordHelper.getFieldByName(lngIdx, f_Token)
-                    strInstrument = pobjRecordHelper.getFieldByName(lngIdx, f_InstrumentName)
-                    strContractcode = pobjRecordHelper.getFieldByName(lngIdx, f_ContractCode)
-                    strExpiryDate = pobjRecordHelper.getFieldByName(lngIdx, f_ExpiryDate)
-                    strStrikePrice = pobjRecordHelper.getFieldByName(lngIdx, f_StrikePrice)
-                    strOptionType = pobjRecordHelper.getFieldByName(lngIdx, f_OptionType)
+                For intIdx = General.ROW_DATA_START To intCount - 1
+                    strId = pobjRecordHelper.getFieldByName(intIdx, f_Id)
+                    strToken = pobjRecordHelper.getFieldByName(intIdx, f_Token)
+                    strInstrument = pobjRecordHelper.getFieldByName(intIdx, f_InstrumentName)
+                    strContractcode = pobjRecordHelper.getFieldByName(intIdx, f_ContractCode)
+                    strExpiryDate = pobjRecordHelper.getFieldByName(intIdx, f_ExpiryDate)
+                    strStrikePrice = pobjRecordHelper.getFieldByName(intIdx, f_StrikePrice)
+                    strOptionType = pobjRecordHelper.getFieldByName(intIdx, f_OptionType)
                     lstContract.Items.Add(New ContractItem(strId, strContractcode, strInstrument, _
                             strExpiryDate, strStrikePrice, strOptionType, strToken))
                 Next

@@ -22,59 +22,59 @@ Partial Public Class frmSearchContracts
 
         If (Not pobjScripCollection Is Nothing AndAlso pobjScripCollection.Count > 0) Then
 
-            Dim lobjBondCollection As Utilities.BOND
+            Dim lobjBond As Utilities.BOND
             Dim i As Integer
 
             For i = 0 To pobjScripCollection.Count - 1
-                lobjBondCollection = CType(pobjScripCollection.Item(i), Utilities.BOND)
+                lobjBond = CType(pobjScripCollection.Item(i), Utilities.BOND)
 
                 ' Id is appended without a blank check. Every other field writes "" when blank, so
                 ' its '|' still keeps the later columns in place.
-                mstrStringBuilder.Append(lobjBondCollection.Id)
+                mstrStringBuilder.Append(lobjBond.Id)
                 mstrStringBuilder.Append("|")
-                If (Not String.IsNullOrWhiteSpace(lobjBondCollection.Symbol)) Then
-                    mstrStringBuilder.Append(lobjBondCollection.Symbol)
+                If (Not String.IsNullOrWhiteSpace(lobjBond.Symbol)) Then
+                    mstrStringBuilder.Append(lobjBond.Symbol)
                 Else
                     mstrStringBuilder.Append("")
                 End If
                 mstrStringBuilder.Append("|")
-                If (Not String.IsNullOrWhiteSpace(lobjBondCollection.ISIN)) Then
-                    mstrStringBuilder.Append(lobjBondCollection.ISIN)
-                Else
-                    mstrStringBuilder.Append("")
-                End If
-
-                mstrStringBuilder.Append("|")
-                If (Not String.IsNullOrWhiteSpace(lobjBondCollection.Token)) Then
-                    mstrStringBuilder.Append(lobjBondCollection.Token)
+                If (Not String.IsNullOrWhiteSpace(lobjBond.ISIN)) Then
+                    mstrStringBuilder.Append(lobjBond.ISIN)
                 Else
                     mstrStringBuilder.Append("")
                 End If
 
                 mstrStringBuilder.Append("|")
-                If (Not String.IsNullOrWhiteSpace(lobjBondCollection.ActualTickSize)) Then
-                    mstrStringBuilder.Append(lobjBondCollection.ActualTickSize)
+                If (Not String.IsNullOrWhiteSpace(lobjBond.Token)) Then
+                    mstrStringBuilder.Append(lobjBond.Token)
                 Else
                     mstrStringBuilder.Append("")
                 End If
 
                 mstrStringBuilder.Append("|")
-                If (Not String.IsNullOrWhiteSpace(lobjBondCollection.FaceValue)) Then
-                    mstrStringBuilder.Append(lobjBondCollection.FaceValue)
+                If (Not String.IsNullOrWhiteSpace(lobjBond.ActualTickSize)) Then
+                    mstrStringBuilder.Append(lobjBond.ActualTickSize)
                 Else
                     mstrStringBuilder.Append("")
                 End If
 
                 mstrStringBuilder.Append("|")
-                If (Not String.IsNullOrWhiteSpace(lobjBondCollection.Coupon)) Then
-                    mstrStringBuilder.Append(lobjBondCollection.Coupon)
+                If (Not String.IsNullOrWhiteSpace(lobjBond.FaceValue)) Then
+                    mstrStringBuilder.Append(lobjBond.FaceValue)
                 Else
                     mstrStringBuilder.Append("")
                 End If
 
                 mstrStringBuilder.Append("|")
-                If (Not String.IsNullOrWhiteSpace(lobjBondCollection.Segment)) Then
-                    mstrStringBuilder.Append(lobjBondCollection.Segment)
+                If (Not String.IsNullOrWhiteSpace(lobjBond.Coupon)) Then
+                    mstrStringBuilder.Append(lobjBond.Coupon)
+                Else
+                    mstrStringBuilder.Append("")
+                End If
+
+                mstrStringBuilder.Append("|")
+                If (Not String.IsNullOrWhiteSpace(lobjBond.Segment)) Then
+                    mstrStringBuilder.Append(lobjBond.Segment)
                 Else
                     mstrStringBuilder.Append("")
                 End If
@@ -84,12 +84,12 @@ Partial Public Class frmSearchContracts
                 ' Only "0", "1" and "2" are turned into T+0, T+1 and T+2. Any other non-blank
                 ' value leaves the field empty, but the row still ends with '~' below, so the
                 ' column count does not change.
-                If (Not String.IsNullOrWhiteSpace(lobjBondCollection.SettlementType)) Then
-                    If lobjBondCollection.SettlementType = "0" Then
+                If (Not String.IsNullOrWhiteSpace(lobjBond.SettlementType)) Then
+                    If lobjBond.SettlementType = "0" Then
                         mstrStringBuilder.Append("T+0")
-                    ElseIf lobjBondCollection.SettlementType = "1" Then
+                    ElseIf lobjBond.SettlementType = "1" Then
                         mstrStringBuilder.Append("T+1")
-                    ElseIf lobjBondCollection.SettlementType = "2" Then
+                    ElseIf lobjBond.SettlementType = "2" Then
                         mstrStringBuilder.Append("T+2")
                     End If
                 Else

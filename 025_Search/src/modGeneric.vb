@@ -197,10 +197,10 @@ Module modGeneric
     ''' 70,80,90.
     ''' </summary>
     Public Sub ReadColorSettingsInGlobalVars()
-        Dim lobjForm As New Utilities.UtilityThemeSetting
+        Dim lobjThemeSetting As New Utilities.UtilityThemeSetting
         Try
-            lobjForm.ReadSettings()
-            Dim lstrSplitRGBValues() As String = lobjForm.StrThemeRGBs.Split("|"c)
+            lobjThemeSetting.ReadSettings()
+            Dim lstrSplitRGBValues() As String = lobjThemeSetting.StrThemeRGBs.Split("|"c)
             ' Text is converted to Integer implicitly. A non-numeric part, or fewer parts than
             ' expected, throws, and any channels not yet assigned keep their previous values.
             gintMinorR = lstrSplitRGBValues(0)
@@ -215,7 +215,7 @@ Module modGeneric
 
             ' Font colour uses its own string with exactly three channels used, in red, green,
             ' blue order.
-            Dim lstrSplitFontRGBValues() As String = lobjForm.StrThemeFontRGBs.Split("|"c)
+            Dim lstrSplitFontRGBValues() As String = lobjThemeSetting.StrThemeFontRGBs.Split("|"c)
 
             gintFontR = lstrSplitFontRGBValues(0)
             gintFontG = lstrSplitFontRGBValues(1)
@@ -224,7 +224,7 @@ Module modGeneric
         Catch ex As Exception
             Infrastructure.Logger.WriteLog("Error in ReadThemeSettingsInGlobalVars : " & ex.Message)
         Finally
-            lobjForm = Nothing
+            lobjThemeSetting = Nothing
         End Try
     End Sub
 

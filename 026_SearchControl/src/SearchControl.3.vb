@@ -27,7 +27,7 @@ Partial Public Class SearchControl
     End Sub
 
     Private Sub ctlListSearchControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim lngCtr As Int32
+        Dim intCtr As Int32
         cmbBuySell.Items.Clear()
         cmbBuySell.Items.AddRange(mstrArrBuySell)
         cmbBuySell.SelectedIndex = 0
@@ -39,11 +39,11 @@ Partial Public Class SearchControl
             cmbIntraday.SelectedIndex = 0
         End If
 
-        For lngCtr = 0 To mlngSecurityTokens.Length - 1 ' -1 Is Clear Security Tokens
-            mlngSecurityTokens(lngCtr) = -1
+        For intCtr = 0 To mlngSecurityTokens.Length - 1 ' -1 Is Clear Security Tokens
+            mlngSecurityTokens(intCtr) = -1
         Next
-        For lngCtr = 0 To mlngContractTokens.Length - 1 ' -1 Is Clear Contract Tokens
-            mlngContractTokens(lngCtr) = -1
+        For intCtr = 0 To mlngContractTokens.Length - 1 ' -1 Is Clear Contract Tokens
+            mlngContractTokens(intCtr) = -1
         Next
         optGroup.Select()
         chkGroupAggregate.Visible = mblnShowAggregate
@@ -866,13 +866,13 @@ Partial Public Class SearchControl
 
     Public WriteOnly Property ExpiryDates() As String()
         Set(ByVal value As String())
-            Dim lngCtr As Integer
+            Dim intCtr As Integer
             If value Is Nothing = False Then
                 Dim arrExpiryDates(value.Length) As String
                 arrExpiryDates(0) = ""
-                For lngCtr = 0 To value.Length - 1
+                For intCtr = 0 To value.Length - 1
 
-                    arrExpiryDates(lngCtr + 1) = value(lngCtr)
+                    arrExpiryDates(intCtr + 1) = value(intCtr)
                 Next
 
             End If
