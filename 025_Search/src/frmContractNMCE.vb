@@ -211,8 +211,8 @@ Public Class frmContractNMCE
     Private Sub FillListView()
         Dim strData As String
         Dim objRecHelper As RecordSplitter.RecordHelper
-        Dim pstrDelimitedParamValues(7) As String
-        Dim pstrDelimitedParamNames(7) As String
+        Dim strDelimitedParamValues(7) As String
+        Dim strDelimitedParamNames(7) As String
 
         Dim intCount As Integer
         Dim strWorkaroundData As String = ""
@@ -232,25 +232,25 @@ Public Class frmContractNMCE
 
             ' FetchParameters values index both arrays. Slots 5 to 7 of the eight-slot arrays are
             ' never set.
-            pstrDelimitedParamNames(FetchParameters.Symbol) = SearchConstants.PARAMSYMBOL
-            pstrDelimitedParamValues(FetchParameters.Symbol) = txtSymbol.Text
+            strDelimitedParamNames(FetchParameters.Symbol) = SearchConstants.PARAMSYMBOL
+            strDelimitedParamValues(FetchParameters.Symbol) = txtSymbol.Text
 
 
-            pstrDelimitedParamNames(FetchParameters.InstrumentType) = SearchConstants.PARAMINSTRUMENTTYPE
-            pstrDelimitedParamValues(FetchParameters.InstrumentType) = txtInstrumentName.Text
+            strDelimitedParamNames(FetchParameters.InstrumentType) = SearchConstants.PARAMINSTRUMENTTYPE
+            strDelimitedParamValues(FetchParameters.InstrumentType) = txtInstrumentName.Text
 
-            pstrDelimitedParamNames(FetchParameters.ExpiryDate) = SearchConstants.PARAMEXPIRYDATE
+            strDelimitedParamNames(FetchParameters.ExpiryDate) = SearchConstants.PARAMEXPIRYDATE
             ' The picked expiry is sent in the long form the search expects, not as displayed.
-            pstrDelimitedParamValues(FetchParameters.ExpiryDate) = mobjUtilityScrip.GetLongExpiryDateForScript(General.EX_NMCE_VALUE, ctlExpiryDate.ExpiryDate, General.MKT_COMMODITIES_VALUE)
+            strDelimitedParamValues(FetchParameters.ExpiryDate) = mobjUtilityScrip.GetLongExpiryDateForScript(General.EX_NMCE_VALUE, ctlExpiryDate.ExpiryDate, General.MKT_COMMODITIES_VALUE)
 
-            pstrDelimitedParamNames(FetchParameters.OptionType) = SearchConstants.PARAMOPTIONTYPE
-            pstrDelimitedParamValues(FetchParameters.OptionType) = txtOptionType.Text
+            strDelimitedParamNames(FetchParameters.OptionType) = SearchConstants.PARAMOPTIONTYPE
+            strDelimitedParamValues(FetchParameters.OptionType) = txtOptionType.Text
 
-            pstrDelimitedParamNames(FetchParameters.ContractID) = SearchConstants.PARAMCONTRACTID
-            pstrDelimitedParamValues(FetchParameters.ContractID) = txtToken.Text
+            strDelimitedParamNames(FetchParameters.ContractID) = SearchConstants.PARAMCONTRACTID
+            strDelimitedParamValues(FetchParameters.ContractID) = txtToken.Text
 
             Try
-                strWorkaroundData = mobjGetDataForStock.GetDataFromServer(NMCEContractBean.SERVLET_NAME_NMCE_CONTRACTS_SEARCH, pstrDelimitedParamNames, pstrDelimitedParamValues, False, Nothing)
+                strWorkaroundData = mobjGetDataForStock.GetDataFromServer(NMCEContractBean.SERVLET_NAME_NMCE_CONTRACTS_SEARCH, strDelimitedParamNames, strDelimitedParamValues, False, Nothing)
             Catch ex As Exception
                 MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
             End Try

@@ -303,11 +303,11 @@ Public Class frmContractNSEComm
     ''' message when nothing matches.
     ''' </summary>
     Public Sub FillListView()
-        Dim lpobjRecordHelper As RecordSplitter.RecordHelper
-        Dim lpstrSearchParams(7) As String
-        Dim lpstrSearchValues(7) As String
-        Dim lstriData As String
-        Dim lpstrServerResponse As String = ""
+        Dim lobjRecordHelper As RecordSplitter.RecordHelper
+        Dim lstrSearchParams(7) As String
+        Dim lstrSearchValues(7) As String
+        Dim lstrData As String
+        Dim lstrServerResponse As String = ""
 
         ' showing the status for reading data
         Me.Cursor = Cursors.WaitCursor ' Shows an hour glass
@@ -323,22 +323,22 @@ Public Class frmContractNSEComm
 
 
             'setting all the parameters in array based on which search has to be done
-            lpstrSearchParams(FetchParameters.Symbol) = Constants.SearchConstants.PARAMSYMBOL
-            lpstrSearchValues(FetchParameters.Symbol) = txtNCCContractCode.Text
-            lpstrSearchParams(FetchParameters.InstrumentType) = Constants.SearchConstants.PARAMINSTRUMENTTYPE
-            lpstrSearchValues(FetchParameters.InstrumentType) = txtInstrumentName.Text
-            lpstrSearchParams(FetchParameters.ExpiryDate) = Constants.SearchConstants.PARAMEXPIRYDATE
+            lstrSearchParams(FetchParameters.Symbol) = Constants.SearchConstants.PARAMSYMBOL
+            lstrSearchValues(FetchParameters.Symbol) = txtNCCContractCode.Text
+            lstrSearchParams(FetchParameters.InstrumentType) = Constants.SearchConstants.PARAMINSTRUMENTTYPE
+            lstrSearchValues(FetchParameters.InstrumentType) = txtInstrumentName.Text
+            lstrSearchParams(FetchParameters.ExpiryDate) = Constants.SearchConstants.PARAMEXPIRYDATE
             ' The chosen expiry is turned into its long form for NSE commodities before it is
             ' sent.
-            lpstrSearchValues(FetchParameters.ExpiryDate) = mobjUtilityScrip.GetLongExpiryDateForScript(Constants.General.EX_NSE_VALUE, ctlExpiryDate.ExpiryDate, Constants.General.MKT_COMMODITIES_VALUE)
-            lpstrSearchParams(FetchParameters.OptionType) = Constants.SearchConstants.PARAMOPTIONTYPE
-            lpstrSearchValues(FetchParameters.OptionType) = txtOptionType.Text
-            lpstrSearchParams(FetchParameters.ContractID) = Constants.SearchConstants.PARAMCONTRACTID
-            lpstrSearchValues(FetchParameters.ContractID) = txtToken.Text
+            lstrSearchValues(FetchParameters.ExpiryDate) = mobjUtilityScrip.GetLongExpiryDateForScript(Constants.General.EX_NSE_VALUE, ctlExpiryDate.ExpiryDate, Constants.General.MKT_COMMODITIES_VALUE)
+            lstrSearchParams(FetchParameters.OptionType) = Constants.SearchConstants.PARAMOPTIONTYPE
+            lstrSearchValues(FetchParameters.OptionType) = txtOptionType.Text
+            lstrSearchParams(FetchParameters.ContractID) = Constants.SearchConstants.PARAMCONTRACTID
+            lstrSearchValues(FetchParameters.ContractID) = txtToken.Text
 
             Try
                 'filling the listbox with all the contracts
-                lpstrServerResponse = mobjGetDataForStock.GetDataFromServer(Constants.NSECommContractBean.SERVLET_NAME_NSECOMM_CONTRACTS_SEARCH, lpstrSearchParams, lpstrSearchValues, False, Nothing)
+                lstrServerResponse = mobjGetDataForStock.GetDataFromServer(Constants.NSECommContractBean.SERVLET_NAME_NSECOMM_CONTRACTS_SEARCH, lstrSearchParams, lstrSearchValues, False, Nothing)
             Catch Ex As Exception
                 Logger.WriteLog("Error in frmContractNSECOMM inside btnFind_Click" & Ex.Message)
                 lstContract.Items.Clear()
@@ -353,7 +353,7 @@ Public Class frmContractNSEComm
             Dim lblnShowMsg As Integer
             ' A leading "1" marks a server error, and "NULL" at index 2 means no contract matched.
             ' Either way the text from index 2 on is shown to the user.
-            If ((lpstrServerResponse.Substring(0, 1) = "1") OrElse (lpstrServerResponse.Substring(2, 4).ToUpper = "NULL")) Then
+            If ((lstrServerResponse.Substring(0, 1) = "1") OrElse (lstrServerResponse.Substring(2, 4).ToUpper = "NULL")) Then
                 ' if no matching record is found in the database
                 lblnShowMsg = 0
             Else
@@ -364,20 +364,20 @@ Public Class frmContractNSEComm
                 'Fill the Listbox called FillContractListBox, to display the appropriate contracts
                 ' Here We should build a header record to be passed for the stock header
                 ' based on our requirement
-                lstriData = lpstrServerResponse.Substring(0, lpstrServerResponse.IndexOf("~")) & _
+                lstrData = lstrServerResponse.Substring(0, lstrServerResponse.IndexOf("~")) & _
                         "~7|~NCCID|NCCToken|NCCInstrumentName|NCCContractCode|NCCExpiryDate|NCCStrikePrice|NCCOptionType" & _
-                        lpstrServerResponse.Substring(lpstrServerResponse.IndexOf("~"))
+                        lstrServerResponse.Substring(lstrServerResponse.IndexOf("~"))
                 ' The search reply has no column-name record, so one is spliced in before the
                 ' first "~": "7|" followed by seven field names. RecordHelper needs it to look
                 ' fields up by name, and the names and count must match what getFieldByName asks
                 ' for in FillContractListBox.
-                lpobjRecordHelper = New RecordSplitter.RecordHelper(lstriData)
+                lobjRecordHelper = New RecordSplitter.RecordHelper(lstrData)
                 ' Get Selected Contract stays disabled from Load until a search returns rows.
                 btnGetSelectedContract.Enabled = True
-                FillContractListBox(lpobjRecordHelper)
+                FillContractListBox(lobjRecordHelper)
             Else
                 lstContract.Items.Clear()
-                MyMessage.Show(lpstrServerResponse.Substring(2), "", Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show(lstrServerResponse.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             End If
 
         Catch ex As Exception

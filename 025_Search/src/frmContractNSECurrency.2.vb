@@ -201,8 +201,8 @@ Partial Public Class frmContractNseCurrency
     End Sub
 
     Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
-        Dim pstrParameterName(7) As String
-        Dim pstrParameterValue(7) As String
+        Dim strParameterName(7) As String
+        Dim strParameterValue(7) As String
         Dim strResult As String
         Dim objModifyRecord As RecordHelper
         Dim strModifiedServerString As String
@@ -218,24 +218,24 @@ Partial Public Class frmContractNseCurrency
                 Exit Sub
             End If
 
-            pstrParameterName(0) = SearchConstants.PARAMSYMBOL
-            pstrParameterValue(0) = txtSymbol.Text
+            strParameterName(0) = SearchConstants.PARAMSYMBOL
+            strParameterValue(0) = txtSymbol.Text
 
-            pstrParameterName(1) = SearchConstants.PARAMINSTRUMENTTYPE
-            pstrParameterValue(1) = txtInstrumentName.Text
+            strParameterName(1) = SearchConstants.PARAMINSTRUMENTTYPE
+            strParameterValue(1) = txtInstrumentName.Text
 
-            pstrParameterName(2) = SearchConstants.PARAMEXPIRYDATE
+            strParameterName(2) = SearchConstants.PARAMEXPIRYDATE
             ' The expiry chosen in the control is converted to the long form the search expects.
-            pstrParameterValue(2) = mobjUtilityScrip.GetLongExpiryDateForScript(General.EX_NSE_VALUE, ctlExpiryDate.ExpiryDate, General.MKT_CURRENCY_VALUE)
+            strParameterValue(2) = mobjUtilityScrip.GetLongExpiryDateForScript(General.EX_NSE_VALUE, ctlExpiryDate.ExpiryDate, General.MKT_CURRENCY_VALUE)
 
-            pstrParameterName(3) = SearchConstants.PARAMOPTIONTYPE
-            pstrParameterValue(3) = txtOptionType.Text
+            strParameterName(3) = SearchConstants.PARAMOPTIONTYPE
+            strParameterValue(3) = txtOptionType.Text
 
-            pstrParameterName(4) = SearchConstants.PARAMCONTRACTID
-            pstrParameterValue(4) = txtToken.Text
+            strParameterName(4) = SearchConstants.PARAMCONTRACTID
+            strParameterValue(4) = txtToken.Text
 
             Try
-                strReturned = mobjGetDataForStock.GetDataFromServer("NseCurrencyContractSearch", pstrParameterName, pstrParameterValue)
+                strReturned = mobjGetDataForStock.GetDataFromServer("NseCurrencyContractSearch", strParameterName, strParameterValue)
             Catch ex As Exception
                 Logger.WriteLog("Error in frmContractNSECurrency inside  btnFind_Click" & ex.Message)
                 MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)

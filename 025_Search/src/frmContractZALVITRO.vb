@@ -77,9 +77,9 @@ Public Class frmContractZALVITRO
 
     Private Function FetchAllData() As Boolean
 
-        Dim mstrData As String
-        Dim mstrKey(3) As String
-        Dim mstrValue(3) As String
+        Dim strData As String
+        Dim strKey(3) As String
+        Dim strValue(3) As String
 
         ' Ids of zero or below mean no contract is selected, so no server call is made.
         If mlngZALVITROContractId <= 0 Then
@@ -89,11 +89,11 @@ Public Class frmContractZALVITRO
 
         Me.Cursor = Cursors.WaitCursor
 
-        mstrKey.SetValue(Constants.ZALVITROContractBean.f_Id, 0)
-        mstrValue.SetValue(CStr(mlngZALVITROContractId), 0)
+        strKey.SetValue(Constants.ZALVITROContractBean.f_Id, 0)
+        strValue.SetValue(CStr(mlngZALVITROContractId), 0)
 
         Try
-            mstrData = mobjGetDataForStock.GetDataFromServer(Constants.ZALVITROContractBean.SERVLET_NAME_GET_ZALVITRO_CONTRACT_DETAILS, mstrKey, mstrValue, False, Nothing)
+            strData = mobjGetDataForStock.GetDataFromServer(Constants.ZALVITROContractBean.SERVLET_NAME_GET_ZALVITRO_CONTRACT_DETAILS, strKey, strValue, False, Nothing)
         Catch exp As Exception
             Me.Cursor = Cursors.Default
             Logger.WriteLog("Error in frmContractZALVITRO inside FetchAllData" & exp.Message)
@@ -104,14 +104,14 @@ Public Class frmContractZALVITRO
 
         ' The first character is a status flag: "1" means the rest is an error message. Any other
         ' reply is parsed whole as the contract record.
-        If mstrData.Substring(0, 1) = "1" Then
+        If strData.Substring(0, 1) = "1" Then
             Me.Cursor = Cursors.Default
-            MyMessage.Show(mstrData.Substring(1), "", Me.Text, CustomDialogIcons.Error)
+            MyMessage.Show(strData.Substring(1), "", Me.Text, CustomDialogIcons.Error)
             FetchAllData = False
         Else
             ' The helper is replaced only on success, so a failed fetch leaves the previously
             ' loaded record in place.
-            mobjRecordHelper = New RecordHelper(mstrData)
+            mobjRecordHelper = New RecordHelper(strData)
             Me.Cursor = Cursors.Default
             FetchAllData = True
         End If
@@ -208,12 +208,12 @@ Public Class frmContractZALVITRO
 #Region "FillListView"
 
     Private Sub FillListView()
-        Dim preqRecordHelper As RecordHelper
+        Dim objRecordHelper As RecordHelper
 
-        Dim mstrKey(7) As String
-        Dim mstrValue(7) As String
-        Dim mstrTrimData As String
-        Dim mstrData As String = ""
+        Dim strKey(7) As String
+        Dim strValue(7) As String
+        Dim strTrimData As String
+        Dim strData As String = ""
 
         Me.Cursor = Cursors.WaitCursor
         lstContract.Items.Clear()
@@ -227,24 +227,24 @@ Public Class frmContractZALVITRO
             End If
 
             ''passing all search parameters
-            mstrKey.SetValue(Constants.SearchConstants.PARAMSYMBOL, 0)
-            mstrValue.SetValue(txtSymbol.Text, 0)
-            mstrKey.SetValue(Constants.SearchConstants.PARAMINSTRUMENTTYPE, 1)
-            mstrValue.SetValue(Me.txtInstrumentName.Text, 1)
+            strKey.SetValue(Constants.SearchConstants.PARAMSYMBOL, 0)
+            strValue.SetValue(txtSymbol.Text, 0)
+            strKey.SetValue(Constants.SearchConstants.PARAMINSTRUMENTTYPE, 1)
+            strValue.SetValue(Me.txtInstrumentName.Text, 1)
 
-            mstrKey.SetValue(Constants.SearchConstants.PARAMEXPIRYDATE, 2)
+            strKey.SetValue(Constants.SearchConstants.PARAMEXPIRYDATE, 2)
             ' The selected expiry is converted to the long ZALVITRO form the search expects.
-            mstrValue.SetValue(mobjUtilityScrip.GetLongExpiryDateForScript(CInt(Constants.General.EX_ZALVITRO_VALUE), Me.ctlExpiryDate.ExpiryDate, ""), 2)
+            strValue.SetValue(mobjUtilityScrip.GetLongExpiryDateForScript(CInt(Constants.General.EX_ZALVITRO_VALUE), Me.ctlExpiryDate.ExpiryDate, ""), 2)
 
-            mstrKey.SetValue(Constants.SearchConstants.PARAMOPTIONTYPE, 3)
-            mstrValue.SetValue(Me.txtOptionType.Text, 3)
-            mstrKey.SetValue(Constants.SearchConstants.PARAMCONTRACTID, 4)
-            mstrValue.SetValue(Me.txtToken.Text, 4)
+            strKey.SetValue(Constants.SearchConstants.PARAMOPTIONTYPE, 3)
+            strValue.SetValue(Me.txtOptionType.Text, 3)
+            strKey.SetValue(Constants.SearchConstants.PARAMCONTRACTID, 4)
+            strValue.SetValue(Me.txtToken.Text, 4)
 
             Try
-                ' If this call throws, the message is shown and mstrData stays "". The Substring
+                ' If this call throws, the message is shown and strData stays "". The Substring
                 ' check below then throws and is logged by the outer Catch.
-                mstrData = mobjGetDataForStock.GetDataFromServer(Constants.ZALVITROContractBean.SERVLET_NAME_ZALVITRO_CONTRACTS_SEARCH, mstrKey, mstrValue, False, Nothing)
+                strData = mobjGetDataForStock.GetDataFromServer(Constants.ZALVITROContractBean.SERVLET_NAME_ZALVITRO_CONTRACTS_SEARCH, strKey, strValue, False, Nothing)
             Catch exp As Exception
                 MyMessage.Show(exp.Message, "", Me.Text, CustomDialogIcons.Error)
             End Try
@@ -252,17 +252,17 @@ Public Class frmContractZALVITRO
             ' A leading "1" marks an error reply, and "NULL" at characters 2-5 marks an empty
             ' result. Both show the text from index 2 on. A reply shorter than six characters
             ' throws here, and the outer handler logs it.
-            If mstrData.Substring(0, 1) <> "1" AndAlso mstrData.Substring(2, 4).ToUpper <> "NULL" Then
+            If strData.Substring(0, 1) <> "1" AndAlso strData.Substring(2, 4).ToUpper <> "NULL" Then
                 ' The header spliced in after the first segment makes the reply readable by column
                 ' name. The 7 must equal the count of names that follow it. The getFieldByName
                 ' lookups in FillContractListBox only find fields this header declares.
-                mstrTrimData = mstrData.Substring(0, mstrData.IndexOf("~")) & "~7|~BCNID|BCNToken|BCNInstrumentType|BCNSeriesCode|BCNExpiryDate|BCNStrikePrice|BCNOptionStyle" & mstrData.Substring(mstrData.IndexOf("~"))
-                preqRecordHelper = New RecordHelper(mstrTrimData)
-                FillContractListBox(preqRecordHelper)
+                strTrimData = strData.Substring(0, strData.IndexOf("~")) & "~7|~BCNID|BCNToken|BCNInstrumentType|BCNSeriesCode|BCNExpiryDate|BCNStrikePrice|BCNOptionStyle" & strData.Substring(strData.IndexOf("~"))
+                objRecordHelper = New RecordHelper(strTrimData)
+                FillContractListBox(objRecordHelper)
                 ' Get Selected Contract stays disabled from Load until a search returns rows.
                 btnGetSelectedContract.Enabled = True
             Else
-                MyMessage.Show(mstrData.Substring(2), "", Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show(strData.Substring(2), "", Me.Text, CustomDialogIcons.Error)
             End If
         Catch exp As Exception
             Logger.WriteLog("Error in frmContractZALVITRO inside btnFind_Click" & exp.Message)

@@ -105,8 +105,8 @@ Public Class frmContractZALVITRORepo
     Private Function FetchAllData() As Boolean
         'Var Initialization
         Dim strZALVITRORepoContractData As String  'record comming from server
-        Dim pastrFieldNames(3) As String
-        Dim pastrFieldValues(3) As String
+        Dim strFieldNames(3) As String
+        Dim strFieldValues(3) As String
 
         ' A positive id is required. The default of 0 means no contract has been picked, so no
         ' request is made.
@@ -115,13 +115,13 @@ Public Class frmContractZALVITRORepo
         End If
 
         Cursor = Cursors.WaitCursor
-        pastrFieldNames(0) = f_Id
+        strFieldNames(0) = f_Id
         ' The Long id is stored into a String slot by implicit conversion.
-        pastrFieldValues(0) = mlngZALVITRORepoContractId
+        strFieldValues(0) = mlngZALVITRORepoContractId
 
         Try
             ' Exceptions are only logged, and False makes the caller skip filling the controls.
-            strZALVITRORepoContractData = mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_GET_ZALVITRO_REPO_CONTRACT, pastrFieldNames, pastrFieldValues, False, Nothing)
+            strZALVITRORepoContractData = mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_GET_ZALVITRO_REPO_CONTRACT, strFieldNames, strFieldValues, False, Nothing)
         Catch ex As Exception
             Cursor = Cursors.Default
             WriteLog("Error in frmContractZALVITRORepo inside FetchAllData" & ex.Message)
@@ -212,8 +212,8 @@ Public Class frmContractZALVITRORepo
 
     Private Sub FillListView()
         Dim objRecordHelper As RecordSplitter.RecordHelper
-        Dim pastrFieldNames(7) As String
-        Dim pastrFieldValues(7) As String
+        Dim strFieldNames(7) As String
+        Dim strFieldValues(7) As String
         Dim strZALVITRORepoContractHeader As String
         Dim strZALVITRORepoContractData As String = ""
 
@@ -228,24 +228,24 @@ Public Class frmContractZALVITRORepo
             End If
 
 
-            pastrFieldNames(0) = PARAMSYMBOL
-            pastrFieldValues(0) = txtSymbol.Text
+            strFieldNames(0) = PARAMSYMBOL
+            strFieldValues(0) = txtSymbol.Text
 
-            pastrFieldNames(2) = PARAMEXPIRYDATE
+            strFieldNames(2) = PARAMEXPIRYDATE
 
             ' The picked expiry is converted to the long form the search servlet receives.
-            pastrFieldValues(2) = mobjUtilityScrip.GetLongExpiryDateForScript(General.EX_ZALVITRO_VALUE, ctlExpiryDate.ExpiryDate, "")
+            strFieldValues(2) = mobjUtilityScrip.GetLongExpiryDateForScript(General.EX_ZALVITRO_VALUE, ctlExpiryDate.ExpiryDate, "")
 
-            pastrFieldNames(3) = PARAMOPTIONTYPE
-            pastrFieldValues(3) = txtOptionType.Text
+            strFieldNames(3) = PARAMOPTIONTYPE
+            strFieldValues(3) = txtOptionType.Text
 
-            pastrFieldNames(4) = PARAMCONTRACTID
-            pastrFieldValues(4) = txtToken.Text
+            strFieldNames(4) = PARAMCONTRACTID
+            strFieldValues(4) = txtToken.Text
 
 
 
             Try
-                strZALVITRORepoContractData = mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_ZALVITRO_CONTRACTS_SEARCH, pastrFieldNames, pastrFieldValues, False, Nothing)
+                strZALVITRORepoContractData = mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_ZALVITRO_CONTRACTS_SEARCH, strFieldNames, strFieldValues, False, Nothing)
             Catch ex As Exception
                 ' The error is shown but execution continues with empty data into the check below.
                 CommonDialog.MyMessage.Show(ex.Message, "", Me.Text, CommonDialog.CustomDialogIcons.Error)

@@ -198,9 +198,9 @@ Public Class frmNSECurrSpdContract
                 'Get selected Contract Bean
                 tapNSEContract.Enabled = True
                 ' MultiSelect is False in the designer, so item 0 is the only selection.
-                Dim pobjNSEContract As ContractItem = CType(lstContract.SelectedItems(0), ContractItem)
+                Dim objNSEContract As ContractItem = CType(lstContract.SelectedItems(0), ContractItem)
                 'populate the selected contract
-                mlngNSEContractId = pobjNSEContract.Id
+                mlngNSEContractId = objNSEContract.Id
                 'get all the data from server
                 If FetchAllData() Then
                     'fill it on the forms controls

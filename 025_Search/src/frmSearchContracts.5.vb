@@ -231,28 +231,28 @@ Partial Public Class frmSearchContracts
     ''' reads throw.
     ''' </summary>
     Private Sub mobjScriptMasterBW_dowork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        Dim mobjSearchView As SearchScrips
-        Dim mobjScripts As Utilities.ScriptCollection
-        mobjSearchView = TryCast(e.Argument, frmSearchContracts.SearchScrips)
-        mobjScripts = Nothing
+        Dim lobjSearchView As SearchScrips
+        Dim lobjScripts As Utilities.ScriptCollection
+        lobjSearchView = TryCast(e.Argument, frmSearchContracts.SearchScrips)
+        lobjScripts = Nothing
 
         ' Equity and EGR query securities, not contracts, and ignore instrument, expiry and
         ' option filters.
         If mintMarketID = MKT_EQUITY_VALUE Or mintMarketID = MKT_EGR_VALUE Then
-            mobjScripts = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetSecurities(mobjSearchView.ExchangeID, mobjSearchView.MarketID, mobjSearchView.Symbol, mobjSearchView.Name, mobjSearchView.CompanyName, mobjSearchView.Group, mobjSearchView.Series)  'ESCR_Eligible
-            AssignSecuritiesToListView(mintExchangeID, mobjScripts, mintMarketID)
+            lobjScripts = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetSecurities(lobjSearchView.ExchangeID, lobjSearchView.MarketID, lobjSearchView.Symbol, lobjSearchView.Name, lobjSearchView.CompanyName, lobjSearchView.Group, lobjSearchView.Series)  'ESCR_Eligible
+            AssignSecuritiesToListView(mintExchangeID, lobjScripts, mintMarketID)
         ElseIf mintMarketID = MKT_DEBT_VALUE Then
-            mobjScripts = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetScrips(mobjSearchView.ExchangeID, mobjSearchView.MarketID, mobjSearchView.Symbol, mobjSearchView.Name, mobjSearchView.InstrumentName, mobjSearchView.DisplayExpiryDate, mobjSearchView.OptionType, mobjSearchView.Group, "", "", "", "", "", "")
-            AssignBondsToListView(mobjScripts)
+            lobjScripts = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetScrips(lobjSearchView.ExchangeID, lobjSearchView.MarketID, lobjSearchView.Symbol, lobjSearchView.Name, lobjSearchView.InstrumentName, lobjSearchView.DisplayExpiryDate, lobjSearchView.OptionType, lobjSearchView.Group, "", "", "", "", "", "")
+            AssignBondsToListView(lobjScripts)
         ElseIf mintMarketID = MKT_REPO_VALUE Then ''RepoContract
             ' Repo passes CompanyName in the slot the other branches use for InstrumentName,
             ' and fills the four repo fields.
-            mobjScripts = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetScrips(mobjSearchView.ExchangeID, mobjSearchView.MarketID, mobjSearchView.Symbol, mobjSearchView.Name, mobjSearchView.CompanyName, mobjSearchView.DisplayExpiryDate, "", "", mobjSearchView.SecurityType, mobjSearchView.SettlementType, mobjSearchView.RepoType, mobjSearchView.RepoTenure, "", "")
-            AssignRepoContractToListView(mintExchangeID, mobjScripts, mintMarketID)
+            lobjScripts = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetScrips(lobjSearchView.ExchangeID, lobjSearchView.MarketID, lobjSearchView.Symbol, lobjSearchView.Name, lobjSearchView.CompanyName, lobjSearchView.DisplayExpiryDate, "", "", lobjSearchView.SecurityType, lobjSearchView.SettlementType, lobjSearchView.RepoType, lobjSearchView.RepoTenure, "", "")
+            AssignRepoContractToListView(mintExchangeID, lobjScripts, mintMarketID)
         Else
             ' Only this branch passes MCFMNF and RollOver.
-            mobjScripts = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetScrips(mobjSearchView.ExchangeID, mobjSearchView.MarketID, mobjSearchView.Symbol, mobjSearchView.Name, mobjSearchView.InstrumentName, mobjSearchView.DisplayExpiryDate, mobjSearchView.OptionType, mobjSearchView.Group, "", "", "", "", mobjSearchView.MCFMNF, mobjSearchView.RollOver)
-            AssignContractToListView(mintExchangeID, mobjScripts, mintMarketID)
+            lobjScripts = Utilities.UtilitiesHelper.UtilityScript.GetInstance.GetScrips(lobjSearchView.ExchangeID, lobjSearchView.MarketID, lobjSearchView.Symbol, lobjSearchView.Name, lobjSearchView.InstrumentName, lobjSearchView.DisplayExpiryDate, lobjSearchView.OptionType, lobjSearchView.Group, "", "", "", "", lobjSearchView.MCFMNF, lobjSearchView.RollOver)
+            AssignContractToListView(mintExchangeID, lobjScripts, mintMarketID)
         End If
     End Sub
 

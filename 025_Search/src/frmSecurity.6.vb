@@ -159,8 +159,8 @@ Partial Public Class frmSecurity
         Try
             ' RefreshFormWithDetails receives the server's reply. The wait cursor is reset only on
             ' a successful reply or when the call itself throws.
-            Dim pDelSecurity As New HTTPHelper.ResponseReturned(AddressOf RefreshFormWithDetails)
-            mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_GET_SECURITY_DETAIL, strColumnNames, strColumnValues, False, pDelSecurity)
+            Dim lDelSecurity As New HTTPHelper.ResponseReturned(AddressOf RefreshFormWithDetails)
+            mobjGetDataForStock.GetDataFromServer(SERVLET_NAME_GET_SECURITY_DETAIL, strColumnNames, strColumnValues, False, lDelSecurity)
         Catch objException As Exception
             Me.Cursor = Cursors.Default
             MyMessage.Show(objException.Message, "", Me.Text, CustomDialogIcons.Error)

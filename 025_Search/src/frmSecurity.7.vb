@@ -293,9 +293,9 @@ Partial Public Class frmSecurity
 
 
         Dim lobjRecordHelper As RecordHelper
-        Dim plngNumParams As Long = 5
-        Dim strParamName(plngNumParams - 1) As String
-        Dim strParamValue(plngNumParams - 1) As String
+        Dim lngNumParams As Long = 5
+        Dim strParamName(lngNumParams - 1) As String
+        Dim strParamValue(lngNumParams - 1) As String
         Dim strServerResponse As String
         Dim strResponse As String = ""
 
@@ -352,9 +352,9 @@ Partial Public Class frmSecurity
     Private Sub FindScrip(ByVal pstrSymbol As String, ByVal pstrSeries As String, ByVal pstrExchangeId As String, ByVal pstrISIN As String)
 
 
-        Dim plngNumParams As Long = 7
-        Dim strParamName(plngNumParams - 1) As String
-        Dim strParamValue(plngNumParams - 1) As String
+        Dim lngNumParams As Long = 7
+        Dim strParamName(lngNumParams - 1) As String
+        Dim strParamValue(lngNumParams - 1) As String
         Dim strResponse As String = ""
 
 
@@ -481,9 +481,9 @@ Partial Public Class frmSecurity
         txtSymbol.Text = pstrSymbol
         txtSeries.Text = pstrSeries
         Dim uiupdate As del_RefreshForm
-        Dim pstrExchangeId As String = mobjUitlityEMS.GetExchangeId(pstrExchange)
+        Dim strExchangeId As String = mobjUitlityEMS.GetExchangeId(pstrExchange)
 
-        If pstrExchangeId = EX_NSE_VALUE Then
+        If strExchangeId = EX_NSE_VALUE Then
             tabSecurity.SelectedTab = tapNSESecurity
             tapNSESecurity.BringToFront()
         Else
@@ -494,7 +494,7 @@ Partial Public Class frmSecurity
         uiupdate = AddressOf FetchAschData
         ' Delegate BeginInvoke runs FetchAschData on a thread-pool thread. No callback or
         ' EndInvoke is supplied, so an exception raised there is not seen by this form.
-        uiupdate.BeginInvoke(pstrExchangeId, Nothing, Nothing)
+        uiupdate.BeginInvoke(strExchangeId, Nothing, Nothing)
     End Sub
 
     Private Sub FetchAschData(ByVal pstrExchangeID As String)
