@@ -149,7 +149,7 @@ Partial Public Class frmContractBSEEGR
 
     End Sub
 
-    Private Sub GetSelectedBSEEGRContractDetails(ByVal glngCMToken As String)
+    Private Sub GetSelectedBSEEGRContractDetails(ByVal pstrCMToken As String)
 
         Dim objSecurityItem As SecurityItem
 
@@ -213,15 +213,15 @@ Partial Public Class frmContractBSEEGR
 
 #End Region
 
-    Public Sub ShowContracts(ByVal pstrSymbol As String, ByVal glngCMToken As String, ByVal pstrExchange As String)
+    Public Sub ShowContracts(ByVal pstrSymbol As String, ByVal pstrCMToken As String, ByVal pstrExchange As String)
 
         Try
 
             ' CLng throws on a non-numeric token. The Catch below logs it and leaves the tab page
             ' unfilled.
-            mlngZALVITROContractId = glngCMToken
+            mlngZALVITROContractId = pstrCMToken
 
-            mlngZALVITROContractId = CLng(glngCMToken)
+            mlngZALVITROContractId = CLng(pstrCMToken)
 
             If FetchAllData() = True Then
                 ' mobjRecordHelper holds the reply that FetchAllData has just stored.
