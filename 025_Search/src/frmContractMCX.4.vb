@@ -245,9 +245,9 @@ Partial Public Class frmContractMCX
     'fill the listview by searching the data
     Public Sub FillListView()
         Dim lobjRecordHelper As RecordHelper
-        Dim lstrContractStr(0 To 7) As String
-        Dim lstrOuputContractStr(0 To 7) As String
-        Dim lstrferow As String
+        Dim lstrParamNames(0 To 7) As String
+        Dim lstrParamValues(0 To 7) As String
+        Dim lstrData As String
         Dim lstrResult As String = ""
 
         Me.Cursor = Cursors.WaitCursor
@@ -259,25 +259,25 @@ Partial Public Class frmContractMCX
                 Return
             End If
             'Filling Array
-            lstrContractStr(FetchParameters.Symbol) = SearchConstants.PARAMSYMBOL
-            lstrOuputContractStr(FetchParameters.Symbol) = txtSymbol.Text
+            lstrParamNames(FetchParameters.Symbol) = SearchConstants.PARAMSYMBOL
+            lstrParamValues(FetchParameters.Symbol) = txtSymbol.Text
 
-            lstrContractStr(FetchParameters.InstrumentType) = SearchConstants.PARAMINSTRUMENTTYPE
-            lstrOuputContractStr(FetchParameters.InstrumentType) = txtInstrumentName.Text
+            lstrParamNames(FetchParameters.InstrumentType) = SearchConstants.PARAMINSTRUMENTTYPE
+            lstrParamValues(FetchParameters.InstrumentType) = txtInstrumentName.Text
 
-            lstrContractStr(FetchParameters.ExpiryDate) = SearchConstants.PARAMEXPIRYDATE
+            lstrParamNames(FetchParameters.ExpiryDate) = SearchConstants.PARAMEXPIRYDATE
             ' The selected expiry is converted to its long form before it is sent as a search
             ' value.
-            lstrOuputContractStr(FetchParameters.ExpiryDate) = mobjUtilityScrip.GetLongExpiryDateForScript(CInt(General.EX_MCX_VALUE), ctlExpiryDate.ExpiryDate, General.MKT_COMMODITIES_VALUE)
+            lstrParamValues(FetchParameters.ExpiryDate) = mobjUtilityScrip.GetLongExpiryDateForScript(CInt(General.EX_MCX_VALUE), ctlExpiryDate.ExpiryDate, General.MKT_COMMODITIES_VALUE)
 
-            lstrContractStr(FetchParameters.OptionType) = SearchConstants.PARAMOPTIONTYPE
-            lstrOuputContractStr(FetchParameters.OptionType) = txtOptionType.Text
+            lstrParamNames(FetchParameters.OptionType) = SearchConstants.PARAMOPTIONTYPE
+            lstrParamValues(FetchParameters.OptionType) = txtOptionType.Text
 
-            lstrContractStr(FetchParameters.ContractID) = SearchConstants.PARAMCONTRACTID
-            lstrOuputContractStr(FetchParameters.ContractID) = txtToken.Text
+            lstrParamNames(FetchParameters.ContractID) = SearchConstants.PARAMCONTRACTID
+            lstrParamValues(FetchParameters.ContractID) = txtToken.Text
 
             Try
-                lstrResult = mobjGetDataForStock.GetDataFromServer(MCXContractBean.SERVLET_NAME_MCX_CONTRACTS_SEARCH, lstrContractStr, lstrOuputContractStr, False, Nothing)
+                lstrResult = mobjGetDataForStock.GetDataFromServer(MCXContractBean.SERVLET_NAME_MCX_CONTRACTS_SEARCH, lstrParamNames, lstrParamValues, False, Nothing)
             Catch ex As Exception
                 Logger.WriteLog("Error in frmContractMCX inside btnFind_Click" & ex.Message)
                 lstContract.Items.Clear()
@@ -297,8 +297,8 @@ Partial Public Class frmContractMCX
                 ' "~"-separated segment and keeps the rest of the reply as is, so RecordHelper
                 ' can look fields up by name. For example, a reply "A~rows" becomes
                 ' "A~7|~MCID|MCToken|MCInstrumentName|MCContractCode|MCExpiryDate|MCStrikePrice|MCOptionType~rows".
-                lstrferow = lstrResult.Substring(0, lstrResult.IndexOf("~")) + "~7|~MCID|MCToken|MCInstrumentName|MCContractCode|MCExpiryDate|MCStrikePrice|MCOptionType" + lstrResult.Substring(lstrResult.IndexOf("~"))
-                lobjRecordHelper = New RecordHelper(lstrferow)
+                lstrData = lstrResult.Substring(0, lstrResult.IndexOf("~")) + "~7|~MCID|MCToken|MCInstrumentName|MCContractCode|MCExpiryDate|MCStrikePrice|MCOptionType" + lstrResult.Substring(lstrResult.IndexOf("~"))
+                lobjRecordHelper = New RecordHelper(lstrData)
                 ' There is now a result list to pick from, so the button is enabled.
                 btnGetSelectedContract.Enabled = True
                 FillContractListBox(lobjRecordHelper)

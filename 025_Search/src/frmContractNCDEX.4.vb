@@ -141,8 +141,8 @@ Partial Public Class frmContractNCDEX
     End Function
 
     Private Sub FillContractListBox(ByRef pobjRecordHelper As RecordSplitter.RecordHelper)
-        Dim lsintRow As Integer
-        Dim lstrExpiryDate, lstrInstrumentID, lstrStrikePrice, lstrOptionType, lstrSymbol, lstrToken, lstrBardanId As String
+        Dim lintRow As Integer
+        Dim lstrExpiryDate, lstrInstrumentID, lstrStrikePrice, lstrOptionType, lstrSymbol, lstrToken, lstrId As String
 
         lstContract.SuspendLayout()
         ' The list is cleared before refilling, so a failed fill leaves it empty.
@@ -154,15 +154,15 @@ Partial Public Class frmContractNCDEX
                 ' Rows before ROW_DATA_START are header rows. The loop runs only when at least one
                 ' data row follows them.
                 If pobjRecordHelper.numberOfRecords > Constants.General.ROW_DATA_START Then
-                    For lsintRow = Constants.General.ROW_DATA_START To pobjRecordHelper.numberOfRecords - 1
-                        lstrBardanId = pobjRecordHelper.getFieldByName(lsintRow, Constants.NCDEXContractBean.f_Id)
-                        lstrToken = pobjRecordHelper.getFieldByName(lsintRow, Constants.NCDEXContractBean.f_Token)
-                        lstrInstrumentID = pobjRecordHelper.getFieldByName(lsintRow, Constants.NCDEXContractBean.f_InstrumentType)
-                        lstrSymbol = pobjRecordHelper.getFieldByName(lsintRow, Constants.NCDEXContractBean.f_Symbol)
-                        lstrExpiryDate = pobjRecordHelper.getFieldByName(lsintRow, Constants.NCDEXContractBean.f_ExpiryDate)
-                        lstrStrikePrice = pobjRecordHelper.getFieldByName(lsintRow, Constants.NCDEXContractBean.f_StrikePrice)
-                        lstrOptionType = pobjRecordHelper.getFieldByName(lsintRow, Constants.NCDEXContractBean.f_OptionType)
-                        lstContract.Items.Add(New ContractItem(lstrBardanId, lstrSymbol, lstrInstrumentID, lstrExpiryDate, lstrStrikePrice, lstrOptionType, lstrToken))
+                    For lintRow = Constants.General.ROW_DATA_START To pobjRecordHelper.numberOfRecords - 1
+                        lstrId = pobjRecordHelper.getFieldByName(lintRow, Constants.NCDEXContractBean.f_Id)
+                        lstrToken = pobjRecordHelper.getFieldByName(lintRow, Constants.NCDEXContractBean.f_Token)
+                        lstrInstrumentID = pobjRecordHelper.getFieldByName(lintRow, Constants.NCDEXContractBean.f_InstrumentType)
+                        lstrSymbol = pobjRecordHelper.getFieldByName(lintRow, Constants.NCDEXContractBean.f_Symbol)
+                        lstrExpiryDate = pobjRecordHelper.getFieldByName(lintRow, Constants.NCDEXContractBean.f_ExpiryDate)
+                        lstrStrikePrice = pobjRecordHelper.getFieldByName(lintRow, Constants.NCDEXContractBean.f_StrikePrice)
+                        lstrOptionType = pobjRecordHelper.getFieldByName(lintRow, Constants.NCDEXContractBean.f_OptionType)
+                        lstContract.Items.Add(New ContractItem(lstrId, lstrSymbol, lstrInstrumentID, lstrExpiryDate, lstrStrikePrice, lstrOptionType, lstrToken))
                     Next
                 End If
                 lstContract.ResumeLayout()

@@ -215,7 +215,7 @@ Public Class frmContractNMCE
         Dim strDelimitedParamNames(7) As String
 
         Dim intCount As Integer
-        Dim strWorkaroundData As String = ""
+        Dim strServerData As String = ""
         Me.Cursor = Cursors.WaitCursor
         ' The list is cleared before validation, so old results disappear even when the search is
         ' abandoned.
@@ -250,7 +250,7 @@ Public Class frmContractNMCE
             strDelimitedParamValues(FetchParameters.ContractID) = txtToken.Text
 
             Try
-                strWorkaroundData = mobjGetDataForStock.GetDataFromServer(NMCEContractBean.SERVLET_NAME_NMCE_CONTRACTS_SEARCH, strDelimitedParamNames, strDelimitedParamValues, False, Nothing)
+                strServerData = mobjGetDataForStock.GetDataFromServer(NMCEContractBean.SERVLET_NAME_NMCE_CONTRACTS_SEARCH, strDelimitedParamNames, strDelimitedParamValues, False, Nothing)
             Catch ex As Exception
                 MyMessage.Show(ex.Message, "", Me.Text, CustomDialogIcons.Error)
             End Try
@@ -258,7 +258,7 @@ Public Class frmContractNMCE
             ' A leading "1" marks an error reply, and "NULL" in characters 2 to 5 marks a search
             ' with no matches. If the server call threw, the string is still empty, so Substring
             ' throws here and the outer Catch only logs it.
-            If strWorkaroundData.Substring(0, 1) = "1" OrElse strWorkaroundData.Substring(2, 4).ToUpper() = "NULL" Then
+            If strServerData.Substring(0, 1) = "1" OrElse strServerData.Substring(2, 4).ToUpper() = "NULL" Then
                 intCount = 0
             Else
                 intCount = 1
@@ -271,7 +271,7 @@ Public Class frmContractNMCE
                 ' name. For example, "0~rows" becomes "0~7|~NMID|...|NMOptionStyle~rows". These
                 ' names and their count must stay in step with the fields FillContractListBox
                 ' reads.
-                strData = strWorkaroundData.Substring(0, strWorkaroundData.IndexOf("~")) & "~7|~NMID|NMToken|NMInstrumentType|NMSeriesCode|NMExpiryDate|NMStrikePrice|NMOptionStyle" & strWorkaroundData.Substring(strWorkaroundData.IndexOf("~"))
+                strData = strServerData.Substring(0, strServerData.IndexOf("~")) & "~7|~NMID|NMToken|NMInstrumentType|NMSeriesCode|NMExpiryDate|NMStrikePrice|NMOptionStyle" & strServerData.Substring(strServerData.IndexOf("~"))
 
 
                 objRecHelper = New RecordSplitter.RecordHelper(strData)
@@ -280,7 +280,7 @@ Public Class frmContractNMCE
             Else
                 ' The text from character 2 on is shown as the server's message for both the error
                 ' and the no-match case.
-                MyMessage.Show(strWorkaroundData.Substring(2), "", Me.Text, CustomDialogIcons.Error)
+                MyMessage.Show(strServerData.Substring(2), "", Me.Text, CustomDialogIcons.Error)
 
             End If
         Catch ex As Exception

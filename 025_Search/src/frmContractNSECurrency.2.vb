@@ -91,8 +91,8 @@ Partial Public Class frmContractNseCurrency
     End Sub
 
     Private Function FetchAllData() As Boolean
-        Dim abstrParaName(3) As String
-        Dim abstrParaValue(3) As String
+        Dim strParaName(3) As String
+        Dim strParaValue(3) As String
         Dim strReturned As String
 
         ' A zero or negative id makes no server call and returns False, so the caller leaves the
@@ -101,10 +101,10 @@ Partial Public Class frmContractNseCurrency
 
         Cursor = Cursors.WaitCursor
 
-        abstrParaName(0) = "NCCID"
-        abstrParaValue(0) = mlngNSEContractId
+        strParaName(0) = "NCCID"
+        strParaValue(0) = mlngNSEContractId
         Try
-            strReturned = mobjGetDataForStock.GetDataFromServer("ListNSECurrencyContract", abstrParaName, abstrParaValue)
+            strReturned = mobjGetDataForStock.GetDataFromServer("ListNSECurrencyContract", strParaName, strParaValue)
         Catch ex As Exception
             Logger.WriteLog("Error in frmContractNSECurrency inside  FetchAllData" & ex.Message)
             Return False
@@ -172,7 +172,7 @@ Partial Public Class frmContractNseCurrency
     End Sub
 
     Private Sub btnGetSelectedContract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetSelectedContract.Click
-        Dim ctrlItem As ContractItem
+        Dim objContractItem As ContractItem
 
         Try
             If lstContract.SelectedItems.Count = 0 Then
@@ -181,9 +181,9 @@ Partial Public Class frmContractNseCurrency
             ElseIf lstContract.SelectedItems.Count > 0 Then
 
                 tapNSEContract.Enabled = True
-                ctrlItem = lstContract.SelectedItems(0)
+                objContractItem = lstContract.SelectedItems(0)
                 ' Id comes from the hidden first column of the selected row.
-                mlngNSEContractId = ctrlItem.Id
+                mlngNSEContractId = objContractItem.Id
 
                 ' Fields are filled only when the fetch succeeded, so a failed fetch leaves the
                 ' previous values showing.
