@@ -344,10 +344,10 @@ Partial Public Class frmSecurity
                     arrColumnNames = mobjRecordHelper.getRecord(General.ROW_COLUMN_NAME)
                     arrColumnValues = mobjRecordHelper.getRecord(General.ROW_DATA_START)
                 Else
-                    FillValuesFromControl(tapSecurity.Controls, mobjRecordHelper, 3, 2)
-                    mobjRecordHelper.setFieldByName(3, f_Permissions, CStr(GetPermissionFromControls()), 2)
-                    arrColumnNames = mobjRecordHelper.getRecord(2)
-                    arrColumnValues = mobjRecordHelper.getRecord(3)
+                    FillValuesFromControl(tapSecurity.Controls, mobjRecordHelper, General.ROW_DATA_START, General.ROW_COLUMN_NAME)
+                    mobjRecordHelper.setFieldByName(General.ROW_DATA_START, f_Permissions, CStr(GetPermissionFromControls()), General.ROW_COLUMN_NAME)
+                    arrColumnNames = mobjRecordHelper.getRecord(General.ROW_COLUMN_NAME)
+                    arrColumnValues = mobjRecordHelper.getRecord(General.ROW_DATA_START)
                 End If
                 ' ReDim takes the new upper bound, not a length, so each array gains three
                 ' trailing Nothing entries: 10 elements become 13.
