@@ -367,7 +367,7 @@ Partial Public Class frmSecurity
                     btnEditSecurity.Enabled = True
                     Exit Sub
                 End Try
-                mobjRecordHelper1 = New RecordHelper(strResponse)
+                mobjSaveRecordHelper = New RecordHelper(strResponse)
                 ' The first "|"-separated field is the status flag and the second is the server's
                 ' message when the call fails.
                 arrResponseData = strResponse.Split("|"c)
@@ -379,11 +379,11 @@ Partial Public Class frmSecurity
                         MyMessage.Show("Sucessfully Added Security", "", Me.Text, CustomDialogIcons.INFORMATION)
                         ' On add, the server returns the new ID in row 1 and the row state in row
                         ' 2. The ID is kept, so a later save on this form goes down the edit path.
-                        txtSCID.Text = mobjRecordHelper1.getField(1, 0)
-                        txtSCROWSTATE.Text = mobjRecordHelper1.getField(2, 0)
+                        txtSCID.Text = mobjSaveRecordHelper.getField(1, 0)
+                        txtSCROWSTATE.Text = mobjSaveRecordHelper.getField(2, 0)
                     Else
                         MyMessage.Show("Sucessfully Updated Securiy", "", Me.Text, CustomDialogIcons.INFORMATION)
-                        txtSCROWSTATE.Text = mobjRecordHelper1.getField(2, 0)
+                        txtSCROWSTATE.Text = mobjSaveRecordHelper.getField(2, 0)
                     End If
                 End If
                 btnAddSecurity.Enabled = True

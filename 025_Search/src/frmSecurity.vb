@@ -7,7 +7,7 @@ Partial Public Class frmSecurity
 
 #Region "Declaration"
     Private mobjRecordHelper As RecordSplitter.RecordHelper
-    Private mobjRecordHelper1 As RecordSplitter.RecordHelper
+    Private mobjSaveRecordHelper As RecordSplitter.RecordHelper
     ''' <summary>
     ''' Starts at 0, the default for a Long field, so 0 is what any read gets before the field is
     ''' first assigned.
