@@ -469,16 +469,16 @@ Partial Public Class frmSecurity
 
     Private Sub btnFindSymbol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindSymbol.Click
         Try
-            Dim frmTemp As New frmSearchContracts
+            Dim frmSearchSymbol As New frmSearchContracts
             ' Searches ZALVITRO equity contracts with no filter. A new search form and a new handler
             ' are created on each click.
-            frmTemp.ExchangeId = CInt(EX_ZALVITRO_VALUE)
-            frmTemp.MarketId = CInt(MKT_EQUITY_VALUE)
+            frmSearchSymbol.ExchangeId = CInt(EX_ZALVITRO_VALUE)
+            frmSearchSymbol.MarketId = CInt(MKT_EQUITY_VALUE)
             'do not send symbol/company name from here in place of blank string
             '' ideally should search on isin no since symbol/company name gets changed
-            frmTemp.FindScrip("", "", "", "", "", True)
-            AddHandler frmTemp.SelectionFinished, AddressOf ReceiveSelectedSecurity
-            frmTemp.Show()
+            frmSearchSymbol.FindScrip("", "", "", "", "", True)
+            AddHandler frmSearchSymbol.SelectionFinished, AddressOf ReceiveSelectedSecurity
+            frmSearchSymbol.Show()
         Catch ex As Exception
             Logger.WriteLog(" Error while searching scrip .")
         End Try
