@@ -305,11 +305,11 @@ Partial Public Class frmSearchContracts
     Private Sub Fill_RollOver()
         ' The upper bound is 1, so this makes two elements. The texts must match the
         ' comparisons in both MCFMNF and rollover handlers exactly.
-        Dim strarray As String() = New String(1) {}
-        strarray(0) = "With RollOver"
-        strarray(1) = "Without RollOver"
+        Dim strRollOverChoices As String() = New String(1) {}
+        strRollOverChoices(0) = "With RollOver"
+        strRollOverChoices(1) = "Without RollOver"
         cboRollOver.Items.Clear()
-        cboRollOver.Items.AddRange(strarray)
+        cboRollOver.Items.AddRange(strRollOverChoices)
     End Sub
 
     Private Sub cboMCFMNF_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMCFMNF.SelectedIndexChanged

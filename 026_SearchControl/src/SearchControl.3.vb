@@ -23,7 +23,7 @@ Partial Public Class SearchControl
         mstrArrOptionType = New String() {"All", "CE", "PE"}
         mlngSecurityTokens = New Long() {}
         mlngContractTokens = New Long() {}
-        messagesLock = New Object()
+        mobjSymbolsLock = New Object()
     End Sub
 
     Private Sub ctlListSearchControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

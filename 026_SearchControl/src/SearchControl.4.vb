@@ -299,7 +299,7 @@ Partial Public Class SearchControl
     Public Sub PopulateSLBSymbol()
         Dim strMarketId As String
 
-        SyncLock messagesLock
+        SyncLock mobjSymbolsLock
 
             strMarketId = mobjUtilityEMS.GetMarketId(Me.cmbMarket.Text)
 

@@ -177,6 +177,6 @@ Partial Public Class SearchControl
     ''' <summary>
     ''' Declared without an initializer, so it is Nothing until assigned.
     ''' </summary>
-    Private messagesLock As Object
+    Private mobjSymbolsLock As Object
 
 End Class
