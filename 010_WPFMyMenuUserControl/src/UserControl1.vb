@@ -424,7 +424,7 @@ Partial Public Class UserControl1
 
     Public Sub ShowHideMTMBlockedUsers(ByVal pblnHasSubUsers As Boolean, ByVal gblnIS_USE As Boolean, ByVal gstrExchLimitMemType As String, ByVal gobjUtilityLoginDetails As Utilities.UtilitiesHelper.UtilityLoginDetails, ByVal gstrExchLimitTrdCd As String)
 
-        'To enable MTM Admin, Ref: MTM/CR12578
+        'To enable MTM Admin
         If gblnIS_USE = True Then
             If UCase(gstrExchLimitMemType) <> "C" Then
                 If pblnHasSubUsers Then
@@ -465,7 +465,6 @@ Partial Public Class UserControl1
 
     Public Sub ShowHideExchLimitMenu(ByVal pblnDynamicmenu As Boolean, ByVal pblnShowExchLimit As Boolean, ByVal pblnIS_USE As Boolean, ByVal gstrExchLimitMemType As String, ByVal pobjUtilityLoginDetails As Utilities.UtilitiesHelper.UtilityLoginDetails, ByVal gstrExchLimitTrdCd As String)
 
-        'Ref: CTCL/CR13596
         If pblnIS_USE Then
             If Not pblnDynamicmenu Then
                 Dim lstrTradeCode As String
@@ -501,7 +500,7 @@ Partial Public Class UserControl1
                         mntAdminExchangeLimit.Visibility = System.Windows.Visibility.Visible
                         mntAdminExchangeLimit.Header = "Trading Member Limit"
 
-                        'MTM/CR10552-NetPosition Report
+                        'NetPosition Report
                         mntAdminExchangeReports.Visibility = System.Windows.Visibility.Visible
                     Else
                         mntAdminExchangeLimit.Visibility = System.Windows.Visibility.Collapsed
@@ -521,7 +520,7 @@ Partial Public Class UserControl1
         Me.Focusable = True
         Me.Focus()
 
-        'Added for Defect ACE000000009-CTCL-WPF text hover is not featuring 
+        'Added for WPF text hover is not featuring 
         MyRibbon.Focus()
         rgQuickAccess.Focusable = True
         rgQuickAccess.Focus()

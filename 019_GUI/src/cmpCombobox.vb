@@ -270,7 +270,7 @@ Public Class cmpCombobox
     End Sub
 
     ''' <summary>
-    ''' BUG 1365; set disabled comboboxes to show the disabled backcolor 
+    ''' set disabled comboboxes to show the disabled backcolor 
     ''' the combobox's default behavior is to set the backcolor to white and grey out the box during disabled mode
     ''' this leads to confusing the user when he/she only sees a white box in disable mode and wonders what it is.
     ''' </summary>

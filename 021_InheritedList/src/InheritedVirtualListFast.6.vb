@@ -586,7 +586,7 @@ Partial Public Class InheritedVirtualListfast
                             strInstExpDate = itmBulkOrd.SubItems.Item(21).Text.Trim
 
 
-                            'EOD-1065-Send Expiry date of Instrument for positions of "FORWARDS"
+                            'Send Expiry date of Instrument for positions of "FORWARDS"
                             'Send The No. of days to the Instrument Expire
                             If Exchange = EX_MCX OrElse Exchange = EX_NCDEX Then
                                 ' For MCX and NCDEX, the field carries seconds from a base date to

@@ -430,7 +430,7 @@ Partial Public Class InheritedVirtualListfast
         End If
     End Sub
 
-    ' FASTrade2-3291 - Added to Set ContextMenu to the Control, Work as same as set ContextMenu.
+    ' Added to Set ContextMenu to the Control, Work as same as set ContextMenu.
     Private Sub SetContextMenu()
         ' The strip follows ShowContextMenu only when this runs, so it must be called again
         ' after that flag changes.

@@ -2877,7 +2877,7 @@ Public Class MultiLegMW
                 ' header edge. Example: row height 15 and value 37 give Ceiling(2.47) * 15 = 45.
                 llngFinalValue = CType(Math.Ceiling(e.NewValue / mintRowHeight) * mintRowHeight, Long)
 
-                ''Added on 07/08/08. Bug #3967. Makes sure that the scroll happens espcially when it is used with the keyboard
+                ''Added on 07/08/08. Makes sure that the scroll happens espcially when it is used with the keyboard
                 If mblnVScrollThumbPosition = False Then
                     ' The first call whose rounded offset plus LargeChange reaches Maximum still
                     ' scrolls and sets mblnStopVScroll. Later calls leave here, so holding a key
@@ -2931,7 +2931,7 @@ Public Class MultiLegMW
                 End If
 
 
-                ''Added on 07/08/08. Bug #3967. Makes sure that the scroll happens espcially when it is used with the keyboard
+                ''Added on 07/08/08. Makes sure that the scroll happens espcially when it is used with the keyboard
                 ''Copy of the above if condition
                 If mblnVScrollThumbPosition = False Then
 
@@ -3137,7 +3137,6 @@ Public Class MultiLegMW
 
                     For Each lobjData() As MWData In MWData_2D_Array
                         For lintCtr As Integer = 0 To lobjData.Length - 1
-                            'bug id 4871
                             If MW_Columns_Array(lintCtr).Width > 0 Then
 
                                 getExcelWorkSheet().Cells(i, j).Interior.Color = ColorTranslator.ToOle(Color.Black)

@@ -338,7 +338,7 @@ Partial Public Class frmChart
 
 #End Region
 
-    'Clog-57 : Adding Info on item double click-- 
+    'Adding Info on item double click-- 
     Private Sub StockChartX1_ItemDoubleClick(ByVal sender As Object, ByVal e As AxSTOCKCHARTXLib._DStockChartXEvents_ItemDoubleClickEvent) Handles StockChartX1.ItemDoubleClick
 
 
