@@ -38,7 +38,7 @@ Public Class ContractSearchController
 
         'SQL Command to create the view consiting of all tradable instruments except MF.
         'NSE 
-        If (LocalDbUtility.DoesTableExist(TABLE_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             ' The separator goes in only after an earlier SELECT was added, so the text never
             ' starts with UNION ALL when the tables above it are missing. For example, if only
             ' the ZALVITRO and MCX tables exist, the text is "CREATE VIEW MYCONTRACTS AS SELECT ...
@@ -77,7 +77,7 @@ Public Class ContractSearchController
         End If
 
         'ZALVITRO
-        If (LocalDbUtility.DoesTableExist(TABLE_BSECONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_BSECONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  BCNID AS ID,BCNTOKEN AS Token ,")
@@ -102,7 +102,7 @@ Public Class ContractSearchController
         End If
 
         'ZALVITRO CURRENCY
-        If (LocalDbUtility.DoesTableExist(TABLE_BSECURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_BSECURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  BCCID AS ID,BCCTOKEN AS Token ,")
@@ -126,7 +126,7 @@ Public Class ContractSearchController
         End If
 
         'DGCX 
-        If (LocalDbUtility.DoesTableExist(TABLE_GBOTCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_GBOTCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  GBID AS ID ,GBTOKEN AS Token ,")
@@ -150,7 +150,7 @@ Public Class ContractSearchController
         End If
 
         'MCX
-        If (LocalDbUtility.DoesTableExist(TABLE_MCXCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_MCXCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  MCID AS ID ,MCTOKEN AS Token ,")
@@ -174,7 +174,7 @@ Public Class ContractSearchController
         End If
 
         'MCXCurrency
-        If (LocalDbUtility.DoesTableExist(TABLE_MCXCURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_MCXCURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  MCCID AS ID ,MCCTOKEN AS Token ,")
@@ -198,7 +198,7 @@ Public Class ContractSearchController
         End If
 
         'NCDEX 
-        If (LocalDbUtility.DoesTableExist(TABLE_NCDEXCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NCDEXCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT NCDID AS ID ,NCDTOKEN AS Token ,")
@@ -222,7 +222,7 @@ Public Class ContractSearchController
         End If
 
         'NMCE
-        If (LocalDbUtility.DoesTableExist(TABLE_NMCECONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NMCECONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT NMID AS ID ,NMTOKEN AS Token ,")
@@ -246,7 +246,7 @@ Public Class ContractSearchController
         End If
 
         'NSE CURRENCY
-        If (LocalDbUtility.DoesTableExist(TABLE_NSECURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NSECURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             ' Each fragment starts with a space so the pieces stay apart once joined. The Trim
             ' before running the statement removes the leading space.
             If (contractsAdded) Then sqlString.Append("  UNION ALL  ")
@@ -314,7 +314,7 @@ Public Class ContractSearchController
         'SQL Command to create the view consiting of all tradable instruments except MF.
 
         'NSE 
-        If (LocalDbUtility.DoesTableExist(TABLE_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             ' DISTINCT removes repeats only within one table. UNION ALL keeps rows from
@@ -332,7 +332,7 @@ Public Class ContractSearchController
         End If
 
         'ZALVITRO 
-        If (LocalDbUtility.DoesTableExist(TABLE_BSECONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_BSECONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -345,7 +345,7 @@ Public Class ContractSearchController
         End If
 
         'DGCX 
-        If (LocalDbUtility.DoesTableExist(TABLE_GBOTCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_GBOTCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -358,7 +358,7 @@ Public Class ContractSearchController
         End If
 
         'MCX 
-        If (LocalDbUtility.DoesTableExist(TABLE_MCXCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_MCXCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -371,7 +371,7 @@ Public Class ContractSearchController
         End If
 
         'NCDEX 
-        If (LocalDbUtility.DoesTableExist(TABLE_NCDEXCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NCDEXCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -384,7 +384,7 @@ Public Class ContractSearchController
         End If
 
         'NMCE
-        If (LocalDbUtility.DoesTableExist(TABLE_NMCECONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NMCECONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -398,7 +398,7 @@ Public Class ContractSearchController
 
         'NSE_ and ZALVITRO_Currency 
         'SQL Command to create the view consiting of all tradable instruments except MF.
-        If (LocalDbUtility.DoesTableExist(TABLE_NSECURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NSECURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             ' Sets the flag so the ZALVITRO and MCX currency SELECTs below get their UNION ALL.
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
@@ -413,7 +413,7 @@ Public Class ContractSearchController
 
         ' The ZALVITRO currency table gives the same four columns, with the ZALVITRO exchange constant
         ' and the currency market.
-        If (LocalDbUtility.DoesTableExist(TABLE_BSECURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_BSECURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -426,7 +426,7 @@ Public Class ContractSearchController
         End If
 
         'MCXCurrency
-        If (LocalDbUtility.DoesTableExist(TABLE_MCXCURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_MCXCURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -478,7 +478,7 @@ Public Class ContractSearchController
 
         'SQL Command to create the view consiting of all tradable instruments except MF.
         'NSE 
-        If (LocalDbUtility.DoesTableExist(TABLE_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append(" UNION ALL ")
             contractsAdded = True
             ' Every SELECT here must give the same three columns in the same order: Symbol,
@@ -494,7 +494,7 @@ Public Class ContractSearchController
         End If
 
         'ZALVITRO 
-        If (LocalDbUtility.DoesTableExist(TABLE_BSECONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_BSECONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -506,7 +506,7 @@ Public Class ContractSearchController
         End If
 
         'DGCX 
-        If (LocalDbUtility.DoesTableExist(TABLE_GBOTCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_GBOTCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -518,7 +518,7 @@ Public Class ContractSearchController
         End If
 
         'MCX
-        If (LocalDbUtility.DoesTableExist(TABLE_MCXCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_MCXCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -530,7 +530,7 @@ Public Class ContractSearchController
         End If
 
         'NCDEX
-        If (LocalDbUtility.DoesTableExist(TABLE_NCDEXCONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NCDEXCONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -542,7 +542,7 @@ Public Class ContractSearchController
         End If
 
         'NMCE
-        If (LocalDbUtility.DoesTableExist(TABLE_NMCECONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NMCECONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -555,7 +555,7 @@ Public Class ContractSearchController
 
         'NSE_ and ZALVITRO_Currency 
         'SQL Command to create the view consiting of all tradable instruments except MF.
-        If (LocalDbUtility.DoesTableExist(TABLE_NSECURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_NSECURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             ' The extra trailing spaces in some separators do no harm, because each fragment
             ' also starts with a space.
             If (contractsAdded) Then sqlString.Append("  UNION ALL  ")
@@ -568,7 +568,7 @@ Public Class ContractSearchController
             sqlString.Append(TABLE_NSECURRENCY_CONTRACTS)
         End If
 
-        If (LocalDbUtility.DoesTableExist(TABLE_BSECURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_BSECURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
@@ -580,7 +580,7 @@ Public Class ContractSearchController
         End If
 
         'MCXCurrency
-        If (LocalDbUtility.DoesTableExist(TABLE_MCXCURRENCY_CONTRACTS, CType(UtilitiesHelper.UtilityScript.MastersConnection, SQLite.SQLiteConnection))) Then
+        If (LocalDbUtility.DoesTableExist(TABLE_MCXCURRENCY_CONTRACTS, UtilitiesHelper.UtilityScript.MastersConnection)) Then
             If (contractsAdded) Then sqlString.Append("  UNION ALL ")
             contractsAdded = True
             sqlString.Append(" SELECT  DISTINCT ")
