@@ -39,7 +39,7 @@ Public Class frmFormMaster
 
         If Not mobjKeyMapController.FormMasterCollection Is Nothing Then
 
-            For Each objFormMaster In CType(mobjKeyMapController.FormMasterCollection.Values, ICollection)
+            For Each objFormMaster In mobjKeyMapController.FormMasterCollection.Values
                 lstFormMaster.Items.Add(objFormMaster)
             Next
 
@@ -59,10 +59,10 @@ Public Class frmFormMaster
             ' The action name is copied onto each mapping of the selected form. If several
             ' actions match, the last one wins. The duplicate-key warning in Assign reads this
             ' ActionName.
-            For Each objFormKeyMapping In CType(mobjKeyMapController.FormKeyMappingCollection, ICollection)
+            For Each objFormKeyMapping In mobjKeyMapController.FormKeyMappingCollection
                 If objFormKeyMapping.FormID = CType(lstFormMaster.SelectedItem, FormMaster).ID Then
 
-                    For Each objActionMaster In CType(mobjKeyMapController.ActionMasterCollection, ICollection)
+                    For Each objActionMaster In mobjKeyMapController.ActionMasterCollection
                         If objActionMaster.ActionID = objFormKeyMapping.ActionCode Then
                             objFormKeyMapping.ActionName = objActionMaster.Name
                         End If
@@ -187,7 +187,7 @@ Public Class frmFormMaster
             ' The new key must not be used by another action on the same form. The text is
             ' trimmed and compared without regard to case. The selected action is skipped, so
             ' it may keep its own key.
-            For Each objFormKeyMapping In CType(mobjKeyMapController.FormKeyMappingCollection, ICollection)
+            For Each objFormKeyMapping In mobjKeyMapController.FormKeyMappingCollection
 
                 If objFormKeyMapping.FormID = objSingleFormKeyMapping.FormID Then
                     If objFormKeyMapping.ActionCode <> objSingleFormKeyMapping.ActionCode Then
