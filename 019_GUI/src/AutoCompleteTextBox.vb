@@ -115,7 +115,7 @@ Public Class AutoCompleteTextBox
         Dim arrResult As New ArrayList
         _values.Sort()
         For i As Integer = 0 To (_values.Count - 1)
-            If CType(_values(i).ToString.ToUpper.Trim, String).StartsWith(pstrCharactersPressed) Then
+            If _values(i).ToString.ToUpper.Trim.StartsWith(pstrCharactersPressed) Then
                 If i < 25 Then
                     arrResult.Add(_values(i))
                 Else
