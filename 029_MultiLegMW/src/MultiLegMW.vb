@@ -3909,9 +3909,9 @@ Public Class MultiLegMW
         If lblnEnableHorizontalScroll And lblnEnableVerticalScroll Then
             ' The patch covers the square between the two bars in the grid background colour.
             lblScrollPatch.Visible = True
-            lblScrollPatch.Left = CType(mobjVScroll.Left, Int32)
-            lblScrollPatch.Top = CType(mobjHScroll.Top, Integer)
-            lblScrollPatch.BackColor = CType(mobjGridBGColor, SolidBrush).Color
+            lblScrollPatch.Left = mobjVScroll.Left
+            lblScrollPatch.Top = mobjHScroll.Top
+            lblScrollPatch.BackColor = mobjGridBGColor.Color
 
         Else
             lblScrollPatch.Visible = False
