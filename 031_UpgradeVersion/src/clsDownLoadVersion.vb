@@ -178,8 +178,8 @@ Public Class clsDownLoadVersion
     End Function
 
     Public Shared Function UnzipFile(ByVal SrcFile As [String], ByVal BufferSize As Integer) As Boolean
-        Dim str As New FileStream(SrcFile, FileMode.Open, FileAccess.Read)
-        Dim ID As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(str)
+        Dim osrcstream As New FileStream(SrcFile, FileMode.Open, FileAccess.Read)
+        Dim ozipstream As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(osrcstream)
         Dim ofldstream As FileStream = Nothing
         Dim oexception As Exception = Nothing
         Dim bln As Boolean = True
@@ -188,7 +188,7 @@ Public Class clsDownLoadVersion
             Dim data(BufferSize - 1) As Byte
             Dim entity As ICSharpCode.SharpZipLib.Zip.ZipEntry
 
-            entity = ID.GetNextEntry
+            entity = ozipstream.GetNextEntry
             While Not entity Is Nothing
 
                 Try
@@ -198,7 +198,7 @@ Public Class clsDownLoadVersion
                         Dim len As Integer
                         Do
                             Array.Clear(data, 0, data.Length - 1)
-                            len = ID.Read(data, 0, data.Length)
+                            len = ozipstream.Read(data, 0, data.Length)
                             ofldstream.Write(data, 0, len)
                             ofldstream.Flush()
                         Loop While len > 0
@@ -213,7 +213,7 @@ Public Class clsDownLoadVersion
                             Dim len As Integer
                             Do
                                 Array.Clear(data, 0, data.Length - 1)
-                                len = ID.Read(data, 0, data.Length)
+                                len = ozipstream.Read(data, 0, data.Length)
                                 ofldstream.Write(data, 0, len)
                                 ofldstream.Flush()
                             Loop While len > 0
@@ -234,7 +234,7 @@ Public Class clsDownLoadVersion
 
                 End Try
 
-                entity = ID.GetNextEntry
+                entity = ozipstream.GetNextEntry
             End While
 
         Catch ex As Exception
@@ -242,13 +242,13 @@ Public Class clsDownLoadVersion
             bln = False
 
         Finally
-            ID.Close()
+            ozipstream.Close()
 
             If Not ofldstream Is Nothing Then
                 ofldstream.Close()
             End If
 
-            str.Close()
+            osrcstream.Close()
         End Try
 
         If Not oexception Is Nothing Then
