@@ -621,7 +621,6 @@ Partial Public Class frmChart
 
     Public Sub LoadChartTemplate()
         If String.IsNullOrWhiteSpace(mstrChartsTemplate) = False Then
-            Dim e As Integer = StockChartX1.PanelCount
             StockChartX1.LoadGeneralTemplate(mstrChartsTemplate)
             Try
                 ' A missing or bad objects file is only logged. The general template loaded above
@@ -630,7 +629,6 @@ Partial Public Class frmChart
             Catch ex As Exception
                 Logger.WriteLog("Error while loading Object Template for a chart." + ex.Message)
             End Try
-            Dim g As Integer = StockChartX1.PanelCount
 
         End If
     End Sub
