@@ -792,7 +792,7 @@ Public Class LocalDbUtility
         Dim objResult As SQLiteDataReader = Nothing
         Dim objCommand As SQLiteCommand = Nothing
         Dim strSQLiteVersion As String
-        Dim strClientVersion As Long
+        Dim lngClientVersion As Long
 
 
         Try
@@ -811,9 +811,9 @@ Public Class LocalDbUtility
                     ' Only the first row is read, and CLIENTVERSION must convert to a Long. Text
                     ' that does not convert is caught and gives "0", as do an empty table and a
                     ' failed open.
-                    strClientVersion = objResult.Item("CLIENTVERSION")
+                    lngClientVersion = objResult.Item("CLIENTVERSION")
 
-                    strSQLiteVersion = strClientVersion
+                    strSQLiteVersion = lngClientVersion
                     Return strSQLiteVersion
 
                 End If
