@@ -372,7 +372,7 @@ Public Class ContractSelector
     End Property
 
     Sub PopulateCurrentToken()
-        Dim lngStrikePrice As String
+        Dim strStrikePrice As String
         ' This does nothing until loading has completed. Failed parameter checks zero
         ' CurrentToken, while a lookup sets NewToken to the contract id, or to 0 if no
         ' contract is found. Exceptions are logged and leave both tokens unchanged.
@@ -382,9 +382,9 @@ Public Class ContractSelector
                 If CheckParameters(CInt(mstrExchangeId), CInt(mstrMarketId), Me.txtSymbol.Text, Me.cmbInstrumentName.Text _
                     , Me.ctlExpiryDate.ExpiryDate, Me.cboStrikePrices.Text, Me.cmbOptionType.Text) = True Then
 
-                    lngStrikePrice = UtilitiesHelper.UtilityScript.GetActualStrikePrice(Me.DisplayStrikePrice(), CInt(mstrMarketId))
+                    strStrikePrice = UtilitiesHelper.UtilityScript.GetActualStrikePrice(Me.DisplayStrikePrice(), CInt(mstrMarketId))
                     mobjCurrentContract = mobjUtilityScip.GetScript(CInt(mstrExchangeId), CInt(mstrMarketId), Me.Symbol(), Me.InstrumentName _
-                        , mobjUtilityScip.GetLongExpiryDateForScript(CInt(mstrExchangeId), Me.ExpiryDate(), CStr(MarketId)), lngStrikePrice, Me.OptionType(), ShowNameInSymbol)
+                        , mobjUtilityScip.GetLongExpiryDateForScript(CInt(mstrExchangeId), Me.ExpiryDate(), CStr(MarketId)), strStrikePrice, Me.OptionType(), ShowNameInSymbol)
                     If Not mobjCurrentContract Is Nothing Then
                         mintNewToken = CInt(mobjCurrentContract.Id)
                     Else

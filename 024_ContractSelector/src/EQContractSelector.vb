@@ -528,7 +528,7 @@ Public Class EQContractSelector
 
         Dim mintNSEindex As Integer
         Dim mintBSEindex As Integer 'ZALVITRO
-        Dim blnSeries As Integer
+        Dim intSeriesIndex As Integer
         Dim intZalvitroEgrEquity As Integer
 
         ' Tables are named "exchange|market|" with a trailing pipe; for example, exchange 1 and
@@ -553,9 +553,9 @@ Public Class EQContractSelector
         End If
 
         ' Series values come from their own table named "Series".
-        blnSeries = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf("Series")
-        If (blnSeries >= 0) Then
-            txtSeries.DataSource = mobjUtilityScip.DTEXMKTINSTNMwise.Tables(blnSeries)
+        intSeriesIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf("Series")
+        If (intSeriesIndex >= 0) Then
+            txtSeries.DataSource = mobjUtilityScip.DTEXMKTINSTNMwise.Tables(intSeriesIndex)
         End If
 
         intZalvitroEgrEquity = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(EX_ZALVITRO_VALUE & "|" & MKT_EGR_VALUE & "|")
