@@ -73,7 +73,7 @@ Public Class ContractSelector
     Public gobjLoadMBPSymbols As Thread
     Public Thread_PopulateSymbol As Thread
     Private mstrStrikePrices1 As String
-    Public mstrIsSpread As Boolean = False
+    Public mblnIsSpread As Boolean = False
     ''' <summary>
     ''' These carry PopulateSymbol's arguments from a worker thread to the UI thread.
     ''' </summary>
@@ -613,7 +613,7 @@ Public Class ContractSelector
             If ShowNameInSymbol AndAlso mstrExchangeId = EX_ZALVITRO_VALUE AndAlso _
                                                     (mstrMarketId = MKT_DERIVATIVE_VALUE OrElse mstrMarketId = MKT_SLB_VALUE) Then
                 ctlExpiryDate.ExpiryDates = mobjUtilityScip.GetExpiryDates(CInt(mstrExchangeId), CInt(mstrMarketId), Me.txtSymbol.Text, Me.cmbInstrumentName.Text, False, True)
-            ElseIf mstrIsSpread Then
+            ElseIf mblnIsSpread Then
                 ' Either the currency constant or 400 looks up under 400; the derivative
                 ' constant or 200 looks up under 200. Any other market leaves the expiry list
                 ' as it was.
@@ -768,18 +768,18 @@ Public Class ContractSelector
         Me.mstrMarketId = pstrMarketId
         Me.mstrProductType = pstrProductType
 
-        mstrIsSpread = False
+        mblnIsSpread = False
 
         If mstrExchangeId = EX_NSE_VALUE Then
             ' Only NSE market 200 or 400 counts as a spread. Every other exchange or market
             ' clears the flag.
             If mstrMarketId = 200 OrElse mstrMarketId = 400 Then
-                mstrIsSpread = True
+                mblnIsSpread = True
             Else
-                mstrIsSpread = False
+                mblnIsSpread = False
             End If
         Else
-            mstrIsSpread = False
+            mblnIsSpread = False
         End If
 
         ' This rebuilds the instrument list from the ids just stored, so they must be assigned
@@ -1141,7 +1141,7 @@ Public Class ContractSelector
                     ' it back into 400 or 200 for NSE spreads before it loads expiries, so the
                     ' two rewrites must be changed together.
                     If Me.mstrMarketId = 400 OrElse Me.mstrMarketId = 200 OrElse _
-                       (mstrIsSpread AndAlso (Me.mstrMarketId = 4 OrElse Me.mstrMarketId = 2)) Then
+                       (mblnIsSpread AndAlso (Me.mstrMarketId = 4 OrElse Me.mstrMarketId = 2)) Then
 
                         If Me.mstrMarketId = 400 Then
                             Me.mstrMarketId = 4
@@ -1360,10 +1360,10 @@ Public Class ContractSelector
 
 
                     ' This undoes the instrument handler's shortening of 4 and 2, so expiry
-                    ' lookups see the spread market id again. It runs only when mstrIsSpread
+                    ' lookups see the spread market id again. It runs only when mblnIsSpread
                     ' was set by SetExchangeMarket.
                     If Me.mstrExchangeId = EX_NSE_VALUE Then
-                        If mstrIsSpread Then
+                        If mblnIsSpread Then
                             If mstrMarketId = 4 Then
                                 mstrMarketId = 400
                             ElseIf mstrMarketId = 2 Then
