@@ -1141,12 +1141,12 @@ Public Class ContractSelector
                     ' it back into 400 or 200 for NSE spreads before it loads expiries, so the
                     ' two rewrites must be changed together.
                     If Me.mstrMarketId = 400 OrElse Me.mstrMarketId = 200 OrElse _
-                       (mblnIsSpread AndAlso (Me.mstrMarketId = 4 OrElse Me.mstrMarketId = 2)) Then
+                       (mblnIsSpread AndAlso (Me.mstrMarketId = MKT_CURRENCY_VALUE OrElse Me.mstrMarketId = MKT_DERIVATIVE_VALUE)) Then
 
                         If Me.mstrMarketId = 400 Then
-                            Me.mstrMarketId = 4
+                            Me.mstrMarketId = MKT_CURRENCY_VALUE
                         ElseIf Me.mstrMarketId = 200 Then
-                            Me.mstrMarketId = 2
+                            Me.mstrMarketId = MKT_DERIVATIVE_VALUE
                         End If
 
                         ' Spread tables are keyed with a SPREAD prefix and the shortened
@@ -1364,9 +1364,9 @@ Public Class ContractSelector
                     ' was set by SetExchangeMarket.
                     If Me.mstrExchangeId = EX_NSE_VALUE Then
                         If mblnIsSpread Then
-                            If mstrMarketId = 4 Then
+                            If mstrMarketId = MKT_CURRENCY_VALUE Then
                                 mstrMarketId = 400
-                            ElseIf mstrMarketId = 2 Then
+                            ElseIf mstrMarketId = MKT_DERIVATIVE_VALUE Then
                                 mstrMarketId = 200
                             End If
 
