@@ -802,7 +802,7 @@ Public Class ContractSelectorNew
             If mstrExchangeId.Trim.Length > 0 AndAlso mstrMarketId.Trim.Length > 0 Then
                 Me.cmbInstrumentName.Items.Clear()
                 If mstrProductType = "Spread" AndAlso mstrExchangeId = Constants.General.EX_NSE_VALUE Then
-                    Me.cmbInstrumentName.Items.AddRange(mobjUtilityScip.FetchInstrumentNames(CInt(mstrExchangeId), IIf(mstrMarketId = 2, "200", "400")))
+                    Me.cmbInstrumentName.Items.AddRange(mobjUtilityScip.FetchInstrumentNames(CInt(mstrExchangeId), IIf(mstrMarketId = Constants.General.MKT_DERIVATIVE_VALUE, "200", "400")))
                 Else
                     Me.cmbInstrumentName.Items.AddRange(mobjUtilityScip.FetchInstrumentNames(CInt(mstrExchangeId), CInt(mstrMarketId)))
                 End If
