@@ -178,11 +178,11 @@ Partial Public Class InheritedVirtualListfast
     End Class
 
     ''' <summary>
-    ''' The value is always read from the "Intra/CNC" column at row pstrcheckboxindex. It is
+    ''' The value is always read from the "Intra/CNC" column at row pintCheckBoxIndex. It is
     ''' returned only when checkboxes are shown and at least one row is checked. Otherwise, or
     ''' on any exception, the result is Nothing.
     ''' </summary>
-    Public Function GetCheckBoxSelectedValue(ByVal pstrColumnHeader As String, ByVal pstrcheckboxindex As Integer) As String
+    Public Function GetCheckBoxSelectedValue(ByVal pstrColumnHeader As String, ByVal pintCheckBoxIndex As Integer) As String
 
         Dim lintColumnIndex As Integer
         Dim lstrValue As String
@@ -195,7 +195,7 @@ Partial Public Class InheritedVirtualListfast
                 If (Me.CheckBoxes) Then
                     lintColumnIndex = GetColumnIndex("Intra/CNC")
                     If (Me.CheckedItems.Count >= 1) Then
-                        lstrValue = GetItemAt(pstrcheckboxindex, lintColumnIndex)
+                        lstrValue = GetItemAt(pintCheckBoxIndex, lintColumnIndex)
                         Return lstrValue
                     End If
                 End If
