@@ -320,7 +320,7 @@ Partial Public Class InheritedVirtualListfast
     ''' Check to see if the other items are deselected or not
     ''' </summary>
     Public Sub CheckSetNRemoveFocusNSelection(ByVal pintIndexToSet As Integer, ByVal pintIndexsToUnSet As SelectedIndexCollection)
-        Dim lobjItempF As OLVListItem
+        Dim lobjItemToSet As OLVListItem
         Dim lobjArrayListofIndexesToUnSet As ArrayList
         ' Nothing changes while scrolling or while groups are shown.
         If Me.ISScrolling = False AndAlso ShowGroups = False Then
@@ -348,15 +348,15 @@ Partial Public Class InheritedVirtualListfast
                     End If
                     lobjItem.Selected = False
                 Next
-                lobjItempF = Me.Items(pintIndexToSet)
+                lobjItemToSet = Me.Items(pintIndexToSet)
                 If Me.ShowGroups = False Then
-                    If lobjItempF.Position.Y > -1 Then
-                        lobjItempF.Focused = True
+                    If lobjItemToSet.Position.Y > -1 Then
+                        lobjItemToSet.Focused = True
                     End If
 
-                    lobjItempF.Selected = True
+                    lobjItemToSet.Selected = True
                 End If
-                lobjItempF.Selected = True
+                lobjItemToSet.Selected = True
 
             Else
 
@@ -393,8 +393,8 @@ Partial Public Class InheritedVirtualListfast
                 lobjItem.Selected = False
             Next
 
-            Dim lobjItempC As OLVListItem = Me.Items(pintIndexToSet)
-            lobjItempC.Selected = True
+            Dim lobjItemToSet As OLVListItem = Me.Items(pintIndexToSet)
+            lobjItemToSet.Selected = True
         End If
 
 
