@@ -666,7 +666,7 @@ Public Class ConnectionSettings
             ' NetworkCheck.exe to exit so that ExitCode is available.
             If e.Data IsNot Nothing Then Return
             DirectCast(sender, Process).WaitForExit(Integer.MaxValue)
-            If DirectCast(sender, Process).ExitCode = ExitCodeBow.FileGenerated Then 'BOW:20 
+            If DirectCast(sender, Process).ExitCode = ExitCodeBow.FileGenerated Then
                 ' Only the first slot of each array is filled.
                 Dim pstrMethod As String() = New String(3) {}
                 Dim pstrVariablesj As String() = New String(3) {}

@@ -182,10 +182,8 @@ Public Class TemporaryMW
 
             objMW.Field1 = GetFormattedValue(pobjReader.Item(Constants.MarketWatchBean.f_Field1), DataType.DATA_TYPE_INTEGER, 0, "")
 
-            'changes for bug ID 6420
             objMW.Field3 = GetFormattedValue(pobjReader.Item(Constants.MarketWatchBean.f_Field3), DataType.DATA_TYPE_STRING, 0, "")
             objMW.Field4 = GetFormattedValue(pobjReader.Item(Constants.MarketWatchBean.f_Field4), DataType.DATA_TYPE_STRING, 0, "")
-            'end of changes for bug ID 6420
             objMW.Type = pobjReader.Item(Constants.MarketWatchBean.f_Type)
 
             objMW.Admin = GetFormattedValue(pobjReader.Item(Constants.MarketWatchBean.f_Admin), DataType.DATA_TYPE_STRING, 0, "")

@@ -42,7 +42,7 @@ Public Class UserSettings
     ''' saved under the old text unreachable. Field names and stored text differ in places, such as
     ''' UseDefaultOrderPice storing "UseDefaultOrderPrice", and lookups always go by the text.
     ''' </summary>
-    Public Shared DefaultMarket As String = "DefaultMarket" '  RQ# 6506
+    Public Shared DefaultMarket As String = "DefaultMarket"
     Public Shared DefaultMarketWatch As String = "DefaultMarketWatch"
     Public Shared UseDefaultOrderDQ As String = "UseDefaultOrderDQ"
     Public Shared UseDefaultOrderDQPercentage As String = "UseDefaultOrderDQPercentage"
@@ -55,9 +55,8 @@ Public Class UserSettings
     Public Shared DefaultDQPercentage As String = "DefaultDQPercentage"
     Public Shared DefaultOrderEntryProtectionPercentage As String = "DefaultOrderEntryProtectionPercentage"
     Public Shared DefaultProClientSelection As String = "DefaultProClientSelection"
-    '  END 6506
 
-    Public Shared DefaultDeliverySelection As String = "DefaultDeliverySelection" 'RQ# 5494
+    Public Shared DefaultDeliverySelection As String = "DefaultDeliverySelection"
     Public Shared DelayInScripSearchInMW As String = "DelayInScripSearchInMW"
     Public Shared DelayInUserSearch As String = "DelayInUserSearch"
     Public Shared SearchByLoginID As String = "SearchByLoginId"
@@ -66,16 +65,16 @@ Public Class UserSettings
     Public Shared MaxOrderQuantity As String = "MaxOrderQuantity"
     Public Shared MinOrderQuantity As String = "MinOrderQuantity"
     Public Shared MaxOrderValue As String = "MaxOrderValue"
-    Public Shared ShowAdminPopUp As String = "ShowAdminPopUp" '  RQ# 6702
-    Public Shared DisableConfirmationPopUp As String = "DisableConfirmationPopUp" '  RQ# 6933
+    Public Shared ShowAdminPopUp As String = "ShowAdminPopUp"
+    Public Shared DisableConfirmationPopUp As String = "DisableConfirmationPopUp"
     Public Shared RetainClient As String = "RetainClient"
     Public Shared ReportAccountPrefix As String = "ReportAccountPrefix"
     Public Shared AccountPrefix As String = "AccountPrefix"
     Public Shared BeepOnTrade As String = "BeepOnTrade"
-    Public Shared DownloadTradesOnQuery As String = "DownloadTradesOnQuery" '  RQ# 5698
+    Public Shared DownloadTradesOnQuery As String = "DownloadTradesOnQuery"
 
-    Public Shared RowSelectionChangeOnAR As String = "RowSelectionChangeOnAR" 'RQ# 6693
-    Public Shared DefaultOpenSearchPanelInBooks As String = "DefaultOpenSearchPanelInBooks" 'RQ# 6693
+    Public Shared RowSelectionChangeOnAR As String = "RowSelectionChangeOnAR"
+    Public Shared DefaultOpenSearchPanelInBooks As String = "DefaultOpenSearchPanelInBooks"
     Public Shared BeepOnOrder As String = "BeepOnOrder"
     Public Shared FastOrderEntry As String = "FastOrderEntry"
     Public Shared BeepOnTrigger As String = "BeepOnTrigger"
@@ -83,9 +82,9 @@ Public Class UserSettings
     Public Shared ShowAdminOrderTradeMessage As String = "ShowAdminOrderTradeMessage"
     Public Shared HighlightedDecimal As String = "HighlightedDecimal"
     Public Shared BSECOMMDecimal As String = "BSECOMMDecimal"
-    Public Shared RefreshBooksOnBroadcast As String = "RefreshBooksOnBroadcast" ' 6851 and 6812
+    Public Shared RefreshBooksOnBroadcast As String = "RefreshBooksOnBroadcast"
     Public Shared RefreshMTMInNetPostion As String = "RefreshMTMInNetPostion"
-    Public Shared ShowOnlineMTMPL As String = "ShowOnlineMTMPL" '  6940
+    Public Shared ShowOnlineMTMPL As String = "ShowOnlineMTMPL"
     Public Shared DisplaySelectedContractInAdd As String = "DisplaySelectedContractInAdd"
     Public Shared OrdRetentionStatus As String = "OrdRetentionStatus"
     Public Shared DoNotCloseMWonLock As String = "DoNotCloseMWonLock"
@@ -100,7 +99,7 @@ Public Class UserSettings
     Public Shared CustomOrderKey1 As String = "CustomOrderKey1"
     Public Shared CustomOrderKey2 As String = "CustomOrderKey2"
     Public Shared ShowOrderDetails As String = "ShowOrderDetails"
-    Public Shared FocusOnOrderControl As String = "FocusOnOrderControl" ' RQ 1947
+    Public Shared FocusOnOrderControl As String = "FocusOnOrderControl"
     Public Shared AlwaysUseDefaultExchange As String = "AlwaysUseDefaultExchange"
     Public Shared SelectedInteractiveMessageFont As String = "InteractiveMessageFont"
     Public Shared SelectedIndicesFont As String = "IndicesFont"
@@ -120,10 +119,10 @@ Public Class UserSettings
     Public Shared TimeInStatusStripDefault As String = "TimeInStatusStripDefault"
     Public Shared TimeInStatusStripForeGroundColor As String = "TimeInStatusStripForeColor"
     Public Shared TimeInStatusStripBackGroundColor As String = "TimeInStatusStripBackColor"
-    Public Shared SetBlankBackOfficeId As String = "SetBlankBackOfficeId" '  RQ# 6947
-    Public Shared MaxCacheUserCollectionCount As String = "MaxCacheUserCollectionCount" '  RQ# 6936
-    Public Shared ImpVolIntrestRate As String = "ImpVolIntrestRate"                     '  RQ# 7011
-    Public Shared ImpVolDividentRate As String = "ImpVolDividentRate"                   '  RQ# 7011
+    Public Shared SetBlankBackOfficeId As String = "SetBlankBackOfficeId"
+    Public Shared MaxCacheUserCollectionCount As String = "MaxCacheUserCollectionCount"
+    Public Shared ImpVolIntrestRate As String = "ImpVolIntrestRate"
+    Public Shared ImpVolDividentRate As String = "ImpVolDividentRate"
     Public Shared DownloadClientMasterOnLogin As String = "DownloadClientMasterOnLogin"
     Public Shared AccountCode As String = "AccountCode"
     Public Shared MBPConcise As String = "MBPConcise"
@@ -141,44 +140,44 @@ Public Class UserSettings
     Public Shared FreezeOrderKeyBooks As String = "FreezeOrderKeyBooks"
     Public Shared FreezeTradeKeyBooks As String = "FreezeTradeKeyBooks"
     Public Shared FreezeNetPtnKeyBooks As String = "FreezeNetPtnKeyBooks"
-    Public Shared FreezeKeyBooks As String = "FreezeKeyBooks"        ' RQ 6238
-    Public Shared FocusMWfrmBks As String = "FocusMWfrmBks"          ' RQ 6289
-    Public Shared ResizeMainWindow As String = "ResizeMainWindow"    ' RQ 7321
-    Public Shared AutoShowExchangeTime As String = "AutoShowExchangeTime"                         '  RQ# 7300
-    Public Shared DisableNetposRefreshOnMenuClk As String = "DisableNetposRefreshOnMenuClk"       '  RQ# 7347
-    Public Shared ShowSquareOffInNetPosition As String = "ShowSquareOffInNetPosition"             '  RQ# 7328
-    Public Shared ShowCancelAllInOrderBook As String = "ShowCancelAllInOrderBook" ' RQ 7616
-    Public Shared DefaultKeymap As String = "DefaultKeymap" ' RQ 7624
-    Public Shared AlwaysOpenAllInNetPos As String = "AlwaysOpenAllInNetPos" '  RQ# 7708
-    Public Shared AlwaysOpenAllInOrdEntry As String = "AlwaysOpenAllInOrdEntry" '  RQ# 7707
-    Public Shared SixLakhSeriesAlert As String = "6LakhSeriesAlert" '  RQ# 7701
-    Public Shared ScripCode5LakhPrefix As String = "ScripCode5LakhPrefix" '  RQ# 7744
-    Public Shared OADefFocusNo As String = "OADefFocusNo" '  RQ# 7797
-    Public Shared CloseOnSubmit As String = "CloseOnSubmit" '  RQ# 7810
+    Public Shared FreezeKeyBooks As String = "FreezeKeyBooks"
+    Public Shared FocusMWfrmBks As String = "FocusMWfrmBks"
+    Public Shared ResizeMainWindow As String = "ResizeMainWindow"
+    Public Shared AutoShowExchangeTime As String = "AutoShowExchangeTime"
+    Public Shared DisableNetposRefreshOnMenuClk As String = "DisableNetposRefreshOnMenuClk"
+    Public Shared ShowSquareOffInNetPosition As String = "ShowSquareOffInNetPosition"
+    Public Shared ShowCancelAllInOrderBook As String = "ShowCancelAllInOrderBook"
+    Public Shared DefaultKeymap As String = "DefaultKeymap"
+    Public Shared AlwaysOpenAllInNetPos As String = "AlwaysOpenAllInNetPos"
+    Public Shared AlwaysOpenAllInOrdEntry As String = "AlwaysOpenAllInOrdEntry"
+    Public Shared SixLakhSeriesAlert As String = "6LakhSeriesAlert"
+    Public Shared ScripCode5LakhPrefix As String = "ScripCode5LakhPrefix"
+    Public Shared OADefFocusNo As String = "OADefFocusNo"
+    Public Shared CloseOnSubmit As String = "CloseOnSubmit"
 
-    Public Shared EnableDPRCheck As String = "EnableDPRCheck" 'RQ# 8127
-    Public Shared BeepOnReject As String = "BeepOnReject"    'RQ# 8352
+    Public Shared EnableDPRCheck As String = "EnableDPRCheck"
+    Public Shared BeepOnReject As String = "BeepOnReject"
 
-    ' RQ# 8905 - added Keys OrdBkOwnOnF3 and TrdBkOwnOnF8
+    ' added Keys OrdBkOwnOnF3 and TrdBkOwnOnF8
     Public Shared IsOrdBkOwnOnF3 As String = "OrdBkOwnOnF3"
-    Public Shared IsTrdBkOwnOnF8 As String = "TrdBkOwnOnF8" '  RQ# 8327
-    Public Shared IsDefProInAuction As String = "DefProInAuction" '  RQ# 9200
-    Public Shared IsOrderQtyBlnkOnOpen As String = "OrderQtyBlnkOnOpen" '  RQ# 9278
-    Public Shared IsDisableSymInOrdEntry As String = "DisableSymInOrdEntry" '  RQ# 8348
-    Public Shared OpenWindowsInTab As String = "OpenWindowsInTab" 'RQ# 8913
+    Public Shared IsTrdBkOwnOnF8 As String = "TrdBkOwnOnF8"
+    Public Shared IsDefProInAuction As String = "DefProInAuction"
+    Public Shared IsOrderQtyBlnkOnOpen As String = "OrderQtyBlnkOnOpen"
+    Public Shared IsDisableSymInOrdEntry As String = "DisableSymInOrdEntry"
+    Public Shared OpenWindowsInTab As String = "OpenWindowsInTab"
 
-    ' RQ# 9501 - added keys FitToColumn and FitToHeaderData
+    ' added keys FitToColumn and FitToHeaderData
     Public Shared FilterTimeOutSetting As String = "FilterTimeout"
-    Public Shared DefaultIndices As String = "DefaultIndices"                   '  RQ# 9106
-    Public Shared FitToColumn As String = "FitToColumn" '  RQ# 8707
-    Public Shared FitToHeaderData As String = "FitToHeaderData" '  RQ# 8707
-    Public Shared FitToColumnAll As String = "FitToColumnAll" '  RQ# 8707
-    Public Shared FitToHeaderDataAll As String = "FitToHeaderDataAll" '  RQ# 8707
+    Public Shared DefaultIndices As String = "DefaultIndices"
+    Public Shared FitToColumn As String = "FitToColumn"
+    Public Shared FitToHeaderData As String = "FitToHeaderData"
+    Public Shared FitToColumnAll As String = "FitToColumnAll"
+    Public Shared FitToHeaderDataAll As String = "FitToHeaderDataAll"
 
 
-    Public Shared ShowAddScripControl As String = "ShowAddScripControlFlag" ' RQ# 10896
-    '10552-Average price Decimal setting
-    Public Shared AvgPrcDec As String = "AvgPrcDec" 'RQ# 10765
+    Public Shared ShowAddScripControl As String = "ShowAddScripControlFlag"
+    'Average price Decimal setting
+    Public Shared AvgPrcDec As String = "AvgPrcDec"
 
     ''' <summary>
     ''' Doubles every single quote so the value stays inside the '...' literal it is placed in, so
@@ -276,7 +275,6 @@ Public Class UserSettings
                 lstrSQLString = lstrSQLString & "=" & "'" & EscapeSqlText(sMktSegKey) & "'"
             ElseIf lstrUserSettingKey = UserSettingKey.SELECTKEY Then
                 'Select ste existing key
-                'START ---  DEFECT# 1891
                 lstrSQLString = Constants.General.OrdSettingParams(UserSetting.BlankValue)
                 lstrSQLString = lstrSQLString & "," & Constants.General.OrdSettingParams(UserSetting.Key)
                 lstrSQLString = lstrSQLString & "," & Constants.General.OrdSettingParams(UserSetting.Key + 1)
@@ -318,7 +316,6 @@ Public Class UserSettings
                 lstrSQLString = lstrSQLString & " WHERE "
                 lstrSQLString = lstrSQLString & Constants.General.OrdSettingParams(UserSetting.Key)
                 lstrSQLString = lstrSQLString & "=" & "'" & EscapeSqlText(sMktSegKey) & "'"
-                'END ---  DEFECT# 1891  
 
             ElseIf lstrUserSettingKey = UserSettingKey.INSERT Then
                 ' A row is inserted only when element 0 is exactly "1". Any other value returns
@@ -415,7 +412,6 @@ Public Class UserSettings
         Dim strRequiredTransNo As String
         Dim strRequiredTransCode As String
         Dim strExistingTransCode As String
-        ' RQ# 1925
         lobjKey = New RecordSplitter.RecordHelper(strExistingKey)
 
         ' The array returned is the same instance stored in gstrOrdSettings, so changing it
@@ -425,19 +421,16 @@ Public Class UserSettings
             strExistingMktSeg = lobjKey.getField(0, 1)
             strRequiredTransCode = lobjKey.getField(0, 2)
             strExistingTransCode = strRequiredTransCode
-            'START --- RQ# 56320-1.5
             If strRequiredTransCode = Constants.General.BUY_VALUE Then
                 strExistingTransCode = Constants.General.SELL_VALUE
             Else
                 strExistingTransCode = Constants.General.BUY_VALUE
             End If
-            'END ---  RQ# 56320-1.5
             strRequiredKey = strRequiredTransNo & "|" & strExistingMktSeg & "|" & strExistingTransCode
 
-            ' 1.4 : BUS ORD & RSK MAN : Start
-            ' RQ# 1925
+            ' BUS ORD & RSK MAN : Start
             Return CType(gstrOrdSettings(strRequiredKey), String())
-            ' 1.4 : BUS ORD & RSK MAN : END
+            ' BUS ORD & RSK MAN : END
         Else
             Return Nothing
         End If
@@ -499,18 +492,14 @@ Public Class UserSettings
     ''' one-element array {""}.
     ''' </summary>
     Public Shared Function GetOrderSettingsBasedOnKey(ByVal sMktSegKey As String) As String()
-        'RQ# 2744 : START 
 
         Dim lstrExchMKtTransCodeOrdSettings(30) As String
         Dim lobjArray() As String
-        'START --- DEFECT # 1579
         Dim lobjOrdSetting As Hashtable
-        'END ---  DEFECT # 1579  
         If sMktSegKey.Trim() = "" Then
             Return New String() {""}
         End If
 
-        'RQ# 2744 : START                 
         lstrExchMKtTransCodeOrdSettings(UserSetting.Key - 1) = " "
         lstrExchMKtTransCodeOrdSettings(UserSetting.Key) = " "
         lstrExchMKtTransCodeOrdSettings(UserSetting.Key + 1) = " "
@@ -543,7 +532,6 @@ Public Class UserSettings
         lstrExchMKtTransCodeOrdSettings(UserSetting.Key + 28) = " "
         lstrExchMKtTransCodeOrdSettings(UserSetting.Key + 29) = " "
 
-        'START --- DEFECT # 1579
         lobjArray = lstrExchMKtTransCodeOrdSettings
 
         lobjOrdSetting = gstrOrdSettings
@@ -552,7 +540,6 @@ Public Class UserSettings
         ' array shorter than 31, throws out of this method, which has no Catch.
         lobjArray.Copy(lobjOrdSetting(sMktSegKey), lobjArray, 31)
 
-        'END ---  DEFECT # 1579 
 
         Return CType(lobjArray, String())
     End Function
@@ -629,7 +616,6 @@ Public Class UserSettings
             larrKey = New String() {}
 
             If pstrKey = "ALL" Then
-                'start - RQ#4130
                 Dim lstrOrderSettingKey As String
                 Dim lstrExcMarketSegWise As String
                 Dim stringArray() As String
@@ -681,7 +667,6 @@ Public Class UserSettings
                     End If
 
                 Next
-                'end - RQ#4130
                 Return True
             Else
                 If IsOrderKeyPresent(pobjConnection, pstrKey) Then
@@ -713,7 +698,6 @@ Public Class UserSettings
             lobjCommand = Nothing
         End Try
     End Function
-    'START - RQ0927
     Private Shared Function GetInsertOrderQuery(ByVal sMktSegKey As String) As String
         If sMktSegKey.Trim() = "" Then
             Return ""
@@ -734,7 +718,6 @@ Public Class UserSettings
             Return ""
         End Try
     End Function
-    'END - RQ0927
     Private Shared Function GetUpdateOrderQuery(ByVal lstrExchMktKey As String) As String
         Try
 

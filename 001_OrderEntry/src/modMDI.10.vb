@@ -10,7 +10,6 @@ Partial Module modMDI
 
 #Region "Constants"
 
-    'Bug ID 76481
 
     'Changes Done for WindowsService Application
 #End Region
@@ -19,9 +18,9 @@ Partial Module modMDI
 
     'The connection object for the user screen fields database
 
-    '1159841-Send Legs To Express from Express
+    'Send Legs To Express from Express
 
-    '36082 Settings (including 2 Factor Authentication) to be retained for each user.
+    'Settings (including 2 Factor Authentication) to be retained for each user.
 
     ''' <summary>
     ''' CStr(True) is the default passed for each key, so every colour flag is True unless a value
@@ -54,8 +53,8 @@ Partial Module modMDI
     Public Sub CopyUserScreenFieldsToExpress()
         ' The user's table is opened whether or not the copy below runs.
         UserSettings.OpenTable(gobjSQLLiteUserScreenFieldsCon, gobjUtilityLoginDetails.UserId)
-        '75552 Replace the file FromExpress.db with UserScreenFields_Express.db
-        '4169 If Legs should always be sent on exit, copy the DB file so that the values can be read by the method SetDefaultChecks when express control is loading.
+        'Replace the file FromExpress.db with UserScreenFields_Express.db
+        'If Legs should always be sent on exit, copy the DB file so that the values can be read by the method SetDefaultChecks when express control is loading.
         If gblnZALROROAll OrElse gblnZALROROSelf Then
             gfrmMDIMain.CopyDataBases("UserScreenFields_Express", Constants.General.DATABASE_USER_SCREEN_FIELDS, gobjUserScreenFieldsConn, False, CInt(gobjUtilityLoginDetails.UserId), False)
         End If

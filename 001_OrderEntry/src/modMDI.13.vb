@@ -399,7 +399,6 @@ Partial Friend Module modMDI
 
     Public Function GetHandleFormAlreadyOpen(ByVal pobjType As Type) As Form
         Dim pfrmForm As Form
-        'FIX For Bug ID : 5176  8 Dec 2008
         'make this function generic
         For Each pfrmForm In gfrmMDIMain.MdiChildren
             ' frmMultiLegMW windows are always skipped, so asking for that type returns Nothing
@@ -463,7 +462,6 @@ Partial Friend Module modMDI
     Public Function GetHandleFormsAlreadyOpen(ByVal pobjType As Type) As ArrayList
         Dim pfrmForm As Form
         Dim pobjarrForms As ArrayList = Nothing
-        'FIX For Bug ID : 5176  8 Dec 2008
         'make this function generic
         For Each pfrmForm In gfrmMDIMain.MdiChildren
             If pfrmForm.GetType Is pobjType Then

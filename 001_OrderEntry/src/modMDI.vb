@@ -297,14 +297,14 @@ Partial Module modMDI
     Public gstrServerSocketIP As String
     Public gstrServerSocketPort As Integer
 
-    Public Const gstrDirectBcastProcessName As String = "DirectController"  'tkt 4426
+    Public Const gstrDirectBcastProcessName As String = "DirectController"
     ''' <summary>
     ''' ArrayList has no internal locking; if the server socket thread and the UI both touch the MBP
     ''' list, access needs ArrayList.Synchronized or a lock.
     ''' </summary>
     Public gobjServerSocket As SocketConnection.ServerSocket
     Public gobjServerMBPColl As System.Collections.ArrayList                  '; Holds MBP for serversocket
-    'Issue id 41313-to disable t group scrips openings from all trading applications        
+    'to disable t group scrips openings from all trading applications        
     Public gblnPromptIf_T_GroupScrip As Boolean
 
     Public gblnOpenReportsInBrowser As Boolean
@@ -323,7 +323,7 @@ Partial Module modMDI
 
     Public ProductInfoApplication As Constants.General.ProductInfo
 
-    Public gblnOpenExcelOrderBook As Boolean 'tkt 3550 to open excel while startup
+    Public gblnOpenExcelOrderBook As Boolean 'to open excel while startup
     Public gblnOpenExcelTradeBook As Boolean
     Public gblnOpenExcelNetPosition As Boolean
     Public gblnOpenExcelMBP As Boolean
@@ -394,17 +394,17 @@ Partial Module modMDI
     Public gobjUserScreenFieldsConn As SqlConnection
 
 
-    Public gobjUserTransConn As SQLiteConnection 'SQLite global transaction variable 3044
+    Public gobjUserTransConn As SQLiteConnection 'SQLite global transaction variable
 
     ''' <summary>
     ''' An ADO.NET connection is not meant to be shared between threads, and without Multiple Active
     ''' Result Sets a SqlConnection allows one open DataReader at a time, so order, trade, net
     ''' position and quote work on separate connections do not block each other.
     ''' </summary>
-    Public gobjOrdTransactionConn As SqlConnection '3110
-    Public gobjQuoteEntryConn As SqlConnection '3110
-    Public gobjTrdTransactionConn As SqlConnection '3110
-    Public gobjNetTransactionConn As SqlConnection '3110
+    Public gobjOrdTransactionConn As SqlConnection
+    Public gobjQuoteEntryConn As SqlConnection
+    Public gobjTrdTransactionConn As SqlConnection
+    Public gobjNetTransactionConn As SqlConnection
     'Connection pools for masters, screens and global user screens
     Public gobjSQLMastersConn As SqlConnection
     Public gobjSQLScreensConn As SqlConnection
@@ -416,7 +416,6 @@ Partial Module modMDI
     Public gblnSaveWindowLocationAndState As Boolean
 
     '---------------------Speculative------------------------------------------
-    'BUG_ID 3489_NE.
     Public gblnSpeculative As Boolean
 
     Public gobjBusinessLogic As Utilities.BusinessLogic
@@ -564,7 +563,7 @@ Partial Module modMDI
     Public gblnRefreshMTM As Boolean 'For MTM portfolio
     Public gblnOnlineMTMPL As Boolean 'For MTM PL
 
-    ' idid 4029: Sort watch on symbol entered for that watch
+    ' Sort watch on symbol entered for that watch
     Public gblnDisplaySelectedContractInAdd As Boolean
     Public gobjMarketWatchColl As ZALRORO.LocalMarketWatch.MarketWatchCollection
     Public gobjIndexMarketWatchColl As ZALRORO.LocalMarketWatch.MarketWatchCollection
@@ -597,7 +596,7 @@ Partial Module modMDI
     Public gblnIsSettingsChanged As Boolean
     '/////////////////////////////////////////////////////////////////////
 
-    ' BugID 4307 Who's Who Enhancment
+    ' Who's Who Enhancment
 
     ' for default trigger pic is to be set on order entry
     ' not put price when default settings
@@ -696,7 +695,7 @@ Partial Module modMDI
     Public gstrMaxOrderValue As String
     Public gstrMinOrderQuantity As String
 
-    'variable added for default order settings BugID#6742
+    'variable added for default order settings
 
     Public glngDefaultQuantity As Long
     Public glngDefaultDisclosedQuantity As Long
@@ -710,7 +709,7 @@ Partial Module modMDI
     Public gblnDefaultSettingOfProClientIfApplicable As Boolean
     Public gblnDefaultSettingOfDelivery As Boolean
 
-    'Message alert in connection panel under terminal settings - ISSUE ID # 27517
+    'Message alert in connection panel under terminal settings
     Public gblnShowAdminPopUp As Boolean
 
     'Order Confirmation PopUp setting
@@ -725,19 +724,18 @@ Partial Module modMDI
     'Interactive Order Ack/Reject Setting
     Public gblnInteractiveOrderResponse As Boolean
 
-    'Used Variable to Diable GateWay Server Definition through .config file. #3681.
+    'Used Variable to Diable GateWay Server Definition through .config file.
     Public gblnOrderGatewayOff As Integer
 
     'Variable holds setting from Options-> Terminal Settings -> Order Settings 
     'Show Order Entry Form section -> OrderEntryPanel Checkbox.
     Public gblnShowFastOrderEntryPanel As Boolean
 
-    'ISSUE ID 28544
     Public gstrOrdRetentionStatus As String
     '1) If above value is empty, then the setting for retaining entire orders in Order book is disabled
     '2) Any other character inside above variable means, there is date-time value inside it for eg "2008-11-18,10:23:57".
 
-    'BUG_ID : 4601 Traders should be provided with a facility to order entry from 
+    'Traders should be provided with a facility to order entry from 
     'the market watch on double click on a custom combination of keys instead of using function keys function like B, S for call and P, C for Put
 
     Public gblnDoNotCloseMWonLock As Boolean
@@ -749,7 +747,7 @@ Partial Module modMDI
     Public gblnOpenInTab As Boolean
     Public gblnIsInterOp As Boolean
 
-    ' BUG_ID: 4912 Price Type and Volume Type should be configurable for arbitrage algo in Auto Arbitrage.
+    ' Price Type and Volume Type should be configurable for arbitrage algo in Auto Arbitrage.
     Public gstrArbitrageOrderPriceType As String
     Public gstrArbitrageOrderVolumeType As String
     Public gstrArbitrageOrderVolumeValue As String
@@ -791,7 +789,6 @@ Partial Module modMDI
     Public gstrBroadcastReceiveIP As String
 
     Public gblnSendOrderOverInteractiveIP As Boolean
-    '#ENH30
     Public gblnOrdOverTCP As Boolean
     Public gblnBooksOverTCP As Boolean
 
@@ -836,7 +833,7 @@ Partial Module modMDI
     Public glngLockInterval As Long
     Public glngLogOutInterval As Long
 
-    'tkt 3225 real time symbol change
+    'real time symbol change
     Public gobjZALVITRO_EQ_Symbols() As String
     Public gobjNSE_EQ_Symbols() As String
     Public gobjZALVITRO_EQ_CompanyNames() As String
@@ -889,7 +886,7 @@ Partial Module modMDI
 
     'Code added for changes in Excel related communication ends here
 
-    ' static variable is added to enable and disable dual authentication after login, #AUTH-2F
+    ' static variable is added to enable and disable dual authentication after login
     Public gblnEnable2FA_OTP_GA As Boolean
     Public gblnBulkOrderCount As Integer
     Public gblnEnable2FA As Boolean
@@ -897,7 +894,6 @@ Partial Module modMDI
     Public gstr2FAFileName As String
     'customize 2FA qr code image download path
     Public gstrCustomizeImagedownloadPath As String
-    'For issue no-42982 and 42984
     Public gblnRetainLastLoginInfo As Boolean
     'variable for countinous server socket conection
     Public bInterop As String

@@ -439,7 +439,7 @@ Partial Friend Module modMDI
 
             ' Combined MBP 
             gblnCombinedMBP = objConnSettings.CombinedMBP
-            gblnConnSettCombinedMBP = objConnSettings.CombinedMBP ' MED-9429 Added to check whether the CombinedMBP is changed in Application settings
+            gblnConnSettCombinedMBP = objConnSettings.CombinedMBP ' Added to check whether the CombinedMBP is changed in Application settings
 
             ' A new data object is created after the timeout, compression and MBP settings are
             ' read. If an earlier step throws, this line is skipped and the previous object stays

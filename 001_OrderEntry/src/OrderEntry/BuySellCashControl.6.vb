@@ -284,7 +284,7 @@ Partial Public Class BuySellCashControl
 
                     Me.Hide()
 
-                    'Bug 34727 - Save confirmation window should also close when we save the order and select close option from preferences.
+                    'Save confirmation window should also close when we save the order and select close option from preferences.
                     If gblnShowOrderDetails Then
                         If Not mobjOrderDetails Is Nothing Then
                             mobjOrderDetails.Close()
@@ -297,9 +297,9 @@ Partial Public Class BuySellCashControl
 
                     'Focus moved to the code where OE was opened instead of focusing to the Order window directly from here as we have a scenario in which clicking
                     'on the window should also give an option to open the OE window.
-                    'Bug 41506 - Focus was not defaulting to market watch on saving orders from oe window.
+                    'Focus was not defaulting to market watch on saving orders from oe window.
                     If Not mobjOrderEntry.UsedForBulkOrders Then
-                        'Bug 440828 - Avoid setfocus of Ordermessagge window when other popup window is opened in background by making order through quickOe and bringing msg window on top by shortcut key
+                        'Avoid setfocus of Ordermessagge window when other popup window is opened in background by making order through quickOe and bringing msg window on top by shortcut key
                         If gfrmPopupWinColl IsNot Nothing Then
                             ' A visible active popup window takes focus first, and returning here
                             ' skips the market watch and MDI focus logic below.

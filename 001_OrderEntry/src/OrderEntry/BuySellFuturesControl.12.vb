@@ -62,7 +62,7 @@ Partial Public Class BuySellFuturesControl
                 ' the selector before the contract is reloaded.
                 If mobjOrderEntry.UsedForBulkOrders Then
                     'we need to set the instrumentname ,exchange,symbol, tokn,market,expirdate, strikeprice ,option type
-                    'Bug - 20186 - Price value entered for currency is not saved after it is entered for the first time
+                    'Price value entered for currency is not saved after it is entered for the first time
                     mobjOrderEntry.InstrumentName = ctlContractSelector.InstrumentName
                     mobjOrderEntry.Exchange = cboExchange.Text
                     ' The comparison must happen before Symbol is overwritten below. A new symbol
@@ -116,7 +116,7 @@ Partial Public Class BuySellFuturesControl
                 ' Outside the matched currency path, Ctrl+Down does nothing when the price is
                 ' exactly one tick.
                 If dblPrice <> dblTickSize OrElse blnPriceAttained = True Then
-                    'BUG 20611 :The price will go to negative number only if CFS option selected
+                    'The price will go to negative number only if CFS option selected
                     If ctlContractSelector.Symbol.Length > 6 Then
                         txt.Text = dblPrice - (dblTickSize * 4)
                     ElseIf dblPrice - dblTickSize * 4 > 0 Then
@@ -137,7 +137,6 @@ Partial Public Class BuySellFuturesControl
             ElseIf dblTickSize > 0 AndAlso e.KeyCode = Keys.Down Then
 
                 'In case of CFS, the price won't decrease to a negative number.
-                'Code changed to resolve the defect#20842
                 If mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.EndsWith("CFS", StringComparison.Ordinal) Then
                     ' For ZALVITRO derivative symbols ending in CFS, a plain Down steps only when the
                     ' symbol is longer than six characters, and a negative result is not reset.
@@ -176,8 +175,7 @@ Partial Public Class BuySellFuturesControl
                     txt.Text = dblPrice - (dblTickSize)
                     blnPrevInvalid = True
                 End If
-                'W.R.T.Bug#17811
-                'W.R.T.Bug#18007 bug fix .If control is updated in bulk update form or is focus is updated from code behind do not set the values 
+                'If control is updated in bulk update form or is focus is updated from code behind do not set the values 
                 'if price is valid (that is  not '/') set the price focus
                 If blnPriceAttained = False AndAlso IsNumeric(txt.Text.Trim) AndAlso CDbl(txt.Text.Trim) < 0 Then
                     If mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_DERIVATIVE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE AndAlso ctlContractSelector.Symbol.EndsWith("CFS", StringComparison.Ordinal) Then
@@ -210,7 +208,6 @@ Partial Public Class BuySellFuturesControl
             ' culture writing doubles with a period.
             If Not String.IsNullOrWhiteSpace(txt.Text) Then
                 If CDbl(txt.Text.Trim) <> 0 AndAlso blnPrevInvalid AndAlso mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_CURRENCY_VALUE Then
-                    'Modifying Code for defect #19860
                     txt.Text = Math.Round(Math.Round(CDbl(txt.Text) / dblTickSize, MidpointRounding.AwayFromZero) * dblTickSize, 4)
                     If txt.Text.IndexOf(".") > 0 Then
                         If txt.Text.Trim.Split(CType(".", Char))(1).Length = 3 Then
@@ -258,7 +255,6 @@ Partial Public Class BuySellFuturesControl
                         End If
                     End If
                 ElseIf (e.KeyCode = System.Windows.Forms.Keys.Up OrElse e.KeyCode = System.Windows.Forms.Keys.Down) AndAlso (mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_ZALVITRO_VALUE OrElse mobjBusinessLogic.EMS.GetExchangeId(mobjOrderEntry.Exchange) = Constants.General.EX_NSE_VALUE) AndAlso mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = Constants.General.MKT_COMMODITIES_VALUE Then
-                    'Bug 18987-Changing Code
                     If CDbl(txt.Text.Trim) <> 0 Then
                         ' Up and Down alike snap the price to the tick grid at two places; with tick
                         ' 0.05, 101.07 gives 101.05.
@@ -353,14 +349,14 @@ Partial Public Class BuySellFuturesControl
     ''' appending to it.
     ''' </summary>
     Private Sub txtVolume_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtVolume.GotFocus
-        'Bug#3876: Selecting all and unselecting all
+        'Selecting all and unselecting all
         txtVolume.SelectAll()
     End Sub
     ''' <summary>
     ''' This follows the same selection rule as the volume box.
     ''' </summary>
     Private Sub txtDisclosedVolume_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtDisclosedVolume.GotFocus
-        'Bug#3876: Selecting all and unselecting all
+        'Selecting all and unselecting all
         txtDisclosedVolume.SelectAll()
     End Sub
 #End Region

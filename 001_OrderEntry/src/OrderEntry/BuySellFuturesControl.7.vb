@@ -14,7 +14,7 @@ Partial Public Class BuySellFuturesControl
     'For Order Timestamping
 
 
-    Private Sub cboGoodTillCancel_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRetensionStatus.SelectedValueChanged        'JIRA BOW-174
+    Private Sub cboGoodTillCancel_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRetensionStatus.SelectedValueChanged
         Try
             Dim intmonth As Date
             ' Disclosed volume is re-enabled for NCDEX on every change. This way, leaving IOC
@@ -54,7 +54,7 @@ Partial Public Class BuySellFuturesControl
                 Else 'For Modify button order entry 
                     dtpGoodTillDate.MinDate = New Date(System.DateTime.Today.Ticks)
                 End If
-                'NCDEX issue fix DMP-28T
+                'NCDEX issue fix
                 If Not String.IsNullOrWhiteSpace(mobjOrderEntry.ExpiryDate) Then
                     If dtpGoodTillDate.MinDate <= Date.Parse(mobjOrderEntry.ExpiryDate) Then
                         If gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_NCDEX_VALUE Then
@@ -81,7 +81,7 @@ Partial Public Class BuySellFuturesControl
                     End If
 
                 End If
-                ' End NCDEX issue fix DMP-28T
+                ' End NCDEX issue fix
 
                 If mobjOrderEntry.Mode = MODES.Edit Then
 
@@ -91,7 +91,7 @@ Partial Public Class BuySellFuturesControl
                     'For MCX theY2K38 Effect(UNIX) values can reach upto 1970-01-01 00:00:00
                     '.i.e fwd by 1970 - 1980 years ie minus around 10 years. 
 
-                    If gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_MCX_VALUE OrElse gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_DGCX_VALUE Then 'VMS-862 Changes for WE end date
+                    If gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_MCX_VALUE OrElse gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_DGCX_VALUE Then 'Changes for WE end date
                         strWeEndDate = "1970-01-01"
                     End If
                     If mobjOrderEntry.GoodTillDate.Trim = "" Then
@@ -157,35 +157,31 @@ Partial Public Class BuySellFuturesControl
             Logger.WriteLog("CBORETENSION:SElectedvaluechanged: " & ex.Message)
         End Try
     End Sub
-    Private Sub btnSaveOrder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveOrder.Click     'JIRA BOW-174
+    Private Sub btnSaveOrder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveOrder.Click
         'Keeps the order entry object used for save order management when used for sq,ro,bo
         If mobjOrderEntry.Mode = MODES.Arbitrage Then
             ' In Controls mode the order is handed to the SaveArbitrageOrder handler as if Enter
             ' had been pressed.
             RaiseEvent SaveArbitrageOrder(Keys.Enter)
         Else
-            'Start :: Jira BOW-174
             SyncLock mobjLockObject
-                'Moved inside lock:: Jira BOW-174
+                'Moved inside lock
                 Logger.WriteLog("Before save Order : " & Date.Now.ToString)
                 ' Button saves go through the lock but not through the gintOrderDelayTime guard
                 ' used by the hotkeys.
                 SaveOrder()
                 Logger.WriteLog("After save Order : " & Date.Now.ToString)
             End SyncLock
-            'End :: Jira BOW-174
         End If
     End Sub
 
-    Private Sub btnSaveModifiedOrder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveModifiedOrder.Click      'JIRA BOW-174
-        'Start :: Jira BOW-174
+    Private Sub btnSaveModifiedOrder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveModifiedOrder.Click
         SyncLock mobjLockObject
-            'Moved inside lock:: Jira BOW-174
+            'Moved inside lock
             Logger.WriteLog("Before savemodify Order : " & Date.Now.ToString)
             SaveOrder()
             Logger.WriteLog("After savemodify Order : " & Date.Now.ToString)
         End SyncLock
-        'End :: Jira BOW-174
     End Sub
 
 
@@ -345,7 +341,7 @@ Partial Public Class BuySellFuturesControl
                         End If
                     End If
 
-                    ' ''VMS-537 KeyBoard shortcut keys as a Hot key added to new order.
+                    ' ''KeyBoard shortcut keys as a Hot key added to new order.
                 ElseIf e.Control AndAlso e.KeyCode = Keys.Tab Then
                     gfrmMDIMain.setFocusToOrdFormParent()
 
@@ -407,7 +403,7 @@ Partial Public Class BuySellFuturesControl
         mobjControls(enumOrderEntryControls.ProClient) = cboProClient
         mobjControls(enumOrderEntryControls.BookType) = cboBookType
         mobjControls(enumOrderEntryControls.DisclosedVolume) = txtDisclosedVolume
-        mobjControls(enumOrderEntryControls.PercentProtection) = txtProcPerc ''VMS-877
+        mobjControls(enumOrderEntryControls.PercentProtection) = txtProcPerc
     End Sub
     ''' <summary>
     ''' Description :Validate Order before Save/Modify 

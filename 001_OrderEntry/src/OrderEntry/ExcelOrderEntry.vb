@@ -628,7 +628,6 @@ Namespace OrderEntry
                     End If
                     CType(lobjOrderInfo, CashOrderInfo).Symbol = CType(lobjOrderInfo, CashOrderInfo).SecurityInfo.Symbol
 
-                    'BugID-46080
                     CType(lobjOrderInfo, CashOrderInfo).Series = CType(lobjOrderInfo, CashOrderInfo).SecurityInfo.Series
 
                     CType(lobjOrderInfo, CashOrderInfo).Token = CType(lobjOrderInfo, CashOrderInfo).SecurityInfo.Id
