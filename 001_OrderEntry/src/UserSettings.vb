@@ -541,7 +541,7 @@ Public Class UserSettings
         lobjArray.Copy(lobjOrdSetting(sMktSegKey), lobjArray, 31)
 
 
-        Return CType(lobjArray, String())
+        Return lobjArray
     End Function
 
 
@@ -827,8 +827,8 @@ Public Class UserSettings
 
         Try
 
-            lstrValues(UserSetting.Key) = CType(GetSQLStringValue(CurrentUserSetting(UserSetting.Key)), String)
-            lstrValues(UserSetting.Value) = CType(GetSQLStringValue(CurrentUserSetting(UserSetting.Value)), String)
+            lstrValues(UserSetting.Key) = GetSQLStringValue(CurrentUserSetting(UserSetting.Key))
+            lstrValues(UserSetting.Value) = GetSQLStringValue(CurrentUserSetting(UserSetting.Value))
 
             Return LocalDbUtility.GetInsertQuery(TABLE_NAME, lstrNames, lstrValues, NUMBER_OF_COLUMNS, True)
 

@@ -1343,7 +1343,7 @@ Public Class ScreenSQL
         mstrSCRWhereClause = CType(ldrDataRow(ScreenBean.f_WhereClause), String)
         mblnSummaryTypeIsPresent = IsColumnPresentInTable(lobjDatacolumncoll, "SCRSUMMARYTYPE")
         If mblnSummaryTypeIsPresent Then
-          If Not IsDBNull(CType(ldrDataRow("SCRSUMMARYTYPE"), Object)) Then
+          If Not IsDBNull(ldrDataRow("SCRSUMMARYTYPE")) Then
             mblnsummaryType = CType(ldrDataRow("SCRSUMMARYTYPE"), Boolean)
           Else
             mblnsummaryType = False
@@ -1424,7 +1424,7 @@ Public Class ScreenSQL
             If mblnsummaryType Then
               If Not mblnAggregateFunctionIsPresent Then
                 lstrAggregateFunctionType = ""
-              ElseIf Not IsDBNull(CType(ldrDataRow("SFAggregateFunction"), Object)) Then
+              ElseIf Not IsDBNull(ldrDataRow("SFAggregateFunction")) Then
                 lstrAggregateFunctionType = CType(ldrDataRow("SFAggregateFunction"), String)
               Else
                 lstrAggregateFunctionType = ""

@@ -96,7 +96,7 @@ Partial Public Class BuySellCashControl
                     txtSymbolNse.Choices = Nothing
                 End If
                 Dim llngExchangeID As Integer = gobjUtilityEMS.GetExchangeId(cboExchange.Text)
-                Dim llngMarketId As Integer = CType(MKT_EQUITY_VALUE, Integer)
+                Dim llngMarketId As Integer = MKT_EQUITY_VALUE
                 If Not mobjOrderEntry Is Nothing Then
                     llngMarketId = mobjOrderEntry.MarketID
                 End If
