@@ -17,7 +17,7 @@ Public Class MWBroadcastMsgColl
                 ' The message's own key wins whenever it differs from the trimmed argument, so a
                 ' caller's key cannot file a message under another instrument. A Nothing key
                 ' throws here and ends as False.
-                If pstrKey.Trim().ToString() <> pobjMWBroadcastMsg.Key Then
+                If pstrKey.Trim() <> pobjMWBroadcastMsg.Key Then
                     pstrKey = pobjMWBroadcastMsg.Key
                 End If
 

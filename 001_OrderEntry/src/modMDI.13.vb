@@ -500,7 +500,7 @@ Partial Friend Module modMDI
         Dim strExeName As String = Assembly.GetExecutingAssembly.Location
         ' Keeps the text after the last backslash: "C:\App\Term.exe" gives "Term.exe".
         Dim strs As String() = strExeName.Split(CChar("\"))
-        Return strs(strs.Length - 1).ToString
+        Return strs(strs.Length - 1)
 
     End Function
 

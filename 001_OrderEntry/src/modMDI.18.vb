@@ -740,7 +740,7 @@ Public Class MWBroadcastMsg
             ' Starts at 1, so position 0, the message identifier, is never overwritten by an
             ' update.
             For intPosition = 1 To pstrBroadcastMessage.Length - 1
-                UpdateBroadcastMessageValue(intPosition, pstrBroadcastMessage(intPosition).Trim.ToString)
+                UpdateBroadcastMessageValue(intPosition, pstrBroadcastMessage(intPosition).Trim)
             Next intPosition
 
         End If
@@ -823,7 +823,7 @@ Public Class MWBroadcastMsg
 
         If (pstrKey.Trim.Length > 0) Then
             aStr = pstrKey.Split(CChar("|"))
-            Return (aStr(2).Trim.ToString)
+            Return (aStr(2).Trim)
         End If
 
         Return ("")
@@ -840,7 +840,7 @@ Public Class MWBroadcastMsg
 
         If (pstrKey.Trim.Length > 0) Then
             aStr = pstrKey.Split(CChar("|"))
-            Return (aStr(4).Trim.ToString)
+            Return (aStr(4).Trim)
         End If
 
         Return ("")
