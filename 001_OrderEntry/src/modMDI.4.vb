@@ -404,8 +404,7 @@ Partial Module modMDI
                     gobjGetDataForStocks.SecureServletList = gobjUtilitySQLScript.SecureServlets
                 End If
             Else
-                Dim blnConnGood As Boolean = gobjUtilitySQLScript.ConnectMasters()
-                Return blnConnGood
+                Return gobjUtilitySQLScript.ConnectMasters()
             End If
             Return True
         Catch ex As Exception
