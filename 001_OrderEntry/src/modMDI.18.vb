@@ -110,7 +110,7 @@ Partial Module modMDI
         Private mstrBroadcastReceiveIP As String
         Private mstrInteractiveIP As String
 
-        Private mstrBroadcastoverHTTP As Boolean
+        Private mblnBroadcastoverHTTP As Boolean
 
 
         Public Property ConnectionMode() As String
@@ -160,10 +160,10 @@ Partial Module modMDI
 
         Public Property BroadCastOverHTTP() As Boolean
             Get
-                Return mstrBroadcastoverHTTP
+                Return mblnBroadcastoverHTTP
             End Get
             Set(ByVal Value As Boolean)
-                mstrBroadcastoverHTTP = Value
+                mblnBroadcastoverHTTP = Value
             End Set
         End Property
 
@@ -174,7 +174,7 @@ Partial Module modMDI
             mstrBroadcastServerIP = ""
             mstrInteractiveIP = ""
             mstrBroadcastMode = ""
-            mstrBroadcastoverHTTP = False
+            mblnBroadcastoverHTTP = False
 
         End Sub
 
@@ -248,9 +248,9 @@ Partial Module modMDI
                                     ' Only a value equal to YESNO_N after upper-casing turns this
                                     ' off. Any other value, including an empty one, turns it on.
                                     If strFields(1).ToUpper = Constants.General.YESNO_N Then
-                                        mstrBroadcastoverHTTP = False
+                                        mblnBroadcastoverHTTP = False
                                     Else
-                                        mstrBroadcastoverHTTP = True
+                                        mblnBroadcastoverHTTP = True
                                     End If
 
                             End Select
@@ -306,7 +306,7 @@ Partial Module modMDI
                 StreamWriter.WriteLine(PORTS_BROADCAST_RECEIVEIP & "=" & mstrBroadcastReceiveIP)
                 StreamWriter.WriteLine(PORTS_INTERACTIVEIP & "=" & mstrInteractiveIP)
                 StreamWriter.WriteLine(PORTS_BROADCASTMODE & "=" & mstrBroadcastMode)
-                If mstrBroadcastoverHTTP = False Then
+                If mblnBroadcastoverHTTP = False Then
                     StreamWriter.WriteLine(PORTS_BROADCAST_OVERHTTP & "=" & Constants.General.YESNO_N)
                 Else
                     StreamWriter.WriteLine(PORTS_BROADCAST_OVERHTTP & "=" & Constants.General.YESNO_Y)
