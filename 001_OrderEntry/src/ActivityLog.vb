@@ -703,7 +703,7 @@ Partial Public Class frmListActivityLog
         Dim arrStr As New ArrayList
         Dim strValue As String
         Dim strTemp As String
-        Dim intActivity As String = pobjRecordHelper.getField(0, 1)
+        Dim strActivity As String = pobjRecordHelper.getField(0, 1)
         If pobjRecordHelper.getField(0, 0) = MessageIdentifiers.MESSAGE_ORDER_STREAM Then
             If checkForFilter(pobjRecordHelper) = True Then
                 For stridx As Integer = 0 To ctlInheritedList.Columns.Count - 1
@@ -723,19 +723,19 @@ Partial Public Class frmListActivityLog
                     Else
                         ' An activity code not listed here adds no cell, so the row then has one
                         ' value fewer than there are columns.
-                        If intActivity = StockConstants.ORDER_ENTRY_REJECTION Then
+                        If strActivity = StockConstants.ORDER_ENTRY_REJECTION Then
                             arrStr.Add(" Ord.Rej. ")
-                        ElseIf intActivity = StockConstants.ORDER_ENTRY_CONFIRMATION Then
+                        ElseIf strActivity = StockConstants.ORDER_ENTRY_CONFIRMATION Then
                             arrStr.Add(" Ord.Conf.")
-                        ElseIf intActivity = StockConstants.ORDER_MODIFICATION_REJECTION Then
+                        ElseIf strActivity = StockConstants.ORDER_MODIFICATION_REJECTION Then
                             arrStr.Add(" Ord.Mod. Rej. ")
-                        ElseIf intActivity = StockConstants.ORDER_MODIFICATION_CONFIRMATION Then
+                        ElseIf strActivity = StockConstants.ORDER_MODIFICATION_CONFIRMATION Then
                             arrStr.Add(" Ord.Mod. Conf. ")
-                        ElseIf intActivity = StockConstants.ORDER_CANCELLATION_REJECTION Then
+                        ElseIf strActivity = StockConstants.ORDER_CANCELLATION_REJECTION Then
                             arrStr.Add(" Ord.Canc. Rej. ")
-                        ElseIf intActivity = StockConstants.ORDER_CANCELLATION_CONFIRMATION Then
+                        ElseIf strActivity = StockConstants.ORDER_CANCELLATION_CONFIRMATION Then
                             arrStr.Add(" Ord.Canc. Conf.")
-                        ElseIf intActivity = StockConstants.ORDER_PRICE_CONFIRMATION Then
+                        ElseIf strActivity = StockConstants.ORDER_PRICE_CONFIRMATION Then
                             arrStr.Add(" Ord.Prc.Conf.")
                         End If
 
@@ -757,13 +757,13 @@ Partial Public Class frmListActivityLog
                             arrStr.Add("")
                         End If
                     Else
-                        If intActivity = StockConstants.TRADE_CONFIRMATION Then
+                        If strActivity = StockConstants.TRADE_CONFIRMATION Then
                             arrStr.Add(" Trade Conf. ")
-                        ElseIf intActivity = StockConstants.TRADE_MODIFICATION_CONFIRMATION Then
+                        ElseIf strActivity = StockConstants.TRADE_MODIFICATION_CONFIRMATION Then
                             arrStr.Add(" Trd.Mod.Conf. ")
-                        ElseIf intActivity = StockConstants.TRADE_INTRADAY_TO_DELIVERY Then
+                        ElseIf strActivity = StockConstants.TRADE_INTRADAY_TO_DELIVERY Then
                             arrStr.Add(" Trd.Intr.ToDel. ")
-                        ElseIf intActivity = StockConstants.ON_STOP_NOTIFICATION Then
+                        ElseIf strActivity = StockConstants.ON_STOP_NOTIFICATION Then
                             arrStr.Add(" Triggered. ")
                         End If
                     End If
