@@ -564,14 +564,14 @@ Public Class MultiLegOrderEntryControl
     ''' </summary>
     Public Sub PopulateBSEEQSymbols()
 
-        Dim lngExchangeId As String = EX_ZALVITRO_VALUE
-        Dim lngMarketId As String = MKT_EQUITY_VALUE
+        Dim strExchangeId As String = EX_ZALVITRO_VALUE
+        Dim strMarketId As String = MKT_EQUITY_VALUE
 
-        If lngExchangeId.Trim.Length > 0 AndAlso IsNumeric(lngExchangeId) AndAlso CDbl(lngExchangeId) > 0 AndAlso lngMarketId.Trim.Length > 0 AndAlso IsNumeric(lngMarketId) AndAlso CDbl(lngMarketId) > 0 Then
+        If strExchangeId.Trim.Length > 0 AndAlso IsNumeric(strExchangeId) AndAlso CDbl(strExchangeId) > 0 AndAlso strMarketId.Trim.Length > 0 AndAlso IsNumeric(strMarketId) AndAlso CDbl(strMarketId) > 0 Then
             If mobjUtilityScip.DTEXMKTINSTNMwise IsNot Nothing Then
                 Dim lngIndex As Integer = 0
 
-                lngIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(lngExchangeId & "|" & lngMarketId & "|")
+                lngIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(strExchangeId & "|" & strMarketId & "|")
                 If lngIndex >= 0 Then
 
                     ' The flag makes the SelectedIndexChanged handlers return while the source is
@@ -605,14 +605,14 @@ Public Class MultiLegOrderEntryControl
     End Sub
     Public Sub PopulateZALVITROCurrSymbols()
 
-        Dim lngExchangeId As String = EX_ZALVITRO_VALUE
-        Dim lngMarketId As String = MKT_CURRENCY_VALUE
+        Dim strExchangeId As String = EX_ZALVITRO_VALUE
+        Dim strMarketId As String = MKT_CURRENCY_VALUE
 
-        If lngExchangeId.Trim.Length > 0 AndAlso IsNumeric(lngExchangeId) AndAlso CDbl(lngExchangeId) > 0 AndAlso lngMarketId.Trim.Length > 0 AndAlso IsNumeric(lngMarketId) AndAlso CDbl(lngMarketId) > 0 Then
+        If strExchangeId.Trim.Length > 0 AndAlso IsNumeric(strExchangeId) AndAlso CDbl(strExchangeId) > 0 AndAlso strMarketId.Trim.Length > 0 AndAlso IsNumeric(strMarketId) AndAlso CDbl(strMarketId) > 0 Then
             If mobjUtilityScip.DTEXMKTINSTNMwise IsNot Nothing Then
                 Dim lngIndex As Integer = 0
 
-                lngIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(lngExchangeId & "|" & lngMarketId & "|")
+                lngIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(strExchangeId & "|" & strMarketId & "|")
                 If lngIndex >= 0 Then
                     ' Same rebinding guard, for the ZALVITRO currency pair.
                     mblnIsZALVITROCurrRefresh_MultiLeg = True
@@ -643,14 +643,14 @@ Public Class MultiLegOrderEntryControl
 
     Public Sub PopulateZALVITRODerSymbols()
 
-        Dim lngExchangeId As String = EX_ZALVITRO_VALUE
-        Dim lngMarketId As String = MKT_DERIVATIVE_VALUE
+        Dim strExchangeId As String = EX_ZALVITRO_VALUE
+        Dim strMarketId As String = MKT_DERIVATIVE_VALUE
 
-        If lngExchangeId.Trim.Length > 0 AndAlso IsNumeric(lngExchangeId) AndAlso CDbl(lngExchangeId) > 0 AndAlso lngMarketId.Trim.Length > 0 AndAlso IsNumeric(lngMarketId) AndAlso CDbl(lngMarketId) > 0 Then
+        If strExchangeId.Trim.Length > 0 AndAlso IsNumeric(strExchangeId) AndAlso CDbl(strExchangeId) > 0 AndAlso strMarketId.Trim.Length > 0 AndAlso IsNumeric(strMarketId) AndAlso CDbl(strMarketId) > 0 Then
             If mobjUtilityScip.DTEXMKTINSTNMwise IsNot Nothing Then
                 Dim lngIndex As Integer = 0
 
-                lngIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(lngExchangeId & "|" & lngMarketId & "|")
+                lngIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(strExchangeId & "|" & strMarketId & "|")
                 If lngIndex >= 0 Then
                     ' Same rebinding guard, for the ZALVITRO derivative pair.
                     mblnIsBSEderRefresh_MultiLeg = True
@@ -688,34 +688,34 @@ Public Class MultiLegOrderEntryControl
     Public Sub PopulateSymbols(ByVal isblntoken1 As Boolean, Optional ByVal IsMarketChanged As Boolean = False, Optional ByVal launch As Boolean = False)
         Me.DoubleBuffered = True
 
-        Dim lngExchangeId As String
-        Dim lngMarketId As String
+        Dim strExchangeId As String
+        Dim strMarketId As String
 
         If Not IsMarketChanged AndAlso Not launch Then
-            lngExchangeId = ExchangeID
-            lngMarketId = ScriptDetail.MarketId
+            strExchangeId = ExchangeID
+            strMarketId = ScriptDetail.MarketId
 
         Else
             If launch = True Then
-                lngExchangeId = 1
-                lngMarketId = 1
+                strExchangeId = 1
+                strMarketId = 1
             Else
-                lngExchangeId = ExchangeID
-                lngMarketId = gobjUtilityEMS.GetMarketId(cboMkt.Text)
+                strExchangeId = ExchangeID
+                strMarketId = gobjUtilityEMS.GetMarketId(cboMkt.Text)
             End If
 
         End If
 
-        If lngExchangeId.Trim.Length > 0 AndAlso IsNumeric(lngExchangeId) AndAlso CDbl(lngExchangeId) > 0 AndAlso lngMarketId.Trim.Length > 0 AndAlso IsNumeric(lngMarketId) AndAlso CDbl(lngMarketId) > 0 Then
+        If strExchangeId.Trim.Length > 0 AndAlso IsNumeric(strExchangeId) AndAlso CDbl(strExchangeId) > 0 AndAlso strMarketId.Trim.Length > 0 AndAlso IsNumeric(strMarketId) AndAlso CDbl(strMarketId) > 0 Then
             If mobjUtilityScip.DTEXMKTINSTNMwise IsNot Nothing Then
                 Dim lngIndex As Integer = 0
                 ' Same "exchange|market|" key as the ZALVITRO loaders.
-                lngIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(lngExchangeId & "|" & lngMarketId & "|")
+                lngIndex = mobjUtilityScip.DTEXMKTINSTNMwise.Tables.IndexOf(strExchangeId & "|" & strMarketId & "|")
                 If lngIndex >= 0 Then
 
 
                     txtScriptID.DataSource = mobjUtilityScip.DTEXMKTINSTNMwise.Tables(lngIndex).Copy
-                    If lngMarketId = MKT_EQUITY_VALUE Then
+                    If strMarketId = MKT_EQUITY_VALUE Then
                         txtScriptID.DisplayMember = "Symbol"
                     Else
                         ' Tokens above 50,000,000 show the Symbol1 column and others Name; equity
