@@ -23,7 +23,7 @@ Partial Public Class BuySellFuturesControl
     ''' </summary>
     Private Sub SetValuesFromControl()
 
-        Dim dblDefaultPrice As String = 0
+        Dim strDefaultPrice As String = 0
         Dim dblTempPrice As Double = 0
         Dim dblProcPerc As Double = 0
         Dim lngFlag As Integer
@@ -122,8 +122,8 @@ Partial Public Class BuySellFuturesControl
                                 ' Buy adds the offset to the reference price; sell subtracts it.
                                 ' The derived price replaces the one copied from txtPrice earlier
                                 ' in this method.
-                                dblDefaultPrice = CStr(dblTempPrice + dblAddVal)
-                                mobjOrderEntry.Price = dblDefaultPrice
+                                strDefaultPrice = CStr(dblTempPrice + dblAddVal)
+                                mobjOrderEntry.Price = strDefaultPrice
                             End If
                         ElseIf mobjOrderEntry.Exchange = General.EX_NSE AndAlso mobjOrderEntry.MarketID = MKT_COMMODITIES_VALUE Then
                             If dblTempPrice > 0 Then
@@ -141,8 +141,8 @@ Partial Public Class BuySellFuturesControl
                                         dblAddVal = dblAddVal - (dblRem / 10000)
                                     End If
                                 End If
-                                dblDefaultPrice = CStr(dblTempPrice + dblAddVal)
-                                mobjOrderEntry.Price = dblDefaultPrice
+                                strDefaultPrice = CStr(dblTempPrice + dblAddVal)
+                                mobjOrderEntry.Price = strDefaultPrice
                             End If
 
                         Else
@@ -176,8 +176,8 @@ Partial Public Class BuySellFuturesControl
                                         End If
                                     End If
                                 End If
-                                dblDefaultPrice = CStr(dblTempPrice + dblAddVal)
-                                mobjOrderEntry.Price = dblDefaultPrice
+                                strDefaultPrice = CStr(dblTempPrice + dblAddVal)
+                                mobjOrderEntry.Price = strDefaultPrice
                             End If
 
 
@@ -210,8 +210,8 @@ Partial Public Class BuySellFuturesControl
                                         dblAddVal = dblAddVal - (dblRem / 10000000)
                                     End If
                                 End If
-                                dblDefaultPrice = CStr(dblTempPrice - dblAddVal)
-                                mobjOrderEntry.Price = dblDefaultPrice
+                                strDefaultPrice = CStr(dblTempPrice - dblAddVal)
+                                mobjOrderEntry.Price = strDefaultPrice
                             End If
                         ElseIf mobjOrderEntry.Exchange = General.EX_NSE AndAlso mobjOrderEntry.MarketID = MKT_COMMODITIES_VALUE Then
                             If dblTempPrice > 0 Then
@@ -229,8 +229,8 @@ Partial Public Class BuySellFuturesControl
                                         dblAddVal = dblAddVal - (dblRem / 10000)
                                     End If
                                 End If
-                                dblDefaultPrice = CStr(dblTempPrice - dblAddVal)
-                                mobjOrderEntry.Price = dblDefaultPrice
+                                strDefaultPrice = CStr(dblTempPrice - dblAddVal)
+                                mobjOrderEntry.Price = strDefaultPrice
                             End If
                         Else
                             If dblTempPrice > 0 Then
@@ -256,8 +256,8 @@ Partial Public Class BuySellFuturesControl
                                         End If
                                     End If
                                 End If
-                                dblDefaultPrice = CStr(dblTempPrice - dblAddVal)
-                                mobjOrderEntry.Price = dblDefaultPrice
+                                strDefaultPrice = CStr(dblTempPrice - dblAddVal)
+                                mobjOrderEntry.Price = strDefaultPrice
                             End If
                         End If
                     End If
@@ -287,11 +287,11 @@ Partial Public Class BuySellFuturesControl
                     ' For commodities GTD, the good-till date is sent as whole seconds from a base
                     ' date. The base is 1980-01-01, or 1970-01-01 for MCX and DGCX. The time of
                     ' day is dropped. Example: a GTD of 1980-01-02 on the 1980 base gives 86400.
-                    Dim lngDefaultDateDifference As String = "1980-01-01"
+                    Dim strDefaultDateDifference As String = "1980-01-01"
                     If modMDI.gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange) = EX_MCX_VALUE.ToUpper() OrElse modMDI.gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange) = EX_DGCX_VALUE Then
-                        lngDefaultDateDifference = "1970-01-01"
+                        strDefaultDateDifference = "1970-01-01"
                     End If
-                    mobjOrderEntry.GoodTillDate = DateDiff(DateInterval.Second, CDate(lngDefaultDateDifference), dtpGoodTillDate.Value.Date()).ToString()
+                    mobjOrderEntry.GoodTillDate = DateDiff(DateInterval.Second, CDate(strDefaultDateDifference), dtpGoodTillDate.Value.Date()).ToString()
                 Else
 
                     mobjOrderEntry.GoodTillDate = txtGTD.Text.Trim
@@ -363,11 +363,11 @@ Partial Public Class BuySellFuturesControl
             ElseIf mobjOrderEntry.Market.Trim().ToUpper() = MKT_COMMODITIES.ToUpper() Then
                 mobjOrderEntry.GoodTillCancel = cboRetensionStatus.Text
                 If cboRetensionStatus.Text.Trim().ToUpper() = RETENTION_GTD.ToUpper() Then
-                    Dim lngDefaultDateDifference As String = "1980-01-01"
+                    Dim strDefaultDateDifference As String = "1980-01-01"
                     If modMDI.gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange) = EX_MCX_VALUE OrElse modMDI.gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange) = EX_DGCX_VALUE Then
-                        lngDefaultDateDifference = "1970-01-01"
+                        strDefaultDateDifference = "1970-01-01"
                     End If
-                    mobjOrderEntry.GoodTillDate = DateDiff(DateInterval.Second, CDate(lngDefaultDateDifference), dtpGoodTillDate.Value.Date()).ToString()
+                    mobjOrderEntry.GoodTillDate = DateDiff(DateInterval.Second, CDate(strDefaultDateDifference), dtpGoodTillDate.Value.Date()).ToString()
                 Else
                     mobjOrderEntry.GoodTillDate = txtGTD.Text.Trim
                 End If
