@@ -187,7 +187,7 @@ Public Class UserSettings
         Return Replace(pstrValue, "'", "''")
     End Function
 
-    Private Shared Function CreateSQLString(ByVal sMktSegKey As String, ByVal lstrUserSettingKey As Integer, Optional ByVal lstrTableName As String = "") As String
+    Private Shared Function CreateSQLString(ByVal sMktSegKey As String, ByVal lintUserSettingKey As Integer, Optional ByVal lstrTableName As String = "") As String
         ' The cached array must hold 31 entries, index 0 to 30, one for each column
         ' OrdSettingParams(0) to OrdSettingParams(30). A one-element array makes this return an
         ' empty string. An array of 2 to 30 elements throws at the first missing index. A key with
@@ -198,7 +198,7 @@ Public Class UserSettings
             ' Builds only the SET list and WHERE clause; GetUpdateOrderQuery prepends the
             ' statement head. Element i goes to column i, so lobjArray(5) is written to
             ' OrdSettingParams(5).
-            If lstrUserSettingKey = UserSettingKey.UPDATE Then
+            If lintUserSettingKey = UserSettingKey.UPDATE Then
                 'Update the records
                 lstrSQLString = Constants.General.OrdSettingParams(UserSetting.BlankValue)
                 lstrSQLString = lstrSQLString & "=" & "'" & EscapeSqlText(lobjArray(0).Trim) & "'"
@@ -273,7 +273,7 @@ Public Class UserSettings
                 lstrSQLString = lstrSQLString & " WHERE "
                 lstrSQLString = lstrSQLString & Constants.General.OrdSettingParams(UserSetting.Key)
                 lstrSQLString = lstrSQLString & "=" & "'" & EscapeSqlText(sMktSegKey) & "'"
-            ElseIf lstrUserSettingKey = UserSettingKey.SELECTKEY Then
+            ElseIf lintUserSettingKey = UserSettingKey.SELECTKEY Then
                 'Select ste existing key
                 lstrSQLString = Constants.General.OrdSettingParams(UserSetting.BlankValue)
                 lstrSQLString = lstrSQLString & "," & Constants.General.OrdSettingParams(UserSetting.Key)
@@ -317,7 +317,7 @@ Public Class UserSettings
                 lstrSQLString = lstrSQLString & Constants.General.OrdSettingParams(UserSetting.Key)
                 lstrSQLString = lstrSQLString & "=" & "'" & EscapeSqlText(sMktSegKey) & "'"
 
-            ElseIf lstrUserSettingKey = UserSettingKey.INSERT Then
+            ElseIf lintUserSettingKey = UserSettingKey.INSERT Then
                 ' A row is inserted only when element 0 is exactly "1". Any other value returns
                 ' "-1", which the "ALL" loop in SetOrderSettingsForKey treats as nothing to
                 ' insert.
