@@ -958,12 +958,12 @@ Partial Public Class ScriptAddControl
         mlngToken = 0
         ' The market id is kept as text so the Market setter receives it. The comparisons below
         ' rely on implicit conversion to the numeric constants.
-        Dim intMarketId As String = gobjUtilityEMS.GetMarketId(cboMarket.Text.Trim)
+        Dim strMarketId As String = gobjUtilityEMS.GetMarketId(cboMarket.Text.Trim)
         ' Assigning the numeric id stores the market name, but only when BusinessLogic and
         ' gobjUtilityEMS are both set.
-        Market = intMarketId
+        Market = strMarketId
 
-        If intMarketId = MKT_EQUITY_VALUE OrElse intMarketId = MKT_EGR_VALUE Then
+        If strMarketId = MKT_EQUITY_VALUE OrElse strMarketId = MKT_EGR_VALUE Then
             ' The local-database path reads the exchange and symbol chosen, as the server path does.
             If gblnZALROROAll OrElse gblnZALROROSelf Then
                 ' call the next line even if EGR selected.
@@ -992,7 +992,7 @@ Partial Public Class ScriptAddControl
                 If Not mobjBusinessLogic Is Nothing AndAlso Not mobjBusinessLogic.ScriptDetails Is Nothing Then
                     ' On the server path, EGR is validated and fetched as its own market, and the
                     ' lookup uses the fixed series "EGR".
-                    If intMarketId = MKT_EGR_VALUE Then
+                    If strMarketId = MKT_EGR_VALUE Then
                         blnIsValid = mobjBusinessLogic.ScriptDetails.ValidateScript(gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), MKT_EGR_VALUE, Nothing, Nothing, Nothing, Nothing, ctlEQContractSelector.Symbol, ctlEQContractSelector.Series, ctlEQContractSelector.ScripCode)
                     Else
                         blnIsValid = mobjBusinessLogic.ScriptDetails.ValidateScript(gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), MKT_EQUITY_VALUE, Nothing, Nothing, Nothing, Nothing, ctlEQContractSelector.Symbol, ctlEQContractSelector.Series, ctlEQContractSelector.ScripCode)
@@ -1001,7 +1001,7 @@ Partial Public Class ScriptAddControl
                     If blnIsValid AndAlso ctlEQContractSelector.Symbol.Trim.Length > 0 Then
 
                         Dim lobjScript As SecurityBase
-                        If intMarketId = MKT_EGR_VALUE Then
+                        If strMarketId = MKT_EGR_VALUE Then
                             lobjScript = mobjBusinessLogic.ScriptDetails.GetScript(gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), MKT_EGR_VALUE, _
                                                                             ctlEQContractSelector.Symbol, "EGR")
                         Else
@@ -1024,10 +1024,10 @@ Partial Public Class ScriptAddControl
                 End If
             End If
 
-        ElseIf intMarketId = MKT_REPO_VALUE Then
+        ElseIf strMarketId = MKT_REPO_VALUE Then
 
             If Not mobjBusinessLogic Is Nothing Then
-                blnIsValid = ValidateRepoContractBasedOnExchangeNMarket(ctlRepoContractSelector, gobjUtilityEMS.GetExchangeId(mstrExchange), intMarketId)
+                blnIsValid = ValidateRepoContractBasedOnExchangeNMarket(ctlRepoContractSelector, gobjUtilityEMS.GetExchangeId(mstrExchange), strMarketId)
                 If blnIsValid = True Then
                     Dim lobjREPOContractSelector As ContractBase = GetRepoContractBasedOnExchange(ctlRepoContractSelector, gobjUtilityEMS.GetExchangeId(mstrExchange))
                     If lobjREPOContractSelector IsNot Nothing Then
@@ -1043,11 +1043,11 @@ Partial Public Class ScriptAddControl
                 End If
             End If
 
-        ElseIf intMarketId = MKT_SLB_VALUE Then
+        ElseIf strMarketId = MKT_SLB_VALUE Then
 
             If Not mobjBusinessLogic Is Nothing Then
 
-                blnIsValid = ValidateContractBasedOnExchangeNMarketForSLB(ctlSlbContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), intMarketId)
+                blnIsValid = ValidateContractBasedOnExchangeNMarketForSLB(ctlSlbContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), strMarketId)
 
                 If blnIsValid = True Then
                     Dim lobjSLBContractSelector As ContractBase = GetContractBasedOnExchangeSLB(ctlSlbContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim))
@@ -1065,18 +1065,18 @@ Partial Public Class ScriptAddControl
                     pstrError = "Invalid Contract."
                 End If
             End If
-        ElseIf intMarketId = MKT_DERIVATIVE_VALUE _
-                    OrElse intMarketId = MKT_CURRENCY_VALUE _
-                    OrElse intMarketId = MKT_COMMODITIES_VALUE _
-                    OrElse intMarketId = MKT_SLB_VALUE _
-                    OrElse intMarketId = MKT_DEBT_VALUE _
-                    OrElse intMarketId = MKT_ITP_VALUE Then
+        ElseIf strMarketId = MKT_DERIVATIVE_VALUE _
+                    OrElse strMarketId = MKT_CURRENCY_VALUE _
+                    OrElse strMarketId = MKT_COMMODITIES_VALUE _
+                    OrElse strMarketId = MKT_SLB_VALUE _
+                    OrElse strMarketId = MKT_DEBT_VALUE _
+                    OrElse strMarketId = MKT_ITP_VALUE Then
 
             ' Only an NSE spread takes the separate lookup below. Every other derivative,
             ' currency, commodity, debt or ITP contract uses the general lookup.
             If cboContractType.Text.Trim <> "Spread" OrElse gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim) <> EX_NSE_VALUE Then
                 If Not mobjBusinessLogic Is Nothing Then
-                    blnIsValid = ValidateContractBasedOnExchangeNMarket1(ctlContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), intMarketId)
+                    blnIsValid = ValidateContractBasedOnExchangeNMarket1(ctlContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), strMarketId)
                     If blnIsValid = True Then
                         Dim lobjContract1 As ContractBase = GetContractBasedOnExchange1(ctlContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim))
                         If lobjContract1 IsNot Nothing Then
@@ -1096,15 +1096,15 @@ Partial Public Class ScriptAddControl
                         pstrError = "Invalid Contract."
                     End If
                 End If
-            ElseIf cboContractType.Text.Trim = "Spread" AndAlso ((intMarketId = MKT_DERIVATIVE_VALUE _
-                OrElse intMarketId = MKT_CURRENCY_VALUE) AndAlso gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim) = EX_NSE_VALUE) Then
+            ElseIf cboContractType.Text.Trim = "Spread" AndAlso ((strMarketId = MKT_DERIVATIVE_VALUE _
+                OrElse strMarketId = MKT_CURRENCY_VALUE) AndAlso gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim) = EX_NSE_VALUE) Then
 
                 If Not mobjBusinessLogic Is Nothing Then
                     ' Derivative maps to 200 and currency to 400 in both this call and the fetch
                     ' below. Keep the two IIf mappings identical.
-                    blnIsValid = ValidateContractBasedOnExchangeNMarket200(ctlContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), IIf(intMarketId = MKT_DERIVATIVE_VALUE, "200", "400"))
+                    blnIsValid = ValidateContractBasedOnExchangeNMarket200(ctlContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), IIf(strMarketId = MKT_DERIVATIVE_VALUE, "200", "400"))
                     If blnIsValid = True Then
-                        Dim lobjContract200 As ContractBase = GetContractBasedOnExchange200(ctlContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), IIf(intMarketId = MKT_DERIVATIVE_VALUE, 200, 400))
+                        Dim lobjContract200 As ContractBase = GetContractBasedOnExchange200(ctlContractSelector, gobjUtilityEMS.GetExchangeId(cboExchange.Text.Trim), IIf(strMarketId = MKT_DERIVATIVE_VALUE, 200, 400))
                         If lobjContract200 IsNot Nothing Then
                             mstrExchange = cboExchange.Text.Trim
                             mstrMarket = cboMarket.Text.Trim
