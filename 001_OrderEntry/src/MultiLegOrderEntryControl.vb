@@ -697,8 +697,8 @@ Public Class MultiLegOrderEntryControl
 
         Else
             If launch = True Then
-                strExchangeId = 1
-                strMarketId = 1
+                strExchangeId = EX_ZALVITRO_VALUE
+                strMarketId = MKT_EQUITY_VALUE
             Else
                 strExchangeId = ExchangeID
                 strMarketId = gobjUtilityEMS.GetMarketId(cboMkt.Text)
