@@ -83,7 +83,7 @@ Public Class DefaultOrderSettingsSqlite
             Exit Sub
         End If
 
-        Dim lstrTemp As String
+        Dim lstrKey As String
         Dim lobjCommand As SQLiteCommand = Nothing
         Try
             Dim lstrQuery As New StringBuilder
@@ -95,8 +95,8 @@ Public Class DefaultOrderSettingsSqlite
                 ' The key joins Id, ExchangeId and MarketId with "^". For example, 1234, 1 and 2
                 ' give "1234^1^2". The update, delete and cache lookups all depend on this exact
                 ' format.
-                lstrTemp = MenuFill.Id & "^" & MenuFill.ExchangeId & "^" & MenuFill.MarketId
-                lstruct.token = lstrTemp
+                lstrKey = MenuFill.Id & "^" & MenuFill.ExchangeId & "^" & MenuFill.MarketId
+                lstruct.token = lstrKey
                 lstruct.symbol = MenuFill.Symbol
                 lstruct.series = MenuFill.Series
                 lstruct.scripname = MenuFill.Name
@@ -112,8 +112,8 @@ Public Class DefaultOrderSettingsSqlite
                 lstrQuery.Append("'").Append(EscapeSql(pstrPrice)).Append("' , '").Append(EscapeSql(pstrProtPer)).Append("' )")
             Else
                 Dim ContractMenuFill As ContractBase = CType(pobjScript, ContractBase)
-                lstrTemp = ContractMenuFill.Id & "^" & ContractMenuFill.ExchangeId & "^" & ContractMenuFill.MarketId
-                lstruct.token = lstrTemp
+                lstrKey = ContractMenuFill.Id & "^" & ContractMenuFill.ExchangeId & "^" & ContractMenuFill.MarketId
+                lstruct.token = lstrKey
                 lstruct.symbol = ContractMenuFill.Symbol
                 lstruct.series = ""
                 lstruct.scripname = ""
@@ -146,8 +146,8 @@ Public Class DefaultOrderSettingsSqlite
                 lstruct.PRICE = pstrPrice
                 lstruct.PROTPER = pstrProtPer
                 ' An existing key is left alone, so the first entry cached for a token wins.
-                If mobjScripWiseOrdSett.ContainsKey(lstrTemp) = False Then
-                    mobjScripWiseOrdSett.Add(lstrTemp, lstruct)
+                If mobjScripWiseOrdSett.ContainsKey(lstrKey) = False Then
+                    mobjScripWiseOrdSett.Add(lstrKey, lstruct)
                 End If
             End If
 
@@ -170,13 +170,13 @@ Public Class DefaultOrderSettingsSqlite
         Dim lobjCommand As SQLiteCommand = Nothing
         Try
             Dim lstrQuery As New StringBuilder
-            Dim lstrTemp As String
+            Dim lstrKey As String
             If pobjScript.MarketId = MKT_EQUITY_VALUE Then
                 Dim MenuFill As SecurityBase = CType(pobjScript, SecurityBase)
-                lstrTemp = MenuFill.Id & "^" & MenuFill.ExchangeId & "^" & MenuFill.MarketId
+                lstrKey = MenuFill.Id & "^" & MenuFill.ExchangeId & "^" & MenuFill.MarketId
             Else
                 Dim ContractMenuFill As ContractBase = CType(pobjScript, ContractBase)
-                lstrTemp = ContractMenuFill.Id & "^" & ContractMenuFill.ExchangeId & "^" & ContractMenuFill.MarketId
+                lstrKey = ContractMenuFill.Id & "^" & ContractMenuFill.ExchangeId & "^" & ContractMenuFill.MarketId
             End If
 
             lstrQuery.Append("UPDATE ").Append(TABLE_NAME).Append(" SET  ")
@@ -184,7 +184,7 @@ Public Class DefaultOrderSettingsSqlite
             lstrQuery.Append("defaultQTY =").Append("'").Append(EscapeSql(pstrQTY)).Append("',")
             lstrQuery.Append("defaultPrice =").Append("'").Append(EscapeSql(pstrPrice)).Append("',")
             lstrQuery.Append("defaultProtPer =").Append("'").Append(EscapeSql(pstrProtPer)).Append("'")
-            lstrQuery.Append(" WHERE tokenkey =").Append("'").Append(EscapeSql(lstrTemp)).Append("'")
+            lstrQuery.Append(" WHERE tokenkey =").Append("'").Append(EscapeSql(lstrKey)).Append("'")
 
             LocalDbUtility.OpenUserSpecificDatabase(pobjConnection, gobjUtilityLoginDetails.UserId, Constants.General.DATABASE_USER_SCREEN_FIELDS, False)
 
