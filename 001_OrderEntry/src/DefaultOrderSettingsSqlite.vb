@@ -90,39 +90,39 @@ Public Class DefaultOrderSettingsSqlite
             Dim lstruct As New DefaultOrderSettings.structOrdValues
             If pobjScript.MarketId = MKT_EQUITY_VALUE Then
 
-                Dim MenuFill As SecurityBase = CType(pobjScript, SecurityBase)
+                Dim lobjSecurity As SecurityBase = CType(pobjScript, SecurityBase)
 
                 ' The key joins Id, ExchangeId and MarketId with "^". For example, 1234, 1 and 2
                 ' give "1234^1^2". The update, delete and cache lookups all depend on this exact
                 ' format.
-                lstrKey = MenuFill.Id & "^" & MenuFill.ExchangeId & "^" & MenuFill.MarketId
+                lstrKey = lobjSecurity.Id & "^" & lobjSecurity.ExchangeId & "^" & lobjSecurity.MarketId
                 lstruct.token = lstrKey
-                lstruct.symbol = MenuFill.Symbol
-                lstruct.series = MenuFill.Series
-                lstruct.scripname = MenuFill.Name
+                lstruct.symbol = lobjSecurity.Symbol
+                lstruct.series = lobjSecurity.Series
+                lstruct.scripname = lobjSecurity.Name
                 lstruct.instName = ""
                 lstruct.dispexpdt = ""
                 ' Equity rows fill series and scripname and leave instName and expirydate null.
                 ' Contract rows do the opposite.
                 lstrQuery.Append("insert into ").Append(TABLE_NAME).Append("( tokenkey,symbol,series,scripname,defaultDQ,defaultQTY,defaultPrice,defaultProtPer )")
                 lstrQuery.Append(" Values ( ")
-                lstrQuery.Append("'").Append(MenuFill.Id).Append("^").Append(MenuFill.ExchangeId).Append("^").Append(MenuFill.MarketId).Append("'").Append(" , ")
-                lstrQuery.Append("'").Append(EscapeSql(MenuFill.Symbol)).Append("' , '").Append(EscapeSql(MenuFill.Series)).Append("'").Append(" , '").Append(EscapeSql(MenuFill.Name)).Append("' , ")
+                lstrQuery.Append("'").Append(lobjSecurity.Id).Append("^").Append(lobjSecurity.ExchangeId).Append("^").Append(lobjSecurity.MarketId).Append("'").Append(" , ")
+                lstrQuery.Append("'").Append(EscapeSql(lobjSecurity.Symbol)).Append("' , '").Append(EscapeSql(lobjSecurity.Series)).Append("'").Append(" , '").Append(EscapeSql(lobjSecurity.Name)).Append("' , ")
                 lstrQuery.Append("'").Append(EscapeSql(pstrDQ)).Append("' , '").Append(EscapeSql(pstrQTY)).Append("',")
                 lstrQuery.Append("'").Append(EscapeSql(pstrPrice)).Append("' , '").Append(EscapeSql(pstrProtPer)).Append("' )")
             Else
-                Dim ContractMenuFill As ContractBase = CType(pobjScript, ContractBase)
-                lstrKey = ContractMenuFill.Id & "^" & ContractMenuFill.ExchangeId & "^" & ContractMenuFill.MarketId
+                Dim lobjContract As ContractBase = CType(pobjScript, ContractBase)
+                lstrKey = lobjContract.Id & "^" & lobjContract.ExchangeId & "^" & lobjContract.MarketId
                 lstruct.token = lstrKey
-                lstruct.symbol = ContractMenuFill.Symbol
+                lstruct.symbol = lobjContract.Symbol
                 lstruct.series = ""
                 lstruct.scripname = ""
-                lstruct.instName = ContractMenuFill.InstrumentName
-                lstruct.dispexpdt = ContractMenuFill.DisplayExpiryDate
+                lstruct.instName = lobjContract.InstrumentName
+                lstruct.dispexpdt = lobjContract.DisplayExpiryDate
                 lstrQuery.Append("INSERT INTO ").Append(TABLE_NAME).Append("( tokenkey,symbol,instName,expirydate,defaultDQ,defaultQTY,defaultPrice,defaultProtPer )")
                 lstrQuery.Append(" Values ( ")
-                lstrQuery.Append("'").Append(ContractMenuFill.Id).Append("^").Append(ContractMenuFill.ExchangeId).Append("^").Append(ContractMenuFill.MarketId).Append("'").Append(" , ")
-                lstrQuery.Append("'").Append(EscapeSql(ContractMenuFill.Symbol)).Append("'").Append(" , '").Append(EscapeSql(ContractMenuFill.InstrumentName)).Append("' , '").Append(EscapeSql(ContractMenuFill.DisplayExpiryDate)).Append("', ")
+                lstrQuery.Append("'").Append(lobjContract.Id).Append("^").Append(lobjContract.ExchangeId).Append("^").Append(lobjContract.MarketId).Append("'").Append(" , ")
+                lstrQuery.Append("'").Append(EscapeSql(lobjContract.Symbol)).Append("'").Append(" , '").Append(EscapeSql(lobjContract.InstrumentName)).Append("' , '").Append(EscapeSql(lobjContract.DisplayExpiryDate)).Append("', ")
                 lstrQuery.Append("'").Append(EscapeSql(pstrDQ)).Append("','").Append(EscapeSql(pstrQTY)).Append("',")
                 lstrQuery.Append("'").Append(EscapeSql(pstrPrice)).Append("','").Append(EscapeSql(pstrProtPer)).Append("' )")
             End If
@@ -172,11 +172,11 @@ Public Class DefaultOrderSettingsSqlite
             Dim lstrQuery As New StringBuilder
             Dim lstrKey As String
             If pobjScript.MarketId = MKT_EQUITY_VALUE Then
-                Dim MenuFill As SecurityBase = CType(pobjScript, SecurityBase)
-                lstrKey = MenuFill.Id & "^" & MenuFill.ExchangeId & "^" & MenuFill.MarketId
+                Dim lobjSecurity As SecurityBase = CType(pobjScript, SecurityBase)
+                lstrKey = lobjSecurity.Id & "^" & lobjSecurity.ExchangeId & "^" & lobjSecurity.MarketId
             Else
-                Dim ContractMenuFill As ContractBase = CType(pobjScript, ContractBase)
-                lstrKey = ContractMenuFill.Id & "^" & ContractMenuFill.ExchangeId & "^" & ContractMenuFill.MarketId
+                Dim lobjContract As ContractBase = CType(pobjScript, ContractBase)
+                lstrKey = lobjContract.Id & "^" & lobjContract.ExchangeId & "^" & lobjContract.MarketId
             End If
 
             lstrQuery.Append("UPDATE ").Append(TABLE_NAME).Append(" SET  ")
@@ -242,11 +242,11 @@ Public Class DefaultOrderSettingsSqlite
 
             Dim lstrKey As String
             If pobjScript.MarketId = MKT_EQUITY_VALUE Then
-                Dim MenuFill As SecurityBase = CType(pobjScript, SecurityBase)
-                lstrKey = MenuFill.Id & "^" & MenuFill.ExchangeId & "^" & MenuFill.MarketId
+                Dim lobjSecurity As SecurityBase = CType(pobjScript, SecurityBase)
+                lstrKey = lobjSecurity.Id & "^" & lobjSecurity.ExchangeId & "^" & lobjSecurity.MarketId
             Else
-                Dim ContractMenuFill As ContractBase = CType(pobjScript, ContractBase)
-                lstrKey = ContractMenuFill.Id & "^" & ContractMenuFill.ExchangeId & "^" & ContractMenuFill.MarketId
+                Dim lobjContract As ContractBase = CType(pobjScript, ContractBase)
+                lstrKey = lobjContract.Id & "^" & lobjContract.ExchangeId & "^" & lobjContract.MarketId
             End If
 
             If Not mobjScripWiseOrdSett Is Nothing Then
