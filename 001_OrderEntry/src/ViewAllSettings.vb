@@ -20,7 +20,7 @@ Public Class ViewAllSettings
         ' An exception shows one message and ends the fill, so rows added before it stay in the
         ' list.
         Try
-            Dim lsvrow As New ListViewItem, strKey As String, strTemp As Integer
+            Dim lsvrow As New ListViewItem, strKey As String, intColumn As Integer
             Dim dr As DataRow, strExchange As String, strMkt As String, strTransCode As String
             For Each dr In useFillDt.Rows
                 ' DecodeKey leaves an output unchanged when the code is unknown. Clearing these
@@ -29,9 +29,9 @@ Public Class ViewAllSettings
                 ' Column 0 is never shown. Column 1 expands into three subitems and columns 2 to
                 ' 30 add one each, so 3 + 29 = 32 subitems, one per header. Subitems fill by
                 ' position, so this order must match the designer's column order.
-                For strTemp = 1 To 30
-                    If strTemp = 1 Then 'Decode the settings key to exchange and market to display them in listview
-                        strKey = dr.ItemArray(strTemp).ToString()
+                For intColumn = 1 To 30
+                    If intColumn = 1 Then 'Decode the settings key to exchange and market to display them in listview
+                        strKey = dr.ItemArray(intColumn).ToString()
                         DecodeKey(strKey, strExchange, strMkt, strTransCode)
                         lsvrow = ListView1.Items.Add(strExchange)
                         lsvrow.SubItems.Add(strMkt)
@@ -39,29 +39,29 @@ Public Class ViewAllSettings
                     Else
                         ' Columns 9, 10, 13, 14, 15, 16 and 23 are yes/no flags. Every other
                         ' column is shown as stored.
-                        If strTemp = 10 Then 'PromptOnTradeGroup
+                        If intColumn = 10 Then 'PromptOnTradeGroup
                             ' A value of 1 shows YES and any other numeric value shows NO.
                             If dr(10).ToString() = 1 Then : lsvrow.SubItems.Add("YES")
                             Else : lsvrow.SubItems.Add("NO") : End If
-                        ElseIf strTemp = 9 Then 'ControlonOrderEntry
+                        ElseIf intColumn = 9 Then 'ControlonOrderEntry
                             If dr(9).ToString() = 1 Then : lsvrow.SubItems.Add("YES")
                             Else : lsvrow.SubItems.Add("NO") : End If
-                        ElseIf strTemp = 13 Then 'CustomizedOrderEntry
+                        ElseIf intColumn = 13 Then 'CustomizedOrderEntry
                             If dr(13).ToString() = 1 Then : lsvrow.SubItems.Add("YES")
                             Else : lsvrow.SubItems.Add("NO") : End If
-                        ElseIf strTemp = 14 Then 'ShowOrderDetails
+                        ElseIf intColumn = 14 Then 'ShowOrderDetails
                             If dr(14).ToString() = 1 Then : lsvrow.SubItems.Add("YES")
                             Else : lsvrow.SubItems.Add("NO") : End If
-                        ElseIf strTemp = 15 Then 'FreshOrderAlert
+                        ElseIf intColumn = 15 Then 'FreshOrderAlert
                             If dr(15).ToString() = 1 Then : lsvrow.SubItems.Add("YES")
                             Else : lsvrow.SubItems.Add("NO") : End If
-                        ElseIf strTemp = 16 Then 'ModifiactionOrderAlert
+                        ElseIf intColumn = 16 Then 'ModifiactionOrderAlert
                             If dr(16).ToString() = 1 Then : lsvrow.SubItems.Add("YES")
                             Else : lsvrow.SubItems.Add("NO") : End If
-                        ElseIf strTemp = 23 Then 'Retain Last Selected Client
+                        ElseIf intColumn = 23 Then 'Retain Last Selected Client
                             If dr(23).ToString() = 1 Then : lsvrow.SubItems.Add("YES")
                             Else : lsvrow.SubItems.Add("NO") : End If
-                        Else : lsvrow.SubItems.Add(dr(strTemp).ToString())
+                        Else : lsvrow.SubItems.Add(dr(intColumn).ToString())
                         End If
                     End If
                 Next
