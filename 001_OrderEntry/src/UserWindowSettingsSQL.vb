@@ -153,7 +153,7 @@ Public Class UserWindowSettingsSQL
             ' ExecuteScalar returns Nothing when no row matches.
             pstrTemp = CStr(pobjCommand.ExecuteScalar)
             If (pstrTemp Is Nothing) Then Return False
-            If pstrTemp.ToString <> "" Then Return True
+            If pstrTemp <> "" Then Return True
             Return False
         Catch ex As Exception
             Throw
