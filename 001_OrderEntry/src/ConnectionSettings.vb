@@ -669,7 +669,7 @@ Public Class ConnectionSettings
             If DirectCast(sender, Process).ExitCode = ExitCodeBow.FileGenerated Then
                 ' Only the first slot of each array is filled.
                 Dim pstrMethod As String() = New String(3) {}
-                Dim pstrVariablesj As String() = New String(3) {}
+                Dim pstrVariables As String() = New String(3) {}
 
                 pstrMethod(0) = "Feedback"
                 ' The report is read from a file named NetworkStatus in the current working
@@ -682,8 +682,8 @@ Public Class ConnectionSettings
                     sb.Append(pstrNetworkCheck(i) & " \n")
                 Next
 
-                pstrVariablesj(0) = sb.ToString()
-                Dim mstrResponse = modMDI.GetDataFromServer("Feedback", pstrMethod, pstrVariablesj, False, Nothing, False, "")
+                pstrVariables(0) = sb.ToString()
+                Dim mstrResponse = modMDI.GetDataFromServer("Feedback", pstrMethod, pstrVariables, False, Nothing, False, "")
                 Dim objResponseHelper As New RecordSplitter.RecordHelper(mstrResponse)
                 ' A first field above zero is taken as success, and the second field is shown as
                 ' the server's reply. A non-numeric first field throws and ends up in the general
