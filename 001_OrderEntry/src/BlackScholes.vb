@@ -29,14 +29,12 @@ Public Class BlackScholes
         Dim dblMinVol, dblMaxVol, dblEpsilon As Double
         Dim intIterCnt As Integer
         Dim dblSigmaMid As Double
-        Dim dblSigmaAtm As Double
 
         Dim dblProvisionalPrice, dblDiffPrice As Double
 
         dblMinVol = 1
         dblMaxVol = 100
         dblEpsilon = 0.00001
-        Dim dblMargin As Double = 100
         ' Doubling from 100 passes 10^10 after 27 steps (100 × 2^27 ≈ 1.34 × 10^10), which caps
         ' the bracketing loop; -10^40 is then returned as a failure marker, distinct from the 0
         ' returned below.

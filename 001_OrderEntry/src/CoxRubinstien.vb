@@ -176,7 +176,6 @@ Public Class CoxRubinstien
 
         Dim lOptionsPriceWithUpperInterval As Double = 0
         Dim lOptionsPriceWithLowerInterval As Double = 0
-        Dim lOptionsPriceForImpliedVol As Double = 0
 
         Dim lImpliedVolFound As Boolean = False
         Dim lUseUpperVolValue As Boolean = True

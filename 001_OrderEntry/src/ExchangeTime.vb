@@ -52,7 +52,6 @@ Public Class ExchangeTime
             Dim del As New del_StartTimeDisplay(AddressOf StartTimeDisplay)
             Me.BeginInvoke(del, New Object() {pExchange, pStartTime})
         Else
-            Dim pintOffset As Integer = 0
             Me.gStartTime = pStartTime
             Dim lblPanel As New Panel
             If Me.gExchange.ContainsKey(pExchange) = False Then

@@ -157,7 +157,6 @@ Public Class IndexInfoControl
         End If
         Dim lstrIndiceName As String
         lstrIndiceName = lblIndexName.Tag.ToString()
-        Dim llngin As Boolean = False
         If lstrIndiceName Is Nothing OrElse lstrIndiceName.Trim() = "" Then Return
         If Not gobjUtilityScript.gobjIndicesByName Is Nothing Then
             Dim lobjIndice As Utilities.UtilitiesHelper.Indices = gobjUtilityScript.gobjIndicesByName(lstrIndiceName.Trim.ToUpper)
@@ -190,7 +189,6 @@ Public Class IndexInfoControl
         End If
         Dim lstrIndiceName As String
         lstrIndiceName = lblIndexName.Tag.ToString()
-        Dim llngin As Boolean = False
         If lstrIndiceName Is Nothing OrElse lstrIndiceName.Trim() = "" Then Return
         If Not gobjUtilityScript.gobjIndicesByName Is Nothing Then
             Dim lobjIndice As Utilities.UtilitiesHelper.Indices = gobjUtilityScript.gobjIndicesByName(lstrIndiceName.Trim.ToUpper)
@@ -207,7 +205,6 @@ Public Class IndexInfoControl
 
     End Sub
     Private Sub OpenIndiceFormByName(ByVal pstrIndiceName As String)
-        Dim llngin As Boolean = False
         If pstrIndiceName Is Nothing OrElse pstrIndiceName.Trim() = "" Then Return
         If Not gobjUtilityScript.gobjIndicesByName Is Nothing Then
             Dim lobjIndice As Utilities.UtilitiesHelper.Indices = gobjUtilityScript.gobjIndicesByName(pstrIndiceName.Trim.ToUpper)

@@ -411,7 +411,6 @@ Public Class OrderSlicingStrategy
 
             Dim lstrHeader As String = ""
             Dim lstrErrorCd As String = String.Empty
-            Dim lstrBody As String = ""
 
             Try
                 lstrHeader = String.Empty
@@ -449,7 +448,6 @@ Public Class OrderSlicingStrategy
     End Function
     Public Shared Sub KillAllStratagies(Optional ByVal pstrKey As String = "")
 
-        Dim istrErrorCd As String = String.Empty
 
         Dim lobjstrategy As OrderSlicingStrategy
         Dim ltrrutnStr As String = String.Empty

@@ -454,7 +454,6 @@ Partial Public Class ScriptAddControl
     End Sub
 
     Private Sub cboMarket_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMarket.SelectedIndexChanged
-        Dim blnNeedsToReset As Boolean = False
         Me.DoubleBuffered = True
         Dim intExchangeId As Integer
         Dim intMarketId As Integer

@@ -346,7 +346,6 @@ Public Class UserAlertsController
     Private Sub BroadCastMsgArrived(ByVal pstrMsg As String)
         Dim lobjUserAlertThread As UserAlertThread
         Try
-            Dim lstrbuilder As New StringBuilder
             Dim lstrKey As String = ""
 
 
@@ -922,7 +921,6 @@ Public Class UserAlertsController
 
         ' Closes the alert's feeds and drops it from the in-memory tables. The database is not
         ' touched here.
-        Dim lstrKey As String = ""
         If mobjAlerts IsNot Nothing Then
             For Each lobjAlert As UserAlert In mobjAlerts.Values
                 If lobjAlert IsNot Nothing Then

@@ -19,7 +19,6 @@ Partial Module modMDI
 #Region "Indices Form Implementation"
 
     Public Sub OpenIndiceFormByName(ByVal pstrIndiceName As String, Optional ByVal pstrExchange As String = "")
-        Dim blnFounded As Boolean = False
         Dim objIndices As Utilities.UtilitiesHelper.Indices
         Dim intExchangeId As Integer = 0
         ' A given exchange name takes precedence. If it is blank or resolves to 0, the index name

@@ -373,13 +373,10 @@ Partial Module modMDI
     ''' </summary>
     Private Function GetAllMBP_MessageString(ByVal pblnOpen As Boolean) As String
         Try
-            Dim lstrRetString As String = ""
             Dim lstrKey As String = ""
-            Dim lstrToken As String = ""
             Dim lstrOpenClose As String = ""
             Dim colMessages As New ArrayList
             Dim tempArray() As String
-            Dim objclosedata As IScript = Nothing
             If gfrmMarketByPrice IsNot Nothing AndAlso gfrmMarketByPrice.Visible Then
                 If gfrmMarketByPrice.TokenString IsNot Nothing Then
                     tempArray = gfrmMarketByPrice.TokenString.Split(CChar("~"))

@@ -2011,7 +2011,6 @@ Public Class ScreenSQL
     End Function
 
     Private Shared Function ReplaceConvertForSqlite(pstrString As String) As String
-      Dim lobjStringBuilder As New StringBuilder
       Dim lintConvertStartIndex As Integer
 
 

@@ -175,7 +175,6 @@ Namespace OrderEntry
         Private Sub SendOpenMessage(Optional ByVal bIsOpen As Boolean = True)
 
             Dim lstrCurrentKey As String
-            Dim lstrRejectCode As String = ""
             Dim msg As System.Text.StringBuilder
             lstrCurrentKey = mobjOrderEntry.Token & "^" & mobjOrderEntry.ExchangeID & "^" & mobjOrderEntry.MarketID
             ' Repeating the same request for the same instrument sends nothing, so calling this on

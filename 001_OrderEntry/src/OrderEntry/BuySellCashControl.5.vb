@@ -178,7 +178,6 @@ Partial Public Class BuySellCashControl
 
                                 'for blank cp code row 
                                 Dim dtNew As DataTable = dtCPCodes.Clone 'Clone the structure of dtCPCodes
-                                Dim dr() As DataRow = Nothing
                                 ' This blank first row lets the user pick no CP code. Rows.Add("")
                                 ' fills only the first column.
                                 dtNew.Rows.Add("")

@@ -156,7 +156,6 @@ Partial Public Class BuySellCashControl
                 End If
                 lstrCPCode = mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.SubUserDetail).Trim()
                 Dim lstrGStrOrdSetting() As String = DirectCast(gstrOrdSettings(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.ExchSegTransKey)), String())
-                Dim lstrBookTypeDefaultAfterOrder As String = ""
                 ' With retain client code on, the sub-user detail is stored as the retained code
                 ' for new and arbitrage orders. The broker id is never pushed to all settings.
                 If lblnClientCodeinOrd Then
@@ -347,7 +346,6 @@ Partial Public Class BuySellCashControl
 
         Dim lblnClientCodeinOrd As Boolean = False
         Dim lstrCPCode As String = ""
-        Dim lstrClientCode As String = ""
         Dim lstrbackOfficeID As String = ""
 
         If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.RetainClient).Trim()) Then

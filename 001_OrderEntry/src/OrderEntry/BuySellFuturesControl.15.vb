@@ -9,7 +9,6 @@ Partial Public Class BuySellFuturesControl
     Public Overloads Sub SetParticipantCode(ByVal strUSBackofficeID As String, ByVal strExID As String, ByVal strMktID As String)
         Dim strDirPath As String = Application.StartupPath & "\" & ctlBackOfficeId.UserId.ToString
         Dim objcon As OleDbConnection = Nothing
-        Dim objdr As OleDbDataReader = Nothing
         Dim objAdapter As OleDbDataAdapter = Nothing
         Dim dtParticipantInfo As New DataTable
         Try

@@ -229,7 +229,6 @@ Partial Public Class BuySellFuturesControl
         Dim mCheckForBackOfficeId As Boolean = False
         Dim mBackOfficeId As String = ""
         Dim mListOfExchngBackOffice As String = ""
-        Dim mListOfExchngBackOfficeForEachExchWithSmclId As String = ""
         ' A blank preference keeps the default. A non-blank one is converted implicitly, so a
         ' value such as "True" works and text that is not a Boolean throws InvalidCastException.
         If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(Constants.General.OrdSettingParamsCode.RetainClient).Trim) Then

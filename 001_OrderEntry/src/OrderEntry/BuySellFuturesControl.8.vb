@@ -93,7 +93,6 @@ Partial Public Class BuySellFuturesControl
             ' These are the general settings chosen by preference 1. A changed back-office id is
             ' written into them as well as into the order preferences.
             larrGeneralSettings = gstrOrdSettings(mobjOrderEntry.OrderPrefSettings(1))
-            Dim lstrUserId As String = ""
             '##### Save or Don't Save BackOffice Id #####
             If Not String.IsNullOrEmpty(mobjOrderEntry.OrderPrefSettings(23).Trim()) Then
                 lblnSaveBackOfficeId = CType(mobjOrderEntry.OrderPrefSettings(23).Trim(), Boolean)

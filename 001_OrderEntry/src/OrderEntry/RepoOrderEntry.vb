@@ -269,7 +269,6 @@ Public Class RepoOrderEntry
                                   , Optional ByVal pblnAllowValueAboveMaxValue As Boolean = False, Optional ByVal pblncheckProtPercn As Boolean = True) As Boolean
 
         Dim lobjContract As Utilities.ContractBase = Nothing
-        Dim lintExpiryDays As Double = 10 ' This can be fetched from configuration
         Dim lintExchangeId As Integer = modMDI.gobjUtilityEMS.GetExchangeId(Exchange)
         Dim lintMarketId As Integer = modMDI.gobjUtilityEMS.GetMarketId(Market)
         Dim strResult As String ' Validation Message
@@ -605,7 +604,6 @@ Public Class RepoOrderEntry
             Dim destToken As String = modMDI.gobjUtilityEMS.GetExchangeId(Me.Destination).Trim
             Dim exchToken As String = modMDI.gobjUtilityEMS.GetExchangeId(Me.Exchange).Trim
             Dim mktToken As String = modMDI.gobjUtilityEMS.GetMarketId(Me.Market).Trim
-            Dim strAddEdit As String
             Dim strPriceUnit As String = "0"
             strValuesToBesent.Append(mstrMsgCode)
             strValuesToBesent.Append(mstrTblName)
