@@ -450,7 +450,7 @@ Public Class OrderSlicingStrategy
 
 
         Dim lobjstrategy As OrderSlicingStrategy
-        Dim ltrrutnStr As String = String.Empty
+        Dim lstrErrorCd As String = String.Empty
         Dim lobjStrategyDetails As New ZALRORO.StrategyDetails
         Try
 
@@ -477,7 +477,7 @@ Public Class OrderSlicingStrategy
                 lobjStrategyDetails.Strategy_Id = DirectCast(lobjstrategy.StrategyDetails, ZALRORO.StrategyDetails).Strategy_Id
                 lobjStrategyDetails.Status = "InActive"
                 SyncLock gobjQuoteEntryConn
-                    AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, lobjStrategyDetails, ltrrutnStr)
+                    AutoQuoteOrder.UpdateStategyValues(gobjQuoteEntryConn, gobjUtilityLoginDetails.UserId, lobjStrategyDetails, lstrErrorCd)
                 End SyncLock
             End If
         Catch exp As Exception
