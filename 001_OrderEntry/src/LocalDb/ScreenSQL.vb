@@ -1682,7 +1682,7 @@ Public Class ScreenSQL
 
     Dim lintNumFields As Integer
     Dim inCnt As Integer
-    Dim liVar As ScreenSQL.ScreenField
+    Dim lobjUserScreenField As ScreenSQL.ScreenField
     Dim llobjScreen As ScreenSQL.ScreenField
     Dim lobjTempScreenField As ScreenSQL.ScreenField = Nothing
     Dim lobjStringBuilder As New StringBuilder
@@ -1693,24 +1693,24 @@ Public Class ScreenSQL
       lobjStringBuilder.Append(" SELECT ")
 
       For inCnt = 0 To lintNumFields - 1
-        liVar = CType(mobjUserScreenFieldsColl(inCnt), ScreenSQL.ScreenField)
-        If (liVar.Name.Trim().StartsWith("$") And liVar.Name.EndsWith("$")) Then
+        lobjUserScreenField = CType(mobjUserScreenFieldsColl(inCnt), ScreenSQL.ScreenField)
+        If (lobjUserScreenField.Name.Trim().StartsWith("$") And lobjUserScreenField.Name.EndsWith("$")) Then
 
-          If liVar.Name.Trim.ToUpper = Constants.ScreenFieldBean.IDENTIFIER.ToUpper Then
-            llobjScreen = CType(mobjScreenFieldsHashColl(CType(liVar.SFId, String)), ScreenSQL.ScreenField)
+          If lobjUserScreenField.Name.Trim.ToUpper = Constants.ScreenFieldBean.IDENTIFIER.ToUpper Then
+            llobjScreen = CType(mobjScreenFieldsHashColl(CType(lobjUserScreenField.SFId, String)), ScreenSQL.ScreenField)
 
             If Not llobjScreen Is Nothing Then
-              If liVar.Field4.Trim().Split("|").Length > 3 Then
+              If lobjUserScreenField.Field4.Trim().Split("|").Length > 3 Then
                 lobjStringBuilder.Append(llobjScreen.Field4)
               Else
-                lobjStringBuilder.Append(liVar.Name.Replace("$", ""))
+                lobjStringBuilder.Append(lobjUserScreenField.Name.Replace("$", ""))
               End If
             End If
 
-          ElseIf liVar.Name.Trim.ToUpper = Constants.ScreenFieldBean.USER_NAME.ToUpper OrElse liVar.Name.Trim.ToUpper = Constants.ScreenFieldBean.BACKOFFICE_ID.ToUpper Then
+          ElseIf lobjUserScreenField.Name.Trim.ToUpper = Constants.ScreenFieldBean.USER_NAME.ToUpper OrElse lobjUserScreenField.Name.Trim.ToUpper = Constants.ScreenFieldBean.BACKOFFICE_ID.ToUpper Then
             Dim lstrScreenFieldField3 As String
 
-            lstrScreenFieldField3 = liVar.Field3.Trim.ToUpper()
+            lstrScreenFieldField3 = lobjUserScreenField.Field3.Trim.ToUpper()
             If lstrScreenFieldField3.EndsWith("ID") Then
               lstrScreenFieldField3 = lstrScreenFieldField3.Substring(0, lstrScreenFieldField3.Length - 2) & "BackOfficeId"
               lobjStringBuilder.Append(lstrScreenFieldField3)
@@ -1718,13 +1718,13 @@ Public Class ScreenSQL
               lstrScreenFieldField3 = lstrScreenFieldField3 + "LoginId"
               lobjStringBuilder.Append(lstrScreenFieldField3)
             Else
-              lobjStringBuilder.Append(liVar.Field3)
+              lobjStringBuilder.Append(lobjUserScreenField.Field3)
             End If
 
 
-          ElseIf liVar.Name.Trim.ToUpper = "$Price$".ToUpper OrElse liVar.Name.ToUpper = "$AvgPrice$".ToUpper OrElse liVar.Name.ToUpper = "$MTM$" OrElse liVar.Name.ToUpper = "$LTP$" OrElse liVar.Name.ToUpper = "$MTMPL$" OrElse liVar.Name.ToUpper = "$BSECDMARKETLOT$" Then
+          ElseIf lobjUserScreenField.Name.Trim.ToUpper = "$Price$".ToUpper OrElse lobjUserScreenField.Name.ToUpper = "$AvgPrice$".ToUpper OrElse lobjUserScreenField.Name.ToUpper = "$MTM$" OrElse lobjUserScreenField.Name.ToUpper = "$LTP$" OrElse lobjUserScreenField.Name.ToUpper = "$MTMPL$" OrElse lobjUserScreenField.Name.ToUpper = "$BSECDMARKETLOT$" Then
 
-            lobjTempScreenField = CType(mobjScreenFieldsHashColl(CType(liVar.SFId, String)), ScreenSQL.ScreenField)
+            lobjTempScreenField = CType(mobjScreenFieldsHashColl(CType(lobjUserScreenField.SFId, String)), ScreenSQL.ScreenField)
 
             If Not lobjTempScreenField Is Nothing Then
               lobjStringBuilder.Append(lobjTempScreenField.Field4)
@@ -1732,14 +1732,14 @@ Public Class ScreenSQL
               lobjStringBuilder.Append("''")
             End If
           Else
-            If liVar.Field3 <> Nothing And liVar.Field3.Trim() <> "" Then
-              lobjStringBuilder.Append(liVar.Field3)
+            If lobjUserScreenField.Field3 <> Nothing And lobjUserScreenField.Field3.Trim() <> "" Then
+              lobjStringBuilder.Append(lobjUserScreenField.Field3)
             Else
               lobjStringBuilder.Append("''")
             End If
           End If
         Else
-          lobjStringBuilder.Append(liVar.Name)
+          lobjStringBuilder.Append(lobjUserScreenField.Name)
         End If
         If lintNumFields - 1 <> inCnt Then
           lobjStringBuilder.Append(" , ")
