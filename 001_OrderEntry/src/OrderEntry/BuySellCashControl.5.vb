@@ -92,7 +92,7 @@ Partial Public Class BuySellCashControl
                 End If
                 Me.Invalidate()
 
-                mlbnOrderEntered = False
+                mblnOrderEntered = False
                 ' The key has the form exchange|market|side. Exchange 1 and market 2 give "1|2|",
                 ' followed by the buy or sell value.
                 Dim lstrKey As String = CStr(pobjCashOrderInfo.ExchangeID) & "|" & CStr(pobjCashOrderInfo.MarketID) & "|"
@@ -237,7 +237,7 @@ Partial Public Class BuySellCashControl
                 mobjOrderEntry = New CashOrderEntry(pobjCashOrderInfo)
                 mobjOrderEntry.BusinessLogic = mobjBusinessLogic
                 ClearControls()
-                mlbnOrderEntered = False
+                mblnOrderEntered = False
                 SetBuySellIndicatorColor()
 
                 RemoveHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
@@ -267,7 +267,7 @@ Partial Public Class BuySellCashControl
             mobjOldOrderEntry = New ChangedOrderDetails(mobjOrderEntry)
             Dim lstrKey As String = CStr(pobjCashOrderInfo.ExchangeID) & "|" & CStr(pobjCashOrderInfo.MarketID) & "|" & SideValue(pobjCashOrderInfo.BuySellIndicator)
             If gstrOrdSettings IsNot Nothing AndAlso gstrOrdSettings.ContainsKey(lstrKey) Then mobjOrderEntry.OrderPrefSettings.Copy(gstrOrdSettings(lstrKey), mobjOrderEntry.OrderPrefSettings, 31)
-            mlbnOrderEntered = False
+            mblnOrderEntered = False
             RemoveHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
             AddHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
             ClearControls()

@@ -88,7 +88,7 @@ Partial Public Class BuySellCashControl
         Dim lstrKey As String
         ' Once the order reaches EnterState this flag blocks further saves, which then return
         ' False. It is cleared only on the path that keeps the window open for another new order.
-        If Not mlbnOrderEntered Then
+        If Not mblnOrderEntered Then
             PopulateCurrentToken()
             lstrKey = CurrentKey
             'Assign values from control to order entry object.
@@ -104,7 +104,7 @@ Partial Public Class BuySellCashControl
 
             'Check for the enter state i.e whether the order entry can be further used to enter same order with different symbol.
             If mobjOrderEntry.OrderEntryState = CashOrderEntry.ORDER_ENTRY_STATE.OrderEntered Then
-                mlbnOrderEntered = True
+                mblnOrderEntered = True
             End If
 
             If lintErrorCode = ErrorCodes.enuValidateSaveError.ConfirmOrder Then
@@ -263,7 +263,7 @@ Partial Public Class BuySellCashControl
             ' and prices, so the window can take another order. Otherwise it hides.
             If mobjOrderEntry.OrderEntryState = CashOrderEntry.ORDER_ENTRY_STATE.OrderEntered Then
                 If gblnCloseOnSubmit = False AndAlso mobjOrderEntry.Mode = MODES.Add Then
-                    mlbnOrderEntered = False
+                    mblnOrderEntered = False
                     mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired
                     If Not glbSymDisableInOrdEntry Then
                         SendOpenMessage(False)

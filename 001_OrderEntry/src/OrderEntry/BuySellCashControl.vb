@@ -126,7 +126,7 @@ Partial Public Class BuySellCashControl
     Private mintToken As Integer
     Private mblnLoadingComplete As Boolean
 
-    Dim mlbnOrderEntered As Boolean
+    Dim mblnOrderEntered As Boolean
 
     Public gblnIsSOROrder As Boolean
 

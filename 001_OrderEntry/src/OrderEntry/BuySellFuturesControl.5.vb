@@ -204,7 +204,7 @@ Namespace OrderEntry
             Try
                 If Not pobjDerivativesOrderInfo Is Nothing Then
                     pobjDerivativesOrderInfo.Mode = MODES.Add
-                    mlbnOrderEntered = False
+                    mblnOrderEntered = False
                     ClearControls()
                     'set business object
                     mobjOrderEntry = New DerivativesOrderEntry(pobjDerivativesOrderInfo)
@@ -273,7 +273,7 @@ Namespace OrderEntry
 
         ''' <summary>Takes the order and the order settings of its exchange, market and side.</summary>
         Private Sub LoadOrder(ByVal pobjDerivativesOrderInfo As DerivativesOrderInfo, ByVal pblnPrcNQty As Boolean)
-            mlbnOrderEntered = False
+            mblnOrderEntered = False
             mobjOrderEntry = New DerivativesOrderEntry(pobjDerivativesOrderInfo)
             mobjOrderEntry.BusinessLogic = mobjBusinessLogic
             Dim lstrKey As String = CStr(pobjDerivativesOrderInfo.ExchangeID) & "|" & CStr(pobjDerivativesOrderInfo.MarketID) & "|" & SideValue(pobjDerivativesOrderInfo.BuySellIndicator)

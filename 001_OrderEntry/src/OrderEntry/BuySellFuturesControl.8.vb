@@ -22,7 +22,7 @@ Partial Public Class BuySellFuturesControl
         Dim lblnMaxMinMsg As Boolean = False
         ' Once a save has reached state 3 this flag blocks further saves until the state is reset
         ' to 1 after submit.
-        If mlbnOrderEntered = True Then Return False
+        If mblnOrderEntered = True Then Return False
         lstrKey = Me.CurrentKey
         SetValuesFromControl()
         ' The banned-period warning applies only to ZALVITRO and NSE derivative orders, and it is
@@ -44,7 +44,7 @@ Partial Public Class BuySellFuturesControl
         ' again below with different flags.
         lblnOrderSaved = mobjOrderEntry.SaveOrder(Me.ParentForm, lstrMessage, lintErrorNo, False, False, True, False)
         If mobjOrderEntry.OrderEntryState = 3 Then
-            mlbnOrderEntered = True
+            mblnOrderEntered = True
         End If
         ' Error 9 with a volume entered shows a max/min message here. The flag stops the same text
         ' from being shown again by the general message block further down.
@@ -208,7 +208,7 @@ Partial Public Class BuySellFuturesControl
             ' Without close-on-submit the form goes back to state 1 and is cleared for the next
             ' order, and it returns False.
             If Not (gblnCloseOnSubmit) Then
-                mlbnOrderEntered = False
+                mblnOrderEntered = False
                 mobjOrderEntry.OrderEntryState = 1
                 If Not glbSymDisableInOrdEntry Then Me.SendOpenMessage(False)
                 ClearOnCloseOnSubmit()

@@ -111,7 +111,7 @@ Partial Public Class BuySellFuturesControl
     Private mblnLoadedFirst As Boolean = True
     Private Shared lstrIVRS_UserLoginId As String = ""
 
-    Private mlbnOrderEntered As Boolean
+    Private mblnOrderEntered As Boolean
 
     Private mblnClearingControls As Boolean
 
