@@ -49,7 +49,7 @@ Namespace OrderEntry
         Private mblnIsProClient As Boolean
 
 
-        Private mlbnIsIOC As Boolean
+        Private mblnIsIOC As Boolean
 #Region "Events"
 
         Public Event ForceFullOrderSent(ByVal pstrMessage As String)
@@ -152,9 +152,9 @@ Namespace OrderEntry
                     mstrPrice = pstrParameters(CInt(ADDOrder_Positions.Price))
                     mstrIsIOC = pstrParameters(CInt(ADDOrder_Positions.IsIOC))
                     If mstrIsIOC.Trim.ToUpper = "TRUE" Then
-                        mlbnIsIOC = True
+                        mblnIsIOC = True
                     Else
-                        mlbnIsIOC = False
+                        mblnIsIOC = False
                     End If
                     Try
                         ' Field 13 exists only when there are more than 13 fields. Without it, the
@@ -270,7 +270,7 @@ Namespace OrderEntry
 
                     mintMode = CashOrderEntry.MODES.Edit
                     ' IOC is always off on a modify, whatever the original order had.
-                    mlbnIsIOC = False
+                    mblnIsIOC = False
                     mstrBuyOrSell = lobjOrderImage.getFieldByName(ROW_DATA_START, OrderBean.f_BuySellIndicator)
                     ' GetCurrentlySelectedScript treats only an exact match with
                     ' Constants.General.BUY as a buy. Every other value, including the mixed-case
@@ -722,7 +722,7 @@ Namespace OrderEntry
 
             pobjCashOrderEntry.BatchOrder = False
 
-            pobjCashOrderEntry.ImmediateOrCancel = mlbnIsIOC
+            pobjCashOrderEntry.ImmediateOrCancel = mblnIsIOC
             pobjCashOrderEntry.OrderType = Constants.General.ORDER_TYPE_RL
 
             'Setting Book type Normal/Spot
@@ -771,7 +771,7 @@ Namespace OrderEntry
 
             pobjDerivativeOrderEntry.BackOfficeId = mstrClient
 
-            pobjDerivativeOrderEntry.ImmediateOrCancel = mlbnIsIOC
+            pobjDerivativeOrderEntry.ImmediateOrCancel = mblnIsIOC
 
             ' Derivative and currency orders clear the retention status, while commodities keep
             ' it. GoodTillCancel is cleared again below for every market.
