@@ -620,7 +620,7 @@ Partial Public Class BuySellCashControl
     End Sub
 #End Region
 
-#Region "Bug 2429"
+#Region "Save Modified Order"
     ''' <summary>
     ''' Handles the Click event of the btnSaveModifiedOrder control.
     ''' </summary>
