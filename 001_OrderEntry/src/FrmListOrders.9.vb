@@ -124,7 +124,7 @@ Partial Public Class frmListOrders
                     blnShowConfirmation = CType(arrValuesDefOrdSetting(Constants.General.OrdSettingParamsCode.Cancel), Boolean)
                 End If
                 If blnShowConfirmation Then
-                    If Not (MessageBox_Show(Me, "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes) Then  'To Fixed bug No.4947
+                    If Not (MessageBox_Show(Me, "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes) Then
                         Return
                     End If
                 End If
@@ -281,7 +281,7 @@ Partial Public Class frmListOrders
                 If rh.getField(0, 0) = "0" Then
                     ' A ZALRORO user's book reads the local store: the cancelled order is fetched into it.
                     If gblnZALROROSelf OrElse gblnZALROROAll Then DownloadZALROROOrders()
-                    'Fix for Bug #4965 "Popup message does not shows.
+                    'Popup message does not shows.
                     If gblnShowOrderSent Then
                         ' The side code passed to the broadcast is "1" for a buy, "2" otherwise,
                         ' and empty when the column has no value.

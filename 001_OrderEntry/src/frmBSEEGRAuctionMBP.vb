@@ -64,7 +64,7 @@ Public Class frmBSEEGRAuctionMBP
     Private mdblBSELTP As Double
     Private mobjZALVITROScripDtls As Utilities.IScript
     Private Const DEFAULT_EXCHANGE As String = "1" ''ZALVITRO
-    Private mblnIsZalvitroUpdated As Boolean = False ''ICECR-214
+    Private mblnIsZalvitroUpdated As Boolean = False
     Private mobjZalvitroScripts As Hashtable
     Public Shared HideGridLines As Boolean
     Private mblnLoadCompleted As Boolean
@@ -152,10 +152,10 @@ Public Class frmBSEEGRAuctionMBP
             ' Enter searches only when mblnIsBtnClicked is False; otherwise it just clears the
             ' flag. btnFind_Click sets the flag on every call, including the calls made from here.
             If Not mblnIsBtnClicked Then
-                If Not gblnCombinedMBP Then 'added on 20140917 for ICECR-214
+                If Not gblnCombinedMBP Then 'added on 20140917
                     btnFind_Click(Nothing, Nothing)
                     txtSymbol.SelectAll()
-                Else 'added on 20140917 for ICECR-214
+                Else 'added on 20140917
                     btnFind_Click(Nothing, Nothing)
                     txtSymbol.SelectAll()
                 End If
@@ -228,7 +228,7 @@ Public Class frmBSEEGRAuctionMBP
     Private Sub RefreshForm(ByVal pstrResults As String)
 
         If mblnLoadCompleted Then
-            If mstrTokenString = "" Then 'for ICECR-373
+            If mstrTokenString = "" Then
                 Exit Sub
             End If
             If pstrResults.Substring(0, 1) = Constants.General.SUCCESS_FLAG Then
@@ -421,7 +421,7 @@ Public Class frmBSEEGRAuctionMBP
     ''' </summary>
     Public Sub UpdateMBP(ByVal pstrMBPmsg As String)
         If mblnLoadCompleted Then
-            If String.IsNullOrEmpty(mstrTokenString) Then 'for ICECR-373
+            If String.IsNullOrEmpty(mstrTokenString) Then
                 Exit Sub
             End If
             Dim lobjDataUpdate As frmBSEEGRAuctionMBP.DataUpdate
@@ -870,7 +870,7 @@ Public Class frmBSEEGRAuctionMBP
                         ' Only the first part resets the offer levels. The servlet reply and later
                         ' broadcasts then fill them again.
                         If lintIndex = 0 AndAlso Not pblnRightSideServletCall Then
-                            mblnIsZalvitroUpdated = False ''for ICECR-214
+                            mblnIsZalvitroUpdated = False
                             If lstrExchange = Constants.General.EX_MCX_VALUE OrElse lstrExchange = Constants.General.EX_DGCX_VALUE Then
                                 UpdateZALVITRODataWithZeros(True, False)
                             Else

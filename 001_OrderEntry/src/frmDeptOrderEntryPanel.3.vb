@@ -9,25 +9,24 @@ Partial Public Class frmDeptOrderEntryPanel
     Private Sub txtVolume_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPrice.LostFocus, txtVolume.TextChanged
         Dim decPrice As Decimal
         If mblnLoadingComplete Then
-            'Task #1852
             Dim intDays As Integer
             Dim decFV As Decimal
             If Not String.IsNullOrWhiteSpace(txtPrice.Text) Then
                 ' With no volume, accrued interest, value and consideration keep their previous
                 ' text. The yield below is still worked out from the price.
-                If Not String.IsNullOrWhiteSpace(txtVolume.Text) AndAlso Not mobjDeptOrderEntry.DeptContract Is Nothing Then 'Issue 794
-                    'Task#1522 UI Changes casting conversion error
+                If Not String.IsNullOrWhiteSpace(txtVolume.Text) AndAlso Not mobjDeptOrderEntry.DeptContract Is Nothing Then
+                    'UI Changes casting conversion error
                     'Calculate Accrued Interest
-                    'PP-203 ACI Calculation Error 
+                    'ACI Calculation Error 
                     txtAccruedInterest.Text = CDec(txtVolume.Text) * mobjDeptOrderEntry.DeptContract.Accrued_Interest
                     'Populate value for Retail
                     If mobjDeptOrderEntry.DeptContract.Segment = "R" Then
                         If Not mobjDeptOrderEntry.DeptContract Is Nothing Then
-                            'PP-203 - ACI Calculation Error
+                            'ACI Calculation Error
                             txtValue.Text = CDec(txtVolume.Text) * mobjDeptOrderEntry.DeptContract.FaceValue
                         End If
                     End If
-                    'Task#1522 UI Changes casting conversion error
+                    'UI Changes casting conversion error
                     'Calculate Consideration
                     If Not String.IsNullOrWhiteSpace(txtAccruedInterest.Text) Then
                         ' Retail consideration is volume * price + accrued interest. Otherwise the
@@ -43,7 +42,7 @@ Partial Public Class frmDeptOrderEntryPanel
                 End If
 
                 If Not mobjDeptOrderEntry.DeptContract Is Nothing Then
-                    'PP-281 DebtMarket ML - Price is a decimal or number
+                    'DebtMarket ML - Price is a decimal or number
                     'Calculate YTM
                     Dim mdtmMaturityDate As Date = New Date(1970, 1, 1)
                     ' LongExpiryDate is read as minutes since 1 January 1970, so a value of 1440
@@ -51,7 +50,7 @@ Partial Public Class frmDeptOrderEntryPanel
                     mdtmMaturityDate = mdtmMaturityDate.AddMinutes(mobjDeptOrderEntry.DeptContract.LongExpiryDate)
                     'Lookup from LongExpiry date and Current date
 
-                    '-----------------Begin Task # 2083 --------Numbers of Days Validation I need the accurate date for Yield Calculation-----------------
+                    '-----------------Numbers of Days Validation I need the accurate date for Yield Calculation-----------------
 
                     intDays = DateDiff(DateInterval.Day, Now.AddDays(1), mdtmMaturityDate)
 
@@ -108,12 +107,11 @@ Partial Public Class frmDeptOrderEntryPanel
                                 ElseIf mobjDeptOrderEntry.DeptContract.Segment = "I" Then
                                     decPrice = CDec(txtPrice.Text) + ((CDec(mobjDeptOrderEntry.DeptContract.Accrued_Interest) * 100) / mobjDeptOrderEntry.DeptContract.FaceValue)
                                 End If
-                                'Issue 1127 - based on formula used in Excel
+                                'Based on formula used in Excel
                                 txtYield.Text = (((decPrincipal - decPrice) * 365) * 100) / (decPrice * intDays)
                             Else
                                 'caculate no of days to maturity date
                                 'display yield
-                                'Issue 1127
                                 decFV = intDays / 365
                                 ' decFV holds the years to maturity (days / 365). The yield is
                                 ' (annual coupon amount + (face value - price) / years) divided by
@@ -185,10 +183,9 @@ Partial Public Class frmDeptOrderEntryPanel
                 If Not objBond Is Nothing Then
                     'Fill the ISIN textbox.
                     Me.txtISIN.Text = objBond.ISIN
-                    'Changes for task #1711
-                    Me.txtAccruedInterest.Text = objBond.Accrued_Interest 'Fix for issue #299
+                    Me.txtAccruedInterest.Text = objBond.Accrued_Interest
                     Me.txtFaceValue.Text = objBond.FaceValue
-                    'Fix for issue #462, comparing the price actual segment and the actual, and reinitialzing the segment field accordingly
+                    'Comparing the price actual segment and the actual, and reinitialzing the segment field accordingly
                     If objBond.Segment = "I" Then
                         Me.txtSegment.Text = "Institutional"
                     ElseIf objBond.Segment = "R" Then
@@ -220,7 +217,6 @@ Partial Public Class frmDeptOrderEntryPanel
                 End If
             End If
 
-            'Task #1852
             If Not mobjDeptOrderEntry.DeptContract Is Nothing Then
                 ' This runs even when the lookup above was skipped. NS shows a dirty price with no
                 ' yield or accrued interest. S shows a clean price with both. SS shows a clean
@@ -270,7 +266,6 @@ Partial Public Class frmDeptOrderEntryPanel
                 If Not objBond Is Nothing Then
                     'Fill the symbol textbox
                     Me.txtSymbol.Text = objBond.Symbol
-                    'Changes for task #1711
                     Me.txtAccruedInterest.Text = objBond.Accrued_Interest
                     Me.txtFaceValue.Text = objBond.FaceValue
                     If objBond.Segment = "I" Then
@@ -314,13 +309,12 @@ Partial Public Class frmDeptOrderEntryPanel
     End Sub
 
     Public Sub AddOrder(ByRef pobjDeptOrderEntry As OrderEntry.DeptOrderEntry)
-        'Bug #288146: Retail order: Symbol is empty after negotiation
+        'Retail order: Symbol is empty after negotiation
         'Cleared controls inorder to load the latest positions before negotiating.
         ClearControls()
         Me.mobjDeptOrderEntry = pobjDeptOrderEntry
         mobjDeptOrderEntry.Mode = Constants.OrderConstants.ADD_ORDER_MODE
         'set BO for login 
-        'TP-520
         If Not modMDI.gobjUtilityLoginDetails Is Nothing Then
             ' The back office control gets login details only when they are available.
             ctlBackOfficeId.LoginDetails = modMDI.gobjUtilityLoginDetails
@@ -353,7 +347,6 @@ Partial Public Class frmDeptOrderEntryPanel
         Me.txtDisclosedVolume.Text = ""
         Me.cboGoodTillCancel.Text = ""
         Me.dtpGoodTillDate.Value = DateTime.Now
-        'Changes for task #1711
         Me.txtAccruedInterest.Text = ""
         Me.txtConsideration.Text = ""
         Me.txtYield.Text = ""
@@ -375,7 +368,6 @@ Partial Public Class frmDeptOrderEntryPanel
         Me.txtPrice.Text = ""
         Me.txtDisclosedValue.Text = ""
         Me.txtDisclosedVolume.Text = ""
-        'Chnages for task #1711
         Me.txtAccruedInterest.Text = ""
         Me.txtConsideration.Text = ""
         Me.txtYield.Text = ""
@@ -398,7 +390,6 @@ Partial Public Class frmDeptOrderEntryPanel
         ' mblnLoadingComplete is True at this point.
         Me.txtSymbol.Text = mobjDeptOrderEntry.DeptContract.Symbol
         Me.txtISIN.Text = mobjDeptOrderEntry.DeptContract.ISIN
-        'Changes for task #1711
         Me.txtAccruedInterest.Text = mobjDeptOrderEntry.DeptContract.Accrued_Interest
 
     End Sub
@@ -434,7 +425,7 @@ Partial Public Class frmDeptOrderEntryPanel
         Me.txtVolume_TextChanged(Nothing, Nothing)
         If mobjDeptOrderEntry.DeptContract.Segment = "I" Then
             Me.txtValue.Text = (CDbl(Me.txtVolume.Text) * mobjDeptOrderEntry.DeptContract.FaceValue)
-            If Not String.IsNullOrWhiteSpace(txtDisclosedVolume.Text) Then 'Issue #1175
+            If Not String.IsNullOrWhiteSpace(txtDisclosedVolume.Text) Then
                 Me.txtDisclosedValue.Text = (CDbl(txtDisclosedVolume.Text) * mobjDeptOrderEntry.DeptContract.FaceValue)
             End If
         End If

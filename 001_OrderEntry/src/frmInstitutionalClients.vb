@@ -119,7 +119,7 @@ Public Class frmInstitutionalClients
                           Optional ByVal pobjRecordHelper As RecordSplitter.RecordHelper = Nothing)
 
         SetPrefix(pblnSetPrefix)
-        'Issue ID - 100029 - Prefix is added on Trade Book
+        'Prefix is added on Trade Book
         Dim lstrAccount As String = ctlSearchControl.SelectedAccount
 
         SyncLock Me
@@ -512,7 +512,7 @@ Public Class frmInstitutionalClients
                                         ' row.
                                         CalculateTotals(lintEntry)
 
-                                        ' Bug 200029 Unselect the items
+                                        ' Unselect the items
                                         If ctlInheritedList.SelectedItems.Count > 0 Then
                                             ' The indices are copied before deselecting, because
                                             ' clearing Selected changes the SelectedItems
@@ -659,7 +659,7 @@ Public Class frmInstitutionalClients
             ' the trade count is the last index, not the item count.
             iLastItemIdx = ctlInheritedList.Items.Count - 1
             iTradeQtyNow = Integer.Parse(ctlInheritedList.Items(pintRowNum).SubItems(lintTradeQty).Text)
-            dblTradeValueNow = CDbl(ctlInheritedList.Items(pintRowNum).SubItems(lintTradeValue).Text) 'BUG-ID 200018
+            dblTradeValueNow = CDbl(ctlInheritedList.Items(pintRowNum).SubItems(lintTradeValue).Text)
             lstrMarketLot = ctlInheritedList.Items(pintRowNum).SubItems(lintMarketLotCol).Text
 
             If ctlInheritedList.Items(iLastItemIdx).SubItems(lintTradeQty).Text.Length = 0 Then Invalidate()
@@ -1089,8 +1089,7 @@ Public Class frmInstitutionalClients
     ''' </summary>
     Private Sub SetTotalsToStatusStrip()
         Try
-            'Bug_ID=100103
-            ' BUG-ID 200191 Status bar needs to be shown.
+            ' Status bar needs to be shown.
             Dim lstrTotValue As String
             Dim lstrQty As String
             Dim lstrVWAP As Long
@@ -1414,7 +1413,7 @@ Public Class frmInstitutionalClients
             ' Column 0 holds the trade identifier that is copied here.
             lintTradeIdColIdx = 0
 
-            lstrTradeId = ctlInheritedList.SelectedItems(0).SubItems(lintTradeIdColIdx).Text        'issue id 30228
+            lstrTradeId = ctlInheritedList.SelectedItems(0).SubItems(lintTradeIdColIdx).Text
             If Not lstrTradeId Is Nothing AndAlso lstrTradeId.Trim.Length > 0 Then
 
                 Clipboard.SetDataObject(lstrTradeId)

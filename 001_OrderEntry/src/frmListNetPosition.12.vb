@@ -337,7 +337,7 @@ Partial Public Class frmListNetPosition
                     If Not (UCase(Me.scNetPosition.SelectDay) = "" OrElse lstrCheckAllMkts = "" OrElse UCase(Me.scNetPosition.SelectDay) = lstrCheckAllMkts) Then
                         lblnMatchFound = False
                     End If
-                    If lblnMatchFound = True Then 'Added because getSDBSQtyNAmnt hits the DB even when the earlier filters are not satisfied. Bug:28950 in Mantis
+                    If lblnMatchFound = True Then 'Added because getSDBSQtyNAmnt hits the DB even when the earlier filters are not satisfied.
                         lstrCheckAllMkts = ""
                         mSDvalue = ZALRORO.StartOfDayPositions.getSDBSQtyNAmnt(mstruserID, mintExchId, mintMktId, mstrTokenVal, mstrAdminUSID, "Y")
                         mlngBuyQty = pobjRecordHelper.getField(0, 21)

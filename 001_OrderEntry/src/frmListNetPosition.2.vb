@@ -247,7 +247,7 @@ Partial Public Class frmListNetPosition : Inherits cmpForm : Implements IBaseFor
         ' In local-database mode the new column layout is saved through the screen object instead
         ' of reloading the list.
         If gblnZALROROSelf OrElse gblnZALROROAll Then
-            'When in ZALRORO mode and the net position screen columns are reordered, reorder the columns and DB.[TBP-1080,1056,1055,1054,1053]
+            'When in ZALRORO mode and the net position screen columns are reordered, reorder the columns and DB.
 
             mobjNetPositionScreen.ColumnSettingChanged()
 

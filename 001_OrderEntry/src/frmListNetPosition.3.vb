@@ -154,7 +154,7 @@ Partial Public Class frmListNetPosition
                                 strValue(i + j) = ctlInheritedList.GetValueOfObjectAt(objCheckedObj, intPosition)
                                 j = j + 1
                             End If
-                            'issue ID 5126 Deleting Intraday position using Square off and Partial Square Off Button is not working
+                            'Deleting Intraday position using Square off and Partial Square Off Button is not working
                             If oGetFullRowData.Columns(intPosition).Text.ToUpper = "Intra/CNC Flag".ToUpper Then
                                 strTokens(i + j) = "INTRADELV" & 0
                                 strValue(i + j) = ctlInheritedList.GetValueOfObjectAt(objCheckedObj, intPosition)
@@ -328,7 +328,7 @@ Partial Public Class frmListNetPosition
                             strValue(i + j) = objListItem.SubItems(intPosition).Text
                             j = j + 1
                         End If
-                        'issue ID 5126 Deleting Intraday position using Square off and Partial Square Off Button is not working
+                        'Deleting Intraday position using Square off and Partial Square Off Button is not working
                         If oGetFullRowData.Columns(intPosition).Text.ToUpper = "Intra/CNC Flag".ToUpper Then
                             strTokens(i + j) = "INTRADELV" & i
                             strValue(i + j) = objListItem.SubItems(intPosition).Text

@@ -284,7 +284,7 @@ Partial Public Class frmListNetPosition
                 SetListNetPositionValues(pstrBackOfficeId, pstrExchangeId, pstrMarketId, pstrSegmentId, pstrToken, pstrSymbol, pstrSeries, pstrInstrumentType, scNetPosition.SelectedDisplayExpiryDate, scNetPosition.SelectedStrikePrice, scNetPosition.SelectedOptionType, pstrBuySellIndicator, pstrIntraDay, pstrGroup, pstrBookType, pstrAggregate, pstrStatus, False, False, False, "")
             End If
 
-            'WRAPPER METHOD CALLED FROM MDI MODULE, logic changed according to new logic specified in ITM-201910-4, From version 5.0.2.1
+            'WRAPPER METHOD CALLED FROM MDI MODULE, logic changed according to new logic, From version 5.0.2.1
             'in-memory grouping logic changed from 4.1.6.4.
             If gobjUtilityLoginDetails.UserType <> Constants.UserBean.USER_TYPE_ADMINISTRATOR AndAlso (gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_ADMINISTRATOR OrElse gblnIsAdminMenu = False OrElse gbAllInMemory) Then
 

@@ -170,7 +170,7 @@ Partial Public Class frmListNetPosition
                     End If
                     ' A menu click skips exactly one server fetch and resets the flag, so the next
                     ' call queries normally.
-                    If Not FromNetPosMenuClick Then 'Issue No 188
+                    If Not FromNetPosMenuClick Then
                         If gblnBooksOverTCP Then
                             Dim lREquestBookFilterParameters As RequestBookFilterParameters = GetRequestBookFilterParameters()
                             Dim lblnIsQuerySuccessful As Boolean

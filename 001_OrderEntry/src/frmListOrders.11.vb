@@ -464,7 +464,6 @@ Partial Public Class frmListOrders
 
                     Dim lshtClientType As Integer = -999
                     lshtClientType = ctlInheritedList.GetColumnIndex("Pro cli")
-                    'Bug ID:44479 fix
                     If Not lobjOrderInfo.Exchange = EX_ZALVITRO Then
                         If lshtClientType <> -999 Then
                             If litmSelItem.SubItems(lshtClientType).Text.Trim.ToUpper = "PRO" Then
@@ -548,7 +547,7 @@ Partial Public Class frmListOrders
                     End If
 
                     If Not lobjDerivativesOrderInfo.ContractInfo Is Nothing Then
-                        'Bug 71228: Issue when symbol field is not selected from Column option for Multileg order, it pick instrument name.
+                        'When symbol field is not selected from Column option for Multileg order, it pick instrument name.
                         lobjDerivativesOrderInfo.Symbol = lobjDerivativesOrderInfo.ContractInfo.Symbol
                     End If
                     If mintDelvIndex <> -999 Then

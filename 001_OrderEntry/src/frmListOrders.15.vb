@@ -362,7 +362,6 @@ Partial Public Class frmListOrders
         Dim slctedIndcs As IList
         Dim shIndxTypeOrd As Int16
 
-        'Fix for bug#6540
         If ctlInheritedList.CheckBoxes = True Then
             intCount = ctlInheritedList.CheckedItems.Count
             If ctlInheritedList.CheckedItems.Count > 0 Then

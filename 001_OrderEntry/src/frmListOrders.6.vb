@@ -87,7 +87,6 @@ Partial Public Class frmListOrders
                         objRHelper = New RecordSplitter.RecordHelper(pstrResult)
                     End If
 
-                    '[BUG ID 1017]
                     If objRHelper.getField(0, 0).ToString.Contains("<head><title>Error Page </title></head>") Then
                         Exit Try
                     End If
@@ -95,9 +94,7 @@ Partial Public Class frmListOrders
                     ' the list is emptied. A non-numeric first field throws and is only logged by
                     ' the outer Catch.
                     If CInt(objRHelper.getField(0, 0)) > 0 Then
-                        'Start BUG 4772-----
                         MessageBox_Show(Me, objRHelper.getField(0, 1), gstrMyTitle, Text, MessageBoxIcon.Warning)
-                        'End BUG 4772-----
                         ClearList(objRHelper)
                     Else
 
@@ -253,7 +250,6 @@ Partial Public Class frmListOrders
                                     End Try
                                     Logger.WriteLog("End REfreshForm 2 : frmListOrders UpdateInMemoryHash msg", True)
 
-                                    ' @Bug Id: 25700
                                 Else
                                     If IsNumeric(mintOrderIDIndex) AndAlso mintOrderIDIndex > -1 Then
                                         Logger.WriteLog("start Sort msg", True)

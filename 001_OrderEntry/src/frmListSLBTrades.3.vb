@@ -223,7 +223,7 @@ Partial Public Class frmListSLBTrades
 
     End Function
 
-    'NA018 - new method added to calculate totals dynamically
+    'New method added to calculate totals dynamically
     Private Sub CalculateTotals(ByVal pintRowNum As Int16)
         Try
             Dim lblnBuySellFlag As Boolean

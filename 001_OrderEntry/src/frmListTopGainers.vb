@@ -126,7 +126,7 @@ Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Message As Intege
     Private Sub cboMarket_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarket.SelectedIndexChanged
         modMDI.gobjUtilityEMS.OnMarketChanged(cboExchange, cboMarket, cboSegment, False, Nothing, False)
         cboGroupSeries.DataSource = Nothing
-        'CPP-4570 Pumpuing exchange specific groups and series
+        'Pumpuing exchange specific groups and series
         If cboMarket.Text.Equals("Equity") = False Then
             lblGroupSeries.Visible = False
             cboGroupSeries.Visible = False

@@ -26,19 +26,18 @@ Partial Public Class frmListTrades
     Dim mobjTradeNameLocationMap As System.Collections.Hashtable
 
 
-    'BugId:18065 - Start
     ''Flag to decide that a List is currently being retieved from the Db. This will prevent the
     '' Retrieval Thread from being fired continuously if the update request is fired continuously
     Dim mblnFetching As Boolean
 
-    ''----BugId:26538 - To filter the displayed data based on the filter parameters which are passed.
+    ''----To filter the displayed data based on the filter parameters which are passed.
     ''Added for refreshing when the refresh button is clicked
     Dim mblnManualRefreshing As Boolean
 
     Friend WithEvents ctlInheritedList As InheritedList.InheritedVirtualListfast
     Friend WithEvents ctlSearchControl As SearchControl.SearchControl
-    ''----BugId:00125037---Filter prev values for handling trade engine broadcast--Start
-    ''----BugId:00125037---Filter prev values for handling trade engine broadcast--End
+    ''----Filter prev values for handling trade engine broadcast--Start
+    ''----Filter prev values for handling trade engine broadcast--End
 
 #End Region
     ''' <summary>
@@ -80,7 +79,7 @@ Partial Public Class frmListTrades
         End Set
     End Property
 
-    ''----BugId:00125037---Filter prev values for handling trade engine broadcast--Start
+    ''----Filter prev values for handling trade engine broadcast--Start
     ''This property is added to get the prefiltered selected value from the form 
     ''Added on 02/11/2011
     Public Property PrevFilter() As Long
@@ -91,7 +90,7 @@ Partial Public Class frmListTrades
             Me.mlnPrevFilter = value
         End Set
     End Property
-    ''----BugId:00125037---Filter prev values for handling trade engine broadcast--End
+    ''----Filter prev values for handling trade engine broadcast--End
 
     Public WriteOnly Property SetSymbol() As String
         Set(ByVal value As String)
@@ -155,7 +154,7 @@ Partial Public Class frmListTrades
         End Get
     End Property
 
-    ''----------issue no -- 00125860 --If ZALRORO have data less the columns width then the  KeyEvent that can perform in columns size change event in InheritedVirtualListView then they does't receive that event------START
+    ''----------If ZALRORO have data less the columns width then the  KeyEvent that can perform in columns size change event in InheritedVirtualListView then they does't receive that event------START
     Private Sub onColoPositonsChanged()
         ' With a local database the list is rebuilt from it without re-reading the search control.
         ' Otherwise only the cached column indexes are refreshed.
@@ -165,7 +164,7 @@ Partial Public Class frmListTrades
             InitializeColumnIndexes()
         End If
     End Sub
-    ''----------issue no -- 00125860 --If ZALRORO have data less the columns width then the  KeyEvent that can perform in columns size change event in InheritedVirtualListView then they does't receive that event------END
+    ''----------If ZALRORO have data less the columns width then the  KeyEvent that can perform in columns size change event in InheritedVirtualListView then they does't receive that event------END
 
 #Region "Find Trade"
     Private Sub InitializeColumnIndexes()
@@ -262,10 +261,8 @@ Partial Public Class frmListTrades
                     If pblnGetValuesFromControl = True OrElse pstrTrdOrdNum.Length > 0 Then
                         SetValueParametersFromControl(pstrTrdNum, pstrUsId, pstrExch, pstrToken, pstrTrdOrdNum)
                     End If
-                    ''----------------BugId:26538----------------START
                     ''To Set the flag as true in case of Refresh as well as after closing then reopeninng the screen.
                     mblnManualRefreshing = True
-                    ''----------------BugId:26538----------------END
 
                     If gblnBooksOverTCP Then
                         ' Falls back to the servlet whenever the TCP query returns False.
@@ -373,7 +370,7 @@ Partial Public Class frmListTrades
                     FindTrades(True, pblnSetPrefix, "", "", "", "", "", Nothing)
                     Exit Sub
                 End If
-                ''----BugId:00125087---Used pobjRecordHelper(not nothig) to decide whether to populate the code( pobjRecordHelper =nothing--Start
+                ''----Used pobjRecordHelper(not nothig) to decide whether to populate the code( pobjRecordHelper =nothing--Start
                 If pobjRecordHelper IsNot Nothing Then
                     ' Broadcast trades that fail the current filter are only logged and never
                     ' reach the list. checkForFilter also returns False on any exception, so a
@@ -387,11 +384,11 @@ Partial Public Class frmListTrades
                                 addTrdEntry(lstrListTradeMessage)
                             Else
                                 ClearStatusStrip()
-                                ''----BugId:00125060--------------Issue of  Android Modifiction .
+                                ''----Issue of  Android Modifiction .
                                 ctlInheritedList.SetMessage(lstrListTradeMessage)
                                 ' The list's columns come from the message just set, so the cached
                                 ' indexes are read again after every SetMessage.
-                                InitializeColumnIndexes() 'bug 00125016:Unable to scroll cross the grid shown in the below screen after uninstalling and reinstalling
+                                InitializeColumnIndexes() 'Unable to scroll cross the grid shown in the below screen after uninstalling and reinstalling
                                 GetLablelNSetFocus()
                             End If
                         Else
@@ -425,11 +422,11 @@ Partial Public Class frmListTrades
                             Logger.WriteLog("By mismatch filter in TRade book for ." & ex.Message)
                         End Try
 
-                        ''----BugId:00125037---Filter prev values for handling trade engine broadcast--End
+                        ''----Filter prev values for handling trade engine broadcast--End
                     End If
-                    ''----BugId:00125087--Used pobjRecordHelper(not nothig) to decide whether to populate the code( pobjRecordHelper =nothing---End 
+                    ''----Used pobjRecordHelper(not nothig) to decide whether to populate the code( pobjRecordHelper =nothing---End 
                 Else
-                    ''-----------issue -- 00125600 -- In twin environment the green blink is happen at one instance
+                    ''-----------In twin environment the green blink is happen at one instance
 
                     ' The whole book ends in its totals row, which RefreshForm leaves out, as it does
                     ' the server's.
