@@ -246,7 +246,7 @@ Partial Public Class frmExerciseNCDEX
         ' A token of 0 or less cannot be submitted, and the dialog stays open with Submit
         ' disabled.
         If mlngToken > 0 Then
-            objContract = modMDI.gobjUtilityScript.GetScript(CType(Constants.General.EX_NCDEX_VALUE, Integer), mlngToken, CType(Constants.General.MKT_COMMODITIES_VALUE, Integer))
+            objContract = modMDI.gobjUtilityScript.GetScript(Constants.General.EX_NCDEX_VALUE, mlngToken, Constants.General.MKT_COMMODITIES_VALUE)
 
             If mblnModify = False Then
                 Me.cboEXExerciseType.SelectedIndex = 0
@@ -307,7 +307,7 @@ Partial Public Class frmExerciseNCDEX
             Me.ctlContractSelector.OptionType = objContract.OptionType
             strStrikePrice = objContract.StrikePrice
             If (strStrikePrice <> "") And (strStrikePrice <> "-1") Then
-                strStrikePrice = Utilities.UtilitiesHelper.UtilityScript.GetActualStrikePrice(CType(strStrikePrice, String), objContract.MarketId)
+                strStrikePrice = Utilities.UtilitiesHelper.UtilityScript.GetActualStrikePrice(strStrikePrice, objContract.MarketId)
             End If
             Me.ctlContractSelector.DisplayStrikePrice = strStrikePrice
             Me.ctlContractSelector.OptionType = objContract.OptionType

@@ -1593,7 +1593,7 @@ Public Class frmInstitutionalClients
             End If
         End If
         If Not pstrLongExpiryDate = 0 Then
-            mstrValueParameters(15) = CType(pstrLongExpiryDate, String)
+            mstrValueParameters(15) = pstrLongExpiryDate
         End If
         mstrValueParameters(16) = pstrOrderNumber
         mstrValueParameters(17) = pstrTrNumber
@@ -1601,13 +1601,13 @@ Public Class frmInstitutionalClients
         mstrValueParameters(19) = pstrToTradeTime
 
         ' The permission is sent as P, A or R. Any other combo text leaves slot 20 empty.
-        If CType(cboPermission.Text.Trim, String) = "Pending Approval" Then
+        If cboPermission.Text.Trim = "Pending Approval" Then
             mstrValueParameters(20) = "P"
 
-        ElseIf CType(cboPermission.Text.Trim, String) = "Approved" Then
+        ElseIf cboPermission.Text.Trim = "Approved" Then
             mstrValueParameters(20) = "A"
 
-        ElseIf CType(cboPermission.Text.Trim, String) = "Rejected" Then
+        ElseIf cboPermission.Text.Trim = "Rejected" Then
             mstrValueParameters(20) = "R"
         End If
         mstrValueParameters(21) = gstrExchLimitMemType
@@ -2103,11 +2103,11 @@ Public Class frmInstitutionalClients
         lstrValues(1) = gobjUtilityEMS.GetMarketId(ctlSearchControl.selectedMarket)
         lstrValues(2) = ctlSearchControl.SelectedAccount
         lstrValues(3) = gstrExchLimitMemType
-        If CType(cboPermission.Text.Trim, String) = "Pending Approval" Then
+        If cboPermission.Text.Trim = "Pending Approval" Then
             lstrValues(4) = "P"
-        ElseIf CType(cboPermission.Text.Trim, String) = "Approved" Then
+        ElseIf cboPermission.Text.Trim = "Approved" Then
             lstrValues(4) = "A"
-        ElseIf CType(cboPermission.Text.Trim, String) = "Rejected" Then
+        ElseIf cboPermission.Text.Trim = "Rejected" Then
             lstrValues(4) = "R"
         End If
         loutput = GetDataFromServer("DownloadInstitutionalTradeFile", lstrParams, lstrValues, False, Nothing, False, "")

@@ -41,13 +41,13 @@ Partial Public Class frmListNetPosition
 
                 If Me.scNetPosition.SelectedMarketId = Constants.General.MKT_EQUITY_VALUE Then
                     If Not Me.scNetPosition.SelectedExchangeId = "" AndAlso Not Me.scNetPosition.SelectedExchangeId = "0" Then
-                        Dim lobjScript As Utilities.SecurityBase = gobjBusinessLogic.ScriptDetails.GetScript(CType(Me.scNetPosition.SelectedExchangeId, Integer), CType(Constants.General.MKT_EQUITY_VALUE, Integer), CStr(Me.scNetPosition.SelectedSymbol), CStr(Me.scNetPosition.SelectedSeries))
+                        Dim lobjScript As Utilities.SecurityBase = gobjBusinessLogic.ScriptDetails.GetScript(CType(Me.scNetPosition.SelectedExchangeId, Integer), Constants.General.MKT_EQUITY_VALUE, CStr(Me.scNetPosition.SelectedSymbol), CStr(Me.scNetPosition.SelectedSeries))
                         If Not lobjScript Is Nothing Then lstrScriptId = lobjScript.Id
                     End If
                 ElseIf Me.scNetPosition.SelectedMarketId = Constants.General.MKT_EGR_VALUE Then
 
                     If Not Me.scNetPosition.SelectedExchangeId = "" AndAlso Not Me.scNetPosition.SelectedExchangeId = "0" Then
-                        Dim lobjScript As Utilities.SecurityBase = gobjBusinessLogic.ScriptDetails.GetScript(CType(Me.scNetPosition.SelectedExchangeId, Integer), CType(Constants.General.MKT_EGR_VALUE, Integer), CStr(Me.scNetPosition.SelectedSymbol), "")
+                        Dim lobjScript As Utilities.SecurityBase = gobjBusinessLogic.ScriptDetails.GetScript(CType(Me.scNetPosition.SelectedExchangeId, Integer), Constants.General.MKT_EGR_VALUE, CStr(Me.scNetPosition.SelectedSymbol), "")
                         If Not lobjScript Is Nothing Then lstrScriptId = lobjScript.Id
                     End If
 
