@@ -55,12 +55,12 @@ Partial Public Class frmListNetPosition : Inherits cmpForm : Implements IBaseFor
 
     Public Property FromNetPosMenuClick() As Boolean
         Get
-            Return mobjbFromNetPosMenuClick
+            Return mblnFromNetPosMenuClick
 
         End Get
         Set(ByVal Value As Boolean)
 
-            mobjbFromNetPosMenuClick = Value
+            mblnFromNetPosMenuClick = Value
         End Set
     End Property
 
@@ -184,7 +184,7 @@ Partial Public Class frmListNetPosition : Inherits cmpForm : Implements IBaseFor
             ' positions on load. Other users wait for Find.
             If gobjUtilityLoginDetails.UserType = UserBean.USER_TYPE_ADMINISTRATOR OrElse (gblnIsAdminMenu AndAlso gbAllInMemory) Then
 
-                mobjbFromLoad = True
+                mblnFromLoad = True
                 ListNetPosition(False, False, "", "0", "", Nothing, "")
 
             End If

@@ -166,7 +166,7 @@ Partial Public Class frmListNetPosition
                                         End If
 
                                         ' if filter all m_symbol_name then clear list and update
-                                        If Not (mobjbFromLoad) Then
+                                        If Not (mblnFromLoad) Then
 
                                             ' When the filter covers the resolved script, the list
                                             ' is cleared and the cache is queried for the selected
@@ -183,11 +183,11 @@ Partial Public Class frmListNetPosition
                                     End If
 
                                     ' The first response after load with no instrument selected
-                                    ' seeds the cache once. Clearing mobjbFromLoad sends later
+                                    ' seeds the cache once. Clearing mblnFromLoad sends later
                                     ' responses through the path above. Errors are only logged, so
                                     ' the rest of the refresh still runs.
-                                    If mobjbFromLoad AndAlso (lstrScriptRowId.Trim = "" OrElse lstrScriptRowId.Trim = "0") Then
-                                        mobjbFromLoad = False
+                                    If mblnFromLoad AndAlso (lstrScriptRowId.Trim = "" OrElse lstrScriptRowId.Trim = "0") Then
+                                        mblnFromLoad = False
                                         If lintRecordCount > 0 AndAlso Not objDatasource Is Nothing Then
                                             Try
                                                 If Not objDatasource Is Nothing Then
@@ -202,8 +202,8 @@ Partial Public Class frmListNetPosition
                                 Else
                                     ' Outside that path, the first response after load still seeds
                                     ' the cache once.
-                                    If mobjbFromLoad Then
-                                        mobjbFromLoad = False
+                                    If mblnFromLoad Then
+                                        mblnFromLoad = False
                                         If lintRecordCount > 0 Then
                                             Try
                                                 UpdateInMemoryHash(lintRecordCount, objDatasource.GetActualData)

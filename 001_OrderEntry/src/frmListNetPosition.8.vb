@@ -299,8 +299,8 @@ Partial Public Class frmListNetPosition
                 If (pstrToken = "" OrElse pstrToken = "0") AndAlso (intDataCount > 1000 OrElse intDataCount = 1) Then
                     ListNetPositions(False, True, False, "", "", "", Nothing, "")
                 Else
-                    ' When mobjbFromLoad is True, the whole in-memory refresh is skipped.
-                    If Not mobjbFromLoad Then
+                    ' When mblnFromLoad is True, the whole in-memory refresh is skipped.
+                    If Not mblnFromLoad Then
                         If (Not pstrToken Is Nothing AndAlso Not pstrToken.Trim = "" AndAlso Not pstrToken.Trim = "0" AndAlso Not pstrToken.Trim = "-1") OrElse (intDataCount < 1000) Then
                             ' A single token is served from the memory hash only when it has fewer
                             ' than 3000 entries. At 3000 or more, ListNetPositions is called with

@@ -64,7 +64,7 @@ Partial Public Class frmListNetPosition
 
                 ' During form load nothing is fetched here, so lstrXml stays empty and the list is
                 ' cleared further down.
-                If Not mobjbFromLoad Then
+                If Not mblnFromLoad Then
                     Dim lintNoOfRows As Integer = gNetPosMap.Count
                     ' Memory is read only when a contract was resolved and this is not a full
                     ' download, or when gNetPosMap holds fewer than 1000 rows. For example, 1500

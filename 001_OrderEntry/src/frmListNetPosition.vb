@@ -103,8 +103,8 @@ Partial Public Class frmListNetPosition
     Private mblnIsServletRefresh As Boolean = False
     Private mintPartialSquareOffQty As Integer
     Private mobjPartialTradeModification As PartialTradeModification
-    Private mobjbFromNetPosMenuClick As Boolean = False
-    Private mobjbFromLoad As Boolean = False
+    Private mblnFromNetPosMenuClick As Boolean = False
+    Private mblnFromLoad As Boolean = False
     ''' <summary>
     ''' Field initializers run before the constructor body, so this instance is already set when
     ''' InitializeComponent runs.

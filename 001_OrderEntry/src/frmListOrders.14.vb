@@ -258,7 +258,7 @@ Partial Public Class frmListOrders
                 ' below, so it falls to the final ListOrder(True, ...).
                 If (pstrToken = "0" OrElse pstrToken = "") AndAlso lintTotalOrders > 1000 Then
                     Call ListOrder(False, False, True, "", "", "", "", "", "", Nothing)
-                ElseIf mobjbFromLoad = False Then
+                ElseIf mblnFromLoad = False Then
 
                     If IsOwnFiltered = False AndAlso gbLtdMsgSend AndAlso gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_EMPLOYEE Then
                         ListOrder(True, False, True, "", "", "", "", "", "", Nothing)

@@ -206,7 +206,7 @@ Partial Public Class frmListOrders
                                     End If
 
 
-                                    If mobjbFromLoad = False Then
+                                    If mblnFromLoad = False Then
                                         If IsOwnFiltered = False AndAlso gbLtdMsgSend = True AndAlso gobjUtilityLoginDetails.UserType = USER_TYPE_EMPLOYEE Then
                                             'nothing to do
                                         Else
@@ -239,8 +239,8 @@ Partial Public Class frmListOrders
                                 ' On the first reply after load with no single security chosen,
                                 ' the cache is filled without sorting. The flag is cleared so
                                 ' later replies sort.
-                                If mobjbFromLoad = True AndAlso Not (strOrderBook.Trim <> "" AndAlso strOrderBook.Trim <> "0") Then
-                                    mobjbFromLoad = False
+                                If mblnFromLoad = True AndAlso Not (strOrderBook.Trim <> "" AndAlso strOrderBook.Trim <> "0") Then
+                                    mblnFromLoad = False
 
                                     Logger.WriteLog("start REfreshForm 2:frmListOrders UpdateInMemoryHash msg", True)
                                     Try
@@ -260,8 +260,8 @@ Partial Public Class frmListOrders
                             Else
 
                                 ' coming from load event
-                                If mobjbFromLoad = True Then
-                                    mobjbFromLoad = False
+                                If mblnFromLoad = True Then
+                                    mblnFromLoad = False
 
                                     Logger.WriteLog("start REfreshForm 3:frmListOrders UpdateInMemoryHash msg", True)
                                     If count > 0 Then

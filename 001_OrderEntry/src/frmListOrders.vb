@@ -109,7 +109,7 @@ Partial Public Class frmListOrders
     Dim mintGTDIndex As Short
 
     Dim mintClientIdIndex As Short
-    Private mobjbFromLoad As Boolean
+    Private mblnFromLoad As Boolean
 
 #End Region
 
@@ -285,7 +285,7 @@ Partial Public Class frmListOrders
         ShowBookPanels(chkShowCombinedBook.Checked)
         ShowDockableMsgPnl(Me, pnlSearch, "OrderBook Search.", 3, pnlSearchResult, dockmanger)
         mblnLoadComplete = True
-        mobjbFromLoad = True
+        mblnFromLoad = True
         ListOrders(False, False, "", "", "", "", "", "", Nothing)
     End Sub
 #End Region
@@ -401,9 +401,9 @@ Partial Public Class frmListOrders
                         ' In above condition user can provide o for  all market. 
                         ListOrders(False, False, "", "", "", "", "", "", Nothing)
                     Else
-                        ' When mobjbFromLoad is set, this branch lists nothing at all. The load
+                        ' When mblnFromLoad is set, this branch lists nothing at all. The load
                         ' path fetches through ListOrders instead.
-                        If Not mobjbFromLoad Then
+                        If Not mblnFromLoad Then
                             ' Employees under limited messaging who have not filtered to their own
                             ' orders always go to the server.
                             If Not IsOwnFiltered AndAlso (gbLtdMsgSend AndAlso gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_EMPLOYEE) Then
@@ -511,7 +511,7 @@ Partial Public Class frmListOrders
 
                                 If gobjUtilityLoginDetails.UserType <> Constants.UserBean.USER_TYPE_ADMINISTRATOR AndAlso (Not (gobjUtilityLoginDetails.UserType <> Constants.UserBean.USER_TYPE_ADMINISTRATOR AndAlso gblnIsAdminMenu) OrElse gbAllInMemory) Then
 
-                                    If FullOrderDownload OrElse mobjbFromLoad Then
+                                    If FullOrderDownload OrElse mblnFromLoad Then
                                         Dim i As Integer = 0
                                         ' A full download or a load-time fetch clears every filter
                                         ' value, so the whole book is requested regardless of the
@@ -522,7 +522,7 @@ Partial Public Class frmListOrders
                                         ' Index 8 is sent as SelectedBackOfficeID and index 25 is
                                         ' set to "True". mstrValueParameters must therefore hold
                                         ' at least 26 entries.
-                                        If (mobjbFromLoad OrElse FullOrderDownload) AndAlso gbLtdMsgSend AndAlso gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_EMPLOYEE Then
+                                        If (mblnFromLoad OrElse FullOrderDownload) AndAlso gbLtdMsgSend AndAlso gobjUtilityLoginDetails.UserType = Constants.UserBean.USER_TYPE_EMPLOYEE Then
                                             mstrValueParameters(8) = CStr(gobjUtilityLoginDetails.UserId)
                                             mstrValueParameters(25) = CStr(True)
                                         End If
