@@ -244,18 +244,18 @@ Public Class frmClientMessages
     End Sub
 
     Public Sub SaveToTextFile()
-        Dim lespath As String
-        Dim lc1 As Integer
-        Dim Qwes As System.IO.StreamWriter = Nothing
-        Dim samp1 As New System.Windows.Forms.SaveFileDialog()
+        Dim lstrFilePath As String
+        Dim lintLine As Integer
+        Dim lobjWriter As System.IO.StreamWriter = Nothing
+        Dim lobjSaveDialog As New System.Windows.Forms.SaveFileDialog()
         Dim strbuilder As New System.Text.StringBuilder()
 
         Try
-            samp1.AddExtension = True
-            samp1.DefaultExt = "*.csv"
-            samp1.Filter = "Comma Seperated File (*.csv)|*.csv|Text files (*.txt)|*.txt|All files (*.*)|*.*"
-            samp1.InitialDirectory = Application.StartupPath
-            If samp1.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            lobjSaveDialog.AddExtension = True
+            lobjSaveDialog.DefaultExt = "*.csv"
+            lobjSaveDialog.Filter = "Comma Seperated File (*.csv)|*.csv|Text files (*.txt)|*.txt|All files (*.*)|*.*"
+            lobjSaveDialog.InitialDirectory = Application.StartupPath
+            If lobjSaveDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If
         Catch exp As Exception
@@ -263,41 +263,41 @@ Public Class frmClientMessages
         End Try
         Try
             ' CheckPathExists is the dialog's option flag, not a test of the chosen path.
-            If samp1.CheckPathExists Then
-                If samp1.CheckFileExists Then
+            If lobjSaveDialog.CheckPathExists Then
+                If lobjSaveDialog.CheckFileExists Then
                 End If
                 Me.Cursor = Cursors.WaitCursor
-                lespath = samp1.FileName
+                lstrFilePath = lobjSaveDialog.FileName
                 ' False overwrites any existing file rather than appending to it.
-                Qwes = New System.IO.StreamWriter(lespath.Trim(), False)
+                lobjWriter = New System.IO.StreamWriter(lstrFilePath.Trim(), False)
 
-                For lc1 = 0 To lstClientMessages.Lines.Length - 1
-                    strbuilder.Append(lstClientMessages.Lines(lc1))
+                For lintLine = 0 To lstClientMessages.Lines.Length - 1
+                    strbuilder.Append(lstClientMessages.Lines(lintLine))
                     strbuilder.Append(vbCrLf)
                 Next
 
                 ' WriteLine adds one more CRLF after the CRLF that ends the last line.
-                Qwes.WriteLine(strbuilder.ToString())
-                Qwes.Flush()
+                lobjWriter.WriteLine(strbuilder.ToString())
+                lobjWriter.Flush()
                 strbuilder.Remove(0, strbuilder.Length)
                 strbuilder = Nothing
-                Qwes.Close()
-                Qwes = Nothing
+                lobjWriter.Close()
+                lobjWriter = Nothing
                 Me.Cursor = Cursors.Default
-                MyMessage.Show("Data Successfully stored to " & lespath, gstrMyTitle, GUI.Constants.MY_TITLE, CustomDialogIcons.Information)
+                MyMessage.Show("Data Successfully stored to " & lstrFilePath, gstrMyTitle, GUI.Constants.MY_TITLE, CustomDialogIcons.Information)
                 Me.Cursor = Cursors.WaitCursor
                 ' Mid is 1-based, so starting at Length - 2 takes the last three characters. A
                 ' 10-character path gives characters 8 to 10, compared without regard to case.
-                If Mid(lespath, lespath.Length - 2, 3).ToUpper() = "csv".ToUpper() Then
+                If Mid(lstrFilePath, lstrFilePath.Length - 2, 3).ToUpper() = "csv".ToUpper() Then
                     Try
                         ' If Excel cannot be started, Shell throws and the file opens in Notepad
                         ' instead. Other extensions are saved but not opened.
-                        Shell("Excel """ & lespath & """", AppWinStyle.MinimizedFocus)
+                        Shell("Excel """ & lstrFilePath & """", AppWinStyle.MinimizedFocus)
                     Catch excp As Exception
-                        Shell("Notepad """ & lespath & """", AppWinStyle.NormalFocus)
+                        Shell("Notepad """ & lstrFilePath & """", AppWinStyle.NormalFocus)
                     End Try
-                ElseIf Mid(lespath, lespath.Length - 2, 3).ToUpper() = "txt".ToUpper() Then
-                    Shell("Notepad """ & lespath & """", AppWinStyle.NormalFocus)
+                ElseIf Mid(lstrFilePath, lstrFilePath.Length - 2, 3).ToUpper() = "txt".ToUpper() Then
+                    Shell("Notepad """ & lstrFilePath & """", AppWinStyle.NormalFocus)
                 End If
                 Me.Cursor = Cursors.Default
             End If
@@ -305,8 +305,8 @@ Public Class frmClientMessages
             Me.Cursor = Cursors.Default
             MyMessage.Show("Some Error Occured While Saving the File " + vbCrLf + exp.Message, gstrMyTitle, GUI.Constants.MY_TITLE, CustomDialogIcons.Exclamation)
         Finally
-            If Not (Qwes Is Nothing) Then
-                Qwes.Close()
+            If Not (lobjWriter Is Nothing) Then
+                lobjWriter.Close()
             End If
         End Try
         Me.Cursor = Cursors.Default
