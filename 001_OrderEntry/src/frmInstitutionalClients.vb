@@ -649,8 +649,8 @@ Public Class frmInstitutionalClients
             Dim lstrAvgPrice As String = ""
             Dim lstrLastRowValue As String = ""
             Dim dtradeValue As Double
-            Dim lobjvalue1 As Double
-            Dim lobjvalue2 As Integer
+            Dim ldblAvgPrice As Double
+            Dim lintTotalQty As Integer
             Dim iLastItemIdx As Integer
             Dim lblnIsBuy As Boolean
             Dim lstrMarketLot As String
@@ -704,8 +704,8 @@ Public Class frmInstitutionalClients
                 ' SetTotalBuySellQty provides after a full load.
                 If Not lstrBuy Is Nothing AndAlso lstrBuy.Trim.Length > 0 Then
                     sbarTotalBuy.Text = "Tot.BuyQty = "
-                    lobjvalue2 = CInt(lstrBuy) + iTradeQtyNow
-                    sbarTotalBuy.Text &= lobjvalue2
+                    lintTotalQty = CInt(lstrBuy) + iTradeQtyNow
+                    sbarTotalBuy.Text &= lintTotalQty
                 End If
                 If Not lstrTotBuyValue Is Nothing AndAlso lstrTotBuyValue.Trim.Length > 0 Then
                     sbarTotalBuyValue.Text = "Tot.BuyValue = "
@@ -717,13 +717,13 @@ Public Class frmInstitutionalClients
                     ' places. For example, 4,000,000 / 200 × 100 / 1,000,000 gives 2.0000. With no
                     ' numeric market lot, the lot factor is dropped and 2 places are kept.
                     If Not lstrMarketLot Is Nothing AndAlso lstrMarketLot.Trim.Length > 0 AndAlso IsNumeric(lstrMarketLot) Then
-                        lobjvalue1 = CDbl(FormatNumber((dtradeValue / lobjvalue2) * (CInt(lstrMarketLot)) / 1000000, 4))
+                        ldblAvgPrice = CDbl(FormatNumber((dtradeValue / lintTotalQty) * (CInt(lstrMarketLot)) / 1000000, 4))
                     Else
-                        lobjvalue1 = CDbl(FormatNumber((dtradeValue / lobjvalue2) / 1000000, 2))
+                        ldblAvgPrice = CDbl(FormatNumber((dtradeValue / lintTotalQty) / 1000000, 2))
                     End If
 
                     sbpBuyAvgPrc.Text = "BuyAvgPrc = "
-                    sbpBuyAvgPrc.Text &= lobjvalue1
+                    sbpBuyAvgPrc.Text &= ldblAvgPrice
                 End If
 
             Else    ' Sell Part
@@ -741,8 +741,8 @@ Public Class frmInstitutionalClients
 
                 If Not lstrSell Is Nothing AndAlso lstrSell.Trim.Length > 0 Then
                     sbarTotalSell.Text = "Tot.SellQty = "
-                    lobjvalue2 = CInt(lstrSell) + iTradeQtyNow
-                    sbarTotalSell.Text &= lobjvalue2
+                    lintTotalQty = CInt(lstrSell) + iTradeQtyNow
+                    sbarTotalSell.Text &= lintTotalQty
                 End If
                 If Not lstrTotSlValue Is Nothing AndAlso lstrTotSlValue.Trim.Length > 0 Then
                     sbarTotalSellValue.Text = "Tot.SellValue = "
@@ -751,13 +751,13 @@ Public Class frmInstitutionalClients
                 End If
                 If Not lstrAvgPrice Is Nothing AndAlso lstrAvgPrice.Trim.Length > 0 Then
                     If Not lstrMarketLot Is Nothing AndAlso lstrMarketLot.Trim.Length > 0 AndAlso IsNumeric(lstrMarketLot) Then
-                        lobjvalue1 = CDbl(FormatNumber((dtradeValue / lobjvalue2) * (CInt(lstrMarketLot)) / 1000000, 4))
+                        ldblAvgPrice = CDbl(FormatNumber((dtradeValue / lintTotalQty) * (CInt(lstrMarketLot)) / 1000000, 4))
                     Else
-                        lobjvalue1 = CDbl(FormatNumber((dtradeValue / lobjvalue2) / 1000000, 2))
+                        ldblAvgPrice = CDbl(FormatNumber((dtradeValue / lintTotalQty) / 1000000, 2))
                     End If
 
                     sbpSellAvgPrc.Text = "SellAvgPrc = "
-                    sbpSellAvgPrc.Text &= lobjvalue1
+                    sbpSellAvgPrc.Text &= ldblAvgPrice
                 End If
             End If
             ' The overall value and VWAP are recomputed from the updated totals row.
