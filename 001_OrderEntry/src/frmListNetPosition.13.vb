@@ -60,7 +60,7 @@ Partial Public Class frmListNetPosition
                     If strExchData.Trim() <> Nothing OrElse strExchData <> "" Then
                         strExchData = strExchData.ToUpper()
                         Dim strTemp As String
-                        Dim stxrTempList As String
+                        Dim strMBPMessage As String
 
                         If strExchData = General.EX_ALL Then
 
@@ -78,8 +78,8 @@ Partial Public Class frmListNetPosition
                                 ' A blank result keeps the token out of this OPENMBP message. It
                                 ' is already in the total collection, though, so resubscribe and
                                 ' close still include it.
-                                stxrTempList = GetMBPMessageString(MBPMessageCalledFrom.NetPosition, True, lstrZALVITROTokenKey)
-                                If Not String.IsNullOrWhiteSpace(stxrTempList) Then
+                                strMBPMessage = GetMBPMessageString(MBPMessageCalledFrom.NetPosition, True, lstrZALVITROTokenKey)
+                                If Not String.IsNullOrWhiteSpace(strMBPMessage) Then
                                     mobjTokenColl_For_OPENMBP.Add(lstrZALVITROTokenValue)
                                     lstrtemp.Append(lstrZALVITROTokenValue)
                                     lstrtemp.Append("~")
@@ -95,8 +95,8 @@ Partial Public Class frmListNetPosition
                                     mobjTotalTokenColl.Add(lstrNSETokenValue.Trim)
                                 End If
                                 If Not mobjTokenColl_For_OPENMBP.Contains(lstrNSETokenValue) Then
-                                    stxrTempList = GetMBPMessageString(MBPMessageCalledFrom.NetPosition, True, lstrNSETokenKey)
-                                    If Not String.IsNullOrWhiteSpace(stxrTempList) Then
+                                    strMBPMessage = GetMBPMessageString(MBPMessageCalledFrom.NetPosition, True, lstrNSETokenKey)
+                                    If Not String.IsNullOrWhiteSpace(strMBPMessage) Then
                                         mobjTokenColl_For_OPENMBP.Add(lstrNSETokenValue)
                                         lstrtemp.Append(lstrNSETokenValue)
                                         lstrtemp.Append("~")
@@ -111,8 +111,8 @@ Partial Public Class frmListNetPosition
                                 mobjTotalTokenColl.Add(strTemp.Trim)
                             End If
                             If Not mobjTokenColl_For_OPENMBP.Contains(strTemp) Then
-                                stxrTempList = GetMBPMessageString(MBPMessageCalledFrom.NetPosition, True, strRecData)
-                                If Not String.IsNullOrWhiteSpace(stxrTempList) Then
+                                strMBPMessage = GetMBPMessageString(MBPMessageCalledFrom.NetPosition, True, strRecData)
+                                If Not String.IsNullOrWhiteSpace(strMBPMessage) Then
                                     mobjTokenColl_For_OPENMBP.Add(strTemp)
                                     lstrtemp.Append(strTemp)
                                     lstrtemp.Append("~")
