@@ -380,7 +380,7 @@ Partial Public Class frmLogin
         Dim lstrEmailIdLast() As String
         Dim lstrEmailIDString As String = ""
         Dim lintLoginLength As Integer
-        Dim lstrdummy As String
+        Dim lstrLastChar As String
         Dim lstrResponse As String
         If txtFPBackOfficeId.Text = "" Then
             MyMessage.Show("Please Enter Your LoginID. ", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
@@ -391,11 +391,11 @@ Partial Public Class frmLogin
             lintLoginLength = lstrResponse.Length
             ' Last character of the response. When it is "~", no email part follows and no masked
             ' address is shown.
-            lstrdummy = lstrResponse.Substring(lintLoginLength - 1)
+            lstrLastChar = lstrResponse.Substring(lintLoginLength - 1)
             lstrPassWordSend = lstrResponse.Split("|"c)
             lstrEmailID = lstrPassWordSend(1).Split("~"c)
             Try
-                If lstrEmailID.Length >= 2 AndAlso lstrdummy <> "~" Then
+                If lstrEmailID.Length >= 2 AndAlso lstrLastChar <> "~" Then
                     lstrEmailIdLast = lstrEmailID(1).Split("@"c)
                     lstrEmailIDString = lstrEmailID(1).Substring(0, 1) + "XXXXX@" + lstrEmailIdLast(1)
                 End If
