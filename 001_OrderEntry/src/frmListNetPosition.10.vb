@@ -65,7 +65,7 @@ Partial Public Class frmListNetPosition
                 ' Without interop every message code passes. With interop, mode 3 under
                 ' "Consolidated Summary" takes only 92/192, and other modes and reports take only
                 ' 82/182.
-                If (gblnIsInterOp = False OrElse (mblnAggregateData <> 3 AndAlso cboReportType.Text.Trim() <> "Consolidated Summary" AndAlso (lintMessageCode = 82 OrElse lintMessageCode = 182))) OrElse (mblnAggregateData = 3 AndAlso (lintMessageCode = 92 OrElse lintMessageCode = 192) AndAlso cboReportType.Text.Trim() = "Consolidated Summary" AndAlso gblnIsInterOp = True) Then
+                If (gblnIsInterOp = False OrElse (mintAggregateData <> 3 AndAlso cboReportType.Text.Trim() <> "Consolidated Summary" AndAlso (lintMessageCode = 82 OrElse lintMessageCode = 182))) OrElse (mintAggregateData = 3 AndAlso (lintMessageCode = 92 OrElse lintMessageCode = 192) AndAlso cboReportType.Text.Trim() = "Consolidated Summary" AndAlso gblnIsInterOp = True) Then
                     If lblnIsInFilter = True Then
                         Dim lstrUniqueId As String
                         Dim lstrClientId As String
@@ -109,7 +109,7 @@ Partial Public Class frmListNetPosition
 
                 ' These are the same message-code rules as the empty-list branch, but without the
                 ' report-type check.
-                If (gblnIsInterOp = False OrElse (mblnAggregateData <> 3 AndAlso (lintMessageCode = 82 OrElse lintMessageCode = 182))) OrElse (mblnAggregateData = 3 AndAlso (lintMessageCode = 92 OrElse lintMessageCode = 192) AndAlso gblnIsInterOp = True) Then
+                If (gblnIsInterOp = False OrElse (mintAggregateData <> 3 AndAlso (lintMessageCode = 82 OrElse lintMessageCode = 182))) OrElse (mintAggregateData = 3 AndAlso (lintMessageCode = 92 OrElse lintMessageCode = 192) AndAlso gblnIsInterOp = True) Then
 
                     Dim lobjNetpositionRecord As RecordSplitter.RecordHelper
                     lobjNetpositionRecord = ReCalculateValues(pstrData, False, lintBoardLotQuantityOld)

@@ -193,7 +193,7 @@ Partial Public Class frmListNetPosition
                     ' three combinations in the ElseIf leave the cell empty. Otherwise the cell is
                     ' fields 7, 3 and 6 joined by "^".
                     If (UCase(mobjNetPosColHeaders(intIndex)).Trim = "CMP IDENTIFIER") Then
-                        If (gblnIsInterOp = True AndAlso lintExchId = 92 AndAlso mblnAggregateData = 3) Then
+                        If (gblnIsInterOp = True AndAlso lintExchId = 92 AndAlso mintAggregateData = 3) Then
                             Dim lstrZalvitroSec As String
                             lstrZalvitroSec = pobjRecHelper.getField(0, 3)
                             lstrZalvitroSec = lstrZalvitroSec.Trim()
@@ -203,18 +203,18 @@ Partial Public Class frmListNetPosition
                                 strMsg.Append(pobjRecHelper.getField(0, 68) & "^" & pobjRecHelper.getField(0, 3) & "^" & pobjRecHelper.getField(0, 6))
                             End If
 
-                        ElseIf ((gblnIsInterOp = True AndAlso lintExchId = 92 AndAlso mblnAggregateData = 0) OrElse (gblnIsInterOp = True AndAlso lintExchId = 82 AndAlso mblnAggregateData = 3) OrElse (gblnIsInterOp = False AndAlso lintExchId = 92)) Then
+                        ElseIf ((gblnIsInterOp = True AndAlso lintExchId = 92 AndAlso mintAggregateData = 0) OrElse (gblnIsInterOp = True AndAlso lintExchId = 82 AndAlso mintAggregateData = 3) OrElse (gblnIsInterOp = False AndAlso lintExchId = 92)) Then
                         Else
                             strMsg.Append(pobjRecHelper.getField(0, 7) & "^" & pobjRecHelper.getField(0, 3) & "^" & pobjRecHelper.getField(0, 6))
                         End If
                     ElseIf (UCase(mobjNetPosColHeaders(intIndex)).Trim = "CMPNSEIDENTIFIER") Then
                         ' Filled only in interop mode for exchange 92 with aggregate mode 3;
                         ' otherwise the cell stays empty.
-                        If (gblnIsInterOp = True AndAlso lintExchId = 92 AndAlso mblnAggregateData = 3) Then
+                        If (gblnIsInterOp = True AndAlso lintExchId = 92 AndAlso mintAggregateData = 3) Then
                             strMsg.Append(pobjRecHelper.getField(0, 69) & "^" & Constants.General.EX_NSE_VALUE & "^" & pobjRecHelper.getField(0, 6))
                         End If
                     ElseIf (UCase(mobjNetPosColHeaders(intIndex)).Trim = "UNIQUE IDENTIFIER") Then
-                        If (gblnIsInterOp = True AndAlso lintExchId = 92 AndAlso mblnAggregateData = 3) Then
+                        If (gblnIsInterOp = True AndAlso lintExchId = 92 AndAlso mintAggregateData = 3) Then
                             ' Seven parts joined by "^": fields 7, 3 and 6, the segment id for
                             ' field 47, then fields 4, 25 and 58.
                             strMsg.Append(pobjRecHelper.getField(0, 7) & "^" & pobjRecHelper.getField(0, 3) & "^" & pobjRecHelper.getField(0, 6) & "^" & gobjUtilityEMS.GetSegmentId(pobjRecHelper.getField(0, 47)) & "^" & pobjRecHelper.getField(0, 4) & "^" & pobjRecHelper.getField(0, 25) & "^" & pobjRecHelper.getField(0, 58))

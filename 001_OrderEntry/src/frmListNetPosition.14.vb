@@ -204,7 +204,7 @@ Partial Public Class frmListNetPosition
                         lintSearchedIndex = -1
                         ' Runs only in interop mode, for NSE broadcasts, with aggregation mode 3.
                         ' The same modes switch CheckLTPUpdateCondition to the NSE MTM columns.
-                        If gblnIsInterOp AndAlso lintExch = General.EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                        If gblnIsInterOp AndAlso lintExch = General.EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
 
 
                             If lintCMPIdentifierIndex_NSE <> -999 Then larrItems = ctlInheritedList.FindTextMatchsInRange(lstrTokenNumber, 0, lintCMPIdentifierIndex_NSE, False)
@@ -314,7 +314,7 @@ Partial Public Class frmListNetPosition
 
             ' In aggregated NSE mode, MTM and today's MTM are read from the NSE columns; otherwise
             ' the standard columns are used.
-            If gblnIsInterOp AndAlso mblnAggregateData = 3 AndAlso pintExch = General.EX_NSE_VALUE Then
+            If gblnIsInterOp AndAlso mintAggregateData = 3 AndAlso pintExch = General.EX_NSE_VALUE Then
 
                 If lintMTMIndex_NSE <> -999 Then lstrMTM = ctlInheritedList.GetItemAt(pintSearchedIndex, lintMTMIndex_NSE)
                 If lintTDYMTMNSEColIndx <> -999 Then lstrTDYMTM = ctlInheritedList.GetItemAt(pintSearchedIndex, lintTDYMTMNSEColIndx)
@@ -355,7 +355,7 @@ Partial Public Class frmListNetPosition
             If lintCFQTYColIndx <> -999 Then lstrCFQty = ctlInheritedList.GetItemAtNew(pintSearchedIndex, lintCFQTYColIndx)
             If lintTDYQtyColIndx <> -999 Then lstrBLQty = ctlInheritedList.GetItemAtNew(pintSearchedIndex, lintTDYQtyColIndx)
 
-            If gblnIsInterOp AndAlso mblnAggregateData = 3 AndAlso pintExch = General.EX_NSE_VALUE Then
+            If gblnIsInterOp AndAlso mintAggregateData = 3 AndAlso pintExch = General.EX_NSE_VALUE Then
 
                 If lintMTMIndex_NSE <> -999 Then lstrMTM = ctlInheritedList.GetItemAtNew(pintSearchedIndex, lintMTMIndex_NSE)
                 If lintTDYMTMNSEColIndx <> -999 Then lstrTDYMTM = ctlInheritedList.GetItemAtNew(pintSearchedIndex, lintTDYMTMNSEColIndx)

@@ -163,7 +163,7 @@ Partial Public Class frmListNetPosition
 
                     ' Only mode 3 with interop on and an NSE exchange routes the price into the
                     ' _NSE column. Every other case uses the plain price column.
-                    If mblnAggregateData = 3 AndAlso gblnIsInterOp = True AndAlso pstrExchID = Constants.General.EX_NSE_VALUE Then
+                    If mintAggregateData = 3 AndAlso gblnIsInterOp = True AndAlso pstrExchID = Constants.General.EX_NSE_VALUE Then
                         If lintCMPColIndx_NSE <> -999 Then
                             If blnIsNewTupple = True Then
                                 .SetModifiedValueToRecordNew(pstrLTP, pintSearchedIndex, lintCMPColIndx_NSE, , True)
@@ -205,7 +205,7 @@ Partial Public Class frmListNetPosition
                     If pstrMarketID = Constants.General.MKT_CURRENCY_VALUE Then
                         ' The _NSE columns are used under the same three conditions as the price
                         ' column above. Otherwise the plain columns receive the values.
-                        If gblnIsInterOp = True AndAlso pstrExchID = Constants.General.EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                        If gblnIsInterOp = True AndAlso pstrExchID = Constants.General.EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                             If lintMTMIndex_NSE <> -999 Then
                                 If blnIsNewTupple = True Then
                                     .SetModifiedValueToRecordNew(FormatNumber(dblCFMTMPL, 4, TriState.True, TriState.UseDefault, TriState.UseDefault), pintSearchedIndex, lintMTMIndex_NSE, , True)
@@ -251,7 +251,7 @@ Partial Public Class frmListNetPosition
                             End If
                         End If
                     Else
-                        If gblnIsInterOp = True AndAlso pstrExchID = Constants.General.EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                        If gblnIsInterOp = True AndAlso pstrExchID = Constants.General.EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                             If lintMTMIndex_NSE <> -999 Then
                                 If blnIsNewTupple = True Then
                                     .SetModifiedValueToRecordNew(FormatNumber(dblCFMTMPL, 2, TriState.True, TriState.UseDefault, TriState.UseDefault), pintSearchedIndex, lintMTMIndex_NSE, , True)

@@ -60,7 +60,7 @@ Partial Public Class frmListNetPosition
 
                     ' Only in interop mode with aggregate setting 3 is market "9" handled as ZALVITRO,
                     ' so the ZALVITRO security type supplies the ISIN.
-                    If gblnIsInterOp AndAlso mblnAggregateData = 3 Then
+                    If gblnIsInterOp AndAlso mintAggregateData = 3 Then
                         If lstrMarket = "9" Then
                             lstrMarket = Constants.General.EX_ZALVITRO_VALUE
                         End If
@@ -165,8 +165,8 @@ Partial Public Class frmListNetPosition
                                                     ' The ISIN column always takes the looked-up value,
                                                     ' never the broadcast one.
                                                     If (Not gblnIsInterOp AndAlso lintISINIndx <> lintPosition) OrElse _
-                                                    (gblnIsInterOp AndAlso mblnAggregateData <> 3 AndAlso lintISINIndx <> lintPosition) OrElse _
-                                                    (gblnIsInterOp AndAlso mblnAggregateData = 3 AndAlso lintCMPColIndx_NSE <> lintPosition AndAlso lintMTMIndex_NSE <> lintPosition AndAlso lintMTMPLIndex_NSE <> lintPosition AndAlso lintTDYMTMNSEColIndx <> lintPosition AndAlso lintISINIndx <> lintPosition) Then
+                                                    (gblnIsInterOp AndAlso mintAggregateData <> 3 AndAlso lintISINIndx <> lintPosition) OrElse _
+                                                    (gblnIsInterOp AndAlso mintAggregateData = 3 AndAlso lintCMPColIndx_NSE <> lintPosition AndAlso lintMTMIndex_NSE <> lintPosition AndAlso lintMTMPLIndex_NSE <> lintPosition AndAlso lintTDYMTMNSEColIndx <> lintPosition AndAlso lintISINIndx <> lintPosition) Then
                                                         .SetModifiedValueToRecord(lobjBroadRefRecordHelper.getField(lintCnt_1, lintPosition), lintItemPos, lintPosition, False, False)
                                                         If lintBQTYColIndx = lintPosition Then
                                                             lstrBQty = lobjBroadRefRecordHelper.getField(lintCnt_1, lintPosition)
@@ -222,8 +222,8 @@ Partial Public Class frmListNetPosition
                                                         lstrCFQtyTotal = lobjBroadRefRecordHelper.getField(lintCnt_1, lintPosition)
                                                     Else
                                                         If (Not gblnIsInterOp AndAlso lintISINIndx <> lintPosition) OrElse _
-                                                        (gblnIsInterOp AndAlso mblnAggregateData <> 3 AndAlso lintISINIndx <> lintPosition) OrElse _
-                                                        (gblnIsInterOp AndAlso mblnAggregateData = 3 AndAlso lintCMPColIndx_NSE <> lintPosition AndAlso lintMTMIndex_NSE <> lintPosition AndAlso lintMTMPLIndex_NSE <> lintPosition AndAlso lintTDYMTMNSEColIndx <> lintPosition AndAlso lintISINIndx <> lintPosition) Then
+                                                        (gblnIsInterOp AndAlso mintAggregateData <> 3 AndAlso lintISINIndx <> lintPosition) OrElse _
+                                                        (gblnIsInterOp AndAlso mintAggregateData = 3 AndAlso lintCMPColIndx_NSE <> lintPosition AndAlso lintMTMIndex_NSE <> lintPosition AndAlso lintMTMPLIndex_NSE <> lintPosition AndAlso lintTDYMTMNSEColIndx <> lintPosition AndAlso lintISINIndx <> lintPosition) Then
                                                             .SetModifiedValueToRecordNew(lobjBroadRefRecordHelper.getField(lintCnt_1, lintPosition), lintItemPosBF, lintPosition, False, False)
                                                             If lintBQTYColIndx = lintPosition Then
                                                                 lstrBQtyTotal = lobjBroadRefRecordHelper.getField(lintCnt_1, lintPosition)

@@ -302,7 +302,7 @@ Partial Public Class frmListNetPosition
             strE = lobjRec.getField(1, 0)
             strPop = lobjRec.getField(0, 0)
             ' In interop mode with aggregate mode 3, exchange "9" is looked up as ZALVITRO.
-            If gblnIsInterOp = True AndAlso mblnAggregateData = 3 Then
+            If gblnIsInterOp = True AndAlso mintAggregateData = 3 Then
                 If strE = "9" Then
                     strE = General.EX_ZALVITRO_VALUE
                 End If
@@ -547,10 +547,10 @@ Partial Public Class frmListNetPosition
 
                                                         ' Net effect: with gblnIsInterOp False every column
                                                         ' reaching here is written. With it True, a column
-                                                        ' is written only when mblnAggregateData is 3 and it
+                                                        ' is written only when mintAggregateData is 3 and it
                                                         ' is none of the NSE CMP, MTM, MTM P/L or today's
                                                         ' MTM columns.
-                                                        If Not (gblnIsInterOp = True AndAlso (gblnIsInterOp = False OrElse mblnAggregateData <> 3 OrElse lintCMPColIndx_NSE = lintKeyIndex OrElse lintMTMIndex_NSE = lintKeyIndex OrElse lintMTMPLIndex_NSE = lintKeyIndex OrElse lintTDYMTMNSEColIndx = lintKeyIndex)) Then
+                                                        If Not (gblnIsInterOp = True AndAlso (gblnIsInterOp = False OrElse mintAggregateData <> 3 OrElse lintCMPColIndx_NSE = lintKeyIndex OrElse lintMTMIndex_NSE = lintKeyIndex OrElse lintMTMPLIndex_NSE = lintKeyIndex OrElse lintTDYMTMNSEColIndx = lintKeyIndex)) Then
 
                                                             .SetModifiedValueToRecord( _
                                                            lobjBroadRefRecordHelper.getField(lintRecIndex, lintKeyIndex), _

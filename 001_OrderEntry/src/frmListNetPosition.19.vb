@@ -110,7 +110,7 @@ Partial Public Class frmListNetPosition
 
             ' With interop and both-aggregation on NSE, CMP comes from the NSE column instead of
             ' the normal one.
-            If gblnIsInterOp = True AndAlso pstrExchId = EX_NSE_VALUE AndAlso mblnAggregateData = enmAggregateType.AggregateBoth Then
+            If gblnIsInterOp = True AndAlso pstrExchId = EX_NSE_VALUE AndAlso mintAggregateData = enmAggregateType.AggregateBoth Then
                 If lintCMPColIndx_NSE <> -999 Then CMPVAL = CDbl(ctlInheritedList.GetValueOfObjectAt(lobjCurrentItem, lintCMPColIndx_NSE))
             Else
                 If lintCMPColIndx <> -999 Then CMPVAL = CDbl(ctlInheritedList.GetValueOfObjectAt(lobjCurrentItem, lintCMPColIndx))

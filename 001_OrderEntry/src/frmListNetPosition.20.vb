@@ -72,7 +72,7 @@ Partial Public Class frmListNetPosition
                 ' With interop on, NSE rows in aggregate mode 3 write to the separate NSE columns
                 ' instead of the common ones. The same test must stay in step with the MTM P/L
                 ' block below and with CalculateTotals.
-                If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                     If lintCMPColIndx_NSE >= 0 Then
                         If checkAll Then
                             ' Currency rows are written with 4 decimals in every column.
@@ -121,7 +121,7 @@ Partial Public Class frmListNetPosition
                 ' This adds the booked P/L back, so the MTM P/L column shows the full price move.
                 ' In the example above, 550 + 200 = 750.
                 ldblMTMPL = dblCFPL + If(IsNumeric(strCFPL), CDbl(strCFPL), 0)
-                If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                     If lintMTMPLIndex_NSE >= 0 Then
                         If checkAll Then
                             ctlInheritedList.SetModifiedValueToRecordNew(FormatNumber(ldblMTMPL, 4, TriState.True, TriState.UseDefault, TriState.UseDefault), pintItemIndx, lintMTMPLIndex_NSE, False, True)
@@ -175,7 +175,7 @@ Partial Public Class frmListNetPosition
                     End If
                 End If
 
-                If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                     If lintCMPColIndx_NSE >= 0 Then
                         If checkAll Then
                             ctlInheritedList.SetModifiedValueToRecordNew(FormatNumber(pdblLTP, 2, TriState.True, TriState.UseDefault, TriState.UseDefault), pintItemIndx, lintCMPColIndx_NSE, False, True)
@@ -227,7 +227,7 @@ Partial Public Class frmListNetPosition
                 End If
 
                 ldblMTMPL = dblCFPL + If(IsNumeric(strCFPL), CDbl(strCFPL), 0)
-                If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                If gblnIsInterOp AndAlso pstrExchId = EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                     If lintMTMPLIndex_NSE >= 0 Then
                         If checkAll Then
                             ctlInheritedList.SetModifiedValueToRecordNew(FormatNumber(ldblMTMPL, 2, TriState.True, TriState.UseDefault, TriState.UseDefault), pintItemIndx, lintMTMPLIndex_NSE, False, True)
@@ -326,7 +326,7 @@ Partial Public Class frmListNetPosition
                 End If
                 ' NSE-specific MTM values are read only under the same interop, NSE and mode-3
                 ' test used when writing them.
-                If gblnIsInterOp AndAlso strExch = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                If gblnIsInterOp AndAlso strExch = EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                     If lintMTMIndex_NSE >= 0 Then
                         strMTM_NSE = .GetValueOfObjectAt(objRecord, lintMTMIndex_NSE).Trim
                         ldblMTM_NSE = CDbl(IIf(strMTM_NSE.Length > 0, strMTM_NSE, 0))
@@ -394,7 +394,7 @@ Partial Public Class frmListNetPosition
                 dblTempNetPosValue = 0
                 ' NSE totals are accumulated only on the new-record path and are rounded to the
                 ' row's precision.
-                If gblnIsInterOp AndAlso strExch = EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                If gblnIsInterOp AndAlso strExch = EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                     ldblTotalMTM_NSE = FormatNumber(ldblTotalMTM_NSE + ldblMTM_NSE, intDecPrecision, TriState.True, TriState.UseDefault, TriState.UseDefault)
                     ldblTotalMTMPL_NSE = FormatNumber(ldblTotalMTMPL_NSE + ldblMTMPL_NSE, intDecPrecision, TriState.True, TriState.UseDefault, TriState.UseDefault)
                 End If

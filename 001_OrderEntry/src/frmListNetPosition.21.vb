@@ -158,7 +158,7 @@ Partial Public Class frmListNetPosition
 
                 ' NSE figures are read only for NSE rows in this mode; every other row contributes
                 ' zero to the NSE totals.
-                If gblnIsInterOp AndAlso lstrExchange = General.EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                If gblnIsInterOp AndAlso lstrExchange = General.EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                     If lintMTMIndex_NSE >= 0 Then
                         lstrMTM_NSE = llngobject.GetValueOfObjectAt(llngListIndex, lintMTMIndex_NSE).Trim
                         ldblMTM_NSE = CDbl(IIf(lstrMTM_NSE.Length > 0, lstrMTM_NSE, 0))
@@ -247,7 +247,7 @@ Partial Public Class frmListNetPosition
 
                 ' Matches the condition under which NSE figures were read, so the NSE total cells
                 ' are only written when they were summed.
-                If gblnIsInterOp AndAlso mblnAggregateData = 3 Then
+                If gblnIsInterOp AndAlso mintAggregateData = 3 Then
                     If lintMTMIndex_NSE >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTM_NSE), llngListIndex, lintMTMIndex_NSE, True, True)
                     If lintMTMPLIndex_NSE >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTMPL_NSE), llngListIndex, lintMTMPLIndex_NSE, True, True)
                 End If

@@ -177,9 +177,9 @@ Partial Public Class frmListNetPosition
                         ldblMTMPL = CDbl(IIf(lstrMTMPL.Length > 0, lstrMTMPL, 0))
                     End If
 
-                    ' NSE MTM columns are read only for interop NSE rows when mblnAggregateData is
+                    ' NSE MTM columns are read only for interop NSE rows when mintAggregateData is
                     ' 3.
-                    If gblnIsInterOp AndAlso lstrExchange = Constants.General.EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                    If gblnIsInterOp AndAlso lstrExchange = Constants.General.EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                         If lintMTMIndex_NSE <> -999 Then
 
                             lstrMTM_NSE = ctlInheritedList.GetValueOfObjectAt(lvarObject, lintMTMIndex_NSE).Trim
@@ -210,7 +210,7 @@ Partial Public Class frmListNetPosition
                     ldblTotalPL = ldblTotalPL + lDblPL
                     ldblTotalMTM = ldblTotalMTM + ldblMTM
                     ldblTotalMTMPL = ldblTotalMTMPL + ldblMTMPL
-                    If gblnIsInterOp AndAlso lstrExchange = Constants.General.EX_NSE_VALUE AndAlso mblnAggregateData = 3 Then
+                    If gblnIsInterOp AndAlso lstrExchange = Constants.General.EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                         ldblTotalMTM_NSE = ldblTotalMTM_NSE + ldblMTM_NSE
                         ldblTotalMTMPL_NSE = ldblTotalMTMPL_NSE + ldblMTMPL_NSE
                     End If

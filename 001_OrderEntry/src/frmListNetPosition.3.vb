@@ -404,8 +404,8 @@ Partial Public Class frmListNetPosition
         End If
         ctlInheritedList.Focus()
 
-        ' Position conversion is hidden only when interop is on and mblnAggregateData is 3.
-        If gblnIsInterOp AndAlso mblnAggregateData = 3 Then
+        ' Position conversion is hidden only when interop is on and mintAggregateData is 3.
+        If gblnIsInterOp AndAlso mintAggregateData = 3 Then
             btnPositionConversion.Visible = False
         Else
             btnPositionConversion.Visible = True

@@ -385,7 +385,7 @@ Partial Public Class frmListNetPosition
             Dim lstrFolderPath As String = ""
             ' A value of 3 selects the consolidated layout file; any other value selects the plain
             ' one.
-            If mblnAggregateData = 3 Then
+            If mintAggregateData = 3 Then
                 lstrFolderPath = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\netpositioncollistcons.txt"
             Else
                 lstrFolderPath = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\netpositioncollist.txt"
@@ -464,7 +464,7 @@ Partial Public Class frmListNetPosition
                 ' When the user has no copy yet, the default file from the startup folder is
                 ' copied in and the method runs again to read it. Any failure, including a missing
                 ' default file, ends silently and leaves the layout as it was.
-                If mblnAggregateData = 3 Then
+                If mintAggregateData = 3 Then
                     File.Copy(Application.StartupPath & "\netpositioncollistcons.txt", lstrFolderPath)
                 Else
                     File.Copy(Application.StartupPath & "\netpositioncollist.txt", lstrFolderPath)

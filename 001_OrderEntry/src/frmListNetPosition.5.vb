@@ -80,10 +80,10 @@ Partial Public Class frmListNetPosition
         End If
 
         ' Choosing "Consolidated Summary" overrides any aggregate value the caller passed. It also
-        ' sets mblnAggregateData to 3, which GetDataFromServletBySync checks to pick the
+        ' sets mintAggregateData to 3, which GetDataFromServletBySync checks to pick the
         ' consolidated screen layout.
         If cboReportType.Text.Trim = "Consolidated Summary" Then
-            mblnAggregateData = 3
+            mintAggregateData = 3
             pstrAggregate = Constants.ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED
         End If
 
@@ -375,7 +375,7 @@ Partial Public Class frmListNetPosition
         Try
             ' The selected index is stored here, and GetDataFromServletBySync treats a value of 3
             ' as the consolidated layout.
-            mblnAggregateData = cboReportType.SelectedIndex
+            mintAggregateData = cboReportType.SelectedIndex
             Dim objDelegate As New HTTPRequestHelper.HTTPHelper.ResponseReturnedForOrder(AddressOf RefreshForm)
             EnableDisableButtons(False)
             GetDataFromServer("ListNetPosition", mstrNameParameters, mstrValueParameters, False, objDelegate, True, pstrKey)
@@ -431,7 +431,7 @@ Partial Public Class frmListNetPosition
         End Try
 
         'Return the string
-        If mblnAggregateData = 3 OrElse _
+        If mintAggregateData = 3 OrElse _
         cboReportType.Text.Trim = "Consolidated Summary" Then 'Consolidated Summary
             Return InheritedList.frmScreenFields.ConvertResponseAsPerLocalSetting(New RecordHelper(strTemp), gobjUtilityLoginDetails.UserId, ScreenConstants.SCREEN_LIST_NETPOSITION_CONSOLIDATED, True)
         Else

@@ -66,7 +66,7 @@ Partial Public Class frmListNetPosition
                             ' A value of 3 selects the consolidated layout, and any other value
                             ' selects the plain net position layout. The response is then
                             ' reordered to the user's local column settings.
-                            If mblnAggregateData <> 3 Then
+                            If mintAggregateData <> 3 Then
                                 ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_NETPOSITION
                                 objDatasource = New RecordHelper(InheritedList.frmScreenFields.ConvertResponseAsPerLocalSetting(objDatasource, gobjUtilityLoginDetails.UserId, Constants.ScreenConstants.SCREEN_LIST_NETPOSITION, True))
                             Else
@@ -296,9 +296,9 @@ Partial Public Class frmListNetPosition
                         ' This runs after EnableDisableButtons(True) and overrides it. Aggregate 0
                         ' enables Square Off only, 3 enables both square-off buttons, and any
                         ' other value disables both.
-                        If mblnAggregateData = 0 OrElse mblnAggregateData = 3 Then
+                        If mintAggregateData = 0 OrElse mintAggregateData = 3 Then
                             btnSquareOff.Enabled = True
-                            If mblnAggregateData = 3 Then
+                            If mintAggregateData = 3 Then
                                 btnSquareoffAll.Enabled = True
                             End If
                         Else

@@ -174,7 +174,7 @@ Partial Public Class frmListNetPosition
                             Dim lstrMarket As String = ctlInheritedList.GetSelectedValue("Mkt")
                             ' In aggregate mode 3, an exchange value of 9 is replaced from the
                             ' row's market: "2" gives "2", and any other market gives "1".
-                            If lstrPrefferedName = "Exch" AndAlso mblnAggregateData = 3 AndAlso GetValue = 9 Then
+                            If lstrPrefferedName = "Exch" AndAlso mintAggregateData = 3 AndAlso GetValue = 9 Then
 
                                 If lstrMarket = "1" Then
                                     GetValue = "1"
@@ -189,7 +189,7 @@ Partial Public Class frmListNetPosition
                             ' In aggregate mode 3 with market 2, the Select value joins both
                             ' tokens with "|", e.g. "101|202". If only one is non-blank, that one
                             ' is returned alone.
-                            If lstrPrefferedName = "Select" AndAlso mblnAggregateData = 3 Then
+                            If lstrPrefferedName = "Select" AndAlso mintAggregateData = 3 Then
                                 If lstrMarket = 2 Then
                                     Dim lstrNSEToken As String = ctlInheritedList.GetSelectedValue("NSETOKEN")
                                     Dim lstrZALVITROToken As String = ctlInheritedList.GetSelectedValue("BSETOKEN")

@@ -88,7 +88,7 @@ Partial Public Class frmListNetPosition
     ''' </summary>
     Private mstrValueParameters(20) As String
     Private NUMBER_OF_COLUMNS As Integer = 25
-    Private mblnAggregateData As Integer = 0
+    Private mintAggregateData As Integer = 0
     Private mobjNetPositionScreen As LocalDb.ScreenSQL
     Private mblnRefreshNetPosOnCheckBoxClick As Boolean
     Private mblnLoadCompleted As Boolean
