@@ -155,14 +155,14 @@ Public Class frmBasketTradeDetail
 
     Public Sub FillBasketTradeDetail(ByVal pstrResult As String)
         Try
-            Dim lstrInst As New RecordSplitter.RecordHelper(pstrResult)
+            Dim lobjRecordHelper As New RecordSplitter.RecordHelper(pstrResult)
             ' Field (0,0) equal to "0" means the list was returned. Otherwise field (0,1) holds
             ' the server's message and the form closes.
-            If lstrInst.getField(0, 0) = "0" Then
+            If lobjRecordHelper.getField(0, 0) = "0" Then
                 lsvTradeDetails.ClearObjects()
-                lsvTradeDetails.SetMessage(lstrInst)
+                lsvTradeDetails.SetMessage(lobjRecordHelper)
             Else
-                MessageBox.Show(Me, lstrInst.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK)
+                MessageBox.Show(Me, lobjRecordHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK)
                 Me.Close()
             End If
         Catch ex As Exception

@@ -1092,7 +1092,7 @@ Public Class frmInstitutionalClients
             ' Status bar needs to be shown.
             Dim lstrTotValue As String
             Dim lstrQty As String
-            Dim lstrVWAP As Long
+            Dim llngVWAP As Long
             lstrTotValue = GetValue(KeyMaps.KeyMapConstants.TOTALVALUE)
             lstrQty = GetValue(KeyMaps.KeyMapConstants.TOTALQTY)
             sbpValue.Text = "Total Traded Value" & " = " & lstrTotValue
@@ -1100,8 +1100,8 @@ Public Class frmInstitutionalClients
                 sbpVWAP.Text = ""
                 ' VWAP is total value / Σ(qty × market lot). For rows of 10 and 20 lots of 50,
                 ' with a total value of 300,000, this gives 300,000 / 1,500 = 200.0000.
-                lstrVWAP = VWAPTotal()
-                If lstrVWAP > 0 Then sbpVWAP.Text = "VWAP" & " = " & FormatNumber((CDbl(lstrTotValue) / lstrVWAP), 4, TriState.True)
+                llngVWAP = VWAPTotal()
+                If llngVWAP > 0 Then sbpVWAP.Text = "VWAP" & " = " & FormatNumber((CDbl(lstrTotValue) / llngVWAP), 4, TriState.True)
             End If
             Invalidate()
         Catch ex As Exception

@@ -447,9 +447,9 @@ Partial Public Class frmListMarketWatch
                     gobjUtilityLoginDetails.DefaultMWID = strDefaultMW
                 End If
             Else
-                Dim strSaveResult As Boolean = False
-                strSaveResult = SaveUserSettings()
-                If strSaveResult Then
+                Dim blnSaveResult As Boolean = False
+                blnSaveResult = SaveUserSettings()
+                If blnSaveResult Then
                     MyMessage.Show("Default MarketWatch Set Successfully.", gstrMyTitle, GUI.Constants.MY_TITLE, CustomDialogIcons.Information)
                     gobjUtilityLoginDetails.DefaultMWID = strDefaultMW
                 Else

@@ -42,10 +42,10 @@ Partial Public Class frmListNetPosition
                     RemoveHandler ctlInheritedList.ItemsChanged, AddressOf ListItemsChangedAfterFiltering
                 End If
                 lobjBroadRefRecordHelper = New RecordSplitter.RecordHelper(pstrMessage)
-                Dim lintBroadCastTypeStr As String = lobjBroadRefRecordHelper.getField(0, 0)
+                Dim lstrBroadCastType As String = lobjBroadRefRecordHelper.getField(0, 0)
                 ' The field is compared with 1 after implicit conversion, so broadcast type 1 is
                 ' ignored. A non-numeric value throws and the outer catch returns False.
-                If lintBroadCastTypeStr = 1 Then Exit Function
+                If lstrBroadCastType = 1 Then Exit Function
                 If lobjBroadRefRecordHelper.numberOfRecords() < 5 Then Exit Function 'Just make sure there is at least one row available
                 Dim lstrUniqueKeyValue As String = ""
                 If lintuniqueIndex <> -999 Then

@@ -174,7 +174,7 @@ Partial Public Class frmListNetPosition
         Dim lintTDYSellqty As Long = 0
         Dim mintNetQty As Long
         Dim strNetQty As String
-        Dim strAvgPrc As Double
+        Dim dblAvgPrc As Double
         Dim strTDYAvgPrc As String
         Dim strTDYAmount As String
         Dim dblTDYProfitloss As Double
@@ -229,12 +229,12 @@ Partial Public Class frmListNetPosition
         If lintTDYVALColIndx <> -999 Then
             ctlInheritedList.SetModifiedValueToRecord(strTDYAmount, 0, lintTDYVALColIndx, False, False)
         End If
-        strAvgPrc = CDbl("0")
+        dblAvgPrc = CDbl("0")
         ' Double division, skipped when the net quantity is zero so the average stays 0.
-        If mintNetQty <> 0 Then strAvgPrc = dblTDYProfitloss / mintNetQty
+        If mintNetQty <> 0 Then dblAvgPrc = dblTDYProfitloss / mintNetQty
         strTDYAvgPrc = ""
         ' Truncated to glnAvgPrcDec decimals before display.
-        strTDYAvgPrc = TruncateNumber(strAvgPrc, glnAvgPrcDec)
+        strTDYAvgPrc = TruncateNumber(dblAvgPrc, glnAvgPrcDec)
         If lintTDYAvPrcColIndx <> -999 Then
             ctlInheritedList.SetModifiedValueToRecord(strTDYAvgPrc, 0, lintTDYAvPrcColIndx, False, False)
         End If
