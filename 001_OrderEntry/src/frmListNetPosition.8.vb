@@ -256,7 +256,7 @@ Partial Public Class frmListNetPosition
 
                         End If
                     End If
-                ElseIf pstrExchangeId = 2 AndAlso pstrMarketId = 1 Then
+                ElseIf pstrExchangeId = Constants.General.EX_NSE_VALUE AndAlso pstrMarketId = Constants.General.MKT_EQUITY_VALUE Then
                     Dim objscript As SecurityBase = CType(objNewScript, SecurityBase)
                     If Not objscript Is Nothing Then
                         pstrSeries = objscript.Series
@@ -264,7 +264,7 @@ Partial Public Class frmListNetPosition
 
                     End If
 
-                ElseIf pstrExchangeId = 1 AndAlso pstrMarketId = 1 Then
+                ElseIf pstrExchangeId = Constants.General.EX_ZALVITRO_VALUE AndAlso pstrMarketId = Constants.General.MKT_EQUITY_VALUE Then
 
                     Dim objScript As SecurityBase = CType(objNewScript, SecurityBase)
                     If Not objScript Is Nothing Then
