@@ -183,14 +183,14 @@ Public Class frmAddBasketOrders
         End Try
     End Sub
 
-    Public Delegate Sub Fdel_illBasketNameFromServer(ByVal pstrResponse As String)
+    Public Delegate Sub del_FillBasketNameFromServer(ByVal pstrResponse As String)
 
     Private Sub FillBasketNameFromServer(ByVal pstrResponse As String)
         Try
             ' The server reply can arrive off the UI thread. BeginInvoke re-enters this method on
             ' the UI thread before the table and combo are touched.
             If InvokeRequired Then
-                Dim objcallBack As New Fdel_illBasketNameFromServer(AddressOf FillBasketNameFromServer)
+                Dim objcallBack As New del_FillBasketNameFromServer(AddressOf FillBasketNameFromServer)
                 BeginInvoke(objcallBack, pstrResponse)
             Else
                 Dim lobjRecordHelper As New RecordHelper(pstrResponse)
