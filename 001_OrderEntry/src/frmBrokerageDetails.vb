@@ -32,7 +32,7 @@ Public Class frmBrokerageDetails
             Dim larrvalues() As String = (lstrMessage.Split("~"))(2).Split("|")
             ' On mismatched counts the list stays empty and the disclaimer keeps its old text.
             If larrcontent.Length = larrvalues.Length Then
-                Dim lintRekey As Integer
+                Dim lintExtraHeight As Integer
                 lvBrokerageDetails.Font = New System.Drawing.Font(lvBrokerageDetails.Font, FontStyle.Bold)
                 ' Item text fills this hidden column; description and charge are subitems 1 and 2.
                 lvBrokerageDetails.Columns.Add("", 0)
@@ -42,9 +42,9 @@ Public Class frmBrokerageDetails
                     ' With more than 13 entries, each of the last four passes grows the form and
                     ' list by (count - 13) pixels; 15 entries add 2 four times, 8 in all.
                     If larrcontent.Length > 13 AndAlso i >= larrcontent.Length - 4 Then
-                        lintRekey = larrcontent.Length - 13
-                        Me.Size = New System.Drawing.Size(Me.Width, Me.Height + lintRekey)
-                        lvBrokerageDetails.Size = New System.Drawing.Size(356, lvBrokerageDetails.Height + lintRekey)
+                        lintExtraHeight = larrcontent.Length - 13
+                        Me.Size = New System.Drawing.Size(Me.Width, Me.Height + lintExtraHeight)
+                        lvBrokerageDetails.Size = New System.Drawing.Size(356, lvBrokerageDetails.Height + lintExtraHeight)
                         GroupBox1.Location = New System.Drawing.Point(0, lvBrokerageDetails.Height + 1)
                     End If
                     ' The last four entries are not rows: the three before the last carry
