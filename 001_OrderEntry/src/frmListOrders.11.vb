@@ -319,10 +319,10 @@ Partial Public Class frmListOrders
         ElseIf lstSelectedItemsCountInList = 1 Then
 
             Dim lstrMarketId As String = ""
-            Dim lintInsulationId As Integer
+            Dim lintToken As Integer
             Dim lstrBktype As String
-            Dim lblnOrdModAllowToSend As Integer = 0
-            lintInsulationId = 0
+            Dim lintOrdModAllowToSend As Integer = 0
+            lintToken = 0
 
             If mintMarketIndex <> -999 Then
                 lstrMarketId = litmSelItem.SubItems(mintMarketIndex).Text.Trim
@@ -331,7 +331,7 @@ Partial Public Class frmListOrders
             If mintTokenIndex <> -999 Then
                 ' The token text is assigned straight to an Integer through implicit conversion,
                 ' so non-numeric text throws here.
-                lintInsulationId = litmSelItem.SubItems(mintTokenIndex).Text.Trim
+                lintToken = litmSelItem.SubItems(mintTokenIndex).Text.Trim
             End If
 
             If lstrMarketId = Constants.General.MKT_EQUITY OrElse lstrMarketId = Constants.General.MKT_EGR OrElse
@@ -346,22 +346,22 @@ Partial Public Class frmListOrders
                 ' book type; any other market is always sent to the event.
                 If lstrBktype.Trim = "7" OrElse lstrBktype.Trim = "15" OrElse
                                 lstrBktype.Trim = "16" OrElse lstrBktype.Trim = "" Then
-                    lblnOrdModAllowToSend = 1
+                    lintOrdModAllowToSend = 1
                 Else
-                    lblnOrdModAllowToSend = 0
+                    lintOrdModAllowToSend = 0
                 End If
             Else
-                lblnOrdModAllowToSend = 1
+                lintOrdModAllowToSend = 1
 
             End If
 
             ' A token above 50000000 always goes through the event, whatever the market and book
             ' type.
-            If lintInsulationId > 50000000 Then
-                lblnOrdModAllowToSend = 1
+            If lintToken > 50000000 Then
+                lintOrdModAllowToSend = 1
 
             End If
-            If lblnOrdModAllowToSend = 0 Then
+            If lintOrdModAllowToSend = 0 Then
                 Dim lobjOrderInfo As New OrderInfo
                 '' We are creating different object for Derivatives and Cash Equity Orders
 
