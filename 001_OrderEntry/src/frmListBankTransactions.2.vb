@@ -39,12 +39,12 @@ Partial Public Class frmListBankTransactions
                 Dim lblnRecFound As Boolean
                 lblnRecFound = False
                 If pobjTradeRecordHelper Is Nothing Then
-                    Dim lstrOrderEntry As New RecordHelper(pstrMessage)
+                    Dim lobjOrderEntry As New RecordHelper(pstrMessage)
                     ' Messages with 1 in field 0 of record 0 leave the list unchanged, but the
                     ' early-trade check below still runs.
-                    If Not lstrOrderEntry.getField(0, 0) = 1 Then
+                    If Not lobjOrderEntry.getField(0, 0) = 1 Then
                         ' A message with fewer than five records is not applied to the list.
-                        If lstrOrderEntry.numberOfRecords >= 5 Then
+                        If lobjOrderEntry.numberOfRecords >= 5 Then
                             ' First message into an empty list. A cancellation is excluded because
                             ' there is no row for it to remove.
                             If ctlInheritedList.GetItemCount() = 0 AndAlso pstrOrdTrnsCd <> SysConstants.ORDER_CANCELLATION_CONFIRMATION Then
@@ -53,18 +53,18 @@ Partial Public Class frmListBankTransactions
                                     ' quantity, pending quantity and value into it. The first load
                                     ' therefore carries the order line plus a line with the same
                                     ' figures.
-                                    lstrOrderEntry = New RecordHelper(pstrMessage & "~" & ConstructBlankRecord(lstrOrderEntry))
-                                    lstrOrderEntry.setField(0, 2, 2)
-                                    lstrOrderEntry.setField(0, 4, 1)
-                                    lstrOrderEntry.setField(6, mintQtyColumnIndex, lstrOrderEntry.getField(5, mintQtyColumnIndex))
-                                    lstrOrderEntry.setField(6, mintPendingQtyColumnIndex, lstrOrderEntry.getField(5, mintPendingQtyColumnIndex))
-                                    lstrOrderEntry.setField(6, mintValueColumnIndex, lstrOrderEntry.getField(5, mintValueColumnIndex))
-                                    ctlInheritedList.SetMessageForOrderBook(lstrOrderEntry, glstRemarksColl, mstrInternalRemarks)
+                                    lobjOrderEntry = New RecordHelper(pstrMessage & "~" & ConstructBlankRecord(lobjOrderEntry))
+                                    lobjOrderEntry.setField(0, 2, 2)
+                                    lobjOrderEntry.setField(0, 4, 1)
+                                    lobjOrderEntry.setField(6, mintQtyColumnIndex, lobjOrderEntry.getField(5, mintQtyColumnIndex))
+                                    lobjOrderEntry.setField(6, mintPendingQtyColumnIndex, lobjOrderEntry.getField(5, mintPendingQtyColumnIndex))
+                                    lobjOrderEntry.setField(6, mintValueColumnIndex, lobjOrderEntry.getField(5, mintValueColumnIndex))
+                                    ctlInheritedList.SetMessageForOrderBook(lobjOrderEntry, glstRemarksColl, mstrInternalRemarks)
                                     ' Column indexes are re-read only after loading. The copies
                                     ' above use the index values held before this call.
                                     InitializeColumnIndexes()
                                 Else
-                                    If lstrOrderEntry.records.Length > 5 Then
+                                    If lobjOrderEntry.records.Length > 5 Then
                                         Try
                                             ' Records are joined with "~", so a last record T
                                             ' gives "~~T~~~". That splits into six records with T
@@ -76,7 +76,7 @@ Partial Public Class frmListBankTransactions
                                             ' record positions it is called with below. A blank
                                             ' total becomes 0. A parse failure leaves the previous
                                             ' totals in place.
-                                            objM6TotalQty.records(1) = lstrOrderEntry.getRecord(1)
+                                            objM6TotalQty.records(1) = lobjOrderEntry.getRecord(1)
                                             objM6TotalQty.records(5) = objM6TotalQty.records(2)
                                             mlngTotalQty = IIf(objM6TotalQty.getFieldByName(5, "Qty", 1) <> "", objM6TotalQty.getFieldByName(5, "Qty", 1), 0)
                                             mlngTotalPendingQty = IIf(objM6TotalQty.getFieldByName(5, "Pending Qty", 1) <> "", objM6TotalQty.getFieldByName(5, "Pending Qty", 1), 0)
@@ -84,28 +84,28 @@ Partial Public Class frmListBankTransactions
                                         Catch ex As Exception
                                         End Try
                                     End If
-                                    ctlInheritedList.SetMessageForOrderBook(lstrOrderEntry, glstRemarksColl, mstrInternalRemarks)
+                                    ctlInheritedList.SetMessageForOrderBook(lobjOrderEntry, glstRemarksColl, mstrInternalRemarks)
 
                                 End If
                                 GetLablelNSetFocus(Nothing)
                             ElseIf ctlInheritedList.GetItemCount() = 1 AndAlso (ctlInheritedList.GetItemAt(0, 0) Is Nothing OrElse _
                             ctlInheritedList.GetItemAt(0, 0).Length = 0) Then
-                                lstrOrderEntry = New RecordHelper(pstrMessage)
+                                lobjOrderEntry = New RecordHelper(pstrMessage)
                                 'When order book is empty and we get the 3rd confirmation for the order(Line with status as 200), we are adding the record in the next line. 
                                 'This condition update the dummy value in the first line with the 3rd confirmation and then add a new line. 
                                 'Checking the certain condition, so that when initially order is cancelled, it should remove that entry.
-                                If pstrOrdTrnsCd = SysConstants.ORDER_CANCELLATION_CONFIRMATION AndAlso lstrOrderEntry.getField(5, 0).Trim().Length = 0 Then
+                                If pstrOrdTrnsCd = SysConstants.ORDER_CANCELLATION_CONFIRMATION AndAlso lobjOrderEntry.getField(5, 0).Trim().Length = 0 Then
                                     Logger.WriteLog("Error while trying to remove an order entry on cancellation confirmation as the total line was not present.")
                                     Exit Sub
                                 End If
-                                ctlInheritedList.SetMessageForOrderBook(lstrOrderEntry, glstRemarksColl, mstrInternalRemarks)
-                                lstrOrderEntry = New RecordHelper(pstrMessage & "~" & ConstructBlankRecord(lstrOrderEntry))
-                                lstrOrderEntry.setField(0, 2, 2)
-                                lstrOrderEntry.setField(0, 4, 1)
-                                lstrOrderEntry.setField(6, mintQtyColumnIndex, lstrOrderEntry.getField(5, mintQtyColumnIndex))
-                                lstrOrderEntry.setField(6, mintPendingQtyColumnIndex, lstrOrderEntry.getField(5, mintPendingQtyColumnIndex))
-                                lstrOrderEntry.setField(6, mintValueColumnIndex, lstrOrderEntry.getField(5, mintValueColumnIndex))
-                                ctlInheritedList.SetMessageForOrderBook(lstrOrderEntry, glstRemarksColl, mstrInternalRemarks)
+                                ctlInheritedList.SetMessageForOrderBook(lobjOrderEntry, glstRemarksColl, mstrInternalRemarks)
+                                lobjOrderEntry = New RecordHelper(pstrMessage & "~" & ConstructBlankRecord(lobjOrderEntry))
+                                lobjOrderEntry.setField(0, 2, 2)
+                                lobjOrderEntry.setField(0, 4, 1)
+                                lobjOrderEntry.setField(6, mintQtyColumnIndex, lobjOrderEntry.getField(5, mintQtyColumnIndex))
+                                lobjOrderEntry.setField(6, mintPendingQtyColumnIndex, lobjOrderEntry.getField(5, mintPendingQtyColumnIndex))
+                                lobjOrderEntry.setField(6, mintValueColumnIndex, lobjOrderEntry.getField(5, mintValueColumnIndex))
+                                ctlInheritedList.SetMessageForOrderBook(lobjOrderEntry, glstRemarksColl, mstrInternalRemarks)
                                 InitializeColumnIndexes()
                                 GetLablelNSetFocus(Nothing)
                                 Logger.WriteLog("In ElseIF Record Count : " & ctlInheritedList.GetItemCount())
@@ -114,7 +114,7 @@ Partial Public Class frmListBankTransactions
 
                                 ' A non-empty order ID updates or inserts the row. An empty one
                                 ' means the order is gone, and its row is removed.
-                                Dim strOrderID As String = lstrOrderEntry.getField(5, mintOrderIDIndex)
+                                Dim strOrderID As String = lobjOrderEntry.getField(5, mintOrderIDIndex)
                                 Try
                                     'Added Share Tag for finding unique record.
                                     intCurrentIndex = 0
@@ -129,9 +129,9 @@ Partial Public Class frmListBankTransactions
                                         strExchange = ctlInheritedList.GetItemAt(arlstSearchIndexes(i1), mintExchangeIndex)
                                         strSegment = ctlInheritedList.GetItemAt(arlstSearchIndexes(i1), mintSegmentIndex)
                                         strInstrument = ctlInheritedList.GetItemAt(arlstSearchIndexes(i1), mintInstrumentIndex)
-                                        If strExchange.Trim.ToUpper = lstrOrderEntry.records(5)(mintExchangeIndex).ToString.Trim.ToUpper AndAlso _
-                                       strSegment.Trim.ToUpper = lstrOrderEntry.records(5)(mintSegmentIndex).ToString.Trim.ToUpper AndAlso _
-                                       strInstrument.Trim.ToUpper = lstrOrderEntry.records(5)(mintInstrumentIndex).ToString.Trim.ToUpper Then
+                                        If strExchange.Trim.ToUpper = lobjOrderEntry.records(5)(mintExchangeIndex).ToString.Trim.ToUpper AndAlso _
+                                       strSegment.Trim.ToUpper = lobjOrderEntry.records(5)(mintSegmentIndex).ToString.Trim.ToUpper AndAlso _
+                                       strInstrument.Trim.ToUpper = lobjOrderEntry.records(5)(mintInstrumentIndex).ToString.Trim.ToUpper Then
                                             intCurrentIndex = arlstSearchIndexes(i1)
                                             ' With auto-refresh selection on, a matched row below
                                             ' the top is removed and lblnRecFound is cleared, so
@@ -160,7 +160,7 @@ Partial Public Class frmListBankTransactions
                                             ' message is loaded as a new book rather than written
                                             ' into an index that no longer exists.
                                             If ctlInheritedList.GetItemCount() = 0 Then
-                                                ctlInheritedList.SetMessageForOrderBook(lstrOrderEntry, glstRemarksColl, mstrInternalRemarks)
+                                                ctlInheritedList.SetMessageForOrderBook(lobjOrderEntry, glstRemarksColl, mstrInternalRemarks)
                                                 GetLablelNSetFocus(Nothing)
                                                 Exit Sub
                                             End If
@@ -168,7 +168,7 @@ Partial Public Class frmListBankTransactions
                                             Me.ctlInheritedList.SuspendLayout()
                                             Me.ctlInheritedList.BeginUpdate()
                                             Try
-                                                ctlInheritedList.SetModifiedValueToRecord(lstrOrderEntry, intCurrentIndex)
+                                                ctlInheritedList.SetModifiedValueToRecord(lobjOrderEntry, intCurrentIndex)
                                                 ctlInheritedList.RefreshRow(intCurrentIndex)
                                                 If gblnRowSelectionChangeOnAutoRefresh Then
                                                     If (ctlInheritedList.GetItemCount() > 0) Then ctlInheritedList.CheckSetNRemoveFocusNSelection(intCurrentIndex, ctlInheritedList.SelectedIndices)
@@ -184,7 +184,7 @@ Partial Public Class frmListBankTransactions
                                             Me.ctlInheritedList.SuspendLayout()
                                             Me.ctlInheritedList.BeginUpdate()
                                             Try
-                                                ctlInheritedList.insertItem(lstrOrderEntry, 5, Nothing)
+                                                ctlInheritedList.insertItem(lobjOrderEntry, 5, Nothing)
                                                 intCurrentIndex = 0
                                                 'Problem is display record at the top of the grid if i have not selected anyother row than the top one, if i want to see the detail of inserted row I have to manually click on it.
                                                 'Instead of this, I want to select the inserter record automatically.
@@ -264,11 +264,11 @@ Partial Public Class frmListBankTransactions
                         Dim strEarlyTradeKey As New Text.StringBuilder()
                         strEarlyTradeKey.Append(pstrOrdNum.Trim())
                         strEarlyTradeKey.Append("^")
-                        strEarlyTradeKey.Append(gobjUtilityEMS.GetExchangeId(lstrOrderEntry.getField(5, mintExchangeIndex)))
+                        strEarlyTradeKey.Append(gobjUtilityEMS.GetExchangeId(lobjOrderEntry.getField(5, mintExchangeIndex)))
                         strEarlyTradeKey.Append("^")
-                        strEarlyTradeKey.Append(gobjUtilityEMS.GetMarketId(lstrOrderEntry.getField(5, mintMarketIndex)))
+                        strEarlyTradeKey.Append(gobjUtilityEMS.GetMarketId(lobjOrderEntry.getField(5, mintMarketIndex)))
                         strEarlyTradeKey.Append("^")
-                        strEarlyTradeKey.Append(lstrOrderEntry.getField(5, mintTokenIndex))
+                        strEarlyTradeKey.Append(lobjOrderEntry.getField(5, mintTokenIndex))
 
                         If Me.mobjEarlyTrades.ContainsKey(strEarlyTradeKey.ToString()) Then
                             Logger.WriteLog("Resolving Order with PreExisting Early Trade. " & strEarlyTradeKey.ToString())

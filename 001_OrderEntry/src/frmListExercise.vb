@@ -158,7 +158,7 @@ Public Class frmListExercise
         Dim lstrAllResult() As String
         Dim lstrDeleteParameterarray(4) As String
         Dim lstrDeleteValuesarray(4) As String
-        Dim blnResult As CustomDialogResults
+        Dim enmResult As CustomDialogResults
         strDeleteResponseAccORGrp = Nothing
         Cursor = Cursors.WaitCursor
 
@@ -182,8 +182,8 @@ Public Class frmListExercise
                 Return
             End If
 
-            blnResult = MyMessage.Show("Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Information)
-            If blnResult = CustomDialogResults.Yes Then
+            enmResult = MyMessage.Show("Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Information)
+            If enmResult = CustomDialogResults.Yes Then
                 ' Must be set before SelectedNodes is called, which reads and then clears it.
                 btnDelete.Tag = "CANCEL".ToUpper
 
@@ -273,7 +273,7 @@ Public Class frmListExercise
         Dim lstrAllResult() As String
         Dim lstrDeleteParameterarray(4) As String
         Dim lstrDeleteValuesarray(4) As String
-        Dim blnResult As CustomDialogResults
+        Dim enmResult As CustomDialogResults
         Cursor = Cursors.WaitCursor
 
         ' OrElse keeps Items(0) from being read when the list is empty.
@@ -283,8 +283,8 @@ Public Class frmListExercise
             Exit Sub
         End If
 
-        blnResult = MyMessage.Show("Are you Sure you want to Cancel All Orders?", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Information)
-        If blnResult = CustomDialogResults.Yes Then
+        enmResult = MyMessage.Show("Are you Sure you want to Cancel All Orders?", gstrMyTitle, Me.Text, CustomDialogButtons.YesNo, CustomDialogIcons.Information)
+        If enmResult = CustomDialogResults.Yes Then
             ' Must be set before SelectedNodes so every listed row, checked or not, is sent for
             ' cancellation.
             btnDeleteAll.Tag = "CANCELALL".ToUpper

@@ -57,7 +57,7 @@ Partial Public Class frmListMarketWatch
         Dim pstrNewName As String = ""
         Dim lblnFormulasCopied As Boolean = False
         If pobjOpenFileDialog.ShowDialog() = DialogResult.OK Then
-            Dim lstrFileName As New FileInfo(pobjOpenFileDialog.FileName)
+            Dim lobjFileInfo As New FileInfo(pobjOpenFileDialog.FileName)
         Else
             Exit Sub
         End If

@@ -136,16 +136,16 @@ Partial Public Class frmListNetPosition_TradeWise
             Dim ldblDividentYield As Double = 0
             Dim lobjContract As ContractBase = Nothing
             Dim lintTag As Integer
-            Dim lstrModelListItem As ListViewItem
+            Dim lobjModelListItem As ListViewItem
             For lintTag = 0 To ctlInheritedList.Items.Count - 1
-                lstrModelListItem = ctlInheritedList.Items(lintTag)
+                lobjModelListItem = ctlInheritedList.Items(lintTag)
                 ' The key, CMP and yield variables live outside the loop. A negative column index
                 ' therefore keeps the previous row's value.
-                If mintUniqueColIndex >= 0 Then lstrUniqueKey = IIf(lstrModelListItem.SubItems(mintUniqueColIndex).Text.Length > 0, lstrModelListItem.SubItems(mintUniqueColIndex).Text.Trim, "")
+                If mintUniqueColIndex >= 0 Then lstrUniqueKey = IIf(lobjModelListItem.SubItems(mintUniqueColIndex).Text.Length > 0, lobjModelListItem.SubItems(mintUniqueColIndex).Text.Trim, "")
 
-                If mintCMPColIndx >= 0 Then ldblCMPValue = IIf(lstrModelListItem.SubItems(mintCMPColIndx).Text.Length > 0, lstrModelListItem.SubItems(mintCMPColIndx).Text.Trim, 0)
-                If mintDividentYeildColIndex >= 0 Then ldblDividentYield = IIf(lstrModelListItem.SubItems(mintDividentYeildColIndex).Text.Length > 0, lstrModelListItem.SubItems(mintDividentYeildColIndex).Text.Trim, 0)
-                lstrModelListItem = Nothing
+                If mintCMPColIndx >= 0 Then ldblCMPValue = IIf(lobjModelListItem.SubItems(mintCMPColIndx).Text.Length > 0, lobjModelListItem.SubItems(mintCMPColIndx).Text.Trim, 0)
+                If mintDividentYeildColIndex >= 0 Then ldblDividentYield = IIf(lobjModelListItem.SubItems(mintDividentYeildColIndex).Text.Length > 0, lobjModelListItem.SubItems(mintDividentYeildColIndex).Text.Trim, 0)
+                lobjModelListItem = Nothing
 
                 ' Only keys with at least three "^" parts are priced. Part 2 must equal the
                 ' derivative market value. GetScript takes part 1 before part 0, so "A^B^C" calls

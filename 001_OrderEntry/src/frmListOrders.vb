@@ -535,10 +535,10 @@ Partial Public Class frmListOrders
                                 ' never leaves the list unfetched.
                                 If gblnBooksOverTCP Then
                                     'TCP_CHANGE: changes to send request & getting response over TCP
-                                    Dim lstrRequestBookFilterParameters As RequestBookFilterParameters
-                                    lstrRequestBookFilterParameters = GetRequestBookFilterParameters()
+                                    Dim lobjRequestBookFilterParameters As RequestBookFilterParameters
+                                    lobjRequestBookFilterParameters = GetRequestBookFilterParameters()
 
-                                    If Not QueryServerOverTCP(lstrRequestBookFilterParameters) Then
+                                    If Not QueryServerOverTCP(lobjRequestBookFilterParameters) Then
                                         'second time calling for HTTP call
                                         GetDataByCallingServlet(Constants.OrderConstants.URL_LIST_ORDER, mstrNameParameters, mstrValueParameters, False, "", pstrOrdNum)
                                     End If
@@ -624,37 +624,37 @@ Partial Public Class frmListOrders
     ''' sent, and nothing past index 20 is sent, apart from index 8.
     ''' </summary>
     Private Function GetRequestBookFilterParameters() As RequestBookFilterParameters
-        Dim lstrRequestBookFilterParameters As RequestBookFilterParameters
-        lstrRequestBookFilterParameters = New RequestBookFilterParameters()
+        Dim lobjRequestBookFilterParameters As RequestBookFilterParameters
+        lobjRequestBookFilterParameters = New RequestBookFilterParameters()
 
-        lstrRequestBookFilterParameters.RequestScreenID = Constants.ScreenConstants.SCREEN_LIST_ORDER
-        lstrRequestBookFilterParameters.Exchange = mstrValueParameters(0) 'lstrExchange
-        lstrRequestBookFilterParameters.Segment = mstrValueParameters(1) 'lstrMarket
-        lstrRequestBookFilterParameters.Symbol = mstrValueParameters(2) 'lstrSymbol  'Changed for NSE Segmentation: Previously It was mstrValueParameters(3) 
-        lstrRequestBookFilterParameters.Market = mstrValueParameters(3) 'lstrSeries  'Changed for NSE Segmentation: Previously It was mstrValueParameters(2)
-        lstrRequestBookFilterParameters.Series = mstrValueParameters(4)
-        lstrRequestBookFilterParameters.InstrumentType = mstrValueParameters(5) ' lstrInstrumentType
-        lstrRequestBookFilterParameters.OptionType = mstrValueParameters(6)
+        lobjRequestBookFilterParameters.RequestScreenID = Constants.ScreenConstants.SCREEN_LIST_ORDER
+        lobjRequestBookFilterParameters.Exchange = mstrValueParameters(0) 'lstrExchange
+        lobjRequestBookFilterParameters.Segment = mstrValueParameters(1) 'lstrMarket
+        lobjRequestBookFilterParameters.Symbol = mstrValueParameters(2) 'lstrSymbol  'Changed for NSE Segmentation: Previously It was mstrValueParameters(3) 
+        lobjRequestBookFilterParameters.Market = mstrValueParameters(3) 'lstrSeries  'Changed for NSE Segmentation: Previously It was mstrValueParameters(2)
+        lobjRequestBookFilterParameters.Series = mstrValueParameters(4)
+        lobjRequestBookFilterParameters.InstrumentType = mstrValueParameters(5) ' lstrInstrumentType
+        lobjRequestBookFilterParameters.OptionType = mstrValueParameters(6)
 
-        lstrRequestBookFilterParameters.SelectedBackOfficeID = mstrValueParameters(8)
-        lstrRequestBookFilterParameters.AdminUsID = CStr(gobjUtilityLoginDetails.UserId)
+        lobjRequestBookFilterParameters.SelectedBackOfficeID = mstrValueParameters(8)
+        lobjRequestBookFilterParameters.AdminUsID = CStr(gobjUtilityLoginDetails.UserId)
 
-        lstrRequestBookFilterParameters.IntraDay = mstrValueParameters(9)
-        lstrRequestBookFilterParameters.BuySellIndicator = mstrValueParameters(10)
-        lstrRequestBookFilterParameters.Group = mstrValueParameters(11)
-        lstrRequestBookFilterParameters.BookType = mstrValueParameters(12)
-        lstrRequestBookFilterParameters.Aggregate = mstrValueParameters(13)
-        lstrRequestBookFilterParameters.Status = mstrValueParameters(14)
-        lstrRequestBookFilterParameters.Token = mstrValueParameters(15)
-        lstrRequestBookFilterParameters.ExpiryDate = mstrValueParameters(16)
-        lstrRequestBookFilterParameters.OrderNumber = mstrValueParameters(17)
-        lstrRequestBookFilterParameters.StartTime = mstrValueParameters(18)
-        lstrRequestBookFilterParameters.EndTime = mstrValueParameters(19)
-        lstrRequestBookFilterParameters.StrikePrice = mstrValueParameters(20)
+        lobjRequestBookFilterParameters.IntraDay = mstrValueParameters(9)
+        lobjRequestBookFilterParameters.BuySellIndicator = mstrValueParameters(10)
+        lobjRequestBookFilterParameters.Group = mstrValueParameters(11)
+        lobjRequestBookFilterParameters.BookType = mstrValueParameters(12)
+        lobjRequestBookFilterParameters.Aggregate = mstrValueParameters(13)
+        lobjRequestBookFilterParameters.Status = mstrValueParameters(14)
+        lobjRequestBookFilterParameters.Token = mstrValueParameters(15)
+        lobjRequestBookFilterParameters.ExpiryDate = mstrValueParameters(16)
+        lobjRequestBookFilterParameters.OrderNumber = mstrValueParameters(17)
+        lobjRequestBookFilterParameters.StartTime = mstrValueParameters(18)
+        lobjRequestBookFilterParameters.EndTime = mstrValueParameters(19)
+        lobjRequestBookFilterParameters.StrikePrice = mstrValueParameters(20)
 
-        lstrRequestBookFilterParameters.CompressionMode = SocketCompressionType
+        lobjRequestBookFilterParameters.CompressionMode = SocketCompressionType
 
-        Return lstrRequestBookFilterParameters
+        Return lobjRequestBookFilterParameters
     End Function
 
 
