@@ -29,13 +29,13 @@ Public Class frmFeedBack
 
         'send command to record "Feedback", with the following datails
         'FeedBack comments
-        Dim strFields2(3), strValues2(3) As String
-        strFields2(0) = "Feedback" : strValues2(0) = txtDetails.Text.Trim()
+        Dim strFields(3), strValues(3) As String
+        strFields(0) = "Feedback" : strValues(0) = txtDetails.Text.Trim()
 
-        Dim strResponse2 As String
-        strResponse2 = GetDataFromServer("Feedback", strFields2, strValues2, False, Nothing, False, "")
+        Dim strResponse As String
+        strResponse = GetDataFromServer("Feedback", strFields, strValues, False, Nothing, False, "")
 
-        Dim objRecordHelper As New RecordHelper(strResponse2)
+        Dim objRecordHelper As New RecordHelper(strResponse)
 
         'Server is Returning Response()
         If CInt(objRecordHelper.getField(0, 0)) > 0 Then

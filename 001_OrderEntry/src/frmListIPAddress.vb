@@ -117,17 +117,17 @@ Public Class frmListIPAddress
             lparmIPAddressValues(0) = ctlInheritedList.Items(ctlInheritedList.SelectedIndices(0)).SubItems(0).Text
             Dim strData As String
             strData = GetDataFromServer(UserConstants.URL_DELETE_I_P_ADDRESS, lparmIPAddress, lparmIPAddressValues, False, Nothing, False, "")
-            Dim lrecreader2 As New RecordSplitter.RecordHelper(strData)
+            Dim lrecreader As New RecordSplitter.RecordHelper(strData)
             ' Only a status of exactly 0 counts as success; any other value shows the server's
             ' message.
-            If Convert.ToInt16(lrecreader2.getField(0, 0)) = 0 Then
+            If Convert.ToInt16(lrecreader.getField(0, 0)) = 0 Then
                 MyMessage.Show("Deleted successfully.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.INFORMATION)
                 Me.Cursor = Cursors.Default
                 cmdFind_Click(Me, New System.EventArgs())
                 Exit Sub
             Else
                 Me.Cursor = Cursors.Default
-                MyMessage.Show(lrecreader2.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
+                MyMessage.Show(lrecreader.getField(0, 1), gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             End If
          Else
             MyMessage.Show("Please select a Row to Delete.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.INFORMATION)
