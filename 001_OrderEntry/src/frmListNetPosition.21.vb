@@ -87,16 +87,16 @@ Partial Public Class frmListNetPosition
             ' previous values, while the running fields may already hold part of this pass.
             For llngRecordIndex = 0 To ctlInheritedList.GetItemCount - If(ctlInheritedList.TotalIncluded, 2, 1)
 
-                Dim llngListIndex As Object
+                Dim lobjModelObject As Object
 
-                llngListIndex = ctlInheritedList.GetModelObject(llngRecordIndex)
+                lobjModelObject = ctlInheritedList.GetModelObject(llngRecordIndex)
 
-                Dim llngobject As InheritedList.InheritedVirtualListfast = ctlInheritedList
+                Dim lobjInheritedList As InheritedList.InheritedVirtualListfast = ctlInheritedList
 
                 ' Without these columns the exchange and market status stay at the defaults set
                 ' above for every row.
-                If lintExchColIndx >= 0 Then lstrExchange = llngobject.GetValueOfObjectAt(llngListIndex, lintExchColIndx).Trim
-                If lintMktColIndx >= 0 Then lstrMktStatus = llngobject.GetValueOfObjectAt(llngListIndex, lintMktColIndx).Trim
+                If lintExchColIndx >= 0 Then lstrExchange = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintExchColIndx).Trim
+                If lintMktColIndx >= 0 Then lstrMktStatus = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintMktColIndx).Trim
 
                 ' The switch to 4 places is never undone within a pass, so one currency row
                 ' makes all totals round to 4 places.
@@ -105,54 +105,54 @@ Partial Public Class frmListNetPosition
                 End If
 
                 If lintBQTYColIndx >= 0 Then
-                    lstrBQTY = llngobject.GetValueOfObjectAt(llngListIndex, lintBQTYColIndx).Trim
+                    lstrBQTY = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintBQTYColIndx).Trim
                     ' An empty cell counts as zero; Integer.Parse rejects text with a decimal
                     ' part, such as "1.5", and values outside Int32.
                     lintBQTY = Integer.Parse(CStr(IIf(lstrBQTY.Length > 0, lstrBQTY, 0)))
                 End If
                 If lintBVALColIndx >= 0 Then
-                    lstrBVAL = llngobject.GetValueOfObjectAt(llngListIndex, lintBVALColIndx).Trim
+                    lstrBVAL = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintBVALColIndx).Trim
                     ldblBVAL = CDbl(IIf(lstrBVAL.Length > 0, lstrBVAL, 0))
                 End If
                 If lintSQTYColIndx >= 0 Then
-                    lstrSQTY = llngobject.GetValueOfObjectAt(llngListIndex, lintSQTYColIndx).Trim
+                    lstrSQTY = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintSQTYColIndx).Trim
                     lintSQTY = Integer.Parse(CStr(IIf(lstrSQTY.Length > 0, lstrSQTY, 0)))
                 End If
                 If lintSVALColIndx >= 0 Then
-                    lstrSVAL = llngobject.GetValueOfObjectAt(llngListIndex, lintSVALColIndx).Trim
+                    lstrSVAL = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintSVALColIndx).Trim
                     ldblSVAL = CDbl(IIf(lstrSVAL.Length > 0, lstrSVAL, 0))
                 End If
                 If lintCFQTYColIndx >= 0 Then
-                    lstrCFQTY = llngobject.GetValueOfObjectAt(llngListIndex, lintCFQTYColIndx).Trim
+                    lstrCFQTY = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintCFQTYColIndx).Trim
                     lintCFQTY = Integer.Parse(CStr(IIf(lstrCFQTY.Length > 0, lstrCFQTY, 0)))
                 End If
                 If lintCFVALColIndx >= 0 Then
-                    lstrCFVAL = llngobject.GetValueOfObjectAt(llngListIndex, lintCFVALColIndx).Trim
+                    lstrCFVAL = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintCFVALColIndx).Trim
                     ldblCFVAL = CDbl(IIf(lstrCFVAL.Length > 0, lstrCFVAL, 0))
                 End If
                 If lintBFQtyColIndx >= 0 Then
-                    lstrBFQTY = llngobject.GetValueOfObjectAt(llngListIndex, lintBFQtyColIndx).Trim
+                    lstrBFQTY = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintBFQtyColIndx).Trim
                     lintBFQTY = Integer.Parse(CStr(IIf(lstrBFQTY.Length > 0, lstrBFQTY, 0)))
                 End If
                 If lintBFValColIndx >= 0 Then
-                    lstrBFVAL = llngobject.GetValueOfObjectAt(llngListIndex, lintBFValColIndx).Trim
+                    lstrBFVAL = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintBFValColIndx).Trim
                     ldblBFVAL = CDbl(IIf(lstrBFVAL.Length > 0, lstrBFVAL, 0))
                 End If
                 If lintPLIndex >= 0 Then
-                    lstrPL = llngobject.GetValueOfObjectAt(llngListIndex, lintPLIndex).Trim
+                    lstrPL = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintPLIndex).Trim
                     lDblPL = CDbl(IIf(lstrPL.Length > 0, lstrPL, 0))
                 End If
                 If lintMTMIndex >= 0 Then
-                    lstrMTM = llngobject.GetValueOfObjectAt(llngListIndex, lintMTMIndex).Trim
+                    lstrMTM = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintMTMIndex).Trim
                     ldblMTM = CDbl(IIf(lstrMTM.Length > 0, lstrMTM, 0))
                 End If
                 If lintMTMPLIndex >= 0 Then
-                    lstrMTMPL = llngobject.GetValueOfObjectAt(llngListIndex, lintMTMPLIndex).Trim
+                    lstrMTMPL = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintMTMPLIndex).Trim
                     ldblMTMPL = CDbl(IIf(lstrMTMPL.Length > 0, lstrMTMPL, 0))
                 End If
 
                 If lintMTMPLIndex >= 0 Then
-                    lstrMTMPL = llngobject.GetValueOfObjectAt(llngListIndex, lintMTMPLIndex).Trim
+                    lstrMTMPL = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintMTMPLIndex).Trim
                     ldblMTMPL = CDbl(IIf(lstrMTMPL.Length > 0, lstrMTMPL, 0))
                 End If
 
@@ -160,11 +160,11 @@ Partial Public Class frmListNetPosition
                 ' zero to the NSE totals.
                 If gblnIsInterOp AndAlso lstrExchange = General.EX_NSE_VALUE AndAlso mintAggregateData = 3 Then
                     If lintMTMIndex_NSE >= 0 Then
-                        lstrMTM_NSE = llngobject.GetValueOfObjectAt(llngListIndex, lintMTMIndex_NSE).Trim
+                        lstrMTM_NSE = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintMTMIndex_NSE).Trim
                         ldblMTM_NSE = CDbl(IIf(lstrMTM_NSE.Length > 0, lstrMTM_NSE, 0))
                     End If
                     If lintMTMPLIndex_NSE >= 0 Then
-                        lstrMTMPL_NSE = llngobject.GetValueOfObjectAt(llngListIndex, lintMTMPLIndex_NSE).Trim
+                        lstrMTMPL_NSE = lobjInheritedList.GetValueOfObjectAt(lobjModelObject, lintMTMPLIndex_NSE).Trim
                         ldblMTMPL_NSE = CDbl(IIf(lstrMTMPL_NSE.Length > 0, lstrMTMPL_NSE, 0))
                     End If
                 Else
@@ -224,36 +224,36 @@ Partial Public Class frmListNetPosition
 
             ' The total row is taken to be the last list item.
             If ctlInheritedList.TotalIncluded Then
-                Dim llngListIndex As Integer
+                Dim lobjModelObject As Integer
 
-                llngListIndex = ctlInheritedList.GetItemCount - 1
+                lobjModelObject = ctlInheritedList.GetItemCount - 1
 
                 ' The True, True arguments are passed the same way for every column of the total
                 ' row; keep new columns consistent with them.
-                If lintBQTYColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(lintTotalBQTY), llngListIndex, lintBQTYColIndx, True, True)
-                If lintBVALColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalBVAL), llngListIndex, lintBVALColIndx, True, True)
-                If lintSQTYColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(lintTotalSQTY), llngListIndex, lintSQTYColIndx, True, True)
-                If lintSVALColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalSVAL), llngListIndex, lintSVALColIndx, True, True)
-                If lintCFQTYColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(lintTotalCFQTY), llngListIndex, lintCFQTYColIndx, True, True)
-                If lintCFVALColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalCFVAL), llngListIndex, lintCFVALColIndx, True, True)
+                If lintBQTYColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(lintTotalBQTY), lobjModelObject, lintBQTYColIndx, True, True)
+                If lintBVALColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalBVAL), lobjModelObject, lintBVALColIndx, True, True)
+                If lintSQTYColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(lintTotalSQTY), lobjModelObject, lintSQTYColIndx, True, True)
+                If lintSVALColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalSVAL), lobjModelObject, lintSVALColIndx, True, True)
+                If lintCFQTYColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(lintTotalCFQTY), lobjModelObject, lintCFQTYColIndx, True, True)
+                If lintCFVALColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalCFVAL), lobjModelObject, lintCFVALColIndx, True, True)
 
-                If lintBFQtyColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(lintTotalBFQTY), llngListIndex, lintBFQtyColIndx, True, True)
-                If lintBFValColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalBFVAL), llngListIndex, lintBFValColIndx, True, True)
+                If lintBFQtyColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(lintTotalBFQTY), lobjModelObject, lintBFQtyColIndx, True, True)
+                If lintBFValColIndx >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalBFVAL), lobjModelObject, lintBFValColIndx, True, True)
 
-                If lintPLIndex >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalPL), llngListIndex, lintPLIndex, True, True)
-                If lintMTMIndex >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTM), llngListIndex, lintMTMIndex, True, True)
+                If lintPLIndex >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalPL), lobjModelObject, lintPLIndex, True, True)
+                If lintMTMIndex >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTM), lobjModelObject, lintMTMIndex, True, True)
 
-                If lintMTMPLIndex >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTMPL), llngListIndex, lintMTMPLIndex, True, True)
+                If lintMTMPLIndex >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTMPL), lobjModelObject, lintMTMPLIndex, True, True)
 
                 ' Matches the condition under which NSE figures were read, so the NSE total cells
                 ' are only written when they were summed.
                 If gblnIsInterOp AndAlso mintAggregateData = 3 Then
-                    If lintMTMIndex_NSE >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTM_NSE), llngListIndex, lintMTMIndex_NSE, True, True)
-                    If lintMTMPLIndex_NSE >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTMPL_NSE), llngListIndex, lintMTMPLIndex_NSE, True, True)
+                    If lintMTMIndex_NSE >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTM_NSE), lobjModelObject, lintMTMIndex_NSE, True, True)
+                    If lintMTMPLIndex_NSE >= 0 Then ctlInheritedList.SetModifiedValueToRecord(CStr(ldblTotalMTMPL_NSE), lobjModelObject, lintMTMPLIndex_NSE, True, True)
                 End If
 
                 ' The updated cells are shown only after this refresh.
-                ctlInheritedList.RefreshRow(llngListIndex)
+                ctlInheritedList.RefreshRow(lobjModelObject)
 
             End If
         Catch ex As Exception
