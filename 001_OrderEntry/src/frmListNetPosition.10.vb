@@ -182,12 +182,11 @@ Partial Public Class frmListNetPosition
                         Select Case lintMessageCode
                             Case 182, 192
                                 mobjNetPosColHeaders = ctlInheritedList.GetColumnHeaders
-                                Dim ArrayList1() As String = mobjNetPosColHeaders
                                 Dim HeaderStr As String
                                 ' The record is rebuilt as the list's headers joined by "|", then
                                 ' "~", then the text after the last "~". For example, headers
                                 ' {"A","B"} and entry "x|y~1|2" give "A|B~1|2".
-                                HeaderStr = Join(ArrayList1, "|")
+                                HeaderStr = Join(mobjNetPosColHeaders, "|")
                                 HeaderStr = HeaderStr & "~"
                                 Dim RStr, StrData As String
                                 RStr = ""
