@@ -225,8 +225,7 @@ Partial Public Class frmListNetPosition
                         mobjNetPositionScreen.ProcessHeaderData(strValueParameters, pobjRecordHelper)
                         ' FullData is read only after ProcessHeaderData has run with the current
                         ' where clause.
-                        Dim lstrXML As String = mobjNetPositionScreen.FullData
-                        ctlInheritedList.SetMessage(lstrXML)
+                        ctlInheritedList.SetMessage(mobjNetPositionScreen.FullData)
                         SendCloseMessage()
                         SendOpenMessage()
                         RefreshColumnWidths()

@@ -165,8 +165,7 @@ Partial Public Class frmListOrders
                     Dim strMarketSegCode As String = ""
 
 
-                    Dim ObjTradeMessage As String = lobjTradeRecordHelper.GetActualData
-                    Dim objRecordHelper As New RecordHelper(ObjTradeMessage)
+                    Dim objRecordHelper As New RecordHelper(lobjTradeRecordHelper.GetActualData)
                     ' The market segment is field 4 of record 0 of the raw trade. It forms the
                     ' last part of the outer key, so it must match the MarketId used when the
                     ' order was cached.
