@@ -66,8 +66,7 @@ Public Class frmCalculator
                         ' The check is case-insensitive. Instruments whose name does not start
                         ' with OPT leave every input untouched.
                         If objScrips.InstrumentName.ToUpper.StartsWith("OPT") Then
-                            Dim dblLTPUnderLying As String = gfrmActiveMarketWatch.GetArbitragLTP(0, strKeys(0))
-                            txtUnderlyingPrice1.Text = dblLTPUnderLying
+                            txtUnderlyingPrice1.Text = gfrmActiveMarketWatch.GetArbitragLTP(0, strKeys(0))
                             ' The stored strike is scaled by 0.01, so 3000 shows as 30.
                             txtStrikePrice1.Text = objScrips.StrikePrice * 0.01
                             ' TimeSpan.Days truncates, so an expiry 45.7 days away gives 45. A

@@ -343,8 +343,7 @@ Partial Public Class frmListNetPosition
                     ' Drops a leading "~" from the records when the header already ends with one,
                     ' so no empty row appears between them.
                     If strUnprocessedRecord.Substring(strUnprocessedRecord.Length - 1, 1) = "~" AndAlso strMessage.Substring(0, 1) = "~" Then
-                        Dim st As String = strMessage.Substring(1, strMessage.Length - 1)
-                        strMessage = st
+                        strMessage = strMessage.Substring(1, strMessage.Length - 1)
                     End If
                 End If
                 strMessage = strUnprocessedRecord & strMessage

@@ -157,8 +157,7 @@ Partial Public Class frmListNetPosition
                             For llngRecIndex As Integer = 0 To lstrBal.Count - 1
                                 bFound = False
                                 If Not lstrBal.Item(llngRecIndex) Is Nothing Then
-                                    Dim strBov As String = lstrBal.Item(llngRecIndex)
-                                    Dim lobjExistingRecord As New RecordHelper(strBov)
+                                    Dim lobjExistingRecord As New RecordHelper(lstrBal.Item(llngRecIndex))
                                     Dim lobjNewRecord As New RecordHelper(lstrLine)
                                     If lobjExistingRecord.numberOfRecords > 1 Then
                                         lobjExistingRecord.records(1) = lobjExistingRecord.records(0)

@@ -90,8 +90,7 @@ Partial Public Class frmListNetPosition_TradeWise
                         Dim lstrWhere As String = GetWhereClause(pstrUsID, pstrExch, pstrToken)
 
                         mobjNetPositionScreen.ProcessHeaderData(lstrWhere, pobjRecordHelper)
-                        Dim lstrData As String = mobjNetPositionScreen.FullData
-                        ctlInheritedList.SetMessage(lstrData)
+                        ctlInheritedList.SetMessage(mobjNetPositionScreen.FullData)
                         SendCloseMessage()
                         SendOpenMessage()
                         FetchStatusData()
