@@ -330,7 +330,7 @@ Partial Public Class frmListNetPosition_TradeWise
 
                     Dim intMarketId As Integer = objRH.getField(2, 3)
 
-                    Dim dblLTPFromMsg As String = objRH.getField(2, 8)
+                    Dim strLTPFromMsg As String = objRH.getField(2, 8)
                     ' A record of 67 fields carries price and lot. LTP becomes price divided by
                     ' lot, so 25000 and 100 give 250. Any other length leaves dblLTP at 1.
                     If objRH.numberOfFields(2) = 67 Then
@@ -367,7 +367,7 @@ Partial Public Class frmListNetPosition_TradeWise
                             For intCount As Integer = 0 To aryIndexes.Length - 1
                                 Dim intRow As Integer = aryIndexes(intCount)
                                 ' * find the the status of the row LTP update condition is satisifed or not 
-                                If CheckLTPUpdateCondition(intRow, dblLTPFromMsg, True, False) AndAlso CheckLTPUpdateCondition(intRow, dblLTPFromMsg, False, False) Then
+                                If CheckLTPUpdateCondition(intRow, strLTPFromMsg, True, False) AndAlso CheckLTPUpdateCondition(intRow, strLTPFromMsg, False, False) Then
                                     Dim dblPrevM2MValue As Double
                                     Dim dblPrevDayM2MValue As Double
                                     blnCalculate = False
@@ -379,7 +379,7 @@ Partial Public Class frmListNetPosition_TradeWise
                                     ' gives 1050. The M2M column is read but never enters the
                                     ' total.
                                     gdblNetMTM = gdblNetMTM - dblPrevDayM2MValue
-                                    UpdateColumnValuesForMBPData(dblLTPFromMsg, intRow, strBqty, CStr(intMarketId), strkeyClosePrice.ToString(), dblLTP, False)
+                                    UpdateColumnValuesForMBPData(strLTPFromMsg, intRow, strBqty, CStr(intMarketId), strkeyClosePrice.ToString(), dblLTP, False)
                                     If mintM2MColIndex >= 0 Then dblPrevM2MValue = CDbl(ctlInheritedList.GetItemAt(intRow, mintM2MColIndex))
                                     If mintDayM2MColIndex >= 0 Then dblPrevDayM2MValue = CDbl(ctlInheritedList.GetItemAt(intRow, mintDayM2MColIndex))
                                     gdblNetMTM = gdblNetMTM + dblPrevDayM2MValue
@@ -391,9 +391,9 @@ Partial Public Class frmListNetPosition_TradeWise
                             If aryIndexes IsNot Nothing AndAlso aryIndexes.Length > 0 Then
                                 For intCount As Integer = 0 To aryIndexes.Length - 1
                                     Dim intRow As Integer = aryIndexes(intCount)
-                                    If CheckLTPUpdateConditionNew(intRow, dblLTPFromMsg, True) AndAlso CheckLTPUpdateConditionNew(intRow, dblLTPFromMsg, False) Then
+                                    If CheckLTPUpdateConditionNew(intRow, strLTPFromMsg, True) AndAlso CheckLTPUpdateConditionNew(intRow, strLTPFromMsg, False) Then
                                         blnCalculate = False
-                                        UpdateColumnValuesForMBPData(dblLTPFromMsg, intRow, strBqty, CStr(intMarketId), strkeyClosePrice.ToString(), dblLTP, True)
+                                        UpdateColumnValuesForMBPData(strLTPFromMsg, intRow, strBqty, CStr(intMarketId), strkeyClosePrice.ToString(), dblLTP, True)
                                     End If
                                 Next
                             End If

@@ -499,8 +499,8 @@ Partial Public Class frmListNetPosition_TradeWise
     ''' the fallback.
     ''' </summary>
     Private Function FetchLTP(ByVal pstrToken As String, ByVal pstrExchangeId As String, ByVal pstrMarketId As String, ByVal pintItemIndex As Short) As Double
-        Dim lstrCMP As Double = 0
-        Dim lstrCMPFromList As Double = 0
+        Dim ldblCMP As Double = 0
+        Dim ldblCMPFromList As Double = 0
         Dim lobjStructLTPvalue As ZALRORO.CurrentMarketByPrice.structLTPValues
 
         Try
@@ -516,14 +516,14 @@ Partial Public Class frmListNetPosition_TradeWise
                                                                            CInt(pstrMarketId), _
                                                                            CInt(pstrToken), _
                                                                            gblnZALROROSelf)
-                lstrCMP = Convert.ToDouble(lobjStructLTPvalue.LTP)
+                ldblCMP = Convert.ToDouble(lobjStructLTPvalue.LTP)
             End If
 
             ' A zero LTP, or a local database that is not in use, falls back to the CMP already
             ' shown in the row.
-            If lstrCMP = 0 Then
-                lstrCMPFromList = ctlInheritedList.GetItemAt(pintItemIndex, mintCMPColIndx)
-                lstrCMP = lstrCMPFromList
+            If ldblCMP = 0 Then
+                ldblCMPFromList = ctlInheritedList.GetItemAt(pintItemIndex, mintCMPColIndx)
+                ldblCMP = ldblCMPFromList
             End If
 
         Catch ex As Exception
@@ -531,7 +531,7 @@ Partial Public Class frmListNetPosition_TradeWise
             ' failure.
             Logger.WriteLog("Error in FetchLTP in ListNetPos_TrdWise" + ex.Message)
         End Try
-        Return lstrCMP
+        Return ldblCMP
     End Function
 
 

@@ -198,7 +198,7 @@ Partial Public Class frmListTrades
                     Dim lstrOrdNo As String = pobjRecordHelper.getField(0, 11).Trim
                     Dim lstrRemarks As String = pobjRecordHelper.getField(0, 27).Trim
                     Dim lstrInterDelival As String
-                    Dim ldblTempList As Int32()
+                    Dim larrFoundIndexes As Int32()
                     Dim intCount As Int32
 
 
@@ -211,14 +211,14 @@ Partial Public Class frmListTrades
 
                     ' Returns every row whose mintTraderNumberIndex column matches the trade
                     ' number. The order number check below narrows these to one row.
-                    ldblTempList = ctlInheritedList.FindTextMatchsInRange(lstrDoneId, 0, mintTraderNumberIndex, False)
+                    larrFoundIndexes = ctlInheritedList.FindTextMatchsInRange(lstrDoneId, 0, mintTraderNumberIndex, False)
 
-                    For intCount = 0 To ldblTempList.Length - 1
+                    For intCount = 0 To larrFoundIndexes.Length - 1
 
                         ' Only the first row matching both trade number and order number is
                         ' changed, because of the Exit For below. A row is touched only when
                         ' mintClientIdIndex is non-zero.
-                        If lstrOrdNo = ctlInheritedList.GetItemAt(ldblTempList(intCount), mintOrdNoColIndex) Then
+                        If lstrOrdNo = ctlInheritedList.GetItemAt(larrFoundIndexes(intCount), mintOrdNoColIndex) Then
 
                             If mintClientIdIndex <> 0 Then
                                 Try
@@ -228,15 +228,15 @@ Partial Public Class frmListTrades
                                     ' columns. Column 0 gets the operation in either case. A
                                     ' failure here is swallowed and the row is still refreshed.
                                     If CDbl(pobjRecordHelper.getField(0, 1)) = StockConstants.TRADE_MODIFICATION_CONFIRMATION Then
-                                        ctlInheritedList.SetModifiedValueToRecord(lstrClientId, ldblTempList(intCount), mintClientIdIndex, False, True)
+                                        ctlInheritedList.SetModifiedValueToRecord(lstrClientId, larrFoundIndexes(intCount), mintClientIdIndex, False, True)
                                     ElseIf CDbl(pobjRecordHelper.getField(0, 1)) = StockConstants.TRADE_INTRADAY_TO_DELIVERY Then
-                                        ctlInheritedList.SetModifiedValueToRecord(lstrRemarks, ldblTempList(intCount), mintRemarksColumnIndex, False, True)
-                                        ctlInheritedList.SetModifiedValueToRecord(lstrInterDelival, ldblTempList(intCount), mintIntradayDeliveryColumnIndex, False, True)
+                                        ctlInheritedList.SetModifiedValueToRecord(lstrRemarks, larrFoundIndexes(intCount), mintRemarksColumnIndex, False, True)
+                                        ctlInheritedList.SetModifiedValueToRecord(lstrInterDelival, larrFoundIndexes(intCount), mintIntradayDeliveryColumnIndex, False, True)
                                     End If
-                                    ctlInheritedList.SetModifiedValueToRecord(lstrOperation, ldblTempList(intCount), 0, False, True)
+                                    ctlInheritedList.SetModifiedValueToRecord(lstrOperation, larrFoundIndexes(intCount), 0, False, True)
                                 Catch ex As Exception
                                 End Try
-                                Call ctlInheritedList.RefreshRow(ldblTempList(intCount))
+                                Call ctlInheritedList.RefreshRow(larrFoundIndexes(intCount))
                                 Exit For
                             End If
                         End If
