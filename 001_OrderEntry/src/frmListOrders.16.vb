@@ -349,32 +349,32 @@ Partial Public Class frmListOrders : Inherits GUI.cmpForm
         Dim intCount As Integer
 
         Dim lintExch As Short = -999
-        Dim lintIdenExch As Short = -999
+        Dim lintSymbol As Short = -999
         Dim lintMkt As Short = -999
         Dim lintToken As Short = -999
-        Dim larrItem As ListViewItem = Nothing
+        Dim litem As ListViewItem = Nothing
         Dim lstrKey As String = ""
         lintExch = ctlInheritedList.GetColumnIndex("Exch")
         lintMkt = ctlInheritedList.GetColumnIndex("Market")
         lintToken = ctlInheritedList.GetColumnIndex("OEToken")
-        lintIdenExch = ctlInheritedList.GetColumnIndex(Constants.SearchConstants.PARAMSYMBOL)
+        lintSymbol = ctlInheritedList.GetColumnIndex(Constants.SearchConstants.PARAMSYMBOL)
         ' All four columns must be present or the key is empty, although the symbol column is not
         ' part of the key.
-        If lintIdenExch = -999 OrElse lintExch = -999 OrElse lintMkt = -999 OrElse lintToken = -999 Then
+        If lintSymbol = -999 OrElse lintExch = -999 OrElse lintMkt = -999 OrElse lintToken = -999 Then
             Return ""
         End If
         intCount = ctlInheritedList.SelectedItems.Count
         If ctlInheritedList.SelectedItems.Count > 0 Then
-            larrItem = ctlInheritedList.SelectedItems(0)
+            litem = ctlInheritedList.SelectedItems(0)
         End If
         Dim larrSelectedItems As Collections.IList = ctlInheritedList.SelectedItems
-        ' larrItem was set under the same count check, so it is not Nothing here.
+        ' litem was set under the same count check, so it is not Nothing here.
         If larrSelectedItems.Count > 0 Then
-            lstrKey = larrItem.SubItems(lintToken).Text.Trim()
+            lstrKey = litem.SubItems(lintToken).Text.Trim()
             lstrKey = lstrKey & "^"
-            lstrKey = lstrKey & gobjUtilityEMS.GetExchangeId(larrItem.SubItems(lintExch).Text.Trim)
+            lstrKey = lstrKey & gobjUtilityEMS.GetExchangeId(litem.SubItems(lintExch).Text.Trim)
             lstrKey = lstrKey & "^"
-            lstrKey = lstrKey & gobjUtilityEMS.GetMarketId(larrItem.SubItems(lintMkt).Text.Trim)
+            lstrKey = lstrKey & gobjUtilityEMS.GetMarketId(litem.SubItems(lintMkt).Text.Trim)
         End If
         Return lstrKey
     End Function
