@@ -278,7 +278,7 @@ Partial Public Class frmListOrders
             ' only after a web request.
             If Not blnOrderSent Then
                 Dim rh As New RecordHelper(stData)
-                If rh.getField(0, 0) = "0" Then
+                If rh.getField(0, 0) = General.SUCCESS_FLAG Then
                     ' A ZALRORO user's book reads the local store: the cancelled order is fetched into it.
                     If gblnZALROROSelf OrElse gblnZALROROAll Then DownloadZALROROOrders()
                     'Popup message does not shows.

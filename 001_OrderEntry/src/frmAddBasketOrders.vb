@@ -194,7 +194,7 @@ Public Class frmAddBasketOrders
                 BeginInvoke(objcallBack, pstrResponse)
             Else
                 Dim lobjRecordHelper As New RecordHelper(pstrResponse)
-                If lobjRecordHelper.getField(0, 0) = "0" Then
+                If lobjRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
                     ' Record 0 is the status header, and data starts at record 1. A reply with
                     ' five or fewer records adds no baskets, even on success.
                     If lobjRecordHelper.numberOfRecords > 5 Then
@@ -321,7 +321,7 @@ Public Class frmAddBasketOrders
             Dim lobjeRecordHelper As New RecordHelper(pstrResult)
             ' "0" in the first field of record 0 means success. Otherwise field 1 holds the
             ' message that is shown.
-            If lobjeRecordHelper.getField(0, 0) = "0" Then
+            If lobjeRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
                 lsvDefault.SetMessage(lobjeRecordHelper)
             Else
                 MessageBox_Show(Me, lobjeRecordHelper.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Asterisk)
@@ -645,7 +645,7 @@ Public Class frmAddBasketOrders
     Public Sub FillBasketTrade(ByVal pstrResult As String)
         Try
             Dim lobjeRecordHelper As New RecordHelper(pstrResult)
-            If lobjeRecordHelper.getField(0, 0) = "0" Then
+            If lobjeRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
                 lsvTrades.ClearObjects()
                 lsvTrades.SetMessage(lobjeRecordHelper)
             Else

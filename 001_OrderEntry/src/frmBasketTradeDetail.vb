@@ -158,7 +158,7 @@ Public Class frmBasketTradeDetail
             Dim lobjRecordHelper As New RecordSplitter.RecordHelper(pstrResult)
             ' Field (0,0) equal to "0" means the list was returned. Otherwise field (0,1) holds
             ' the server's message and the form closes.
-            If lobjRecordHelper.getField(0, 0) = "0" Then
+            If lobjRecordHelper.getField(0, 0) = SUCCESS_FLAG Then
                 lsvTradeDetails.ClearObjects()
                 lsvTradeDetails.SetMessage(lobjRecordHelper)
             Else

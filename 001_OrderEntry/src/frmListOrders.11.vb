@@ -257,7 +257,7 @@ Partial Public Class frmListOrders
                     Dim lobjRecordHelperobj As New RecordHelper(strData)
                     ' Field (0,0) equal to "0" means success. Otherwise field (0,1) holds the
                     ' message shown to the user.
-                    If lobjRecordHelperobj.getField(0, 0) = "0" Then
+                    If lobjRecordHelperobj.getField(0, 0) = SUCCESS_FLAG Then
                         If gblnShowOrderSent Then
                             Dim lstrBuySell As Object
                             ' "1" marks a buy and "2" a sell. An empty string is passed when the

@@ -455,7 +455,7 @@ Partial Public Class frmListOrders
 
             ' A first field of "0" marks success; any other value carries its message in the
             ' second field.
-            If objRecordSplitter.getField(0, 0) = "0" Then
+            If objRecordSplitter.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
 
                 ' No need to show order sent msg in case error received while canceling order
                 If gblnShowOrderSent Then
