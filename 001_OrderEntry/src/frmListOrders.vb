@@ -66,7 +66,7 @@ Partial Public Class frmListOrders
     Dim bIsOwnFiltered As Boolean
     Dim mlnOrdPrevFilter As Long
 
-    Dim mlbColumnResize As Boolean
+    Dim mblnColumnResize As Boolean
 
 #Region "Column Index Declarations"
     Dim mintQtyColumnIndex As Short
@@ -135,10 +135,10 @@ Partial Public Class frmListOrders
 
     Public Property FullOrderDownload() As Boolean
         Get
-            Return mlbColumnResize
+            Return mblnColumnResize
         End Get
         Set(ByVal Value As Boolean)
-            mlbColumnResize = Value
+            mblnColumnResize = Value
         End Set
     End Property
     Public Property IsOwnFiltered() As Boolean
