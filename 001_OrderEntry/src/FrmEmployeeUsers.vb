@@ -174,7 +174,7 @@ Partial Public Class frmEmployeeUsers
     Private Sub btnSubUsersFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubUsersFind.Click
         Dim parrValues(5), parrParams(5) As String
         Dim objRecordHelper As RecordSplitter.RecordHelper
-        Dim mbstrSubUsers As String
+        Dim lstrSubUsers As String
 
         If lstEmployees.SelectedItems.Count = 0 Then
             CommonDialog.MyMessage.Show("Please select an Employee from the List of Employees", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
@@ -202,14 +202,14 @@ Partial Public Class frmEmployeeUsers
         parrParams(2) = Constants.UserConstants.PARAMEMPLOYEEUSERID
         parrValues(2) = CStr(mlngUserId)
         Try
-            mbstrSubUsers = modMDI.GetDataFromServer(Constants.UserConstants.URL_LIST_EMPLOYEE_USER, parrParams, parrValues, False)
-            objRecordHelper = New RecordSplitter.RecordHelper(mbstrSubUsers)
+            lstrSubUsers = modMDI.GetDataFromServer(Constants.UserConstants.URL_LIST_EMPLOYEE_USER, parrParams, parrValues, False)
+            objRecordHelper = New RecordSplitter.RecordHelper(lstrSubUsers)
             ' The same hit test as in the other searches. A non-positive value clears lstSubUsers.
             If objRecordHelper.getField(0, 2) > 0 Then
                 Dim lstrData As String
                 ' Same header splice as in the other searches, so lstSubUsers is filled from the
                 ' same five named columns.
-                lstrData = mbstrSubUsers.Substring(0, mbstrSubUsers.IndexOf("~")) & "~5|~USID|USFirstName|USLastName|USLOGINID|USBackOfficeId" & mbstrSubUsers.Substring(mbstrSubUsers.IndexOf("~"))
+                lstrData = lstrSubUsers.Substring(0, lstrSubUsers.IndexOf("~")) & "~5|~USID|USFirstName|USLastName|USLOGINID|USBackOfficeId" & lstrSubUsers.Substring(lstrSubUsers.IndexOf("~"))
                 objRecordHelper = New RecordSplitter.RecordHelper(lstrData)
                 FillListBox(objRecordHelper, lstSubUsers)
             Else
