@@ -70,12 +70,12 @@ Public Class frmFloatingOrder
 
     End Sub
     Public Function CurrentKey() As String
-        Return CType(ctlBuySellControl, OrderEntry.BuySellControl).CurrentKey()
+        Return ctlBuySellControl.CurrentKey()
 
     End Function
     Public Function CurrentMode() As Integer
 
-        Dim objOrderInfo As OrderEntry.OrderInfoCollection = CType(ctlBuySellControl, OrderEntry.BuySellControl).GetOrdersInfo()
+        Dim objOrderInfo As OrderEntry.OrderInfoCollection = ctlBuySellControl.GetOrdersInfo()
         If Not objOrderInfo Is Nothing AndAlso objOrderInfo.Count > 0 Then
 
             Return objOrderInfo.Item(0).Mode()

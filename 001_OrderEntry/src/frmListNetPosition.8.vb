@@ -246,7 +246,7 @@ Partial Public Class frmListNetPosition
                         If objScript.DisplayStrikePrice <> "-0.01" AndAlso objScript.DisplayStrikePrice <> "-1" Then
                             scNetPosition.SelectedDisplayStrikePrice = objScript.DisplayStrikePrice
                         End If
-                        scNetPosition.SelectedInstrumentName = CType(objScript, ContractBase).InstrumentName
+                        scNetPosition.SelectedInstrumentName = objScript.InstrumentName
 
                     Else
 
