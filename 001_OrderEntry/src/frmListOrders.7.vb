@@ -432,8 +432,8 @@ Partial Public Class frmListOrders
                             If sClientId.Trim() = "" OrElse strotherUser.Trim = "" OrElse sClientId.ToUpper() = strotherUser.ToUpper Then
                                 Dim lstUserData As List(Of String) = CType(itrclientdata.Value, List(Of String))
                                 If lstUserData.Count > 0 Then
-                                    For NwLpCnt As Integer = 0 To lstUserData.Count - 1
-                                        Dim stractualUserData As String = lstUserData.Item(NwLpCnt)
+                                    For NewLoopCount As Integer = 0 To lstUserData.Count - 1
+                                        Dim stractualUserData As String = lstUserData.Item(NewLoopCount)
                                         Dim stractualUserData_New As String = strHeaderColumns + "~" + stractualUserData
                                         Dim objNewRecHelper As RecordHelper = New RecordHelper(stractualUserData_New)
                                         Dim sRole As String = objNewRecHelper.getFieldByName(1, "User/Admin", 0)
@@ -462,7 +462,7 @@ Partial Public Class frmListOrders
                                             strclientData.Trim()
                                         Else
 
-                                            Dim strOrdData As String = lstUserData.Item(NwLpCnt)
+                                            Dim strOrdData As String = lstUserData.Item(NewLoopCount)
                                             If strOrdData.Substring(strOrdData.Length - 1, 1) = "~" Then
                                                 strOrdData = strOrdData.Replace("~", "")
                                                 strclientData += "~"
@@ -471,7 +471,7 @@ Partial Public Class frmListOrders
 
                                         End If
                                         lngcountrows += 1
-                                        If NwLpCnt = lstUserData.Count - 1 Then
+                                        If NewLoopCount = lstUserData.Count - 1 Then
                                             Exit For
                                         End If
                                     Next
