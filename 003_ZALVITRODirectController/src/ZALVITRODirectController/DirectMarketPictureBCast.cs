@@ -225,10 +225,10 @@ namespace ZALVITRODirectController
 
                     // Records are forwarded only when a common script code string is found. An
                     // instrument with no mapping is decoded but dropped.
-                    System.String strinenseCat = GetCommonScriptCode(objSubStructure.InstrumentCode);
-                    if (!String.IsNullOrEmpty(strinenseCat))
+                    System.String strCommonScriptCode = GetCommonScriptCode(objSubStructure.InstrumentCode);
+                    if (!String.IsNullOrEmpty(strCommonScriptCode))
                     {
-                        string[] strArr = strinenseCat.Split(new char[] { '^' });
+                        string[] strArr = strCommonScriptCode.Split(new char[] { '^' });
                         // The code fields are set only when the string splits into exactly four
                         // '^' parts. With any other count the record is still forwarded, without
                         // them.
@@ -271,16 +271,16 @@ namespace ZALVITRODirectController
         /// </summary>
         private string GetCommonScriptCode(long pintScriptCode)
         {
-            string strinenseCat = null;
+            string strCommonScriptCode = null;
             if (ZALVITRODirectController.gobjZALVITRODirectController != null)
             {
                 if (ZALVITRODirectController.gobjZALVITRODirectController.GetDataCollection != null)
                 {
-                    strinenseCat = ZALVITRODirectController.gobjZALVITRODirectController.GetDataCollection.GetCommonScriptCodeWithoutTask(pintScriptCode);
+                    strCommonScriptCode = ZALVITRODirectController.gobjZALVITRODirectController.GetDataCollection.GetCommonScriptCodeWithoutTask(pintScriptCode);
                 }
             }
 
-            return strinenseCat;
+            return strCommonScriptCode;
         }
         
     }
