@@ -236,9 +236,9 @@ namespace ZALVITRODirectController
                         {
                             // Convert.ToInt32 throws on text that is not numeric, and the catch
                             // below then abandons every remaining record in the packet.
-                            objSubStructure.CommonCode = Convert.ToInt32(strArr[0].ToString());
-                            objSubStructure.Source = Convert.ToInt32(strArr[1].ToString());
-                            objSubStructure.Market = Convert.ToInt32(strArr[2].ToString());                            
+                            objSubStructure.CommonCode = Convert.ToInt32(strArr[0]);
+                            objSubStructure.Source = Convert.ToInt32(strArr[1]);
+                            objSubStructure.Market = Convert.ToInt32(strArr[2]);                            
                         }
                         // Open interest is copied only if an earlier open interest broadcast
                         // stored a value for this instrument.

@@ -146,9 +146,9 @@ namespace ZALVITRODirectController
                         {
                             // A part that is not numeric throws, which ends the whole message,
                             // including every record after this one.
-                            lobjSubStructure.CommonCode = Convert.ToInt32(arrScrip[0].ToString());
-                            lobjSubStructure.Source = Convert.ToInt32(arrScrip[1].ToString());
-                            lobjSubStructure.Market = Convert.ToInt32(arrScrip[2].ToString());
+                            lobjSubStructure.CommonCode = Convert.ToInt32(arrScrip[0]);
+                            lobjSubStructure.Source = Convert.ToInt32(arrScrip[1]);
+                            lobjSubStructure.Market = Convert.ToInt32(arrScrip[2]);
                         }
 
                         this.objSubStructure = lobjSubStructure;

@@ -182,7 +182,7 @@ namespace ZALVITRODirectController
                 Array.Reverse(dataBuffer);
                 int intMessageType = BitConverter.ToInt32(dataBuffer, 0);
 
-                switch ((int)intMessageType)
+                switch (intMessageType)
                 {
                     case (int)ZalvitroMessageType.MarketPicture:
                         DirectMarketPictureBCast objDirectMarketPictureBCast = new DirectMarketPictureBCast();
