@@ -79,10 +79,10 @@ namespace ZALVITROCommodityDirectController
                         string[] arrString = strScriptCode.Split('^');
                         if (arrString.Length == 5)
                         {
-                            objStructure.CommonCode = Convert.ToInt32(arrString[0].ToString());
-                            objStructure.Source = Convert.ToInt32(arrString[1].ToString());
-                            objStructure.Market = Convert.ToInt32(arrString[2].ToString());
-                            objStructure.DecimalLocator = Convert.ToInt32(arrString[4].ToString());
+                            objStructure.CommonCode = Convert.ToInt32(arrString[0]);
+                            objStructure.Source = Convert.ToInt32(arrString[1]);
+                            objStructure.Market = Convert.ToInt32(arrString[2]);
+                            objStructure.DecimalLocator = Convert.ToInt32(arrString[4]);
                             // The decimal locator is also stored globally, so after a multi-record
                             // message it holds the value of the last matched record.
                             Global.DecimalLocator = objStructure.DecimalLocator;

@@ -279,10 +279,10 @@ namespace ZALVITROCommodityDirectController
                         string[] strArray = strCommonCode.Split('^');
                         if (strArray.Length == 5)
                         {
-                            objSubStr.CommonCode = Convert.ToInt32(strArray[0].ToString());
-                            objSubStr.Source = Convert.ToInt32(strArray[1].ToString());
-                            objSubStr.Market = Convert.ToInt32(strArray[2].ToString());
-                            objSubStr.DecimalLocator = Convert.ToInt32(strArray[4].ToString());
+                            objSubStr.CommonCode = Convert.ToInt32(strArray[0]);
+                            objSubStr.Source = Convert.ToInt32(strArray[1]);
+                            objSubStr.Market = Convert.ToInt32(strArray[2]);
+                            objSubStr.DecimalLocator = Convert.ToInt32(strArray[4]);
                             // The last mapped record's decimal locator is also kept globally, so
                             // it changes for all readers with every record.
                             Global.DecimalLocator = objSubStr.DecimalLocator;
