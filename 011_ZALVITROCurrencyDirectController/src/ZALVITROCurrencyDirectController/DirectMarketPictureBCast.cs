@@ -295,9 +295,9 @@ namespace ZALVITROCurrencyDirectController
                         // is dropped.
                         if (strScriptCode.Length == 4)
                         {
-                            objSubStructureTemp.CommonCode = Convert.ToInt32(strScriptCode[0].ToString());
-                            objSubStructureTemp.Source = Convert.ToInt32(strScriptCode[1].ToString());
-                            objSubStructureTemp.Market = Convert.ToInt32(strScriptCode[2].ToString());
+                            objSubStructureTemp.CommonCode = Convert.ToInt32(strScriptCode[0]);
+                            objSubStructureTemp.Source = Convert.ToInt32(strScriptCode[1]);
+                            objSubStructureTemp.Market = Convert.ToInt32(strScriptCode[2]);
                         }
                         // With no open-interest entry, the three open-interest fields keep their
                         // defaults.

@@ -81,9 +81,9 @@ namespace ZALVITROCurrencyDirectController
                         {
                             // Convert.ToInt32 throws on text that is not a number. The catch below
                             // then abandons this record and all remaining records in the message.
-                            objSubStructureDynamic.CommonCode = Convert.ToInt32(arrData[0].ToString());
-                            objSubStructureDynamic.Source = Convert.ToInt32(arrData[1].ToString());
-                            objSubStructureDynamic.Market = Convert.ToInt32(arrData[2].ToString());
+                            objSubStructureDynamic.CommonCode = Convert.ToInt32(arrData[0]);
+                            objSubStructureDynamic.Source = Convert.ToInt32(arrData[1]);
+                            objSubStructureDynamic.Market = Convert.ToInt32(arrData[2]);
                         }
                         objSubStructureDynamic.NoofTrades = BinaryFormatter.GetNativeLong(pobjBytes, nindex);
                         nindex += BinaryFormatter.GetNativeDataTypeSize("LONG");

@@ -123,9 +123,9 @@ namespace ZALVITROCurrencyDirectController
                         {
                             // A non-numeric part throws, and the catch below then abandons the
                             // remaining records.
-                            stOpenInterestDetail.CommonCode = Convert.ToInt32(objArrCode[0].ToString());
-                            stOpenInterestDetail.Source = Convert.ToInt32(objArrCode[1].ToString());
-                            stOpenInterestDetail.Market = Convert.ToInt32(objArrCode[2].ToString());
+                            stOpenInterestDetail.CommonCode = Convert.ToInt32(objArrCode[0]);
+                            stOpenInterestDetail.Source = Convert.ToInt32(objArrCode[1]);
+                            stOpenInterestDetail.Market = Convert.ToInt32(objArrCode[2]);
                         }
 
                         // The record is still sent when the split does not give four parts, so
