@@ -67,11 +67,11 @@ namespace ZALVITROCurrencyDirectController
             long l3 = 4000L * (l + 1L) / 1461001L;
             l = l - 1461L * l3 / 4L + 31L;
             long l5 = 80L * l / 2447L;
-            int k = (int)(l - 2447L * l5 / 80L);
+            int intDay = (int)(l - 2447L * l5 / 80L);
             l = l5 / 11L;
-            int j = (int)(l5 + 2L - 12L * l);
-            int i = (int)(100L * (l1 - 49L) + l3 + l);
-            DateTime dateTime = new DateTime(i, j, k);
+            int intMonth = (int)(l5 + 2L - 12L * l);
+            int intYear = (int)(100L * (l1 - 49L) + l3 + l);
+            DateTime dateTime = new DateTime(intYear, intMonth, intDay);
             return dateTime.ToString(format);
         }
 
