@@ -181,28 +181,28 @@ namespace ZALVITRODerivativeDirectController
                 int Lint_MessageType = BitConverter.ToInt32(ln_byt, 0);
                 switch (Lint_MessageType)
                 {
-                    case 2020:
+                    case (int)ZalvitroDerMessageType.MarketPicture:
                         DerDirectMarketPictureBCast lobjSingleTradeBCast;
                         lobjSingleTradeBCast = new DerDirectMarketPictureBCast();
                         lobjSingleTradeBCast.MessageProcess(pobjReceivedBytes);
                         break;
-                    case 2021:
+                    case (int)ZalvitroDerMessageType.SpreadMarketPicture:
                         DerDirectMarketPictureSpreadBCast lobjSpread_SingleTradeBCast;
                         lobjSpread_SingleTradeBCast = new DerDirectMarketPictureSpreadBCast();
                         lobjSpread_SingleTradeBCast.MessageProcess(pobjReceivedBytes);
                         break;
                     // Types 1949 and 2015 both carry open interest and use the same decoder.
-                    case 1949:
+                    case (int)ZalvitroDerMessageType.OpenIntrest:
                         DerOpenIntrestBCast lobjOpenIntrestBCast;
                         lobjOpenIntrestBCast = new DerOpenIntrestBCast();
                         lobjOpenIntrestBCast.MessageProcess(pobjReceivedBytes);
                         break;
-                    case 2015:
+                    case (int)ZalvitroDerMessageType.OpenIntrestNFCast:
                         DerOpenIntrestBCast lobjOpenIntrestBCast1;
                         lobjOpenIntrestBCast1 = new DerOpenIntrestBCast();
                         lobjOpenIntrestBCast1.MessageProcess(pobjReceivedBytes);
                         break;
-                    case 2001:
+                    case (int)ZalvitroDerMessageType.TimeBcast:
                         TimeBCast lobjTimeBCast;
                         lobjTimeBCast = new TimeBCast();
                         lobjTimeBCast.MessageProcess(pobjReceivedBytes);
