@@ -331,10 +331,10 @@ namespace ZALVITRODerivativeDirectController
             {
                 StartTALRELIABcastByteProcessingThread();
             }
-            using (StreamReader SW = new StreamReader("FileBinaryDump.txt"))
+            using (StreamReader lobjStreamReader = new StreamReader("FileBinaryDump.txt"))
             {
                 string line;
-                while ((line = SW.ReadLine()) != null)
+                while ((line = lobjStreamReader.ReadLine()) != null)
                 {
                     string[] lStrArr = line.Split(new char[] { ',' });
                     byte[] lByteArray = new byte[lStrArr.Length];
