@@ -94,7 +94,7 @@ namespace ZALVITRODirectController
         /// </summary>
         public string StartProcess()
         {
-            string larrStartProcessStatus = string.Empty;
+            string lstrStartProcessStatus = string.Empty;
             try
             {
                 if (gobjDataCollection == null)
@@ -103,14 +103,14 @@ namespace ZALVITRODirectController
                 }
                 // Returns "Server Connected..." on success, otherwise the exception message, so
                 // callers must compare the text to know the outcome.
-                larrStartProcessStatus = StartBcastReading();
+                lstrStartProcessStatus = StartBcastReading();
             }
             catch (Exception ex)
             {
-                larrStartProcessStatus = "Error In StartProcess : " + ex.Message;
-                Global.WriteToLogFile(larrStartProcessStatus);
+                lstrStartProcessStatus = "Error In StartProcess : " + ex.Message;
+                Global.WriteToLogFile(lstrStartProcessStatus);
             }
-            return larrStartProcessStatus;
+            return lstrStartProcessStatus;
         }
 
         private void StartTALRELIABcastByteProcessingThread()
