@@ -140,28 +140,28 @@ namespace DirectController
                                             // throws FormatException, and a value outside the long
                                             // range throws OverflowException. Either one drops
                                             // into the outer catch.
-                                            modMain.gobjZALVITRODirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "2")
                                     {
                                         if (modMain.gobjZALVITRODerivativeDirectController != null && modMain.gobjZALVITRODerivativeDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (modMain.gobjZALVITROCurrencyDirectController != null && scriptDataArr[1] == "1" && scriptDataArr[2] == "4")
                                     {
                                         if (modMain.gobjZALVITROCurrencyDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (modMain.gobjZALVITROCommodityDirectController != null && scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                 }
@@ -171,7 +171,7 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddMarketPictureScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                 }
@@ -199,21 +199,21 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITRODirectController != null && modMain.gobjZALVITRODirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "2")
                                     {
                                         if (modMain.gobjZALVITRODerivativeDirectController != null && modMain.gobjZALVITRODerivativeDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "4")
                                     {
                                         if (modMain.gobjZALVITROCurrencyDirectController != null && modMain.gobjZALVITROCurrencyDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else
@@ -222,7 +222,7 @@ namespace DirectController
                                         {
                                             if (modMain.gobjZALVITROCommodityDirectController != null && modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                             {
-                                                modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                                modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                             }
                                         }
                                     }
@@ -233,7 +233,7 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketPictureScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                 }
@@ -262,21 +262,21 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITRODirectController != null && modMain.gobjZALVITRODirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "2")
                                     {
                                         if (modMain.gobjZALVITRODerivativeDirectController != null && modMain.gobjZALVITRODerivativeDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "4")
                                     {
                                         if (modMain.gobjZALVITROCurrencyDirectController != null && modMain.gobjZALVITROCurrencyDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else
@@ -285,7 +285,7 @@ namespace DirectController
                                         {
                                             if (modMain.gobjZALVITROCommodityDirectController != null && modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                             {
-                                                modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                                modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                             }
                                         }
                                     }
@@ -296,7 +296,7 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController != null && modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddMarketWatchScriptCodeOpenMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                 }
@@ -322,28 +322,28 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITRODirectController != null && modMain.gobjZALVITRODirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "2")
                                     {
                                         if (modMain.gobjZALVITRODerivativeDirectController != null && modMain.gobjZALVITRODerivativeDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "4")
                                     {
                                         if (modMain.gobjZALVITROCurrencyDirectController != null && modMain.gobjZALVITROCurrencyDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController != null && modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                 }
@@ -353,7 +353,7 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                 }
@@ -379,28 +379,28 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITRODirectController != null && modMain.gobjZALVITRODirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "2")
                                     {
                                         if (modMain.gobjZALVITRODerivativeDirectController != null && modMain.gobjZALVITRODerivativeDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "4")
                                     {
                                         if (modMain.gobjZALVITROCurrencyDirectController != null && modMain.gobjZALVITROCurrencyDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController != null && modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                 }
@@ -410,7 +410,7 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2].ToString(), Convert.ToInt64(scriptDataArr[3].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveMarketWatchScriptCodeOnCloseMessage(backParam[2], Convert.ToInt64(scriptDataArr[3]), strRH[i]);
                                         }
                                     }
                                 }
@@ -438,28 +438,28 @@ namespace DirectController
                                         {
                                             // Part 0 of the item is the index key here, while part
                                             // 3 is not read at all.
-                                            modMain.gobjZALVITRODirectController.GetDataCollection.AddIndexOpenMessage(backParam[2].ToString(), Convert.ToInt32(scriptDataArr[0].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODirectController.GetDataCollection.AddIndexOpenMessage(backParam[2], Convert.ToInt32(scriptDataArr[0]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "2")
                                     {
                                         if (modMain.gobjZALVITRODerivativeDirectController != null && modMain.gobjZALVITRODerivativeDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.AddIndexOpenMessage(backParam[2].ToString(), Convert.ToInt32(scriptDataArr[0].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.AddIndexOpenMessage(backParam[2], Convert.ToInt32(scriptDataArr[0]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "4")
                                     {
                                         if (modMain.gobjZALVITROCurrencyDirectController != null && modMain.gobjZALVITROCurrencyDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.AddIndexOpenMessage(backParam[2].ToString(), Convert.ToInt32(scriptDataArr[0].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.AddIndexOpenMessage(backParam[2], Convert.ToInt32(scriptDataArr[0]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController != null && modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddIndexOpenMessage(backParam[2].ToString(), Convert.ToInt32(scriptDataArr[0].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.AddIndexOpenMessage(backParam[2], Convert.ToInt32(scriptDataArr[0]), strRH[i]);
                                         }
                                     }
                                 }
@@ -485,28 +485,28 @@ namespace DirectController
                                     {
                                         if (modMain.gobjZALVITRODirectController != null && modMain.gobjZALVITRODirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODirectController.GetDataCollection.RemoveIndexCloseMessage(backParam[2].ToString(), Convert.ToInt32(scriptDataArr[0].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODirectController.GetDataCollection.RemoveIndexCloseMessage(backParam[2], Convert.ToInt32(scriptDataArr[0]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "2")
                                     {
                                         if (modMain.gobjZALVITRODerivativeDirectController != null && modMain.gobjZALVITRODerivativeDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.RemoveIndexCloseMessage(backParam[2].ToString(), Convert.ToInt32(scriptDataArr[0].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITRODerivativeDirectController.GetDataCollection.RemoveIndexCloseMessage(backParam[2], Convert.ToInt32(scriptDataArr[0]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "4")
                                     {
                                         if (modMain.gobjZALVITROCurrencyDirectController != null && modMain.gobjZALVITROCurrencyDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.RemoveIndexCloseMessage(backParam[2].ToString(), Convert.ToInt32(scriptDataArr[0].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCurrencyDirectController.GetDataCollection.RemoveIndexCloseMessage(backParam[2], Convert.ToInt32(scriptDataArr[0]), strRH[i]);
                                         }
                                     }
                                     else if (scriptDataArr[1] == "1" && scriptDataArr[2] == "3")
                                     {
                                         if (modMain.gobjZALVITROCommodityDirectController != null && modMain.gobjZALVITROCommodityDirectController.GetDataCollection != null)
                                         {
-                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveIndexCloseMessage(backParam[2].ToString(), Convert.ToInt32(scriptDataArr[0].ToString()), strRH[i].ToString());
+                                            modMain.gobjZALVITROCommodityDirectController.GetDataCollection.RemoveIndexCloseMessage(backParam[2], Convert.ToInt32(scriptDataArr[0]), strRH[i]);
                                         }
                                     }
                                 }
