@@ -100,8 +100,7 @@ namespace DirectController
         {
             try
             {
-                string data = pstrMessage;
-                string[] backParam = data.Split('|');
+                string[] backParam = pstrMessage.Split('|');
                 if (backParam.Length >= 3)
                 {
                     if (backParam[0].ToUpper() == ClientMessageCode.OPENMBP.ToString().ToUpper())
