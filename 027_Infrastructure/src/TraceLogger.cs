@@ -52,12 +52,12 @@ namespace Infrastructure
 
 		private void ReadConfiguration()
 		{
-            var r = new AppSettingsReader();
+            var appSettingsReader = new AppSettingsReader();
             try
             {
                 // A missing or non-numeric key throws, and the empty catch keeps the 5000000
                 // default.
-                TRACE_FILE_SIZE = Convert.ToInt64(r.GetValue(TRACE_FILE_SIZE_CONFIG_NAME, typeof(long)));
+                TRACE_FILE_SIZE = Convert.ToInt64(appSettingsReader.GetValue(TRACE_FILE_SIZE_CONFIG_NAME, typeof(long)));
             }
             catch
             {
@@ -145,22 +145,22 @@ namespace Infrastructure
 
                 try
                     {
-					TextWriterTraceListener T = null;
+					TextWriterTraceListener listener = null;
 					// A forced start opens only the trace file; a normal start opens the alert
 					// file, plus the trace file when error logging is enabled.
 					if (!startForceFull) {
-                        T = new TextWriterTraceListener(Directory.GetCurrentDirectory() + "\\" + TRACE_FILE_NAME_ALERT);
-						T.Name = TRACE_NAME_ALert;
-						if (!Trace.Listeners.Contains(T))
-							Trace.Listeners.Add(T);
+                        listener = new TextWriterTraceListener(Directory.GetCurrentDirectory() + "\\" + TRACE_FILE_NAME_ALERT);
+						listener.Name = TRACE_NAME_ALert;
+						if (!Trace.Listeners.Contains(listener))
+							Trace.Listeners.Add(listener);
 						Trace.AutoFlush = true;
 					}
 
 					if (IS_ErrorLoggingEnabled || startForceFull) {
-                        T = new TextWriterTraceListener(Directory.GetCurrentDirectory() + "\\" + TRACE_FILE_NAME);
-						T.Name = TRACE_NAME;
+                        listener = new TextWriterTraceListener(Directory.GetCurrentDirectory() + "\\" + TRACE_FILE_NAME);
+						listener.Name = TRACE_NAME;
 						if (Trace.Listeners[TRACE_NAME] == null)
-							Trace.Listeners.Add(T);
+							Trace.Listeners.Add(listener);
 						Trace.AutoFlush = true;
 					}
 				} catch {
