@@ -549,7 +549,7 @@ public class ServerSocket
                 return;
             }
             
-            lintBytesRecove = (int)lobjState.ServerSideClientSocket.EndReceive(objAsyncResult);
+            lintBytesRecove = lobjState.ServerSideClientSocket.EndReceive(objAsyncResult);
             if (lintBytesRecove == 0 && (lobjState.ServerSideClientSocket.Connected == true))
             {
                 try

@@ -145,7 +145,7 @@ public static class modMain
             }
             catch (Exception ex)
             {
-                WriteToLogFile("Forcefully Aborted LoggerThread from Stop Tracing Method. " + ex.Message.ToString());
+                WriteToLogFile("Forcefully Aborted LoggerThread from Stop Tracing Method. " + ex.Message);
             }
             //To remove queue from memory
 

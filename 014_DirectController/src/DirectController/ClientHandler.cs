@@ -159,7 +159,7 @@ namespace DirectController
                 {
                     if (data.StartsWith(ClientMessageCode.CONNECT.ToString()))
                     {
-                        string strLoginKey = strSplitedArray[2].ToString();
+                        string strLoginKey = strSplitedArray[2];
                         if (modMain.gobjZALVITRODirectController != null && modMain.gobjZALVITRODirectController.GetDataCollection != null)
                         {
                             modMain.gobjZALVITRODirectController.GetDataCollection.AddNewLoginKey(strLoginKey);
@@ -183,7 +183,7 @@ namespace DirectController
                     }
                     else if (data.StartsWith(ClientMessageCode.Disconnect.ToString()))
                     {
-                        string strLoginKey = strSplitedArray[2].ToString();
+                        string strLoginKey = strSplitedArray[2];
                         if (modMain.gobjZALVITRODirectController != null && modMain.gobjZALVITRODirectController.GetDataCollection != null)
                         {
                             modMain.gobjZALVITRODirectController.GetDataCollection.DisConnectClient(strLoginKey);
