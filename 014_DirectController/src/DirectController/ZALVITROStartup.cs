@@ -185,7 +185,7 @@ namespace DirectController
                 #region OpenMarketPictureBCast
                 // The case strings must match the type names produced by the derivative controller
                 // exactly, including case.
-                switch (args.objMessageType.Name.ToString())
+                switch (args.objMessageType.Name)
                 {
                     // One market picture fans out twice: first as depth to the clients listed for
                     // that token under 60, then as a watch line to the clients listed under 61. A
@@ -296,7 +296,7 @@ namespace DirectController
                     default:
                         // Unknown message types are logged by name and dropped, and the switch
                         // does not throw for them.
-                        WriteLogToLogFile("ZALVITRODerivativeDirectController - Unhandled Code :: " + args.objMessageType.Name.ToString());
+                        WriteLogToLogFile("ZALVITRODerivativeDirectController - Unhandled Code :: " + args.objMessageType.Name);
                         break;
                 }
                 #endregion
@@ -318,7 +318,7 @@ namespace DirectController
             try
             {
                 #region OpenMarketPictureBCast
-                switch (args.objMessageType.Name.ToString())
+                switch (args.objMessageType.Name)
                 {
                     // Depth goes to the token's 60 subscribers and the watch line to its 61
                     // subscribers, both keyed on the token read into the picture bean.
@@ -415,7 +415,7 @@ namespace DirectController
                         }
                         break;
                     default:
-                        WriteLogToLogFile("ZALVITROCommodityDirectController - Unhandled Code :: " + args.objMessageType.Name.ToString());
+                        WriteLogToLogFile("ZALVITROCommodityDirectController - Unhandled Code :: " + args.objMessageType.Name);
                         break;
                 }
                 #endregion
@@ -437,7 +437,7 @@ namespace DirectController
             try
             {
                 #region OpenMarketPictureBCast
-                switch (args.objMessageType.Name.ToString())
+                switch (args.objMessageType.Name)
                 {
                     // This case name is the same as the equity plain picture's. The two handlers
                     // stay separate because each is attached to its own controller's event.
@@ -548,7 +548,7 @@ namespace DirectController
                         }
                         break;
                     default:
-                        WriteLogToLogFile("ZALVITROCurrencyDirectController - Unhandled Code :: " + args.objMessageType.Name.ToString());
+                        WriteLogToLogFile("ZALVITROCurrencyDirectController - Unhandled Code :: " + args.objMessageType.Name);
                         break;
                 }
                 #endregion
@@ -569,7 +569,7 @@ namespace DirectController
             try
             {
                 #region OpenMarketPictureBCast
-                switch (args.objMessageType.Name.ToString())
+                switch (args.objMessageType.Name)
                 {
                     case "DirectMarketPictureBCast":
                         MarketPictureMessageBean objOpenMarketPictureMessageBean = new MarketPictureMessageBean();
@@ -670,7 +670,7 @@ namespace DirectController
                         }
                         break;
                     default:
-                        WriteLogToLogFile("ZALVITRODirectController - Unhandled Code :: " + args.objMessageType.Name.ToString());
+                        WriteLogToLogFile("ZALVITRODirectController - Unhandled Code :: " + args.objMessageType.Name);
                         break;
                 }
                 #endregion
