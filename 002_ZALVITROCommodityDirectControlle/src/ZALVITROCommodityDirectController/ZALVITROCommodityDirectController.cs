@@ -185,12 +185,12 @@ namespace ZALVITROCommodityDirectController
         {
             try
             {
-                byte[] lobjMessagelen = new byte[4];
+                byte[] lobjMessageTypeBytes = new byte[4];
                 // The message type is the first 4 bytes read big-endian by a fixed reverse,
                 // without the formatter flags, so this works only on a little-endian host.
-                Array.Copy(pobjReceivedBytes, lobjMessagelen, 4);
-                Array.Reverse(lobjMessagelen);
-                int lintMessageType = BitConverter.ToInt32(lobjMessagelen, 0);
+                Array.Copy(pobjReceivedBytes, lobjMessageTypeBytes, 4);
+                Array.Reverse(lobjMessageTypeBytes);
+                int lintMessageType = BitConverter.ToInt32(lobjMessageTypeBytes, 0);
                 switch (lintMessageType)
                 {
                     case (int)ZalvitroCommMessageType.MarketPicture:

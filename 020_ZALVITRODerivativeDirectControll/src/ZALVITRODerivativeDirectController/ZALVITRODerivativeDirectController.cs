@@ -175,10 +175,10 @@ namespace ZALVITRODerivativeDirectController
                 // The first four bytes hold the message type in big-endian order. They are
                 // reversed to match BitConverter on a little-endian host. For example, bytes 00 00
                 // 07 E4 give 2020.
-                byte[] ln_byt = new byte[4];
-                Array.Copy(pobjReceivedBytes, ln_byt, 4);
-                Array.Reverse(ln_byt);
-                int Lint_MessageType = BitConverter.ToInt32(ln_byt, 0);
+                byte[] lobjMessageTypeBytes = new byte[4];
+                Array.Copy(pobjReceivedBytes, lobjMessageTypeBytes, 4);
+                Array.Reverse(lobjMessageTypeBytes);
+                int Lint_MessageType = BitConverter.ToInt32(lobjMessageTypeBytes, 0);
                 switch (Lint_MessageType)
                 {
                     case (int)ZalvitroDerMessageType.MarketPicture:
