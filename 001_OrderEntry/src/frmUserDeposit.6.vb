@@ -65,14 +65,14 @@ Partial Public Class frmUserDeposit
 
         ' Amount fields allow at most 11 characters and multiplier fields at most 5. This runs
         ' before any value is read, so an over-long entry never reaches Val.
-        If CType(mtxtUserOtherDeposits(intCurrCtlIndex), TextBox).Text.Length >= 12 _
-            Or CType(mtxtUserManualCollateral(intCurrCtlIndex), TextBox).Text.Length >= 12 _
-            Or CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Length >= 12 _
-            Or CType(mtxtUserMTMFactor(intCurrCtlIndex), TextBox).Text.Length > 5 _
-            Or CType(mtxtUserAdhocDeposit(intCurrCtlIndex), TextBox).Text.Length >= 12 _
-            Or CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Length > 5 _
-            Or CType(mtxtUserMTMEffAmt(intCurrCtlIndex), TextBox).Text.Length >= 12 _
-            Or CType(mtxtUserDepositAmount(intCurrCtlIndex), TextBox).Text.Length >= 12 Then
+        If mtxtUserOtherDeposits(intCurrCtlIndex).Text.Length >= 12 _
+            Or mtxtUserManualCollateral(intCurrCtlIndex).Text.Length >= 12 _
+            Or mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Length >= 12 _
+            Or mtxtUserMTMFactor(intCurrCtlIndex).Text.Length > 5 _
+            Or mtxtUserAdhocDeposit(intCurrCtlIndex).Text.Length >= 12 _
+            Or mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Length > 5 _
+            Or mtxtUserMTMEffAmt(intCurrCtlIndex).Text.Length >= 12 _
+            Or mtxtUserDepositAmount(intCurrCtlIndex).Text.Length >= 12 Then
 
             MyMessage.Show("Maxlength exceeded for values entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
@@ -80,37 +80,37 @@ Partial Public Class frmUserDeposit
 
         ' A lone "-" or "." would pass through Val as 0 and would make CDbl in the delete check
         ' below throw, so both are rejected here first.
-        If CType(mtxtUserOtherDeposits(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserManualCollateral(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserMTMFactor(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserAdhocDeposit(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() = "-" Or CType(mtxtUserMTMEffAmt(intCurrCtlIndex), TextBox).Text.Trim() = "-" Then
+        If mtxtUserOtherDeposits(intCurrCtlIndex).Text.Trim() = "-" Or mtxtUserManualCollateral(intCurrCtlIndex).Text.Trim() = "-" Or mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim() = "-" Or mtxtUserMTMFactor(intCurrCtlIndex).Text.Trim() = "-" Or mtxtUserAdhocDeposit(intCurrCtlIndex).Text.Trim() = "-" Or mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Trim() = "-" Or mtxtUserMTMEffAmt(intCurrCtlIndex).Text.Trim() = "-" Then
             MyMessage.Show("Please remove '-' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
 
-        If CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "." Or CType(mtxtUserMTMFactor(intCurrCtlIndex), TextBox).Text.Trim() = "." Or CType(mtxtUserAdhocDeposit(intCurrCtlIndex), TextBox).Text.Trim() = "." Or CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() = "." Or CType(mtxtUserMTMEffAmt(intCurrCtlIndex), TextBox).Text.Trim() = "." Then
+        If mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim() = "." Or mtxtUserMTMFactor(intCurrCtlIndex).Text.Trim() = "." Or mtxtUserAdhocDeposit(intCurrCtlIndex).Text.Trim() = "." Or mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Trim() = "." Or mtxtUserMTMEffAmt(intCurrCtlIndex).Text.Trim() = "." Then
             MyMessage.Show("Please remove '.' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in User Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
             Exit Sub
         End If
 
         ' A row marked for deletion must have both Cash Deposit and Multiplier filled. Having only
         ' one filled, or neither, is rejected, and focus moves to the empty field.
-        If CType(mchkUserDelete(intCurrCtlIndex), CheckBox).Checked = True Then
+        If mchkUserDelete(intCurrCtlIndex).Checked = True Then
             If Not (mtxtUserMultiplicationFactor(intCurrCtlIndex) Is Nothing And mtxtUserActualDepositAmount(intCurrCtlIndex) Is Nothing) Then
-                If CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() <> "" Or CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() <> "" Then
-                    If CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() = "" And CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() <> "" Or CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() <> "" And CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
+                If mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Trim() <> "" Or mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim() <> "" Then
+                    If mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Trim() = "" And mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim() <> "" Or mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Trim() <> "" And mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim() = "" Then
                         MyMessage.Show("Enter value for Cash Deposit/Multiplier at User level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
 
-                        If CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
-                            CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), Control).Focus()
+                        If mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Trim() = "" Then
+                            mtxtUserMultiplicationFactor(intCurrCtlIndex).Focus()
                         End If
 
-                        If CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
-                            CType(mtxtUserActualDepositAmount(intCurrCtlIndex), Control).Focus()
+                        If mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim() = "" Then
+                            mtxtUserActualDepositAmount(intCurrCtlIndex).Focus()
                         End If
                         Exit Sub
-                    ElseIf CDbl(CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim()) <> 0 And CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
+                    ElseIf CDbl(mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Trim()) <> 0 And mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim() = "" Then
                         MyMessage.Show("Enter value for Cash Deposit/Multiplier at User level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
 
-                        If CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim() = "" Then
-                            CType(mtxtUserActualDepositAmount(intCurrCtlIndex), Control).Focus()
+                        If mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim() = "" Then
+                            mtxtUserActualDepositAmount(intCurrCtlIndex).Focus()
                         End If
                         Exit Sub
                     End If
@@ -211,35 +211,35 @@ Partial Public Class frmUserDeposit
             ' Amounts are rounded to 2 decimals and then scaled by General.AMOUNT_FACTOR. Val
             ' reads the leading number and gives 0 for empty text. Multipliers are scaled without
             ' rounding.
-            StrDeposits(intTotalValues + 8) = Math.Round(Val(CType(mtxtUserDepositAmount(intCurrCtlIndex), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+            StrDeposits(intTotalValues + 8) = Math.Round(Val(mtxtUserDepositAmount(intCurrCtlIndex).Text.Trim()), 2) * General.AMOUNT_FACTOR
         End If
 
         If Not mtxtUserActualDepositAmount(intCurrCtlIndex) Is Nothing Then
-            StrDeposits(intTotalValues + 18) = Math.Round(Val(CType(mtxtUserActualDepositAmount(intCurrCtlIndex), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+            StrDeposits(intTotalValues + 18) = Math.Round(Val(mtxtUserActualDepositAmount(intCurrCtlIndex).Text.Trim()), 2) * General.AMOUNT_FACTOR
         End If
 
         If Not mtxtUserMultiplicationFactor(intCurrCtlIndex) Is Nothing Then
-            StrDeposits(intTotalValues + 19) = Val(CType(mtxtUserMultiplicationFactor(intCurrCtlIndex), TextBox).Text.Trim()) * General.AMOUNT_FACTOR
+            StrDeposits(intTotalValues + 19) = Val(mtxtUserMultiplicationFactor(intCurrCtlIndex).Text.Trim()) * General.AMOUNT_FACTOR
         End If
 
         If Not mtxtUserAdhocDeposit(intCurrCtlIndex) Is Nothing Then
-            StrDeposits(intTotalValues + 20) = Math.Round(Val(CType(mtxtUserAdhocDeposit(intCurrCtlIndex), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+            StrDeposits(intTotalValues + 20) = Math.Round(Val(mtxtUserAdhocDeposit(intCurrCtlIndex).Text.Trim()), 2) * General.AMOUNT_FACTOR
         End If
 
         If Not mtxtUserMTMFactor(intCurrCtlIndex) Is Nothing Then
             ' Empty MTM fields are sent as -1, so "not set" stays distinct from an entered 0.
-            If CType(mtxtUserMTMFactor(intCurrCtlIndex), TextBox).Text = "" Then
+            If mtxtUserMTMFactor(intCurrCtlIndex).Text = "" Then
                 StrDeposits(intTotalValues + 25) = -1
             Else
-                StrDeposits(intTotalValues + 25) = Val(CType(mtxtUserMTMFactor(intCurrCtlIndex), TextBox).Text.Trim()) * General.AMOUNT_FACTOR
+                StrDeposits(intTotalValues + 25) = Val(mtxtUserMTMFactor(intCurrCtlIndex).Text.Trim()) * General.AMOUNT_FACTOR
             End If
         End If
 
         If Not mtxtUserMTMEffAmt(intCurrCtlIndex) Is Nothing Then
-            If CType(mtxtUserMTMEffAmt(intCurrCtlIndex), TextBox).Text = "" Then
+            If mtxtUserMTMEffAmt(intCurrCtlIndex).Text = "" Then
                 StrDeposits(intTotalValues + 27) = -1
             Else
-                StrDeposits(intTotalValues + 27) = CDec(Math.Round(Val(CType(mtxtUserMTMEffAmt(intCurrCtlIndex), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR)
+                StrDeposits(intTotalValues + 27) = CDec(Math.Round(Val(mtxtUserMTMEffAmt(intCurrCtlIndex).Text.Trim()), 2) * General.AMOUNT_FACTOR)
             End If
         End If
 
@@ -247,7 +247,7 @@ Partial Public Class frmUserDeposit
         ' checked gives 1 + 2 + 4 = 7. The base 1 or 0 must be written before the additions, which
         ' read the current value back with Val.
         If Not mchkUserAddAdhoc(intCurrCtlIndex) Is Nothing Then
-            If CType(mchkUserAddAdhoc(intCurrCtlIndex), CheckBox).Checked = True Then
+            If mchkUserAddAdhoc(intCurrCtlIndex).Checked = True Then
                 StrDeposits(intTotalValues + 28) = 1
             Else
                 StrDeposits(intTotalValues + 28) = 0
@@ -257,7 +257,7 @@ Partial Public Class frmUserDeposit
         ' Offset 29 uses the same bits for what is added to the MTM limit: 1 adhoc, 2 manual
         ' collateral, 4 other deposits.
         If Not mchkUserAddAdhocToMTM(intCurrCtlIndex) Is Nothing Then
-            If CType(mchkUserAddAdhocToMTM(intCurrCtlIndex), CheckBox).Checked = True Then
+            If mchkUserAddAdhocToMTM(intCurrCtlIndex).Checked = True Then
                 StrDeposits(intTotalValues + 29) = 1
             Else
                 StrDeposits(intTotalValues + 29) = 0
@@ -265,52 +265,52 @@ Partial Public Class frmUserDeposit
         End If
 
         If Not mchkUserManualCollateral(intCurrCtlIndex) Is Nothing Then
-            If CType(mchkUserManualCollateral(intCurrCtlIndex), CheckBox).Checked = True Then
+            If mchkUserManualCollateral(intCurrCtlIndex).Checked = True Then
                 StrDeposits(intTotalValues + 28) = Val(StrDeposits(intTotalValues + 28)) + 2
             End If
         End If
 
         If Not mchkUserOtherDeposits(intCurrCtlIndex) Is Nothing Then
-            If CType(mchkUserOtherDeposits(intCurrCtlIndex), CheckBox).Checked = True Then
+            If mchkUserOtherDeposits(intCurrCtlIndex).Checked = True Then
                 StrDeposits(intTotalValues + 28) = Val(StrDeposits(intTotalValues + 28)) + 4
             End If
         End If
 
         ' When all three boxes exist and none is checked, the field is forced to 0.
         If Not mchkUserAddAdhoc(intCurrCtlIndex) Is Nothing AndAlso Not mchkUserManualCollateral(intCurrCtlIndex) Is Nothing AndAlso Not mchkUserOtherDeposits(intCurrCtlIndex) Is Nothing Then
-            If CType(mchkUserAddAdhoc(intCurrCtlIndex), CheckBox).Checked = False AndAlso CType(mchkUserManualCollateral(intCurrCtlIndex), CheckBox).Checked = False AndAlso CType(mchkUserOtherDeposits(intCurrCtlIndex), CheckBox).Checked = False Then
+            If mchkUserAddAdhoc(intCurrCtlIndex).Checked = False AndAlso mchkUserManualCollateral(intCurrCtlIndex).Checked = False AndAlso mchkUserOtherDeposits(intCurrCtlIndex).Checked = False Then
                 StrDeposits(intTotalValues + 28) = 0
             End If
         End If
 
         If Not mchkUserAddManualCollToMTM(intCurrCtlIndex) Is Nothing Then
-            If CType(mchkUserAddManualCollToMTM(intCurrCtlIndex), CheckBox).Checked = True Then
+            If mchkUserAddManualCollToMTM(intCurrCtlIndex).Checked = True Then
                 StrDeposits(intTotalValues + 29) = Val(StrDeposits(intTotalValues + 29)) + 2
             End If
         End If
 
         If Not mchkUserAddOtherDepToMTM(intCurrCtlIndex) Is Nothing Then
-            If CType(mchkUserAddOtherDepToMTM(intCurrCtlIndex), CheckBox).Checked = True Then
+            If mchkUserAddOtherDepToMTM(intCurrCtlIndex).Checked = True Then
                 StrDeposits(intTotalValues + 29) = Val(StrDeposits(intTotalValues + 29)) + 4
             End If
         End If
 
         If Not mchkUserAddAdhocToMTM(intCurrCtlIndex) Is Nothing AndAlso Not mchkUserAddManualCollToMTM(intCurrCtlIndex) Is Nothing AndAlso Not mchkUserAddOtherDepToMTM(intCurrCtlIndex) Is Nothing Then
-            If CType(mchkUserAddAdhocToMTM(intCurrCtlIndex), CheckBox).Checked = False AndAlso CType(mchkUserAddManualCollToMTM(intCurrCtlIndex), CheckBox).Checked = False AndAlso CType(mchkUserAddOtherDepToMTM(intCurrCtlIndex), CheckBox).Checked = False Then
+            If mchkUserAddAdhocToMTM(intCurrCtlIndex).Checked = False AndAlso mchkUserAddManualCollToMTM(intCurrCtlIndex).Checked = False AndAlso mchkUserAddOtherDepToMTM(intCurrCtlIndex).Checked = False Then
                 StrDeposits(intTotalValues + 29) = 0
             End If
         End If
 
         If Not mtxtUserManualCollateral(intCurrCtlIndex) Is Nothing Then
-            StrDeposits(intTotalValues + 30) = Math.Round(Val(CType(mtxtUserManualCollateral(intCurrCtlIndex), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+            StrDeposits(intTotalValues + 30) = Math.Round(Val(mtxtUserManualCollateral(intCurrCtlIndex).Text.Trim()), 2) * General.AMOUNT_FACTOR
         End If
 
         If Not mtxtUserOtherDeposits(intCurrCtlIndex) Is Nothing Then
-            StrDeposits(intTotalValues + 31) = Math.Round(Val(CType(mtxtUserOtherDeposits(intCurrCtlIndex), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+            StrDeposits(intTotalValues + 31) = Math.Round(Val(mtxtUserOtherDeposits(intCurrCtlIndex).Text.Trim()), 2) * General.AMOUNT_FACTOR
         End If
 
         ' RowState 1 marks the row for deletion; otherwise the slot is left Nothing.
-        If CType(mchkUserDelete(intCurrCtlIndex), CheckBox).Checked = True Then
+        If mchkUserDelete(intCurrCtlIndex).Checked = True Then
             StrDeposits(intTotalValues + 17) = 1
         End If
 
@@ -318,7 +318,7 @@ Partial Public Class frmUserDeposit
 
         ' Per exchange or segment rows are sent only when both level combos have a selection past
         ' index 0. Otherwise only the user row goes out and the row count stays 1.
-        If CType(cboDepositLevel, ComboBox).SelectedIndex > 0 And CType(cboCommodityDepositLevel, ComboBox).SelectedIndex > 0 Then
+        If cboDepositLevel.SelectedIndex > 0 And cboCommodityDepositLevel.SelectedIndex > 0 Then
             intPrevSecLvl = 2
 
             For intCurrentCount As Integer = 0 To mlblDepositType.Length - 1
@@ -384,7 +384,7 @@ Partial Public Class frmUserDeposit
 
                     ' The tag holds category|exchange|market|segment. At least four parts are
                     ' needed because index 3 is read below.
-                    strMyString = CStr(CType(mtxtDepositAmount(intCurrentCount), Control).Tag).Split("|")
+                    strMyString = CStr(mtxtDepositAmount(intCurrentCount).Tag).Split("|")
 
                     ' "77" is concatenated text compared numerically, so the category is left
                     ' unset only when the combined level is 77.
@@ -416,7 +416,7 @@ Partial Public Class frmUserDeposit
                         ' from the tag: 1 for securities, 2 for commodities. Any other number
                         ' keeps the earlier choice, and CDbl throws if the tag value is not
                         ' numeric.
-                        If CType(cboDepositLevel, ComboBox).SelectedIndex = 2 AndAlso CType(cboCommodityDepositLevel, ComboBox).SelectedIndex = 2 Then
+                        If cboDepositLevel.SelectedIndex = 2 AndAlso cboCommodityDepositLevel.SelectedIndex = 2 Then
                             If (strMyString(1) = General.EX_ZALVITRO_VALUE OrElse strMyString(1) = General.EX_NSE_VALUE) And Not String.IsNullOrEmpty(strMyString(0)) Then
                                 If CDbl(strMyString(0)) = 1 Then
                                     StrDeposits(intTotalValues + 4) = (CATEGORY_SECURITIES)
@@ -430,59 +430,59 @@ Partial Public Class frmUserDeposit
                     StrDeposits(intTotalValues + 5) = (strMyString(1))
                     StrDeposits(intTotalValues + 6) = (strMyString(2))
                     StrDeposits(intTotalValues + 7) = (strMyString(3))
-                    StrDeposits(intTotalValues + 8) = Math.Round(Val(CType(mtxtDepositAmount(intCurrentCount), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+                    StrDeposits(intTotalValues + 8) = Math.Round(Val(mtxtDepositAmount(intCurrentCount).Text.Trim()), 2) * General.AMOUNT_FACTOR
                 End If
 
 
                 If Not mtxtActualDepositAmount(intCurrentCount) Is Nothing Then
-                    StrDeposits(intTotalValues + 18) = Math.Round(Val(CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+                    StrDeposits(intTotalValues + 18) = Math.Round(Val(mtxtActualDepositAmount(intCurrentCount).Text.Trim()), 2) * General.AMOUNT_FACTOR
                 End If
 
                 ' These are the same checks as for the user row, run per row after some of its
                 ' slots are filled. An early exit here abandons the whole save, since nothing has
                 ' been sent yet.
-                If CType(mtxtManualCollateral(intCurrentCount), TextBox).Text.Length >= 12 _
-                    Or CType(mtxtOtherDeposits(intCurrentCount), TextBox).Text.Length >= 12 _
-                    Or CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Length >= 12 _
-                    Or CType(mtxtMTMFactor(intCurrentCount), TextBox).Text.Length > 5 _
-                    Or CType(mtxtAdhocDeposit(intCurrentCount), TextBox).Text.Length >= 12 _
-                    Or CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Length > 5 _
-                    Or CType(mtxtMTMEffAmt(intCurrentCount), TextBox).Text.Length >= 12 _
-                    Or CType(mtxtDepositAmount(intCurrentCount), TextBox).Text.Length >= 12 Then
+                If mtxtManualCollateral(intCurrentCount).Text.Length >= 12 _
+                    Or mtxtOtherDeposits(intCurrentCount).Text.Length >= 12 _
+                    Or mtxtActualDepositAmount(intCurrentCount).Text.Length >= 12 _
+                    Or mtxtMTMFactor(intCurrentCount).Text.Length > 5 _
+                    Or mtxtAdhocDeposit(intCurrentCount).Text.Length >= 12 _
+                    Or mtxtMultiplicationFactor(intCurrentCount).Text.Length > 5 _
+                    Or mtxtMTMEffAmt(intCurrentCount).Text.Length >= 12 _
+                    Or mtxtDepositAmount(intCurrentCount).Text.Length >= 12 Then
 
                     MyMessage.Show("Maxlength exceeded for values entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
                     Exit Sub
                 End If
 
-                If CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "-" Or CType(mtxtMTMFactor(intCurrentCount), TextBox).Text.Trim() = "-" Or CType(mtxtAdhocDeposit(intCurrentCount), TextBox).Text.Trim() = "-" Or CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() = "-" Or CType(mtxtMTMEffAmt(intCurrentCount), TextBox).Text.Trim() = "-" Then
+                If mtxtActualDepositAmount(intCurrentCount).Text.Trim() = "-" Or mtxtMTMFactor(intCurrentCount).Text.Trim() = "-" Or mtxtAdhocDeposit(intCurrentCount).Text.Trim() = "-" Or mtxtMultiplicationFactor(intCurrentCount).Text.Trim() = "-" Or mtxtMTMEffAmt(intCurrentCount).Text.Trim() = "-" Then
                     MyMessage.Show("Please remove '-' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
                     Exit Sub
                 End If
 
-                If CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "." Or CType(mtxtMTMFactor(intCurrentCount), TextBox).Text.Trim() = "." Or CType(mtxtAdhocDeposit(intCurrentCount), TextBox).Text.Trim() = "." Or CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() = "." Or CType(mtxtMTMEffAmt(intCurrentCount), TextBox).Text.Trim() = "." Then
+                If mtxtActualDepositAmount(intCurrentCount).Text.Trim() = "." Or mtxtMTMFactor(intCurrentCount).Text.Trim() = "." Or mtxtAdhocDeposit(intCurrentCount).Text.Trim() = "." Or mtxtMultiplicationFactor(intCurrentCount).Text.Trim() = "." Or mtxtMTMEffAmt(intCurrentCount).Text.Trim() = "." Then
                     MyMessage.Show("Please remove '.' entered in Cash Deposit/ Adhoc Amt/ Multiplier/ MTM Multiplier/ MTM Limit in Other Level Deposit Entry.", "", Me.Text, CustomDialogIcons.Exclamation)
                     Exit Sub
                 End If
 
-                If CType(mchkDelete(intCurrentCount), CheckBox).Checked = True Then
+                If mchkDelete(intCurrentCount).Checked = True Then
                     If Not (mtxtActualDepositAmount(intCurrentCount) Is Nothing And mtxtMultiplicationFactor(intCurrentCount) Is Nothing) Then
-                        If CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() <> "" Or CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() <> "" Then
-                            If CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() = "" And CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() <> "" Or CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() <> "" And CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "" Then
+                        If mtxtMultiplicationFactor(intCurrentCount).Text.Trim() <> "" Or mtxtActualDepositAmount(intCurrentCount).Text.Trim() <> "" Then
+                            If mtxtMultiplicationFactor(intCurrentCount).Text.Trim() = "" And mtxtActualDepositAmount(intCurrentCount).Text.Trim() <> "" Or mtxtMultiplicationFactor(intCurrentCount).Text.Trim() <> "" And mtxtActualDepositAmount(intCurrentCount).Text.Trim() = "" Then
                                 MyMessage.Show("Enter value for Cash Deposit/Multiplier at Other level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
 
-                                If CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim() = "" Then
-                                    CType(mtxtMultiplicationFactor(intCurrentCount), Control).Focus()
+                                If mtxtMultiplicationFactor(intCurrentCount).Text.Trim() = "" Then
+                                    mtxtMultiplicationFactor(intCurrentCount).Focus()
                                 End If
 
-                                If CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "" Then
-                                    CType(mtxtActualDepositAmount(intCurrentCount), Control).Focus()
+                                If mtxtActualDepositAmount(intCurrentCount).Text.Trim() = "" Then
+                                    mtxtActualDepositAmount(intCurrentCount).Focus()
                                 End If
                                 Exit Sub
-                            ElseIf CDbl(CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim()) <> 0 And CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "" Then
+                            ElseIf CDbl(mtxtMultiplicationFactor(intCurrentCount).Text.Trim()) <> 0 And mtxtActualDepositAmount(intCurrentCount).Text.Trim() = "" Then
                                 MyMessage.Show("Enter value for Cash Deposit/Multiplier at Other level Deposit", "", Me.Text, CustomDialogIcons.Exclamation)
 
-                                If CType(mtxtActualDepositAmount(intCurrentCount), TextBox).Text.Trim() = "" Then
-                                    CType(mtxtActualDepositAmount(intCurrentCount), Control).Focus()
+                                If mtxtActualDepositAmount(intCurrentCount).Text.Trim() = "" Then
+                                    mtxtActualDepositAmount(intCurrentCount).Focus()
                                 End If
                                 Exit Sub
                             End If
@@ -494,31 +494,31 @@ Partial Public Class frmUserDeposit
                 End If
 
                 If Not mtxtMultiplicationFactor(intCurrentCount) Is Nothing Then
-                    StrDeposits(intTotalValues + 19) = Val(CType(mtxtMultiplicationFactor(intCurrentCount), TextBox).Text.Trim()) * General.AMOUNT_FACTOR
+                    StrDeposits(intTotalValues + 19) = Val(mtxtMultiplicationFactor(intCurrentCount).Text.Trim()) * General.AMOUNT_FACTOR
                 End If
 
                 If Not mtxtAdhocDeposit(intCurrentCount) Is Nothing Then
-                    StrDeposits(intTotalValues + 20) = Math.Round(Val(CType(mtxtAdhocDeposit(intCurrentCount), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+                    StrDeposits(intTotalValues + 20) = Math.Round(Val(mtxtAdhocDeposit(intCurrentCount).Text.Trim()), 2) * General.AMOUNT_FACTOR
                 End If
 
                 If Not mtxtMTMFactor(intCurrentCount) Is Nothing Then
-                    If CType(mtxtMTMFactor(intCurrentCount), TextBox).Text = "" Then
+                    If mtxtMTMFactor(intCurrentCount).Text = "" Then
                         StrDeposits(intTotalValues + 25) = -1
                     Else
-                        StrDeposits(intTotalValues + 25) = Val(CType(mtxtMTMFactor(intCurrentCount), TextBox).Text.Trim()) * General.AMOUNT_FACTOR
+                        StrDeposits(intTotalValues + 25) = Val(mtxtMTMFactor(intCurrentCount).Text.Trim()) * General.AMOUNT_FACTOR
                     End If
                 End If
 
                 If Not mtxtMTMEffAmt(intCurrentCount) Is Nothing Then
-                    If CType(mtxtMTMEffAmt(intCurrentCount), TextBox).Text = "" Then
+                    If mtxtMTMEffAmt(intCurrentCount).Text = "" Then
                         StrDeposits(intTotalValues + 27) = -1
                     Else
-                        StrDeposits(intTotalValues + 27) = CDec(Math.Round(Val(CType(mtxtMTMEffAmt(intCurrentCount), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR)
+                        StrDeposits(intTotalValues + 27) = CDec(Math.Round(Val(mtxtMTMEffAmt(intCurrentCount).Text.Trim()), 2) * General.AMOUNT_FACTOR)
                     End If
                 End If
 
                 If Not mchkAddAdhoc(intCurrentCount) Is Nothing Then
-                    If CType(mchkAddAdhoc(intCurrentCount), CheckBox).Checked = True Then
+                    If mchkAddAdhoc(intCurrentCount).Checked = True Then
                         StrDeposits(intTotalValues + 28) = 1
                     Else
                         StrDeposits(intTotalValues + 28) = 0
@@ -526,7 +526,7 @@ Partial Public Class frmUserDeposit
                 End If
 
                 If Not mchkAddAdhocToMTM(intCurrentCount) Is Nothing Then
-                    If CType(mchkAddAdhocToMTM(intCurrentCount), CheckBox).Checked = True Then
+                    If mchkAddAdhocToMTM(intCurrentCount).Checked = True Then
                         StrDeposits(intTotalValues + 29) = 1
                     Else
                         StrDeposits(intTotalValues + 29) = 0
@@ -534,53 +534,53 @@ Partial Public Class frmUserDeposit
                 End If
 
                 If Not mchkDelete(intCurrentCount) Is Nothing Then
-                    If CType(mchkDelete(intCurrentCount), CheckBox).Checked = True Then
+                    If mchkDelete(intCurrentCount).Checked = True Then
                         StrDeposits(intTotalValues + 17) = 1
                     End If
                 End If
 
                 If Not mchkManualCollateral(intCurrentCount) Is Nothing Then
-                    If CType(mchkManualCollateral(intCurrentCount), CheckBox).Checked = True Then
+                    If mchkManualCollateral(intCurrentCount).Checked = True Then
                         StrDeposits(intTotalValues + 28) = Val(StrDeposits(intTotalValues + 28)) + 2
                     End If
                 End If
 
                 If Not mchkOtherDeposits(intCurrentCount) Is Nothing Then
-                    If CType(mchkOtherDeposits(intCurrentCount), CheckBox).Checked = True Then
+                    If mchkOtherDeposits(intCurrentCount).Checked = True Then
                         StrDeposits(intTotalValues + 28) = Val(StrDeposits(intTotalValues + 28)) + 4
                     End If
                 End If
 
                 If Not mchkAddAdhoc(intCurrentCount) Is Nothing AndAlso Not mchkManualCollateral(intCurrentCount) Is Nothing AndAlso Not mchkOtherDeposits(intCurrentCount) Is Nothing Then
-                    If CType(mchkAddAdhoc(intCurrentCount), CheckBox).Checked = False AndAlso CType(mchkManualCollateral(intCurrentCount), CheckBox).Checked = False AndAlso CType(mchkOtherDeposits(intCurrentCount), CheckBox).Checked = False Then
+                    If mchkAddAdhoc(intCurrentCount).Checked = False AndAlso mchkManualCollateral(intCurrentCount).Checked = False AndAlso mchkOtherDeposits(intCurrentCount).Checked = False Then
                         StrDeposits(intTotalValues + 28) = 0
                     End If
                 End If
 
                 If Not mchkAddManualCollToMTM(intCurrentCount) Is Nothing Then
-                    If CType(mchkAddManualCollToMTM(intCurrentCount), CheckBox).Checked = True Then
+                    If mchkAddManualCollToMTM(intCurrentCount).Checked = True Then
                         StrDeposits(intTotalValues + 29) = Val(StrDeposits(intTotalValues + 29)) + 2
                     End If
                 End If
 
                 If Not mchkAddOtherDepToMTM(intCurrentCount) Is Nothing Then
-                    If CType(mchkAddOtherDepToMTM(intCurrentCount), CheckBox).Checked = True Then
+                    If mchkAddOtherDepToMTM(intCurrentCount).Checked = True Then
                         StrDeposits(intTotalValues + 29) = Val(StrDeposits(intTotalValues + 29)) + 4
                     End If
                 End If
 
                 If Not mchkAddAdhocToMTM(intCurrentCount) Is Nothing AndAlso Not mchkAddManualCollToMTM(intCurrentCount) Is Nothing AndAlso Not mchkAddOtherDepToMTM(intCurrentCount) Is Nothing Then
-                    If CType(mchkAddAdhocToMTM(intCurrentCount), CheckBox).Checked = False AndAlso CType(mchkAddManualCollToMTM(intCurrentCount), CheckBox).Checked = False AndAlso CType(mchkAddOtherDepToMTM(intCurrentCount), CheckBox).Checked = False Then
+                    If mchkAddAdhocToMTM(intCurrentCount).Checked = False AndAlso mchkAddManualCollToMTM(intCurrentCount).Checked = False AndAlso mchkAddOtherDepToMTM(intCurrentCount).Checked = False Then
                         StrDeposits(intTotalValues + 29) = 0
                     End If
                 End If
 
                 If Not mtxtManualCollateral(intCurrentCount) Is Nothing Then
-                    StrDeposits(intTotalValues + 30) = Math.Round(Val(CType(mtxtManualCollateral(intCurrentCount), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+                    StrDeposits(intTotalValues + 30) = Math.Round(Val(mtxtManualCollateral(intCurrentCount).Text.Trim()), 2) * General.AMOUNT_FACTOR
                 End If
 
                 If Not mtxtOtherDeposits(intCurrentCount) Is Nothing Then
-                    StrDeposits(intTotalValues + 31) = Math.Round(Val(CType(mtxtOtherDeposits(intCurrentCount), TextBox).Text.Trim()), 2) * General.AMOUNT_FACTOR
+                    StrDeposits(intTotalValues + 31) = Math.Round(Val(mtxtOtherDeposits(intCurrentCount).Text.Trim()), 2) * General.AMOUNT_FACTOR
                 End If
 
                 ' Keeps the row stride at 32.

@@ -302,8 +302,8 @@ Partial Public Class frmUserDeposit
 
             Dim intRowNo As Int16 = Convert.ToInt16(strDelValue.Substring(strDelValue.IndexOf("_") + 1))
 
-            If CType(mchkDelete(intRowNo), cmpCheckbox).Checked = False _
-                And Not CType(mtxtActualDepositAmount(intRowNo), cmpTextbox).Text.Trim = "" Then
+            If mchkDelete(intRowNo).Checked = False _
+                And Not mtxtActualDepositAmount(intRowNo).Text.Trim = "" Then
             End If
 
         End If
