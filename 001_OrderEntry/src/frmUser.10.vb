@@ -14,9 +14,9 @@ Partial Public Class frmUser
 #End Region
 #Region "Private Sub for user Address2"
     Private Sub btnEditUserAddress1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditUserAddress1.Click
-        If (CType(txtADID1, System.Windows.Forms.TextBox).Text.Trim() <> "") Then
-            If Me.IsDataPresentInControls(CType(tapAddress1, System.Windows.Forms.TabPage).Controls) = True Then
-                Me.EnableDisableControls(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, True)
+        If (txtADID1.Text.Trim() <> "") Then
+            If Me.IsDataPresentInControls(tapAddress1.Controls) = True Then
+                Me.EnableDisableControls(tapAddress1.Controls, True)
                 ' Entity id and entity type cannot be changed while an existing address is being
                 ' edited.
                 txtADEntityId1.Enabled = False
@@ -44,22 +44,22 @@ Partial Public Class frmUser
                 Return
             End If
 
-            If ValidateEmail(CType(txtADEmail1, System.Windows.Forms.TextBox).Text) = False Then
+            If ValidateEmail(txtADEmail1.Text) = False Then
                 MyMessage.Show("Invalid E-mail id", modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Return
             End If
 
             ' A non-empty address id means the address already exists and is sent as an edit; an
             ' empty id means it is added.
-            If (CType(txtADID1, System.Windows.Forms.TextBox).Text.Trim() <> "") Then
-                FillValuesFromControl(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, mobjRecordHelper, 6, 4, 1)
+            If (txtADID1.Text.Trim() <> "") Then
+                FillValuesFromControl(tapAddress1.Controls, mobjRecordHelper, 6, 4, 1)
                 ' Type and entity type are sent as the combo box text, not as codes.
                 mobjRecordHelper.setFieldByName(6, Constants.AddressBean.f_Type, cboADType1.Text, 4)
                 mobjRecordHelper.setFieldByName(6, Constants.AddressBean.f_EntityType, cboADEntityType1.Text, 4)
                 arrRequest = mobjRecordHelper.getRecord(4)
                 arrValues = mobjRecordHelper.getRecord(6)
             Else
-                FillValuesFromControl(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, mobjRecordHelper, 6, 4, 1)
+                FillValuesFromControl(tapAddress1.Controls, mobjRecordHelper, 6, 4, 1)
                 mobjRecordHelper.setFieldByName(6, Constants.AddressBean.f_Type, cboADType1.Text, 4)
                 mobjRecordHelper.setFieldByName(6, Constants.AddressBean.f_EntityType, cboADEntityType1.Text, 4)
                 arrRequest = mobjRecordHelper.getRecord(4)
@@ -71,7 +71,7 @@ Partial Public Class frmUser
                 ReDim Preserve arrRequest(arrRequest.Length + 2)
                 ReDim Preserve arrValues(arrValues.Length + 2)
 
-                If (CType(txtADID1, System.Windows.Forms.TextBox).Text.Trim <> "") Then
+                If (txtADID1.Text.Trim <> "") Then
                     strResponse = GetDataFromServer(Constants.UserConstants.URL_EDIT_ADDRESS, arrRequest, arrValues, False, Nothing, False, "")
                 Else
                     strResponse = GetDataFromServer(Constants.UserConstants.URL_ADD_ADDRESS, arrRequest, arrValues, False, Nothing, False, "")
@@ -102,7 +102,7 @@ Partial Public Class frmUser
                     CType(txtADROWSTATE1, System.Windows.Forms.TextBox).Text = mobjRecordHelper1.getField(2, 0)
                 End If
 
-                EnableDisableControls(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, False)
+                EnableDisableControls(tapAddress1.Controls, False)
                 CType(btnSearchUser, System.Windows.Forms.Button).Enabled = False
                 CType(btnAddUserAddress1, System.Windows.Forms.Button).Enabled = True
                 CType(btnEditUserAddress1, System.Windows.Forms.Button).Enabled = True
@@ -117,20 +117,20 @@ Partial Public Class frmUser
     End Sub
     Private Sub btnCancelUserAddress1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelUserAddress1.Click
         If (flgAddUserAddress1) Then
-            Me.ResetControls(CType(tapAddress1, System.Windows.Forms.TabPage).Controls)
+            Me.ResetControls(tapAddress1.Controls)
             CType(btnAddUserAddress1, System.Windows.Forms.Button).Enabled = True
             CType(btnEditUserAddress1, System.Windows.Forms.Button).Enabled = True
             flgAddUserAddress1 = False
 
             CType(btnGetSelectedUser, System.Windows.Forms.Button).Enabled = True
-            EnableDisableControls(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, False)
+            EnableDisableControls(tapAddress1.Controls, False)
             CType(btnSearchUser, System.Windows.Forms.Button).Enabled = False
-            Me.ResetControls(CType(tapAddress1, System.Windows.Forms.TabPage).Controls)
+            Me.ResetControls(tapAddress1.Controls)
         ElseIf (flgEditUserAddress1) Then
             If lstUsers.SelectedItems.Count > 0 Then
                 ' Cancel on an edit puts back the values held in mobjRecordHelper and throws away
                 ' what was typed.
-                FillConrolsWithValues(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, 6, 4, 1)
+                FillConrolsWithValues(tapAddress1.Controls, 6, 4, 1)
                 cboADType1.Text = mobjRecordHelper.getFieldByName(6, Constants.AddressBean.f_Type, 4)
                 cboADEntityType1.Text = mobjRecordHelper.getFieldByName(6, Constants.AddressBean.f_EntityType, 4)
                 CType(btnAddUserAddress1, System.Windows.Forms.Button).Enabled = True
@@ -138,7 +138,7 @@ Partial Public Class frmUser
                 flgEditUserAddress1 = False
 
                 CType(btnGetSelectedUser, System.Windows.Forms.Button).Enabled = True
-                EnableDisableControls(CType(tapAddress1, System.Windows.Forms.TabPage).Controls, False)
+                EnableDisableControls(tapAddress1.Controls, False)
                 CType(btnSearchUser, System.Windows.Forms.Button).Enabled = False
             End If
         End If
@@ -149,7 +149,7 @@ Partial Public Class frmUser
     Private Sub txtUSLOGINID_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUSLOGINID.LostFocus
         ' The back-office id always follows the login id when the login box loses focus, and
         ' overwrites anything typed into it.
-        CType(txtUSBackOfficeId, System.Windows.Forms.TextBox).Text = CType(txtUSLOGINID, System.Windows.Forms.TextBox).Text
+        txtUSBackOfficeId.Text = txtUSLOGINID.Text
     End Sub
 #End Region
 #Region "Functions"
@@ -253,14 +253,14 @@ Partial Public Class frmUser
         End Select
     End Sub
     Private Function ValidateUserDetail() As Boolean
-        If CType(txtUSLOGINID, System.Windows.Forms.TextBox).Text.Trim() = "" _
-           Or CType(cboUSStatus, System.Windows.Forms.ComboBox).Text.Trim() = "" _
-           Or CType(cboUSType, System.Windows.Forms.ComboBox).Text.Trim() = "" _
-                Or CType(txtUSPassword, System.Windows.Forms.TextBox).Text.Trim() = "" _
-                Or CType(txtUSTransactionPassword, System.Windows.Forms.TextBox).Text.Trim() = "" _
-                Or CType(txtUSFirstName, System.Windows.Forms.TextBox).Text.Trim() = "" _
-                Or CType(txtUSBackOfficeId, System.Windows.Forms.TextBox).Text.Trim() = "" _
-                Or CType(txtUSMobilePassword, System.Windows.Forms.TextBox).Text.Trim() = "" Then
+        If txtUSLOGINID.Text.Trim() = "" _
+           Or cboUSStatus.Text.Trim() = "" _
+           Or cboUSType.Text.Trim() = "" _
+                Or txtUSPassword.Text.Trim() = "" _
+                Or txtUSTransactionPassword.Text.Trim() = "" _
+                Or txtUSFirstName.Text.Trim() = "" _
+                Or txtUSBackOfficeId.Text.Trim() = "" _
+                Or txtUSMobilePassword.Text.Trim() = "" Then
             Return False
         Else
             Return True
@@ -268,9 +268,9 @@ Partial Public Class frmUser
 
     End Function
     Private Function ValidateUserAddressDetail() As Boolean
-        If CType(cboADType, System.Windows.Forms.ComboBox).Text.Trim() = "" _
-            Or CType(cboADEntityType, System.Windows.Forms.ComboBox).Text.Trim() = "" _
-            Or CType(txtADEntityId, System.Windows.Forms.TextBox).Text.Trim() = "" Then
+        If cboADType.Text.Trim() = "" _
+            Or cboADEntityType.Text.Trim() = "" _
+            Or txtADEntityId.Text.Trim() = "" Then
             Return False
         Else
             Return True
@@ -278,9 +278,9 @@ Partial Public Class frmUser
 
     End Function
     Private Function ValidateUserAddress1Detail() As Boolean
-        If CType(cboADType1, System.Windows.Forms.ComboBox).Text.Trim() = "" _
-        Or CType(cboADEntityType1, System.Windows.Forms.ComboBox).Text.Trim() = "" _
-        Or CType(txtADEntityId1, System.Windows.Forms.TextBox).Text.Trim() = "" Then
+        If cboADType1.Text.Trim() = "" _
+        Or cboADEntityType1.Text.Trim() = "" _
+        Or txtADEntityId1.Text.Trim() = "" Then
             Return False
         Else
             Return True

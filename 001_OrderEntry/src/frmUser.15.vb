@@ -52,14 +52,14 @@ Partial Public Class frmUser
     ''' </summary>
     Private Sub chkCOM_DER_OPT_CFS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCOM_DER_OPT_CFS.CheckedChanged
 
-        If (CType(chkCOM_DER_OPT_CFS, CheckBox).Checked = True) Then
+        If (chkCOM_DER_OPT_CFS.Checked = True) Then
             ' The Tag holds the bit position and must be a whole number, different for each box.
             ' Tags 0 and 3 ticked give 1 + 8 = 9, while two boxes with Tag 1 would give 4 and read
             ' as bit 2. The ^ operator yields a Double, which is converted back to Long here.
-            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(CType(chkCOM_DER_OPT_CFS, CheckBox).Tag))
+            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(chkCOM_DER_OPT_CFS.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         Else
-            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(CType(chkCOM_DER_OPT_CFS, CheckBox).Tag))
+            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(chkCOM_DER_OPT_CFS.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         End If
 
@@ -67,11 +67,11 @@ Partial Public Class frmUser
 
     Private Sub chkOTHERS_SEG_DEPOSIT_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkOTHERS_SEG_DEPOSIT.CheckedChanged
 
-        If (CType(chkOTHERS_SEG_DEPOSIT, CheckBox).Checked = True) Then
-            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(CType(chkOTHERS_SEG_DEPOSIT, CheckBox).Tag))
+        If (chkOTHERS_SEG_DEPOSIT.Checked = True) Then
+            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(chkOTHERS_SEG_DEPOSIT.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         Else
-            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(CType(chkOTHERS_SEG_DEPOSIT, CheckBox).Tag))
+            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(chkOTHERS_SEG_DEPOSIT.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         End If
 
@@ -79,11 +79,11 @@ Partial Public Class frmUser
 
     Private Sub chkOTHERS_SEG_Adhoc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkOTHERS_SEG_Adhoc.CheckedChanged
 
-        If (CType(chkOTHERS_SEG_Adhoc, CheckBox).Checked = True) Then
-            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(CType(chkOTHERS_SEG_Adhoc, CheckBox).Tag))
+        If (chkOTHERS_SEG_Adhoc.Checked = True) Then
+            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(chkOTHERS_SEG_Adhoc.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         Else
-            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(CType(chkOTHERS_SEG_Adhoc, CheckBox).Tag))
+            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(chkOTHERS_SEG_Adhoc.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         End If
 
@@ -91,11 +91,11 @@ Partial Public Class frmUser
 
     Private Sub chkOTHERS_SEG_ManualColl_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkOTHERS_SEG_ManualColl.CheckedChanged
 
-        If (CType(chkOTHERS_SEG_ManualColl, CheckBox).Checked = True) Then
-            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(CType(chkOTHERS_SEG_ManualColl, CheckBox).Tag))
+        If (chkOTHERS_SEG_ManualColl.Checked = True) Then
+            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(chkOTHERS_SEG_ManualColl.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         Else
-            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(CType(chkOTHERS_SEG_ManualColl, CheckBox).Tag))
+            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(chkOTHERS_SEG_ManualColl.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         End If
 
@@ -103,11 +103,11 @@ Partial Public Class frmUser
 
     Private Sub chkOTHERS_SEG_OtherDep_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkOTHERS_SEG_OtherDep.CheckedChanged
 
-        If (CType(chkOTHERS_SEG_OtherDep, CheckBox).Checked = True) Then
-            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(CType(chkOTHERS_SEG_OtherDep, CheckBox).Tag))
+        If (chkOTHERS_SEG_OtherDep.Checked = True) Then
+            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(chkOTHERS_SEG_OtherDep.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         Else
-            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(CType(chkOTHERS_SEG_OtherDep, CheckBox).Tag))
+            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(chkOTHERS_SEG_OtherDep.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         End If
 
@@ -115,11 +115,11 @@ Partial Public Class frmUser
 
     Private Sub chkOTHERS_SEG_CFS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkOTHERS_SEG_CFS.CheckedChanged
 
-        If (CType(chkOTHERS_SEG_CFS, CheckBox).Checked = True) Then
-            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(CType(chkOTHERS_SEG_CFS, CheckBox).Tag))
+        If (chkOTHERS_SEG_CFS.Checked = True) Then
+            ValDepositPreference = ValDepositPreference + 2 ^ (CLng(chkOTHERS_SEG_CFS.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         Else
-            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(CType(chkOTHERS_SEG_CFS, CheckBox).Tag))
+            ValDepositPreference = ValDepositPreference - 2 ^ (CLng(chkOTHERS_SEG_CFS.Tag))
             txtDepositPrefValue.Text = ValDepositPreference
         End If
     End Sub
