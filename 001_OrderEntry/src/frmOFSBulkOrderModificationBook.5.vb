@@ -63,7 +63,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                         ' A positive code in field (0,0) means an error whose text is in field
                         ' (0,1). A non-numeric code makes CInt throw, and the Catch only logs it.
                         If CInt(objCurrentOrdList.getField(0, 0)) > 0 Then
-                            MessageBox_Show(CType(Me, Form), objCurrentOrdList.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Warning)
+                            MessageBox_Show(Me, objCurrentOrdList.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Warning)
                             ClearList(objCurrentOrdList)
                         Else
                             objCurrentOrdList.setField(0, 4, -1)
@@ -150,7 +150,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                         ' unchanged and the exception is logged.
                         objCurrentTradeBook = New RecordHelper(pstrResult.Substring(0, pstrResult.LastIndexOf("~")))
                         If CInt(objCurrentTradeBook.getField(0, 0)) > 0 Then
-                            MessageBox_Show(CType(Me, Form), objCurrentTradeBook.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
+                            MessageBox_Show(Me, objCurrentTradeBook.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
                             ClearTradeBook(objCurrentTradeBook)
                         Else
                             objCurrentTradeBook.setField(0, 4, -1)
@@ -210,7 +210,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                 Try
                     objCurrentOrdList = New RecordHelper(pstrResult)
                     If CInt(objCurrentOrdList.getField(0, 0)) > 0 Then
-                        MessageBox_Show(CType(Me, Form), objCurrentOrdList.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
+                        MessageBox_Show(Me, objCurrentOrdList.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
                         ' CreateDelegate binds the private method by its name string. Renaming
                         ' ClearList or GetLablelNSetFocus, or changing its signature, fails only
                         ' at run time and lands in the Catch.
@@ -449,12 +449,12 @@ Partial Public Class frmOFSBulkOrderModificationBook
                 ctlInheritedList.SetFocusNSelection(0, True)
                 litem = ctlInheritedList.Items(0)
                 lintCount = 1
-                If Not gblnDisableConfirmationPopUp AndAlso MessageBox_Show(CType(Me, Form), "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.Yes Then Exit Sub
+                If Not gblnDisableConfirmationPopUp AndAlso MessageBox_Show(Me, "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.Yes Then Exit Sub
                 blnConfirmed = True
             End If
         End If
         If lintCount = 0 Then
-            MessageBox.Show(CType(gfrmMDIMain, Windows.Forms.IWin32Window), "Select Order to Cancel", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(gfrmMDIMain, "Select Order to Cancel", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Focus()
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -462,14 +462,14 @@ Partial Public Class frmOFSBulkOrderModificationBook
 
         ' A row whose first cell is blank is treated as having no order.
         If litem.SubItems(0).Text.Trim = "" Then
-            MessageBox.Show(CType(gfrmMDIMain, Windows.Forms.IWin32Window), "There are no Orders to Cancel", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(gfrmMDIMain, "There are no Orders to Cancel", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Focus()
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
         If Not gblnDisableConfirmationPopUp AndAlso Not blnConfirmed Then
-            If MessageBox_Show(CType(Me, Form), "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.Yes Then
+            If MessageBox_Show(Me, "Are you Sure you want to Cancel selected Order?", gstrMyTitle, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
         End If
@@ -542,7 +542,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                     End If
                     Dim strServerResponse() As String = strReturnString.Split(CChar("|"))
                     If strServerResponse(0) <> General.SUCCESS_FLAG Then
-                        MessageBox_Show(CType(Me, Form), strServerResponse(1).ToString(), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
+                        MessageBox_Show(Me, strServerResponse(1).ToString(), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
                     Else
                         ' The success banner and list reload happen only when the current status
                         ' row's first column equals 5. Other statuses leave the list as it is.
@@ -557,7 +557,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                 End Try
                 Me.Cursor = Cursors.Default
             Else
-                MessageBox_Show(CType(Me, Form), objTmpRecUpdtAftCancelOrd.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
+                MessageBox_Show(Me, objTmpRecUpdtAftCancelOrd.getField(0, 1), gstrMyTitle, Me.Text, MessageBoxIcon.Information)
             End If
         End If
         ' Every path that reaches here has disabled the controls at the step above. The early
