@@ -643,7 +643,7 @@ Public Class frmMasters
             ' gintNoOfMWOpen.
             For intIndex = 0 To gfrmMarketWatch.Count - 1
                 If Not gfrmMarketWatch.Item(intIndex) Is Nothing Then
-                    If Not CType(gfrmMarketWatch(intIndex), Control).IsDisposed Then
+                    If Not gfrmMarketWatch(intIndex).IsDisposed Then
                         If gfrmMarketWatch.Item(intIndex).MarketWatchId = pintNewMarketwatchId Then
                             gfrmMarketWatch.Item(intIndex).CloseMW()
                             blnIsMarketOpen = True
@@ -672,7 +672,7 @@ Public Class frmMasters
                 mobjFrmMultiLegMW.Text = pstrNewMarketName
                 ' The form is reparented into pnlMW before Show so it appears inside the panel.
                 SetParent(mobjFrmMultiLegMW.Handle, Me.pnlMW.Handle)
-                AddHandler DirectCast(mobjFrmMultiLegMW, System.Windows.Forms.Form).KeyDown, AddressOf Me.frmMasters_KeyDown
+                AddHandler mobjFrmMultiLegMW.KeyDown, AddressOf Me.frmMasters_KeyDown
                 mobjFrmMultiLegMW.Size = New Size(pnlMW.Width, pnlMW.Height)
                 mobjFrmMultiLegMW.Location = New System.Drawing.Point(0, 0)
                 mobjFrmMultiLegMW.WindowState = FormWindowState.Maximized
@@ -681,7 +681,7 @@ Public Class frmMasters
                 mobjFrmMultiLegMW.AutoScroll = True
                 Me.mintCurrentOpenMWID = pintNewMarketwatchId
                 mobjFrmMultiLegMW.FormBorderStyle = FormBorderStyle.None
-                CType(mobjFrmMultiLegMW, System.Windows.Forms.Form).Show()
+                mobjFrmMultiLegMW.Show()
                 ' Loading runs after Show, once the window exists.
                 mobjFrmMultiLegMW.LoadMultiLegMW(pintNewMarketwatchId)
                 mobjFrmMultiLegMW.RefreshColorSettings()
@@ -699,7 +699,7 @@ Public Class frmMasters
         Catch ex As Exception
             Logger.WriteLog("Error: While Opening MW in Master Screen " & ex.Message.ToString)
             If Not blnIsTracked AndAlso Not mobjFrmMultiLegMW Is Nothing AndAlso mobjFrmMultiLegMW.MarketWatchId = pintNewMarketwatchId Then
-                CType(mobjFrmMultiLegMW, System.Windows.Forms.Form).Dispose()
+                mobjFrmMultiLegMW.Dispose()
                 mobjFrmMultiLegMW = Nothing
                 Me.mintCurrentOpenMWID = 0
             End If
@@ -737,7 +737,7 @@ Public Class frmMasters
 
             For intIndex = 0 To gfrmMarketWatch.Count - 1
                 If Not gfrmMarketWatch.Item(intIndex) Is Nothing Then
-                    If Not CType(gfrmMarketWatch(intIndex), Control).IsDisposed Then
+                    If Not gfrmMarketWatch(intIndex).IsDisposed Then
                         intCount = intCount + 1
                     End If
                 End If
@@ -792,7 +792,7 @@ Public Class frmMasters
             End If
 
             frmLordOrd.ListOrder(True, True, True, "", "", "", "", "", "", Nothing)
-            CType(frmLordOrd, Windows.Forms.Form).Activate()
+            frmLordOrd.Activate()
         Catch ex As Exception
             Logger.WriteLog("Error:in To open Ord,Trd and net from master screens" & ex.Message.ToString)
         Finally
@@ -816,7 +816,7 @@ Public Class frmMasters
             End If
 
             frmLordTrd.FindTrade(True, True, "", "", "", "", "", Nothing)
-            CType(frmLordTrd, Windows.Forms.Form).Activate()
+            frmLordTrd.Activate()
         Catch ex As Exception
             Logger.WriteLog("Error:in To Trd from master screens" & ex.Message.ToString)
         Finally
@@ -840,7 +840,7 @@ Public Class frmMasters
             End If
 
             frmLnet.ListNetPositions(True, True, True, "", "", "", Nothing, "")
-            CType(frmLnet, Windows.Forms.Form).Activate()
+            frmLnet.Activate()
         Catch ex As Exception
             Logger.WriteLog("Error:in To net from master screens" & ex.Message.ToString)
         Finally
