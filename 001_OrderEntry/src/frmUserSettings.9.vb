@@ -325,7 +325,7 @@ Partial Public Class frmUserSettings
                 mblstrOrdSettings(1) = strCurrKey
             End If
             If DoModifyFlag = True Then mblstrOrdSettings(0) = "1"
-            mblstrOrdSettings(21) = CType(Me.txtDefaultProtectionPrice.Text, String)
+            mblstrOrdSettings(21) = Me.txtDefaultProtectionPrice.Text
         End If
     End Sub
 
@@ -355,14 +355,14 @@ Partial Public Class frmUserSettings
     ''' Refreshing books on broadcast requires MTM refresh, so turning it on turns MTM on too.
     ''' </summary>
     Private Sub chkRefreshBooksOnBroadcast_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkRefreshBooksOnBroadcast.CheckStateChanged
-        If CType(chkRefreshBooksOnBroadcast, CheckBox).Checked = True Then
+        If chkRefreshBooksOnBroadcast.Checked = True Then
             CType(chkRefreshMTM, CheckBox).Checked = True
         End If
     End Sub
 
     Private Sub chkRefreshMTM_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkRefreshMTM.CheckStateChanged
         ' Unchecking MTM while books-on-broadcast is on puts the check back.
-        If (Not CType(chkRefreshMTM, CheckBox).Checked = True) AndAlso CType(chkRefreshBooksOnBroadcast, CheckBox).Checked = True Then
+        If (Not chkRefreshMTM.Checked = True) AndAlso chkRefreshBooksOnBroadcast.Checked = True Then
             CType(chkRefreshMTM, CheckBox).Checked = True
         End If
     End Sub
@@ -380,7 +380,7 @@ Partial Public Class frmUserSettings
                 mblstrOrdSettings(1) = strCurrKey
             End If
             If DoModifyFlag = True Then mblstrOrdSettings(0) = "1"
-            mblstrOrdSettings(19) = CType(Me.txtDQPercentage.Text, String)
+            mblstrOrdSettings(19) = Me.txtDQPercentage.Text
         End If
     End Sub
 
