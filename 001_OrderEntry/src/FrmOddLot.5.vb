@@ -432,7 +432,7 @@ Partial Public Class FrmOddLot
             ctlBackOfficeIdoddlot.SetTxtBackOfficeId = BROKER_ID
             ctlBackOfficeIdoddlot.Enabled = False
         Else
-            If (ctlBackOfficeIdoddlot.SubUserBackOfficeId.Trim().ToUpper() = BROKER_ID) OrElse (CType(Me.ctlBackOfficeIdoddlot, Control).Text.Trim.ToUpper = BROKER_ID) Then
+            If (ctlBackOfficeIdoddlot.SubUserBackOfficeId.Trim().ToUpper() = BROKER_ID) OrElse (Me.ctlBackOfficeIdoddlot.Text.Trim.ToUpper = BROKER_ID) Then
                 ctlBackOfficeIdoddlot.SetTxtBackOfficeId = ""
             End If
             ctlBackOfficeIdoddlot.Enabled = True
@@ -448,7 +448,7 @@ Partial Public Class FrmOddLot
             ctlBackOfficeIdGrab.SetTxtBackOfficeId = BROKER_ID
             ctlBackOfficeIdGrab.Enabled = False
         Else
-            If (ctlBackOfficeIdGrab.SubUserBackOfficeId.Trim().ToUpper() = BROKER_ID) OrElse (CType(Me.ctlBackOfficeIdGrab, Control).Text.Trim.ToUpper = BROKER_ID) Then
+            If (ctlBackOfficeIdGrab.SubUserBackOfficeId.Trim().ToUpper() = BROKER_ID) OrElse (Me.ctlBackOfficeIdGrab.Text.Trim.ToUpper = BROKER_ID) Then
                 ctlBackOfficeIdGrab.SetTxtBackOfficeId = ""
             End If
             ctlBackOfficeIdGrab.Enabled = True
