@@ -103,7 +103,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                             mstrArr(Brokerage.Market) = CType(objequity.MarketId, String)
                             mstrArr(Brokerage.Token) = CType(objequity.Id, String)
                             mstrArr(Brokerage.NseToken) = CType(objequity.Token, String)
-                            mstrArr(Brokerage.Series) = CType("", String)
+                            mstrArr(Brokerage.Series) = ""
                             mstrArr(Brokerage.Symbol) = objequity.Symbol
                             mstrArr(Brokerage.OrderQty) = lintOrderLoop.txtqty.Text
                             mstrArr(Brokerage.OrderPrice) = lintOrderLoop.txtrate.Text
@@ -127,7 +127,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                             mstrArr(Brokerage.Market + indx) = CType(objequity.MarketId, String)
 
                             mstrArr(Brokerage.Symbol + indx) = objequity.Symbol
-                            mstrArr(Brokerage.Series + indx) = CType("", String)
+                            mstrArr(Brokerage.Series + indx) = ""
                             mstrArr(Brokerage.OrderQty + indx) = lintOrderLoop.txtqty.Text
                             mstrArr(Brokerage.OrderPrice + indx) = lintOrderLoop.txtrate.Text
                             If lintOrderLoop.BuySell = "BUY" Then
