@@ -396,7 +396,7 @@ Public Class frmRepoOrderEntry
             'The Normal Search Caller form will pass Re-Object as an Addition
             If Me.mobjRepoOrderEntry.Mode = OrderEntry.OrderEntryParameters.enumMode.EXPLORER_Mode Then
                 ' New orders default the amount to one board lot.
-                Me.txtAmount.Text = CType(Me.mobjRepoOrderEntry.RepoContract, Utilities.BSEREPOContract).BoardLotQuantity
+                Me.txtAmount.Text = Me.mobjRepoOrderEntry.RepoContract.BoardLotQuantity
             Else
                 Me.txtAmount.Text = Me.mobjRepoOrderEntry.Volume
             End If
@@ -439,7 +439,7 @@ Public Class frmRepoOrderEntry
             Me.ctlRepoContractSelector.PopulateCurrentToken()
 
             If Me.mobjRepoOrderEntry.Mode = OrderEntry.OrderEntryParameters.enumMode.EXPLORER_Mode Then
-                Me.txtAmount.Text = CType(Me.mobjRepoOrderEntry.RepoContract, Utilities.BSEREPOContract).BoardLotQuantity
+                Me.txtAmount.Text = Me.mobjRepoOrderEntry.RepoContract.BoardLotQuantity
             Else
                 Me.txtAmount.Text = Me.mobjRepoOrderEntry.Volume
             End If
