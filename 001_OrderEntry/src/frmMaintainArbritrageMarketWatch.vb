@@ -1470,7 +1470,7 @@ Public Class frmMaintainArbritrageMarketWatch
                     lstrField4 = lstrField4 & ","
                 End If
 
-                lstrNameId = CType(CType(lconCtrl, MarketWatchLegInfo).txtName, TextBox).Text.Trim
+                lstrNameId = CType(lconCtrl, MarketWatchLegInfo).txtName.Text.Trim
                 lstrExchangeId = gobjUtilityEMS.GetExchangeId(CType(lconCtrl, MarketWatchLegInfo).cboExchange.Text)
                 lstrMarketId = gobjUtilityEMS.GetMarketId(CType(lconCtrl, MarketWatchLegInfo).cboMarket.Text)
                 ' Legs are counted only when a name is empty, since an empty name is refused only
