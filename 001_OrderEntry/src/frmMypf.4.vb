@@ -333,7 +333,7 @@ Partial Public Class frmMypf
         Try
             ' The string names ReceiveSelectedScript as the callback, so keep it in step if that
             ' method is renamed.
-            ShowScripSearchForm(pintExchangeId, pintMarketId, CType(mobjSearchedScriptSearchForm, Search.frmSearchContracts), Me, Me.ParentForm, "ReceiveSelectedScript", "", "", "", "", "", False, False)
+            ShowScripSearchForm(pintExchangeId, pintMarketId, mobjSearchedScriptSearchForm, Me, Me.ParentForm, "ReceiveSelectedScript", "", "", "", "", "", False, False)
         Catch ex As Exception
             Cursor = Cursors.Default
             MyMessage.Show(ex.Message, gstrMyTitle, Text, CustomDialogIcons.Exclamation)
