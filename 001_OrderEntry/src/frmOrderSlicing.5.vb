@@ -216,7 +216,7 @@ Partial Public Class frmOrderSlicing
 #Region "Control Events"
     Private Sub chkProClient_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkProClient.CheckedChanged
         ' A pro order is forced to BROKER_ID and the field is locked.
-        If CType(chkProClient, System.Windows.Forms.CheckBox).Checked = True Then
+        If chkProClient.Checked = True Then
             ctlLoginBackOfficeID.SetTxtBackOfficeId = BROKER_ID
             ctlLoginBackOfficeID.Enabled = False
         Else
