@@ -104,7 +104,7 @@ Public Class frmSetConnection
 
     Private Sub btnOpenSortIPs_Click(sender As System.Object, e As System.EventArgs) Handles btnOpenSortIPs.Click
         Dim frmSort As New frmSortIPs(txtMainServerIP1.Text)
-        Me.Parent = CType(frmSort.ActiveMdiChild, Control)
+        Me.Parent = frmSort.ActiveMdiChild
         If frmSort.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             txtMainServerIP1.Clear()
             txtMainServerIP1.Text = frmSort.SelectedIp
