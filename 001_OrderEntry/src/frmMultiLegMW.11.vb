@@ -508,7 +508,7 @@ Partial Class frmMultiLegMW
         PopulateScripColl()
         If mobjScripColl IsNot Nothing AndAlso mobjScripColl.Count > 0 Then
             mobjSearchEventArg = New Search.SearchEventArgs(mobjScripColl, Nothing, "")
-            '''''mJarketWatch name changed for issue 97910
+            '''''mJarketWatch name changed
 
             mobjTempMW = New TemporaryMW("MarketWatch For Symbol " & GetValue("SYMBOL"), mobjSearchEventArg, "Default", False, False, True)
 

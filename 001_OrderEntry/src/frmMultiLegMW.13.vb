@@ -135,7 +135,7 @@ Partial Public Class frmMultiLegMW
             Logger.WriteLog("Error In Export MktByPrice In Excel : " & ex.Message)
         End Try
     End Sub
-    '#5033   Unable to receive market by price data in market watch loaded from database 
+    'Unable to receive market by price data in market watch loaded from database 
 
     Private Sub RegisterMBPScript()
 

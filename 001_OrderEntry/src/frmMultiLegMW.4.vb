@@ -354,7 +354,7 @@ Partial Public Class frmMultiLegMW
             SendSetColumnsMsg()
         End If
 
-        'Ticket 17932. Runtime exception in closing MW
+        'Runtime exception in closing MW
         Try
             ' The Excel process whose main window matches the attached worksheet is ended without
             ' saving. Errors are swallowed so that closing always finishes.
@@ -371,7 +371,6 @@ Partial Public Class frmMultiLegMW
 
         End Try
 
-        'End Of Ticket 17932. Runtime exception in closing MW
     End Sub
 
     Public Sub RefreshMe()

@@ -6,7 +6,7 @@ Imports System.Threading
 Partial Public Class frmMultiLegMW
     Inherits GUI.cmpForm
 
-    ' -=== NEW CODE: ID:CN20110404-001 On: 07-Apr-2011 === BEGIN
+    ' -=== NEW CODE: On: 07-Apr-2011 === BEGIN
     ' -=== NEW CODE === END
 
 #Region "Follow Trace"
@@ -45,7 +45,7 @@ Partial Public Class frmMultiLegMW
                     End If
                 End If
 
-                ' -=== NEW CODE: ID:CN20110601-001 On: 01-Jun-2011 === BEGIN
+                ' -=== NEW CODE: On: 01-Jun-2011 === BEGIN
                 If mlngMarketWatchType = MarketWatchTemplateType.CALL_AND_TRADE Then
                     If UCase(mobjMWColumns(intColumns).Name) = "TOKEN" Then
                         strKey = mobjRecordHelper.getField(intRows, intColumns)
@@ -104,7 +104,7 @@ Partial Public Class frmMultiLegMW
         Next
     End Sub
 
-    ' -=== NEW CODE: ID:CN20110404-001 On: 07-Apr-2011 === BEGIN
+    ' -=== NEW CODE: On: 07-Apr-2011 === BEGIN
     Public Shared Function GetMarket(ByVal pstrKey As String) As String
         Dim strMarket As String = ""
 
@@ -559,7 +559,7 @@ Partial Public Class frmMultiLegMW
         End If
         If Not gfrmScripAdd Is Nothing Then
             gfrmScripAdd.setActiveMW = Me
-            ' -=== NEW CODE: ID:CN20110501-005 On: 05-May-2011 === BEGIN
+            ' -=== NEW CODE: On: 05-May-2011 === BEGIN
             gfrmScripAdd.ctlScriptAdd.MarketWatchId = CType(Me.MarketWatchId, Integer)
             ' -=== NEW CODE === END
         End If

@@ -198,7 +198,6 @@ Partial Public Class frmUserAlerts
         chkIndex.Tag = Constants.UserAlertDetailBean.PRICETYPE_INDEX
         chkUAIndexChange.Tag = Constants.UserAlertDetailBean.PRICETYPE_INDEXCHANGE
     End Sub
-    '*73575 - 6 Mar 2012 - Bug Fixing
     Private Sub ReceiveSelectedScript(ByVal sender As Object, ByVal e As Search.ISearchEventArgs)
         Try
             If Not e Is Nothing AndAlso Not e.Caller Is Nothing Then
