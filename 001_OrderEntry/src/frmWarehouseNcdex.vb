@@ -246,7 +246,6 @@ Public Class frmWareHouseNCDEX
         If lstrKey <> "" Then
             If mobjWarehouseDetails.ContainsKey(lstrKey) Then
                 mobjWarehouseDetailsBean = CType(mobjWarehouseDetails.Item(lstrKey), WarehouseDetails)
-                mobjWarehouseDetailsBean = CType(mobjWarehouseDetailsBean, WarehouseDetails)
 
                 txtWarehouseID.Text = mobjWarehouseDetailsBean.WarehouseID
                 txtLocationName.Text = mobjWarehouseDetailsBean.WarehouseLocationName
