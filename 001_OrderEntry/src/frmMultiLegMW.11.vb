@@ -219,9 +219,6 @@ Partial Class frmMultiLegMW
         Dim alValueList As New ArrayList
         Dim objContract As Utilities.ContractBase
         Dim objSecurity As Utilities.SecurityBase
-        Dim intTemp As Integer
-        Dim lngTemp As Long
-        Dim dblTemp As Double
         '''''Add Values to ArrayList
         If pblnAddBlankRow Then
             For intLoop = 0 To 11

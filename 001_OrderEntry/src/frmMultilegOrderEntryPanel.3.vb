@@ -15,17 +15,13 @@ Partial Public Class frmMultilegOrderEntryPanel
         Dim intCount As Int32
         Dim strError As String
         Dim strAcronym As String
-        Dim decVal, overallDecVal As Decimal
         Dim lngtradeVal As Long
-        Dim strSum As String
         Dim decprotectionpercn As Double 'for BOE futures and options 
         Dim objContract As ContractBase
         Dim objEquity As SecurityBase
-        Dim structArr() As String
         Const mintmultiplier As Integer = 5
         Dim intTotal As Integer = 1
         Dim dployBoardLotRatioDenominator As Decimal
-        Dim objEquityQty As Decimal
         Dim objContractQty As Decimal
 
         ' Rows are visited from the highest index down. For intCount 1 to 4, legrowno is 4, 3, 2,

@@ -127,10 +127,8 @@ Partial Public Class frmMypf
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         Dim gstrDataFromServer() As String
-        Dim gstrRecord() As String
 
         Dim gstrdatafromserver1 As String
-        Dim csvrecord1 As String
 
 
         If ctlBackOffice.SubUserBackOfficeId = "" Then

@@ -1707,7 +1707,7 @@ Public Class frmOFS
     Private Sub ctlMarketWatchControl_GridItemClicked(ByVal Row As Integer, ByVal col As Integer) Handles ctlMarketWatchControl.GridItemClicked
         Dim lobjScript As SecurityBase
         Dim lobjContractBase As ContractBase
-        Dim lstrExchangeId, lstrMarketId, lstrSegmentId, lstrFirstLegsKey, lstrToken, lstrSymbol As String
+        Dim lstrExchangeId, lstrMarketId, lstrFirstLegsKey, lstrToken As String
         ' In a two-leg layout, the search column is the symbol column of the clicked leg.
         If Not System.Convert.ToString(mobjMarketWatchHelper.LegNames(0)).Trim = "" Then
             Dim lstrText = ctlMarketWatchControl.CurColName

@@ -367,7 +367,6 @@ Partial Public Class frmOrderSlicing
                     Dim lngNoOfRounds As Long
                     Dim lngSliceQty As Long
                     Dim lngRemainingQty As Decimal
-                    Dim lblnIsSliceAsMultipleOfBoardLot As Boolean
                     Dim lvarMaxRoundAllowed As Boolean
                     Dim lblnMaxSliceSatisfied As Boolean
 

@@ -286,7 +286,7 @@ Public Class frmScreenFieldsSQL
     Private Function SaveData(ByRef pobjColumnHeader As ListView.ColumnHeaderCollection) As String
         Dim fblnFound As Boolean
 
-        Dim fintCount, fintNumberOfColumns, fintRecordsSelected, fintIndex, fintNumberOfRecordsSelected As Integer
+        Dim fintCount, fintNumberOfColumns, fintRecordsSelected, fintIndex As Integer
         Dim fstrFieldNames(), fstrFieldValues() As String
         Dim fstrColumnName As String
         Dim fobjColumnData As New LV_COLUMN

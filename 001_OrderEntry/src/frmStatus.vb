@@ -32,7 +32,6 @@ Public Class frmStatus
         Dim astrParamNames(6) As String
         Dim astrParamValues(6) As String
         Dim strData As String
-        Dim objException As Exception
         ' Only the first checked row is sent, because ItemCheck keeps a single row checked.
         If ctlInheritedList.CheckedItems.Count = 0 Then
             MyMessage.Show("Please Select a record to update", gstrMyTitle, Me.Text, CustomDialogIcons.INFORMATION)

@@ -34,8 +34,6 @@ Partial Public Class frmUser
         Dim arrRequest() As String
         Dim arrValues() As String
         Dim strResponse As String = Nothing
-        ' 'Declared the Exception Object
-        Dim pobjException As Exception
 
         ' Save does nothing unless Add or Edit has put the tab into an editing mode.
         If flgAddUserAddress1 Or flgEditUserAddress1 Then

@@ -86,7 +86,6 @@ Partial Public Class frmUser
     'Find MTM admin user
     Private Sub findMTMAdminUser()
 
-        Dim lobjRecordHelper As RecordSplitter.RecordHelper
 
         '10 Nov 2008
         Dim lstrParams(4) As String

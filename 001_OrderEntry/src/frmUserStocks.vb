@@ -1079,7 +1079,6 @@ Partial Public Class frmUserStocks
             If Not mobjTotalTokenColl Is Nothing AndAlso mobjTotalTokenColl.Count > 0 Then
                 Dim strToken As String
                 Dim sbr As New StringBuilder
-                Dim strActualKey As String
 
                 For intRowIndex As Integer = 0 To mobjTotalTokenColl.Count - 1
                     strToken = mobjTotalTokenColl(intRowIndex)
