@@ -453,25 +453,25 @@ Partial Public Class frmMultiLegMW
                     ' Ask and bid columns match by substring, ignoring case, but CONTRACT must
                     ' match exactly. Globals for columns not found keep their earlier values.
                     While i < arr.Length
-                        Dim l As MWColumn
-                        l = arr(i)
-                        If UCase(l.Name.Trim).IndexOf("ASK PRICE") > -1 Then
+                        Dim objColumn As MWColumn
+                        objColumn = arr(i)
+                        If UCase(objColumn.Name.Trim).IndexOf("ASK PRICE") > -1 Then
                             gstrSellPriceColNm = "ASK PRICE"
 
                         End If
-                        If UCase(l.Name.Trim).IndexOf("ASK QTY") > -1 Then
+                        If UCase(objColumn.Name.Trim).IndexOf("ASK QTY") > -1 Then
                             gstrSellQtyColNm = "ASK QTY"
 
                         End If
-                        If UCase(l.Name.Trim).IndexOf("BID PRICE") > -1 Then
+                        If UCase(objColumn.Name.Trim).IndexOf("BID PRICE") > -1 Then
                             gstrBuyPriceColNm = "BID PRICE"
 
                         End If
-                        If UCase(l.Name.Trim).IndexOf("BID QTY") > -1 Then
+                        If UCase(objColumn.Name.Trim).IndexOf("BID QTY") > -1 Then
                             gstrBuyQtyColNm = "BID QTY"
 
                         End If
-                        If UCase(l.Name.Trim) = "CONTRACT" Then
+                        If UCase(objColumn.Name.Trim) = "CONTRACT" Then
                             gstrSymbolColNm = "CONTRACT"
 
                         End If
