@@ -500,17 +500,17 @@ Partial Public Class frmMultiLegMW
                             If Not StrNextMonth = "" Then
                                 Dim objScriptCollection As New ScriptCollection
                                 If gblnZALROROSelf OrElse gblnZALROROAll Then
-                                    Dim lngTemp As Long = gobjUtilitySQLScript.GetLongExpiryDateForScript(objSecurity.ExchangeId, StrNextMonth, CType(objSecurity.MarketId, String))
+                                    Dim lngNextMonthExpiry As Long = gobjUtilitySQLScript.GetLongExpiryDateForScript(objSecurity.ExchangeId, StrNextMonth, CType(objSecurity.MarketId, String))
                                     ' The next-month contract must share the symbol, instrument,
                                     ' strike and option type of the selected one. Only the expiry
                                     ' differs.
-                                    Dim objNextMonthScript As IScript = gobjUtilitySQLScript.GetScript(objSecurity.ExchangeId, objSecurity.MarketId, strSymbol, objSecurity.InstrumentName, CStr(lngTemp), CType(objSecurity.StrikePrice, String), objSecurity.OptionType)
+                                    Dim objNextMonthScript As IScript = gobjUtilitySQLScript.GetScript(objSecurity.ExchangeId, objSecurity.MarketId, strSymbol, objSecurity.InstrumentName, CStr(lngNextMonthExpiry), CType(objSecurity.StrikePrice, String), objSecurity.OptionType)
                                     If objNextMonthScript IsNot Nothing Then
                                         objScriptCollection.Add(objNextMonthScript)
                                     End If
                                 Else
-                                    Dim lngTemp As Long = gobjUtilityScript.GetLongExpiryDateForScript(objSecurity.ExchangeId, StrNextMonth, CType(objSecurity.MarketId, String))
-                                    Dim objNextMonthScript As IScript = gobjUtilityScript.GetScript(objSecurity.ExchangeId, objSecurity.MarketId, strSymbol, objSecurity.InstrumentName, CStr(lngTemp), CType(objSecurity.StrikePrice, String), objSecurity.OptionType)
+                                    Dim lngNextMonthExpiry As Long = gobjUtilityScript.GetLongExpiryDateForScript(objSecurity.ExchangeId, StrNextMonth, CType(objSecurity.MarketId, String))
+                                    Dim objNextMonthScript As IScript = gobjUtilityScript.GetScript(objSecurity.ExchangeId, objSecurity.MarketId, strSymbol, objSecurity.InstrumentName, CStr(lngNextMonthExpiry), CType(objSecurity.StrikePrice, String), objSecurity.OptionType)
                                     If objNextMonthScript IsNot Nothing Then
                                         objScriptCollection.Add(objNextMonthScript)
                                     End If
