@@ -23,7 +23,7 @@ Partial Public Class frmMypf
     Private Sub btnScrpitmodify_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnScrpitmodify.Click
 
         Dim spliter() As String
-        Dim s As String
+        Dim strCPFId As String
         Dim strResponse As String
         Dim strEditStatus() As String
         Dim strEditValues() As String
@@ -39,7 +39,7 @@ Partial Public Class frmMypf
             MyMessage.Show("Please select only one symbol!!", gstrMyTitle, Text, CustomDialogIcons.Exclamation)
             Exit Sub
         Else
-            s = GetEditItems()
+            strCPFId = GetEditItems()
 
             ReDim strEditStatus(4)
             ReDim strEditValues(4)
@@ -52,7 +52,7 @@ Partial Public Class frmMypf
 
             strEditValues(0) = txtQty.Text
             strEditValues(1) = txtPrice.Text
-            strEditValues(2) = s
+            strEditValues(2) = strCPFId
 
             If ctlBackOffice.SubUserBackOfficeId = "" Then
                 MyMessage.Show("please enter client code !!", gstrMyTitle, Text, CustomDialogIcons.Exclamation)
