@@ -143,8 +143,8 @@ Partial Public Class frmUserStocks
             Dim objconfig As New AppSettingsReader
             ' When NowModel is true both square-off buttons are hidden. If the setting cannot be
             ' read, the error is logged and the buttons stay visible.
-            Dim n As Boolean = CType(objconfig.GetValue("NowModel", GetType(Boolean)), Boolean)
-            If n Then
+            Dim blnNowModel As Boolean = CType(objconfig.GetValue("NowModel", GetType(Boolean)), Boolean)
+            If blnNowModel Then
                 btnSquareOff.Visible = False
                 btnSquareOffAll.Visible = False
             End If
