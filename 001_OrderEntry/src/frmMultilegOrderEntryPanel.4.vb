@@ -33,8 +33,7 @@ Partial Public Class frmMultilegOrderEntryPanel
     ''' or percentage passed.
     ''' </summary>
     Public Function validateForProtPercentage(ByVal ContractInfo As ContractBase, ByVal plngProtper As Double, ByRef pstrError As String) As Boolean
-        Dim blnValidateForProtPercentage As Boolean = True
-        Return blnValidateForProtPercentage
+        Return True
     End Function
 
 #End Region
