@@ -379,12 +379,9 @@ Partial Public Class frmMypf
         ' The token is sent as "token ^ exchange ^ 1".
         strToken = glngCMToken.ToString + " ^ " + strexg.ToString + " ^ 1"
 
-        ' The buttons pass BUY_VALUE and SELL_VALUE, but this test compares against 1 and 2. An
-        ' event is raised only when those constants carry those values; any other value returns
-        ' without an order.
-        If BuySell = 1 Then
+        If BuySell = BUY_VALUE Then
             RaiseEvent PlaceOrderEvent(BUY_VALUE, intsegment, strToken, curtotalqty(2), curtotalqty(4))
-        ElseIf BuySell = 2 Then
+        ElseIf BuySell = SELL_VALUE Then
             RaiseEvent PlaceOrderEvent(SELL_VALUE, intsegment, strToken, curtotalqty(2), curtotalqty(4))
         Else
             Exit Sub
