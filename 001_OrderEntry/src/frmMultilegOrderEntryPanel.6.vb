@@ -58,9 +58,9 @@ Partial Public Class frmMultilegOrderEntryPanel
             lstrToken = mstrMarketId + "||" + mstrCode + "||" + gobjUtilityEMS.GetExchangeString(lstrExchangeId)
 
             If mstrMarketId = 200 Then
-                mstrMarketId = 2
+                mstrMarketId = MKT_DERIVATIVE_VALUE
             ElseIf mstrMarketId = 400 Then
-                mstrMarketId = 4
+                mstrMarketId = MKT_CURRENCY_VALUE
             End If
 
             Dim lstrMsgOpen As String = GetMBPMessageString(MBPMessageCalledFrom.MultiLegOrderEntry, True, lstrToken)

@@ -124,7 +124,7 @@ Partial Public Class frmMultilegOrderEntryPanel
         mobjSearchedScriptSearchForm.SetFormDetails()
         mobjSearchedScriptSearchForm.Show()
         mobjSearchedScriptSearchForm.Focus()
-        mobjSearchedScriptSearchForm.ExchangeId = 1
+        mobjSearchedScriptSearchForm.ExchangeId = EX_ZALVITRO_VALUE
         mobjSearchedScriptSearchForm.FixExchange()
         mobjSearchedScriptSearchForm.MarketId = MKT_EQUITY_VALUE
         FillClientTypes()
