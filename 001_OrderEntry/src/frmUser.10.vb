@@ -20,13 +20,13 @@ Partial Public Class frmUser
                 ' Entity id and entity type cannot be changed while an existing address is being
                 ' edited.
                 txtADEntityId1.Enabled = False
-                CType(cboADEntityType1, System.Windows.Forms.ComboBox).Enabled = False
-                CType(cboADType, System.Windows.Forms.ComboBox).Enabled = False
-                CType(btnSearchUser, System.Windows.Forms.Button).Enabled = True
+                cboADEntityType1.Enabled = False
+                cboADType.Enabled = False
+                btnSearchUser.Enabled = True
                 flgEditUserAddress1 = True
-                CType(btnEditUserAddress1, System.Windows.Forms.Button).Enabled = False
-                CType(btnAddUserAddress1, System.Windows.Forms.Button).Enabled = False
-                CType(btnGetSelectedUser, System.Windows.Forms.Button).Enabled = False
+                btnEditUserAddress1.Enabled = False
+                btnAddUserAddress1.Enabled = False
+                btnGetSelectedUser.Enabled = False
             End If
         End If
     End Sub
@@ -87,24 +87,24 @@ Partial Public Class frmUser
 
                     ' On add, the server's new address id is kept in txtADID1, so the next save of
                     ' this address goes to the edit URL.
-                    CType(txtADID1, System.Windows.Forms.TextBox).Text = mobjRecordHelper1.getField(1, 0)
+                    txtADID1.Text = mobjRecordHelper1.getField(1, 0)
                     ' The row state the server returns is stored so that the next edit sends it
                     ' back.
-                    CType(txtADROWSTATE1, System.Windows.Forms.TextBox).Text = mobjRecordHelper1.getField(2, 0)
+                    txtADROWSTATE1.Text = mobjRecordHelper1.getField(2, 0)
 
                     ' The message is a fixed 18-character slice starting at index 2, so a reply
                     ' shorter than 20 characters throws here.
                     MyMessage.Show(strResponse.Substring(2, 18), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
                 Else
                     MyMessage.Show(strResponse.Substring(2, 19), modMDI.gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
-                    CType(txtADROWSTATE1, System.Windows.Forms.TextBox).Text = mobjRecordHelper1.getField(2, 0)
+                    txtADROWSTATE1.Text = mobjRecordHelper1.getField(2, 0)
                 End If
 
                 EnableDisableControls(tapAddress1.Controls, False)
-                CType(btnSearchUser, System.Windows.Forms.Button).Enabled = False
-                CType(btnAddUserAddress1, System.Windows.Forms.Button).Enabled = True
-                CType(btnEditUserAddress1, System.Windows.Forms.Button).Enabled = True
-                CType(btnGetSelectedUser, System.Windows.Forms.Button).Enabled = True
+                btnSearchUser.Enabled = False
+                btnAddUserAddress1.Enabled = True
+                btnEditUserAddress1.Enabled = True
+                btnGetSelectedUser.Enabled = True
 
                 flgAddUserAddress1 = False
                 flgEditUserAddress1 = False
@@ -116,13 +116,13 @@ Partial Public Class frmUser
     Private Sub btnCancelUserAddress1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelUserAddress1.Click
         If (flgAddUserAddress1) Then
             Me.ResetControls(tapAddress1.Controls)
-            CType(btnAddUserAddress1, System.Windows.Forms.Button).Enabled = True
-            CType(btnEditUserAddress1, System.Windows.Forms.Button).Enabled = True
+            btnAddUserAddress1.Enabled = True
+            btnEditUserAddress1.Enabled = True
             flgAddUserAddress1 = False
 
-            CType(btnGetSelectedUser, System.Windows.Forms.Button).Enabled = True
+            btnGetSelectedUser.Enabled = True
             EnableDisableControls(tapAddress1.Controls, False)
-            CType(btnSearchUser, System.Windows.Forms.Button).Enabled = False
+            btnSearchUser.Enabled = False
             Me.ResetControls(tapAddress1.Controls)
         ElseIf (flgEditUserAddress1) Then
             If lstUsers.SelectedItems.Count > 0 Then
@@ -131,13 +131,13 @@ Partial Public Class frmUser
                 FillConrolsWithValues(tapAddress1.Controls, 6, 4, 1)
                 cboADType1.Text = mobjRecordHelper.getFieldByName(6, Constants.AddressBean.f_Type, 4)
                 cboADEntityType1.Text = mobjRecordHelper.getFieldByName(6, Constants.AddressBean.f_EntityType, 4)
-                CType(btnAddUserAddress1, System.Windows.Forms.Button).Enabled = True
-                CType(btnEditUserAddress1, System.Windows.Forms.Button).Enabled = True
+                btnAddUserAddress1.Enabled = True
+                btnEditUserAddress1.Enabled = True
                 flgEditUserAddress1 = False
 
-                CType(btnGetSelectedUser, System.Windows.Forms.Button).Enabled = True
+                btnGetSelectedUser.Enabled = True
                 EnableDisableControls(tapAddress1.Controls, False)
-                CType(btnSearchUser, System.Windows.Forms.Button).Enabled = False
+                btnSearchUser.Enabled = False
             End If
         End If
     End Sub
@@ -347,7 +347,7 @@ Partial Public Class frmUser
         Next
         ' This radio button is checked as the default before the mask is applied, so its option
         ' shows as chosen unless a bit in the mask picks another button.
-        CType(rdoUserMarginDer, System.Windows.Forms.RadioButton).Checked = True
+        rdoUserMarginDer.Checked = True
 
         Try
             If pstrPermission <> "" Then
