@@ -356,14 +356,14 @@ Partial Public Class frmUserSettings
     ''' </summary>
     Private Sub chkRefreshBooksOnBroadcast_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkRefreshBooksOnBroadcast.CheckStateChanged
         If chkRefreshBooksOnBroadcast.Checked = True Then
-            CType(chkRefreshMTM, CheckBox).Checked = True
+            chkRefreshMTM.Checked = True
         End If
     End Sub
 
     Private Sub chkRefreshMTM_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkRefreshMTM.CheckStateChanged
         ' Unchecking MTM while books-on-broadcast is on puts the check back.
         If (Not chkRefreshMTM.Checked = True) AndAlso chkRefreshBooksOnBroadcast.Checked = True Then
-            CType(chkRefreshMTM, CheckBox).Checked = True
+            chkRefreshMTM.Checked = True
         End If
     End Sub
 
