@@ -225,8 +225,8 @@ Partial Class frmMultiLegMW
                 alValueList.Insert(intLoop, "")
             Next
             alValueList(0) = Me.mlngMarketWatchId.ToString
-            alValueList(1) = "-1".ToString
-            alValueList(2) = "-1".ToString
+            alValueList(1) = "-1"
+            alValueList(2) = "-1"
             alValueList(11) = pintLegId.ToString
             ' Each blank leg takes the next lower negative number as its token, so blank rows stay
             ' apart from real tokens and from each other. If the lowest existing blank token is

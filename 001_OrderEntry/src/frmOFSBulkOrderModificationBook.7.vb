@@ -431,7 +431,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                     lstrRequestflds(1) = OrderBean.f_Price
                     ' The price is sent exactly as typed. The only check is the empty test in the
                     ' button handler.
-                    lstrRequestvals(1) = txtPrice.Text.ToString()
+                    lstrRequestvals(1) = txtPrice.Text
 
                     ' An empty id list, for example when the OEID column is not shown, sends
                     ' nothing and shows no message.

@@ -292,10 +292,10 @@ Partial Public Class frmOptionAid
                 ' is not numeric, or a value outside the NumericUpDown range, throws here. The
                 ' outer Catch logs it and skips all calculation for this message.
                 If rdoFutures.Checked Then
-                    nudAssetPrice.Value = CDbl(lblDispFuturePrice.Text.ToString)
+                    nudAssetPrice.Value = CDbl(lblDispFuturePrice.Text)
                     nudExpPrice.Value = nudAssetPrice.Value
                 Else
-                    nudAssetPrice.Value = CDbl(lblDispCashPrice.Text.ToString)
+                    nudAssetPrice.Value = CDbl(lblDispCashPrice.Text)
                     nudExpPrice.Value = nudAssetPrice.Value
                 End If
 

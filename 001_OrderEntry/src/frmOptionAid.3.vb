@@ -21,7 +21,7 @@ Partial Public Class frmOptionAid
             Dim lobjCalculator As New OptionCalculator()
 
             lobjCalculator.SpotPrice = nudAssetPrice.Value
-            lobjCalculator.StrikePrice = CDbl(txtStrikePrice.Text.ToString())
+            lobjCalculator.StrikePrice = CDbl(txtStrikePrice.Text)
 
             If rdoManual.Checked Then
                 lobjCalculator.IntrestRate = nudIntRate.Value
@@ -89,11 +89,11 @@ Partial Public Class frmOptionAid
             Dim lblnAskVolitiliy As Double
 
             lobjCalculator.SpotPrice = nudAssetPrice.Value
-            lobjCalculator.StrikePrice = CDbl(txtStrikePrice.Text.ToString())
+            lobjCalculator.StrikePrice = CDbl(txtStrikePrice.Text)
             lobjCalculator.DividentYield = MarketWatchHelper.mintDividentRate
             ' Always uses the market watch interest rate, even in manual mode.
             lobjCalculator.IntrestRate = MarketWatchHelper.mintIntrestRate
-            lobjCalculator.TimeToExpiry = CDbl(txtExpDays.Text.ToString())
+            lobjCalculator.TimeToExpiry = CDbl(txtExpDays.Text)
             lobjCalculator.ActualValue = pdblBidlPrice
 
             lblnBidVolitility = 0
@@ -391,10 +391,10 @@ Partial Public Class frmOptionAid
         ' underlying is selected.
         If rdoFutures.Checked Then
             lblDispFuturePrice.Text = nudAssetPrice.Value.ToString()
-            nudAssetPrice.Value = CDbl(lblDispFuturePrice.Text.ToString())
+            nudAssetPrice.Value = CDbl(lblDispFuturePrice.Text)
         Else
             lblDispCashPrice.Text = nudAssetPrice.Value.ToString()
-            nudAssetPrice.Value = CDbl(lblDispCashPrice.Text.ToString())
+            nudAssetPrice.Value = CDbl(lblDispCashPrice.Text)
         End If
 
         If lstrVal = "" Then
@@ -494,10 +494,10 @@ Partial Public Class frmOptionAid
             lintSpotPrice = nudAssetPrice.Value
             Dim lobjCalculator As OptionCalculator
             lobjCalculator = New OptionCalculator()
-            lobjCalculator.StrikePrice = CDbl(txtStrikePrice.Text.ToString())
+            lobjCalculator.StrikePrice = CDbl(txtStrikePrice.Text)
             lobjCalculator.DividentYield = MarketWatchHelper.mintDividentRate
             lobjCalculator.IntrestRate = MarketWatchHelper.mintIntrestRate
-            lobjCalculator.TimeToExpiry = CDbl(txtExpDays.Text.ToString())
+            lobjCalculator.TimeToExpiry = CDbl(txtExpDays.Text)
             lobjCalculator.Volatility = nudVolatility.Value
 
             For lintCount As Integer = 0 To 6

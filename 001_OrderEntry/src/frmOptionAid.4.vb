@@ -25,10 +25,10 @@ Partial Public Class frmOptionAid
             Dim intBinomialQty As Integer
             Dim mobjOptionCalc As New OptionCalculator
 
-            mobjOptionCalc.StrikePrice = txtStrikePrice.Text.ToString()
+            mobjOptionCalc.StrikePrice = txtStrikePrice.Text
             mobjOptionCalc.DividentYield = MarketWatchHelper.mintDividentRate
             mobjOptionCalc.IntrestRate = MarketWatchHelper.mintIntrestRate
-            mobjOptionCalc.TimeToExpiry = txtExpDays.Text.ToString()
+            mobjOptionCalc.TimeToExpiry = txtExpDays.Text
             mobjOptionCalc.Volatility = Convert.ToDouble(nudVolatility.Value)
 
             For i = 0 To 6
@@ -344,10 +344,10 @@ Partial Public Class frmOptionAid
             Dim objOption As New OptionCalculator
 
             objOption.SpotPrice = Convert.ToDouble(nudAssetPrice.Value)
-            objOption.StrikePrice = txtStrikePrice.Text.ToString()
+            objOption.StrikePrice = txtStrikePrice.Text
             objOption.DividentYield = MarketWatchHelper.mintDividentRate
             objOption.IntrestRate = MarketWatchHelper.mintIntrestRate
-            objOption.TimeToExpiry = txtExpDays.Text.ToString()
+            objOption.TimeToExpiry = txtExpDays.Text
 
             ' Setting a NumericUpDown outside its Minimum..Maximum throws. The Catch below
             ' swallows it, and every step after it is skipped.

@@ -432,7 +432,7 @@ Partial Public Class frmUserAlerts
 
                     lctlControl.Text = lstrControlText
 
-                ElseIf lctlControl.GetType().ToString.ToUpper = "System.Windows.Forms.RichTextBox".ToString.ToUpper Then
+                ElseIf lctlControl.GetType().ToString.ToUpper = "System.Windows.Forms.RichTextBox".ToUpper Then
 
                     lstrControlText = mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, lctlControl.Name.ToString.Substring(3))
                     lctlControl.Text = lstrControlText

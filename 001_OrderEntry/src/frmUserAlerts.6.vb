@@ -42,7 +42,7 @@ Partial Public Class frmUserAlerts
                 ' An empty box is still written, as an empty string.
                 mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString().Substring(3), lstrValue)
             End If
-            If lobjControl.GetType().ToString().ToUpper() = "System.Windows.Forms.RichTextBox".ToString().ToUpper() Then
+            If lobjControl.GetType().ToString().ToUpper() = "System.Windows.Forms.RichTextBox".ToUpper() Then
                 lstrValue = lobjControl.Text.Trim()
                 mobjRecordHelper.setFieldByName(ROW_DATA_START, lobjControl.Name.ToString().Substring(3), lstrValue)
             End If

@@ -240,7 +240,7 @@ Partial Public Class frmUserSettings
             'Save Arbitrage Order Price, Volume, Fixed Quantity
             gstrArbitrageOrderPriceType = cboArbitrageOrderPrice.Text
             gstrArbitrageOrderVolumeType = cboArbitrageOrderVolume.Text
-            gstrArbitrageOrderVolumeValue = txtArbitrageOrderFixedVolumeValue.Text.ToString
+            gstrArbitrageOrderVolumeValue = txtArbitrageOrderFixedVolumeValue.Text
 
             gobjInteractiveMessageFont = lblSETInteractiveFont.Font.FontFamily.Name.ToString() + "," + lblSETInteractiveFont.Font.Size.ToString + "," & CInt(lblSETInteractiveFont.Font.Style)
             gobjIndicesFont = lblIndicesFontSelector.Font.FontFamily.Name.ToString() + "," + lblIndicesFontSelector.Font.Size.ToString + "," & CInt(lblIndicesFontSelector.Font.Style)
