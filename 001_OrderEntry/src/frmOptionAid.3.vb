@@ -85,8 +85,8 @@ Partial Public Class frmOptionAid
         Try
 
             Dim lobjCalculator As New OptionCalculator()
-            Dim lblnBidVolitility As Double
-            Dim lblnAskVolitiliy As Double
+            Dim ldblBidVolatility As Double
+            Dim ldblAskVolatility As Double
 
             lobjCalculator.SpotPrice = nudAssetPrice.Value
             lobjCalculator.StrikePrice = CDbl(txtStrikePrice.Text)
@@ -96,14 +96,14 @@ Partial Public Class frmOptionAid
             lobjCalculator.TimeToExpiry = CDbl(txtExpDays.Text)
             lobjCalculator.ActualValue = pdblBidlPrice
 
-            lblnBidVolitility = 0
+            ldblBidVolatility = 0
             If ContractSelector1.OptionType.Contains("C") = True Then
-                lblnBidVolitility = CalculatorUtils.CallVolatility(lobjCalculator)
+                ldblBidVolatility = CalculatorUtils.CallVolatility(lobjCalculator)
             Else
-                lblnBidVolitility = CalculatorUtils.PutVolatility(lobjCalculator)
+                ldblBidVolatility = CalculatorUtils.PutVolatility(lobjCalculator)
             End If
 
-            lobjCalculator.Volatility = lblnBidVolitility
+            lobjCalculator.Volatility = ldblBidVolatility
 
             ' The " / " separator is written first and the ask figure is appended after the second
             ' solve. An error in between leaves the label ending in " / ".
@@ -113,14 +113,14 @@ Partial Public Class frmOptionAid
             ' Only the actual value changes between the two solves; all other inputs are reused.
             lobjCalculator.ActualValue = pdblAsklPrice
 
-            lblnAskVolitiliy = 0
+            ldblAskVolatility = 0
             If ContractSelector1.OptionType.Contains("C") = True Then
-                lblnAskVolitiliy = CalculatorUtils.CallVolatility(lobjCalculator)
+                ldblAskVolatility = CalculatorUtils.CallVolatility(lobjCalculator)
             Else
-                lblnAskVolitiliy = CalculatorUtils.PutVolatility(lobjCalculator)
+                ldblAskVolatility = CalculatorUtils.PutVolatility(lobjCalculator)
             End If
 
-            lobjCalculator.Volatility = lblnAskVolitiliy
+            lobjCalculator.Volatility = ldblAskVolatility
             lblDispCallBidAsk.Text += CalculatorUtils.CallPrice(lobjCalculator).ToString("0.00")
             lblDispPutBidAsk.Text += CalculatorUtils.PutPrice(lobjCalculator).ToString("0.00")
 
