@@ -272,7 +272,7 @@ Public Class FrmMTMBlockedUser
     Private Sub btnSquareOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSquareOff.Click
 
         Dim lstrUserBackOfficeId As String = String.Empty
-        Dim lstrSecRowIndex As Integer = 0
+        Dim lintSecRowIndex As Integer = 0
         Dim lintParamIndex As Integer
         Dim mstrFilterParam(), mstrValueParameters() As String
         If Not ctlInheritedList.Items.Count > 0 Then Return
@@ -301,37 +301,37 @@ Public Class FrmMTMBlockedUser
 
                     ' Each checked row takes seven consecutive slots, so row k fills slots 7k to
                     ' 7k+6. lintParamIndex is never reset and rises by 6 per row while
-                    ' lstrSecRowIndex rises by 1. With two rows, row 0 uses slots 0–6 and row 1
+                    ' lintSecRowIndex rises by 1. With two rows, row 0 uses slots 0–6 and row 1
                     ' uses slots 7–13.
-                    mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEDestination" & lstrSecRowIndex
-                    mstrValueParameters(lstrSecRowIndex + lintParamIndex) = gobjUtilityEMS.GetExchangeId(lstrExchange)
+                    mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEDestination" & lintSecRowIndex
+                    mstrValueParameters(lintSecRowIndex + lintParamIndex) = gobjUtilityEMS.GetExchangeId(lstrExchange)
 
                     lintParamIndex += 1
-                    mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEToken" & lstrSecRowIndex
+                    mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEToken" & lintSecRowIndex
 
                     lintParamIndex += 1
-                    mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OESegment" & lstrSecRowIndex
+                    mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OESegment" & lintSecRowIndex
 
                     lintParamIndex += 1
-                    mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEMarket" & lstrSecRowIndex
+                    mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEMarket" & lintSecRowIndex
                     ' The market name from the grid is swapped for its id before it is sent. The
                     ' exchange name is handled the same way through GetExchangeId.
                     lstrMarket = gobjUtilityEMS.GetMarketId(lstrMarket)
-                    mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lstrMarket
+                    mstrValueParameters(lintSecRowIndex + lintParamIndex) = lstrMarket
 
                     lintParamIndex += 1
-                    mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEUSID" & lstrSecRowIndex
-                    mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lstrUSID
+                    mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEUSID" & lintSecRowIndex
+                    mstrValueParameters(lintSecRowIndex + lintParamIndex) = lstrUSID
 
                     lintParamIndex += 1
-                    mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEADMINUSID" & lstrSecRowIndex
-                    mstrValueParameters(lstrSecRowIndex + lintParamIndex) = "2"
+                    mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEADMINUSID" & lintSecRowIndex
+                    mstrValueParameters(lintSecRowIndex + lintParamIndex) = "2"
 
                     lintParamIndex += 1
-                    mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OETransactionCode" & lstrSecRowIndex
-                    mstrValueParameters(lstrSecRowIndex + lintParamIndex) = "2000"
+                    mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OETransactionCode" & lintSecRowIndex
+                    mstrValueParameters(lintSecRowIndex + lintParamIndex) = "2000"
 
-                    lstrSecRowIndex += 1
+                    lintSecRowIndex += 1
 
                 Next
             End If
@@ -343,12 +343,12 @@ Public Class FrmMTMBlockedUser
                 ' The trailer goes right after the last row: 7n for NUMBEROFRECORDS and 7n+1 for
                 ' SQUAREOFFALL. With two rows these are slots 14 and 15. The ReDim above leaves
                 ' room, because the arrays always end up longer than 7n+2.
-                mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "NUMBEROFRECORDS"
-                mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lstrSecRowIndex
+                mstrFilterParam(lintSecRowIndex + lintParamIndex) = "NUMBEROFRECORDS"
+                mstrValueParameters(lintSecRowIndex + lintParamIndex) = lintSecRowIndex
 
-                mstrFilterParam(lstrSecRowIndex + lintParamIndex + 1) = "SQUAREOFFALL"
+                mstrFilterParam(lintSecRowIndex + lintParamIndex + 1) = "SQUAREOFFALL"
                 ' This path sends "Y". SquareOff sends "N" with its own request name.
-                mstrValueParameters(lstrSecRowIndex + lintParamIndex + 1) = "Y"
+                mstrValueParameters(lintSecRowIndex + lintParamIndex + 1) = "Y"
 
                 Dim lstrResult2 As String
                 ' When gblnSendOrderOverInteractiveIP is set, the order goes through the
@@ -455,7 +455,7 @@ Public Class FrmMTMBlockedUser
     Public Sub SquareOff(ByVal lstrResults As String, ByVal pstrKey As String)
         Try
 
-            Dim lstrSecRowIndex As Integer = 0
+            Dim lintSecRowIndex As Integer = 0
             Dim lintParamIndex As Integer
             Dim lstrLoginId As String = ""
             Dim lintBoolTransactionMode As Byte = 0
@@ -488,37 +488,37 @@ Public Class FrmMTMBlockedUser
                         ' Each open position takes seven consecutive slots, exactly as in
                         ' btnSquareOff_Click. Row k starts at slot 7k because lintParamIndex keeps
                         ' growing across rows.
-                        mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEDestination" & lstrSecRowIndex
+                        mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEDestination" & lintSecRowIndex
                         lstrExchange = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OEDestination)
-                        mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lstrExchange
+                        mstrValueParameters(lintSecRowIndex + lintParamIndex) = lstrExchange
 
                         lintParamIndex += 1
-                        mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEToken" & lstrSecRowIndex
+                        mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEToken" & lintSecRowIndex
                         lstrToken = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OETOKEN)
-                        mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lstrToken
+                        mstrValueParameters(lintSecRowIndex + lintParamIndex) = lstrToken
 
                         lintParamIndex += 1
-                        mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OESegment" & lstrSecRowIndex
-                        mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OESegment)
+                        mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OESegment" & lintSecRowIndex
+                        mstrValueParameters(lintSecRowIndex + lintParamIndex) = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OESegment)
 
                         lintParamIndex += 1
-                        mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEMarket" & lstrSecRowIndex
-                        mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OEMarket)
-                        lstrUSBackofficeId = mstrValueParameters(lstrSecRowIndex + lintParamIndex)
+                        mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEMarket" & lintSecRowIndex
+                        mstrValueParameters(lintSecRowIndex + lintParamIndex) = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OEMarket)
+                        lstrUSBackofficeId = mstrValueParameters(lintSecRowIndex + lintParamIndex)
 
                         lintParamIndex += 1
-                        mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEUSID" & lstrSecRowIndex
-                        mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OEUSID)
+                        mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEUSID" & lintSecRowIndex
+                        mstrValueParameters(lintSecRowIndex + lintParamIndex) = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OEUSID)
 
                         lintParamIndex += 1
-                        mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OEADMINUSID" & lstrSecRowIndex
-                        mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OEADMINUSID)
+                        mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OEADMINUSID" & lintSecRowIndex
+                        mstrValueParameters(lintSecRowIndex + lintParamIndex) = lobjrecordhelper.getField(Constants.General.ROW_DATA_START + i, SquareOff_Parameters.OEADMINUSID)
 
                         lintParamIndex += 1
-                        mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "OETransactionCode" & lstrSecRowIndex
-                        mstrValueParameters(lstrSecRowIndex + lintParamIndex) = "2000"
+                        mstrFilterParam(lintSecRowIndex + lintParamIndex) = "OETransactionCode" & lintSecRowIndex
+                        mstrValueParameters(lintSecRowIndex + lintParamIndex) = "2000"
 
-                        lstrSecRowIndex += 1
+                        lintSecRowIndex += 1
                     End If
                 End If
             Next
@@ -528,11 +528,11 @@ Public Class FrmMTMBlockedUser
 
                 ReDim Preserve mstrFilterParam(mstrFilterParam.Length + 4)
                 ReDim Preserve mstrValueParameters(mstrValueParameters.Length + 4)
-                mstrFilterParam(lstrSecRowIndex + lintParamIndex) = "NUMBEROFRECORDS"
-                mstrValueParameters(lstrSecRowIndex + lintParamIndex) = lstrSecRowIndex
+                mstrFilterParam(lintSecRowIndex + lintParamIndex) = "NUMBEROFRECORDS"
+                mstrValueParameters(lintSecRowIndex + lintParamIndex) = lintSecRowIndex
 
-                mstrFilterParam(lstrSecRowIndex + lintParamIndex + 1) = "SQUAREOFFALL"
-                mstrValueParameters(lstrSecRowIndex + lintParamIndex + 1) = "N"
+                mstrFilterParam(lintSecRowIndex + lintParamIndex + 1) = "SQUAREOFFALL"
+                mstrValueParameters(lintSecRowIndex + lintParamIndex + 1) = "N"
 
                 Dim lstrResult2 As String
                 If gblnSendOrderOverInteractiveIP Then
