@@ -330,9 +330,9 @@ Partial Public Class frmMypf
     Private Sub GenerateOrder(ByVal BuySell As Integer)
         Dim MBPItem As ListViewItem = Nothing
         Dim strToken As String
-        Dim intsegment As String
+        Dim strSegment As String
         Dim strexg As String
-        intsegment = 1
+        strSegment = 1
         strToken = Nothing
         If ctlInheritedList.Items.Count = 0 Then
             Exit Sub
@@ -380,9 +380,9 @@ Partial Public Class frmMypf
         strToken = glngCMToken.ToString + " ^ " + strexg.ToString + " ^ 1"
 
         If BuySell = BUY_VALUE Then
-            RaiseEvent PlaceOrderEvent(BUY_VALUE, intsegment, strToken, curtotalqty(2), curtotalqty(4))
+            RaiseEvent PlaceOrderEvent(BUY_VALUE, strSegment, strToken, curtotalqty(2), curtotalqty(4))
         ElseIf BuySell = SELL_VALUE Then
-            RaiseEvent PlaceOrderEvent(SELL_VALUE, intsegment, strToken, curtotalqty(2), curtotalqty(4))
+            RaiseEvent PlaceOrderEvent(SELL_VALUE, strSegment, strToken, curtotalqty(2), curtotalqty(4))
         Else
             Exit Sub
         End If
@@ -548,9 +548,9 @@ Partial Public Class frmMypf
         Dim MBPItem As ListViewItem = Nothing
 
         Dim strToken As String
-        Dim intsegment As String
+        Dim strSegment As String
         Dim strexg As String
-        intsegment = 1
+        strSegment = 1
         strToken = Nothing
         If ctlInheritedList.Items.Count = 0 Then
             Return Nothing
@@ -583,9 +583,9 @@ Partial Public Class frmMypf
         End If
 
         Dim strToken As String
-        Dim intsegment As String
+        Dim strSegment As String
         Dim strexg As String
-        intsegment = 1
+        strSegment = 1
         strToken = Nothing
         If ctlInheritedList.Items.Count = 0 Then
             Return ""
