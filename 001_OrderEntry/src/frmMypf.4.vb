@@ -378,20 +378,20 @@ Partial Public Class frmMypf
                     If e.Caller.Handle.GetHashCode().Equals(Me.Handle.GetHashCode()) Then
                         Dim pstrSegementID As String = SGT_EQUITY_VALUE
                         Dim pColScripts As ScriptCollection = e.Script
-                        Dim pintExchangeId As String
-                        Dim pintMarketId As String
+                        Dim lstrExchangeId As String
+                        Dim lstrMarketId As String
 
                         ' Only the first selected script is used.
                         If pColScripts.Count > 0 Then
                             Dim pobjEquity As IScript = pColScripts.Item(0)
-                            pintExchangeId = pobjEquity.ExchangeId
-                            pintMarketId = pobjEquity.MarketId
+                            lstrExchangeId = pobjEquity.ExchangeId
+                            lstrMarketId = pobjEquity.MarketId
 
                             ' For derivatives only the segment id is worked out; the symbol and
                             ' series boxes are filled only for non-derivative scripts.
-                            If pintMarketId >= MKT_DERIVATIVE_VALUE Then
+                            If lstrMarketId >= MKT_DERIVATIVE_VALUE Then
                                 Dim pZCO As ContractBase = pobjEquity
-                                pstrSegementID = UtilitiesHelper.UtilityEMS.GetSegmentIDBasedonInstrument(pZCO.InstrumentName, "N", pintExchangeId)
+                                pstrSegementID = UtilitiesHelper.UtilityEMS.GetSegmentIDBasedonInstrument(pZCO.InstrumentName, "N", lstrExchangeId)
                             Else
                                 txtSymbol.Text = pobjEquity.Symbol
                                 cboSeries.SelectedItem = CType(pobjEquity, SecurityBase).Series
