@@ -47,13 +47,13 @@ Partial Public Class frmMultiLegMW
     Private Sub PopulateScripColl()
         Try
             Dim mlngScripCode As Long
-            Dim mintExchange As String
-            Dim mintMarket As String
+            Dim mstrExchange As String
+            Dim mstrMarket As String
             Dim mstrSeries As String
             Dim mstrSymbol As String
 
-            mintExchange = GetValue("EXCHANGE")
-            mintMarket = GetValue("MARKET")
+            mstrExchange = GetValue("EXCHANGE")
+            mstrMarket = GetValue("MARKET")
             mstrSymbol = GetValue("SYMBOL")
             ' This value is used only in the currency and derivative branch, where it narrows the
             ' lookup.
@@ -62,30 +62,30 @@ Partial Public Class frmMultiLegMW
             ' Each call starts a new collection and drops the previous one.
             mobjScripColl = New Utilities.ScriptCollection
 
-            If mintExchange = Constants.General.EX_ZALVITRO_VALUE OrElse mintExchange = Constants.General.EX_NSE_VALUE Then
-                If mintMarket = Constants.General.MKT_EQUITY_VALUE Then
+            If mstrExchange = Constants.General.EX_ZALVITRO_VALUE OrElse mstrExchange = Constants.General.EX_NSE_VALUE Then
+                If mstrMarket = Constants.General.MKT_EQUITY_VALUE Then
                     ' Futures load first, then the underlying cash script, then options, so the
                     ' collection keeps that order.
-                    gobjUtilityScript.GetScrips(mintExchange, Constants.General.MKT_DERIVATIVE_VALUE, mstrSymbol, mobjScripColl, "FUT", True)
+                    gobjUtilityScript.GetScrips(mstrExchange, Constants.General.MKT_DERIVATIVE_VALUE, mstrSymbol, mobjScripColl, "FUT", True)
 
                     ' A failed cash lookup is logged and skipped, so the options still load.
                     Try
                         'Adding underlying cash script
                         mstrSeries = GetValue("SERIES")
-                        mobjScripColl.Add(gobjUtilityScript.GetScript(mintExchange, mintMarket, mstrSymbol, mstrSeries))
+                        mobjScripColl.Add(gobjUtilityScript.GetScript(mstrExchange, mstrMarket, mstrSymbol, mstrSeries))
                     Catch ex As Exception
                         Logger.WriteLog("Error While Fetching Equity Script : " & ex.Message)
                     End Try
 
-                    gobjUtilityScript.GetScrips(mintExchange, Constants.General.MKT_DERIVATIVE_VALUE, mstrSymbol, mobjScripColl, "OPT", True)
+                    gobjUtilityScript.GetScrips(mstrExchange, Constants.General.MKT_DERIVATIVE_VALUE, mstrSymbol, mobjScripColl, "OPT", True)
 
-                ElseIf mintMarket = Constants.General.MKT_CURRENCY_VALUE OrElse mintMarket = Constants.General.MKT_DERIVATIVE_VALUE Then
-                    gobjUtilityScript.GetScrips(mintExchange, mintMarket, mstrSymbol, mlngScripCode, mobjScripColl, "", False)
+                ElseIf mstrMarket = Constants.General.MKT_CURRENCY_VALUE OrElse mstrMarket = Constants.General.MKT_DERIVATIVE_VALUE Then
+                    gobjUtilityScript.GetScrips(mstrExchange, mstrMarket, mstrSymbol, mlngScripCode, mobjScripColl, "", False)
                 End If
             Else
                 ' Exchanges other than ZALVITRO and NSE load every scrip for the market with no
                 ' instrument filter.
-                gobjUtilityScript.GetScrips(mintExchange, mintMarket, mstrSymbol, mobjScripColl, "", False)
+                gobjUtilityScript.GetScrips(mstrExchange, mstrMarket, mstrSymbol, mobjScripColl, "", False)
             End If
 
         Catch ex As Exception
