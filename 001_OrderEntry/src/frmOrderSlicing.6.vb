@@ -436,29 +436,29 @@ Partial Public Class frmOrderSlicing
 
     Private Sub lobjTextBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPrice.KeyDown, txtPriceTick.KeyDown
         Dim lobjTextBox As TextBox = CType(sender, TextBox)
-        Dim ldecPrice As Double
+        Dim ldblPrice As Double
 
         ' Empty or "/" counts as 0. Any other non-numeric text throws InvalidCastException.
         If lobjTextBox.Text.Trim.Length = 0 OrElse lobjTextBox.Text.Trim = "/" Then
-            ldecPrice = 0
+            ldblPrice = 0
         Else
-            ldecPrice = CType(lobjTextBox.Text, Double)
+            ldblPrice = CType(lobjTextBox.Text, Double)
         End If
 
         If mdecPriceTick > 0 AndAlso e.KeyCode = Keys.Down Then
 
             ' A value equal to one tick is left as is, so Down never takes it to 0.
-            If ldecPrice <> CType(mdecPriceTick, Double) Then
-                lobjTextBox.Text = ldecPrice - CType(mdecPriceTick, Double)
+            If ldblPrice <> CType(mdecPriceTick, Double) Then
+                lobjTextBox.Text = ldblPrice - CType(mdecPriceTick, Double)
             End If
 
             ' This tests the value after the step, so going below the tick sets 0.
-            If ldecPrice - CType(mdecPriceTick, Double) < 0 Then
+            If ldblPrice - CType(mdecPriceTick, Double) < 0 Then
                 lobjTextBox.Text = 0
             End If
 
         ElseIf mdecPriceTick > 0 AndAlso e.KeyCode = Keys.Up Then
-            lobjTextBox.Text = ldecPrice + CType(mdecPriceTick, Double)
+            lobjTextBox.Text = ldblPrice + CType(mdecPriceTick, Double)
 
         ElseIf e.KeyCode = Keys.Delete Then
             e.Handled = True
