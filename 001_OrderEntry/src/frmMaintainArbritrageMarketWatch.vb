@@ -755,15 +755,15 @@ Public Class frmMaintainArbritrageMarketWatch
         Dim i As Integer
         For i = 0 To lvwFormulaColumns.Items.Count - 1
             If lvwFormulaColumns.Items(i).Checked Then
-                Dim lintFmId As String = lvwFormulaColumns.Items(i).SubItems(2).Text
+                Dim lstrFmId As String = lvwFormulaColumns.Items(i).SubItems(2).Text
                 Dim lstrname As String = lvwFormulaColumns.Items(i).SubItems(1).Text
                 Dim llegId As Integer = CInt(lvwFormulaColumns.Items(i).SubItems(0).Text)
                 ' Formula rows are keyed by their integer id and leg columns by
                 ' "legIndex|fieldId", the same keys the load code fills.
-                If Not mobjSelectedMWFFormulaParam.ContainsKey(CInt(lintFmId)) Then
-                    lobjList.Add(New MarketWatchFieldParameter(lintFmId, Nothing, lstrname))
+                If Not mobjSelectedMWFFormulaParam.ContainsKey(CInt(lstrFmId)) Then
+                    lobjList.Add(New MarketWatchFieldParameter(lstrFmId, Nothing, lstrname))
                 Else
-                    lobjListAll.Add(mobjSelectedMWFFormulaParam.Item(CInt(lintFmId)))
+                    lobjListAll.Add(mobjSelectedMWFFormulaParam.Item(CInt(lstrFmId)))
                 End If
             End If
         Next
@@ -771,12 +771,12 @@ Public Class frmMaintainArbritrageMarketWatch
             llegCols = mListviewList.Item(lintLegId)
             For i = 0 To llegCols.Items.Count - 1
                 If llegCols.Items(i).Checked Then
-                    Dim lintFieldId As String = llegCols.Items(i).SubItems(2).Text
+                    Dim lstrFieldId As String = llegCols.Items(i).SubItems(2).Text
                     Dim lstrname As String = llegCols.Items(i).SubItems(1).Text
-                    If Not mobjSelectedMWFParam.ContainsKey(lintLegId.ToString & "|" & lintFieldId) Then
-                        lobjList.Add(New MarketWatchFieldParameter(lintFieldId, CStr(lintLegId), lstrname))
+                    If Not mobjSelectedMWFParam.ContainsKey(lintLegId.ToString & "|" & lstrFieldId) Then
+                        lobjList.Add(New MarketWatchFieldParameter(lstrFieldId, CStr(lintLegId), lstrname))
                     Else
-                        lobjListAll.Add(mobjSelectedMWFParam(lintLegId.ToString & "|" & lintFieldId))
+                        lobjListAll.Add(mobjSelectedMWFParam(lintLegId.ToString & "|" & lstrFieldId))
                     End If
                 End If
             Next
