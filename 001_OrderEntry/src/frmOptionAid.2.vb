@@ -181,13 +181,13 @@ Partial Public Class frmOptionAid
                     OrElse gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_MCX_VALUE _
                  Then
 
-                    Dim dblStrikePrice As String
+                    Dim strStrikePrice As String
 
                     ' Despite its name this is a String. It holds the selector's display strike
                     ' converted to the actual strike for the market.
-                    dblStrikePrice = UtilityScript.GetActualStrikePrice(ContractSelector1.DisplayStrikePrice, gobjUtilityEMS.GetMarketId(strMarketText))
+                    strStrikePrice = UtilityScript.GetActualStrikePrice(ContractSelector1.DisplayStrikePrice, gobjUtilityEMS.GetMarketId(strMarketText))
 
-                    objContract = gobjUtilityScript.GetScript(ExchangeId, gobjUtilityEMS.GetMarketId(strMarketText), ContractSelector1.Symbol, ContractSelector1.InstrumentName, gobjUtilityScript.GetLongExpiryDateForScript(ExchangeId, ContractSelector1.ExpiryDate, ContractSelector1.MarketId), dblStrikePrice, ContractSelector1.OptionType, ContractSelector1.ShowNameInSymbol)
+                    objContract = gobjUtilityScript.GetScript(ExchangeId, gobjUtilityEMS.GetMarketId(strMarketText), ContractSelector1.Symbol, ContractSelector1.InstrumentName, gobjUtilityScript.GetLongExpiryDateForScript(ExchangeId, ContractSelector1.ExpiryDate, ContractSelector1.MarketId), strStrikePrice, ContractSelector1.OptionType, ContractSelector1.ShowNameInSymbol)
 
                     fMarketID = gobjUtilityEMS.GetMarketId(strMarketText)
 
