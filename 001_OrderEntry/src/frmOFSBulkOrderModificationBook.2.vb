@@ -137,7 +137,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
 
         Dim lstrExchID As String = ""
         Dim lstrExchange As String = ""
-        Dim lintMarketID As String = ""
+        Dim lstrMarketID As String = ""
         Dim lstrOepToken As String = ""
 
         Try
@@ -183,10 +183,10 @@ Partial Public Class frmOFSBulkOrderModificationBook
             ' The market id is derived from the segment and the instrument's market field. The
             ' market filter and the MBP check both depend on it.
             Dim lstrSegmentName As String = gobjUtilityEMS.GetSegmentId(pobjRecordHelper.getField(0, ExchangeSegmentTrdBk.SEGMENT).Trim())
-            lintMarketID = gobjUtilityEMS.GetMarketIDBasedOnSegmentNInstrumentName(lstrSegmentName, pobjRecordHelper.getField(0, MsgTrdReplyIndex.MKT).Trim())
+            lstrMarketID = gobjUtilityEMS.GetMarketIDBasedOnSegmentNInstrumentName(lstrSegmentName, pobjRecordHelper.getField(0, MsgTrdReplyIndex.MKT).Trim())
 
             If (Not mstrFilterParam(6) Is Nothing) AndAlso mstrFilterParam(6).Trim().Length > 0 Then                                   'Filter For Market in NONMF
-                If Not (UCase(mstrFilterParam(6)) = "ALL" OrElse gobjUtilityEMS.GetMarketString(lintMarketID).Trim().ToUpper() = mstrFilterParam(6).Trim().ToUpper()) Then
+                If Not (UCase(mstrFilterParam(6)) = "ALL" OrElse gobjUtilityEMS.GetMarketString(lstrMarketID).Trim().ToUpper() = mstrFilterParam(6).Trim().ToUpper()) Then
                     lblnFilter = False
                 End If
             End If
@@ -208,7 +208,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                 End If
             End If
 
-            If Not lblnFilter Then lblnFilter = CheckIfScripPresentInMBP(CInt(lstrExchID), CInt(lintMarketID), CInt(lstrOepToken))
+            If Not lblnFilter Then lblnFilter = CheckIfScripPresentInMBP(CInt(lstrExchID), CInt(lstrMarketID), CInt(lstrOepToken))
             Return lblnFilter
         Catch ex As Exception
         End Try

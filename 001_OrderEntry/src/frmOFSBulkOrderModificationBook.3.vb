@@ -26,7 +26,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
     ''' </summary>
     Private Sub UpdateReqOrdEntry(ByVal pstrMessage As String, ByVal pstrOrdNum As String, Optional ByVal pstrOrdTrnsCd As String = "", Optional ByVal pobjTradeRecordHelper As RecordHelper = Nothing)
         Dim intSelItmIndx As Short
-        Dim lngOrdNum As String = Nothing
+        Dim lstrOrdNum As String = Nothing
         Try
             ' The call at the end of the order branch runs while this lock is held. That works
             ' only because SyncLock is re-entrant on the same thread; moving that call onto
@@ -109,7 +109,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                 GetLablelNSetFocus(Nothing)
                                 Logger.WriteLog("In ElseIF Record Count : " & ctlInheritedList.GetItemCount)
                             Else
-                                lngOrdNum = objOrdRecordHelper.getField(5, mintOrderIDIndex)
+                                lstrOrdNum = objOrdRecordHelper.getField(5, mintOrderIDIndex)
                                 Try
                                     intSelItmIndx = 0
                                     ' The same exchange order number can sit on several rows.
@@ -130,7 +130,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                             ' index 0 is kept and marked for an in-place update.
                                             ' Each later match overwrites the flag, so the last
                                             ' matching row decides.
-                                            If lngOrdNum.Length > 0 AndAlso intSelItmIndx > 0 Then
+                                            If lstrOrdNum.Length > 0 AndAlso intSelItmIndx > 0 Then
                                                 CalculateTotals(intSelItmIndx, True)
                                                 ctlInheritedList.RemoveObjectAt(intSelItmIndx)
                                                 For intLater As Integer = index + 1 To astrMatchingOrdNumIndexes.Length - 1
@@ -141,13 +141,13 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                                 blnOrderNumberFound = True
                                             End If
                                         Else
-                                            Logger.WriteLog("Record Not Found at : " & intSelItmIndx & " : OrderId : " & lngOrdNum)
+                                            Logger.WriteLog("Record Not Found at : " & intSelItmIndx & " : OrderId : " & lstrOrdNum)
                                         End If
                                     Next
 
                                     ' A non-empty order ID means add or update. An empty order ID
                                     ' on a known row means the order is removed.
-                                    If lngOrdNum.Length > 0 Then
+                                    If lstrOrdNum.Length > 0 Then
                                         If blnOrderNumberFound Then
                                             ' Called with True before the row changes and with
                                             ' False after it is written back. Keep the two calls
@@ -180,7 +180,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                             ctlInheritedList.EndUpdate()
                                             ctlInheritedList.ResumeLayout(True)
                                         Else
-                                            Logger.WriteLog("1.(lblnRecFound = False)Record Position : " & intSelItmIndx & " : OrderId : " & lngOrdNum & " : GetCount : " & ctlInheritedList.GetItemCount)
+                                            Logger.WriteLog("1.(lblnRecFound = False)Record Position : " & intSelItmIndx & " : OrderId : " & lstrOrdNum & " : GetCount : " & ctlInheritedList.GetItemCount)
                                             ctlInheritedList.SuspendLayout()
                                             ctlInheritedList.BeginUpdate()
                                             Try
@@ -266,7 +266,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                     Try
                         ' Field 30 is the order ID. When it is empty, nothing in this mode
                         ' changes.
-                        lngOrdNum = pobjTradeRecordHelper.getField(0, 30)
+                        lstrOrdNum = pobjTradeRecordHelper.getField(0, 30)
                         Dim strExchId As String = ""
                         Dim strSement As String = ""
                         Dim strInstCd As String = ""
@@ -304,7 +304,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                             End If
                         Next
 
-                        If lngOrdNum.Length > 0 Then
+                        If lstrOrdNum.Length > 0 Then
                             If blnOrderNumberFound Then
                                 If ctlInheritedList.GetItemCount > 0 Then
                                     If CDbl(pobjTradeRecordHelper.getField(0, 1)) = TRADE_CONFIRMATION Then
@@ -326,7 +326,7 @@ Partial Public Class frmOFSBulkOrderModificationBook
                                                 Try
                                                     ctlInheritedList.SetModifiedValueToRecord(CStr(CInt(strPendingQty) - CInt(strTradeQty)), intSelItmIndx, mintPendingQtyColumnIndex, False, True)
                                                     ' Column 0 takes the order ID carried by the trade.
-                                                    ctlInheritedList.SetModifiedValueToRecord(lngOrdNum, intSelItmIndx, 0, False, True)
+                                                    ctlInheritedList.SetModifiedValueToRecord(lstrOrdNum, intSelItmIndx, 0, False, True)
                                                     Dim strTotalPendingQty As String = CStr(mlngTotalPendingQty)
                                                     If strTotalPendingQty.Trim.Length > 0 AndAlso IsNumeric(strTotalPendingQty) Then
                                                         ' The total pending qty never goes below 0. CInt
