@@ -52,8 +52,8 @@ Partial Public Class frmQuoteOrderEntry
             ' Only the first entry is used. A null or empty list leaves the cleared, enabled form.
             If (Not pobjScripInfoHash Is Nothing AndAlso pobjScripInfoHash.Count > 0) Then
                 Dim objScrip As OrderInfo = pobjScripInfoHash.Item(0)
-                Dim intExchangeId As String = gobjUtilityEMS.GetExchangeId(objScrip.Exchange)
-                Dim intMarketId As String = gobjUtilityEMS.GetMarketId(objScrip.Market)
+                Dim strExchangeId As String = gobjUtilityEMS.GetExchangeId(objScrip.Exchange)
+                Dim strMarketId As String = gobjUtilityEMS.GetMarketId(objScrip.Market)
 
                 cboExchange.Text = objScrip.Exchange
                 cboMarket.Text = objScrip.Market
@@ -61,7 +61,7 @@ Partial Public Class frmQuoteOrderEntry
                 txtBuyPrice.Text = objScrip.Price
                 txtSellPrice.Text = objScrip.TriggerPrice
                 'Fill in scrip box for Cash Market
-                If (intMarketId = Constants.General.MKT_EQUITY_VALUE) Then
+                If (strMarketId = Constants.General.MKT_EQUITY_VALUE) Then
                     ' Equity entries must be CashOrderInfo. Any other type throws here and is
                     ' logged by the outer Catch.
                     mobjScrip = CType(objScrip, CashOrderInfo).SecurityInfo
@@ -74,7 +74,7 @@ Partial Public Class frmQuoteOrderEntry
                 Else
                     Try
                         mobjScrip = CType(objScrip, DerivativesOrderInfo).ContractInfo
-                        ctlContractSelector.SetExchangeMarket(intExchangeId, intMarketId, "")
+                        ctlContractSelector.SetExchangeMarket(strExchangeId, strMarketId, "")
                         ctlContractSelector.InstrumentName = CType(objScrip, DerivativesOrderInfo).InstrumentName
                         ctlContractSelector.Symbol = CType(objScrip, DerivativesOrderInfo).Symbol
                         ctlContractSelector.ExpiryDate = CType(objScrip, DerivativesOrderInfo).ExpiryDate
