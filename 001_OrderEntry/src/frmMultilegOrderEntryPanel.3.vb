@@ -16,7 +16,7 @@ Partial Public Class frmMultilegOrderEntryPanel
         Dim strError As String
         Dim strAcronym As String
         Dim lngtradeVal As Long
-        Dim decprotectionpercn As Double 'for BOE futures and options 
+        Dim dblprotectionpercn As Double 'for BOE futures and options 
         Dim objContract As ContractBase
         Dim objEquity As SecurityBase
         Const mintmultiplier As Integer = 5
@@ -34,7 +34,7 @@ Partial Public Class frmMultilegOrderEntryPanel
         For intCount = intTotal To pnlBase.Controls.Count - 1
             Dim legrowno As Integer = mintmultiplier - intCount
             ' Reset for each leg. The final percentage is chosen further down.
-            decprotectionpercn = 10
+            dblprotectionpercn = 10
             objContract = Nothing
             objEquity = Nothing
             ' Controls whose type is cmpPanel are not legs and are skipped, and so are hidden
@@ -167,11 +167,11 @@ Partial Public Class frmMultilegOrderEntryPanel
                 ' The minimum disclosed share is 25% for commodities on MCX or DGCX, 20% for
                 ' currency on MCX, and 10% otherwise.
                 If ctlScript.ScriptDetail.MarketId = MKT_COMMODITIES_VALUE AndAlso (mintExchangeId = EX_MCX_VALUE OrElse mintExchangeId = EX_DGCX_VALUE) Then
-                    decprotectionpercn = 25
+                    dblprotectionpercn = 25
                 ElseIf ctlScript.ScriptDetail.MarketId = MKT_CURRENCY_VALUE AndAlso mintExchangeId = EX_MCX_VALUE Then
-                    decprotectionpercn = 20
+                    dblprotectionpercn = 20
                 Else
-                    decprotectionpercn = 10
+                    dblprotectionpercn = 10
                 End If
 
                 If mintExchangeId <> EX_ZALVITRO_VALUE Then
@@ -179,8 +179,8 @@ Partial Public Class frmMultilegOrderEntryPanel
                         ' Example: with a quantity of 1000 at 10%, a disclosed quantity of 100
                         ' passes and 99 is refused. This is not applied on ZALVITRO, or when the
                         ' disclosed quantity is 0.
-                        If Double.Parse(ctlScript.txtRQty.Text) < (Double.Parse(ctlScript.txtqty.Text) * (decprotectionpercn / 100)) Then
-                            strError = "Please enter a valid Disclosed Qty which more than " & decprotectionpercn & "% of Qty " & (ctlScript.txtqty.Text) & ". "
+                        If Double.Parse(ctlScript.txtRQty.Text) < (Double.Parse(ctlScript.txtqty.Text) * (dblprotectionpercn / 100)) Then
+                            strError = "Please enter a valid Disclosed Qty which more than " & dblprotectionpercn & "% of Qty " & (ctlScript.txtqty.Text) & ". "
                             pstrError = strError
                             ctlScript.txtRQty.Focus()
                             Return False
