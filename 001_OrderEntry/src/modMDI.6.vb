@@ -484,14 +484,14 @@ Partial Module modMDI
         ReadExcelListeningConfigration()
         Try
             If gobjServerSocket Is Nothing Then
-                gobjServerSocket = New ServerSocket(gstrServerSocketIP, gstrServerSocketPort)
+                gobjServerSocket = New ServerSocket(gstrServerSocketIP, gintServerSocketPort)
                 AddHandler gobjServerSocket.SocketListen, AddressOf ClientRequestReceive
                 AddHandler gobjServerSocket.SocketMessageDataReceive, AddressOf ServerSocketMessageReceived
                 AddHandler gobjServerSocket.SocketDisconnect, AddressOf ServerSocketDisconnect
                 AddHandler gobjServerSocket.SocketError, AddressOf ServerSocketError
                 ' The pump thread must be assigned before this call. If it is Nothing, this line
                 ' throws after listening has already started, and the queue is never created.
-                gobjServerSocket.Listen(gstrServerSocketIP, gstrServerSocketPort)
+                gobjServerSocket.Listen(gstrServerSocketIP, gintServerSocketPort)
                 If (gobjExcelAndChartMsgMessagePumpThread.ThreadState And System.Threading.ThreadState.Unstarted) = System.Threading.ThreadState.Unstarted Then
                     mobjSocketExcelAndChartMsgQueue = New Queue
                     ' Producers and the pump thread share the queue only through this synchronized
@@ -514,7 +514,7 @@ Partial Module modMDI
             ' AppSettingsReader throws when a key is missing or cannot be converted. Any value
             ' read before the failure is kept.
             gstrServerSocketIP = CType(objReader.GetValue("ExcelListenIP", GetType(String)), String)
-            gstrServerSocketPort = CInt(objReader.GetValue("ExcelListenPort", GetType(Integer)))
+            gintServerSocketPort = CInt(objReader.GetValue("ExcelListenPort", GetType(Integer)))
         Catch ex As Exception
             WriteLog("Error while ReadingExcelListeningConfigration" + ex.Message)
         End Try

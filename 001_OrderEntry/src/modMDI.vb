@@ -244,7 +244,7 @@ Partial Module modMDI
     Public gstrDirectBroadcastIP As String
     ''' <summary>
     ''' The port is held as text and must be parsed to an integer from 0 to 65535 before a socket
-    ''' can use it, whereas gstrServerSocketPort is already an Integer.
+    ''' can use it, whereas gintServerSocketPort is already an Integer.
     ''' </summary>
     Public gstrDirectBroadcastPort As String
     'Name of the file that store information for that particular user
@@ -295,7 +295,7 @@ Partial Module modMDI
 
     '; Server Socket configuration variables
     Public gstrServerSocketIP As String
-    Public gstrServerSocketPort As Integer
+    Public gintServerSocketPort As Integer
 
     Public Const gstrDirectBcastProcessName As String = "DirectController"
     ''' <summary>

@@ -32,7 +32,7 @@ Public Class ChartFeedTests
                 modMDI.InitializeServerSocket()
                 Using lobjReceiver As TcpClient = lobjListener.AcceptTcpClient()
                     For lintChart As Integer = 1 To CHARTS
-                        lobjCharts.Add(New TcpClient(modMDI.gstrServerSocketIP, modMDI.gstrServerSocketPort))
+                        lobjCharts.Add(New TcpClient(modMDI.gstrServerSocketIP, modMDI.gintServerSocketPort))
                         Dim lbytOpen() As Byte = Encoding.ASCII.GetBytes("CHART~OPENMBP|7|abc123|500325^1^1")
                         lobjCharts(lintChart - 1).GetStream().Write(lbytOpen, 0, lbytOpen.Length)
                         OFSTests.WaitFor(Function() ConnectedCharts() = lintChart)

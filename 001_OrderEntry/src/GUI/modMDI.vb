@@ -85,7 +85,7 @@ Partial Friend Module modMDI
         gblnDefaultOpenSearchPanelInBooksAfterLoadTrades = False
         gblnDefaultOpenSearchPanelInBooksAfterLoadOrders = False
         gstrServerSocketIP = "127.0.0.1"
-        gstrServerSocketPort = 2222
+        gintServerSocketPort = 2222
         gobjServerMBPColl = New ArrayList()
         gblnOpenReportsInBrowser = True
         gobjExcelOrderColl = New Hashtable()
