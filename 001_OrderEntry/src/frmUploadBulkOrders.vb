@@ -981,12 +981,12 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
                 Dim i As Integer = 0
                 Do While (i <= intItemCount - 1)
                     ' Orders are built starting at row i. After a send, the index moves on by
-                    ' gblnBulkOrderCount and then by 1 more.
-                    strOrder = Me.LvwOrdDetails.GetAllOrders(i, gobjBusinessLogic.LoginDetails.UserId, gobjUtilityLoginDetails, gobjUtilitySQLScript, gobjUtilityScript, glngDefaultProtectionPercentage, gblnBulkOrderCount)
+                    ' gintBulkOrderCount and then by 1 more.
+                    strOrder = Me.LvwOrdDetails.GetAllOrders(i, gobjBusinessLogic.LoginDetails.UserId, gobjUtilityLoginDetails, gobjUtilitySQLScript, gobjUtilityScript, glngDefaultProtectionPercentage, gintBulkOrderCount)
                     If Not (gobjInteractiveSocket Is Nothing) AndAlso gobjInteractiveSocket.ConnectedToServer AndAlso gblnOrdOverTCP Then
 
                         gobjInteractiveSocket.send(strOrder.ToString, True)
-                        i = i + gblnBulkOrderCount
+                        i = i + gintBulkOrderCount
                         intSocketFailureCount = 0
                     Else
                         ' Together with the increment below, this retries the same row. After ten

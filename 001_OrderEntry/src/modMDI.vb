@@ -888,7 +888,7 @@ Partial Module modMDI
 
     ' static variable is added to enable and disable dual authentication after login
     Public gblnEnable2FA_OTP_GA As Boolean
-    Public gblnBulkOrderCount As Integer
+    Public gintBulkOrderCount As Integer
     Public gblnEnable2FA As Boolean
     'customize 2FA qr code image path
     Public gstr2FAFileName As String

@@ -271,7 +271,7 @@ Partial Friend Module modMDI
         mstrOrderNameParameters = New String(24) {}
         mstrOrderValuesParameters = New String(24) {}
         gblnEnable2FA_OTP_GA = False
-        gblnBulkOrderCount = 0
+        gintBulkOrderCount = 0
         gstr2FAFileName = ""
         bInterop = "N"
         glnSyncServerCnt = 0
