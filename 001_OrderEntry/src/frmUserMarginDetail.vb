@@ -473,7 +473,7 @@ Public Class frmUserMarginDetail
             If gfrmPopupWinColl IsNot Nothing AndAlso gfrmPopupWinColl.Count > 0 Then
                 If gfrmPopupWinColl.ContainsKey("frmUserMarginDetail") = True Then
                     gfrmPopupWinColl.Remove("frmUserMarginDetail")
-                    gstrActivePopUpTabIndex -= 1
+                    gintActivePopUpTabIndex -= 1
                     gstrActivePopupWin = ""
                 End If
             End If

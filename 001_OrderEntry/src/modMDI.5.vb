@@ -281,12 +281,12 @@ Partial Module modMDI
                         ' raises ends in the Catch, which returns False.
                         intTabIndexToShift = DirectCast(gfrmPopupWinColl(gstrActivePopupWin), cmpForm).Tag + 1
                     Else
-                        intTabIndexToShift = gstrActivePopUpTabIndex
+                        intTabIndexToShift = gintActivePopUpTabIndex
                     End If
                     ' The target is past the last position. With an MDI child open, the popup at
                     ' position 1 becomes the active name even when it is hidden, and the function
                     ' returns False without reaching the main loop.
-                    If intTabIndexToShift > gstrActivePopUpTabIndex Then
+                    If intTabIndexToShift > gintActivePopUpTabIndex Then
                         If gfrmMDIMain.ActiveMdiChild IsNot Nothing Then
                             For Each frmObject In gfrmPopupWinColl.Keys
                                 If DirectCast(gfrmPopupWinColl(frmObject), cmpForm).Tag = 1 Then
@@ -324,7 +324,7 @@ Partial Module modMDI
                     intTabIndexToShift = 1
                 End If
                 ' Forms are matched on their Tag, which holds a tab position from 1 to
-                ' gstrActivePopUpTabIndex. Hashtable key order is unrelated to opening order, so
+                ' gintActivePopUpTabIndex. Hashtable key order is unrelated to opening order, so
                 ' position comes only from Tag.
                 For Each strFormNameInLoop In gfrmPopupWinColl.Keys
                     If strFormNameInLoop = "frmExchangeTime" OrElse _
@@ -363,7 +363,7 @@ Partial Module modMDI
                             ' Past the last position. From a popup, focus returns to the MDI area
                             ' and the function ends with False. Otherwise the search wraps to
                             ' position 1.
-                            If intTabIndexToShift > gstrActivePopUpTabIndex Then
+                            If intTabIndexToShift > gintActivePopUpTabIndex Then
                                 If pblnCalledFrmPOPUP Then
                                     If gfrmMDIMain.ActiveMdiChild IsNot Nothing AndAlso _
                                        gfrmMDIMain.ActiveMdiChild.Visible = True AndAlso _
@@ -491,10 +491,10 @@ SkipPopup2:
                 End If
             Next
         End If
-        ' In reset mode the result is always False, and gstrActivePopUpTabIndex becomes n, for
+        ' In reset mode the result is always False, and gintActivePopUpTabIndex becomes n, for
         ' example 3 when three popups were renumbered.
         If pblnResetTags Then
-            gstrActivePopUpTabIndex = oTabIndex
+            gintActivePopUpTabIndex = oTabIndex
         End If
     End Function
 #End Region

@@ -512,7 +512,7 @@ Partial Module modMDI
     Public gfrmSwitchPopupWinColl As List(Of GUI.cmpForm)
     Public gfrmPopupWinColl As Hashtable
     Public gstrActivePopupWin As String
-    Public gstrActivePopUpTabIndex As Integer
+    Public gintActivePopUpTabIndex As Integer
 
     'Form to display when right clicked in Strategies listview (comeing from Quote)
     Public gobjfrmQuoteStrategies As frmQuoteStrategies

@@ -145,7 +145,7 @@ Partial Friend Module modMDI
         gfrmSwitchPopupWinColl = New List(Of cmpForm)()
         gfrmPopupWinColl = New Hashtable()
         gstrActivePopupWin = ""
-        gstrActivePopUpTabIndex = 0
+        gintActivePopUpTabIndex = 0
         gblnIsMBPActive = False
         gblnIsNetPosActive = False
         gblnIsOrdBkActive = False
