@@ -238,12 +238,12 @@ Public Class frmFloatingOrder
 
                         ' Cleared first so a line matched by an earlier add does not keep a stale
                         ' flag.
-                        CType(mobjControl, OrderEntry.BuySellFuturesControl).mlbnIsSameMkt = False
+                        CType(mobjControl, OrderEntry.BuySellFuturesControl).mblnIsSameMkt = False
 
                         If mstrARRKYInstType = mstrNKInstType Then
                             If mstrARRKYMarket = mstrNKMarket Then
                                 mblnIsSameMarket = True
-                                CType(mobjControl, OrderEntry.BuySellFuturesControl).mlbnIsSameMkt = True
+                                CType(mobjControl, OrderEntry.BuySellFuturesControl).mblnIsSameMkt = True
                             End If
                         End If
 
@@ -290,12 +290,12 @@ Public Class frmFloatingOrder
 
                         End If
 
-                        CType(mobjControl, OrderEntry.BuySellCashControl).mlbnIsSameMkt = False
+                        CType(mobjControl, OrderEntry.BuySellCashControl).mblnIsSameMkt = False
 
                         If mstrARRKYInstType = mstrNKInstType Then
                             If mstrARRKYMarket = mstrNKMarket Then
                                 mblnIsSameMarket = True
-                                CType(mobjControl, OrderEntry.BuySellCashControl).mlbnIsSameMkt = True
+                                CType(mobjControl, OrderEntry.BuySellCashControl).mblnIsSameMkt = True
                             End If
                         End If
                     End If

@@ -92,7 +92,7 @@ Partial Public Class BuySellCashControl
 #End Region
 
 #Region "Local Event"
-    Public mlbnIsSameMkt As Boolean
+    Public mblnIsSameMkt As Boolean
 
     Public lbInitialiseControls As Boolean = True
 #End Region

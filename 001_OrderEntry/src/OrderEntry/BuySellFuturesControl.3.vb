@@ -75,7 +75,7 @@ Partial Public Class BuySellFuturesControl
 
             ' Exchange and market combos are refilled only when the market changed or an order is
             ' being modified.
-            If mlbnIsSameMkt = False OrElse (mobjOrderEntry.Mode = MODES.Edit) Then
+            If mblnIsSameMkt = False OrElse (mobjOrderEntry.Mode = MODES.Edit) Then
                 PopulateExchange()
 
                 ' lbInitialiseControls stays False while the exchange and market combos are being
@@ -104,7 +104,7 @@ Partial Public Class BuySellFuturesControl
                 End If
             End If
 
-            If mlbnIsSameMkt = False OrElse (mobjOrderEntry.Mode = MODES.Edit) Then
+            If mblnIsSameMkt = False OrElse (mobjOrderEntry.Mode = MODES.Edit) Then
                 ' On a market change, book types are refilled only when the combo holds a single
                 ' item or the contract is a spread. Within the same market they are always
                 ' refilled.

@@ -72,7 +72,7 @@ Partial Public Class BuySellFuturesControl
     ''' The upper bound is 40, so the array has 41 slots.
     ''' </summary>
     Private mobjControls(40) As Object
-    Public mlbnIsSameMkt As Boolean
+    Public mblnIsSameMkt As Boolean
 
     Private mblnInstitutionalClient As Boolean
 
