@@ -275,7 +275,7 @@ Partial Public Class frmOrderSlicing
         mobjEndTime = Date.Now
         mlngSliceIntervalInSeconds = 0
         mintOrderPuncedCount = 0
-        mlbnOrderEntered = False
+        mblnOrderEntered = False
     End Sub
 
 #End Region

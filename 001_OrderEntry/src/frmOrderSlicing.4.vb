@@ -37,7 +37,7 @@ Partial Public Class frmOrderSlicing
         Next
 
         If mintOrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderSaved Then
-            mlbnOrderEntered = True
+            mblnOrderEntered = True
         End If
 
         ' Only return code 9 with a message containing MAX, in any case, leads to the confirmation

@@ -129,7 +129,7 @@ Partial Public Class frmOrderSlicing
 
     Private Const SlicingStopped As String = "Order Slicing Stopped."
     Private mintOrderPuncedCount As Integer
-    Private mlbnOrderEntered As Boolean
+    Private mblnOrderEntered As Boolean
     ''' <summary>
     ''' This starts at 1 rather than the Integer default of 0.
     ''' </summary>

@@ -422,7 +422,7 @@ Partial Public Class frmQuoteOrderEntry
         ' mintOrderEntryState holds the state of the last order tried, which is the failing one if
         ' the loop exited early.
         If mintOrderEntryState = OrderEntry.CashOrderEntry.ORDER_ENTRY_STATE.OrderEntered Then
-            mlbnOrderEntered = True
+            mblnOrderEntered = True
         End If
 
         ' Code 9 with "MAX" in the text asks the user whether to go on. Whatever the answer,

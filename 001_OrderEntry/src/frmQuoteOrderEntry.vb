@@ -111,7 +111,7 @@ Partial Public Class frmQuoteOrderEntry
 
     Dim mobjStrategyDetails As ZALRORO.StrategyDetails
     Private mintOrderPuncedCount As Integer
-    Private mlbnOrderEntered As Boolean
+    Private mblnOrderEntered As Boolean
     Private mintOrderEntryState As Integer = 1
 
 

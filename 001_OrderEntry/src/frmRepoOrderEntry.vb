@@ -15,7 +15,7 @@ Public Class frmRepoOrderEntry
     Private mobjLockObject As New Object
 
 #Region "Form Variables"
-    Private mlbnOrderEntered As Boolean
+    Private mblnOrderEntered As Boolean
     Private mstrCurrentKey As String
     ''' <summary>
     ''' Holds 42 slots indexed by RepoOrderEntry.FieldPosition. Only the seven fields in
@@ -702,7 +702,7 @@ Public Class frmRepoOrderEntry
 
         ' Once an order is sent, further saves return False without resending until AddOrder or
         ' EditOrder clears the flag.
-        If Me.mlbnOrderEntered Then
+        If Me.mblnOrderEntered Then
             Return pblnResult
         End If
         Dim pstrCurrentKey As String
@@ -716,7 +716,7 @@ Public Class frmRepoOrderEntry
 
         pblnResult = Me.mobjRepoOrderEntry.SaveOrder(pstrError, plngErrorCode, False, False, True, False)
         If Me.mobjRepoOrderEntry.OrderEntryState = OrderEntry.OrderEntryParameters.enumOrderEntryState.OrderSent Then
-            Me.mlbnOrderEntered = True
+            Me.mblnOrderEntered = True
         End If
         If Not pstrError Is Nothing AndAlso pstrError.Length > 0 Then
             ' A message with error code 0 shows as an exclamation, and any other code as
@@ -784,7 +784,7 @@ Public Class frmRepoOrderEntry
         Try
             If Not pobjRepoOrderEntry Is Nothing Then
                 pobjRepoOrderEntry.Mode = OrderEntry.OrderEntryParameters.enumMode.BOOK_Mode
-                mlbnOrderEntered = False
+                mblnOrderEntered = False
                 Me.mobjRepoOrderEntry = New OrderEntry.RepoOrderEntry    ' Re-Initializing RepoOrderEntry for Edit
                 Me.mobjRepoOrderEntry = pobjRepoOrderEntry
                 ' Remove before Add keeps one OrderSent subscription when the same order object is
@@ -818,7 +818,7 @@ Public Class frmRepoOrderEntry
         ' Must run before SetControlForBuySellMode, which labels the form and button from the
         ' reversed indicator: BUY shows Borrow and SELL shows Lend.
         GetReverseBuySellModeForRepo(pobjRepoOrderEntry)
-        mlbnOrderEntered = False
+        mblnOrderEntered = False
         mobjRepoOrderEntry = pobjRepoOrderEntry
         AddHandler Me.mobjRepoOrderEntry.OrderSent, AddressOf Me.OrderSentShowBroadCastMsg
         Me.mobjRepoOrderEntry.Mode = OrderEntry.OrderEntryParameters.enumMode.EXPLORER_Mode
