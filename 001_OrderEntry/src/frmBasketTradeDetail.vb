@@ -227,7 +227,7 @@ Public Class frmBasketTradeDetail
                         ' to belong to the same user and client.
                         If lintCount = 0 Then
                             lobjAddOrderInfo.llngUserID = CLng(lsvTradeDetails.GetItemAt(lintCount, lsvTradeDetails.GetColumnIndex("Userid")))
-                            lobjAddOrderInfo.lsrtProClient = lsvTradeDetails.GetItemAt(lintCount, lsvTradeDetails.GetColumnIndex("ProClient"))
+                            lobjAddOrderInfo.lstrProClient = lsvTradeDetails.GetItemAt(lintCount, lsvTradeDetails.GetColumnIndex("ProClient"))
                             lobjAddOrderInfo.lstrBackOfficeID = lsvTradeDetails.GetItemAt(lintCount, lsvTradeDetails.GetColumnIndex("LoginId"))
                             lobjAddOrderInfo.lstrClientType = lsvTradeDetails.GetItemAt(lintCount, lsvTradeDetails.GetColumnIndex("DispClientType"))
                         End If
@@ -392,7 +392,7 @@ Public Class frmBasketTradeDetail
             lstrNameValues(FNOBuySellParameters.VolumeRemaining) = ""
             ' ProClient "2" marks a proprietary order, which always goes out as BROKER and PRO.
             ' Any other value uses the first row's client type and login id.
-            If pobjAddOrderInfo.lsrtProClient.ToString = "2" Then
+            If pobjAddOrderInfo.lstrProClient.ToString = "2" Then
                 lstrNameValues(FNOBuySellParameters.ProClientIndicator) = "2"
                 lstrNameValues(FNOBuySellParameters.BackOfficeId) = "BROKER"
                 lstrNameValues(FNOBuySellParameters.ClientType) = "PRO"
