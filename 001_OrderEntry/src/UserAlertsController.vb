@@ -279,7 +279,7 @@ Public Class UserAlertsController
 
     Private mobjBroadcastSyncQueue As Queue
 
-    Private mstrBroadcastWinProcThread As Thread
+    Private mobjBroadcastWinProcThread As Thread
     Private mobjBroadCastThread As Thread
     Private mstrBroadcastStream As String
 
@@ -305,9 +305,9 @@ Public Class UserAlertsController
 
         ' IsBackground is not set, so this is a foreground thread and keeps the process alive
         ' until StopBroadcastPump is set.
-        mstrBroadcastWinProcThread = New System.Threading.Thread(AddressOf BroadCastPump)
-        mstrBroadcastWinProcThread.Name = "Use Alert Broadcast Pump"
-        mstrBroadcastWinProcThread.Start()
+        mobjBroadcastWinProcThread = New System.Threading.Thread(AddressOf BroadCastPump)
+        mobjBroadcastWinProcThread.Name = "Use Alert Broadcast Pump"
+        mobjBroadcastWinProcThread.Start()
     End Sub
 
     ''' <summary>

@@ -20,7 +20,7 @@ Public Class ExitTests
             modMDI.gfrmMDIMain = lobjMDI
             modMDI.gobjUserAlertController = New UserAlertsController()
             lobjNetPosition.Show()
-            Dim lobjPump As Threading.Thread = ThreadOf(modMDI.gobjUserAlertController, "mstrBroadcastWinProcThread")
+            Dim lobjPump As Threading.Thread = ThreadOf(modMDI.gobjUserAlertController, "mobjBroadcastWinProcThread")
             Dim lobjMTM As Threading.Thread = ThreadOf(lobjNetPosition, "mobjCMPThread")
             Assert.True(lobjPump.IsAlive AndAlso lobjMTM.IsAlive)
             ' The session is not told: no server here.

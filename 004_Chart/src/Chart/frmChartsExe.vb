@@ -57,7 +57,7 @@ Public Class frmChartsExe
 
     Private mobjBroadCastQueue As Queue
     Private mobjBroadCastSyncQueue As Queue
-    Private mstrBroadcastWinProcThread As Thread
+    Private mobjBroadcastWinProcThread As Thread
     Private mblnIntradayChart As Boolean
 
     Private mstrBroadcastStream As String
@@ -992,9 +992,9 @@ Public Class frmChartsExe
             ' synchronized wrapper.
             mobjBroadCastSyncQueue = Queue.Synchronized(mobjBroadCastQueue)
 
-            mstrBroadcastWinProcThread = New Thread(AddressOf BroadCastPump)
-            mstrBroadcastWinProcThread.Name = "Broadcast Pump"
-            mstrBroadcastWinProcThread.Start()
+            mobjBroadcastWinProcThread = New Thread(AddressOf BroadCastPump)
+            mobjBroadcastWinProcThread.Name = "Broadcast Pump"
+            mobjBroadcastWinProcThread.Start()
 
             FrmDt.Value = Date.Now.AddMonths(-12)
             ' The historical range is limited to one year back, and the From date starts at that
@@ -1034,9 +1034,9 @@ Public Class frmChartsExe
                 mobjBroadCastThread = Nothing
             End If
 
-            If Not mstrBroadcastWinProcThread Is Nothing Then
-                mstrBroadcastWinProcThread.Abort()
-                mstrBroadcastWinProcThread = Nothing
+            If Not mobjBroadcastWinProcThread Is Nothing Then
+                mobjBroadcastWinProcThread.Abort()
+                mobjBroadcastWinProcThread = Nothing
             End If
 
             If Not mobjBroadCastSyncQueue Is Nothing Then
