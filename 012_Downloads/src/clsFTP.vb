@@ -172,7 +172,7 @@ Public Class clsFTP
     Public Event EInitialize(ByVal pstrFileName As String)
 
     ' Will be raised with the current download progress in percent.
-    Public Event EShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrBtyesRecvd As String, ByVal pstrFileName As String)
+    Public Event EShowDownLoadRate(ByVal pintDownloadRate As Integer, ByVal pstrBtyesRecvd As String, ByVal pstrFileName As String)
 
     ' Will be raised to report the status of a download or unzip.
     Public Event EShowDownLoadStatus(ByVal pblnStatus As Boolean, ByVal pstrMsg As String, ByVal pstrFileName As String)

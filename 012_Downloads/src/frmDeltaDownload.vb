@@ -614,11 +614,11 @@ Partial Public Class frmDeltaDownload
         End Select
     End Sub
 
-    Private Delegate Sub del_ShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrMsg As String, ByVal pstrFileName As String)
-    Private Sub ShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrMsg As String, ByVal pstrFileName As String)
+    Private Delegate Sub del_ShowDownLoadRate(ByVal pintDownloadRate As Integer, ByVal pstrMsg As String, ByVal pstrFileName As String)
+    Private Sub ShowDownLoadRate(ByVal pintDownloadRate As Integer, ByVal pstrMsg As String, ByVal pstrFileName As String)
         Dim lasynchResult As IAsyncResult
         If Me.InvokeRequired Then
-            lasynchResult = BeginInvoke(New del_ShowDownLoadRate(AddressOf ShowDownLoadRate), pstrDownloadRate, pstrMsg, pstrFileName)
+            lasynchResult = BeginInvoke(New del_ShowDownLoadRate(AddressOf ShowDownLoadRate), pintDownloadRate, pstrMsg, pstrFileName)
             While Not (lasynchResult.IsCompleted)
                 Thread.Sleep(5)
             End While
@@ -627,13 +627,13 @@ Partial Public Class frmDeltaDownload
         End If
         Select Case UCase(pstrFileName)
             Case UCase(MastersFileName)
-                lblMastersDownload.Text = "Masters File: " & pstrDownloadRate & "% completed" & pstrMsg
+                lblMastersDownload.Text = "Masters File: " & pintDownloadRate & "% completed" & pstrMsg
                 ' The bar keeps the default 0 to 100 range, so the rate must be a percentage
                 ' inside it or the assignment throws.
-                pbarMastersDownload.Value = pstrDownloadRate
+                pbarMastersDownload.Value = pintDownloadRate
             Case UCase(ScreensFileName)
-                lblScreensDownload.Text = "Screens File: " & pstrDownloadRate & "% completed" & pstrMsg
-                pbarScreensDownload.Value = pstrDownloadRate
+                lblScreensDownload.Text = "Screens File: " & pintDownloadRate & "% completed" & pstrMsg
+                pbarScreensDownload.Value = pintDownloadRate
         End Select
     End Sub
 

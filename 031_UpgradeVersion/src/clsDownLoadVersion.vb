@@ -23,7 +23,7 @@ Public Class clsDownLoadVersion
     Public Delegate Sub EInitializeEventHandler()
     Public Shared Event EInitialize As EInitializeEventHandler
 
-    Public Delegate Sub EShowDownLoadRateEventHandler(ByVal pstrDownloadRate As Integer, ByVal pstrBtyesRecvd As String)
+    Public Delegate Sub EShowDownLoadRateEventHandler(ByVal pintDownloadRate As Integer, ByVal pstrBtyesRecvd As String)
     Public Shared Event EShowDownLoadRate As EShowDownLoadRateEventHandler
 
     Public Delegate Sub EShowDownLoadStatusEventHandler(ByVal pblnStatus As Boolean, ByVal pstrMsg As String)

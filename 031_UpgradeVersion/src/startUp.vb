@@ -35,8 +35,8 @@ Public Module startUp
         Return ConfigurationManager.AppSettings(pstrSetting)
     End Function
 
-    Private Sub ShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrBtyesRecvd As String)
-        Console.WriteLine(pstrDownloadRate & "% (" & pstrBtyesRecvd & " bytes)")
+    Private Sub ShowDownLoadRate(ByVal pintDownloadRate As Integer, ByVal pstrBtyesRecvd As String)
+        Console.WriteLine(pintDownloadRate & "% (" & pstrBtyesRecvd & " bytes)")
     End Sub
 
     Private Sub ShowDownLoadStatus(ByVal pblnStatus As Boolean, ByVal pstrMsg As String)
