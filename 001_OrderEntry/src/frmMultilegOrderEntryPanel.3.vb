@@ -307,18 +307,18 @@ Partial Public Class frmMultilegOrderEntryPanel
                         ' visited first. An Id of exactly 50000000 enters neither this block nor
                         ' the symbol block below.
                         If legrowno = 4 Then
-                            intPrice1 = CDec(ctlScript.txtrate.Text)
-                            intQty1 = CDec(ctlScript.txtqty.Text)
+                            decPrice1 = CDec(ctlScript.txtrate.Text)
+                            decQty1 = CDec(ctlScript.txtqty.Text)
                         ElseIf legrowno = 3 Then
-                            intPrice2 = CDec(ctlScript.txtrate.Text)
-                            intQty2 = CDec(ctlScript.txtqty.Text)
-                            If intPrice1 <> intPrice2 Then
+                            decPrice2 = CDec(ctlScript.txtrate.Text)
+                            decQty2 = CDec(ctlScript.txtqty.Text)
+                            If decPrice1 <> decPrice2 Then
                                 strError = "Please enter same price for each spread leg "
                                 ctlScript.txtrate.Focus()
                                 pstrError = strError
                                 Return False
                             End If
-                            If intQty1 <> intQty2 Then
+                            If decQty1 <> decQty2 Then
                                 strError = "Please enter same quantity for each spread leg "
                                 ctlScript.txtqty.Focus()
                                 pstrError = strError

@@ -48,10 +48,10 @@ Partial Public Class frmMultilegOrderEntryPanel
     ''' <summary>
     ''' Decimal keeps prices and quantities exact, e.g. 0.1 + 0.2 gives 0.3 with no binary rounding.
     ''' </summary>
-    Private intPrice1 As Decimal
-    Private intPrice2 As Decimal
-    Private intQty1 As Decimal
-    Private intQty2 As Decimal
+    Private decPrice1 As Decimal
+    Private decPrice2 As Decimal
+    Private decQty1 As Decimal
+    Private decQty2 As Decimal
 
 #Region "Events/Flags relevant to Script Search Form"
     ''' <summary>Order Successful event to be raised to indicate successful insertion of an order into the database</summary>
