@@ -62,9 +62,9 @@ Public Class MBPFieldDataCollection
     Public Shadows Function Contains(ByVal pintKeyAsBroadcastPosition As Int32) As Boolean
         Return MyBase.Contains(pintKeyAsBroadcastPosition)
     End Function
-    Public Shadows ReadOnly Property Values() As MBPFieldDataCollection
+    Public Shadows ReadOnly Property Values() As ICollection
         Get
-            Return CType(MyBase.Values, MBPFieldDataCollection)
+            Return MyBase.Values
         End Get
     End Property
     Public Shadows Sub Remove(ByVal pintKeyAsBroadcastPosition As Int32)

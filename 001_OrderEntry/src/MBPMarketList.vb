@@ -42,9 +42,9 @@ Public Class MBPMarketList
     Public Shadows Function Contains(ByVal pintMarketId As Int32) As Boolean
         Return MyBase.Contains(pintMarketId)
     End Function
-    Public Shadows ReadOnly Property Values() As MBPFieldDataCollection
+    Public Shadows ReadOnly Property Values() As ICollection
         Get
-            Return CType(MyBase.Values, MBPFieldDataCollection)
+            Return MyBase.Values
         End Get
     End Property
     Public Shadows Sub Remove(ByVal pintMarketId As Int32)
