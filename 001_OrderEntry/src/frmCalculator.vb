@@ -57,7 +57,7 @@ Public Class frmCalculator
                     Dim strSeries As String = strQuote(1)
                     Dim strStrikePrice As String = strQuote(2)
                     Dim objScrips As Utilities.ContractBase
-                    If gblnZALROROSelf OrElse gblnZALROROSelf Then
+                    If gblnZALROROSelf OrElse gblnZALROROAll Then
                         objScrips = gobjUtilitySQLScript.GetScript(Integer.Parse(strSeries), strSymbol, Integer.Parse(strStrikePrice))
                     Else
                         objScrips = gobjBusinessLogic.ScriptDetails.GetScript(Integer.Parse(strSeries), strSymbol, Integer.Parse(strStrikePrice))

@@ -100,9 +100,9 @@ Public Class frmEarlyRecallReturn
         mlngTradeVolume = pintVolume
         mblnRollOver = pblnIsRollOver
         EnableDisableRollOver(pblnIsRollOver)
-        ' With gblnZALROROSelf set, the contract comes from gobjUtilitySQLScript, otherwise from
+        ' With gblnZALROROSelf or gblnZALROROAll set, the contract comes from gobjUtilitySQLScript, otherwise from
         ' gobjUtilityScript. GetCurrentlySelectedScript makes the same choice.
-        If gblnZALROROSelf = True OrElse gblnZALROROSelf = True Then
+        If gblnZALROROSelf = True OrElse gblnZALROROAll = True Then
             lobjScrip = gobjUtilitySQLScript.GetScript(gobjUtilityEMS.GetExchangeId(mstrExchange), mstrScriptCode, mintMarketId)
         Else
             lobjScrip = gobjUtilityScript.GetScript(gobjUtilityEMS.GetExchangeId(mstrExchange), mstrScriptCode, mintMarketId)
@@ -362,7 +362,7 @@ Public Class frmEarlyRecallReturn
         Dim strSubUserId As String
 
 
-        If gblnZALROROSelf = True OrElse gblnZALROROSelf = True Then
+        If gblnZALROROSelf = True OrElse gblnZALROROAll = True Then
             ' The SQL lookup matches on symbol, expiry, strike and option type. The other lookup
             ' uses only mstrScriptCode and ignores those arguments.
             lobjCurrentScript = gobjUtilitySQLScript.GetScript(pintExchangeId, pintMarketId, pstrSymbol, pstrInstrumentName, pstrExpiryDate, pstrStrikePrice, pstrOptionType, pstrSeries)

@@ -143,9 +143,9 @@ Partial Public Class frmMultiLegMW
                     Dim gobjIScript As Utilities.IScript = Nothing
 
                     If mstrArrayKeys.Length = 3 Then
-                        ' When gblnZALROROSelf is set, the lookup goes through gobjUtilitySQLScript
+                        ' When gblnZALROROSelf or gblnZALROROAll is set, the lookup goes through gobjUtilitySQLScript
                         ' instead of gobjUtilityScript.
-                        If gblnZALROROSelf OrElse gblnZALROROSelf Then
+                        If gblnZALROROSelf OrElse gblnZALROROAll Then
                             gobjIScript = gobjUtilitySQLScript.GetScript(mstrArrayKeys(1), mstrArrayKeys(0), mstrArrayKeys(2))
                         Else
                             gobjIScript = gobjUtilityScript.GetScript(mstrArrayKeys(1), mstrArrayKeys(0), mstrArrayKeys(2))

@@ -353,7 +353,7 @@ Partial Public Class frmUserStocks
             _objCashOrderInfo.BookType = ORDER_TYPE_RL_VALUE
             _objCashOrderInfo.OrderType = ORDER_TYPE_RL_VALUE
             _objCashOrderInfo.OrderRetentionStatus = EOTODY_VALUE
-            If gblnZALROROSelf OrElse gblnZALROROSelf Then
+            If gblnZALROROSelf OrElse gblnZALROROAll Then
                 objScript = modMDI.gobjUtilitySQLScript.GetScript(Integer.Parse(pstrExchangeId), CLng(pstrToken), Integer.Parse(pstrMarketId))
             Else
                 ' Net available must parse as an Integer. Zero or a negative number stops the sale
@@ -1202,7 +1202,7 @@ Partial Public Class frmUserStocks
         Dim lst As New ArrayList, objscript As Utilities.SecurityBase
         _objCashOrderInfo.LoginId = pstrBackOfficeId
         _objCashOrderInfo.BackOfficeId = pstrBackOfficeId
-        If gblnZALROROSelf OrElse gblnZALROROSelf Then
+        If gblnZALROROSelf OrElse gblnZALROROAll Then
             objscript = modMDI.gobjUtilitySQLScript.GetScript(Integer.Parse(pstrExchangeId), CLng(pstrToken), Integer.Parse(pstrMarketId))
 
         Else

@@ -26,9 +26,9 @@ Partial Public Class BuySellFuturesControl
         Try
 
             Dim mobjScript As Utilities.ContractBase
-            ' When gblnZALROROSelf is set, the contract is read through gobjUtilitySQLScript;
+            ' When gblnZALROROSelf or gblnZALROROAll is set, the contract is read through gobjUtilitySQLScript;
             ' otherwise it comes from gobjBusinessLogic.ScriptDetails.
-            If gblnZALROROSelf OrElse gblnZALROROSelf Then
+            If gblnZALROROSelf OrElse gblnZALROROAll Then
                 mobjScript = gobjUtilitySQLScript.GetScript(gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange), mobjOrderEntry.Token,
                     gobjUtilityEMS.GetMarketId(mobjOrderEntry.Market))
             Else
