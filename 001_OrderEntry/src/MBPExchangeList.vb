@@ -26,9 +26,9 @@ Public Class MBPExchangeList
     Public Shadows Function Contains(ByVal pintExchangeId As Int32) As Boolean
         Return MyBase.Contains(pintExchangeId)
     End Function
-    Public Shadows ReadOnly Property Values() As MBPMarketList
+    Public Shadows ReadOnly Property Values() As ICollection
         Get
-            Return CType(MyBase.Values, MBPMarketList)
+            Return MyBase.Values
         End Get
     End Property
     Public Shadows Sub Remove(ByVal pintExchangeId As Int32)
