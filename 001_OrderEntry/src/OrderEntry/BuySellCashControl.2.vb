@@ -125,7 +125,7 @@ Partial Public Class BuySellCashControl
         Try
             Dim objScriptInfo As Utilities.SecurityBase
             If modMDI.gblnZALROROSelf OrElse _
-            modMDI.gblnZALROROSelf Then
+            modMDI.gblnZALROROAll Then
                 objScriptInfo = modMDI.gobjUtilitySQLScript.GetScript( _
                                     gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange), _
                                     mobjOrderEntry.Token, _
