@@ -66,6 +66,7 @@ Public Class frmListExercise
             mstrListExerciseParameters(ExerciseParameters.InstrumentType) = Constants.SearchConstants.PARAMINSTRUMENTTYPE
             mstrListExerciseValues(ExerciseParameters.InstrumentType) = ctlSearchControl.SelectedInstrumentName
             mstrListExerciseParameters(ExerciseParameters.OptionType) = Constants.SearchConstants.PARAMOPTIONTYPE
+            mstrListExerciseValues(ExerciseParameters.OptionType) = ctlSearchControl.SelectedOptionType
             mstrListExerciseParameters(ExerciseParameters.User) = Constants.SearchConstants.PARAMUSER
             mstrListExerciseValues(ExerciseParameters.User) = gobjUtilityLoginDetails.UserId
             mstrListExerciseParameters(ExerciseParameters.Account) = Constants.SearchConstants.PARAMACCOUNT

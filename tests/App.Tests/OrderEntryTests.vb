@@ -694,7 +694,8 @@ Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
-    ''' The exercise list searched for Exercise and then for no type asks the second time for every type.
+    ''' The exercise list searched for Exercise and then for no type asks the second time for every type;
+    ''' searched for an option type, it asks for that type.
     ''' </summary>
     <Fact>
     Public Sub TheExerciseListSearchedAgainWithNoTypeAsksForEveryType()
@@ -708,6 +709,21 @@ Public Class OrderEntryTests
             Next
             Assert.Contains("EXFlag=1&", lobjRequests(1) & "&")
             Assert.DoesNotContain("EXFlag=1&", lobjRequests(2) & "&")
+            ' A session with ZALVITRO options (and empty masters): the option type picked in the search control is sent with its name.
+            Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Windows.Forms.Application.StartupPath, "Masters.db") & ";New=True")
+                lobjConnection.Open()
+                Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+            End Using
+            frmLogin.ApplyLoginDetails(New RecordSplitter.RecordHelper("0|Login successful|1|18~" & LoginTests.FIELDS & "~S~1~1~7|abc123|Admin|One|BROKER|3|1|0|1|0|1|1|1|1|0|1|1^1^1^1,1^1^2^3|"))
+            For Each lstrPick As String() In {({"cmbExchanges", "ZALVITRO"}), ({"cmbMarket", "Derivative"}), ({"cmbSegments", "Options"}), ({"cmbOptionType", "PE"})}
+                Find(Of Windows.Forms.ComboBox)(lobjList, lstrPick(0)).SelectedItem = lstrPick(1)
+            Next
+            lobjList.GetExerciseList()
+            modMDI.DisConnectSQLLiteMasters()
+            Assert.Contains("optiontype=PE&", lobjRequests(3) & "&")
         End Using
     End Sub
 
