@@ -49,8 +49,8 @@ Partial Public Class frmListTrades
 
                 ' The exchange and market checks read only the first row in the collection, and
                 ' the result applies to every row modified.
-                Dim lngTraderNo As String = objItemCollection(0).SubItems(mintExchIndex).Text.Trim
-                Dim lngMarketNo As String = objItemCollection(0).SubItems(mintMarketIndex).Text.Trim
+                Dim lngTraderNo As String = If(mintExchIndex = -999, "", objItemCollection(0).SubItems(mintExchIndex).Text.Trim)
+                Dim lngMarketNo As String = If(mintMarketIndex = -999, "", objItemCollection(0).SubItems(mintMarketIndex).Text.Trim)
 
                 If lngTraderNo <> "" AndAlso lngMarketNo <> "" Then
                     If lngTraderNo = EX_ZALVITRO AndAlso (lngMarketNo = MKT_EGR OrElse lngMarketNo = MKT_EQUITY OrElse lngMarketNo = MKT_DERIVATIVE OrElse lngMarketNo = MKT_CURRENCY OrElse lngMarketNo = MKT_COMMODITIES) Then
@@ -82,8 +82,8 @@ Partial Public Class frmListTrades
                     Dim lngTradeIds As String = objItemCollection(0).SubItems(0).Text.Trim
                     Dim strResult As String = ""
                     If intSelectedCount > 1 Then
-                        Dim strExchange As String = objItemCollection(0).SubItems(mintExchIndex).Text.Trim
-                        Dim strMarket As String = objItemCollection(0).SubItems(mintMarketIndex).Text.Trim
+                        Dim strExchange As String = lngTraderNo
+                        Dim strMarket As String = lngMarketNo
                         If strExchange = EX_ZALVITRO AndAlso strMarket = MKT_SLB Then
                             ' For ZALVITRO SLB, a trader number of "0" marks a previous-day trade. One
                             ' such row anywhere in the batch cancels the whole modification before
@@ -104,8 +104,8 @@ Partial Public Class frmListTrades
                         Next
                         mobjModifyTrade.EditMultipleTrades(lngTradeIds, intSelectedCount)
                     Else
-                        Dim strExchange As String = objItemCollection(0).SubItems(mintExchIndex).Text.Trim
-                        Dim strMarket As String = objItemCollection(0).SubItems(mintMarketIndex).Text.Trim
+                        Dim strExchange As String = lngTraderNo
+                        Dim strMarket As String = lngMarketNo
                         If strExchange = EX_ZALVITRO AndAlso strMarket = MKT_SLB Then
                             If objItemCollection(0).SubItems(mintTraderNumberIndex).Text.Trim = "0" Then
                                 MyMessage.Show("Cannot Modify previous day Trade(s)", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)

@@ -502,6 +502,29 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' A trade book listed without its Market column still opens the chosen trade for
+    ''' modification: the server is asked for that trade.
+    ''' </summary>
+    <Fact>
+    Public Sub ATradeBookWithoutItsMarketColumnOpensTheChosenTradeForModification()
+        LoginTests.LogIn()
+        modMDI.gblnZALROROSelf = False
+        Const TRADES As String = "0||1|6~TRID|Exch|Symbol|Buy/Sell|Qty|Price~N|S|S|S|N|N~40|80|80|60|40|60~1|2|3|4|5|6~7|ZALVITRO|ALPHA|BUY|1|2460~||||1|"
+        Dim lobjRequests As New List(Of String)
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjServer As Net.HttpListener = Serve(lobjRequests, "0|~1|~USID|USLOGINID|USFlags~3|dealer1|536870912"), lobjMDI As New frmMDI, lobjBook As New frmListTrades
+            modMDI.gfrmMDIMain = lobjMDI
+            WithBookColumns(Sub()
+                lobjBook.Show()
+                lobjBook.RefreshForm(TRADES)
+                Dim lobjList As InheritedList.InheritedVirtualListfast = CType(lobjBook.Controls.Find("ctlInheritedList", True)(0), InheritedList.InheritedVirtualListfast)
+                lobjList.SelectedIndices.Add(0)
+                AdminTests.MessageOf(Sub() CType(lobjBook.Controls.Find("btnModify", True)(0), Button).PerformClick())
+                Assert.Equal(1, Received(lobjRequests, Function(r) r.Contains("tradeid=7")))
+            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A self user's trade book, empty, lists its first trade with a totals row of that trade's
     ''' quantity and value; each trade after it adds its own to that row once.
     ''' </summary>
