@@ -143,6 +143,63 @@ Public Class ItemScreensTests
     End Sub
 
     ''' <summary>
+    ''' In an all-users ZALRORO session (ZALROROAll without ZALROROSelf) the scrips are on the SQL
+    ''' Server Express masters: My Home's User Stocks' Sell opens the sell of a checked holding that
+    ''' only those masters hold, for its Net Available, with no "Security Not found.".
+    ''' </summary>
+    <Fact>
+    Public Sub MyHomesUserStocksSellsAHoldingOfTheSQLMastersInAnAllUsersSession()
+        Using lobjFolder As New RunnerFolder("KeyMap1.db", "KeyMap2.db", "Screens.db", "UserScreenFields.db", "netpositioncollist.txt"), lobjMDI As New frmMDI
+            Dim lobjMasters As SqlClient.SqlConnection = Nothing
+            Dim lobjOldMasters As IDbConnection = Utilities.UtilitiesHelper.UtilityScritSql.MastersConnection
+            Dim lblnAll As Boolean, lblnSelf As Boolean
+            Try
+                BrokerStandIn.LogIn("trader1")
+                ' The masters beside the program hold no scrip.
+                Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
+                    lobjConnection.Open()
+                    Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
+                        lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                        lobjCommand.ExecuteNonQuery()
+                    End Using
+                End Using
+                LoginTests.StartAs(lobjMDI, "trader1")
+                modMDI.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "5", "0", "", ""})
+                lblnAll = modMDI.gblnZALROROAll : lblnSelf = modMDI.gblnZALROROSelf
+                modMDI.gblnZALROROAll = True
+                modMDI.gblnZALROROSelf = False
+                Assert.True(Utilities.LocalDbUtilitySQL.OpenDatabase(lobjMasters, "AllUsers" & Now.Ticks, ""))
+                Using lobjCommand As SqlClient.SqlCommand = lobjMasters.CreateCommand()
+                    lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) &
+                        "INSERT INTO Securities VALUES (500325, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', 'A', 1);"
+                    lobjCommand.ExecuteNonQuery()
+                End Using
+                Utilities.UtilitiesHelper.UtilityScritSql.MastersConnection = lobjMasters
+                modMDI.gobjUtilitySQLScript = Utilities.UtilitiesHelper.UtilityScritSql.GetInstance
+                IO.File.WriteAllLines(IO.Path.Combine(Application.StartupPath, "1", "MyHomePageFormsSeq.txt"), {"", ",,,User Stocks,"})
+                Dim lobjStocks As frmUserStocks = CType(Item(lobjMDI, "Myhome").Controls.Find("frmUserStocks", True).Single(), frmUserStocks)
+                Dim lobjList As InheritedList.InheritedVirtualListfast = lobjStocks.ctlInheritedList
+                Dim lintAlpha As Integer = Enumerable.Range(0, lobjList.GetItemCount).Single(Function(i) lobjList.GetItem(i).SubItems(lobjList.GetColumnIndex("Stock Name")).Text = "ALPHA")
+                lobjList.CheckObject(lobjList.GetModelObject(lintAlpha))
+                Assert.Null(AdminTests.MessageOf(Sub() lobjStocks.btnSquareOff.PerformClick()))
+                Assert.Equal({"ALPHA", CStr(lobjList.GetItemAt(lintAlpha, lobjList.GetColumnIndex("Net Available")))}, {"txtSymbol", "txtVolume"}.Select(Function(n) modMDI.gfrmFloatingOrder.Controls.Find(n, True)(0).Text))
+            Finally
+                modMDI.gblnZALROROAll = lblnAll
+                modMDI.gblnZALROROSelf = lblnSelf
+                Utilities.UtilitiesHelper.UtilityScritSql.MastersConnection = lobjOldMasters
+                If lobjMasters IsNot Nothing Then lobjMasters.Close()
+                If modMDI.gfrmFloatingOrder IsNot Nothing Then modMDI.gfrmFloatingOrder.Dispose()
+                modMDI.gfrmFloatingOrder = Nothing
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.gobjKeyMapController = Nothing
+                GUI.cmpForm.FormColumnHash = Nothing
+                GUI.cmpForm.FormsHash = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A trader's My Home lists the net positions that the trader's trades made before the login
     ''' hold on the server, with their quantities and values: the main window downloads them after
     ''' the login into the positions that the page lists (before, it listed Total=0). A commodity's
