@@ -245,7 +245,7 @@ Partial Public Class frmLogin
                 chkRetain.Checked = True
                 gblnRetainLastLoginInfo = True
                 Dim lstrfilepath As String = getLastLoggedConfiguration(LastLoggedInConfig.FilePath)
-                If lstrfilepath.Trim.Length > 0 AndAlso File.Exists(lstrfilepath + "\LastLoggedUser.txt") Then
+                If lstrfilepath.Trim.Length > 0 AndAlso File.Exists(lstrfilepath) Then
                     Me.picAuthenticationImage.ImageLocation = lstrfilepath
                     gstr2FAFileName = lstrfilepath
                 End If

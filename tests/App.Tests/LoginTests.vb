@@ -83,6 +83,28 @@ Public Class LoginTests
     End Sub
 
     ''' <summary>
+    ''' A login id kept from the last login brings back the authentication image kept with it.
+    ''' </summary>
+    <Fact>
+    Public Sub TheRetainedLoginShowsItsKeptAuthenticationImage()
+        Dim lstrImage As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllLines(modMDI.LAST_LOGGED_USER_FILE, {"trader1", lstrImage})
+        Try
+            Using lobjLogin As New frmLogin
+                lobjLogin.Show()
+                Assert.Equal("trader1", lobjLogin.Controls.Find("txtUserId", True)(0).Text)
+                Assert.Equal(lstrImage, CType(lobjLogin.Controls.Find("picAuthenticationImage", True)(0), PictureBox).ImageLocation)
+                modMDI.gblnMDIClosing = True
+            End Using
+        Finally
+            IO.File.Delete(modMDI.LAST_LOGGED_USER_FILE)
+            IO.File.Delete(lstrImage)
+            modMDI.gblnRetainLastLoginInfo = False
+            modMDI.gstr2FAFileName = Nothing
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The shipped key map gives F3 to MyOrderBook_Clicked: the key opens the order book as its
     ''' menu item does, and a key the map does not name runs nothing.
     ''' </summary>
