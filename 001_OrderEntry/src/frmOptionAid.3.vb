@@ -162,27 +162,28 @@ Partial Public Class frmOptionAid
 #Region "NUMERIC UP DOWN VALUE CHANGE"
     ''' <summary>
     ''' Each numeric box and its trackbar mirror each other. The loop stops because assigning an
-    ''' equal value raises no ValueChanged.
+    ''' equal value raises no ValueChanged. The trackbar holds the box's value rounded, so it writes
+    ''' back only when moved to another whole number, and a fraction such as 23.47 stays.
     ''' </summary>
     Private Sub nudIntRate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudIntRate.ValueChanged
         tkbIntRate.Value = nudIntRate.Value
     End Sub
     Private Sub tkbIntRate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tkbIntRate.ValueChanged
-        nudIntRate.Value = tkbIntRate.Value
+        If tkbIntRate.Value <> CInt(nudIntRate.Value) Then nudIntRate.Value = tkbIntRate.Value
     End Sub
 
     Private Sub nudDivRate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudDivRate.ValueChanged
         tkbDivRate.Value = nudDivRate.Value
     End Sub
     Private Sub tkbDivRate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tkbDivRate.ValueChanged
-        nudDivRate.Value = tkbDivRate.Value
+        If tkbDivRate.Value <> CInt(nudDivRate.Value) Then nudDivRate.Value = tkbDivRate.Value
     End Sub
 
     Private Sub nudAssetPrice_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudAssetPrice.ValueChanged
         tkbAssetPrice.Value = nudAssetPrice.Value
     End Sub
     Private Sub tkbAssetPrice_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tkbAssetPrice.ValueChanged
-        nudAssetPrice.Value = tkbAssetPrice.Value
+        If tkbAssetPrice.Value <> CInt(nudAssetPrice.Value) Then nudAssetPrice.Value = tkbAssetPrice.Value
     End Sub
 
     Private Sub nudVolatility_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudVolatility.ValueChanged
@@ -190,7 +191,7 @@ Partial Public Class frmOptionAid
     End Sub
 
     Private Sub tbkVolatility_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tkbVolatility.ValueChanged
-        nudVolatility.Value = tkbVolatility.Value
+        If tkbVolatility.Value <> CInt(nudVolatility.Value) Then nudVolatility.Value = tkbVolatility.Value
     End Sub
 
 

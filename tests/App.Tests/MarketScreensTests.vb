@@ -43,7 +43,8 @@ Public Class MarketScreensTests
 
     ''' <summary>
     ''' The calculator builds under Mono's charting, and in manual mode Calculate prices the option
-    ''' from the figures typed: spot, strike, rate, dividend yield and volatility, to the contract's expiry.
+    ''' from the figures typed, fractions kept: spot, strike, rate, dividend yield and volatility, to the
+    ''' contract's expiry.
     ''' </summary>
     <Fact>
     Public Sub TheOptionsCalculatorPricesWhatIsTyped()
@@ -57,14 +58,14 @@ Public Class MarketScreensTests
             CType(lobjForm.Controls.Find("rdoManual", True)(0), RadioButton).Checked = True
             lobjForm.Controls.Find("txtStrikePrice", True)(0).Text = "2500"
             lobjForm.Controls.Find("txtExpDays", True)(0).Text = "365"
-            CType(lobjForm.Controls.Find("nudAssetPrice", True)(0), NumericUpDown).Value = 2450
-            CType(lobjForm.Controls.Find("nudIntRate", True)(0), NumericUpDown).Value = 6
-            CType(lobjForm.Controls.Find("nudDivRate", True)(0), NumericUpDown).Value = 1
-            CType(lobjForm.Controls.Find("nudVolatility", True)(0), NumericUpDown).Value = 20
+            CType(lobjForm.Controls.Find("nudAssetPrice", True)(0), NumericUpDown).Value = 2450.35D
+            CType(lobjForm.Controls.Find("nudIntRate", True)(0), NumericUpDown).Value = 6.25D
+            CType(lobjForm.Controls.Find("nudDivRate", True)(0), NumericUpDown).Value = 1.25D
+            CType(lobjForm.Controls.Find("nudVolatility", True)(0), NumericUpDown).Value = 23.47D
             CType(lobjForm.Controls.Find("btnCalulate", True)(0), Button).PerformClick()
 
-            Dim lobjCalculator As New OptionCalculator With {.SpotPrice = 2450, .StrikePrice = 2500, .DividentYield = 1,
-                                                             .IntrestRate = 6, .TimeToExpiry = 365, .Volatility = 20}
+            Dim lobjCalculator As New OptionCalculator With {.SpotPrice = 2450.35, .StrikePrice = 2500, .DividentYield = 1.25,
+                                                             .IntrestRate = 6.25, .TimeToExpiry = 365, .Volatility = 23.47}
             Assert.NotEqual("0.00", CalculatorUtils.CallPrice(lobjCalculator).ToString("0.00"))
             Assert.Equal(CalculatorUtils.CallPrice(lobjCalculator).ToString("0.00"), lobjForm.Controls.Find("txtCallFairValue", True)(0).Text)
             Assert.Equal(CalculatorUtils.PutPrice(lobjCalculator).ToString("0.00"), lobjForm.Controls.Find("txtPutFairValue", True)(0).Text)
