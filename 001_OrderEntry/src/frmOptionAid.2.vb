@@ -25,12 +25,12 @@ Partial Public Class frmOptionAid
     ''' </summary>
     Private Shared mobjTempMWId As String = "-999"
     ''' <summary>
-    ''' Holds the option token as "Id^ExchangeId^MarketId". The next Go click uses it to remove the
-    ''' old subscription. MessageArrived matches incoming records against it.
+    ''' Holds this window's option token as "Id^ExchangeId^MarketId". The next Go click uses it to
+    ''' remove the old subscription. MessageArrived matches incoming records against it.
     ''' </summary>
-    Public Shared CurrentTokenString As String = ""
-    Public Shared CurrentFAOTokenString As String = ""
-    Public Shared CurrentEQTokenString As String = ""
+    Public CurrentTokenString As String = ""
+    Public CurrentFAOTokenString As String = ""
+    Public CurrentEQTokenString As String = ""
 
 
     ''' <summary>

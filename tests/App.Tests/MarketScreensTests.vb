@@ -73,6 +73,42 @@ Public Class MarketScreensTests
     End Sub
 
     ''' <summary>
+    ''' Two option aids opened on the options of two stocks each follow their own: after the second
+    ''' one's, a price of the first one's future and option still reaches the first window.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoOptionAidsEachFollowTheirOwnOption()
+        Using lobjFolder As New RunnerFolder()
+            MarketWatchMenuTests.WriteMasters("INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'ALPHA', '600001', 1, 1, 5, 1);" &
+                "INSERT INTO ZALVITROContracts VALUES (600002, 600002, 'FUTSTK', '', 'BETA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'BETA', '600002', 1, 1, 5, 2);" &
+                "INSERT INTO ZALVITROContracts VALUES (600101, 600101, 'OPTSTK', '', 'ALPHA', 1830124800, '30 Dec 2027', 'DEC', 250000, 'CE', 'CE', 0, 250, 0, 'ALPHA', '600101', 1, 1, 5, 3);" &
+                "INSERT INTO ZALVITROContracts VALUES (600102, 600102, 'OPTSTK', '', 'BETA', 1830124800, '30 Dec 2027', 'DEC', 30000, 'CE', 'CE', 0, 250, 0, 'BETA', '600102', 1, 1, 5, 4);")
+            LoginTests.LogIn()
+            modMDI.gobjGetDataForStocks = modMDI.GetNewDataForStocksObject()
+            Try
+                Using lobjFirst As New frmOptionAid, lobjSecond As New frmOptionAid
+                    ' Each is opened on its option, with futures as the underlying, as the watch opens it.
+                    For Each lobjForm As frmOptionAid In {lobjFirst, lobjSecond}
+                        lobjForm.Show()
+                        CType(lobjForm.Controls.Find("rdoFutures", True)(0), RadioButton).Checked = True
+                        Dim lstrOption As String = If(lobjForm Is lobjFirst, "600101", "600102")
+                        lobjForm.setExchangeMarket(lstrOption & "^1^2", CType(modMDI.gobjUtilityScript.GetScriptByToken(1, CLng(lstrOption), 2, False), Utilities.ContractBase))
+                    Next
+                    ' The strike as the contract has it (the selector here has no strike list to show it from).
+                    lobjFirst.Controls.Find("txtStrikePrice", True)(0).Text = "2500"
+                    lobjFirst.MessageArrived("61||1|2|600001||||2450.00" & New String("|"c, 20))
+                    lobjFirst.MessageArrived("61||1|2|600101||||250.00||||||||249.00|||251.00|")
+                    Assert.Equal("2450.00", lobjFirst.Controls.Find("lblDispFuturePrice", True)(0).Text)
+                    ' The volatility solved from the option's last price prices it back at that price.
+                    Assert.Equal(250.0, CDbl(lobjFirst.Controls.Find("txtCallFairValue", True)(0).Text), 0)
+                End Using
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The Multiple Market Watch takes the message pane's room while it is open; the pane, where a
     ''' click gives the main window the keys again, comes back when it closes.
     ''' </summary>
