@@ -107,13 +107,14 @@ Partial Public Class frmMultiLegMW
             e.Handled = True
 
         ElseIf e.Control AndAlso (e.KeyCode = Keys.C OrElse e.KeyCode = Keys.X) Then 'TO HANDLE COPY AND PASTE OF A SYMBOL
-            ' Cut or copy only stores the selected row key and this window. Nothing changes until
-            ' paste. The source row index is kept only for cut.
+            ' Cut or copy only stores the selected row key, its row index and this window. Nothing
+            ' changes until paste.
             mstrRowKey = ctlMarketWatchControl.GetCurrentKeys
 
             If Not mstrRowKey Is Nothing Then
                 If e.KeyCode = Keys.C Then
                     mblnIsCopy = True
+                    mintOldRow = ctlMarketWatchControl.CurRow()
                 ElseIf e.KeyCode = Keys.X Then
                     mblnIsCopy = False
                     mintOldRow = ctlMarketWatchControl.CurRow() 'for move Row in Multileg

@@ -42,6 +42,39 @@ Public Class MarketWatchMenuTests
     End Sub
 
     ''' <summary>
+    ''' Ctrl+C on the third row of a watch of three and Ctrl+V on the second moves the copied row
+    ''' there; the first row, which no key named, stays first.
+    ''' </summary>
+    <Fact>
+    Public Sub APasteAfterCopyMovesOnlyTheCopiedRow()
+        Dim lstrWatch As String = WATCH.Replace("0||2|77", "0||3|77").Replace("~0||2|6", "~61||1|1|500113||||430" & New String("|"c, 69) & "~0||3|6") & "~10|1|1|500113|1|"
+        Using lobjFolder As New RunnerFolder()
+            WriteMasters(String.Concat({"500325", "500112", "500113"}.Select(Function(t) "INSERT INTO Securities VALUES (" & t & ", 'S" & t & "', 'EQ', 'S" & t & "', '', " & t & ", 0, 1, 0, 5, 0, '" & t & "', 'S" & t & "', '', 1);")))
+            LoginTests.LogIn()
+            Using lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), lstrWatch), lobjMDI As New frmMDI
+                modMDI.gfrmMDIMain = lobjMDI
+                Try
+                    LoginTests.ShowWithoutLogin(lobjMDI)
+                    Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI}
+                    lobjWatch.Show()
+                    lobjWatch.LoadMultiLegMW(5)
+                    Dim lobjGrid As MultiLegMW.MultiLegMW = lobjWatch.ctlMarketWatchControl
+                    Dim lobjKeyDown As MethodInfo = GetType(Form).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    lobjGrid.OnItemClicked(2, 0)
+                    lobjKeyDown.Invoke(lobjWatch, {New KeyEventArgs(Keys.Control Or Keys.C)})
+                    lobjGrid.OnItemClicked(1, 0)
+                    lobjKeyDown.Invoke(lobjWatch, {New KeyEventArgs(Keys.Control Or Keys.V)})
+                    Assert.Equal({"500325^1^1", "500113^1^1", "500112^1^1"}, lobjGrid.GetKeys().Split("~"c))
+                Finally
+                    modMDI.gfrmMarketWatch.Clear()
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Auction depth: Find looks the typed equity up in the masters and asks the server for its
     ''' auction; the offers and the last price of the answer fill the ladder. An equity with no
     ''' auction found next shows none of those figures.
