@@ -396,9 +396,9 @@ Partial Public Class frmOptionAid
 #Region " Numeric updown and Track Bar change "
     ''' <summary>
     ''' Each NumericUpDown and TrackBar pair updates the other. The loop stops because ValueChanged
-    ''' fires only on a real change. The track bar holds whole numbers and writes back, so a decimal
-    ''' such as 12.7 ends as 13 whenever the rounded value differs from the bar's. Convert.ToInt32
-    ''' rounds halves to even, so 12.5 becomes 12. A value outside the bar's range throws, and these
+    ''' fires only on a real change. The track bar holds whole numbers (Convert.ToInt32 rounds
+    ''' halves to even, so 12.5 gives 12), so it writes back only when moved to another whole
+    ''' number, and a decimal such as 12.7 stays. A value outside the bar's range throws, and these
     ''' handlers do not catch it.
     ''' </summary>
     Private Sub nudExpPrice_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudExpPrice.ValueChanged
@@ -406,14 +406,14 @@ Partial Public Class frmOptionAid
     End Sub
 
     Private Sub tkbExpPrice_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tkbExpPrice.ValueChanged
-        nudExpPrice.Value = tkbExpPrice.Value
+        If tkbExpPrice.Value <> Convert.ToInt32(nudExpPrice.Value) Then nudExpPrice.Value = tkbExpPrice.Value
     End Sub
     Private Sub nudExpIntRate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudExpIntRate.ValueChanged
         tkbExpIntRate.Value = Convert.ToInt32(nudExpIntRate.Value)
     End Sub
 
     Private Sub tkbExpIntRate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tkbExpIntRate.ValueChanged
-        nudExpIntRate.Value = tkbExpIntRate.Value
+        If tkbExpIntRate.Value <> Convert.ToInt32(nudExpIntRate.Value) Then nudExpIntRate.Value = tkbExpIntRate.Value
     End Sub
 
     Private Sub nudExpDivident_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudExpDivident.ValueChanged
@@ -421,7 +421,7 @@ Partial Public Class frmOptionAid
     End Sub
 
     Private Sub tkbExpDivident_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tkbExpDivident.ValueChanged
-        nudExpDivident.Value = tkbExpDivident.Value
+        If tkbExpDivident.Value <> Convert.ToInt32(nudExpDivident.Value) Then nudExpDivident.Value = tkbExpDivident.Value
     End Sub
 
     Private Sub nudExpVolatility_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudExpVolatility.ValueChanged
@@ -429,7 +429,7 @@ Partial Public Class frmOptionAid
     End Sub
 
     Private Sub tkbExpVolatility_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tkbExpVolatility.ValueChanged
-        nudExpVolatility.Value = tkbExpVolatility.Value
+        If tkbExpVolatility.Value <> Convert.ToInt32(nudExpVolatility.Value) Then nudExpVolatility.Value = tkbExpVolatility.Value
     End Sub
 
     Private Sub nudExpFirstTarget_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudExpFirstTarget.ValueChanged
@@ -437,7 +437,7 @@ Partial Public Class frmOptionAid
     End Sub
 
     Private Sub tkbExpFirstTarget_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tkbExpFirstTarget.ValueChanged
-        nudExpFirstTarget.Value = tkbExpFirstTarget.Value
+        If tkbExpFirstTarget.Value <> Convert.ToInt32(nudExpFirstTarget.Value) Then nudExpFirstTarget.Value = tkbExpFirstTarget.Value
     End Sub
 
     Private Sub nudExpSecondTarget_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudExpSecondTarget.ValueChanged
@@ -445,7 +445,7 @@ Partial Public Class frmOptionAid
     End Sub
 
     Private Sub tkbExpSecondTarget_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tkbExpSecondTarget.ValueChanged
-        nudExpSecondTarget.Value = tkbExpSecondTarget.Value
+        If tkbExpSecondTarget.Value <> Convert.ToInt32(nudExpSecondTarget.Value) Then nudExpSecondTarget.Value = tkbExpSecondTarget.Value
     End Sub
 
     Private Sub nudExpOptionPrice_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudExpOptionPrice.ValueChanged
@@ -453,7 +453,7 @@ Partial Public Class frmOptionAid
     End Sub
 
     Private Sub tkbExpOptionPrice_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tkbExpOptionPrice.ValueChanged
-        nudExpOptionPrice.Value = tkbExpOptionPrice.Value
+        If tkbExpOptionPrice.Value <> Convert.ToInt32(nudExpOptionPrice.Value) Then nudExpOptionPrice.Value = tkbExpOptionPrice.Value
     End Sub
 
 
@@ -462,7 +462,7 @@ Partial Public Class frmOptionAid
     End Sub
 
     Private Sub tkbExpOptionPriceGoal_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tkbExpOptionPriceGoal.ValueChanged
-        nudExpOptionPriceGoal.Value = tkbExpOptionPriceGoal.Value
+        If tkbExpOptionPriceGoal.Value <> Convert.ToInt32(nudExpOptionPriceGoal.Value) Then nudExpOptionPriceGoal.Value = tkbExpOptionPriceGoal.Value
     End Sub
 
 #End Region

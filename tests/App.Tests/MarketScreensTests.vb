@@ -69,6 +69,17 @@ Public Class MarketScreensTests
             Assert.NotEqual("0.00", CalculatorUtils.CallPrice(lobjCalculator).ToString("0.00"))
             Assert.Equal(CalculatorUtils.CallPrice(lobjCalculator).ToString("0.00"), lobjForm.Controls.Find("txtCallFairValue", True)(0).Text)
             Assert.Equal(CalculatorUtils.PutPrice(lobjCalculator).ToString("0.00"), lobjForm.Controls.Find("txtPutFairValue", True)(0).Text)
+
+            ' The expiry tab's targets keep their fractions too.
+            CType(lobjForm.Controls.Find("tbpMain", True)(0), TabControl).SelectedIndex = 1
+            CType(lobjForm.Controls.Find("nudExpPrice", True)(0), NumericUpDown).Value = 2450.35D
+            CType(lobjForm.Controls.Find("nudExpVolatility", True)(0), NumericUpDown).Value = 23.47D
+            CType(lobjForm.Controls.Find("nudExpFirstTarget", True)(0), NumericUpDown).Value = 2400.5D
+            CType(lobjForm.Controls.Find("nudExpSecondTarget", True)(0), NumericUpDown).Value = 2500.5D
+            lobjForm.Controls.Find("txtExpDayToExpire", True)(0).Text = "365"
+            CType(lobjForm.Controls.Find("btnExpCalculate", True)(0), Button).PerformClick()
+            Assert.Equal("Probability : Price  < 2400.50", lobjForm.Controls.Find("lblExpProbLessthen", True)(0).Text)
+            Assert.Equal("Probability : Price  > 2500.50", lobjForm.Controls.Find("lblExpProbPriceGreterThen", True)(0).Text)
         End Using
     End Sub
 
