@@ -397,11 +397,6 @@ Partial Public Class frmProfile
     End Sub
 
     Private Sub btnDeleteProfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteProfile.Click
-        ' Both flags are cleared before the selection check and the confirmation, so even a
-        ' declined delete leaves the form in neither add nor edit mode.
-        flgAdd = False ' Set the add flag to false
-        flgEdit = False ' Set edit flag to false
-
         Dim objTempProfile As ProfileItem
         Dim intResult As CommonDialog.CustomDialogResults
         Dim arrEmailParamNames() As String
@@ -419,6 +414,10 @@ Partial Public Class frmProfile
         intResult = CommonDialog.MyMessage.Show("Delete Profile:" & objTempProfile.PFName, gstrMyTitle, Me.Text, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Question)
 
         If intResult = CommonDialog.CustomDialogResults.Yes Then
+            ' Both flags are cleared only once the delete is confirmed, so a declined delete
+            ' leaves the loaded profile in its mode.
+            flgAdd = False ' Set the add flag to false
+            flgEdit = False ' Set edit flag to false
             ReDim arrEmailParamNames(2)
             ReDim arrEmailParamValues(2)
 

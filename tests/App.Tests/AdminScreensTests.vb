@@ -116,6 +116,29 @@ Public Class AdminScreensTests
     End Sub
 
     ''' <summary>
+    ''' A loaded profile whose delete is declined stays in edit: Save sends its edited description.
+    ''' </summary>
+    <Fact>
+    Public Sub ADeclinedDeleteLeavesTheLoadedProfileToBeSaved()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        Dim lobjForm As New frmProfile
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||1~1|Retail Basic|basic", "0|~1|~PFID|PFName|PFDescription|PFROWSTATE~1|Retail Basic|basic|1", "0|Profile saved|2")
+            lobjForm.Show()
+            Invoke(lobjForm, "btnFindProfiles_Click", Nothing, EventArgs.Empty)
+            CType(lobjForm.Controls.Find("lstProfiles", True)(0), ListView).Items(0).Selected = True
+            Invoke(lobjForm, "btnGetProfileDetails_Click", Nothing, EventArgs.Empty)
+            lobjForm.Controls.Find("txtPFDescription", True)(0).Text = "plus"
+            AdminTests.MessageOf(Sub() Invoke(lobjForm, "btnDeleteProfile_Click", Nothing, EventArgs.Empty))
+            AdminTests.MessageOf(Sub() Invoke(lobjForm, "btnSaveProfile_Click", Nothing, EventArgs.Empty))
+            Dim lstrSave As String = Uri.UnescapeDataString(lobjRequests.Last())
+            Assert.StartsWith("/EditProfile?", lstrSave)
+            Assert.Contains("PFDescription=plus", lstrSave)
+            lobjForm.Hide()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A bank account opened from the list keeps its status: Active saves as 1.
     ''' </summary>
     <Fact>
