@@ -54,14 +54,19 @@ Public Class frmTradeModificationNetPosition
         ElseIf String.IsNullOrWhiteSpace(Me.cboBuySell.Text) Then
             CommonDialog.MyMessage.Show("Please Select Buy Sell Option.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Return
+        ElseIf Val(Me.txtQty.Text) > mintMaxQty Then
+            CommonDialog.MyMessage.Show("Please Select a Quantity not Greater than " & mintMaxQty, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
+            Return
         End If
         Me.Close()
     End Sub
 
     Private Sub frmPartialSquareOffQtyForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' An empty box is reported as quantity 0.
+        ' An empty box is reported as quantity 0, and one over the maximum as a cancel, -1.
         If Me.txtQty.Text.Trim().Length = 0 Then
             Me.txtQty.Text = 0
+        ElseIf Val(Me.txtQty.Text) > mintMaxQty Then
+            Me.txtQty.Text = -1
         End If
 
         ' Stays 0 if the text matches neither side.

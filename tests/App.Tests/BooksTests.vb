@@ -564,6 +564,25 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' A trade modification of a net position over the maximum shown is refused: OK keeps the
+    ''' dialog open with the maximum and reports nothing, and closing it then reports -1.
+    ''' </summary>
+    <Fact>
+    Public Sub ATradeModificationOverTheMaximumIsRefused()
+        Dim lobjReported As New List(Of Integer)
+        Using lobjForm As New frmTradeModificationNetPosition(100, CStr(Constants.General.ORDER_TYPE_INTRADAY_VALUE))
+            AddHandler lobjForm.TradeModication, Sub(pobjModification) lobjReported.Add(pobjModification.ModifiedQty)
+            lobjForm.Show()
+            lobjForm.Controls.Find("txtQty", True)(0).Text = "500"
+            Assert.Contains("100", AdminTests.MessageOf(Sub() lobjForm.GetType.GetMethod("btnOK_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})))
+            Assert.True(lobjForm.Visible)
+            Assert.Empty(lobjReported)
+            lobjForm.Close()
+            Assert.Equal({-1}, lobjReported)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The partial square-off of a checked net position row asks the server to close the chosen
     ''' quantity of that row, with its transaction code.
     ''' </summary>
