@@ -328,6 +328,8 @@ Partial Module modMDI
             End If
 
             AddHandler objFormObject.SelectionFinished, AddressOf ReceiveSelectedScript
+            ' As with the search form, the form is handed back so the next call can reuse it.
+            pobjMarketStatisticsFormObject = objFormObject
         Catch ex As Exception
             pobjCallerForm.Cursor = System.Windows.Forms.Cursors.Default
             MyMessage.Show(ex.Message, gstrMyTitle, pobjCallerForm.Text, CustomDialogIcons.Exclamation)

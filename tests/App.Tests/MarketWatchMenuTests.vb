@@ -225,4 +225,24 @@ Public Class MarketWatchMenuTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The market statistics of an exchange and market, asked for twice by the same window, is
+    ''' one window: the second call shows the first again.
+    ''' </summary>
+    <Fact>
+    Public Sub TheMarketStatisticsAskedTwiceByAWindowIsOneWindow()
+        LoginTests.LogIn()
+        Dim lobjBefore As List(Of Form) = Application.OpenForms.OfType(Of Search.frmMarketStatistics).Cast(Of Form).ToList
+        Using lobjCaller As New Form
+            Dim lobjStatistics As Object = Nothing
+            Assert.Null(AdminTests.MessageOf(Sub()
+                                                 modMDI.ShowMarketStatistics(1, 1, lobjStatistics, lobjCaller, Nothing, "ReceiveSelectedScript")
+                                                 modMDI.ShowMarketStatistics(1, 1, lobjStatistics, lobjCaller, Nothing, "ReceiveSelectedScript")
+                                             End Sub))
+            Dim lobjShown As List(Of Form) = Application.OpenForms.OfType(Of Search.frmMarketStatistics).Cast(Of Form).Except(lobjBefore).ToList
+            lobjShown.ForEach(Sub(f) f.Dispose())
+            Assert.Equal(1, lobjShown.Count)
+        End Using
+    End Sub
+
 End Class
