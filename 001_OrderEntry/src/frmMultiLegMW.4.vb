@@ -186,7 +186,7 @@ Partial Public Class frmMultiLegMW
 
                 ' The callback is named as text, so renaming that method is not checked at compile
                 ' time.
-                ShowMarketStatistics(CInt(pstrExchangeId), CInt(pstrMarketId), CObj(mobjMarketStatistics), Me, Me.ParentForm, "ReceiveSelectedScript", "", "", "", "", False, True)
+                ShowMarketStatistics(CInt(pstrExchangeId), CInt(pstrMarketId), mobjMarketStatistics, Me, Me.ParentForm, "ReceiveSelectedScript", "", "", "", "", False, True)
 
             Catch e As Exception
                 Cursor = Cursors.Default
