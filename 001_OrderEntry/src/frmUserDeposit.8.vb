@@ -63,10 +63,10 @@ Partial Public Class frmUserDeposit
         End If
 
         If strObjectName.StartsWith("txt") Then
-            ' Textbox senders must supply KeyEventArgs, because this cast only succeeds for them.
+            ' Textbox senders supply KeyEventArgs, or Nothing when a blocked row is recalculated.
             ' Checkbox senders may pass any EventArgs. A Backspace press leaves the row's totals
             ' as they were.
-            If (CType(e, System.Windows.Forms.KeyEventArgs)).KeyValue = System.Windows.Forms.Keys.Back Then
+            If e IsNot Nothing AndAlso (CType(e, System.Windows.Forms.KeyEventArgs)).KeyValue = System.Windows.Forms.Keys.Back Then
                 Exit Sub
             End If
         End If

@@ -365,4 +365,20 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' With deposits blocked by a list that names a deposit type (as the sub-user menu's settings
+    ''' give it), choosing a level that shows that type gives no message and locks its amount.
+    ''' </summary>
+    <Fact>
+    Public Sub ADepositNamedInTheBlockListIsLocked()
+        LoginTests.LogIn()
+        Using lobjDeposit As New frmUserDeposit
+            GetType(frmUserDeposit).GetField("mblnAllowUserDeposits", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjDeposit, False)
+            GetType(frmUserDeposit).GetField("mblockDeposits", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjDeposit, {"", "user", "securities"})
+            Assert.Null(MessageOf(Sub() lobjDeposit.Show()))
+            Assert.Null(MessageOf(Sub() CType(lobjDeposit.Controls.Find("cboDepositLevel", True)(0), ComboBox).SelectedIndex = 1))
+            Assert.Equal({"Securities", "False"}, {lobjDeposit.Controls("lblDepositType1_0").Text, CStr(lobjDeposit.Controls("txtUserAmount1_0").Enabled)})
+        End Using
+    End Sub
+
 End Class
