@@ -450,7 +450,7 @@ Partial Public Class frmUserDeposit
             ' The id list is stored on the final amount box's Tag, which is what ties this row
             ' back to its deposit detail records.
             mtxtUserDepositAmount(lintCtr).Tag = lstrDepositDtlIds
-            lstrLabel = UCase(lstrLabel).Trim()
+            lstrLabel = UCase(mlblUserDepositType(lintCtr).Text).Trim()
 
             ' Blocking applies only when user deposits are not allowed and the block list has at
             ' least one entry.
@@ -462,11 +462,11 @@ Partial Public Class frmUserDeposit
                     ' test of each entry against the upper-cased label.
                     If lstrBlockedDeposits.Trim <> "" AndAlso lstrLabel.IndexOf(UCase(lstrBlockedDeposits)) <> -1 Then
 
-                        ' Amounts are recomputed through ComputeDepositAmount with a Nothing event
+                        ' Amounts are recomputed through ComputeUserDepositAmount with a Nothing event
                         ' argument before the boxes are disabled, so that handler must accept a
                         ' null e.
-                        ComputeDepositAmount(mtxtUserActualDepositAmount(lintCtr), Nothing)
-                        ComputeDepositAmount(mtxtUserMultiplicationFactor(lintCtr), Nothing)
+                        ComputeUserDepositAmount(mtxtUserActualDepositAmount(lintCtr), Nothing)
+                        ComputeUserDepositAmount(mtxtUserMultiplicationFactor(lintCtr), Nothing)
                         mtxtUserDepositAmount(lintCtr).Enabled = False
                         mtxtUserMultiplicationFactor(lintCtr).Enabled = False
                         mtxtUserActualDepositAmount(lintCtr).Enabled = False

@@ -78,10 +78,10 @@ Partial Public Class frmUserDeposit
 
         Dim intRowNo As Int16
 
-        ' Text boxes must be wired to a key event, because e is cast to KeyEventArgs here.
+        ' Text boxes are wired to a key event, or pass Nothing when a blocked row is recalculated.
         ' Backspace leaves the row as it is.
         If strCtrlName.StartsWith("txt") Then
-            If CType(e, KeyEventArgs).KeyValue = 8 Then Exit Sub
+            If e IsNot Nothing AndAlso CType(e, KeyEventArgs).KeyValue = 8 Then Exit Sub
         End If
 
         ' The sender must be a cmpCheckbox or cmpTextbox named like "txtX_3". Any other sender

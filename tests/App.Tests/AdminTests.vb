@@ -367,7 +367,8 @@ Public Class AdminTests
 
     ''' <summary>
     ''' With deposits blocked by a list that names a deposit type (as the sub-user menu's settings
-    ''' give it), choosing a level that shows that type gives no message and locks its amount.
+    ''' give it), the form opens with the user deposit locked, and choosing a level that shows
+    ''' such a type gives no message and locks its amount.
     ''' </summary>
     <Fact>
     Public Sub ADepositNamedInTheBlockListIsLocked()
@@ -376,6 +377,7 @@ Public Class AdminTests
             GetType(frmUserDeposit).GetField("mblnAllowUserDeposits", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjDeposit, False)
             GetType(frmUserDeposit).GetField("mblockDeposits", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lobjDeposit, {"", "user", "securities"})
             Assert.Null(MessageOf(Sub() lobjDeposit.Show()))
+            Assert.False(lobjDeposit.Controls("txtUserAmount0_0").Enabled)
             Assert.Null(MessageOf(Sub() CType(lobjDeposit.Controls.Find("cboDepositLevel", True)(0), ComboBox).SelectedIndex = 1))
             Assert.Equal({"Securities", "False"}, {lobjDeposit.Controls("lblDepositType1_0").Text, CStr(lobjDeposit.Controls("txtUserAmount1_0").Enabled)})
         End Using
