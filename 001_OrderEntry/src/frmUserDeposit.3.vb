@@ -99,7 +99,6 @@ Partial Public Class frmUserDeposit
             ' The index suffix keeps control names unique per row.
             mlblUserDepositType(lintCtr).Name = "lblUserDepositType0_" & lintCtr
             mlblUserDepositType(lintCtr).TabIndex = 0
-            lstrLabel = ""
             ' The label text is fixed and does not come from the deposit details.
             mlblUserDepositType(lintCtr).Text = "User Deposit"
             mlblUserDepositType(lintCtr).Visible = True

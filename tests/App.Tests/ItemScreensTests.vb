@@ -156,13 +156,7 @@ Public Class ItemScreensTests
             Try
                 BrokerStandIn.LogIn("trader1")
                 ' The masters beside the program hold no scrip.
-                Using lobjConnection As New Finisar.SQLite.SQLiteConnection("Data Source=" & IO.Path.Combine(Application.StartupPath, "Masters.db") & ";New=True")
-                    lobjConnection.Open()
-                    Using lobjCommand As IDbCommand = lobjConnection.CreateCommand()
-                        lobjCommand.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
-                        lobjCommand.ExecuteNonQuery()
-                    End Using
-                End Using
+                MarketWatchMenuTests.WriteMasters("")
                 LoginTests.StartAs(lobjMDI, "trader1")
                 modMDI.GetDataFromServer("AddOrder", {"OEToken", "OEDestination", "OEBuySellIndicator", "OEVolume", "OEPrice", "", ""}, {"500325", "1", "1", "5", "0", "", ""})
                 lblnAll = modMDI.gblnZALROROAll : lblnSelf = modMDI.gblnZALROROSelf
