@@ -59,10 +59,12 @@ Partial Public Class InheritedVirtualListfast
                                         field(lint).FieldType.ToString & _
                                         "  Actual Value " & _
                                         lobjRecordHelper.records(pintRecordIndex)(lint))
-                        ' This retry sits in the Catch and not in the Try, so if
-                        ' GetTypedObject or SetValue fails again the exception leaves
-                        ' insertItem.
-                        field(lint).SetValue(mobjInstance, GetTypedObject(Columns(lint).Text, lobjRecordHelper.records(pintRecordIndex)(lint)))
+                        ' A second failure of the retry is logged too, so the row is still added.
+                        Try
+                            field(lint).SetValue(mobjInstance, GetTypedObject(Columns(lint).Text, lobjRecordHelper.records(pintRecordIndex)(lint)))
+                        Catch retryEx As Exception
+                            Logger.WriteLog("1 Error while casting  in InheritedVirtualListFast." & retryEx.Message)
+                        End Try
                     Catch objEx As Exception
                         ' Other failures are only logged and the loop moves on, so one bad
                         ' cell leaves that field at its default without dropping the row.
@@ -94,7 +96,11 @@ Partial Public Class InheritedVirtualListfast
                                          field(lint).FieldType.ToString & _
                                          "  Actual Value " & _
                                          lobjRecordHelper.records(pintRecordIndex)(lint))
-                        field(lint).SetValue(mobjInstance, GetTypedObject(pstrColumnNames(lint), lobjRecordHelper.records(pintRecordIndex)(lint)))
+                        Try
+                            field(lint).SetValue(mobjInstance, GetTypedObject(pstrColumnNames(lint), lobjRecordHelper.records(pintRecordIndex)(lint)))
+                        Catch retryEx As Exception
+                            Logger.WriteLog("2 Error while casting  in InheritedVirtualListFast." & retryEx.Message)
+                        End Try
                     Catch objEx As Exception
                         Logger.WriteLog("2 Error while casting  in InheritedVirtualListFast. Field Name " & field(lint).Name.ToString & "  Field Type " & field(lint).FieldType.ToString & "  Actual Value " & lobjRecordHelper.records(pintRecordIndex)(lint))
                         Logger.WriteLog("2 Error while casting  in InheritedVirtualListFast." & objEx.Message)
@@ -155,9 +161,12 @@ Partial Public Class InheritedVirtualListfast
                             End If
                         End If
                     Catch argEx As ArgumentException
-                        ' As in insertItem, a second failure here is outside the Try and
-                        ' propagates to the caller.
-                        field(lint).SetValue(lobjInstance, GetTypedObject(Me.Columns(lint).Text, lobjRecordHelper.records(pintRecordIndex)(lint)))
+                        ' As in insertItem, a second failure here is logged and the loop moves on.
+                        Try
+                            field(lint).SetValue(lobjInstance, GetTypedObject(Me.Columns(lint).Text, lobjRecordHelper.records(pintRecordIndex)(lint)))
+                        Catch retryEx As Exception
+                            Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast." & retryEx.Message)
+                        End Try
                     Catch ex As Exception
                         Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast." & ex.Message)
                         Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast. Field Name " & field(lint).Name.ToString & "  Field Type " & field(lint).FieldType.ToString & "  Actual Value " & lobjRecordHelper.records(pintRecordIndex)(lint))
@@ -185,7 +194,11 @@ Partial Public Class InheritedVirtualListfast
                             End If
                         End If
                     Catch argEx As ArgumentException
-                        field(lint).SetValue(lobjInstance, GetTypedObject(Me.Columns(lint).Text, lobjRecordHelper.records(5)(lint)))
+                        Try
+                            field(lint).SetValue(lobjInstance, GetTypedObject(Me.Columns(lint).Text, lobjRecordHelper.records(5)(lint)))
+                        Catch retryEx As Exception
+                            Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast." & retryEx.Message)
+                        End Try
                     Catch ex As Exception
                         Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast." & ex.Message)
                         Logger.WriteLog("3 Error while casting  in InheritedVirtualListFast. Field Name " & field(lint).Name.ToString & "  Field Type " & field(lint).FieldType.ToString & "  Actual Value " & lobjRecordHelper.records(5)(lint))

@@ -113,4 +113,29 @@ Public Class InheritedListTests
         Assert.Equal({False, True, True}, objBacks.Select(Function(c) c.ToArgb() = Color.Red.ToArgb()).ToArray())
     End Sub
 
+    ''' <summary>
+    ''' A live row after the user reordered the columns of an empty book: the row class of the earlier load is kept, so
+    ''' a cell the new column no longer types fails twice; it is logged and left at its default, and the row is added.
+    ''' </summary>
+    <Fact>
+    Public Sub LiveRow_AfterAnEmptyReloadWithOtherColumns_IsStillAdded()
+        Dim lstrBefore As New HashSet(Of String)(IO.Directory.GetFileSystemEntries(Application.StartupPath))
+        Try
+            For Each lstrDb As String In {"Screens.db", "UserScreenFields.db"}
+                If Not IO.File.Exists(IO.Path.Combine(Application.StartupPath, lstrDb)) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, lstrDb), IO.Path.Combine(Application.StartupPath, lstrDb))
+            Next
+            Using lstWatch As New InheritedVirtualListfast With {.ScreenId = "141"}
+                lstWatch.SetMessage("0||1|2|~Symbol|Buy Qty~SLA|SRN~80|70~1|2~ALPHA|10")
+                lstWatch.ColumnsChanged = True
+                lstWatch.SetMessage("0||0|2|~Buy Qty|Symbol~SRN|SLA~70|80~1|2")
+                lstWatch.insertItem(New RecordSplitter.RecordHelper("0||1|2|~Buy Qty|Symbol~SRN|SLA~70|80~1|2~20|GAMMA"), 5, Nothing)
+                Assert.Equal(1, lstWatch.Items.Count)
+            End Using
+        Finally
+            For Each lstrEntry As String In IO.Directory.GetFileSystemEntries(Application.StartupPath).Where(Function(e) Not lstrBefore.Contains(e))
+                If IO.Directory.Exists(lstrEntry) Then IO.Directory.Delete(lstrEntry, True) Else IO.File.Delete(lstrEntry)
+            Next
+        End Try
+    End Sub
+
 End Class
