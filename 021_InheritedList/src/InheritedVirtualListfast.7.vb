@@ -70,7 +70,7 @@ Partial Public Class InheritedVirtualListfast
             If lstrOrderType = Constants.General.ORDER_TYPE_LIMIT.ToUpper Then
                 lstrValue = Constants.General.ORDER_TYPE_LIMIT_VALUE
             ElseIf lstrOrderType = Constants.General.ORDER_TYPE_MKT.ToUpper Then
-                lstrValue = Constants.General.ORDER_TYPE_LIMIT_VALUE
+                lstrValue = Constants.General.ORDER_TYPE_MKT_VALUE
             ElseIf lstrOrderType = Constants.General.RETEN_IOC.ToUpper Then
                 lstrValue = Constants.General.RETEN_IOC_VALUE
             ElseIf lstrOrderType = Constants.General.ORDER_TYPE_STOPLOSS_CONV.ToUpper Then

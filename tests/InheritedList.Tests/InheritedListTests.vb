@@ -138,4 +138,10 @@ Public Class InheritedListTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub BulkOrderType_Market_IsSentAsMarket()
+        Assert.Equal(CStr(Constants.General.ORDER_TYPE_MKT_VALUE), InheritedVirtualListfast.GetOrderTypeIdContract(" market "))
+        Assert.Equal(CStr(Constants.General.ORDER_TYPE_LIMIT_VALUE), InheritedVirtualListfast.GetOrderTypeIdContract("Limit"))
+    End Sub
+
 End Class
