@@ -30,8 +30,8 @@ Partial Public Class UserControl1
             End If
 
             ' True appends a formatted shortcut to each matched header. False cuts each matched
-            ' header back to mintHeaderlength characters and appends the value as given. The True
-            ' pass adds to whatever text is already there, so running it twice gives
+            ' header back to its caption, before the first "(", and appends the value as given.
+            ' The True pass adds to whatever text is already there, so running it twice gives
             ' "Open(Ctrl+F5)(Ctrl+F5)".
             If pblnIsFirstAttemp = True Then
 
@@ -183,124 +183,121 @@ Partial Public Class UserControl1
                         ' The matching rule is the same as in the first branch. Exit For again
                         ' applies only to mntFile and mntOrderEntry.
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            ' Example: with mintHeaderlength 4, the header "Open(Ctrl+F5)" and the
-                            ' value "(Alt+O)" give "Open(Alt+O)". One length applies to every
-                            ' item, so the caption is restored only where the original caption has
-                            ' exactly that many characters. A header shorter than mintHeaderlength
-                            ' makes Substring throw, which ends the pass.
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            ' Example: the header "Open(Ctrl+F5)" and the value "(Alt+O)" give
+                            ' "Open(Alt+O)"; a header with no shortcut yet keeps its whole caption.
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                             Exit For
                         End If
                     Next
                     For lintItem = 0 To mntOrderEntry.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntOrderEntry.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                             Exit For
                         End If
                     Next
                     ' No Exit For from here on. Every matching item in the remaining menus is
-                    ' truncated and given the new value.
+                    ' cut back to its caption and given the new value.
                     For lintItem = 0 To mntView.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntView.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntMarketEyeAuctionDetails.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketEyeAuctionDetails.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntFileMessagelog.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntFileMessagelog.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntMarketEye.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketEye.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntViewWareHouseDetails.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntViewWareHouseDetails.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntATS.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntATS.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntEmployee.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntEmployee.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntAdmin.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntAdmin.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntAdminSurveillance.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntAdminSurveillance.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntAdminDownloadReports.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntAdminDownloadReports.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntTools.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntTools.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntFileChangePassword.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntFileChangePassword.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntMarketAnalytics.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketAnalytics.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntMarketReport.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketReport.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntMutualFund.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMutualFund.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntViewDownload.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntViewDownload.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                     For lintItem = 0 To mntUsefulLinks.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntUsefulLinks.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Substring(0, mintHeaderlength), lobjMenu.Value.ToString)
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lobjMenu.Value.ToString)
                         End If
                     Next
                 Next
