@@ -129,6 +129,8 @@ Partial Public Class UserControl1
 
         AddHandler myAppmenu.Click, AddressOf ActivateWindow_onClicked
 
+        rAppMenu.Items.Add(myAppmenu)
+
     End Sub
 
     Public Sub setwidth(ByVal pintWidth As Integer)
