@@ -41,6 +41,10 @@ Public Class TerminalFeedTests
                 Dim strPicture As String = Constants.MessageIdentifiers.MESSAGE_MARKET_BY_PRICE_TEXT & "|09:20:00|1|1|22|0|0|0|101.5|0|0|0|1300/z"
                 Dim bytData As Byte() = Text.Encoding.ASCII.GetBytes(strPicture)
                 objClient.GetStream().Write(bytData, 0, bytData.Length)
+                ' The tick is drawn on the window's own thread, so the chart stays as it is while
+                ' that thread is busy.
+                Thread.Sleep(1000)
+                Assert.Equal(1, frmView.StockChartX1.RecordCount)
 
                 Dim dtmUntil As Date = Now.AddSeconds(5)
                 While frmView.StockChartX1.RecordCount < 2 AndAlso Now < dtmUntil

@@ -1153,8 +1153,7 @@ Public Class frmChartsExe
     Private Sub dividedata(ByVal pobjData() As BarData, ByRef pobjChart As frmChart)
         Try
             ' CheckForIllegalCrossThreadCalls is shared by all controls, and this switches off the
-            ' WinForms cross-thread check for the whole process, because this runs from the
-            ' broadcast pump thread as well as the UI thread.
+            ' WinForms cross-thread check for the whole process.
             CheckForIllegalCrossThreadCalls = False
             Dim rType As Short = 0
 
@@ -1609,7 +1608,12 @@ Public Class frmChartsExe
     ''' the last volume.
     ''' </summary>
     Private Sub RefreshChartWithDividedData(ByVal pobjfrmChart As frmChart, ByVal pobjTickCollection() As BarData)
-        CheckForIllegalCrossThreadCalls = False
+        ' Ticks come from the broadcast pump thread; the chart and the interval box are used on
+        ' the window's own thread.
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of frmChart, BarData())(AddressOf RefreshChartWithDividedData), pobjfrmChart, pobjTickCollection)
+            Exit Sub
+        End If
         dividedata(pobjTickCollection, pobjfrmChart)
         ' Locking on StockChartX1 serializes chart edits with any other code that locks the same
         ' chart object.
