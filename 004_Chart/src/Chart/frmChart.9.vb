@@ -220,7 +220,7 @@ Partial Public Class frmChart
                                     End If
 
                                     ldblTotalBuyPrice = ldblTotalBuyPrice + (ldblClosePriceValue * lintTradeQty)
-                                    StockChartX1.AddSymbolObject(lintPanelIndex, ldblSlowValue, lintCount, SymbolType.soBuySymbolObject, lstrFastIndicator + "Buy" + Date.Now.ToString, "BUY")
+                                    StockChartX1.AddSymbolObject(lintPanelIndex, ldblSlowValue, lintCount, SymbolType.soBuySymbolObject, lstrFastIndicator + "Buy" + Date.Now.ToString + "_" + lintCount.ToString, "BUY")
                                 End If
                             End If
                         ElseIf (ldblFastValue < ldblSlowValue) AndAlso (ldblPreviousFastValue > ldblPreviousSlowValue) Then
@@ -248,7 +248,7 @@ Partial Public Class frmChart
                                     End If
 
                                     ldblTotalSellPrice = ldblTotalSellPrice + (ldblClosePriceValue * Math.Abs(lintTradeQty))
-                                    StockChartX1.AddSymbolObject(lintPanelIndex, ldblSlowValue, lintCount, SymbolType.soSellSymbolObject, lstrFastIndicator + "Sell" + Date.Now.ToString, "SELL")
+                                    StockChartX1.AddSymbolObject(lintPanelIndex, ldblSlowValue, lintCount, SymbolType.soSellSymbolObject, lstrFastIndicator + "Sell" + Date.Now.ToString + "_" + lintCount.ToString, "SELL")
                                 End If
                             End If
                         End If
