@@ -171,7 +171,7 @@ Partial Public Class frmPortfolioMapping
 
                     ' Taking parts 1 to 3 assumes the current culture's long date splits into at
                     ' least four space-separated parts. A shorter pattern throws, and the Catch
-                    ' below swallows it.
+                    ' below shows the error.
                     strBuySell = lstrDate(2) + lstrDate(1) + lstrDate(3).Remove(0, 4)
                     ' Commas and colons from the date and time text are stripped because a colon
                     ' is not allowed in a Windows file name.
@@ -198,6 +198,7 @@ Partial Public Class frmPortfolioMapping
 
             lobjResponseHelper = Nothing
         Catch ex As Exception
+            CommonDialog.MyMessage.Show(ex.Message, "", Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
     End Sub
 
