@@ -1477,7 +1477,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             ' Contracts commit only after every 10000 affected rows, not every
                             ' 100. Contract batches therefore hold many more statements per
                             ' transaction than the other blocks.
@@ -1520,7 +1519,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             If lintRecordCount Mod 100 = 0 Then
                                 lobjSQLLiteCommand.Transaction.Commit()
                                 mobjSQLLiteMastersCon.BeginTransaction()
@@ -1558,7 +1556,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             If lintRecordCount Mod 100 = 0 Then
                                 lobjSQLLiteCommand.Transaction.Commit()
                                 mobjSQLLiteMastersCon.BeginTransaction()
@@ -1596,7 +1593,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             If lintRecordCount Mod 100 = 0 Then
                                 lobjSQLLiteCommand.Transaction.Commit()
                                 mobjSQLLiteMastersCon.BeginTransaction()
@@ -1680,7 +1676,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             If lintRecordCount Mod 100 = 0 Then
                                 lobjSQLLiteCommand.Transaction.Commit()
                                 mobjSQLLiteMastersCon.BeginTransaction()
@@ -1725,7 +1720,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             If lintRecordCount Mod 100 = 0 Then
                                 lobjSQLLiteCommand.Transaction.Commit()
                                 mobjSQLLiteMastersCon.BeginTransaction()
@@ -1767,7 +1761,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             If lintRecordCount Mod 100 = 0 Then
                                 lobjSQLLiteCommand.Transaction.Commit()
                                 mobjSQLLiteMastersCon.BeginTransaction()
@@ -1807,7 +1800,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             If lintRecordCount Mod 100 = 0 Then
                                 lobjSQLLiteCommand.Transaction.Commit()
                                 mobjSQLLiteMastersCon.BeginTransaction()
@@ -1841,7 +1833,6 @@ Friend Class DownloadScript
 
                             End Try
 
-                            lobjSQLLiteCommand.ExecuteNonQuery
                             If lintRecordCount Mod 100 = 0 Then
                                 lobjSQLLiteCommand.Transaction.Commit()
                                 mobjSQLLiteMastersCon.BeginTransaction()

@@ -5,6 +5,76 @@ Imports Xunit
 
 Public Class DownloadTests
 
+    ''' <summary>Notes each line the program logs.</summary>
+    Private Class LogLines
+        Implements Infrastructure.ILogger
+        Public ReadOnly Lines As New List(Of String)
+        Public Sub StartLogger(ByVal pblnForce As Boolean) Implements Infrastructure.ILogger.StartLogger
+        End Sub
+        Public Sub StopLogger() Implements Infrastructure.ILogger.StopLogger
+        End Sub
+        Public Sub InitializeLogger(ByVal pblnErrors As Boolean) Implements Infrastructure.ILogger.InitializeLogger
+        End Sub
+        Public Sub ProcessMessage(ByVal m As Tuple(Of Boolean, String, Date)) Implements Infrastructure.ILogger.ProcessMessage
+            Lines.Add(m.Item2)
+        End Sub
+    End Class
+
+    ''' <summary>Runs pobjAction, answering Yes (else OK) on every dialog it shows, as a user would.</summary>
+    Private Shared Sub Answering(ByVal pobjAction As Action)
+        Dim lobjTimer As New Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       Dim lobjDialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                       If lobjDialog Is Nothing Then Exit Sub
+                                       Dim lobjYes As Control = lobjDialog.Controls.Find("btnYes", True)(0)
+                                       CType(If(lobjYes.Visible, lobjYes, lobjDialog.Controls.Find("btnOK", True)(0)), Button).PerformClick()
+                                   End Sub
+        lobjTimer.Start()
+        Try
+            pobjAction()
+        Finally
+            lobjTimer.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A partial download with one new contract stores it with no error logged.
+    ''' </summary>
+    <Fact>
+    Public Sub PartialDownloadStoresANewContractWithoutAnError()
+        Dim lstrMasters As String = Path.Combine(Path.GetDirectoryName(GetType(frmDeltaDownload).Assembly.Location), "Masters.db")
+        Dim lobjLog As New LogLines
+        Infrastructure.LogProcessor.GetInstance.CurrentLogger = lobjLog
+        Infrastructure.LogProcessor.GetInstance.StartLogger(True)
+        Dim lobjRequests As New List(Of String)
+        Try
+            Using lobjConnection As New SQLiteConnection("Data Source=" & lstrMasters & ";New=True")
+                lobjConnection.Open()
+                Dim lobjCommand As SQLiteCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql"))
+                lobjCommand.ExecuteNonQuery()
+            End Using
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||0|1~41,35001,FUTSTK,ACC,1230,30DEC2026,0,XX,250,5,ACC LTD,0,0,7,41")
+                DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
+                ' What Download runs with the partial option chosen.
+                Dim lobjForm As New frmDeltaDownload(DataForStocks.GetDataForStocks.GetInstance)
+                Answering(Sub() GetType(frmDeltaDownload).GetMethod("DeltaDownload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjForm, Nothing))
+                lobjForm.Dispose()
+            End Using
+            Infrastructure.LogProcessor.GetInstance.Flush()
+            Assert.DoesNotContain(lobjLog.Lines, Function(l) l.StartsWith("Error in DeltaDownload_Securities_Contracts"))
+            Using lobjConnection As New SQLiteConnection("Data Source=" & lstrMasters)
+                lobjConnection.Open()
+                Dim lobjCommand As SQLiteCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = "SELECT NCNSymbol FROM Contracts WHERE NCNToken = 35001"
+                Assert.Equal("ACC", lobjCommand.ExecuteScalar())
+            End Using
+        Finally
+            Infrastructure.LogProcessor.GetInstance.CurrentLogger = Nothing
+            File.Delete(lstrMasters)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DownloadedMastersArchiveIsUnpackedIntoTheMastersDatabase()
         Dim lstrRoot As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))
