@@ -333,7 +333,7 @@ Partial Public Class frmDeltaDownload
                             End Try
                         End If
                         If IO.File.Exists(mstrFtpMastersFileName) Then
-                            If UnZip() = False Then
+                            If UnZip(mstrFtpMastersFileName) = False Then
                                 lblnSucess = False
                             End If
                         End If
@@ -393,7 +393,7 @@ Partial Public Class frmDeltaDownload
                             IO.File.Move(DATABASE_FILE_SCREENS, SCREENS_OLD_FILE)
                         End If
                         If IO.File.Exists(mstrFtpScreensFileName) Then
-                            If UnZip() = False Then
+                            If UnZip(mstrFtpScreensFileName) = False Then
                                 lblnSucess = False
                             End If
                         End If
@@ -432,16 +432,16 @@ Partial Public Class frmDeltaDownload
     End Function
 
     ''' <summary>
-    ''' Extracts every entry of the archive named by MastersFileName into the startup folder,
+    ''' Extracts every entry of the archive pstrZipFileName into the startup folder,
     ''' overwriting files of the same name, through a 1 KB buffer. It returns False at the first
     ''' entry that fails, and entries already written stay on disk.
     ''' </summary>
-    Public Function UnZip() As Boolean
+    Public Function UnZip(ByVal pstrZipFileName As String) As Boolean
         Dim objFileStr As IO.FileStream
         Dim lobjFileOutStream As IO.FileStream = Nothing
         ' Opened outside the Try, so a missing archive raises to the caller; both callers check
         ' File.Exists first.
-        objFileStr = New IO.FileStream(mstrFtpMastersFileName, IO.FileMode.Open, System.IO.FileAccess.Read)
+        objFileStr = New IO.FileStream(pstrZipFileName, IO.FileMode.Open, System.IO.FileAccess.Read)
 
         Dim lobjZipInputStream As ICSharpCode.SharpZipLib.Zip.ZipInputStream
         Dim count As Integer, pobjFileItem As ICSharpCode.SharpZipLib.Zip.ZipEntry

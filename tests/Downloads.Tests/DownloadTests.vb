@@ -113,4 +113,34 @@ Public Class DownloadTests
             Directory.Delete(lstrRoot, True)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The screens alone over HTTP: the downloaded screens archive is unpacked into the screens
+    ''' database, and nothing is reported as failed.
+    ''' </summary>
+    <Fact>
+    Public Sub HttpScreensDownloadUnpacksTheScreensArchive()
+        Dim lstrRoot As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))
+        Dim lstrScreens As String = Path.Combine(Application.StartupPath, "Screens.db")
+        Dim lstrSaved As String = Directory.GetCurrentDirectory()
+        Directory.CreateDirectory(Path.Combine(lstrRoot, "work"))
+        File.WriteAllText(Path.Combine(lstrRoot, "Screens.db"), "screens")
+        clsFTP.Zip(Path.Combine(lstrRoot, "Screens.db"), Path.Combine(lstrRoot, "Screens.zip"), 1024)
+        Directory.SetCurrentDirectory(Path.Combine(lstrRoot, "work"))
+        Dim lobjForm As New frmDeltaDownload(Nothing)
+        Try
+            lobjForm.SetDownloadParameters("Masters.zip", "Screens.zip", "", "", "", "", New Uri(lstrRoot).AbsoluteUri, "", "")
+            CType(lobjForm.Controls.Find("chkMasters", True)(0), CheckBox).Checked = False
+            CType(lobjForm.Controls.Find("chkScreens", True)(0), CheckBox).Checked = True
+            Dim lobjFailed As Object = Nothing
+            Answering(Sub() lobjFailed = GetType(frmDeltaDownload).GetMethod("HTTPDownload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjForm, {False, Nothing}))
+            Assert.Equal("", lobjFailed)
+            Assert.Equal("screens", File.ReadAllText(lstrScreens))
+        Finally
+            lobjForm.Dispose()
+            Directory.SetCurrentDirectory(lstrSaved)
+            File.Delete(lstrScreens)
+            Directory.Delete(lstrRoot, True)
+        End Try
+    End Sub
 End Class
