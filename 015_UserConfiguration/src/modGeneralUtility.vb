@@ -38,14 +38,14 @@ Module modGeneralUtility
     Public Function GetOrderTypes(ByRef plbxOrderType As ListBox) As String
         Dim strOrderTypes As String = ""
         Dim strVal As String = ""
-        For intCount As Integer = 0 To plbxOrderType.Items.Count - 1
-            ' Every item in the list is mapped, whether selected or not. Matching ignores case.
-            If (plbxOrderType.GetItemText(plbxOrderType.Items(intCount)).ToUpper() = General.ORDER_TYPE_INTRADAY.ToUpper()) Then strVal = General.ORDER_TYPE_INTRADAY_VALUE
-            If (plbxOrderType.GetItemText(plbxOrderType.Items(intCount)).ToUpper() = General.ORDER_TYPE_DELIVERY.ToUpper()) Then strVal = General.ORDER_TYPE_DELIVERY_VALUE
+        For intCount As Integer = 0 To plbxOrderType.SelectedItems.Count - 1
+            ' Each selected item is mapped. Matching ignores case.
+            If (plbxOrderType.GetItemText(plbxOrderType.SelectedItems(intCount)).ToUpper() = General.ORDER_TYPE_INTRADAY.ToUpper()) Then strVal = General.ORDER_TYPE_INTRADAY_VALUE
+            If (plbxOrderType.GetItemText(plbxOrderType.SelectedItems(intCount)).ToUpper() = General.ORDER_TYPE_DELIVERY.ToUpper()) Then strVal = General.ORDER_TYPE_DELIVERY_VALUE
 
-            ' The comma is omitted after the last item, so two items give "a,b". An empty list
+            ' The comma is omitted after the last item, so two items give "a,b". No selection
             ' returns "".
-            If intCount = plbxOrderType.Items.Count - 1 Then
+            If intCount = plbxOrderType.SelectedItems.Count - 1 Then
                 strOrderTypes = strOrderTypes & strVal
             Else
                 strOrderTypes = strOrderTypes & strVal & ","
@@ -67,8 +67,8 @@ Module modGeneralUtility
         For intCount As Integer = 0 To arrstrOrderTypeId.Length - 1
             ' Index 0 is assumed to be intraday and index 1 delivery, the order FillOrderType adds
             ' them in. Earlier selections are not cleared.
-            If arrstrOrderTypeId(intCount).Trim() = General.ORDER_TYPE_INTRADAY_VALUE Then plbxOrderType.SetSelected(0, True)
-            If arrstrOrderTypeId(intCount).Trim() = General.ORDER_TYPE_DELIVERY_VALUE Then plbxOrderType.SetSelected(1, True)
+            If arrstrOrderTypeId(intCount).Trim() = CStr(General.ORDER_TYPE_INTRADAY_VALUE) Then plbxOrderType.SetSelected(0, True)
+            If arrstrOrderTypeId(intCount).Trim() = CStr(General.ORDER_TYPE_DELIVERY_VALUE) Then plbxOrderType.SetSelected(1, True)
         Next
     End Sub
 #End Region

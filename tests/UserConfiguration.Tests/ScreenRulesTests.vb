@@ -194,9 +194,12 @@ Public Class ScreenRulesTests
             Part(Of TextBox)(lobjScreen, "txtUSBackOfficeId").Text = "NEW1"
             Part(Of TextBox)(lobjScreen, "txtRLUSID").Text = "3"
             Part(Of ComboBox)(lobjScreen, "cboRLCategory").SelectedIndex = 1
+            ' Of the two order types, intraday (2) alone is chosen.
+            Part(Of ListBox)(lobjScreen, "lbxRLOrderType").SetSelected(0, True)
             Assert.Contains("Successfully Added", Press(lobjScreen, "btnSubmit"))
             Assert.StartsWith("/AddRightLimit?", lobjRequests.Single())
             Assert.Contains("RLUSID=3&", lobjRequests.Single())
+            Assert.Contains("RLOrderType=2&", Uri.UnescapeDataString(lobjRequests.Single()))
             lobjScreen.ParentForm.Close()
         End Using
     End Sub
