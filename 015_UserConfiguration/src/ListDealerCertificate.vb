@@ -378,13 +378,12 @@ Public Class ListDealerCertificate
                     ' As an MDI child, the detail window joins the MDI parent of the host form.
                     If mblnMDIChild Then mobjCalledForm.MdiParent = mobjGetControlParent.MdiParent
 
-                    ' Adds 40 px to the height and 10 px to the width on every call.
-                    mobjDealerCertificate.Height = mobjDealerCertificate.Height + 40
-                    mobjDealerCertificate.Width = mobjDealerCertificate.Width + 10
-
                     mobjCalledForm.Show()
                     mobjCalledForm.Activate()
                     If mobjDealerCertificate IsNot Nothing Then
+                        ' Adds 40 px to the height and 10 px to the width on every call.
+                        mobjDealerCertificate.Height = mobjDealerCertificate.Height + 40
+                        mobjDealerCertificate.Width = mobjDealerCertificate.Width + 10
                         ' Send the values to Detail form to Populate values
                         mobjDealerCertificate.CallingForm = mobjGetControlParent
                         ' The first column holds the record id and must convert to an integer.
@@ -436,11 +435,11 @@ Public Class ListDealerCertificate
             End If
 
             If mblnMDIChild Then mobjCalledForm.MdiParent = mobjGetControlParent.MdiParent
-            mobjDealerCertificate.Height = mobjDealerCertificate.Height + 40
-            mobjDealerCertificate.Width = mobjDealerCertificate.Width + 10
             mobjCalledForm.Show()
             mobjCalledForm.Activate()
             If mobjDealerCertificate IsNot Nothing Then
+                mobjDealerCertificate.Height = mobjDealerCertificate.Height + 40
+                mobjDealerCertificate.Width = mobjDealerCertificate.Width + 10
                 mobjDealerCertificate.CallingForm = mobjGetControlParent
                 mobjDealerCertificate.Id = 0
                 mobjDealerCertificate.CheckMode()

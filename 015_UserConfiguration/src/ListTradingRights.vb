@@ -395,13 +395,13 @@ Public Class ListTradingRights
                         mobjCalledForm.MdiParent = mobjGetControlParent.MdiParent
                     End If
 
-                    ' The size is increased from its current value, so every Edit through the
-                    ' separate form adds another 40 by 10 pixels.
-                    mobjTradingRights.Height = mobjTradingRights.Height + 40
-                    mobjTradingRights.Width = mobjTradingRights.Width + 10
                     mobjCalledForm.Show()
                     mobjCalledForm.Activate()
                     If Not mobjTradingRights Is Nothing Then
+                        ' The size is increased from its current value, so every Edit through the
+                        ' separate form adds another 40 by 10 pixels.
+                        mobjTradingRights.Height = mobjTradingRights.Height + 40
+                        mobjTradingRights.Width = mobjTradingRights.Width + 10
                         mobjTradingRights.CallingForm = mobjGetControlParent
                         ' Only the first selected row is edited. Its first column text must
                         ' convert to an integer.
@@ -463,14 +463,14 @@ Public Class ListTradingRights
                 mobjCalledForm.MdiParent = mobjGetControlParent.MdiParent
             End If
 
-            ' Add enlarges the editor by 140 pixels in height where Edit adds 40. Both add to the
-            ' current size.
-            mobjTradingRights.Height = mobjTradingRights.Height + 140 'Set the height when User control is shown defaultly
-            mobjTradingRights.Width = mobjTradingRights.Width + 10
             mobjCalledForm.Show()
             mobjCalledForm.Activate()
 
             If Not mobjTradingRights Is Nothing Then
+                ' Add enlarges the editor by 140 pixels in height where Edit adds 40. Both add to the
+                ' current size.
+                mobjTradingRights.Height = mobjTradingRights.Height + 140 'Set the height when User control is shown defaultly
+                mobjTradingRights.Width = mobjTradingRights.Width + 10
                 mobjTradingRights.CallingForm = mobjGetControlParent
                 mobjTradingRights.Id = 0
                 mobjTradingRights.CheckMode()

@@ -121,6 +121,26 @@ Public Class ScreenRulesTests
         lobjScreen.ParentForm.Close()
     End Sub
 
+    ''' <summary>
+    ''' The dealer certificate and trading rights lists, each given a form of its own to show with
+    ''' no detail in it yet: Add and Edit show that form.
+    ''' </summary>
+    <Fact>
+    Public Sub Lists_AddAndEditShowTheCalledFormWithoutItsDetail()
+        For Each lobjList As Control In {Open(Of Control)(New ListDealerCertificate), Open(Of Control)(New ListTradingRights)}
+            Dim lobjCalled As New Form
+            CallByName(lobjList, "CalledForm", CallType.Set, lobjCalled)
+            Press(lobjList, "btnAdd")
+            Assert.True(lobjCalled.Visible)
+            lobjCalled.Hide()
+            Part(Of ListView)(lobjList, "ctlInheritedList").Items.Add("5").Selected = True
+            Press(lobjList, "btnEdit")
+            Assert.True(lobjCalled.Visible)
+            lobjCalled.Close()
+            lobjList.FindForm.Close()
+        Next
+    End Sub
+
     <Fact>
     Public Sub TradingRights_NeedALoginACategoryAnExchange_AndAMarketForASegment()
         Dim lobjScreen As TradingRights = Open(New TradingRights)
