@@ -65,7 +65,8 @@ Partial Public Class frmOrderSlicing
                         pnlContractSearch.Visible = False
                     Else
                         ' This inner handler lets the token and the panel switch below still run
-                        ' when the contract selector cannot be fully populated.
+                        ' when the contract selector cannot be fully populated. An order that is no
+                        ' derivatives order goes on to the outer handler, as a wrong equity one does.
                         Try
                             mobjScrip = CType(objNewScripInfo, DerivativesOrderInfo).ContractInfo
                             ctlContractSelector.SetExchangeMarket(lstrExchangeID, lstrMarketID, "")
@@ -76,7 +77,7 @@ Partial Public Class frmOrderSlicing
                             ctlContractSelector.DisplayStrikePrice = CDbl(CType(objNewScripInfo, DerivativesOrderInfo).StrikePrice) / 100
                             ctlContractSelector.OptionType = CType(objNewScripInfo, DerivativesOrderInfo).OptionType
 
-                        Catch ex As Exception
+                        Catch ex As Exception When TypeOf objNewScripInfo Is DerivativesOrderInfo
                             Logger.WriteLog("Error while Populating Contracts in ManualQuote Entry." & ex.Message)
                         End Try
 

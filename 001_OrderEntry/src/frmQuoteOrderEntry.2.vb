@@ -82,12 +82,12 @@ Partial Public Class frmQuoteOrderEntry
                         ' displays as 1500.
                         ctlContractSelector.DisplayStrikePrice = (CDbl(CType(objScrip, DerivativesOrderInfo).StrikePrice) / 100)
                         ctlContractSelector.OptionType = CType(objScrip, DerivativesOrderInfo).OptionType
-                    Catch ex As Exception
+                    Catch ex As Exception When TypeOf objScrip Is DerivativesOrderInfo
                         Logger.WriteLog("Error while Populating Contracts in ManualQuote Entry." & ex.Message)
 
                     End Try
-                    ' This runs after the inner Try. If the contract cast failed, it reads
-                    ' whatever mobjScrip held before, or throws into the outer Catch.
+                    ' This runs after the inner Try. An entry that is no derivatives order has
+                    ' gone on to the outer Catch, so the token of an earlier scrip is not read.
                     mlngToken = mobjScrip.Id
 
                     pnlSecuritySearch.Visible = False
