@@ -412,6 +412,7 @@ Partial Public Class frmUserStocks
                 CommonDialog.MyMessage.Show("Security Not found.", gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Information)
             End If
         Catch ex As Exception
+            CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
         End Try
     End Sub
 

@@ -51,6 +51,28 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Order Slicing given an order of another market than equity that is no derivatives order
+    ''' takes no token from the scrip of the order before; User Stocks' sell of a holding that the
+    ''' masters do not hold says why no order went out.
+    ''' </summary>
+    <Fact>
+    Public Sub AnOrderThatCannotBeReadTakesNothingOfTheOneBeforeAndSaysSo()
+        Using lobjFolder As New RunnerFolder()
+            Try
+                ScripChoicesTests.LogInOnMasters("1^1^1^1")
+                Using lobjForm As New frmOrderSlicing, lobjStocks As New frmUserStocks
+                    lobjForm.CurrentKey(New ArrayList From {New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .SecurityInfo = modMDI.gobjUtilityScript.GetScript(1, 1, "ALPHA", "EQ")}})
+                    lobjForm.CurrentKey(New ArrayList From {New OrderEntry.DeptOrderEntry With {.Exchange = "1", .Market = Constants.General.MKT_DEBT}})
+                    Assert.Equal(0L, CLng(GetType(frmOrderSlicing).GetField("mlngToken", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjForm)))
+                    Assert.NotNull(AdminTests.MessageOf(Sub() GetType(frmUserStocks).GetMethod("SendSellOrder", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjStocks, {"599999", "2", "1", "5", "CLIENT1", "0"})))
+                End Using
+            Finally
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>An order entry made after Manual Quote or Order Slicing set control on order entry is sent on its first save.</summary>
     <Fact>
     Public Sub AnOrderMadeAfterAScreenWithControlOnOrderEntryIsSentOnItsFirstSave()
