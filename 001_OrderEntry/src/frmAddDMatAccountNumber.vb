@@ -60,6 +60,7 @@ Public Class frmAddDMatAccountNumber
             strReply = GetDataFromServer("GetDmatDetails", mobjPararmeterNames, strParams, False, Nothing, False, "")
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
+            Exit Sub
         End Try
         ' The first character of the reply is the status flag. On failure, the first two
         ' characters are dropped and the rest is shown as the message.
@@ -123,6 +124,7 @@ Public Class frmAddDMatAccountNumber
                 recObj = New RecordSplitter.RecordHelper(strData)
             Catch ex As Exception
                 CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
+                Exit Sub
             End Try
             ' Field (0,0) of the reply is the status flag and field (0,1) is the server's message.
             If recObj.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
@@ -154,6 +156,7 @@ Public Class frmAddDMatAccountNumber
             recObj = New RecordSplitter.RecordHelper(strData)
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
+            Exit Sub
         End Try
         If recObj.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
             CommonDialog.MyMessage.Show("Successfully Added", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
@@ -181,6 +184,7 @@ Public Class frmAddDMatAccountNumber
             recObj = New RecordSplitter.RecordHelper(strData)
         Catch ex As Exception
             CommonDialog.MyMessage.Show(ex.Message, gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Error)
+            Exit Sub
         End Try
         If recObj.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
             CommonDialog.MyMessage.Show("Successfully Edited", gstrMyTitle, Me.MyText, CommonDialog.CustomDialogIcons.Information)
