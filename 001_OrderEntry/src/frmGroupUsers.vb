@@ -176,6 +176,7 @@ Public Class frmGroupUsers
             End If
         Catch lobjEx
             Cursor = Cursors.Default
+            ExceptionHandler(Text, "btnSave_Click", lobjEx)
         End Try
 
         Cursor = Cursors.Default
