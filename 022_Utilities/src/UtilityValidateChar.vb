@@ -342,9 +342,9 @@ Imports System.Text
                     ' branch, so the point itself never increments lintCounter5.
                     If pstrNumberInText(lintCounter) = "." Then lblnHasDecimal = True Else lstrResult = CStr(pstrNumberInText(lintCounter)) + lstrResult : If lblnHasDecimal Then lintCounter5 = lintCounter5 + 1
                 Next
-                ' When there are fewer digits than the shift, the result is left-padded and
-                ' prefixed with "0.". For example, "5" by -3 gives "0.005".
-                If lintCounter5 < plngShiftBy Then
+                ' When there are no more digits than the shift, the result is left-padded and
+                ' prefixed with "0.". For example, "5" by -3 gives "0.005" and "65" by -2 "0.65".
+                If lintCounter5 <= plngShiftBy Then
                     For lintCounter = lintCounter5 To (plngShiftBy - 1)
                         lstrResult = "0" + lstrResult
                     Next

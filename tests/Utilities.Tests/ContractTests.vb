@@ -56,4 +56,10 @@ Public Class ContractTests
         Assert.Equal("0^0^SENSEX", lobjIndices.Key)
         Assert.Equal(2, lobjIndices.DisplayPosition)
     End Sub
+
+    <Fact>
+    Public Sub PriceTextShiftedLeftByAllItsDigitsBecomesAFraction()
+        Assert.Equal("65.04", UtilityValidateChar.ShiftDecimalInText("6504", -2))
+        Assert.Equal("0.65", UtilityValidateChar.ShiftDecimalInText("65", -2))
+    End Sub
 End Class
