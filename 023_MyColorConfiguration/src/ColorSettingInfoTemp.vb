@@ -310,7 +310,7 @@ Partial Public Class ColorSettingInfoTemp
         End If
         ' A rule with an ID above zero is kept and edited; any other case starts a new ColorInfo,
         ' which is then added because its ID is 0.
-        If (CalledFromUserSettings = False AndAlso mobjColorInfo Is Nothing) OrElse Not (mobjColorInfo.ID > 0) Then
+        If mobjColorInfo Is Nothing OrElse Not (mobjColorInfo.ID > 0) Then
             mobjColorInfo = New ColorInfo
         End If
         mobjColorInfo.Description = txtDescription.Text

@@ -125,4 +125,16 @@ Public Class ColorRuleTests
         Assert.Equal(0, objController.GetFormID_FromFormName("frmUnknown"))
     End Sub
 
+    <Fact>
+    Public Sub SavingFromUserSettingsOnAColumnWithoutARule_MakesANewRule()
+        Dim colRules As New ColorInfoCollection
+        colRules.Add(Rule(3, "Qty", "=", "5", 1))
+        Dim objControl As New ColorSettingInfoTemp With {.CalledFromUserSettings = True, .SetColorController = New ColorController(0), .ColorInfoCollection = colRules, .ColumnArray = {"Qty", "Rate"}}
+        CType(objControl.Controls.Find("cboColumnIdentifier", True)(0), ComboBox).SelectedIndex = 1
+        objControl.Controls.Find("txtDescription", True)(0).Text = "Rates"
+        objControl.SaveSettings()
+        Assert.Equal({"Rate", "Rates"}, {objControl.ColorInfo.ColumnIdentifier, objControl.ColorInfo.Description})
+        Assert.Equal(2, colRules(0).Priority)
+    End Sub
+
 End Class
