@@ -333,8 +333,8 @@ Partial Public Class frmContractNseCurrency
             dockmanger.HideAllContents()
             lstContract.Items.Clear()
 
-            'call find button
-            btnFind.PerformClick()
+            'call find button (its panel is hidden now, so a PerformClick would do nothing)
+            btnFind_Click(Me, EventArgs.Empty)
             If lstContract.Items.Count > 0 Then
                 lstContract.Items(0).Selected = True
                 btnGetSelectedContract_Click(Me, EventArgs.Empty)
@@ -343,9 +343,9 @@ Partial Public Class frmContractNseCurrency
             End If
 
 
-            ' The token passed in is used as the NCCID for a second detail fetch. When the token
-            ' is 0, FetchAllData returns False and both panels stay visible.
-            mlngNSEContractId = plngToken
+            ' With a token, the contract found is fetched again by its own id and both panels are
+            ' hidden. With a token of 0 or none found, FetchAllData returns False and they stay visible.
+            If plngToken = 0 OrElse lstContract.Items.Count = 0 Then mlngNSEContractId = 0
 
             If FetchAllData() Then
                 pnlFind.Visible = False

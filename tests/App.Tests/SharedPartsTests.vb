@@ -67,7 +67,7 @@ Public Class SharedPartsTests
 
     ''' <summary>
     ''' The NSE currency contracts screen lists each contract its search finds under its symbol and
-    ''' instrument.
+    ''' instrument; opened on a contract's token, it asks for the details of the contract found, by its id.
     ''' </summary>
     <Fact>
     Public Sub TheNSECurrencyContractsScreenListsTheContractsItsSearchFinds()
@@ -84,13 +84,15 @@ Public Class SharedPartsTests
             DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
             Dim lobjRequests As New List(Of String)
             Try
-                Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||~420001|420001|FUTCUR|USDINR|1830038400|-100|XX"), lobjForm As New Search.frmContractNseCurrency
+                Using lobjServer As Net.HttpListener = Serve(lobjRequests, "0||~7|420001|FUTCUR|USDINR|1830038400|-100|XX"), lobjForm As New Search.frmContractNseCurrency
                     Dim lobjControl As Func(Of String, Control) = Function(n) CType(GetType(Search.frmContractNseCurrency).GetProperty(n, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjForm), Control)
                     lobjForm.Show()
                     lobjControl("txtSymbol").Text = "USDINR"
                     CType(lobjControl("btnFind"), Button).PerformClick()
                     Dim lobjItem As ListViewItem = CType(lobjControl("lstContract"), ListView).Items.Cast(Of ListViewItem).Single()
-                    Assert.Equal({"420001", "USDINR", "FUTCUR"}, {lobjItem.Text, lobjItem.SubItems(1).Text, lobjItem.SubItems(2).Text})
+                    Assert.Equal({"7", "USDINR", "FUTCUR"}, {lobjItem.Text, lobjItem.SubItems(1).Text, lobjItem.SubItems(2).Text})
+                    lobjForm.ShowContracts("USDINR", "FUTCUR", "", "", 420001)
+                    Assert.Equal({"7", "7"}, lobjRequests.Where(Function(r) r.StartsWith("/ListNSECurrencyContract?")).Select(Function(r) r.Split("="c, "&"c)(1)).ToArray())
                 End Using
             Finally
                 modMDI.DisConnectSQLLiteMasters()
