@@ -179,6 +179,7 @@ Partial Public Class UserControl1
                 ' The caller (frmMDI, when the key map closes) passes the key map's own values, so
                 ' each is formatted as in the first branch.
                 For Each lobjMenu As DictionaryEntry In pobjMenuColl
+                    Dim lstrShortCut As String = ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty)
                     For lintItem = 0 To mntFile.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntFile.Items(lintItem)
                         ' The matching rule is the same as in the first branch. Exit For again
@@ -186,14 +187,14 @@ Partial Public Class UserControl1
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
                             ' Example: the header "Open(Ctrl+F5)" and the value "Alt ,O" give
                             ' "Open(Alt+O)"; a header with no shortcut yet keeps its whole caption.
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                             Exit For
                         End If
                     Next
                     For lintItem = 0 To mntOrderEntry.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntOrderEntry.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                             Exit For
                         End If
                     Next
@@ -202,103 +203,103 @@ Partial Public Class UserControl1
                     For lintItem = 0 To mntView.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntView.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntMarketEyeAuctionDetails.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketEyeAuctionDetails.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntFileMessagelog.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntFileMessagelog.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntMarketEye.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketEye.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntViewWareHouseDetails.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntViewWareHouseDetails.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntATS.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntATS.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntEmployee.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntEmployee.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntAdmin.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntAdmin.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntAdminSurveillance.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntAdminSurveillance.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntAdminDownloadReports.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntAdminDownloadReports.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntTools.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntTools.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntFileChangePassword.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntFileChangePassword.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntMarketAnalytics.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketAnalytics.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntMarketReport.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMarketReport.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntMutualFund.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntMutualFund.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntViewDownload.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntViewDownload.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                     For lintItem = 0 To mntUsefulLinks.Items.Count - 1
                         Dim lobjMenuItemF As Object = mntUsefulLinks.Items(lintItem)
                         If lobjMenu.Key.ToString = CType(lobjMenuItemF, System.Windows.Controls.Control).Uid.ToString Then
-                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), ("(" + lobjMenu.Value.ToString.Replace(",", "+") + ")").Replace(" ", String.Empty))
+                            CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header = String.Format("{0}{1}", CType(lobjMenuItemF, Microsoft.Windows.Controls.Ribbon.RibbonApplicationMenuItem).Header.ToString.Split("("c)(0), lstrShortCut)
                         End If
                     Next
                 Next
