@@ -321,6 +321,7 @@ Public Class UserConfigurationDetails
                     lobjProfile = lobjCollProfiles.Item(1)
 
                     txtprofile.Text = lobjProfile.ProfileName
+                    txtUCPFId.Text = lobjProfile.ProfileId
 
                 End If
             End If

@@ -288,4 +288,29 @@ Public Class ScreenRulesTests
             lobjScreen.ParentForm.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A new configuration at the profile level: the profile picked in the profile search is
+    ''' saved under that profile's id.
+    ''' </summary>
+    <Fact>
+    Public Sub UserConfigurationDetails_ForAPickedProfileSavesUnderThatProfilesId()
+        Dim lobjRequests As New List(Of String)
+        Using lobjServer As Net.HttpListener = Serve(lobjRequests, "1|No user configuration|0", "0||1~5|Retail Basic|basic", "0|User configuration saved|0")
+            DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(UtilityConnParameters.GetInstance, Nothing)
+            Dim lobjScreen As UserConfigurationDetails = Open(New UserConfigurationDetails)
+            lobjScreen.Id = ""
+            lobjScreen.GetDataFromServer = DataForStocks.GetDataForStocks.GetInstance
+            lobjScreen.SetUserConfigurationDetails()
+            Part(Of ComboBox)(lobjScreen, "cboUserProfileLevel").SelectedIndex = 2
+            Press(lobjScreen, "btnProfileSearch")
+            Dim lobjSearch As Form = Application.OpenForms.OfType(Of Search.frmProfileSearch).Single
+            Press(lobjSearch, "cmdFind")
+            Part(Of ListView)(lobjSearch, "ctlFoundList").Items(0).Selected = True
+            Press(lobjSearch, "cmdDone")
+            Press(lobjScreen, "btnSave")
+            Assert.Contains("UCPFId=5&", Uri.UnescapeDataString(lobjRequests(2)))
+            lobjScreen.ParentForm.Close()
+        End Using
+    End Sub
 End Class
