@@ -58,12 +58,16 @@ Public Class frmTradeModificationNetPosition
             CommonDialog.MyMessage.Show("Please Select a Quantity not Greater than " & mintMaxQty, gstrMyTitle, Me.Text, CommonDialog.CustomDialogIcons.Error)
             Return
         End If
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub frmPartialSquareOffQtyForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' An empty box is reported as quantity 0, and one over the maximum as a cancel, -1.
-        If Me.txtQty.Text.Trim().Length = 0 Then
+        ' A close other than by OK is reported as a cancel, -1; an empty box as quantity 0, and
+        ' one over the maximum as a cancel, -1.
+        If Me.DialogResult <> DialogResult.OK Then
+            Me.txtQty.Text = -1
+        ElseIf Me.txtQty.Text.Trim().Length = 0 Then
             Me.txtQty.Text = 0
         ElseIf Val(Me.txtQty.Text) > mintMaxQty Then
             Me.txtQty.Text = -1

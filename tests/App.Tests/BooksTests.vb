@@ -583,6 +583,22 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' A trade modification whose dialog is closed by its close box, not by OK, is a cancel: it
+    ''' reports -1, not the quantity typed.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingTheTradeModificationWithoutOKReportsMinusOne()
+        Dim lobjReported As New List(Of Integer)
+        Using lobjForm As New frmTradeModificationNetPosition(100, CStr(Constants.General.ORDER_TYPE_INTRADAY_VALUE))
+            AddHandler lobjForm.TradeModication, Sub(pobjModification) lobjReported.Add(pobjModification.ModifiedQty)
+            lobjForm.Show()
+            lobjForm.Controls.Find("txtQty", True)(0).Text = "50"
+            lobjForm.Close()
+            Assert.Equal({-1}, lobjReported)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The partial square-off of a checked net position row asks the server to close the chosen
     ''' quantity of that row, with its transaction code.
     ''' </summary>
