@@ -1089,7 +1089,7 @@ Partial Public Class frmUserStocks
                         Dim strExchangeId As String = arrToken(1)
                         Dim strMarketId As String = arrToken(2)
 
-                        strToken = strScripToken & "^" & modMDI.gobjUtilityEMS.GetExchangeString(strExchangeId) & "^" & strMarketId
+                        strToken = strScripToken & "^" & strExchangeId & "^" & strMarketId
 
                         If Not String.IsNullOrWhiteSpace(strToken) Then
                             sbr.Append(strToken)

@@ -143,6 +143,28 @@ Public Class ItemScreensTests
     End Sub
 
     ''' <summary>
+    ''' User Stocks' Close ends the depths that its holdings opened: its CloseMBP carries each key
+    ''' as the OPENMBP did, token^exchange id^market.
+    ''' </summary>
+    <Fact>
+    Public Sub UserStocksCloseEndsTheDepthsItsHoldingsOpened()
+        LoginTests.LogIn()
+        Dim lobjRequests As New List(Of String)
+        modMDI.gblnConnectOnHTTP = True
+        Try
+            Using lobjServer As Net.HttpListener = Serve(lobjRequests, ""), lobjStocks As New frmUserStocks
+                GetType(frmUserStocks).GetMethod("SendOpenMsgForNewRecord", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjStocks, {"500325^1^1", "", ""})
+                GetType(frmUserStocks).GetMethod("btnClose_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjStocks, {Nothing, EventArgs.Empty})
+                Dim lstrSent As String = String.Join(" ", lobjRequests.Select(AddressOf Uri.UnescapeDataString))
+                Assert.Contains("OPENMBP|7|abc123|500325^1^1~", lstrSent)
+                Assert.Contains("CloseMBP|7|abc123|500325^1^1~", lstrSent)
+            End Using
+        Finally
+            modMDI.gblnConnectOnHTTP = False
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' In an all-users ZALRORO session (ZALROROAll without ZALROROSelf) the scrips are on the SQL
     ''' Server Express masters: My Home's User Stocks' Sell opens the sell of a checked holding that
     ''' only those masters hold, for its Net Available, with no "Security Not found.".
