@@ -570,8 +570,9 @@ Partial Module modMDI
 
         Try
             If Not oXL Is Nothing Then
-                ' This polls every 10 ms with no time limit until Excel reports it is ready.
-                While oXL.Ready = False
+                ' This polls every 10 ms, for at most 5 seconds, until Excel reports it is ready.
+                Dim ldteGiveUp As Date = Now.AddSeconds(5)
+                While oXL.Ready = False AndAlso Now < ldteGiveUp
                     System.Threading.Thread.Sleep(10)
                 End While
                 Dim xlWorkBook As Object

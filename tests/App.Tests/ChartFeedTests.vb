@@ -71,6 +71,28 @@ Public Class ChartFeedTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A spreadsheet that stays busy (not Ready, as while the user edits a cell) does not hold the
+    ''' terminal: the check of an open spreadsheet stops waiting and reads its workbook.
+    ''' </summary>
+    <Fact>
+    Public Sub ABusySpreadsheetDoesNotHoldTheTerminal()
+        modMDI.oXL = New BusySpreadsheet
+        Try
+            Dim lobjCheck As Task(Of Boolean) = Task.Run(Function() modMDI.Is_ExcelOpen_New())
+            Assert.True(lobjCheck.Wait(30000))
+            Assert.True(lobjCheck.Result)
+        Finally
+            modMDI.oXL = Nothing
+        End Try
+    End Sub
+
+    ''' <summary>A spreadsheet application, late bound as the terminal holds it, busy with an open workbook.</summary>
+    Public Class BusySpreadsheet
+        Public ReadOnly Property Ready As Boolean = False
+        Public ReadOnly Property ActiveWorkbook As Object = New Object
+    End Class
+
     ''' <summary>The clients of the terminal's chart socket tagged CHART and still connected.</summary>
     Private Shared Function ConnectedCharts() As Integer
         Dim lintCharts As Integer = 0
