@@ -39,6 +39,7 @@ Public Class frmPartialSquareOffQtyForm
         ElseIf CDbl(txtQty.Text) = 0 Then
             MyMessage.Show("Please Select a Quantity Greater then 0", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
         Else
+            Me.DialogResult = DialogResult.OK
             Me.Close()
         End If
     End Sub
@@ -50,8 +51,10 @@ Public Class frmPartialSquareOffQtyForm
     End Sub
 
     Private Sub frmPartialSquareOffQtyForm_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
-        ' Blank becomes 0 so CInt below does not fail.
-        If txtQty.Text.Trim.Length = 0 Then
+        ' A close other than by OK is a cancel, -1; blank becomes 0 so CInt below does not fail.
+        If Me.DialogResult <> DialogResult.OK Then
+            txtQty.Text = -1
+        ElseIf txtQty.Text.Trim.Length = 0 Then
             txtQty.Text = 0
         ElseIf CDbl(txtQty.Text) > mintMaxQty Then
             txtQty.Text = -1

@@ -559,7 +559,8 @@ Public Class BooksTests
     <Fact>
     Public Sub CancellingThePartialSquareOffReportsMinusOne()
         Assert.Equal(-1, SquareOffWith(300, "50", "btnCancel"))
-        ' Closing the window, not by OK, over more than the carried quantity is a cancel too.
+        ' Closing the window, not by OK, is a cancel too, within or over the carried quantity.
+        Assert.Equal(-1, SquareOffWith(300, "50", Nothing))
         Assert.Equal(-1, SquareOffWith(300, "500", Nothing))
     End Sub
 
