@@ -369,7 +369,7 @@ Partial Public Class frmMultilegOrderEntryPanel
                                     ctlbackofficeid.Enabled = False
                                     lobjMultiLegOrderEntryControl1.cbobuysell.Enabled = False
                                 Else
-                                    If lobjFutCMS.Id <= 50000000 Then
+                                    If lobjFutCMS.Id > 50000000 Then
                                         lobjMultiLegOrderEntryControl1.Qty = CStr(lobjContract.BoardLotQuantity2)
                                         lobjMultiLegOrderEntryControl1.cbobuysell.Enabled = True
                                         ctlbackofficeid.Enabled = True

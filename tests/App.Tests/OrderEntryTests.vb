@@ -506,6 +506,7 @@ Public Class OrderEntryTests
     ''' A spread picked in the market watch (key id^exchange^200) opens the multi-leg window on its
     ''' two futures: the request carries the later future as the first leg in the order's own
     ''' fields, the nearer one under the same names ending in 2, and the spread as OESpreadToken.
+    ''' A new order starts the second leg at its future's lot, as the first at the spread's.
     ''' </summary>
     <Fact>
     Public Sub ASpreadOpensOnItsTwoFuturesAndSendsTheSecondLegUnderNamesEndingIn2()
@@ -525,7 +526,6 @@ Public Class OrderEntryTests
                 Try
                     modMDI.gfrmMDIMain = lobjMDI
                     lobjMDI.OpenMultiLegOrder(2, "60000001^1^200", Nothing)
-                    modMDI.lobjMultiLegOrderEntryControl1.Qty = "250"
                     modMDI.lobjMultiLegOrderEntryControl1.Rate = "10"
                     Dim larrNames() As String = modMDI.gobjfrmmultilegorderEntry.GetNamesContract()
                     Dim larrValues() As String = modMDI.gobjfrmmultilegorderEntry.GetValuesContract()
