@@ -585,6 +585,7 @@ Partial Public Class frmMultiLegMW
                 Else
                     gstrCMSymbol = "" : gstrCMSeries = ""
                 End If
+                SetTextForToolStripMenuItems(gstrCMSymbol, gstrCMExchange)
                 mntAddNextMonthScript.Visible = False
             Else
                 glngFNOToken = CLng(strToken)

@@ -192,6 +192,37 @@ Public Class MarketWatchMenuTests
     End Sub
 
     ''' <summary>
+    ''' The watch's right-click items name the row clicked: a cash row (ALPHA) clicked after a
+    ''' future (BETA) names ALPHA.
+    ''' </summary>
+    <Fact>
+    Public Sub TheWatchsItemsNameACashRowClickedAfterAFuture()
+        Using lobjFolder As New RunnerFolder()
+            WriteMasters("INSERT INTO Securities VALUES (500325, 'ALPHA', 'EQ', 'ALPHA LTD', '', 500325, 0, 1, 0, 5, 0, '500325', 'ALPHA', '', 1);" &
+                "INSERT INTO ZALVITROContracts VALUES (600001, 600001, 'FUTSTK', '', 'BETA', 1830124800, '30 Dec 2027', 'DEC', -1, 'XX', 'XX', 0, 250, 0, 'BETA27DECFUT', '600001', 1, 1, 5, 1);")
+            LoginTests.LogIn()
+            Dim lstrWatch As String = WATCH.Replace("1|1|500112", "1|2|600001")
+            Using lobjServer As Net.HttpListener = TestServer.Serve(New List(Of String), lstrWatch), lobjMDI As New frmMDI
+                modMDI.gfrmMDIMain = lobjMDI
+                Try
+                    LoginTests.ShowWithoutLogin(lobjMDI)
+                    Dim lobjWatch As New frmMultiLegMW With {.MarketWatchId = 5, .MdiParent = lobjMDI}
+                    lobjWatch.Show()
+                    lobjWatch.LoadMultiLegMW(5)
+                    lobjWatch.ctlMarketWatchControl.OnItemClicked(1, 0)
+                    Dim lstrAfterFuture As String = lobjWatch.mntViewOrderDetails.Text
+                    lobjWatch.ctlMarketWatchControl.OnItemClicked(0, 0)
+                    Assert.Equal({"Order Book For BETA", "Order Book For ALPHA"}, {lstrAfterFuture, lobjWatch.mntViewOrderDetails.Text})
+                Finally
+                    modMDI.gfrmMarketWatch.Clear()
+                    modMDI.gfrmMDIMain = Nothing
+                    modMDI.DisConnectSQLLiteMasters()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' ZALVITRO Charts opens the exchange's chart of the active watch's selected scrip.
     ''' </summary>
     <Fact>
