@@ -426,9 +426,11 @@ Partial Public Class frmListBankTransactions
                                     ElseIf pobjTradeRecordHelper.getField(0, 1) = SysConstants.ORDER_PRICE_CONFIRMATION Then
                                         If mintOrderIDIndex > -1 Then ctlInheritedList.SetModifiedValueToRecord(pobjTradeRecordHelper.getField(0, mobjOrderNameLocationMap("OEID".ToUpper)), intCurrentIndex, mintOrderIDIndex, False, True)
                                         If mintPriceIndex > -1 Then ctlInheritedList.SetModifiedValueToRecord(pobjTradeRecordHelper.getField(0, mobjOrderNameLocationMap("Price".ToUpper)), intCurrentIndex, mintPriceIndex, False, True)
+                                        If mintValueColumnIndex > -1 AndAlso IsNumeric(ctlInheritedList.GetItemAt(intCurrentIndex, mintValueColumnIndex)) Then mdmlTotalOrderValue -= CDec(ctlInheritedList.GetItemAt(intCurrentIndex, mintValueColumnIndex))
                                         If mintValueColumnIndex > -1 Then ctlInheritedList.SetModifiedValueToRecord(pobjTradeRecordHelper.getField(0, mobjOrderNameLocationMap("Value".ToUpper)), intCurrentIndex, mintValueColumnIndex, False, True)
                                         ctlInheritedList.RefreshRow(intCurrentIndex)
-                                        ' The notification's Value is added to the running total.
+                                        ' The row's old Value, taken off the running total above,
+                                        ' is replaced there by the notification's Value.
                                         ' A blank Value fails the Decimal conversion after the row
                                         ' is already updated, and the status bar is then left
                                         ' unchanged.
