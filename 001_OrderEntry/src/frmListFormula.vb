@@ -302,6 +302,7 @@ Public Class frmListFormula
     End Sub
     Private Sub SaveTolocal(ByVal lobjFormulaData As MultiLegMW.FormulaData)
         Dim lobjFormulaDBDdata As ZALRORO.FormulaLocal
+        Dim lblnSaved As Boolean
         lobjFormulaDBDdata = New ZALRORO.FormulaLocal(mobjFormulaMasterConn, gobjUtilityLoginDetails.UserId)
 
         Try
@@ -316,6 +317,7 @@ Public Class frmListFormula
                     ' The builder is closed only on success, so after a failed add or edit it
                     ' stays open with the user's input.
                     mobjFrmFormulaEvaluator.Close()
+                    lblnSaved = True
                 End If
             Else
                 If Not ZALRORO.FormulaLocal.EditFormula(mobjFormulaMasterConn, lobjFormulaData) Then
@@ -323,6 +325,7 @@ Public Class frmListFormula
                 Else
                     MyMessage.Show("Formula Successfully Edited.", gstrMyTitle, Me.Text, CustomDialogIcons.Information)
                     mobjFrmFormulaEvaluator.Close()
+                    lblnSaved = True
                 End If
             End If
             ' The list is refreshed after every save attempt, successful or not.
@@ -331,10 +334,12 @@ Public Class frmListFormula
             Logger.WriteLog("Error in SaveToLocal in ListFormulas .")
 
         End Try
-        ' Both handlers are removed after any save attempt, including a failed one, so a second
-        ' save from the same builder no longer reaches this form.
-        RemoveHandler mobjFrmFormulaEvaluator.SaveLocal, AddressOf SaveTolocal
-        RemoveHandler mobjFrmFormulaEvaluator.Cancel, AddressOf Cancel
+        ' Both handlers are removed once a save has closed the builder. After a failed save it
+        ' stays open, and a second save from it reaches this form again.
+        If lblnSaved Then
+            RemoveHandler mobjFrmFormulaEvaluator.SaveLocal, AddressOf SaveTolocal
+            RemoveHandler mobjFrmFormulaEvaluator.Cancel, AddressOf Cancel
+        End If
 
     End Sub
 
