@@ -75,6 +75,37 @@ Public Class DownloadTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A partial download of an NMCE contract already held updates the held row.
+    ''' </summary>
+    <Fact>
+    Public Sub PartialDownloadUpdatesAHeldNMCEContract()
+        Dim lstrMasters As String = Path.Combine(Path.GetDirectoryName(GetType(frmDeltaDownload).Assembly.Location), "Masters.db")
+        Try
+            Using lobjConnection As New SQLiteConnection("Data Source=" & lstrMasters & ";New=True")
+                lobjConnection.Open()
+                Dim lobjCommand As SQLiteCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../022_Utilities/src/Masters.sql")) & _
+                                          "INSERT INTO NMCEContracts (NMID, NMAssetCode, NMSeriesName) VALUES (51, 'PEPPER', 'PEPPER NOV');"
+                lobjCommand.ExecuteNonQuery()
+            End Using
+            Using lobjServer As Net.HttpListener = Serve(New List(Of String), "0||0|0|0|1~51,7001,FUTCOM,AGRI,PEPPER,1230,30DEC2026,DEC2026,0,XX,XX,0,10,0,PEPPER DEC,PEPPER,1,1,5,52")
+                DataForStocks.GetDataForStocks.GetInstance.InitializeGetDataForStock(Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance, Nothing)
+                Dim lobjForm As New frmDeltaDownload(DataForStocks.GetDataForStocks.GetInstance)
+                Answering(Sub() GetType(frmDeltaDownload).GetMethod("DeltaDownload", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjForm, Nothing))
+                lobjForm.Dispose()
+            End Using
+            Using lobjConnection As New SQLiteConnection("Data Source=" & lstrMasters)
+                lobjConnection.Open()
+                Dim lobjCommand As SQLiteCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = "SELECT NMSeriesName FROM NMCEContracts WHERE NMID = 51"
+                Assert.Equal("PEPPER DEC", lobjCommand.ExecuteScalar())
+            End Using
+        Finally
+            File.Delete(lstrMasters)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DownloadedMastersArchiveIsUnpackedIntoTheMastersDatabase()
         Dim lstrRoot As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))
