@@ -62,4 +62,56 @@ Public Class TerminalFeedTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub IntervalPickedWhileATickWaits_CountsTheTickOnce()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")
+        Dim objTerminal As New TcpListener(IPAddress.Loopback, CInt(Global.System.Configuration.ConfigurationManager.AppSettings("ChartPort")))
+        objTerminal.Start()
+        Dim frmMain As New frmChartsExe
+        Try
+            frmMain.Show()
+            Dim objAccept = objTerminal.AcceptTcpClientAsync()
+            Assert.True(objAccept.Wait(5000), "The charts program did not connect to the terminal.")
+            Using objClient As TcpClient = objAccept.Result, frmView As New frmChart
+                ' An intraday chart of token 22 in 1 minute bars; the day's volume is 1000 at 09:15:00
+                ' and 1200 at 09:15:40.
+                Dim objFirst, objSecond As modStartUp.BarData
+                objFirst.jDateVal = Date.Today.AddHours(9.25)
+                objFirst.OpenPrice = 100 : objFirst.HighPrice = 100 : objFirst.LowPrice = 100 : objFirst.ClosePrice = 100 : objFirst.Ltp = 100
+                objFirst.Volume = 1000
+                objSecond = objFirst
+                objSecond.jDateVal = objFirst.jDateVal.AddSeconds(40)
+                objSecond.Volume = 1200
+                modStartUp.gstrActiveChartKey = ""
+                frmMain.CboIntraData.SelectedIndex = 0
+                frmView.setSymbol = "ACC"
+                frmView.Key = "22^1^1"
+                frmView.ChartsData = New List(Of modStartUp.BarData) From {objFirst, objSecond}
+                modStartUp.gobjChartsColl = New Hashtable From {{"0^22^1^1", frmView}}
+                modStartUp.gstrActiveChartKey = "22^1^1"
+                modStartUp.gstrActiveChartChartType = "0"
+                frmMain.RefreshChartOn_SelectionChange()
+
+                Dim bytData As Byte() = Text.Encoding.ASCII.GetBytes(Constants.MessageIdentifiers.MESSAGE_MARKET_BY_PRICE_TEXT & "|09:16:20|1|1|22|0|0|0|101.5|0|0|0|1300/z")
+                objClient.GetStream().Write(bytData, 0, bytData.Length)
+                ' The user picks the interval again while the window's thread is busy and the tick waits.
+                Thread.Sleep(1000)
+                frmMain.RefreshChartOn_SelectionChange()
+
+                Dim dtmUntil As Date = Now.AddSeconds(2)
+                While Now < dtmUntil
+                    Application.DoEvents()
+                    Thread.Sleep(10)
+                End While
+                ' The bar closed by the tick holds the 100 traded since 09:15:40.
+                Assert.Equal(2, frmView.StockChartX1.RecordCount)
+                Assert.Equal(101.5, frmView.StockChartX1.GetValue("ACC.close", 2))
+                Assert.Equal(100, frmView.StockChartX1.GetValue("ACC.volume", 2))
+            End Using
+        Finally
+            frmMain.Close()
+            objTerminal.Stop()
+        End Try
+    End Sub
+
 End Class

@@ -1490,7 +1490,6 @@ Public Class frmChartsExe
                                     lobjToken.Volume = lobjPrev.Volume
                                 End If
 
-                                myFrmChart.ChartsData.Add(lobjToken)
                                 Me.RefreshChartWithDividedData(myFrmChart, New BarData() {lobjToken})
 
                             Else
@@ -1504,7 +1503,6 @@ Public Class frmChartsExe
                                     lobjToken.HighPrice = lobjToken.Ltp
                                     lobjToken.LowPrice = lobjToken.Ltp
                                     lobjToken.ClosePrice = lobjToken.Ltp
-                                    myFrmChart.ChartsData.Add(lobjToken)
                                     Me.RefreshChartWithDividedData(myFrmChart, New BarData() {lobjToken})
                                 Else
 
@@ -1547,7 +1545,6 @@ Public Class frmChartsExe
                                 lobjToken.Volume = 0
                                 lobjToken.Ltp = CDbl(objBrdCat.getField(2, 2).Trim)
 
-                                myFrmChart.ChartsData.Add(lobjToken)
                                 Me.RefreshChartWithDividedData(myFrmChart, New BarData() {lobjToken})
 
                             End If
@@ -1587,7 +1584,6 @@ Public Class frmChartsExe
                             lobjToken.Volume = 0 'Nothing for veolume For indices 
                             lobjToken.Ltp = CDbl(objBrdCat.getField(2, 5).Trim)
 
-                            myFrmChart.ChartsData.Add(lobjToken)
                             Me.RefreshChartWithDividedData(myFrmChart, New BarData() {lobjToken})
 
                         Catch ex As Exception
@@ -1603,17 +1599,18 @@ Public Class frmChartsExe
     End Sub
 
     ''' <summary>
-    ''' A tick either closes a bucket, which adds a new bar through UpdateChart, or it edits the
-    ''' last record in place. The close is set to the tick's Ltp and the tick's Volume is added to
-    ''' the last volume.
+    ''' The tick is added to the chart's ChartsData, then either closes a bucket, which adds a new
+    ''' bar through UpdateChart, or it edits the last record in place. The close is set to the
+    ''' tick's Ltp and the tick's Volume is added to the last volume.
     ''' </summary>
     Private Sub RefreshChartWithDividedData(ByVal pobjfrmChart As frmChart, ByVal pobjTickCollection() As BarData)
-        ' Ticks come from the broadcast pump thread; the chart and the interval box are used on
-        ' the window's own thread.
+        ' Ticks come from the broadcast pump thread; the chart, its bars and the interval box are
+        ' used on the window's own thread, where the interval change re-divides the bars.
         If Me.InvokeRequired Then
             Me.Invoke(New Action(Of frmChart, BarData())(AddressOf RefreshChartWithDividedData), pobjfrmChart, pobjTickCollection)
             Exit Sub
         End If
+        pobjfrmChart.ChartsData.AddRange(pobjTickCollection)
         dividedata(pobjTickCollection, pobjfrmChart)
         ' Locking on StockChartX1 serializes chart edits with any other code that locks the same
         ' chart object.
