@@ -87,6 +87,30 @@ Public Class BarDivisionTests
     End Sub
 
     <Fact>
+    Public Sub FiveMinutesPickedAgain_DrawsTheSameFirstBar()
+        ' 09:17 waits in the open bar after the first division; the second starts afresh, so the
+        ' bar of 09:15 still stands alone.
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")
+        Using frmMain As New frmChartsExe, frmView As New frmChart
+            modStartUp.gstrActiveChartKey = ""
+            frmMain.CboIntraData.SelectedIndex = 1
+            frmView.setSymbol = "ACC"
+            frmView.Key = KEY
+            frmView.ChartType = 0
+            frmView.ChartsData = New List(Of modStartUp.BarData) From {Bar("09:15", 100, 101, 99, 100, 1000), Bar("09:17", 103, 109, 103, 108, 1200)}
+            modStartUp.gobjChartsColl = New Hashtable From {{"0^" & KEY, frmView}}
+            modStartUp.gstrActiveChartKey = KEY
+            modStartUp.gstrActiveChartChartType = "0"
+            frmMain.RefreshChartOn_SelectionChange()
+            frmMain.RefreshChartOn_SelectionChange()
+            With frmView.StockChartX1
+                Assert.Equal(1, .RecordCount)
+                Assert.Equal(New Double() {100, 101, 99, 100}, {.GetValue("ACC.open", 1), .GetValue("ACC.high", 1), .GetValue("ACC.low", 1), .GetValue("ACC.close", 1)})
+            End With
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TickByTick_DrawsEveryBarAsItIs()
         Dim objRows = Divide(6, Bar("09:15", 100, 101, 99, 100, 1000),
                                 Bar("09:16", 100, 104, 100, 103, 1200))

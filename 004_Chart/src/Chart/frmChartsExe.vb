@@ -1183,9 +1183,11 @@ Public Class frmChartsExe
 
                 If pobjData.Length > 1 Then
                     ' On a full reload (more than one bar), LastTickDate is reset to the default
-                    ' date, so the first bar always closes a bucket and starts the interval grid
-                    ' from the data's first timestamp.
+                    ' date and the open bucket of the last division is emptied, so the first bar
+                    ' always closes a bucket alone and starts the interval grid from the data's
+                    ' first timestamp.
                     If Not pobjChart Is Nothing Then pobjChart.LastTickDate = CDate(Nothing)
+                    If Not pobjChart Is Nothing Then pobjChart.RealTimeTempIntervalData.Clear()
                 End If
                 Dim lintLoop As Integer
                 For lintLoop = 0 To pobjData.Length - 1
