@@ -335,6 +335,43 @@ Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>No to the question on a price outside the protection band sends nothing.</summary>
+    <Fact>
+    Public Sub NoToTheQuestionOnAPriceOutsideTheProtectionBandSendsNothing()
+        Dim lblnSymbolDisabled As Boolean = modMDI.glbSymDisableInOrdEntry, lblnCloseOnSubmit As Boolean = modMDI.gblnCloseOnSubmit
+        Dim lobjTimer As New Windows.Forms.Timer With {.Interval = 50}
+        Using lobjFolder As New RunnerFolder()
+            Try
+                Using lobjForm As frmFloatingOrder = OrderWindow("1^1^1^1", "INSERT INTO Securities VALUES (2, 'BETA', 'EQ', 'BETA LTD', '', 500112, 0, 1, 0, 5, 0, '500112', 'BETA', 'A', 2);",
+                        Function() New OrderEntry.CashOrderInfo With {.Exchange = "1", .Market = "1", .BackOfficeId = "CLIENT1"})
+                    modMDI.gstrTransactionPwd = "trader1trans"
+                    modMDI.gfrmMDIMain = New frmMDI
+                    modMDI.gblnCloseOnSubmit = True
+                    Dim lobjRow As OrderEntry.BuySellCashControl = CType(Find(Of OrderEntry.BuySellControl)(lobjForm, "ctlBuySellControl").Controls(0), OrderEntry.BuySellCashControl)
+                    Find(Of Windows.Forms.ComboBox)(lobjForm, "txtSymbol").Text = "BETA"
+                    Find(Of Windows.Forms.Control)(lobjForm, "txtVolume").Text = "10"
+                    Find(Of Windows.Forms.Control)(lobjForm, "txtPrice").Text = "2700"
+                    Find(Of Windows.Forms.Control)(lobjForm, "txtProtPercent").Text = "5"
+                    CType(GetType(OrderEntry.BuySellCashControl).GetField("mobjOrderEntry", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(lobjRow), OrderEntry.CashOrderEntry).LTP = "2450"
+                    AddHandler lobjTimer.Tick, Sub()
+                                                   Dim lobjDialog As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.Modal)
+                                                   If lobjDialog IsNot Nothing Then StartTests.Buttons(lobjDialog).First(Function(b) b.Text = "No").PerformClick()
+                                               End Sub
+                    lobjTimer.Start()
+                    Assert.False(lobjRow.SaveOrder())
+                    ' Not sent: the window stays open for another price, though it closes on submit.
+                    Assert.True(lobjForm.Visible)
+                End Using
+            Finally
+                lobjTimer.Stop()
+                modMDI.glbSymDisableInOrdEntry = lblnSymbolDisabled
+                modMDI.gblnCloseOnSubmit = lblnCloseOnSubmit
+                modMDI.gfrmMDIMain = Nothing
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>A future has no strike: the masters keep -1 there, as the contract selector asks for it.</summary>
     <Fact>
     Public Sub AFutureChosenInTheDerivativesOrderWindowGivesTheOrderItsContract()

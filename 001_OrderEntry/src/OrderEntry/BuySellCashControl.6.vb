@@ -108,7 +108,7 @@ Partial Public Class BuySellCashControl
             End If
 
             If lintErrorCode = ErrorCodes.enuValidateSaveError.ConfirmOrder Then
-                If (CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Question) = CommonDialog.CustomDialogResults.Cancel) Then
+                If (CommonDialog.MyMessage.Show(lstrMessage, gstrMyTitle, gstrMyTitle, CommonDialog.CustomDialogButtons.YesNo, CommonDialog.CustomDialogIcons.Question) <> CommonDialog.CustomDialogResults.Yes) Then
                     Return False
                 Else
                     Dim blnDefaultConfirmation As Boolean = False
