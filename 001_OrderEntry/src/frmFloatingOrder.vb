@@ -429,6 +429,7 @@ Public Class frmFloatingOrder
     ''' </summary>
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
         Me.WindowState = FormWindowState.Normal
+        MyBase.OnResize(e)
     End Sub
 
     Private Sub frmFloatingOrder_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
