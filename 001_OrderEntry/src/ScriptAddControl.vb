@@ -679,9 +679,9 @@ Partial Public Class ScriptAddControl
             'Generating elements and values array based on no of legs in scrip add
             For inti = 0 To mintNumberOfLegs - 1
                 ' Names carry the loop index as a suffix, for example "MWTMWID0", "MWTMWID1".
-                ' Values are read from this control's current selections.
-                lstrUrlParams.AddRange(GetNamesArray(inti))
-                lstrUrlValues.AddRange(GetValuesArray(inti))
+                ' Values are read from this control's current selections, on the control's own thread.
+                lstrUrlParams.AddRange(CType(Me.Invoke(New Func(Of Integer, ArrayList)(AddressOf GetNamesArray), inti), ArrayList))
+                lstrUrlValues.AddRange(CType(Me.Invoke(New Func(Of Integer, ArrayList)(AddressOf GetValuesArray), inti), ArrayList))
             Next
 
             ' Two empty name/value pairs close the lists. Both arrays must stay the same length
