@@ -550,7 +550,7 @@ Public Class ScripAddMultiLeggedDummy
 
                 For intCount = 0 To mintNumberOfLegs - 1
                     arrNames.AddRange(GetNamesArray(intCount))
-                    arrValues.AddRange(GetValuesArray(intCount))
+                    arrValues.AddRange(CType(Me.Invoke(New Func(Of Integer, ArrayList)(AddressOf GetValuesArray), intCount), ArrayList))
 
 
                 Next
