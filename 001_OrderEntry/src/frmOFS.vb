@@ -1520,14 +1520,15 @@ Public Class frmOFS
         pnlOrderEntryPanel.Visible = True
 
         txtSymbol.Text = pobjOrderEntry.Symbol
-        txtPrice.Text = pobjOrderEntry.Price
         txtQuantity.Text = pobjOrderEntry.Volume
         ctlBackOfficeIdControl.SetTxtBackOfficeId = pobjOrderEntry.BackOfficeId.Trim
         ctlBackOfficeIdControl.Refresh()
         txtCPCode.Text = pobjOrderEntry.CPCode
         txtCustodianCode.Text = pobjOrderEntry.CustodianCode
         cboCategory.Text = GetCategory(pobjOrderEntry.CACode)
-        ' Set after the category, because a category change refills the margin type list.
+        ' Set after the category, because a category change resets the price and refills the
+        ' margin type list.
+        txtPrice.Text = pobjOrderEntry.Price
         If pobjOrderEntry.BookType = 2 Then
             cboMarginType.Text = "100% UPFRONT"
         Else

@@ -74,6 +74,9 @@ Public Class OFSTests
                     For Each lstrField As String In {"OEToken=532540", "OEMarket=7", "OEVolume=20", "OEPrice=3900", "OEBuySellIndicator=1"}
                         Assert.Contains("&" & lstrField & "&", "&" & lstrBid.Substring(10) & "&")
                     Next
+                    ' A bid of another category is modified at its own price: the category's change does not reset it.
+                    lobjForm.EditOrder(New frmOFS.OFSOrderEntry With {.Exchange = "ZALVITRO", .Market = "OFS", .Token = 532540, .Symbol = "GAMMA", .Price = "3910", .Volume = "20", .BackOfficeId = "CLIENT1", .BookType = "1", .CACode = 48})
+                    Assert.Equal({"MF", "3910"}, {lobjForm.Controls.Find("cboCategory", True)(0).Text, lobjForm.Controls.Find("txtPrice", True)(0).Text})
                 End Using
             Finally
                 modMDI.DisConnectSQLLiteMasters()
