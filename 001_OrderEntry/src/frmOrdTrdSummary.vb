@@ -215,6 +215,7 @@ Partial Public Class frmOrdTrdSummary
                 AddHandler mobjOrdTrdScreen.GetDatabaseConnection, AddressOf GetOrdersDbConnection
             End If
             Dim strSQlWhere As String
+            If pblnGetValuesFromControl Then SetValueParametersFromControl()
             strSQlWhere = GetWhereClauseForZALRORO()
             mobjOrdTrdScreen.ProcessHeaderData(strSQlWhere, Nothing)
             strMessage = mobjOrdTrdScreen.FullData

@@ -408,6 +408,25 @@ Public Class BooksTests
     End Sub
 
     ''' <summary>
+    ''' On a ZALRORO user's own store the order trade summary's Find queries by the symbol typed
+    ''' since it opened.
+    ''' </summary>
+    <Fact>
+    Public Sub TheOrderTradeSummaryFindsInTheStoreByTheSymbolTyped()
+        LoginTests.LogIn()
+        Using lobjFolder As New RunnerFolder("KeyMap2.db", "Screens.db", "UserScreenFields.db"), lobjMDI As New frmMDI, lobjSummary As New frmOrdTrdSummary
+            modMDI.gfrmMDIMain = lobjMDI
+            WithBookColumns(Sub()
+                lobjSummary.OpenOrdTrdSummary(Nothing)
+                Dim lobjSearch As Object = lobjSummary.Controls.Find("ctlSearchControl", True)(0)
+                lobjSearch.SelectedSymbol = "ALPHA"
+                GetType(frmOrdTrdSummary).GetMethod("cmdFind_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lobjSummary, {Nothing, EventArgs.Empty})
+                Assert.Contains("LIKE 'ALPHA%'", lobjSummary.GetWhereClauseForZALRORO())
+            End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The trade book, opened by its key, lists the server's trades and draws their buy and sell
     ''' totals: its first Refresh lists a currency future's trades, their prices to the fourth
     ''' decimal and their quantity in lots (ZALVITRO USDINR's of 1000: two bought and one sold at
