@@ -173,6 +173,9 @@ Partial Public Class frmOrderSlicing
         ' handler reads it to pick the symbol list.
         mintExchangeId = modMDI.gobjUtilityEMS.GetExchangeId(mstrExchangeString)
         ' Forcing the first market raises the market handler only when the index actually changes.
+        ' The market ID is cleared, so the handler rebuilds the lists for the new exchange even
+        ' when its first market is the one already chosen.
+        mintMarketId = 0
         Me.cboMarket.SelectedIndex = 0
     End Sub
 

@@ -51,6 +51,30 @@ Partial Public Class OrderEntryTests
         End Using
     End Sub
 
+    ''' <summary>Order Slicing on the equity market offers the symbols of the exchange chosen: NSE's after ZALVITRO's.</summary>
+    <Fact>
+    Public Sub OrderSlicingOffersTheEquitySymbolsOfTheExchangeChosen()
+        Dim lobjSymbols As String()() = {modMDI.gobjZALVITRO_EQ_Symbols, modMDI.gobjNSE_EQ_Symbols}
+        Using lobjFolder As New RunnerFolder()
+            Try
+                ScripChoicesTests.LogInOnMasters("1^1^1^1,1^2^1^1")
+                modMDI.gobjZALVITRO_EQ_Symbols = {"ALPHA"}
+                modMDI.gobjNSE_EQ_Symbols = {"GAMMA"}
+                Using lobjForm As New frmOrderSlicing
+                    lobjForm.Show()
+                    Dim lobjExchange As Control = lobjForm.Controls.Find("cboExchange", True)(0)
+                    lobjExchange.Text = "ZALVITRO"
+                    lobjExchange.Text = "NSE"
+                    Assert.Equal({"GAMMA"}, lobjForm.ctlSymbol.Choices)
+                End Using
+            Finally
+                modMDI.gobjZALVITRO_EQ_Symbols = lobjSymbols(0)
+                modMDI.gobjNSE_EQ_Symbols = lobjSymbols(1)
+                modMDI.DisConnectSQLLiteMasters()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Order Slicing given an order of another market than equity that is no derivatives order
     ''' takes no token from the scrip of the order before; User Stocks' sell of a holding that the
