@@ -248,6 +248,10 @@ Partial Public Class frmOptionAid
             ElseIf nudExpSecondTarget.Value <= 0 Then
                 mstrMyMessage = "Invalid SecondTarget Value Enter Valid Price! "
             End If
+            If mstrMyMessage <> "" Then
+                CommonDialog.MyMessage.Show(mstrMyMessage, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
+                Exit Sub
+            End If
 
             Try
                 mdblSpotPrice = Convert.ToDouble(nudExpPrice.Value)
