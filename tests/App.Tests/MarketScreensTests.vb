@@ -80,6 +80,11 @@ Public Class MarketScreensTests
             CType(lobjForm.Controls.Find("btnExpCalculate", True)(0), Button).PerformClick()
             Assert.Equal("Probability : Price  < 2400.50", lobjForm.Controls.Find("lblExpProbLessthen", True)(0).Text)
             Assert.Equal("Probability : Price  > 2500.50", lobjForm.Controls.Find("lblExpProbPriceGreterThen", True)(0).Text)
+            ' A volatility of zero is refused with the form's message, and the figures stay.
+            CType(lobjForm.Controls.Find("nudExpVolatility", True)(0), NumericUpDown).Value = 0
+            CType(lobjForm.Controls.Find("nudExpFirstTarget", True)(0), NumericUpDown).Value = 2300D
+            Assert.Contains("Invalid volatility", AdminTests.MessageOf(Sub() CType(lobjForm.Controls.Find("btnExpCalculate", True)(0), Button).PerformClick()))
+            Assert.Equal("Probability : Price  < 2400.50", lobjForm.Controls.Find("lblExpProbLessthen", True)(0).Text)
         End Using
     End Sub
 
