@@ -123,7 +123,7 @@ Partial Public Class frmOptionAid
                 SetTargetValueBasedOnNewStandardDeviation()
 
                 IsManualChecked = True
-                ' The click handler never reads sender or e, so passing Nothing is enough.
+                ' Nothing as sender marks this run, which skips invalid input without a message.
                 btnExpCalculate_Click(Nothing, Nothing)
 
             Else
@@ -248,8 +248,10 @@ Partial Public Class frmOptionAid
             ElseIf nudExpSecondTarget.Value <= 0 Then
                 mstrMyMessage = "Invalid SecondTarget Value Enter Valid Price! "
             End If
+            ' Invalid input is not calculated. The message is shown for the button's click, not for
+            ' the run that opening the tab starts.
             If mstrMyMessage <> "" Then
-                CommonDialog.MyMessage.Show(mstrMyMessage, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
+                If sender IsNot Nothing Then CommonDialog.MyMessage.Show(mstrMyMessage, gstrMyTitle, Text, CommonDialog.CustomDialogIcons.Error)
                 Exit Sub
             End If
 
