@@ -69,6 +69,8 @@ Public Class BarDivisionTests
                                 Bar("09:21", 98, 102, 98, 101, 1900),
                                 Bar("09:23", 101, 109, 101, 108, 2500))
         Assert.Equal(2, objRows.Count)
+        ' The bar of 09:15 alone traded nothing since its own total.
+        Assert.Equal(New Double() {100, 101, 99, 100, 0}, objRows(0))
         ' Open of the first, high the highest, low the lowest, close of the last; volume is a
         ' running total, so the bar's volume is the last total less the first: 1900 - 1200.
         Assert.Equal(New Double() {100, 104, 97, 101, 700}, objRows(1))

@@ -1301,9 +1301,8 @@ Public Class frmChartsExe
 
                 If intCounter = 0 Then
                     l_tillnowvolume = CType(.Volume, Long)
-                Else
-                    l_currentvolume = CType(.Volume, Long)
                 End If
+                l_currentvolume = CType(.Volume, Long)
 
             End With
         Next
