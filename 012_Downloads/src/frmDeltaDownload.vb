@@ -663,7 +663,6 @@ Partial Public Class frmDeltaDownload
                         If HTTPDownload(True, "MASTERS").IndexOf("Masters") > -1 Then
                             lblMstrsDownloadStatus.ForeColor = Color.Red
                             lblMstrsDownloadStatus.Text = "Error Occured While Downloading Masters File "
-                            pblnStatus = True
                         End If
                     Else
                         chkMasters.Enabled = False

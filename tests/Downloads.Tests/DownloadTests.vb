@@ -174,4 +174,27 @@ Public Class DownloadTests
             Directory.Delete(lstrRoot, True)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The masters alone failed over FTP and its HTTP retry finds no archive either: the form
+    ''' stays open with the failure and Download back, and does not close as if it succeeded.
+    ''' </summary>
+    <Fact>
+    Public Sub FailedFtpMastersWhoseHttpRetryFailsStaysOpen()
+        Dim lstrRoot As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(lstrRoot)
+        Dim lobjForm As New frmDeltaDownload(Nothing)
+        Try
+            lobjForm.SetDownloadParameters("Masters.zip", "Screens.zip", "", "", "", "", New Uri(lstrRoot).AbsoluteUri, "", "")
+            lobjForm.Show()
+            GetType(frmDeltaDownload).GetField("mintFileCount", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lobjForm, 1)
+            Answering(Sub() GetType(frmDeltaDownload).GetMethod("ShowDownloadStatus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjForm, {False, "Error While Downloading ", "Masters.zip"}))
+            Assert.False(lobjForm.IsDisposed)
+            Assert.Equal("Error Occured While Downloading Masters File ", lobjForm.Controls.Find("lblMstrsDownloadStatus", True)(0).Text)
+            Assert.True(lobjForm.Controls.Find("btnDownload", True)(0).Enabled)
+        Finally
+            lobjForm.Dispose()
+            Directory.Delete(lstrRoot, True)
+        End Try
+    End Sub
 End Class
