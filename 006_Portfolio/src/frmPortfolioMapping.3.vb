@@ -454,9 +454,9 @@ Partial Public Class frmPortfolioMapping
             larrFileName = ((Date.Now.ToLongDateString + "," + Date.Now.ToShortTimeString).Split(CChar(" ")))
             lstrExt = ((larrFileName(2) + larrFileName(1) + larrFileName(3).Remove(0, 4)).Replace(",", "")).Replace(":", "")
             lstrData = lstrDisplayData1 + vbCrLf + lstrDisplayData2
-            ' The stamp has minute resolution and StreamWriter(path) overwrites an existing file.
-            ' Two orders of the same type in the same minute therefore keep only the last one.
-            lobjWriter = New StreamWriter(lstrPath & lstrTransationType & lstrExt & ".txt")
+            ' The stamp has minute resolution and no year or AM/PM, so orders of the same type in
+            ' the same minute, or at the same clock time, share a file: each is added to it.
+            lobjWriter = New StreamWriter(lstrPath & lstrTransationType & lstrExt & ".txt", True)
             lobjWriter.WriteLine(lstrData)
             lobjWriter.Close()
 
@@ -489,7 +489,7 @@ Partial Public Class frmPortfolioMapping
             Next
 
             ' The opposite file reuses the same stamp, so the pair can be matched by name.
-            lobjWriter = New StreamWriter(lstrPath & lstrContraTrans & lstrExt & ".txt")
+            lobjWriter = New StreamWriter(lstrPath & lstrContraTrans & lstrExt & ".txt", True)
             lobjWriter.WriteLine(lstrData)
             lobjWriter.Close()
 

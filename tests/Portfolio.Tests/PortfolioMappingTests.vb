@@ -38,4 +38,36 @@ Partial Public Class PortfolioTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub BuyTwiceInOneMinuteKeepsBothOrdersInTheOrderFiles()
+        Dim lstrColumns As String = String.Join("|", Enumerable.Range(0, 22).Select(Function(i) "F" & i))
+        Dim lobjForm As New Global.Portfolio.frmPortfolioMapping(Serve(
+            Function(pstrServlet, pstrBody)
+                If pstrServlet = "/ListArbitragePortfolio" Then Return Table("APID|APName|APFutureLeg", "1|Index|1", "2|Banks|1")
+                Return Table(lstrColumns, "AAA|EQ|1000|60|1002|0|100|0|3|0|0|1|0|0|EQ|0|0|XX|22|0|0|NSE")
+            End Function))
+        ' The files are named as the form names them: its folder's text and the order type.
+        Dim lstrBase As String = AppDomain.CurrentDomain.SetupInformation.ApplicationBase
+        Dim lstrPath As String = IO.Path.GetDirectoryName(lstrBase & "X")
+        Try
+            lobjForm.Show()
+            Find(Of ComboBox)(lobjForm, "cboPortfolios1").SelectedIndex = 0
+            Find(Of ComboBox)(lobjForm, "cboPortfolios2").SelectedIndex = 1
+            Find(Of Button)(lobjForm, "btnFetchPortfolioDetails").PerformClick()
+            Find(Of ComboBox)(lobjForm, "cboChoice").Text = "MKT"
+            Find(Of Button)(lobjForm, "btnBuy").PerformClick()
+            Find(Of Button)(lobjForm, "btnBuy").PerformClick()
+
+            ' Each buy writes two lines of 3 lots of 100 AAA: the second buy must not wipe the first.
+            Dim lstrOrders As String = String.Concat(IO.Directory.GetFiles(lstrPath, IO.Path.GetFileName(lstrBase & "BuyOrders*.txt")).Select(AddressOf IO.File.ReadAllText))
+            Assert.Equal(4, lstrOrders.Split({",AAA,"}, StringSplitOptions.None).Length - 1)
+        Finally
+            lobjForm.Close()
+            mobjListener.Close()
+            For Each lstrFile As String In IO.Directory.GetFiles(lstrPath, IO.Path.GetFileName(lstrBase & "*Orders*.txt"))
+                IO.File.Delete(lstrFile)
+            Next
+        End Try
+    End Sub
+
 End Class
