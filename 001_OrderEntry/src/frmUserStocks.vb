@@ -676,7 +676,7 @@ Partial Public Class frmUserStocks
                 Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
                 Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
 
-                For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
+                For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 1
                     Dim _Qty As Integer = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("Net Available"))
                     mintTotalQty += _Qty
 
@@ -747,7 +747,7 @@ Partial Public Class frmUserStocks
                 Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
                 Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
 
-                For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
+                For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 1
                     _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
                     If _DecRowValue > 0 Then
                         mdecProfit += _DecRowValue
@@ -834,7 +834,7 @@ Partial Public Class frmUserStocks
                 Array.Resize(decValueArr, ctlInheritedList.GetItemCount)
                 Array.Resize(strPointLabel, ctlInheritedList.GetItemCount)
 
-                For intCnt As Integer = 5 To ctlInheritedList.GetItemCount - 1
+                For intCnt As Integer = 0 To ctlInheritedList.GetItemCount - 1
                     _DecRowValue = ctlInheritedList.GetItemAt(intCnt, ctlInheritedList.GetColumnIndex("P/L"))
                     If _DecRowValue < 0 Then
 
