@@ -990,20 +990,24 @@ Public Class frmUploadBulkOrders : Inherits GUI.cmpForm
                         intSocketFailureCount = 0
                     Else
                         ' Together with the increment below, this retries the same row. After ten
-                        ' consecutive disconnected checks, with no wait between them, the loop
-                        ' stops.
+                        ' consecutive disconnected checks, with no wait between them, the release
+                        ' stops: rows 0 to i were sent and leave the grid, the rest stay in it.
                         i = i - 1
                         intSocketFailureCount = intSocketFailureCount + 1
                         If intSocketFailureCount >= 10 Then
                             MessageBox_Show(Me, "Connectivity Broken, cannot submit order", gstrMyTitle, Me.Text, MessageBoxIcon.Exclamation)
-                            Exit Do
+                            For k As Integer = 0 To i
+                                Me.LvwOrdDetails.RemoveObjectAt(0)
+                            Next
+                            Me.ReleaseToExch.Enabled = True
+                            Me.Cursor = Cursors.Default
+                            Exit Sub
                         End If
                     End If
                     i = i + 1
                 Loop
             End If
-            ' The grid is cleared after the loop however it ended, including after the
-            ' connectivity message.
+            ' The grid is cleared once every row was sent.
             RemoveUploadOrder()
             Me.ReleaseToExch.Enabled = True
         Catch ex As Exception

@@ -24,6 +24,49 @@ Partial Public Class OrderEntryTests
     End Sub
 
     ''' <summary>
+    ''' A bulk order that a release could not send, as the interactive connection broke, stays in the
+    ''' grid after the connectivity message with the orders after it, to be released again.
+    ''' </summary>
+    <Fact>
+    Public Sub BulkOrdersThatABrokenConnectionDidNotSendStayInTheGrid()
+        LoginTests.LogIn()
+        Dim lobjListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Dim lobjField As Reflection.FieldInfo = GetType(modMDI).GetField("gobjInteractiveSocket")
+        Dim lobjSocket As Object = Activator.CreateInstance(lobjField.FieldType)
+        ' The connection breaks at the message that the first order's unreadable price brings; each
+        ' message is closed as the user does.
+        Dim lobjTimer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler lobjTimer.Tick, Sub()
+                                       Dim lobjDialog As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).LastOrDefault(Function(f) f.Modal)
+                                       If lobjDialog Is Nothing Then Exit Sub
+                                       lobjSocket.Disconnect()
+                                       lobjDialog.Close()
+                                   End Sub
+        Try
+            lobjListener.Start()
+            Using lobjFolder As New RunnerFolder("Screens.db", "UserScreenFields.db"), lobjForm As New frmUploadBulkOrders
+                lobjForm.Show()
+                For Each lstrSymbol As String In {"ALPHA", "BETA", "GAMMA"}
+                    GetType(frmUploadBulkOrders).GetMethod("AddOrder", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjForm, {"ZALVITRO|EQ|B|" & lstrSymbol & "|A||||||5|x|0|0|N|DAY|Client|CLIENT1||||||N|", "", False})
+                Next
+                lobjForm.LvwOrdDetails.CheckObject(lobjForm.LvwOrdDetails.GetModelObject(1))
+                lobjSocket.Connect("127.0.0.1", CType(lobjListener.LocalEndpoint, Net.IPEndPoint).Port)
+                lobjField.SetValue(Nothing, lobjSocket)
+                modMDI.gblnOrdOverTCP = True
+                lobjTimer.Start()
+                GetType(frmUploadBulkOrders).GetMethod("ReleaseToExch_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lobjForm, {Nothing, EventArgs.Empty})
+                Dim lobjList As InheritedList.InheritedVirtualListfast = lobjForm.LvwOrdDetails
+                Assert.Equal({"ALPHA", "BETA"}, Enumerable.Range(0, lobjList.GetItemCount).Select(Function(r) CStr(lobjList.GetItemAt(r, lobjList.GetColumnIndex("Symbol")))).OrderBy(Function(t) t))
+            End Using
+        Finally
+            lobjTimer.Dispose()
+            lobjField.SetValue(Nothing, Nothing)
+            modMDI.gblnOrdOverTCP = False
+            lobjListener.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Slice checks a plain limit order in rounds with no trigger price and no maximum slice, and
     ''' offers the count of rounds that divides its quantity.
     ''' </summary>
