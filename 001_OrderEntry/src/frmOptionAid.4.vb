@@ -372,7 +372,7 @@ Partial Public Class frmOptionAid
 
             ' The targets are set to nudExpPrice minus and plus this value. Each assignment also
             ' moves the matching track bar.
-            mdblStDevition = (nudExpPrice.Value * (mdblActualVolatilityValue / 100)) * objOption.TimeToExpiry
+            mdblStDevition = (nudExpPrice.Value * (mdblActualVolatilityValue / 100)) * Math.Sqrt(objOption.TimeToExpiry)
 
             nudExpFirstTarget.Value = Convert.ToDecimal(nudExpPrice.Value - mdblStDevition)
             nudExpSecondTarget.Value = Convert.ToDecimal(nudExpPrice.Value + mdblStDevition)

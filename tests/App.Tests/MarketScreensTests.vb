@@ -117,6 +117,11 @@ Public Class MarketScreensTests
                     Assert.Equal("2450.00", lobjFirst.Controls.Find("lblDispFuturePrice", True)(0).Text)
                     ' The volatility solved from the option's last price prices it back at that price.
                     Assert.Equal(250.0, CDbl(lobjFirst.Controls.Find("txtCallFairValue", True)(0).Text), 0)
+                    ' The expectation tab sets the targets one deviation to expiry, price x vol x sqrt(days / 365), about the price.
+                    Dim lobjFind As Func(Of String, Object) = Function(pstrName) lobjFirst.Controls.Find(pstrName, True)(0)
+                    lobjFind("txtExpDays").Text = "30"
+                    lobjFind("tbpMain").SelectedIndex = 1
+                    Assert.Equal(CDbl(lobjFind("nudExpPrice").Value * lobjFind("nudExpVolatility").Value / 100) * Math.Sqrt(CDbl(lobjFind("txtExpDays").Text) / 365), CDbl(lobjFind("nudExpPrice").Value - lobjFind("nudExpFirstTarget").Value), 2)
                 End Using
             Finally
                 modMDI.DisConnectSQLLiteMasters()
