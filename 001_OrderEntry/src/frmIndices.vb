@@ -361,6 +361,8 @@ Public Class frmIndices
     End Function
 
     Public Sub MessageArrived(ByVal pstrMsg As String)
+        ' A message read on another thread is handled on the window's thread, which paints and refills the grid.
+        If Me.InvokeRequired Then Me.Invoke(New Action(Of String)(AddressOf MessageArrived), pstrMsg) : Exit Sub
         Control.CheckForIllegalCrossThreadCalls = False
         ' The first two characters pick the handling: "72" updates one index and anything else
         ' rebuilds the whole grid. A message shorter than two characters throws here.
