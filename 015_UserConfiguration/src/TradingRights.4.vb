@@ -305,6 +305,7 @@ Partial Public Class TradingRights
                                     SetUserProfile(Me.cboUserLevel, 1)
                                 End If
                             End If
+                            mblnLoading = False
 
                         Else
                             ' No clears the screen and drops the record, so the next save starts
