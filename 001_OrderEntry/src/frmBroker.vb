@@ -187,7 +187,7 @@ Partial Public Class frmBroker
 
         Catch exp As Exception
             ExceptionHandler(Me.Text, "btnSave_Click", exp)
-
+            Exit Sub
         End Try
         Cursor = Cursors.Default
         ' Each array grows by three empty slots. With 10 columns, the upper bound becomes 12,
