@@ -32,7 +32,7 @@ Public Class DefaultOrderSettings
             Dim lstrQueryCreateTable As StringBuilder = New StringBuilder
             lstrQueryCreateTable.Append("create table ").Append(TABLE_NAME).Append(" ( ")
             ' Holds the caret-joined key. Nothing in the table enforces uniqueness.
-            lstrQueryCreateTable.Append("tokenkey varchar(10), ")
+            lstrQueryCreateTable.Append("tokenkey varchar(50), ")
             lstrQueryCreateTable.Append("symbol varchar(50), ")
             lstrQueryCreateTable.Append("series varchar(10) null, ")
             lstrQueryCreateTable.Append("scripname varchar(100) null, ")
