@@ -709,8 +709,9 @@ Partial Public Class ScriptAddControl
             End If
 
         Catch oEx As Exception
-            ' Any failure is rethrown wrapped, with the original as the inner exception.
-            Throw New Exception("Error while Addding Row in ScripAdd ", oEx)
+            ' Any failure is logged here: this runs on its own thread, where an exception let out
+            ' would end the whole program.
+            Logger.WriteLog("Error while Addding Row in ScripAdd " & oEx.Message)
         End Try
     End Sub
 
