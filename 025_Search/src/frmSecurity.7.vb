@@ -187,8 +187,7 @@ Partial Public Class frmSecurity
     Private Sub PopulateSymbols()
 
         ' This is a shared setting and turns off the cross-thread check for every control in the
-        ' process. FetchAschData depends on it when ShowSecurityDetails runs it on a thread-pool
-        ' thread and it writes to the text boxes.
+        ' process.
         Control.CheckForIllegalCrossThreadCalls = False
 
         txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(0, MKT_EQUITY_VALUE, "", "", False, False)
@@ -493,7 +492,7 @@ Partial Public Class frmSecurity
         End If
         uiupdate = AddressOf FetchAschData
         ' Delegate BeginInvoke runs FetchAschData on a thread-pool thread. No callback or
-        ' EndInvoke is supplied, so an exception raised there is not seen by this form.
+        ' EndInvoke is supplied, so FetchAschData shows its own errors.
         uiupdate.BeginInvoke(strExchangeId, Nothing, Nothing)
     End Sub
 
@@ -501,37 +500,44 @@ Partial Public Class frmSecurity
 
         Dim lobjSecurity As SecurityBase
 
-        ' Looks up by the symbol and series in the text boxes, not by the selected row.
-        ' ShowSecurityDetails sets both boxes before starting this.
-        lobjSecurity = mobjUtilityScrip.GetScript(CInt(pstrExchangeID), CInt(MKT_EQUITY_VALUE), txtSymbol.Text, txtSeries.Text)
+        Try
+            ' Looks up by the symbol and series in the text boxes, not by the selected row.
+            ' ShowSecurityDetails sets both boxes before starting this on a thread-pool thread, so
+            ' the boxes are read and filled on the form's thread and only the lookup runs here.
+            lobjSecurity = mobjUtilityScrip.GetScript(CInt(pstrExchangeID), CInt(MKT_EQUITY_VALUE), CStr(Invoke(New Func(Of String)(Function() txtSymbol.Text))), CStr(Invoke(New Func(Of String)(Function() txtSeries.Text))))
 
-        If lobjSecurity Is Nothing Then
-            Exit Sub
-        End If
-
-        txtCompanyName.Text = lobjSecurity.CompanyName
-        mlngSecurityId = lobjSecurity.Id
-        mintExchangeID = lobjSecurity.ExchangeId
-        FetchAllData(lobjSecurity.ISIN, CStr(lobjSecurity.ExchangeId))
-        ' ZALVITRO shows Stage as it is. NSE derives its text from NSCIssueRate below.
-        If mintExchangeID = EX_ZALVITRO_VALUE Then
-            txtSCStage.Text = Convert.ToString(lobjSecurity.Stage)
-        ElseIf mintExchangeID = EX_NSE_VALUE Then
-            ' NSCIssueRate is compared as text and also as a number. A value equal to
-            ' NSE_GSM_STAGE0 or from 1 to 6 gives " GSM: Stage-n" (rate 3 gives " GSM: Stage-3").
-            ' 9 and 10 give the surveillance texts, and any other value leaves txtNSCStage
-            ' unchanged. A non-numeric rate raises in the numeric comparison.
-            If Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = NSE_GSM_STAGE0 Then
-                txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
-            ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) > 0 _
-                AndAlso Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) < 7 Then
-                txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
-            ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "9" Then
-                txtNSCStage.Text = "Additional Surveillance Measures (ASM)"
-            ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "10" Then
-                txtNSCStage.Text = "Surveillance Measure / Insolvency Resolution Process"
+            If lobjSecurity Is Nothing Then
+                Exit Sub
             End If
-        End If
+
+            Invoke(New MethodInvoker(Sub()
+                txtCompanyName.Text = lobjSecurity.CompanyName
+                mlngSecurityId = lobjSecurity.Id
+                mintExchangeID = lobjSecurity.ExchangeId
+                FetchAllData(lobjSecurity.ISIN, CStr(lobjSecurity.ExchangeId))
+                ' ZALVITRO shows Stage as it is. NSE derives its text from NSCIssueRate below.
+                If mintExchangeID = EX_ZALVITRO_VALUE Then
+                    txtSCStage.Text = Convert.ToString(lobjSecurity.Stage)
+                ElseIf mintExchangeID = EX_NSE_VALUE Then
+                    ' NSCIssueRate is compared as text and also as a number. A value equal to
+                    ' NSE_GSM_STAGE0 or from 1 to 6 gives " GSM: Stage-n" (rate 3 gives " GSM: Stage-3").
+                    ' 9 and 10 give the surveillance texts, and any other value leaves txtNSCStage
+                    ' unchanged. A non-numeric rate raises in the numeric comparison.
+                    If Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = NSE_GSM_STAGE0 Then
+                        txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
+                    ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) > 0 _
+                        AndAlso Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) < 7 Then
+                        txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
+                    ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "9" Then
+                        txtNSCStage.Text = "Additional Surveillance Measures (ASM)"
+                    ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "10" Then
+                        txtNSCStage.Text = "Surveillance Measure / Insolvency Resolution Process"
+                    End If
+                End If
+            End Sub))
+        Catch objException As Exception
+            BeginInvoke(New MethodInvoker(Sub() MyMessage.Show(objException.Message, "", Me.Text, CustomDialogIcons.Error)))
+        End Try
 
     End Sub
 
