@@ -9,7 +9,7 @@ Imports System.Text
 
     ''' <summary>
     ''' Checks run in a fixed order (blank, numeric, range, decimals, length, sign) and the first
-    ''' failure is returned. Blank optional input skips only the numeric, range and decimal checks.
+    ''' failure is returned. Blank optional input skips the numeric, range, decimal and sign checks.
     ''' </summary>
     Public Shared Function ValidateNumber(ByVal pblnMandatory As Boolean, ByVal pstrStringToCheck As String, ByVal pdblMinimumValue As Double, ByVal pdblMaximumValue As Double, Optional ByVal pintCheckSign As Integer = 0, Optional ByVal pintInputStringLength As Integer = 0, Optional ByVal pstrInputLengthType As String = "", Optional ByVal pintLengthAfterDecimal As Integer = 0) As String
         If pblnMandatory = True Then
@@ -70,7 +70,7 @@ Imports System.Text
         End If
 
         ' Codes 1 to 4 select the sign rule. Any other non-zero code fails.
-        If pintCheckSign <> 0 Then
+        If pintCheckSign <> 0 AndAlso pstrStringToCheck.Trim().Length > 0 Then
             Select Case pintCheckSign
                 Case 1 ' Negative including 0
                     If CType(pstrStringToCheck, Decimal) > 0 Then

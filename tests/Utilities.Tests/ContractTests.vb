@@ -62,4 +62,11 @@ Public Class ContractTests
         Assert.Equal("65.04", UtilityValidateChar.ShiftDecimalInText("6504", -2))
         Assert.Equal("0.65", UtilityValidateChar.ShiftDecimalInText("65", -2))
     End Sub
+
+    <Fact>
+    Public Sub BlankOptionalNumberPassesItsSignCheck()
+        Assert.Equal("True", UtilityValidateChar.ValidateNumber(False, "", 0, 100, 4))
+        Assert.Equal(" Must be greater than Zero", UtilityValidateChar.ValidateNumber(False, "0", 0, 100, 4))
+    End Sub
+
 End Class
