@@ -280,9 +280,11 @@ Imports System.Text
             End If
         End If
         If ValidationStat.Trim.ToUpper = "Success".Trim.ToUpper And pstrValue.Trim.Length > 0 Then
-            llngQuantity = Convert.ToInt64(pstrValue)
-            ' Both bounds are inclusive.
-            If llngQuantity < plngMinValue OrElse llngQuantity > plngMaxValue Then
+            ' IsNumeric also passes thousands separators and values past the range of Long, which
+            ' are no quantity to send. Both bounds are inclusive.
+            If Not Long.TryParse(pstrValue, llngQuantity) Then
+                ValidationStat = "Please enter a valid numeric value."
+            ElseIf llngQuantity < plngMinValue OrElse llngQuantity > plngMaxValue Then
                 ValidationStat = "Qty Should be greater than or equal " + CStr(plngMinValue)
             End If
         End If

@@ -69,4 +69,10 @@ Public Class ContractTests
         Assert.Equal(" Must be greater than Zero", UtilityValidateChar.ValidateNumber(False, "0", 0, 100, 4))
     End Sub
 
+    <Fact>
+    Public Sub QuantityWithSeparatorOrPastLongRangeGetsAMessage()
+        Assert.Equal("Please enter a valid numeric value.", UtilityValidateChar.ValidateVolume("1,000", 9999999999, 1, 0))
+        Assert.Equal("Please enter a valid numeric value.", UtilityValidateChar.ValidateVolume("99999999999999999999", 9999999999, 1, 0))
+        Assert.Equal("Success", UtilityValidateChar.ValidateVolume("1000", 9999999999, 1, 0))
+    End Sub
 End Class
