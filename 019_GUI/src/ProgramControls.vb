@@ -10,12 +10,12 @@ Public Class cmpTabControl
     Inherits Vs2010TabControlLibrary.Controls.Vs2010TabControl
 
     ''' <summary>
-    ''' Field order mirrors the native notify header so PtrToStructure can read it. Only code is
-    ''' used.
+    ''' Field order and widths mirror the native notify header so PtrToStructure can read it: the
+    ''' window and control id are pointer wide. Only code is used.
     ''' </summary>
     Private Structure NMHDR
-        Public HWND As Int32
-        Public idFrom As Int32
+        Public HWND As IntPtr
+        Public idFrom As IntPtr
         Public code As Int32
         Public Shadows Function ToString() As String
             Return String.Format("Hwnd: {0}, ControlID: {1}, Code: {2}", _

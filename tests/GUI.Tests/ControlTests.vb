@@ -16,6 +16,21 @@ Public Class ControlTests
         End Function
     End Class
 
+    Private Class NotifiedTabControl
+        Inherits cmpTabControl
+        Public Function Notify(ByVal pintCode As Integer) As IntPtr
+            ' The notify header as the system lays it out: window, control id (both pointer wide), code.
+            Dim ptrHeader As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(IntPtr.Size * 3)
+            Runtime.InteropServices.Marshal.WriteIntPtr(ptrHeader, 0, Handle)
+            Runtime.InteropServices.Marshal.WriteIntPtr(ptrHeader, IntPtr.Size, New IntPtr(1))
+            Runtime.InteropServices.Marshal.WriteInt32(ptrHeader, IntPtr.Size * 2, pintCode)
+            Dim m As Message = Message.Create(Handle, &H204E, IntPtr.Zero, ptrHeader)
+            WndProc(m)
+            Runtime.InteropServices.Marshal.FreeHGlobal(ptrHeader)
+            Return m.Result
+        End Function
+    End Class
+
     Private Class TypedAutoComplete
         Inherits AutoCompleteTextBox
         Public Function Press(ByVal pchrKey As Char) As KeyPressEventArgs
@@ -54,6 +69,19 @@ Public Class ControlTests
             Assert.Equal("Orders   ", tabOrders.Text)
             Assert.Equal(" Trades      ", tabTrades.Text)
             Assert.Equal(" Orders ", tabOrders.MyText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TabControl_RefusesADisabledTab_ClickedOnItsHeader()
+        Using frmHost As New Form, tabMain As New NotifiedTabControl With {.Dock = DockStyle.Fill}
+            Dim tabOrders As New cmpTabPage With {.Text = "Orders"}, tabTrades As New cmpTabPage With {.Text = "Trades", .Enabled = False}
+            tabMain.TabPages.AddRange({tabOrders, tabTrades})
+            frmHost.Controls.Add(tabMain)
+            frmHost.Show()
+            Dim rctTrades As Rectangle = tabMain.GetTabRect(1)
+            Cursor.Position = tabMain.PointToScreen(New Point(rctTrades.X + rctTrades.Width \ 2, rctTrades.Y + rctTrades.Height \ 2))
+            Assert.Equal(New IntPtr(1), tabMain.Notify(-552))
         End Using
     End Sub
 
