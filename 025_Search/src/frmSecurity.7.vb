@@ -492,7 +492,7 @@ Partial Public Class frmSecurity
         End If
         uiupdate = AddressOf FetchAschData
         ' Delegate BeginInvoke runs FetchAschData on a thread-pool thread. No callback or
-        ' EndInvoke is supplied, so FetchAschData shows its own errors.
+        ' EndInvoke is supplied, so an exception raised there is not seen by this form.
         uiupdate.BeginInvoke(strExchangeId, Nothing, Nothing)
     End Sub
 
@@ -500,44 +500,40 @@ Partial Public Class frmSecurity
 
         Dim lobjSecurity As SecurityBase
 
-        Try
-            ' Looks up by the symbol and series in the text boxes, not by the selected row.
-            ' ShowSecurityDetails sets both boxes before starting this on a thread-pool thread, so
-            ' the boxes are read and filled on the form's thread and only the lookup runs here.
-            lobjSecurity = mobjUtilityScrip.GetScript(CInt(pstrExchangeID), CInt(MKT_EQUITY_VALUE), CStr(Invoke(New Func(Of String)(Function() txtSymbol.Text))), CStr(Invoke(New Func(Of String)(Function() txtSeries.Text))))
+        ' Looks up by the symbol and series in the text boxes, not by the selected row.
+        ' ShowSecurityDetails sets both boxes before starting this on a thread-pool thread, so
+        ' the boxes are read and filled on the form's thread and only the lookup runs here.
+        lobjSecurity = mobjUtilityScrip.GetScript(CInt(pstrExchangeID), CInt(MKT_EQUITY_VALUE), CStr(Invoke(New Func(Of String)(Function() txtSymbol.Text))), CStr(Invoke(New Func(Of String)(Function() txtSeries.Text))))
 
-            If lobjSecurity Is Nothing Then
-                Exit Sub
-            End If
+        If lobjSecurity Is Nothing Then
+            Exit Sub
+        End If
 
-            Invoke(New MethodInvoker(Sub()
-                txtCompanyName.Text = lobjSecurity.CompanyName
-                mlngSecurityId = lobjSecurity.Id
-                mintExchangeID = lobjSecurity.ExchangeId
-                FetchAllData(lobjSecurity.ISIN, CStr(lobjSecurity.ExchangeId))
-                ' ZALVITRO shows Stage as it is. NSE derives its text from NSCIssueRate below.
-                If mintExchangeID = EX_ZALVITRO_VALUE Then
-                    txtSCStage.Text = Convert.ToString(lobjSecurity.Stage)
-                ElseIf mintExchangeID = EX_NSE_VALUE Then
-                    ' NSCIssueRate is compared as text and also as a number. A value equal to
-                    ' NSE_GSM_STAGE0 or from 1 to 6 gives " GSM: Stage-n" (rate 3 gives " GSM: Stage-3").
-                    ' 9 and 10 give the surveillance texts, and any other value leaves txtNSCStage
-                    ' unchanged. A non-numeric rate raises in the numeric comparison.
-                    If Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = NSE_GSM_STAGE0 Then
-                        txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
-                    ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) > 0 _
-                        AndAlso Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) < 7 Then
-                        txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
-                    ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "9" Then
-                        txtNSCStage.Text = "Additional Surveillance Measures (ASM)"
-                    ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "10" Then
-                        txtNSCStage.Text = "Surveillance Measure / Insolvency Resolution Process"
-                    End If
+        Invoke(New MethodInvoker(Sub()
+            txtCompanyName.Text = lobjSecurity.CompanyName
+            mlngSecurityId = lobjSecurity.Id
+            mintExchangeID = lobjSecurity.ExchangeId
+            FetchAllData(lobjSecurity.ISIN, CStr(lobjSecurity.ExchangeId))
+            ' ZALVITRO shows Stage as it is. NSE derives its text from NSCIssueRate below.
+            If mintExchangeID = EX_ZALVITRO_VALUE Then
+                txtSCStage.Text = Convert.ToString(lobjSecurity.Stage)
+            ElseIf mintExchangeID = EX_NSE_VALUE Then
+                ' NSCIssueRate is compared as text and also as a number. A value equal to
+                ' NSE_GSM_STAGE0 or from 1 to 6 gives " GSM: Stage-n" (rate 3 gives " GSM: Stage-3").
+                ' 9 and 10 give the surveillance texts, and any other value leaves txtNSCStage
+                ' unchanged. A non-numeric rate raises in the numeric comparison.
+                If Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = NSE_GSM_STAGE0 Then
+                    txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
+                ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) > 0 _
+                    AndAlso Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) < 7 Then
+                    txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
+                ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "9" Then
+                    txtNSCStage.Text = "Additional Surveillance Measures (ASM)"
+                ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "10" Then
+                    txtNSCStage.Text = "Surveillance Measure / Insolvency Resolution Process"
                 End If
-            End Sub))
-        Catch objException As Exception
-            BeginInvoke(New MethodInvoker(Sub() MyMessage.Show(objException.Message, "", Me.Text, CustomDialogIcons.Error)))
-        End Try
+            End If
+        End Sub))
 
     End Sub
 
