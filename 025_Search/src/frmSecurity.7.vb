@@ -497,43 +497,43 @@ Partial Public Class frmSecurity
     End Sub
 
     Private Sub FetchAschData(ByVal pstrExchangeID As String)
+        ' ShowSecurityDetails starts this on a thread-pool thread: it is handed to the form's
+        ' thread, which reads and fills the boxes.
+        If InvokeRequired Then Invoke(New del_RefreshForm(AddressOf FetchAschData), pstrExchangeID) : Exit Sub
 
         Dim lobjSecurity As SecurityBase
 
         ' Looks up by the symbol and series in the text boxes, not by the selected row.
-        ' ShowSecurityDetails sets both boxes before starting this on a thread-pool thread, so
-        ' the boxes are read and filled on the form's thread and only the lookup runs here.
-        lobjSecurity = mobjUtilityScrip.GetScript(CInt(pstrExchangeID), CInt(MKT_EQUITY_VALUE), CStr(Invoke(New Func(Of String)(Function() txtSymbol.Text))), CStr(Invoke(New Func(Of String)(Function() txtSeries.Text))))
+        ' ShowSecurityDetails sets both boxes before starting this.
+        lobjSecurity = mobjUtilityScrip.GetScript(CInt(pstrExchangeID), CInt(MKT_EQUITY_VALUE), txtSymbol.Text, txtSeries.Text)
 
         If lobjSecurity Is Nothing Then
             Exit Sub
         End If
 
-        Invoke(New MethodInvoker(Sub()
-            txtCompanyName.Text = lobjSecurity.CompanyName
-            mlngSecurityId = lobjSecurity.Id
-            mintExchangeID = lobjSecurity.ExchangeId
-            FetchAllData(lobjSecurity.ISIN, CStr(lobjSecurity.ExchangeId))
-            ' ZALVITRO shows Stage as it is. NSE derives its text from NSCIssueRate below.
-            If mintExchangeID = EX_ZALVITRO_VALUE Then
-                txtSCStage.Text = Convert.ToString(lobjSecurity.Stage)
-            ElseIf mintExchangeID = EX_NSE_VALUE Then
-                ' NSCIssueRate is compared as text and also as a number. A value equal to
-                ' NSE_GSM_STAGE0 or from 1 to 6 gives " GSM: Stage-n" (rate 3 gives " GSM: Stage-3").
-                ' 9 and 10 give the surveillance texts, and any other value leaves txtNSCStage
-                ' unchanged. A non-numeric rate raises in the numeric comparison.
-                If Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = NSE_GSM_STAGE0 Then
-                    txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
-                ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) > 0 _
-                    AndAlso Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) < 7 Then
-                    txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
-                ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "9" Then
-                    txtNSCStage.Text = "Additional Surveillance Measures (ASM)"
-                ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "10" Then
-                    txtNSCStage.Text = "Surveillance Measure / Insolvency Resolution Process"
-                End If
+        txtCompanyName.Text = lobjSecurity.CompanyName
+        mlngSecurityId = lobjSecurity.Id
+        mintExchangeID = lobjSecurity.ExchangeId
+        FetchAllData(lobjSecurity.ISIN, CStr(lobjSecurity.ExchangeId))
+        ' ZALVITRO shows Stage as it is. NSE derives its text from NSCIssueRate below.
+        If mintExchangeID = EX_ZALVITRO_VALUE Then
+            txtSCStage.Text = Convert.ToString(lobjSecurity.Stage)
+        ElseIf mintExchangeID = EX_NSE_VALUE Then
+            ' NSCIssueRate is compared as text and also as a number. A value equal to
+            ' NSE_GSM_STAGE0 or from 1 to 6 gives " GSM: Stage-n" (rate 3 gives " GSM: Stage-3").
+            ' 9 and 10 give the surveillance texts, and any other value leaves txtNSCStage
+            ' unchanged. A non-numeric rate raises in the numeric comparison.
+            If Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = NSE_GSM_STAGE0 Then
+                txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
+            ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) > 0 _
+                AndAlso Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) < 7 Then
+                txtNSCStage.Text = " GSM: Stage-" & Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate)
+            ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "9" Then
+                txtNSCStage.Text = "Additional Surveillance Measures (ASM)"
+            ElseIf Convert.ToString((CType(lobjSecurity, NSESecurity)).NSCIssueRate) = "10" Then
+                txtNSCStage.Text = "Surveillance Measure / Insolvency Resolution Process"
             End If
-        End Sub))
+        End If
 
     End Sub
 
